@@ -1,0 +1,19 @@
+Friend Class SerialPacketNak
+    Inherits SerialPacket
+
+#Region " Constructor "
+    Public Sub New()
+        MyBase.New()
+    End Sub
+#End Region
+
+#Region " Methods "
+    Public Overrides Function Serialize() As Byte()
+        ' The body is this single byte with nothing after it.
+        Return New Byte() {&H1}
+    End Function
+    Protected Overrides Sub InternalDeserialize(ByVal abytData() As Byte)
+    End Sub
+#End Region
+
+End Class

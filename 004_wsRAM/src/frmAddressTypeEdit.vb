@@ -1,0 +1,44 @@
+Imports Infragistics.Win.UltraWinGrid
+Imports System.Data.SqlClient
+
+Public Class frmAddressTypeEdit
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Any returned row counts as existing. An exception reads as not found, so an insert is still
+    ''' tried.
+    ''' </summary>
+    Private Function ValidateData(ByVal strData As String) As Boolean
+        Try
+            Dim ds As DataSet
+            ds = clsxAddressTypes.GetDataSetLikeSort("AddressTypeName", New SqlParameter("@AddressTypeName", strData))
+
+            If ds.Tables(0).Rows.Count >= 1 Then
+                Return True
+            Else
+                Return False
+            End If
+
+
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Enter also runs this, as this button is the form's AcceptButton. Errors are not caught here.
+    ''' </summary>
+    Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
+        If String.IsNullOrEmpty(txtAddressType.Text) = True Then
+            MsgBox("Address type is empty.", MsgBoxStyle.OkOnly, "Data Error")
+            Exit Sub
+        End If
+        If Not ValidateData(txtAddressType.Text) Then
+            clsxAddressTypes.Insert(txtAddressType.Text, True)
+        End If
+        ' A duplicate closes without saving or any message.
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmAudit
+    Inherits System.Windows.Forms.Form
+
+End Class

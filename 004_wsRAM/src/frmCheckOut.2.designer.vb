@@ -1,0 +1,53 @@
+Partial Class frmCheckOut
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dg As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents gbComplete As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents txtNotes As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel7 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel5 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents calDateDue As Infragistics.Win.UltraWinSchedule.UltraCalendarCombo
+    Friend WithEvents osCheckedOutTo As Infragistics.Win.UltraWinEditors.UltraOptionSet
+    Friend WithEvents UltraLabel6 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents gbFilter As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents btnAssetType As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraLabel9 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cbType As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents btnDeptCode As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnLocation As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnSite As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnSearch As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents cbSite As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents UltraLabel8 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents btnAsset As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents txtAsset As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel3 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel4 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cbDepartment As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents UltraLabel2 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cbLocation As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents btnSelect As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnClear As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents chkIsCheckedOut As Infragistics.Win.UltraWinEditors.UltraCheckEditor
+    Friend WithEvents cbCheckedOutTo As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents btnAssignedTo As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents lblStatus As System.Windows.Forms.Label
+    Friend WithEvents UltraExplorerBar1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
+    Friend WithEvents UltraGroupBox1 As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents btnGridStart As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnGridFinalRecord As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents txtGridLocation As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents btnGridNext As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnGridPrevious As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnReadTag As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents tabControl As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabPageControl6 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl9 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents dgConsumables As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents txtQty As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents lblqty As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel1 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel49 As Infragistics.Win.Misc.UltraLabel
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmMaintenanceEntry
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmMove
+    Inherits System.Windows.Forms.Form
+
+End Class

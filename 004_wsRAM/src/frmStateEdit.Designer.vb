@@ -1,0 +1,90 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmStateEdit
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmStateEdit))
+        Me.UltraLabel1 = New Infragistics.Win.Misc.UltraLabel()
+        Me.txtState = New Infragistics.Win.UltraWinEditors.UltraTextEditor()
+        Me.btnExit = New Infragistics.Win.Misc.UltraButton()
+        Me.btnSaveExit = New Infragistics.Win.Misc.UltraButton()
+        CType(Me.txtState, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'UltraLabel1
+        '
+        Me.UltraLabel1.Location = New System.Drawing.Point(39, 23)
+        Me.UltraLabel1.Name = "UltraLabel1"
+        Me.UltraLabel1.Size = New System.Drawing.Size(100, 23)
+        Me.UltraLabel1.TabIndex = 0
+        Me.UltraLabel1.Text = "State :"
+        '
+        'txtState
+        '
+        Me.txtState.Location = New System.Drawing.Point(145, 19)
+        Me.txtState.Name = "txtState"
+        Me.txtState.Size = New System.Drawing.Size(282, 21)
+        Me.txtState.TabIndex = 1
+        '
+        'btnExit
+        '
+        Me.btnExit.Location = New System.Drawing.Point(352, 46)
+        Me.btnExit.Name = "btnExit"
+        Me.btnExit.Size = New System.Drawing.Size(75, 40)
+        Me.btnExit.TabIndex = 3
+        Me.btnExit.Text = "Exit"
+        '
+        'btnSaveExit
+        '
+        Me.btnSaveExit.Location = New System.Drawing.Point(271, 46)
+        Me.btnSaveExit.Name = "btnSaveExit"
+        Me.btnSaveExit.Size = New System.Drawing.Size(75, 40)
+        Me.btnSaveExit.TabIndex = 2
+        Me.btnSaveExit.Text = "Save/Exit"
+        '
+        'frmStateEdit
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(453, 104)
+        Me.Controls.Add(Me.btnSaveExit)
+        Me.Controls.Add(Me.btnExit)
+        Me.Controls.Add(Me.txtState)
+        Me.Controls.Add(Me.UltraLabel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmStateEdit"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "State Edit"
+        CType(Me.txtState, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents UltraLabel1 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents txtState As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents btnExit As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnSaveExit As Infragistics.Win.Misc.UltraButton
+End Class

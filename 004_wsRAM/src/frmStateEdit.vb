@@ -1,0 +1,39 @@
+Public Class frmStateEdit
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
+        Me.Close()
+    End Sub
+
+    Private Function ValidateData(ByVal strData) As Boolean
+        Try
+            Dim objDs As DataSet = clsxStates.GetDataSetLikeSort("StateName", New SqlClient.SqlParameter("@StateName", strData))
+
+            ' Any matching row counts as already stored, so the insert is skipped.
+            If objDs.Tables(0).Rows.Count >= 1 Then
+                Return True
+            Else
+                Return False
+            End If
+
+        Catch ex As Exception
+            ' After this message the function falls through and returns False, so the caller still
+            ' inserts.
+            MessageBox.Show("Error Validate Data " & ex.Message)
+        End Try
+
+    End Function
+
+    Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
+        Try
+            ' Whitespace-only text passes this check.
+            If String.IsNullOrEmpty(Me.txtState.Text) Then
+                MsgBox("State is empty.", vbOKOnly, "Data Error")
+            Else
+                If ValidateData(Me.txtState.Text) = False Then clsxStates.Insert(Me.txtState.Text)
+                Me.Close()
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error Save/Exit " & ex.Message)
+        End Try
+
+    End Sub
+End Class

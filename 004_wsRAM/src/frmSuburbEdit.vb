@@ -1,0 +1,49 @@
+Imports Infragistics.Win.UltraWinGrid
+Imports System.Data.SqlClient
+
+Public Class frmSuburbEdit
+   
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' True means the lookup returned at least one row, so the name exists. A failed lookup returns
+    ''' False, so the caller still tries to insert.
+    ''' </summary>
+    Private Function ValidateData(ByVal strData As String) As Boolean
+        Try
+            Dim ds As DataSet
+            ds = clsxSuburbs.GetDataSetLikeSort("SuburbName", New SqlParameter("@SuburbName", strData))
+
+            If ds.Tables(0).Rows.Count >= 1 Then
+                Return True
+            Else
+                Return False
+            End If
+
+
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
+        Try
+            ' Only null or empty text is rejected; text of spaces alone passes.
+            If String.IsNullOrEmpty(txtSuburb.Text) = True Then
+                MsgBox("Suburb is empty.", MsgBoxStyle.OkOnly, "Data Error")
+                Exit Sub
+            End If
+            If Not ValidateData(txtSuburb.Text) Then
+                clsxSuburbs.Insert(txtSuburb.Text)
+            End If
+            ' Closes even when nothing was inserted. An exception skips this, so the dialog stays
+            ' open.
+            Me.Close()
+        Catch ex As Exception
+            MessageBox.Show("Error Save/Exit " & ex.Message)
+        End Try
+    End Sub
+
+End Class
