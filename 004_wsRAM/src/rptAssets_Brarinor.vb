@@ -1,0 +1,22 @@
+'------------------------------------------------------------------------------
+' The report class of the layout rptAssets_Brarinor.rpt, which CachedrptX.Designer.vb creates.
+'------------------------------------------------------------------------------
+
+Option Strict On
+Option Explicit On
+
+Public Class rptAssets_Brarinor
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rptAssets_Brarinor.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
