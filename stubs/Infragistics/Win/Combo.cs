@@ -1,4 +1,4 @@
-// Stand-in for the grid's drop-down controls (UltraCombo, UltraDropDown) over a ComboBox, and the shared data-bound combo base.
+// Stand-in for the grid's drop-down combo (UltraCombo) over a ComboBox, and the data-bound combo base it shares with UltraComboEditor.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -19,14 +19,13 @@ namespace Infragistics.Win
 	}
 
 	/// <summary>
-	/// A ComboBox whose entries come from a bound DataSource (DisplayMember/ValueMember) or a value list,
+	/// A ComboBox whose entries come from a bound DataSource (DisplayMember/ValueMember),
 	/// with Value (the selected entry's value) and ValueChanged.
 	/// </summary>
 	[EditorBrowsable(EditorBrowsableState.Never)]
 	public abstract class DataBoundComboBase : ComboBox, ISupportInitialize, IValueList
 	{
 		private object dataSource;
-		private string dataMember = "";
 		private string displayMember = "";
 		private string valueMember = "";
 		private object lastValue;
@@ -49,12 +48,6 @@ namespace Infragistics.Win
 			}
 		}
 
-		public string DataMember
-		{
-			get { return dataMember; }
-			set { dataMember = value ?? ""; OnDataSourceSet(); }
-		}
-
 		public new string DisplayMember
 		{
 			get { return displayMember; }
@@ -73,8 +66,6 @@ namespace Infragistics.Win
 		public EmbeddableElementDisplayStyle DisplayStyle { get; set; }
 		public CharacterCasing CharacterCasing { get; set; }
 		public bool AlwaysInEditMode { get; set; }
-		public bool UseAppStyling { get; set; }
-		public Appearance Appearance { get; set; } = new Appearance();
 		public new AutoCompleteMode AutoCompleteMode { get; set; }
 
 		/// <summary>The selected entry's value; the typed text when no entry fits; Nothing when empty.</summary>
@@ -236,7 +227,6 @@ namespace Infragistics.Win.UltraWinGrid
 		public event EventHandler<InitializeLayoutEventArgs> InitializeLayout;
 
 		public UltraGridLayout DisplayLayout { get { return layout; } }
-		public RowsCollection Rows { get { return layout.Rows; } }
 
 		public new UltraComboStyle DropDownStyle
 		{
@@ -273,7 +263,7 @@ namespace Infragistics.Win.UltraWinGrid
 
 		internal override void OnDataSourceSet()
 		{
-			layout.Bind(DataSource, DataMember);
+			layout.Bind(DataSource, "");
 			if (DataSource != null && InitializeLayout != null)
 				InitializeLayout(this, new InitializeLayoutEventArgs(layout));
 			Reload();
@@ -283,15 +273,6 @@ namespace Infragistics.Win.UltraWinGrid
 		{
 			RowsCollection rows = layout.Rows;
 			return EntriesFromList(rows.List, layout.ItemProperties, item => rows.RowFor(item));
-		}
-	}
-
-	/// <summary>A drop-down list of rows for a grid column: a combo kept out of sight with the same data model.</summary>
-	public class UltraDropDown : UltraCombo
-	{
-		public UltraDropDown()
-		{
-			Visible = false;
 		}
 	}
 }

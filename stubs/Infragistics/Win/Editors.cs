@@ -6,23 +6,14 @@ using System.Drawing;
 using System.Globalization;
 using System.Windows.Forms;
 
-namespace Infragistics.Win
-{
-	public enum DropDownStyle { Default, DropDown, DropDownList }
-}
-
 namespace Infragistics.Win.UltraWinEditors
 {
-	public enum NumericType { Integer, Double, Decimal }
-
 	/// <summary>A text box whose Value is its text; ValueChanged follows the text.</summary>
 	public class UltraTextEditor : TextBox, ISupportInitialize
 	{
 		public event EventHandler ValueChanged;
 
 		public Appearance Appearance { get; set; } = new Appearance();
-		public bool UseAppStyling { get; set; }
-		public new UIElementBorderStyle BorderStyle { get; set; }
 
 		public object Value
 		{
@@ -45,9 +36,6 @@ namespace Infragistics.Win.UltraWinEditors
 	public class UltraCheckEditor : CheckBox, ISupportInitialize
 	{
 		public event EventHandler AfterCheckStateChanged;
-
-		public new Appearance Appearance { get; set; } = new Appearance();
-		public bool UseAppStyling { get; set; }
 
 		protected override void OnCheckStateChanged(EventArgs e)
 		{
@@ -100,15 +88,9 @@ namespace Infragistics.Win.UltraWinEditors
 			}
 		}
 
-		public ValueListItem CheckedItem
-		{
-			get { return checkedIndex >= 0 && checkedIndex < items.Count ? items[checkedIndex] : null; }
-			set { CheckedIndex = value == null ? -1 : items.IndexOf(value); }
-		}
-
 		public object Value
 		{
-			get { ValueListItem item = CheckedItem; return item == null ? null : item.DataValue; }
+			get { return checkedIndex >= 0 && checkedIndex < items.Count ? items[checkedIndex].DataValue : null; }
 			set
 			{
 				int found = -1;
@@ -153,15 +135,11 @@ namespace Infragistics.Win.UltraWinEditors
 	/// <summary>A text box for an amount of money; Value is the decimal in it (0 when empty).</summary>
 	public class UltraCurrencyEditor : TextBox, ISupportInitialize
 	{
-		public event EventHandler ValueChanged;
-
 		public UltraCurrencyEditor()
 		{
 			TextAlign = HorizontalAlignment.Right;
 			Text = 0m.ToString("F2", CultureInfo.CurrentCulture);
 		}
-
-		public Appearance Appearance { get; set; } = new Appearance();
 
 		public decimal Value
 		{
@@ -173,18 +151,11 @@ namespace Infragistics.Win.UltraWinEditors
 			set { Text = value.ToString("F2", CultureInfo.CurrentCulture); }
 		}
 
-		protected override void OnTextChanged(EventArgs e)
-		{
-			base.OnTextChanged(e);
-			if (ValueChanged != null)
-				ValueChanged(this, e);
-		}
-
 		public void BeginInit() { }
 		public void EndInit() { }
 	}
 
-	/// <summary>A spin box for a number; Value is an Integer (or Double/Decimal per NumericType).</summary>
+	/// <summary>A spin box for a whole number; Value is an Integer.</summary>
 	public class UltraNumericEditor : NumericUpDown
 	{
 		public UltraNumericEditor()
@@ -194,62 +165,21 @@ namespace Infragistics.Win.UltraWinEditors
 			TextAlign = HorizontalAlignment.Right;
 		}
 
-		public NumericType NumericType { get; set; }
-		public Appearance Appearance { get; set; } = new Appearance();
-
 		public new object Value
 		{
-			get
-			{
-				switch (NumericType)
-				{
-					case NumericType.Double: return (double)base.Value;
-					case NumericType.Decimal: return base.Value;
-					default: return (int)base.Value;
-				}
-			}
+			get { return (int)base.Value; }
 			set { base.Value = value == null || value is DBNull ? 0m : Convert.ToDecimal(value); }
 		}
-
-		public object MinValue { get { return Minimum; } set { Minimum = Convert.ToDecimal(value); } }
-		public object MaxValue { get { return Maximum; } set { Maximum = Convert.ToDecimal(value); } }
 	}
 
-	/// <summary>A combo of value list items, or of a bound DataSource's rows (DisplayMember/ValueMember).</summary>
+	/// <summary>A combo of a bound DataSource's rows (DisplayMember/ValueMember).</summary>
 	public class UltraComboEditor : DataBoundComboBase
 	{
-		private readonly ValueListItemsCollection items = new ValueListItemsCollection();
-
-		public UltraComboEditor()
-		{
-			items.Changed += (s, e) => Reload();
-		}
-
-		public new ValueListItemsCollection Items { get { return items; } }
-
-		public new Infragistics.Win.DropDownStyle DropDownStyle
-		{
-			get { return base.DropDownStyle == ComboBoxStyle.DropDownList ? Infragistics.Win.DropDownStyle.DropDownList : Infragistics.Win.DropDownStyle.DropDown; }
-			set { base.DropDownStyle = value == Infragistics.Win.DropDownStyle.DropDownList ? ComboBoxStyle.DropDownList : ComboBoxStyle.DropDown; }
-		}
-
-		public new ValueListItem SelectedItem
-		{
-			get { return SelectedEntry == null ? null : SelectedEntry.Source as ValueListItem; }
-		}
-
 		internal override List<ComboEntry> BuildEntries()
 		{
-			if (DataSource != null)
-			{
-				PropertyDescriptorCollection props;
-				System.Collections.IList list = ValueHelper.ResolveList(DataSource, DataMember, out props);
-				return EntriesFromList(list, props, item => new ValueListItem(item));
-			}
-			List<ComboEntry> result = new List<ComboEntry>();
-			foreach (ValueListItem item in items)
-				result.Add(new ComboEntry { Value = item.DataValue, Text = item.DisplayText, Source = item });
-			return result;
+			PropertyDescriptorCollection props = null;
+			System.Collections.IList list = DataSource == null ? null : ValueHelper.ResolveList(DataSource, "", out props);
+			return EntriesFromList(list, props, item => item);
 		}
 	}
 
@@ -262,7 +192,5 @@ namespace Infragistics.Win.UltraWinEditors
 		}
 
 		public Color BorderShadowColor { get; set; }
-		public new UIElementBorderStyle BorderStyle { get; set; }
-		public Appearance Appearance { get; set; } = new Appearance();
 	}
 }

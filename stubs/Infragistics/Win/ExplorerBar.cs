@@ -29,26 +29,18 @@ namespace Infragistics.Win.UltraWinExplorerBar
 	{
 		public Appearance Appearance { get; set; } = new Appearance();
 		public Appearance ActiveAppearance { get; set; } = new Appearance();
-		public Appearance HotTrackAppearance { get; set; } = new Appearance();
-		public Appearance HeaderAppearance { get; set; } = new Appearance();
-		public Appearance ItemAppearance { get; set; } = new Appearance();
 	}
 
 	public class ItemSettings
 	{
-		private readonly AppearancesInfo large = new AppearancesInfo(), small = new AppearancesInfo();
+		private readonly AppearancesInfo large = new AppearancesInfo();
 		public AppearancesInfo AppearancesLarge { get { return large; } }
-		public AppearancesInfo AppearancesSmall { get { return small; } }
 	}
 
 	public class GroupSettings
 	{
-		private readonly AppearancesInfo large = new AppearancesInfo(), small = new AppearancesInfo();
 		internal UltraExplorerBar Bar;
 		private GroupStyle style;
-
-		public AppearancesInfo AppearancesLarge { get { return large; } }
-		public AppearancesInfo AppearancesSmall { get { return small; } }
 
 		public GroupStyle Style
 		{
@@ -63,22 +55,10 @@ namespace Infragistics.Win.UltraWinExplorerBar
 		private readonly ItemSettings settings = new ItemSettings();
 		private string text;
 		private bool visible = true;
-		private bool enabled = true;
-
-		public UltraExplorerBarItem()
-		{
-		}
-
-		public UltraExplorerBarItem(string key)
-		{
-			Key = key;
-		}
 
 		public string Key { get; set; }
-		public object Tag { get; set; }
 		public ItemSettings Settings { get { return settings; } }
 		public UltraExplorerBarGroup Group { get; internal set; }
-		public int Index { get { return Group == null ? -1 : Group.Items.IndexOf(this); } }
 
 		public string Text
 		{
@@ -90,12 +70,6 @@ namespace Infragistics.Win.UltraWinExplorerBar
 		{
 			get { return visible; }
 			set { visible = value; Changed(); }
-		}
-
-		public bool Enabled
-		{
-			get { return enabled; }
-			set { enabled = value; Changed(); }
 		}
 
 		private void Changed()
@@ -109,7 +83,6 @@ namespace Infragistics.Win.UltraWinExplorerBar
 	public class UltraExplorerBarGroup
 	{
 		private readonly UltraExplorerBarItemsCollection items;
-		private readonly GroupSettings settings = new GroupSettings();
 		private string text;
 		private bool visible = true;
 		private bool enabled = true;
@@ -120,18 +93,9 @@ namespace Infragistics.Win.UltraWinExplorerBar
 			items = new UltraExplorerBarItemsCollection(this);
 		}
 
-		public UltraExplorerBarGroup(string key)
-			: this()
-		{
-			Key = key;
-		}
-
 		public string Key { get; set; }
-		public object Tag { get; set; }
 		public UltraExplorerBarItemsCollection Items { get { return items; } }
-		public GroupSettings Settings { get { return settings; } }
-		public UltraExplorerBar Bar { get; internal set; }
-		public int Index { get { return Bar == null ? -1 : Bar.Groups.IndexOf(this); } }
+		internal UltraExplorerBar Bar { get; set; }
 
 		public string Text
 		{
@@ -151,7 +115,7 @@ namespace Infragistics.Win.UltraWinExplorerBar
 			set { enabled = value; Changed(); }
 		}
 
-		public bool Expanded
+		internal bool Expanded
 		{
 			get { return expanded; }
 			set { expanded = value; Changed(); }
@@ -182,7 +146,6 @@ namespace Infragistics.Win.UltraWinExplorerBar
 
 		internal UltraExplorerBarItemsCollection(UltraExplorerBarGroup group) { this.group = group; }
 
-		public int Count { get { return items.Count; } }
 		public UltraExplorerBarItem this[int index] { get { return items[index]; } }
 
 		public UltraExplorerBarItem this[string key]
@@ -194,16 +157,6 @@ namespace Infragistics.Win.UltraWinExplorerBar
 					throw new ArgumentException("Key not found: " + key, "key");
 				return item;
 			}
-		}
-
-		public bool Exists(string key) { return items.Exists(i => string.Equals(i.Key, key, StringComparison.OrdinalIgnoreCase)); }
-		public int IndexOf(UltraExplorerBarItem item) { return items.IndexOf(item); }
-
-		public UltraExplorerBarItem Add(string key, string text)
-		{
-			UltraExplorerBarItem item = new UltraExplorerBarItem(key) { Text = text };
-			AddRange(new UltraExplorerBarItem[] { item });
-			return item;
 		}
 
 		public void AddRange(UltraExplorerBarItem[] newItems)
@@ -240,7 +193,6 @@ namespace Infragistics.Win.UltraWinExplorerBar
 
 		internal UltraExplorerBarGroupsCollection(UltraExplorerBar bar) { this.bar = bar; }
 
-		public int Count { get { return items.Count; } }
 		public UltraExplorerBarGroup this[int index] { get { return items[index]; } }
 
 		public UltraExplorerBarGroup this[string key]
@@ -254,15 +206,7 @@ namespace Infragistics.Win.UltraWinExplorerBar
 			}
 		}
 
-		public bool Exists(string key) { return items.Exists(i => string.Equals(i.Key, key, StringComparison.OrdinalIgnoreCase)); }
-		public int IndexOf(UltraExplorerBarGroup group) { return items.IndexOf(group); }
-
-		public UltraExplorerBarGroup Add(string key, string text)
-		{
-			UltraExplorerBarGroup g = new UltraExplorerBarGroup(key) { Text = text };
-			AddRange(new UltraExplorerBarGroup[] { g });
-			return g;
-		}
+		internal int IndexOf(UltraExplorerBarGroup group) { return items.IndexOf(group); }
 
 		public void AddRange(UltraExplorerBarGroup[] groups)
 		{
@@ -314,15 +258,12 @@ namespace Infragistics.Win.UltraWinExplorerBar
 			AutoScroll = true;
 			BackColor = SystemColors.Window;
 			ImageSizeLarge = new Size(32, 32);
-			ImageSizeSmall = new Size(16, 16);
 		}
 
 		public UltraExplorerBarGroupsCollection Groups { get { return groups; } }
 		public GroupSettings GroupSettings { get { return groupSettings; } }
 		public Size ImageSizeLarge { get; set; }
-		public Size ImageSizeSmall { get; set; }
 		public string SettingsKey { get; set; }
-		public bool UseAppStyling { get; set; }
 
 		public UltraExplorerBarStyle Style
 		{
@@ -330,7 +271,7 @@ namespace Infragistics.Win.UltraWinExplorerBar
 			set { style = value; RequestRebuild(); }
 		}
 
-		public UltraExplorerBarGroup SelectedGroup
+		internal UltraExplorerBarGroup SelectedGroup
 		{
 			get
 			{
@@ -430,16 +371,16 @@ namespace Infragistics.Win.UltraWinExplorerBar
 
 		private Control MakeItemButton(UltraExplorerBarItem item, UltraExplorerBarGroup group)
 		{
-			GroupStyle gs = group.Settings.Style != GroupStyle.Default ? group.Settings.Style : groupSettings.Style;
+			GroupStyle gs = groupSettings.Style;
 			bool small = gs == GroupStyle.SmallImagesWithText || gs == GroupStyle.ListView || gs == GroupStyle.SmallImages;
-			Size imageSize = small ? ImageSizeSmall : ImageSizeLarge;
-			Appearance app = small ? item.Settings.AppearancesSmall.Appearance : item.Settings.AppearancesLarge.Appearance;
+			Size imageSize = small ? new Size(16, 16) : ImageSizeLarge;
+			Appearance app = item.Settings.AppearancesLarge.Appearance;
 			Image image = app == null ? null : app.Image as Image;
 			Button b = new Button
 			{
 				Text = item.Text,
 				Dock = DockStyle.Top,
-				Enabled = item.Enabled && group.Enabled,
+				Enabled = group.Enabled,
 				FlatStyle = FlatStyle.Flat,
 				BackColor = BackColor,
 			};

@@ -55,15 +55,12 @@ namespace Infragistics.Win.UltraWinGrid
 
 	public class InitializeRowEventArgs : EventArgs
 	{
-		public InitializeRowEventArgs(UltraGridRow row, bool reInitialize) { Row = row; ReInitialize = reInitialize; }
+		public InitializeRowEventArgs(UltraGridRow row) { Row = row; }
 		public UltraGridRow Row { get; private set; }
-		public bool ReInitialize { get; private set; }
 	}
 
 	public class DoubleClickRowEventArgs : EventArgs
 	{
-		public DoubleClickRowEventArgs(UltraGridRow row) { Row = row; }
-		public UltraGridRow Row { get; private set; }
 	}
 
 	public class CellEventArgs : EventArgs
@@ -193,7 +190,6 @@ namespace Infragistics.Win.UltraWinGrid
 			DataSet ds = dataSource as DataSet;
 			if (ds != null && string.IsNullOrEmpty(dataMember) && ds.Tables.Count > 0)
 				dataMember = ds.Tables[0].TableName;
-			DataMember = dataMember;
 			if (dataSource != null)
 			{
 				list = ValueHelper.ResolveList(dataSource, dataMember, out props);
@@ -208,7 +204,6 @@ namespace Infragistics.Win.UltraWinGrid
 			ItemProperties = props;
 		}
 
-		internal string DataMember;
 		internal PropertyDescriptorCollection ItemProperties;
 
 		private void AddChildBands(UltraGridBand parent, PropertyDescriptorCollection props, ref int next)
@@ -257,7 +252,7 @@ namespace Infragistics.Win.UltraWinGrid
 
 		internal BandsCollection(UltraGridLayout layout) { this.layout = layout; }
 
-		public int Count { get { return items.Count; } }
+		internal int Count { get { return items.Count; } }
 
 		public UltraGridBand this[int index]
 		{
@@ -269,8 +264,6 @@ namespace Infragistics.Win.UltraWinGrid
 				return items[index];
 			}
 		}
-
-		public UltraGridBand this[string key] { get { return items.Find(b => string.Equals(b.Key, key, StringComparison.OrdinalIgnoreCase)); } }
 
 		public UltraGridBand Add(UltraGridBand band)
 		{
@@ -304,7 +297,7 @@ namespace Infragistics.Win.UltraWinGrid
 			columns = new ColumnsCollection(this);
 		}
 
-		public string Key { get; set; }
+		internal string Key { get; set; }
 		public int Index { get; internal set; }
 		public ColumnsCollection Columns { get { return columns; } }
 		public UltraGridOverride Override { get { return overrideSettings; } }
@@ -324,7 +317,6 @@ namespace Infragistics.Win.UltraWinGrid
 		public string AddButtonCaption { get; set; }
 		public string AddButtonToolTipText { get; set; }
 		public string SummaryFooterCaption { get; set; }
-		public bool Hidden { get; set; }
 
 		internal void SetSchema(PropertyDescriptorCollection props, string key)
 		{
@@ -378,10 +370,7 @@ namespace Infragistics.Win.UltraWinGrid
 			set { caption = value; column.Changed(); }
 		}
 
-		internal bool HasCaption { get { return caption != null; } }
-		public Appearance Appearance { get; set; } = new Appearance();
 		public int VisiblePosition { get; set; }
-		public bool Fixed { get; set; }
 	}
 
 	/// <summary>A column of a band: a property of the bound list's items, with its display settings.</summary>
@@ -420,17 +409,15 @@ namespace Infragistics.Win.UltraWinGrid
 		}
 
 		public string Key { get; private set; }
-		public UltraGridBand Band { get; internal set; }
-		public int Index { get { return Band == null ? -1 : Band.Columns.Items.IndexOf(this); } }
+		internal UltraGridBand Band { get; set; }
 		public ColumnHeader Header { get { return header; } }
-		public Type DataType { get { return Property == null ? typeof(object) : Property.PropertyType; } }
+		internal Type DataType { get { return Property == null ? typeof(object) : Property.PropertyType; } }
 		public Appearance CellAppearance { get; set; } = new Appearance();
 		public Appearance CellButtonAppearance { get; set; } = new Appearance();
 		public object DefaultCellValue { get; set; }
 		public DefaultableBoolean CellMultiLine { get; set; }
 		public AutoCompleteMode AutoCompleteMode { get; set; }
 		public ButtonDisplayStyle ButtonDisplayStyle { get; set; }
-		public string MaskInput { get; set; }
 
 		public bool Hidden { get { return hidden; } set { hidden = value; Changed(); } }
 		public int Width { get { return width; } set { width = value; Changed(); } }
@@ -474,8 +461,6 @@ namespace Infragistics.Win.UltraWinGrid
 
 		internal ColumnsCollection(UltraGridBand band) { this.band = band; }
 
-		public int Count { get { return Items.Count; } }
-
 		public UltraGridColumn this[int index] { get { return Items[index]; } }
 
 		public UltraGridColumn this[string key]
@@ -498,16 +483,6 @@ namespace Infragistics.Win.UltraWinGrid
 		public int IndexOf(string key)
 		{
 			return Items.FindIndex(x => string.Equals(x.Key, key, StringComparison.OrdinalIgnoreCase));
-		}
-
-		public int IndexOf(UltraGridColumn column)
-		{
-			return Items.IndexOf(column);
-		}
-
-		public UltraGridColumn Add(string key)
-		{
-			return Add(key, null);
 		}
 
 		/// <summary>Adds an unbound column (its cells keep their own values).</summary>
@@ -552,31 +527,24 @@ namespace Infragistics.Win.UltraWinGrid
 
 	public class SummarySettings
 	{
-		public string Key { get; set; }
-		public SummaryType SummaryType { get; set; }
-		public UltraGridColumn SourceColumn { get; set; }
 		public Appearance Appearance { get; set; } = new Appearance();
 		public UltraGridColumn SummaryPositionColumn { get; set; }
 		public SummaryPosition SummaryPosition { get; set; }
 		public string DisplayFormat { get; set; }
 	}
 
-	public class SummarySettingsCollection : IEnumerable
+	public class SummarySettingsCollection
 	{
 		private readonly List<SummarySettings> items = new List<SummarySettings>();
 
-		public int Count { get { return items.Count; } }
-
 		public SummarySettings Add(string key, SummaryType summaryType, UltraGridColumn sourceColumn)
 		{
-			SummarySettings s = new SummarySettings { Key = key, SummaryType = summaryType, SourceColumn = sourceColumn, SummaryPositionColumn = sourceColumn };
+			SummarySettings s = new SummarySettings { SummaryPositionColumn = sourceColumn };
 			items.Add(s);
 			return s;
 		}
 
 		public void Clear() { items.Clear(); }
-
-		public IEnumerator GetEnumerator() { return items.GetEnumerator(); }
 	}
 
 	/// <summary>The rows of a band over a bound list (root rows, or a row's child rows).</summary>
@@ -597,7 +565,7 @@ namespace Infragistics.Win.UltraWinGrid
 		internal IList List { get { return list; } }
 		internal UltraGridLayout Layout { get { return layout; } }
 		internal UltraGridRow ParentRow { get; private set; }
-		public UltraGridBand Band { get; private set; }
+		internal UltraGridBand Band { get; private set; }
 
 		public int Count { get { return list == null ? 0 : list.Count; } }
 
@@ -623,20 +591,42 @@ namespace Infragistics.Win.UltraWinGrid
 			}
 		}
 
+		/// <summary>The row of a list item; a DataRowView's row is known by its DataRow (views make new DataRowViews).</summary>
 		internal UltraGridRow RowFor(object item)
 		{
+			object key = KeyOf(item);
 			UltraGridRow row;
-			if (!rows.TryGetValue(item, out row))
+			if (!rows.TryGetValue(key, out row))
 			{
 				row = new UltraGridRow(this, item);
-				rows[item] = row;
+				rows[key] = row;
 			}
+			row.ListObject = item;
 			return row;
 		}
 
-		public UltraGridRow GetRowWithListIndex(int listIndex)
+		internal static object KeyOf(object item)
 		{
-			return listIndex >= 0 && listIndex < Count ? this[listIndex] : null;
+			DataRowView drv = item as DataRowView;
+			return drv != null ? drv.Row : item;
+		}
+
+		/// <summary>The position of a list item in the list (-1 when it is no longer there).</summary>
+		internal int IndexOf(object item)
+		{
+			if (list == null || item == null)
+				return -1;
+			int i = list.IndexOf(item);
+			DataRowView drv = item as DataRowView;
+			if (i >= 0 || drv == null)
+				return i;
+			for (int k = 0; k < list.Count; k++)
+			{
+				DataRowView other = list[k] as DataRowView;
+				if (other != null && other.Row == drv.Row)
+					return k;
+			}
+			return -1;
 		}
 
 		/// <summary>Child rows are not shown by the view, so there is nothing to expand.</summary>
@@ -679,12 +669,9 @@ namespace Infragistics.Win.UltraWinGrid
 			ListObject = listObject;
 		}
 
-		public object ListObject { get; private set; }
+		internal object ListObject { get; set; }
 		public UltraGridBand Band { get { return owner.Band; } }
-		public UltraGridRow ParentRow { get { return owner.ParentRow; } }
-		public int Index { get { return owner.List == null ? -1 : owner.List.IndexOf(ListObject); } }
-		public int ListIndex { get { return Index; } }
-		public bool IsDataRow { get { return true; } }
+		public int Index { get { return owner.IndexOf(ListObject); } }
 		public Appearance Appearance { get; set; } = new Appearance();
 		public Appearance CellAppearance { get; set; } = new Appearance();
 		internal RowsCollection Owner { get { return owner; } }
@@ -757,13 +744,8 @@ namespace Infragistics.Win.UltraWinGrid
 		/// <summary>Deletes the row from the bound list.</summary>
 		public bool Delete()
 		{
-			return Delete(true);
-		}
-
-		public bool Delete(bool displayPrompt)
-		{
 			UltraGrid grid = Grid;
-			if (grid != null && !grid.RaiseBeforeRowsDeleted(new UltraGridRow[] { this }, displayPrompt))
+			if (grid != null && !grid.RaiseBeforeRowsDeleted(new UltraGridRow[] { this }, true))
 				return false;
 			DataRowView drv = ListObject as DataRowView;
 			if (drv != null)
@@ -792,16 +774,9 @@ namespace Infragistics.Win.UltraWinGrid
 			return childRows;
 		}
 
-		public RowsCollection ChildBands { get { RowsCollection[] c = ChildRowsCollections(); return c.Length > 0 ? c[0] : null; } }
-
 		public bool HasChild()
 		{
 			return GetChild(ChildRow.First) != null;
-		}
-
-		public bool HasChild(bool includeHidden)
-		{
-			return HasChild();
 		}
 
 		public UltraGridRow GetChild(ChildRow child)
@@ -819,16 +794,6 @@ namespace Infragistics.Win.UltraWinGrid
 			return GetSibling(SiblingRow.Next) != null;
 		}
 
-		public bool HasNextSibling(bool spanBands)
-		{
-			return HasNextSibling();
-		}
-
-		public bool HasPrevSibling()
-		{
-			return GetSibling(SiblingRow.Previous) != null;
-		}
-
 		public UltraGridRow GetSibling(SiblingRow sibling)
 		{
 			int i = Index, n = owner.Count;
@@ -842,10 +807,6 @@ namespace Infragistics.Win.UltraWinGrid
 			}
 			return target >= 0 && target < n ? owner[target] : null;
 		}
-
-		public void Refresh()
-		{
-		}
 	}
 
 	public class CellsCollection : IEnumerable
@@ -855,10 +816,9 @@ namespace Infragistics.Win.UltraWinGrid
 
 		internal CellsCollection(UltraGridRow row) { this.row = row; }
 
-		public int Count { get { return row.Band.Columns.Count; } }
 		public UltraGridCell this[int index] { get { return CellOf(row.Band.Columns[index]); } }
 		public UltraGridCell this[string key] { get { return CellOf(row.Band.Columns[key]); } }
-		public UltraGridCell this[UltraGridColumn column] { get { return CellOf(column); } }
+		internal UltraGridCell this[UltraGridColumn column] { get { return CellOf(column); } }
 
 		private UltraGridCell CellOf(UltraGridColumn column)
 		{
@@ -894,7 +854,6 @@ namespace Infragistics.Win.UltraWinGrid
 
 		public UltraGridRow Row { get; private set; }
 		public UltraGridColumn Column { get; private set; }
-		public Appearance Appearance { get; set; } = new Appearance();
 
 		public Activation Activation
 		{
@@ -951,44 +910,6 @@ namespace Infragistics.Win.UltraWinGrid
 				return f != null && !string.IsNullOrEmpty(Column.Format) ? f.ToString(Column.Format, null) : Convert.ToString(v);
 			}
 		}
-
-		public void Activate()
-		{
-			Row.Activate();
-		}
-	}
-
-	public class SelectedRowsCollection : IEnumerable
-	{
-		private readonly List<UltraGridRow> rows;
-
-		internal SelectedRowsCollection(List<UltraGridRow> rows) { this.rows = rows; }
-
-		public int Count { get { return rows.Count; } }
-		public UltraGridRow this[int index] { get { return rows[index]; } }
-		public IEnumerator GetEnumerator() { return rows.GetEnumerator(); }
-	}
-
-	public class Selected
-	{
-		private readonly UltraGrid grid;
-
-		internal Selected(UltraGrid grid) { this.grid = grid; }
-
-		public SelectedRowsCollection Rows
-		{
-			get
-			{
-				List<UltraGridRow> list = new List<UltraGridRow>();
-				foreach (DataGridViewRow r in grid.SelectedGridRows())
-				{
-					UltraGridRow row = grid.RowOfGridIndex(r.Index);
-					if (row != null)
-						list.Add(row);
-				}
-				return new SelectedRowsCollection(list);
-			}
-		}
 	}
 
 	public class VisibleRowsCollection
@@ -1008,13 +929,6 @@ namespace Infragistics.Win.UltraWinGrid
 		internal RowScrollRegion(UltraGrid grid) { this.grid = grid; }
 
 		public VisibleRowsCollection VisibleRows { get { return new VisibleRowsCollection(grid); } }
-
-		public void ScrollRowIntoView(UltraGridRow row)
-		{
-			int i = row.Index;
-			if (i >= 0 && i < grid.BaseRows.Count && grid.BaseRows[i].Visible)
-				grid.FirstDisplayedScrollingRowIndex = i;
-		}
 	}
 
 	/// <summary>The data grid: a DataGridView bound to the DataSource, with the layout, rows and events of the grid it stands in for.</summary>
@@ -1022,7 +936,6 @@ namespace Infragistics.Win.UltraWinGrid
 	{
 		private readonly UltraGridLayout layout;
 		private object dataSource;
-		private string dataMember = "";
 		private object activeItem;
 		private bool binding;
 
@@ -1047,11 +960,7 @@ namespace Infragistics.Win.UltraWinGrid
 
 		public UltraGridLayout DisplayLayout { get { return layout; } }
 		public new RowsCollection Rows { get { return layout.Rows; } }
-		internal DataGridViewRowCollection BaseRows { get { return base.Rows; } }
-		public Selected Selected { get { return new Selected(this); } }
 		public RowScrollRegion ActiveRowScrollRegion { get { return new RowScrollRegion(this); } }
-		public string SettingsKey { get; set; }
-		public bool UseAppStyling { get; set; }
 
 		public new object DataSource
 		{
@@ -1063,26 +972,9 @@ namespace Infragistics.Win.UltraWinGrid
 			}
 		}
 
-		public new string DataMember
-		{
-			get { return dataMember; }
-			set
-			{
-				dataMember = value ?? "";
-				Rebind();
-			}
-		}
-
 		/// <summary>Binds again to the DataSource (raises InitializeLayout and InitializeRow).</summary>
 		public void DataBind()
 		{
-			Rebind();
-		}
-
-		public void SetDataBinding(object dataSource, string dataMember)
-		{
-			this.dataSource = dataSource;
-			this.dataMember = dataMember ?? "";
 			Rebind();
 		}
 
@@ -1122,9 +1014,9 @@ namespace Infragistics.Win.UltraWinGrid
 			{
 				base.DataMember = "";
 				base.DataSource = null;
-				layout.Bind(dataSource, dataMember);
-				base.DataSource = dataSource;
-				base.DataMember = layout.DataMember ?? "";
+				layout.Bind(dataSource, "");
+				// The view shows the very list the rows stand on, so its sorting is theirs too.
+				base.DataSource = layout.Rows.List;
 				activeItem = layout.Rows.Count > 0 ? layout.Rows.List[0] : null;
 			}
 			finally
@@ -1139,7 +1031,7 @@ namespace Infragistics.Win.UltraWinGrid
 				{
 					RowsCollection rows = layout.Rows;
 					for (int i = 0; i < rows.Count; i++)
-						InitializeRow(this, new InitializeRowEventArgs(rows[i], false));
+						InitializeRow(this, new InitializeRowEventArgs(rows[i]));
 				}
 			}
 			ApplyAll();
@@ -1153,7 +1045,7 @@ namespace Infragistics.Win.UltraWinGrid
 				if (CurrentCell != null && CurrentCell.RowIndex >= 0)
 					return RowOfGridIndex(CurrentCell.RowIndex);
 				IList list = layout.Rows.List;
-				if (activeItem == null || list == null || list.IndexOf(activeItem) < 0)
+				if (activeItem == null || list == null || layout.Rows.IndexOf(activeItem) < 0)
 					return null;
 				return layout.Rows.RowFor(activeItem);
 			}
@@ -1172,18 +1064,6 @@ namespace Infragistics.Win.UltraWinGrid
 					if (cell != null)
 						CurrentCell = cell;
 				}
-			}
-		}
-
-		public UltraGridCell ActiveCell
-		{
-			get
-			{
-				UltraGridRow row = ActiveRow;
-				if (row == null || CurrentCell == null)
-					return null;
-				UltraGridColumn col = ColumnOf(Columns[CurrentCell.ColumnIndex]);
-				return col == null ? null : row.Cells[col];
 			}
 		}
 
@@ -1269,22 +1149,6 @@ namespace Infragistics.Win.UltraWinGrid
 		{
 			int i = row.Index;
 			return i >= 0 && i < base.Rows.Count && base.DataSource != null ? base.Rows[i] : null;
-		}
-
-		internal IEnumerable SelectedGridRows()
-		{
-			List<DataGridViewRow> result = new List<DataGridViewRow>();
-			foreach (DataGridViewRow r in SelectedRows)
-				result.Add(r);
-			if (result.Count == 0)
-			{
-				HashSet<int> seen = new HashSet<int>();
-				foreach (DataGridViewCell c in SelectedCells)
-					if (c.RowIndex >= 0 && seen.Add(c.RowIndex))
-						result.Add(base.Rows[c.RowIndex]);
-			}
-			result.Sort((a, b) => a.Index.CompareTo(b.Index));
-			return result;
 		}
 
 		private static DataGridViewCell FirstVisibleCell(DataGridViewRow r)
@@ -1484,7 +1348,7 @@ namespace Infragistics.Win.UltraWinGrid
 				return;
 			UltraGridRow row = RowOfGridIndex(CurrentCell.RowIndex);
 			object item = row == null ? null : row.ListObject;
-			bool rowChanged = !ReferenceEquals(item, activeItem);
+			bool rowChanged = !ReferenceEquals(RowsCollection.KeyOf(item), activeItem == null ? null : RowsCollection.KeyOf(activeItem));
 			activeItem = item;
 			if (rowChanged && AfterRowActivate != null)
 				AfterRowActivate(this, EventArgs.Empty);
@@ -1499,7 +1363,7 @@ namespace Infragistics.Win.UltraWinGrid
 				return;
 			UltraGridRow row = RowOfGridIndex(e.RowIndex);
 			if (row != null && DoubleClickRow != null)
-				DoubleClickRow(this, new DoubleClickRowEventArgs(row));
+				DoubleClickRow(this, new DoubleClickRowEventArgs());
 			if (row != null && layout.Bands[0].RowEditTemplate != null)
 				layout.Bands[0].RowEditTemplate.Show(row);
 		}

@@ -28,9 +28,9 @@ namespace Infragistics.Win.UltraWinGrid
 		public bool SaveSettings { get; set; }
 
 		// Page settings are not kept between runs here: loading, saving and resetting leave the defaults.
-		public void LoadComponentSettings() { }
-		public void SaveComponentSettings() { }
-		public void ResetComponentSettings() { }
+		void System.Configuration.IPersistComponentSettings.LoadComponentSettings() { }
+		void System.Configuration.IPersistComponentSettings.SaveComponentSettings() { }
+		void System.Configuration.IPersistComponentSettings.ResetComponentSettings() { }
 
 		protected override void OnBeginPrint(PrintEventArgs e)
 		{
@@ -88,20 +88,12 @@ namespace Infragistics.Win.UltraWinGrid
 		private readonly List<ColumnDescriptorData> columnData = new List<ColumnDescriptorData>();
 		private readonly RowEditTemplateDialogSettings dialogSettings = new RowEditTemplateDialogSettings();
 
+		/// <summary>A column the template edits (the proxies find their cells by ColumnKey, so this is only kept).</summary>
 		public class ColumnDescriptorData
 		{
 			public ColumnDescriptorData(string key, Type dataType, string bandKey, int bandHierarchyLevel)
 			{
-				Key = key;
-				DataType = dataType;
-				BandKey = bandKey;
-				BandHierarchyLevel = bandHierarchyLevel;
 			}
-
-			public string Key { get; private set; }
-			public Type DataType { get; private set; }
-			public string BandKey { get; private set; }
-			public int BandHierarchyLevel { get; private set; }
 		}
 
 		public List<ColumnDescriptorData> ColumnData { get { return columnData; } }
@@ -109,7 +101,7 @@ namespace Infragistics.Win.UltraWinGrid
 		public int BandHierarchyLevel { get; set; }
 		public string BandKey { get; set; }
 		internal UltraGridBand Band { get; set; }
-		public UltraGridRow Row { get; private set; }
+		internal UltraGridRow Row { get; private set; }
 
 		internal UltraGrid Grid { get { return Band != null && Band.Layout != null ? Band.Layout.Grid : null; } }
 

@@ -1,4 +1,4 @@
-// Stand-in for the library's plain controls (Infragistics.Win.Misc): label, button, group box, panel over their WinForms controls, and the desktop alert.
+// Stand-in for the library's plain controls (Infragistics.Win.Misc): label, button and group box over their WinForms controls, and the desktop alert.
 using System;
 using System.ComponentModel;
 using System.Drawing;
@@ -11,7 +11,6 @@ namespace Infragistics.Win.Misc
 	public class UltraLabel : Label
 	{
 		public Appearance Appearance { get; set; } = new Appearance();
-		public bool UseAppStyling { get; set; }
 	}
 
 	public class UltraButton : Button
@@ -19,8 +18,6 @@ namespace Infragistics.Win.Misc
 		public Appearance Appearance { get; set; } = new Appearance();
 		public UIElementButtonStyle ButtonStyle { get; set; }
 		public DefaultableBoolean UseOsThemes { get; set; }
-		public bool UseAppStyling { get; set; }
-		public bool ShowFocusRect { get; set; }
 	}
 
 	public class UltraGroupBox : GroupBox, ISupportInitialize
@@ -32,38 +29,21 @@ namespace Infragistics.Win.Misc
 		public void EndInit() { }
 	}
 
-	public class UltraPanel : Panel, ISupportInitialize
-	{
-		public Appearance Appearance { get; set; } = new Appearance();
-
-		/// <summary>The panel's area for child controls (the panel itself).</summary>
-		public Control ClientArea { get { return this; } }
-
-		public void BeginInit() { }
-		public void EndInit() { }
-	}
-
 	public class DesktopAlertLinkClickedEventArgs : EventArgs
 	{
-		public DesktopAlertLinkClickedEventArgs(string linkRef) { LinkRef = linkRef; }
-		public string LinkRef { get; private set; }
 	}
 
 	/// <summary>What a desktop alert window shows and where.</summary>
 	public class UltraDesktopAlertShowWindowInfo
 	{
-		public UltraDesktopAlertShowWindowInfo()
-		{
-		}
-
 		public UltraDesktopAlertShowWindowInfo(string caption, string text)
 		{
 			Caption = caption;
 			Text = text;
 		}
 
-		public string Caption { get; set; }
-		public string Text { get; set; }
+		internal string Caption { get; private set; }
+		internal string Text { get; private set; }
 		public ScreenPosition ScreenPosition { get; set; }
 		public DefaultableBoolean PinButtonVisible { get; set; }
 		public object Sound { get; set; }
@@ -87,13 +67,6 @@ namespace Infragistics.Win.Misc
 		public int AutoCloseDelay { get; set; }
 		public Size FixedSize { get; set; }
 
-		public event EventHandler<DesktopAlertLinkClickedEventArgs> DesktopAlertLinkClicked;
-
-		public void Show(string caption, string text)
-		{
-			Show(new UltraDesktopAlertShowWindowInfo(caption, text));
-		}
-
 		public void Show(UltraDesktopAlertShowWindowInfo info)
 		{
 			Size size = FixedSize.IsEmpty ? new Size(300, 100) : FixedSize;
@@ -106,13 +79,7 @@ namespace Infragistics.Win.Misc
 				Text = info.Caption ?? "",
 				Size = size,
 			};
-			Label label = new Label { Dock = DockStyle.Fill, Text = info.Text ?? "", Padding = new Padding(6) };
-			label.Click += (s, e) =>
-			{
-				if (DesktopAlertLinkClicked != null)
-					DesktopAlertLinkClicked(this, new DesktopAlertLinkClickedEventArgs(info.Text));
-			};
-			window.Controls.Add(label);
+			window.Controls.Add(new Label { Dock = DockStyle.Fill, Text = info.Text ?? "", Padding = new Padding(6) });
 			Rectangle wa = Screen.PrimaryScreen.WorkingArea;
 			bool left = info.ScreenPosition == ScreenPosition.BottomLeft || info.ScreenPosition == ScreenPosition.TopLeft;
 			bool top = info.ScreenPosition == ScreenPosition.TopLeft || info.ScreenPosition == ScreenPosition.TopRight;

@@ -6,11 +6,9 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinSchedule.CalendarCombo
 {
-	/// <summary>A button of the drop-down calendar (such as Today); stored.</summary>
+	/// <summary>A button of the drop-down calendar (such as Today); the picker's own calendar has none.</summary>
 	public class DateButton
 	{
-		public string Caption { get; set; }
-		public object Date { get; set; }
 	}
 }
 
@@ -41,7 +39,6 @@ namespace Infragistics.Win.UltraWinSchedule
 		public int NonAutoSizeHeight { get; set; }
 		public Appearance Appearance { get; set; } = new Appearance();
 		public bool ReadOnly { get; set; }
-		public bool AllowNull { get; set; }
 
 		/// <summary>The date format (a .NET format string); empty for the short date.</summary>
 		public new string Format
@@ -92,11 +89,6 @@ namespace Infragistics.Win.UltraWinSchedule
 					setting = false;
 				}
 			}
-		}
-
-		public DateTime DateTime
-		{
-			get { return base.Value; }
 		}
 
 		private void ShowFormat()

@@ -10,20 +10,12 @@ namespace Infragistics.Win.UltraWinTabControl
 {
 	public class ActiveTabChangedEventArgs : EventArgs
 	{
-		public ActiveTabChangedEventArgs(UltraTab tab, UltraTab previousTab)
-		{
-			Tab = tab;
-			PreviousTab = previousTab;
-		}
-
-		public UltraTab Tab { get; private set; }
-		public UltraTab PreviousTab { get; private set; }
 	}
 
 	/// <summary>The page of one tab (a TabPage).</summary>
 	public class UltraTabPageControl : TabPage
 	{
-		public UltraTab Tab { get; internal set; }
+		internal UltraTab Tab { get; set; }
 	}
 
 	/// <summary>Holds controls shown on every tab: they move onto whichever page is selected.</summary>
@@ -48,17 +40,10 @@ namespace Infragistics.Win.UltraWinTabControl
 		{
 		}
 
-		public UltraTab(string key, string text)
-		{
-			Key = key;
-			this.text = text;
-		}
-
 		public string Key { get; set; }
+		public int Index { get { return Owner == null ? -1 : Owner.Tabs.IndexOf(this); } }
 		public Appearance Appearance { get; set; } = new Appearance();
 		public Appearance ActiveAppearance { get; set; } = new Appearance();
-		public object Tag { get; set; }
-		public int Index { get { return Owner == null ? -1 : Owner.Tabs.IndexOf(this); } }
 
 		public string Text
 		{
@@ -114,12 +99,6 @@ namespace Infragistics.Win.UltraWinTabControl
 			}
 		}
 
-		public bool Active
-		{
-			get { return Selected; }
-			set { Selected = value; }
-		}
-
 		private void Sync()
 		{
 			if (Owner != null)
@@ -134,8 +113,7 @@ namespace Infragistics.Win.UltraWinTabControl
 
 		internal UltraTabsCollection(UltraTabControl owner) { this.owner = owner; }
 
-		public int Count { get { return items.Count; } }
-		public UltraTab this[int index] { get { return items[index]; } }
+		internal int IndexOf(UltraTab tab) { return items.IndexOf(tab); }
 
 		public UltraTab this[string key]
 		{
@@ -146,21 +124,6 @@ namespace Infragistics.Win.UltraWinTabControl
 					throw new ArgumentException("Key not found: " + key, "key");
 				return tab;
 			}
-		}
-
-		public bool Exists(string key)
-		{
-			return items.Exists(t => string.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase));
-		}
-
-		public int IndexOf(UltraTab tab) { return items.IndexOf(tab); }
-
-		public UltraTab Add(string key, string text)
-		{
-			UltraTab tab = new UltraTab(key, text);
-			tab.TabPage = new UltraTabPageControl();
-			AddRange(new UltraTab[] { tab });
-			return tab;
 		}
 
 		public void AddRange(UltraTab[] tabs)
@@ -211,7 +174,6 @@ namespace Infragistics.Win.UltraWinTabControl
 		public UltraTabsCollection Tabs { get { return tabs; } }
 		public new Appearance Appearance { get; set; } = new Appearance();
 		public Color ImageTransparentColor { get; set; }
-		public bool UseAppStyling { get; set; }
 
 		public UltraTabSharedControlsPage SharedControlsPage
 		{
@@ -310,7 +272,7 @@ namespace Infragistics.Win.UltraWinTabControl
 			UltraTab previous = lastActive;
 			lastActive = active;
 			if (active != null && !initializing && ActiveTabChanged != null)
-				ActiveTabChanged(this, new ActiveTabChangedEventArgs(active, previous));
+				ActiveTabChanged(this, new ActiveTabChangedEventArgs());
 		}
 
 		private void MoveSharedControls()

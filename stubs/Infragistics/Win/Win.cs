@@ -41,9 +41,6 @@ namespace Infragistics.Win
 	public class FontData
 	{
 		public DefaultableBoolean Bold { get; set; }
-		public DefaultableBoolean Italic { get; set; }
-		public DefaultableBoolean Underline { get; set; }
-		public string Name { get; set; }
 		public float SizeInPoints { get; set; }
 
 		public string BoldAsString
@@ -58,16 +55,6 @@ namespace Infragistics.Win
 	{
 		private readonly FontData fontData = new FontData();
 
-		public Appearance()
-		{
-		}
-
-		public Appearance(string key)
-		{
-			Key = key;
-		}
-
-		public string Key { get; set; }
 		public Color BackColor { get; set; }
 		public Color BackColor2 { get; set; }
 		public Color BorderColor { get; set; }
@@ -102,12 +89,7 @@ namespace Infragistics.Win
 		{
 		}
 
-		public ValueListItem(object dataValue)
-			: this(dataValue, null)
-		{
-		}
-
-		public ValueListItem(object dataValue, string displayText)
+		internal ValueListItem(object dataValue, string displayText)
 		{
 			DataValue = dataValue;
 			DisplayText = displayText;
@@ -123,13 +105,6 @@ namespace Infragistics.Win
 		}
 
 		public CheckState CheckState { get; set; }
-		public object Tag { get; set; }
-		public Appearance Appearance { get; set; } = new Appearance();
-
-		public override string ToString()
-		{
-			return DisplayText;
-		}
 	}
 
 	/// <summary>The items of a value list, in order; raises Changed when items come or go.</summary>
@@ -139,54 +114,14 @@ namespace Infragistics.Win
 
 		internal event EventHandler Changed;
 
-		public int Count { get { return items.Count; } }
+		internal int Count { get { return items.Count; } }
 
-		public ValueListItem this[int index] { get { return items[index]; } }
-
-		public ValueListItem Add(ValueListItem item)
-		{
-			items.Add(item);
-			OnChanged();
-			return item;
-		}
-
-		public ValueListItem Add(object dataValue)
-		{
-			return Add(new ValueListItem(dataValue));
-		}
-
-		public ValueListItem Add(object dataValue, string displayText)
-		{
-			return Add(new ValueListItem(dataValue, displayText));
-		}
+		internal ValueListItem this[int index] { get { return items[index]; } }
 
 		public void AddRange(ValueListItem[] newItems)
 		{
 			items.AddRange(newItems);
 			OnChanged();
-		}
-
-		public void Remove(ValueListItem item)
-		{
-			items.Remove(item);
-			OnChanged();
-		}
-
-		public void RemoveAt(int index)
-		{
-			items.RemoveAt(index);
-			OnChanged();
-		}
-
-		public void Clear()
-		{
-			items.Clear();
-			OnChanged();
-		}
-
-		public int IndexOf(ValueListItem item)
-		{
-			return items.IndexOf(item);
 		}
 
 		public IEnumerator GetEnumerator()
@@ -201,27 +136,9 @@ namespace Infragistics.Win
 		}
 	}
 
-	/// <summary>A source of value/text pairs for a grid column's drop-down (a ValueList or a combo).</summary>
+	/// <summary>A source of value/text pairs for a grid column's drop-down (a combo here).</summary>
 	public interface IValueList
 	{
-	}
-
-	/// <summary>A list of value/text pairs (a grid column's drop-down list).</summary>
-	public class ValueList : IValueList
-	{
-		private readonly ValueListItemsCollection items = new ValueListItemsCollection();
-
-		public ValueList()
-		{
-		}
-
-		public ValueList(string key)
-		{
-			Key = key;
-		}
-
-		public string Key { get; set; }
-		public ValueListItemsCollection ValueListItems { get { return items; } }
 	}
 
 	/// <summary>Base of the library's own controls (named by part 007's trace hooks).</summary>
@@ -232,9 +149,6 @@ namespace Infragistics.Win
 	/// <summary>A mouse message as the selection strategies see it (named by part 007's trace hooks).</summary>
 	public class MouseMessageInfo
 	{
-		public MouseButtons Button { get; set; }
-		public int X { get; set; }
-		public int Y { get; set; }
 	}
 
 	/// <summary>Base of the selection strategies (named by part 007's trace hooks).</summary>
@@ -281,12 +195,6 @@ namespace Infragistics.Win
 		internal static List<ValueListItem> Entries(IValueList source)
 		{
 			List<ValueListItem> result = new List<ValueListItem>();
-			ValueList vl = source as ValueList;
-			if (vl != null)
-			{
-				foreach (ValueListItem i in vl.ValueListItems)
-					result.Add(i);
-			}
 			DataBoundComboBase combo = source as DataBoundComboBase;
 			if (combo != null)
 			{
