@@ -10,7 +10,7 @@ Public Class DataAdapterFactory
     ''' <summary>
     ''' One shared field for the whole AppDomain, so a single provider serves every caller.
     ''' </summary>
-    Private Shared daFactory As IDataAdapterFactory
+    Private Shared daFactory As IDataAdapterFactory = New DefaultDataAdapterFactory()
 
 #End Region
 

@@ -58,7 +58,7 @@ Public Class eaMobileDisposeDataAdapter
         Initialize()
         ' A new DataStore is built on every public call, and Cleanup disposes it. Each Fill,
         ' count or Update therefore starts from fresh state.
-        Me.dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", ZenlaRix.Configuration.ConnectionString, Deklarit.DeklaritTransaction.TransactionSlotName)
+        Me.dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", ZenlaRix.Configuration.ConnectionString, ZenlaRix.DeklaritTransaction.TransactionSlotName)
     End Sub
 
     Public Property Transaction() As System.Data.IDbTransaction
@@ -797,7 +797,7 @@ Public Class eaMobileDisposeDataAdapter
         ' When no transaction was assigned, the one stored in the thread's named Deklarit slot
         ' is used. Work then joins that outer transaction.
         If (Me.Transaction Is Nothing) Then
-            Me.Transaction = DirectCast(Thread.GetData(Thread.GetNamedDataSlot(Deklarit.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
+            Me.Transaction = DirectCast(Thread.GetData(Thread.GetNamedDataSlot(ZenlaRix.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
         End If
     End Sub
 

@@ -4,7 +4,7 @@ Imports System.Resources
 Imports System.Reflection
 Imports System.Threading
 
-Imports Deklarit = Deklarit.Data
+Imports Deklarit.Data
 
 
 Public Class vwCommsAssetTypeDataAdapter
@@ -220,7 +220,7 @@ Public Class vwCommsAssetTypeDataAdapter
         scmdbuf = "SELECT COUNT(*) FROM [eaAssetType]" & sJoin & "  "
 
         cmeaAssetTypeSelect1 = connDefault.GetCommand(scmdbuf, False)
-        cmeaAssetTypeSelect1.ErrorMask = cmeaAssetTypeSelect1.ErrorMask Or Deklarit.ErrorMask.NoData
+        cmeaAssetTypeSelect1.ErrorMask = cmeaAssetTypeSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NoData
         eaAssetTypeSelect1 = cmeaAssetTypeSelect1.FetchData()
         ' A null count is read as zero.
         If eaAssetTypeSelect1.IsDBNull(0) Then
@@ -248,13 +248,13 @@ Public Class vwCommsAssetTypeDataAdapter
     Private m_AssetTypeName As String
     Private m_AssetTypeDescription As String
 
-    Private dsDefault As Deklarit.DataStore
+    Private dsDefault As Deklarit.Data.DataStore
     Private resManager As ResourceManager
     Private resourceManagerTables As ResourceManager
-    Private connDefault As Deklarit.ReadWriteConnection
-    Private cmeaAssetTypeSelect1 As Deklarit.ReadWriteCommand
+    Private connDefault As Deklarit.Data.ReadWriteConnection
+    Private cmeaAssetTypeSelect1 As Deklarit.Data.ReadWriteCommand
     Private eaAssetTypeSelect1 As IDataReader
-    Private cmeaAssetTypeSelect2 As Deklarit.ReadWriteCommand
+    Private cmeaAssetTypeSelect2 As Deklarit.Data.ReadWriteCommand
     Private eaAssetTypeSelect2 As IDataReader
 
     Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
@@ -330,7 +330,7 @@ Public Class vwCommsAssetTypeDataAdapter
         End If
 
         cmeaAssetTypeSelect2 = connDefault.GetCommand(scmdbuf, False)
-        cmeaAssetTypeSelect2.ErrorMask = cmeaAssetTypeSelect2.ErrorMask Or Deklarit.ErrorMask.NoData
+        cmeaAssetTypeSelect2.ErrorMask = cmeaAssetTypeSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NoData
         eaAssetTypeSelect2 = cmeaAssetTypeSelect2.FetchData()
 
         Dim RowNumber As Integer = 0
@@ -384,8 +384,8 @@ Public Class vwCommsAssetTypeDataAdapter
         End Get
         Set(ByVal Value As String)
             filterCondition = Value
-            filterString = Deklarit.QueryHelper.GetFilterString(filterCondition)
-            filterStringCond = Deklarit.QueryHelper.AddFilterString(filterCondition)
+            filterString = Deklarit.Data.QueryHelper.GetFilterString(filterCondition)
+            filterStringCond = Deklarit.Data.QueryHelper.AddFilterString(filterCondition)
         End Set
     End Property
 
@@ -463,7 +463,7 @@ Public Class vwCommsAssetTypeDataAdapter
     Public Sub New()
         MyBase.New()
         ' The data store is created once per adapter instance, here in the constructor.
-        dsDefault = New Deklarit.DataStore(New Deklarit.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         Init_order_Eaassettype()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)

@@ -2,7 +2,7 @@ Imports System.Data.Common
 Imports System.Data.SqlClient
 Imports System.Resources
 
-Imports Deklarit = Deklarit.Data
+Imports Deklarit.Data
 
 
 ''' <summary>
@@ -80,14 +80,14 @@ Implements IDisposable
         End Get
         Set(ByVal Value As String)
             filterCondition = Value
-            filterString = Deklarit.QueryHelper.GetFilterString(filterCondition)
-            filterStringCond = Deklarit.QueryHelper.AddFilterString(filterCondition)
+            filterString = Deklarit.Data.QueryHelper.GetFilterString(filterCondition)
+            filterStringCond = Deklarit.Data.QueryHelper.AddFilterString(filterCondition)
         End Set
     End Property
 
-    Private dsDefault As Deklarit.DataStore
-    Private connDefault As Deklarit.ReadWriteConnection
-    Private cmeaAssetTypeSelect3 As Deklarit.ReadWriteCommand
+    Private dsDefault As Deklarit.Data.DataStore
+    Private connDefault As Deklarit.Data.ReadWriteConnection
+    Private cmeaAssetTypeSelect3 As Deklarit.Data.ReadWriteCommand
     Private eaAssetTypeSelect3 As IDataReader
 
     Private Sub Init_order_Eaassettype()
@@ -150,7 +150,7 @@ Implements IDisposable
         Me.orderString = GetOrderString(Me.Order, True)
         Me.reverseOrderString = GetOrderString(Me.Order, False)
         ' Unlike the adapter, the reader builds a new data store on every Open.
-        dsDefault = New Deklarit.DataStore(New Deklarit.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 
         m_Disposed = False
         ' Open sets this back to False right after initialization.
@@ -179,7 +179,7 @@ Implements IDisposable
          & " " & orderString & "  "
 
         cmeaAssetTypeSelect3 = connDefault.GetCommand(scmdbuf, False)
-        cmeaAssetTypeSelect3.ErrorMask = cmeaAssetTypeSelect3.ErrorMask Or Deklarit.ErrorMask.NoData
+        cmeaAssetTypeSelect3.ErrorMask = cmeaAssetTypeSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NoData
         ' Inside a transaction the default command behavior is used; otherwise the configured
         ' reader behavior applies.
         eaAssetTypeSelect3 = cmeaAssetTypeSelect3.ExecuteReader(CType(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default), CommandBehavior))

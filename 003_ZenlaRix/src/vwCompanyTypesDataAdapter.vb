@@ -370,7 +370,7 @@ Public Class vwCompanyTypesDataAdapter
 
 	Private Sub Initialize()
 		resourceManager = DeKlarit.Utils.ResourceManager.Instance
-		resourceManagerTables = New ResourceManager("Tables", System.Reflection.Assembly.GetExecutingAssembly())
+		resourceManagerTables = New System.Resources.ResourceManager("Tables", System.Reflection.Assembly.GetExecutingAssembly())
 		AV8strComp = ""
 		AV9blnShow = False
 		scmdbuf = ""

@@ -47,8 +47,8 @@ Public Class vwMaintenanceOccursDataAdapter
 	Private lV8strDesc As String 
 	Private m_MaintenanceOccursDescription As String 
 	Private dsDefault As DataStore
-	Private resourceManager As ResourceManager
-	Private resourceManagerTables As ResourceManager
+	Private resourceManager As System.Resources.ResourceManager
+	Private resourceManagerTables As System.Resources.ResourceManager
 	Private connDefault As Deklarit.Data.ReadWriteConnection
 	Private cmeaMaintenanceOccursSelect1 as Deklarit.Data.ReadWriteCommand
 	Private eaMaintenanceOccursSelect1 As System.Data.IDataReader

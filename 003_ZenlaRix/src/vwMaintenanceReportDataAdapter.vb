@@ -361,7 +361,7 @@ Public Class vwMaintenanceReportDataAdapter
 		Me.m_AssetTypeID = CType(0, Long)
 
 		If (Me.Transaction Is Nothing) Then
-			Me.Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(Deklarit.Data.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
+			Me.Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(ZenlaRix.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
 		End If
 	End Sub
 

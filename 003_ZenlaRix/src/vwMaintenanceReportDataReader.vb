@@ -157,7 +157,7 @@ Public Class vwMaintenanceReportDataReader
 		Me.scmdbuf = ""
 		Me.m_WhereString = ""
 		If (Me.Transaction Is Nothing) Then
-			Me.Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(Deklarit.Data.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
+			Me.Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(ZenlaRix.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
 		End If
 	End Sub
 

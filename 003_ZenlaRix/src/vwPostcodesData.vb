@@ -194,7 +194,7 @@ Public Class vwPostcodesDataAdapter
         ' returns the same array.
         If fillDataParameters Is Nothing Then
             Dim param As Data.Common.DbParameter
-            param = Data.Common.DbProviderFactories.GetFactory("System.Data.SqlClient").CreateParameter()
+            param = System.Data.Common.DbProviderFactories.GetFactory("System.Data.SqlClient").CreateParameter()
             param.ParameterName = "strPostcodeNumber"
             param.DbType = DbType.String
             fillDataParameters = New Data.Common.DbParameter() {param}

@@ -48,8 +48,8 @@ Public Class vwReportCustomersDataAdapter
     ''' </summary>
     Private dsDefault As New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, _
                          DeklaritTransaction.TransactionSlotName)
-    Private resourceManager As ResourceManager
-    Private resourceManagerTables As ResourceManager
+    Private resourceManager As System.Resources.ResourceManager
+    Private resourceManagerTables As System.Resources.ResourceManager
     Private connDefault As ReadWriteConnection
     Private cmxAddressesSelect1 As ReadWriteCommand
     Private xAddressesSelect1 As IDataReader
@@ -533,7 +533,7 @@ Public Class vwReportCustomersDataAdapter
     Private Sub Initialize()
         resourceManager = Deklarit.Utils.ResourceManager.Instance
 
-        resourceManagerTables = New ResourceManager("Tables", System.Reflection.Assembly.GetExecutingAssembly())
+        resourceManagerTables = New System.Resources.ResourceManager("Tables", System.Reflection.Assembly.GetExecutingAssembly())
         AV8strComp = ""
         scmdbuf = ""
         m_WhereString = ""

@@ -1218,12 +1218,12 @@ Public Class vwReportCustomersDataSet
                 Try
                     ' CompanyDate is DBNull by default, so a new row throws here until a date is
                     ' set.
-                    Return CType(Me(Me.tablexAddresses.CompanyDateColumn), [Date])
+                    Return CType(Me(Me.tablexAddresses.CompanyDateColumn), Date)
                 Catch e As InvalidCastException
                     Throw New StrongTypingException("Cannot get value CompanyDate because it is DBNull.", e)
                 End Try
             End Get
-            Set(ByVal value As [Date])
+            Set(ByVal value As Date)
                 Me(Me.tablexAddresses.CompanyDateColumn) = value
             End Set
         End Property

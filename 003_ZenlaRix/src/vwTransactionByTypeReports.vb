@@ -509,7 +509,7 @@ Public Class vwTransactionByTypeDataAdapter
 		End If
 	End Sub
 
-	Public Overridable Function Fill(ByVal dataSet As vwTransactionByTypeDataSet, ByVal intTransactionTypeID As Integer, ByVal intAssetID As Integer) As Integer Implements IvwTransactionByTypeDataAdapter.Fill
+	Public Overridable Overloads Function Fill(ByVal dataSet As vwTransactionByTypeDataSet, ByVal intTransactionTypeID As Integer, ByVal intAssetID As Integer) As Integer Implements IvwTransactionByTypeDataAdapter.Fill
 
 
 		Initialize()
@@ -544,7 +544,7 @@ Public Class vwTransactionByTypeDataAdapter
 	''' <summary>
 	''' startRow is 0-based. A negative maxRows means no limit.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As vwTransactionByTypeDataSet, ByVal intTransactionTypeID As Integer, ByVal intAssetID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwTransactionByTypeDataAdapter.FillPage
+	Public Overridable Overloads Function FillPage(ByVal dataSet As vwTransactionByTypeDataSet, ByVal intTransactionTypeID As Integer, ByVal intAssetID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwTransactionByTypeDataAdapter.FillPage
 
 
 		Initialize()

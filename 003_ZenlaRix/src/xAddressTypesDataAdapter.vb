@@ -30,7 +30,7 @@ Public Class xAddressTypesDataAdapter
     Private Sub InitializeMembers()
         xAddressTypesSet = New xAddressTypesDataSet
         Initialize()
-        dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, Deklarit.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, ZenlaRix.DeklaritTransaction.TransactionSlotName)
 
     End Sub
 
@@ -734,7 +734,7 @@ Public Class xAddressTypesDataAdapter
         ' When no transaction was assigned, the one stored in the thread's named data slot is
         ' used, so work on this thread can join that ambient transaction.
         If (Transaction Is Nothing) Then
-            Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(Deklarit.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
+            Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(ZenlaRix.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
         End If
     End Sub
 

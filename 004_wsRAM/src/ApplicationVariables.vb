@@ -305,4 +305,19 @@ Module ApplicationVariables
 
     Public g_strMasterMachine As String = ""
 
+    'Report and depreciation filters set by the report/depreciation screens
+    Public gGLCode As String = ""
+    Public gdtDepFrom As Date
+    Public gdtDepTo As Date
+    Public gContactName As String = ""
+    Public gblnFunding As Boolean
+    Public gDepreciationClassID As Long
+    'Maintenance group written with each additional maintenance row
+    Public gg_guidMaintenanceGroupID As Guid
+    'Site that SRM imports put their locations in
+    Public g_intDefaultSiteID As Long
+    'Customer switches
+    Public IsSytevoParts As Boolean
+    Public IsNORDEVEX As Boolean
+
 End Module

@@ -547,31 +547,27 @@ Public Class DbLocation
 
     Private Shared Function CreateBulkMergeTable() As DataTable
 
-        Return New DataTable("eaLocation") With
-            {
-                .Columns =
-                {
-                    {"LocationID", GetType(Long)},
-                    {"SiteID", GetType(Long)},
-                    {"LocationName", GetType(String)},
-                    {"LocationDescription", GetType(String)},
-                    {"LocationNotes", GetType(String)},
-                    {"LocationIsActive", GetType(Boolean)},
-                    {"LocationGuid", GetType(Guid)}
-                }
-            }
+        Dim dtTable As New DataTable("eaLocation")
+        With dtTable.Columns
+            .Add("LocationID", GetType(Long))
+            .Add("SiteID", GetType(Long))
+            .Add("LocationName", GetType(String))
+            .Add("LocationDescription", GetType(String))
+            .Add("LocationNotes", GetType(String))
+            .Add("LocationIsActive", GetType(Boolean))
+            .Add("LocationGuid", GetType(Guid))
+        End With
+        Return dtTable
 
     End Function
 
     Private Shared Function CreateBulkDeleteTable() As DataTable
 
-        Return New DataTable("eaLocation") With
-            {
-                .Columns =
-                {
-                    {"LocationID", GetType(Long)}
-                }
-            }
+        Dim dtTable As New DataTable("eaLocation")
+        With dtTable.Columns
+            .Add("LocationID", GetType(Long))
+        End With
+        Return dtTable
 
     End Function
 
@@ -661,19 +657,17 @@ Public Class DbLocation
                                "VALUES (@SiteID, @LocationName, @LocationDescription, @LocationNotes, @LocationIsActive, @LocationGuid);" & vbNewLine &
                                "SELECT * FROM @Output"
 
-        Return New SqlClient.SqlCommand(strSQL, scConnection, stTransaction) With
-            {
-                .CommandTimeout = SQLTIMEOUT,
-                .Parameters =
-                {
-                    {"@SiteID", SqlDbType.BigInt},
-                    {"@LocationName", SqlDbType.NVarChar},
-                    {"@LocationDescription", SqlDbType.NVarChar},
-                    {"@LocationNotes", SqlDbType.NVarChar},
-                    {"@LocationIsActive", SqlDbType.Bit},
-                    {"@LocationGuid", SqlDbType.UniqueIdentifier}
-                }
-            }
+        Dim scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
+        scCommand.CommandTimeout = SQLTIMEOUT
+        With scCommand.Parameters
+            .Add("@SiteID", SqlDbType.BigInt)
+            .Add("@LocationName", SqlDbType.NVarChar)
+            .Add("@LocationDescription", SqlDbType.NVarChar)
+            .Add("@LocationNotes", SqlDbType.NVarChar)
+            .Add("@LocationIsActive", SqlDbType.Bit)
+            .Add("@LocationGuid", SqlDbType.UniqueIdentifier)
+        End With
+        Return scCommand
 
     End Function
 
@@ -683,20 +677,18 @@ Public Class DbLocation
                                "SET [SiteID] = @SiteID, [LocationName] = @LocationName, [LocationDescription] = @LocationDescription, [LocationNotes] = @LocationNotes, [LocationIsActive] = @LocationIsActive, [LocationGuid] = @LocationGuid" & vbNewLine &
                                "WHERE ([LocationID] = @LocationID)"
 
-        Return New SqlClient.SqlCommand(strSQL, scConnection, stTransaction) With
-        {
-            .CommandTimeout = SQLTIMEOUT,
-            .Parameters =
-            {
-                {"@LocationID", SqlDbType.BigInt},
-                {"@SiteID", SqlDbType.BigInt},
-                {"@LocationName", SqlDbType.NVarChar},
-                {"@LocationDescription", SqlDbType.NVarChar},
-                {"@LocationNotes", SqlDbType.NVarChar},
-                {"@LocationIsActive", SqlDbType.Bit},
-                {"@LocationGuid", SqlDbType.UniqueIdentifier}
-            }
-        }
+        Dim scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
+        scCommand.CommandTimeout = SQLTIMEOUT
+        With scCommand.Parameters
+            .Add("@LocationID", SqlDbType.BigInt)
+            .Add("@SiteID", SqlDbType.BigInt)
+            .Add("@LocationName", SqlDbType.NVarChar)
+            .Add("@LocationDescription", SqlDbType.NVarChar)
+            .Add("@LocationNotes", SqlDbType.NVarChar)
+            .Add("@LocationIsActive", SqlDbType.Bit)
+            .Add("@LocationGuid", SqlDbType.UniqueIdentifier)
+        End With
+        Return scCommand
 
     End Function
 
@@ -705,14 +697,12 @@ Public Class DbLocation
         Dim strSQL As String = "DELETE FROM [eaLocation]" & vbNewLine &
                                "WHERE [LocationID] = @LocationID"
 
-        Return New SqlClient.SqlCommand(strSQL, scConnection, stTransaction) With
-        {
-            .CommandTimeout = SQLTIMEOUT,
-            .Parameters =
-            {
-                {"@LocationID", SqlDbType.BigInt}
-            }
-        }
+        Dim scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
+        scCommand.CommandTimeout = SQLTIMEOUT
+        With scCommand.Parameters
+            .Add("@LocationID", SqlDbType.BigInt)
+        End With
+        Return scCommand
 
     End Function
 
@@ -950,6 +940,7 @@ Public Class DbLocation
     ''' succeeds.
     ''' </summary>
     Private Shared Async Function BulkMergeAsync(ByVal atRecords As DbLocation(), ByVal blnInsert As Boolean, ByVal blnUpdate As Boolean, ByVal blnDelete As Boolean, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As Task(Of Changes)
+        Dim chResult As Changes
 
         'Create temp table
 
@@ -967,7 +958,7 @@ Public Class DbLocation
 
                 'Execute command and process results
 
-                BulkMergeAsync = Await ProcessMergeAsync(atRecords, scMerge, scConnection, stTransaction)
+                chResult = Await ProcessMergeAsync(atRecords, scMerge, scConnection, stTransaction)
 
             End Using
 
@@ -986,9 +977,11 @@ Public Class DbLocation
             o.m_blnIsDirty = False
         Next
 
+        Return chResult
     End Function
 
     Private Shared Async Function BulkDeleteAsync(ByVal atRecords As DbLocation(), ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As Task(Of Integer)
+        Dim intResult As Integer
 
         'Create temp table
 
@@ -1030,7 +1023,7 @@ Public Class DbLocation
 
                 'Execute the delete
 
-                BulkDeleteAsync = Await scDelete.ExecuteNonQueryAsync
+                intResult = Await scDelete.ExecuteNonQueryAsync
 
             End Using
 
@@ -1042,6 +1035,7 @@ Public Class DbLocation
 
         End Try
 
+        Return intResult
     End Function
 
     Private Shared Async Function ProcessMergeAsync(ByVal atRecords As DbLocation(), ByVal scMerge As SqlClient.SqlCommand, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As Task(Of Changes)
@@ -1139,15 +1133,16 @@ Public Class DbLocation
     ''' Creates a record using the fields at the data reader's current position.
     ''' </summary>
     Protected Shared Async Function LoadFromCommandAsync(ByVal scCommand As SqlClient.SqlCommand) As Task(Of DbLocation)
+        Dim atRecord As DbLocation
 
         ' Returns Nothing when the command yields no row.
-        LoadFromCommandAsync = Nothing
+        atRecord = Nothing
 
         Using drReader As SqlClient.SqlDataReader = Await scCommand.ExecuteReaderAsync()
 
             Try
 
-                If Await drReader.ReadAsync() Then LoadFromCommandAsync = New DbLocation(drReader)
+                If Await drReader.ReadAsync() Then atRecord = New DbLocation(drReader)
 
             Finally
 
@@ -1157,21 +1152,23 @@ Public Class DbLocation
 
         End Using
 
+        Return atRecord
     End Function
 
     ''' <summary>
     ''' Creates a collection of records using the fields at the data reader's current position.
     ''' </summary>
     Protected Shared Async Function LoadFromCommandListAsync(ByVal scCommand As SqlClient.SqlCommand) As Task(Of List(Of DbLocation))
+        Dim atRecords As List(Of DbLocation)
 
-        LoadFromCommandListAsync = New List(Of DbLocation)
+        atRecords = New List(Of DbLocation)
 
         Using drReader As SqlClient.SqlDataReader = Await scCommand.ExecuteReaderAsync()
 
             Try
 
                 Do While Await drReader.ReadAsync()
-                    LoadFromCommandListAsync.Add(New DbLocation(drReader))
+                    atRecords.Add(New DbLocation(drReader))
                 Loop
 
             Finally
@@ -1182,6 +1179,7 @@ Public Class DbLocation
 
         End Using
 
+        Return atRecords
     End Function
 
 #End Region

@@ -100,7 +100,7 @@ Public Class clsNoneUsageReport
                     ' A value of 0 or less means the last use fell on or before the cutoff day.
                     ' With a cutoff of 1 Mar, last uses on 28 Feb or 1 Mar are listed, but 2 Mar
                     ' is not.
-                    If DateDiff(DateInterval.Day, dtDate, dtLastTransaction) <= 0 Then
+                    If DateDiff(DateInterval.Day, dtDate, CDate(dtLastTransaction)) <= 0 Then
                         rowResult = tblResult.NewRow
 
                         rowResult.Item("DateTime") = CDate(dtLastTransaction)

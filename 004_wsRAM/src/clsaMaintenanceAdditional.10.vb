@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Returns every row with no filter or order. The table is created inside the Using blocks but
     ''' is not disposed, so the caller owns it.
     ''' </summary>
-    Friend Shared Function GetDataTable() As _
+    Friend Shared Overloads Function GetDataTable() As _
             System.Data.DataTable
 
         ' The variable is set only inside the Try. Every path that leaves the Try without setting
@@ -117,7 +117,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Returns every row, sorted by the caller's expression once BuildOrderBy has checked it. An
     ''' invalid or empty expression throws before any connection is opened.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(strOrderBy As String) As _
+    Friend Shared Overloads Function GetDataTableSort(strOrderBy As String) As _
             System.Data.DataTable
 
         Dim dtbToReturn As System.Data.DataTable
@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' <summary>
     ''' Filters on exact matches, one condition per parameter.
     ''' </summary>
-    Friend Shared Function GetDataTable(ParamArray aspParams() As SqlParameter) As _
+    Friend Shared Overloads Function GetDataTable(ParamArray aspParams() As SqlParameter) As _
             System.Data.DataTable
 
         Dim dtbToReturn As System.Data.DataTable
@@ -229,7 +229,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' throws inside the Try, so it reaches the caller as an ApplicationException with the
     ''' ArgumentException as its inner exception.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As _
+    Friend Shared Overloads Function GetDataTableSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As _
             System.Data.DataTable
 
         Dim dtbToReturn As System.Data.DataTable
@@ -354,7 +354,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Uses the same LIKE and = filter as GetDataTableLike, then sorts it with the checked sort
     ''' expression.
     ''' </summary>
-    Friend Shared Function GetDataTableLikeSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As _
+    Friend Shared Overloads Function GetDataTableLikeSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As _
             System.Data.DataTable
 
         Dim dtbToReturn As System.Data.DataTable
@@ -419,7 +419,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Uses the same query as GetDataRow, but returns the whole table, which can have zero rows,
     ''' instead of a single row or Nothing.
     ''' </summary>
-    Friend Shared Function GetDataTable( _
+    Friend Shared Overloads Function GetDataTable( _
            ByVal guidMaintenanceAdditionalID As Guid _
        ) As System.Data.DataTable
 
@@ -464,7 +464,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Sorts the rows that match one ID. The sort text is checked by BuildOrderBy, and the ID stays
     ''' a parameter.
     ''' </summary>
-    Friend Shared Function GetDataTableSort( _
+    Friend Shared Overloads Function GetDataTableSort( _
             strOrderBy As String, _
             ByVal guidMaintenanceAdditionalID As Guid _
         ) As System.Data.DataTable
@@ -514,7 +514,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Returns every row in a new DataSet as a table named "aMaintenanceAdditional", so callers can
     ''' look the table up by that name.
     ''' </summary>
-    Friend Shared Function GetDataSet() As _
+    Friend Shared Overloads Function GetDataSet() As _
             System.Data.DataSet
 
         Dim dstToReturn As System.Data.DataSet
@@ -556,72 +556,6 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     #End Region
 
     #End Region
-
-    ''' <summary>
-    ''' These are the only columns BuildOrderBy accepts. A column added to the SELECT lists must
-    ''' also be added here before it can be sorted on. The order of this list does not matter.
-    ''' </summary>
-    Private Shared ReadOnly astrSortColumns As String() = { _
-        "MaintenanceAdditionalID", "TransactionID", "MaintenanceAdditionalAssetLink", "MaintenanceAdditionalProject", _
-        "MaintenanceAdditionalProjectDetail", "MaintenanceAdditionalEmployee", "MaintenanceAdditionalFuelCard", _
-        "MaintenanceAdditionalFleetNo", "MaintenanceAdditionalOnHireDate", "MaintenanceAdditionalPartNo", _
-        "MaintenanceAdditionalCIVNo", "MaintenanceAdditionalDescription", "MaintenanceAdditionalModel", _
-        "MaintenanceAdditionalVIN", "MaintenanceAdditionalYear", "MaintenanceAdditionalRegPlate", _
-        "MaintenanceAdditionalChassisNo", "MaintenanceAdditionalEngineNo", "MaintenanceAdditionalSerialNo", _
-        "MaintenanceAdditionalRegoDate", "MaintenanceAdditionalCalibration", "MaintenanceAdditionalPlantLocation", _
-        "MaintenanceAdditionalServiceType", "MaintenanceAdditionalServiceInterval", "MaintenanceAdditionalLastServiceHr", _
-        "MaintenanceAdditionalLastServiceKm", "MaintenanceAdditionalLastServiceDate", "MaintenanceAdditionalNextServiceDue", _
-        "MaintenanceAdditionalCurrentHr", "MaintenanceAdditionalCurrentKm", "MaintenanceAdditionalServiceRequired", _
-        "MaintenanceAdditionalComment"}
-
-    ''' <summary>
-    ''' Checks a caller's sort text against the column list before it goes into ORDER BY. The result
-    ''' is made only from names in astrSortColumns and the words ASC or DESC, so no caller text
-    ''' reaches the SQL. For example, "[maintenanceadditionalyear] desc, TransactionID" becomes
-    ''' "[MaintenanceAdditionalYear] DESC, [TransactionID]".
-    ''' </summary>
-    Private Shared Function BuildOrderBy(strOrderBy As String) As String
-        Dim lstTerms As New Generic.List(Of String)
-        ' Passing Nothing throws here. An empty string, or a trailing or doubled comma such as
-        ' "TransactionID,", gives a term with no parts, and the length check below rejects it.
-        For Each strTerm As String In strOrderBy.Split(","c)
-            ' Splits on spaces and tabs, and empty entries are dropped, so extra whitespace
-            ' between the column and the direction is allowed. Three or more words, such as "A ASC
-            ' NULLS", are rejected.
-            Dim astrParts As String() = strTerm.Trim().Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
-            If astrParts.Length < 1 OrElse astrParts.Length > 2 Then
-                Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-            End If
-            Dim strColumn As String = astrParts(0)
-            ' Removes one pair of enclosing brackets so "[X]" and "X" match the same way. "[]" and
-            ' a bracket on only one side are left as they are, and the lookup below then fails on
-            ' them.
-            If strColumn.StartsWith("[") AndAlso strColumn.EndsWith("]") AndAlso strColumn.Length > 2 Then
-                strColumn = strColumn.Substring(1, strColumn.Length - 2)
-            End If
-            ' The match ignores case. The index is kept so the emitted name is the list's own
-            ' spelling, not the caller's.
-            Dim intIndex As Integer = Array.FindIndex(astrSortColumns, Function(s) String.Equals(s, strColumn, StringComparison.OrdinalIgnoreCase))
-            If intIndex < 0 Then
-                Throw New ArgumentException("Invalid sort column: " & astrParts(0))
-            End If
-            ' The column is always bracketed here, whether or not the caller used brackets.
-            Dim strTermSQL As String = "[" & astrSortColumns(intIndex) & "]"
-            ' With no direction word, SQL Server's default ascending order applies. The word is
-            ' uppercased only after it has been checked.
-            If astrParts.Length = 2 Then
-                If String.Equals(astrParts(1), "ASC", StringComparison.OrdinalIgnoreCase) OrElse _
-                   String.Equals(astrParts(1), "DESC", StringComparison.OrdinalIgnoreCase) Then
-                    strTermSQL &= " " & astrParts(1).ToUpperInvariant()
-                Else
-                    Throw New ArgumentException("Invalid sort direction: " & astrParts(1))
-                End If
-            End If
-            lstTerms.Add(strTermSQL)
-        Next
-        ' Terms keep the caller's order, so the first one is the primary sort key.
-        Return String.Join(", ", lstTerms)
-    End Function
 
 
 End Class

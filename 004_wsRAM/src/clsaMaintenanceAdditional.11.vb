@@ -109,7 +109,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
 	''' <summary>
 	''' Populates a dataset with a specified statement (non-parameterised).
 	''' </summary>
-	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As DataSet
+	Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As DataSet
 		Dim dst As DataSet
 		Try
 			' Every method here selects the same columns in the same order, so all of them return
@@ -181,7 +181,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
 	''' <summary>
 	''' Populates a dataset based on an SQL select statement and any parameters provided.
 	''' </summary>
-	Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As DataSet
+	Friend Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As DataSet
 		Dim dst As DataSet
 		Try
 			Dim strSelect As String = "SELECT " _
@@ -263,7 +263,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
 	''' <summary>
 	''' Populates a dataset based on an SQL select statement and any parameters provided.
 	''' </summary>
-	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+	Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataSet
 		Dim dst As DataSet
 		Try
 			Dim strSelect As String = "SELECT " _
@@ -337,7 +337,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
 	''' <summary>
 	''' Populates a dataset based on an SQL select statement and any parameters provided.
 	''' </summary>
-	Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As DataSet
+	Friend Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As DataSet
 		Dim dst As DataSet
 		Try
 			Dim strSelect As String = "SELECT " _
@@ -415,7 +415,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
 	''' <summary>
 	''' Populates a dataset based on an SQL select statement and any parameters provided.
 	''' </summary>
-	Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+	Friend Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataSet
 		Dim dst As DataSet
 		Try
 			Dim strSelect As String = "SELECT " _
@@ -496,7 +496,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
 	''' <summary>
 	''' Populates a dataset with records from the specified table.
 	''' </summary>
-	Friend Shared Function GetDataSet(ByVal guidMaintenanceAdditionalID As Guid) As DataSet
+	Friend Shared Overloads Function GetDataSet(ByVal guidMaintenanceAdditionalID As Guid) As DataSet
 		Dim dst As DataSet
 		Try
 			Dim strSelect As String = "SELECT " _
@@ -559,7 +559,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
 	''' <summary>
 	''' Populates a dataset with records from the specified table.
 	''' </summary>
-	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidMaintenanceAdditionalID As Guid) As DataSet
+	Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidMaintenanceAdditionalID As Guid) As DataSet
 		Dim dst As DataSet
 		Try
 			Dim strSelect As String = "SELECT " _

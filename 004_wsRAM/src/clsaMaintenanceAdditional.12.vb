@@ -523,7 +523,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
 #Region " Get DataTable "
 
     ' GET DataTable
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As DataTable
         ' This reads the entire table into a DataTable named "aMaintenanceAdditional", unfiltered
         ' and unsorted. The row count is limited only by the size of the table.
         Try
@@ -590,7 +590,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' This reads the whole table, sorted by strOrderBy. No parameters are sent, so the sort clause
     ''' is the only caller-supplied text in the statement.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
         ' strOrderBy goes into the SQL text as given, because SQL Server cannot take ORDER BY
         ' column names as parameters. The pattern check is the only limit on that text: it allows
         ' word characters, whitespace, square brackets, commas and dots. For example,
@@ -668,7 +668,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     End Function
 
     ' GET DataTable
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
                          ByVal ParamArray aspParams() As SqlParameter) As DataTable
         ' This is an exact-match filter that returns every matching row in a DataTable named
         ' "aMaintenanceAdditional", empty when nothing matches. Strings are compared with "=", so
@@ -768,7 +768,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' This is the exact-match filter of GetDataTable plus a sort. The WHERE clause is built first
     ''' because SQL Server requires WHERE to come before ORDER BY.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection,
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection,
                                             ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Try
 

@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' named "aMaintenanceAdditional", sorted as strOrderBy asks. The command carries no
     ''' transaction, so the connection must not have a pending local transaction.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidMaintenanceAdditionalID As Guid) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidMaintenanceAdditionalID As Guid) As DataSet
         ' Thread aborts are rethrown unchanged. Any other failure becomes an ApplicationException
         ' that keeps the original as InnerException.
         Try
@@ -373,7 +373,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' All rows, unordered, read within stTransaction. An empty table gives an empty DataTable,
     ''' never Nothing.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
         Try
             'LOAD THE DATA
             Const SELECT_COMMAND As String = _
@@ -402,7 +402,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' <summary>
     ''' All rows read within stTransaction, sorted as strOrderBy asks.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
         Try
             'LOAD THE DATA
             Const SELECT_COMMAND As String = _
@@ -431,53 +431,6 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
         End Try
     End Function
 
-    ''' <summary>
-    ''' Turns a caller's sort text into an ORDER BY list built only from names in the column list
-    ''' below, so caller text never reaches the SQL itself. Each comma-separated item is a column,
-    ''' optionally in square brackets, optionally followed by ASC or DESC in any case. Example:
-    ''' "[maintenanceadditionalfleetno] desc, TransactionID" becomes "[MaintenanceAdditionalFleetNo]
-    ''' DESC, [TransactionID]". For any non-null input the result is never empty, because an item
-    ''' that yields no column throws instead.
-    ''' </summary>
-    Private Shared Function BuildOrderBy(ByVal strOrderBy As String) As String
-        'BUILD THE ORDER BY LIST FROM THE COLUMNS OF THIS TABLE
-        Dim astrColumns() As String = {"MaintenanceAdditionalID", "TransactionID", "MaintenanceAdditionalAssetLink", "MaintenanceAdditionalProject", "MaintenanceAdditionalProjectDetail", "MaintenanceAdditionalEmployee", "MaintenanceAdditionalFuelCard", "MaintenanceAdditionalFleetNo", "MaintenanceAdditionalOnHireDate", "MaintenanceAdditionalPartNo", "MaintenanceAdditionalCIVNo", "MaintenanceAdditionalDescription", "MaintenanceAdditionalModel", "MaintenanceAdditionalVIN", "MaintenanceAdditionalYear", "MaintenanceAdditionalRegPlate", "MaintenanceAdditionalChassisNo", "MaintenanceAdditionalEngineNo", "MaintenanceAdditionalSerialNo", "MaintenanceAdditionalRegoDate", "MaintenanceAdditionalCalibration", "MaintenanceAdditionalPlantLocation", "MaintenanceAdditionalServiceType", "MaintenanceAdditionalServiceInterval", "MaintenanceAdditionalLastServiceHr", "MaintenanceAdditionalLastServiceKm", "MaintenanceAdditionalLastServiceDate", "MaintenanceAdditionalNextServiceDue", "MaintenanceAdditionalCurrentHr", "MaintenanceAdditionalCurrentKm", "MaintenanceAdditionalServiceRequired", "MaintenanceAdditionalComment"}
-        Dim strItems As New List(Of String)
-        ' Spaces and tabs separate the column from its direction, so a column name containing a
-        ' space could not be sorted on; none in the list has one.
-        For Each strItem As String In strOrderBy.Split(","c)
-            Dim astrParts() As String = strItem.Trim().Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
-            ' An empty item gives zero parts and throws. This covers an empty or blank strOrderBy,
-            ' a trailing comma and "A,,B". More than two words, such as "A DESC X", also throws.
-            If astrParts.Length < 1 OrElse astrParts.Length > 2 Then
-                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            End If
-            Dim strColumn As String = astrParts(0)
-            ' The length check keeps a lone "[" from reaching Substring with a negative length.
-            ' Only one outer pair of brackets is removed, so "[]" or "[[A]]" fails the lookup
-            ' below.
-            If strColumn.Length > 1 AndAlso strColumn.StartsWith("[") AndAlso strColumn.EndsWith("]") Then
-                strColumn = strColumn.Substring(1, strColumn.Length - 2)
-            End If
-            ' Matching ignores case, but the name written out below is the spelling held in
-            ' astrColumns, not what the caller typed.
-            Dim intIndex As Integer = Array.FindIndex(astrColumns, Function(s) String.Equals(s, strColumn, StringComparison.OrdinalIgnoreCase))
-            If intIndex < 0 Then
-                Throw New ApplicationException("Invalid sort column: " & astrParts(0))
-            End If
-            ' With no direction given, the database default applies, which is ascending.
-            Dim strDirection As String = ""
-            If astrParts.Length = 2 Then
-                If String.Equals(astrParts(1), "ASC", StringComparison.OrdinalIgnoreCase) OrElse String.Equals(astrParts(1), "DESC", StringComparison.OrdinalIgnoreCase) Then
-                    strDirection = " " & astrParts(1).ToUpperInvariant()
-                Else
-                    Throw New ApplicationException("Invalid sort direction: " & astrParts(1))
-                End If
-            End If
-            strItems.Add("[" & astrColumns(intIndex) & "]" & strDirection)
-        Next
-        Return String.Join(", ", strItems)
-    End Function
 #End Region
 
 End Class

@@ -5,12 +5,6 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
 #Region " Select Data "
 
     ''' <summary>
-    ''' This is the whitelist for ValidateOrderBy, compared case-insensitively. It mirrors the
-    ''' SELECT lists below, so a column added there cannot be sorted on until it is also added here.
-    ''' </summary>
-    Private Shared ReadOnly astrSortColumns() As String = {"MaintenanceAdditionalID", "TransactionID", "MaintenanceAdditionalAssetLink", "MaintenanceAdditionalProject", "MaintenanceAdditionalProjectDetail", "MaintenanceAdditionalEmployee", "MaintenanceAdditionalFuelCard", "MaintenanceAdditionalFleetNo", "MaintenanceAdditionalOnHireDate", "MaintenanceAdditionalPartNo", "MaintenanceAdditionalCIVNo", "MaintenanceAdditionalDescription", "MaintenanceAdditionalModel", "MaintenanceAdditionalVIN", "MaintenanceAdditionalYear", "MaintenanceAdditionalRegPlate", "MaintenanceAdditionalChassisNo", "MaintenanceAdditionalEngineNo", "MaintenanceAdditionalSerialNo", "MaintenanceAdditionalRegoDate", "MaintenanceAdditionalCalibration", "MaintenanceAdditionalPlantLocation", "MaintenanceAdditionalServiceType", "MaintenanceAdditionalServiceInterval", "MaintenanceAdditionalLastServiceHr", "MaintenanceAdditionalLastServiceKm", "MaintenanceAdditionalLastServiceDate", "MaintenanceAdditionalNextServiceDue", "MaintenanceAdditionalCurrentHr", "MaintenanceAdditionalCurrentKm", "MaintenanceAdditionalServiceRequired", "MaintenanceAdditionalComment"}
-
-    ''' <summary>
     ''' Rejects any ORDER BY text that is not a comma-separated list of known columns, each
     ''' optionally followed by ASC or DESC, because callers append the text verbatim to the SQL. A
     ''' Nothing value returns without a check. An empty string or a trailing comma yields a term
@@ -53,7 +47,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Returns rows whose columns equal every supplied parameter, combined with AND. With no
     ''' parameters there is no WHERE clause and the whole table is returned.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
                                         ByVal stTransaction As SqlTransaction, _
                                         ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
@@ -110,7 +104,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Uses the same equality filter as GetDataTable, ordered by strOrderBy, which must pass
     ''' ValidateOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlConnection, _
                                             ByVal stTransaction As SqlTransaction, _
                                             ByVal ParamArray aspParams() As SqlParameter) As DataTable
@@ -205,7 +199,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' <summary>
     ''' Combines the LIKE matching of GetDataTableLike with a sort that must pass ValidateOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
+    Friend Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, _
                                                 ByVal scConnection As SqlConnection, _
                                                 ByVal stTransaction As SqlTransaction, _
                                                 ByVal ParamArray aspParams() As SqlParameter) As DataTable
@@ -255,7 +249,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Looks up records by MaintenanceAdditionalID. A Guid that matches nothing returns an empty
     ''' DataTable, not Nothing.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
                                    ByVal stTransaction As SqlTransaction, _
                                    ByVal guidMaintenanceAdditionalID As Guid) As DataTable
 
@@ -289,7 +283,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Looks up records by MaintenanceAdditionalID, ordered by strOrderBy, which must pass
     ''' ValidateOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlConnection, _
                                             ByVal stTransaction As SqlTransaction, _
                                             ByVal guidMaintenanceAdditionalID As Guid) As DataTable
@@ -324,7 +318,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' <summary>
     ''' Returns the whole table, unfiltered, in a DataSet.
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, _
                                       ByVal stTransaction As SqlTransaction) As DataSet
 
         Try
@@ -357,7 +351,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' Returns the whole table in a sort order that must pass ValidateOrderBy. The check runs
     ''' before the SQL string is built.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                           ByVal scConnection As SqlConnection, _
                                           ByVal stTransaction As SqlTransaction) As DataSet
 
@@ -389,7 +383,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' This is the DataSet form of the parameter-filtered GetDataTable, with the same naming rule:
     ''' each parameter name is "@" followed by the column name.
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, _
                                       ByVal stTransaction As SqlTransaction, _
                                       ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
@@ -430,7 +424,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' This is the DataSet form of the parameter-filtered GetDataTableSort. The filter uses
     ''' equality only, and strOrderBy must pass ValidateOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                           ByVal scConnection As SqlConnection, _
                                           ByVal stTransaction As SqlTransaction, _
                                           ByVal ParamArray aspParams() As SqlParameter) As DataSet

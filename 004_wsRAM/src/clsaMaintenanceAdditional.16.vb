@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' <param name="stTransaction">Open Transaction object if the query is part of a transaction, else Nothing</param>
     ''' <param name="aspParams">Conditional SQL parameters.</param>
     ''' <returns>A dataset containing the record found</returns>
-    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
         Dim strSQL As String
         Dim strWhereConditions As New Generic.List(Of String)
@@ -95,7 +95,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' <param name="stTransaction">Open Transaction object if the query is part of a transaction, else Nothing</param>
     ''' <param name="aspParams">Conditional SQL parameters.</param>
     ''' <returns>A sorted dataset containing the record(s) found</returns>
-    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
         ' strOrderBy holds the ORDER BY column list and must pass the pattern check below.
         Dim strSQL As String
@@ -163,7 +163,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' </summary>
     ''' <param name="guidMaintenanceAdditionalID">The row's key value.</param>
     ''' <returns>A Dataset with one row on success: the record.</returns>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidMaintenanceAdditionalID As Guid) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidMaintenanceAdditionalID As Guid) As DataSet
         Try
 
             Dim strSQL As String = "SELECT [MaintenanceAdditionalID], [TransactionID], [MaintenanceAdditionalAssetLink], [MaintenanceAdditionalProject], [MaintenanceAdditionalProjectDetail], [MaintenanceAdditionalEmployee], " _

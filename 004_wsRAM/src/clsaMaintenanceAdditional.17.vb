@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' The table is named "aMaintenanceAdditional" and holds zero or one row: the newest matching
     ''' transaction for the asset.
     ''' </summary>
-    Friend Shared Function GetDataSet(lngAssetID As Long) As Object
+    Friend Shared Overloads Function GetDataSet(lngAssetID As Long) As Object
 
         ' <summary>
         ' Return Maintenance Detail

@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
     '''<summary>
     ''' Returns a DataRow object for the first row in the table.
     '''</summary>
-    Friend Shared Function GetDataRow() As DataRow
+    Friend Shared Overloads Function GetDataRow() As DataRow
 
         ' Stays Nothing when the table has no rows.
         Dim dr As DataRow = Nothing
@@ -177,7 +177,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
     ''' Takes a parameter object with columns and values that need to be matched for the select.
     ''' Parameters are additive as in col1 = val1 and col2 = val2
     ''' </summary>
-    Friend Shared Function GetDataRow(ParamArray aspParams() As SqlClient.SqlParameter) As DataRow
+    Friend Shared Overloads Function GetDataRow(ParamArray aspParams() As SqlClient.SqlParameter) As DataRow
 
         ' Stays Nothing when no row matches all the parameters.
         Dim dr As DataRow = Nothing
@@ -353,7 +353,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
     '''<summary>
     ''' Returns a DataRow object for the row in the table matching the primary key.
     '''</summary>
-    Friend Shared Function GetDataRow(guidTransactionInfoID As Guid) As DataRow
+    Friend Shared Overloads Function GetDataRow(guidTransactionInfoID As Guid) As DataRow
 
         ' Nothing when no row has this key.
         Dim dr As DataRow = Nothing
@@ -963,7 +963,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
     ''' <summary>
     ''' Returns a DataSet object for all rows in the table.
     ''' </summary>
-    Friend Shared Function GetDataSet() As DataSet
+    Friend Shared Overloads Function GetDataSet() As DataSet
 
         ' Assigned only inside the Try, so the Return below always sees a filled DataSet.
         Dim ds As DataSet

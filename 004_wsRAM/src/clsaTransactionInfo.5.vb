@@ -92,7 +92,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
     ''' Returns the row whose TransactionInfoID equals the given Guid, or Nothing when there is
     ''' none.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidTransactionInfoID As Guid) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidTransactionInfoID As Guid) As DataRow
 
         Dim drData As DataRow = Nothing
 
@@ -476,7 +476,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
     ''' <summary>
     ''' Returns every row of aTransactionInfo wrapped in a new DataSet.
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
         Dim dsData As DataSet
 
         Try
@@ -503,7 +503,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
     ''' <summary>
     ''' Same as GetDataSet, with the rows ordered by strOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
         Dim dsData As DataSet
 
         Try
@@ -533,7 +533,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
     ''' Returns a DataSet holding the rows that equal every parameter value. No parameters gives the
     ''' whole table.
     ''' </summary>
-    Friend Shared Function GetDataSet( _
+    Friend Shared Overloads Function GetDataSet( _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter _
         ) As DataSet
@@ -582,7 +582,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
     ''' <summary>
     ''' Same filtering as the parameter GetDataSet overload, with the rows ordered by strOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataSetSort( _
+    Friend Shared Overloads Function GetDataSetSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter _

@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 	''' <param name="scConnection">An open SqlConnection object to be used.</param>
 	''' <param name="aspParams">Zero or more SqlParameter objects, each matched against the column of the same name and AND'ed together in the query. If you use a <c>string</c> as the value, the LIKE operator is used instead of =.</param>
 	<Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1800")>
-	Friend Shared Function GetDataSetLike( _
+	Friend Shared Overloads Function GetDataSetLike( _
 		  ByVal scConnection As SqlConnection, _
 		  ByVal ParamArray aspParams() As SqlParameter _
 		) As DataSet
@@ -115,7 +115,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 	''' <param name="scConnection">An open SqlConnection object to be used.</param>
 	''' <param name="aspParams">Zero or more SqlParameter objects, each matched against the column of the same name and AND'ed together in the query. If you use a <c>string</c> as the value, the LIKE operator is used instead of =.</param>
 	<Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1800")>
-	Friend Shared Function GetDataSetLikeSort( _
+	Friend Shared Overloads Function GetDataSetLikeSort( _
 		  ByVal strOrderBy As String, _
 		  ByVal scConnection As SqlConnection, _
 		  ByVal ParamArray aspParams() As SqlParameter _
@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 	''' <param name="guidTransactionInfoID">The value to use for this key in the query.</param>
 	<Obsolete("Use GetRecord() instead.")>
 	<Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1800")>
-	Friend Shared Function GetDataSet( _
+	Friend Shared Overloads Function GetDataSet( _
 		  ByVal scConnection As SqlConnection, _
 		  ByVal guidTransactionInfoID As System.Guid _
 		) As DataSet
@@ -203,7 +203,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 	''' <param name="guidTransactionInfoID">The value to use for this key in the query.</param>
 	<Obsolete("Use GetRecord() instead.")>
 	<Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1800")>
-	Friend Shared Function GetDataSetSort( _
+	Friend Shared Overloads Function GetDataSetSort( _
 		  ByVal strOrderBy As String, _
 		  ByVal scConnection As SqlConnection, _
 		  ByVal guidTransactionInfoID As System.Guid _
@@ -236,7 +236,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 	''' <param name="scConnection">An open SqlConnection object to be used.</param>
 	''' <param name="guidTransactionInfoID">The value to use for this key in the query.</param>
 	<Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1800")>
-	Friend Shared Function GetRecord( _
+	Friend Shared Overloads Function GetRecord( _
 		  ByVal scConnection As SqlConnection, _
 		  ByVal guidTransactionInfoID As System.Guid _
 		) As DataSet
@@ -268,7 +268,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 	''' <param name="scConnection">An open SqlConnection object to be used.</param>
 	''' <param name="aspParams">Zero or more SqlParameter objects, each matched against the column of the same name and AND'ed together in the query.</param>
 	<Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1800")>
-	Friend Shared Function GetRecord( _
+	Friend Shared Overloads Function GetRecord( _
 		  ByVal scConnection As SqlConnection, _
 		  ByVal ParamArray aspParams() As SqlParameter _
 		) As DataSet
@@ -316,7 +316,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 	''' <param name="aspParams">Zero or more SqlParameter objects, each matched against the column of the same name and AND'ed together in the query. If you use a <c>string</c> as the value, the LIKE operator is used instead of =.</param>
 	<Obsolete("Use GetRecord() instead.")>
 	<Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1800")>
-	Friend Shared Function GetRecordLike( _
+	Friend Shared Overloads Function GetRecordLike( _
 		  ByVal scConnection As SqlConnection, _
 		  ByVal ParamArray aspParams() As SqlParameter _
 		) As DataSet
@@ -365,7 +365,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 	''' <returns>The requested DataRow object, or <see langword="null"/> if no matching row was found.</returns>
 	''' <remarks>This should only be used when you intend to execute an Update or Delete statement against the row returned.</remarks>
 	<Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1800")>
-	Friend Shared Function GetDataRow( _
+	Friend Shared Overloads Function GetDataRow( _
 		  ByVal scConnection As SqlConnection, _
 		  ByVal stTransaction As SqlTransaction _
 		) As DataRow
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 	''' <returns>The requested DataRow object, or <see langword="null"/> if no matching row was found.</returns>
 	''' <remarks>This should only be used when you intend to execute an Update or Delete statement against the row returned.</remarks>
 	<Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1800")>
-	Friend Shared Function GetDataRow( _
+	Friend Shared Overloads Function GetDataRow( _
 		  ByVal scConnection As SqlConnection, _
 		  ByVal stTransaction As SqlTransaction, _
 		  ByVal ParamArray aspParams() As SqlParameter _
@@ -538,7 +538,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 	''' <returns>The requested DataRow object, or <see langword="null"/> if no matching row was found.</returns>
 	''' <remarks>This should only be used when you intend to execute an Update or Delete statement against the row returned.</remarks>
 	<Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1800")>
-	Friend Shared Function GetDataRow( _
+	Friend Shared Overloads Function GetDataRow( _
 		  ByVal scConnection As SqlConnection, _
 		  ByVal stTransaction As SqlTransaction, _
 		  ByVal guidTransactionInfoID As System.Guid _

@@ -296,7 +296,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
   ''' <summary>
   ''' Returns every row of the table, unfiltered and unsorted, inside a new data set.
   ''' </summary>
-  Friend Shared Function GetDataSet(
+  Friend Shared Overloads Function GetDataSet(
       ByVal scConnection As SqlConnection,
       ByVal stTransaction As SqlTransaction) As DataSet
 
@@ -326,7 +326,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
   ''' <summary>
   ''' Returns every row, sorted by strOrderBy, inside a new data set.
   ''' </summary>
-  Friend Shared Function GetDataSetSort(
+  Friend Shared Overloads Function GetDataSetSort(
     ByVal strOrderBy As String,
     ByVal scConnection As SqlConnection,
     ByVal stTransaction As SqlTransaction) As DataSet
@@ -356,7 +356,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
   ''' Data set form of GetDataTable with parameters: exact matches on every parameter, joined with
   ''' AND.
   ''' </summary>
-  Friend Shared Function GetDataSet(
+  Friend Shared Overloads Function GetDataSet(
     ByVal scConnection As SqlConnection,
     ByVal stTransaction As SqlTransaction,
     ParamArray ByVal aspParams() As SqlParameter) As DataSet
@@ -401,7 +401,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
   ''' <summary>
   ''' Data set form of GetDataTableSort with parameters.
   ''' </summary>
-  Friend Shared Function GetDataSetSort(
+  Friend Shared Overloads Function GetDataSetSort(
     ByVal strOrderBy As String,
     ByVal scConnection As SqlConnection,
     ByVal stTransaction As SqlTransaction,
@@ -449,7 +449,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
   ''' <summary>
   ''' Data set form of GetDataTableLike: string values use LIKE and all other values use "=".
   ''' </summary>
-  Friend Shared Function GetDataSetLike(
+  Friend Shared Overloads Function GetDataSetLike(
     ByVal scConnection As SqlConnection,
     ByVal stTransaction As SqlTransaction,
     ParamArray ByVal aspParams() As SqlParameter) As DataSet
@@ -498,7 +498,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
   ''' <summary>
   ''' Data set form of GetDataTableLikeSort.
   ''' </summary>
-  Friend Shared Function GetDataSetLikeSort(
+  Friend Shared Overloads Function GetDataSetLikeSort(
     ByVal strOrderBy As String,
     ByVal scConnection As SqlConnection,
     ByVal stTransaction As SqlTransaction,
@@ -550,7 +550,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
   ''' <summary>
   ''' Data set form of the Guid lookup; the table is empty when no row has this ID.
   ''' </summary>
-  Friend Shared Function GetDataSet(
+  Friend Shared Overloads Function GetDataSet(
       ByVal scConnection As SqlConnection,
       ByVal stTransaction As SqlTransaction,
       ByVal guidTransactionInfoID As System.Guid) As DataSet

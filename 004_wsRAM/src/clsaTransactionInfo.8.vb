@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
     ''' Loads one detail record by its key into a table named "aTransactionInfo". When the ID is not
     ''' found the table is empty and no error is raised.
     ''' </summary>
-    Friend Shared Function GetRecord(scConnection As SqlConnection,
+    Friend Shared Overloads Function GetRecord(scConnection As SqlConnection,
                                      stTransaction As SqlTransaction,
                                      guidTransactionInfoID As Guid) As DataSet
         Try
@@ -47,7 +47,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         End Try
     End Function
 
-    Friend Shared Function GetRecord(scConnection As SqlConnection,
+    Friend Shared Overloads Function GetRecord(scConnection As SqlConnection,
                                      stTransaction As SqlTransaction,
                                      ParamArray aspParams() As SqlParameter) As DataSet
         Try
@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         End Try
     End Function
 
-    Friend Shared Function GetRecordLike(scConnection As SqlConnection,
+    Friend Shared Overloads Function GetRecordLike(scConnection As SqlConnection,
                                          stTransaction As SqlTransaction,
                                          ParamArray aspParams() As SqlParameter) As DataSet
         Try

@@ -386,7 +386,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' builds them from the result schema, and holds zero rows. The table is not disposed here; it
     ''' belongs to the caller.
     ''' </summary>
-    Friend Shared Function GetDataTable() As DataTable
+    Friend Shared Overloads Function GetDataTable() As DataTable
         Dim dtTemp As DataTable
         Try
             Dim strSQL As String = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID], [AssetAdditionalInfo], [MaintenanceID], [AssetUserDefined1], [AssetUserDefined3], [AssetUserDefined2], [AssetUserDefined4], [AssetUserDefined5], [AssetUserDefined6], [AssetUserDefined7], [AssetUserDefined8], [AssetUserDefined9], [AssetUserDefined10], [AssetUserDefined11], [AssetUserDefined12], [AssetUserDefined13], [AssetUserDefined14], [AssetUserDefined15], [AssetTypeID], [AssetNo], [AssetIsDisposed], [AssetPicture], [AssetIsMaintained], [AssetDueBackDate], [AssetIsCheckedOut], [AssetNextMaintenance], [AssetIsConsumable], [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode] FROM [eaAsset]"
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' as "[AssetNo] DESC, [AssetID]". Column names are not checked here; an unknown name fails on
     ''' the server.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
         Dim dtTemp As DataTable
         Try
             If InStr(strOrderBy, ";") > 0 OrElse InStr(strOrderBy, "'") > 0 OrElse InStr(strOrderBy, "--") > 0 OrElse InStr(strOrderBy, "/*") > 0 Then

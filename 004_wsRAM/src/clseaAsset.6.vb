@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clseaAsset
     '''     resultset.
     ''' </param>
     ''' <returns>DataTable object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
         Dim dtResults As DataTable
         Try
@@ -81,7 +81,7 @@ Partial Friend NotInheritable Class clseaAsset
     '''     resultset.
     ''' </param>
     ''' <returns>DataTable object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
         Dim dtResults As DataTable
         Try
@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class clseaAsset
     '''     resultset.
     ''' </param>
     ''' <returns>DataTable object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
         Dim dtResults As DataTable
         Try
@@ -187,7 +187,7 @@ Partial Friend NotInheritable Class clseaAsset
     '''     resultset.
     ''' </param>
     ''' <returns>DataTable object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
         Dim dtResults As DataTable
         Try
@@ -244,7 +244,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="lngAssetID">eaAsset primary key field(s).</param>
     ''' <returns>DataTable object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataTable(
+    Friend Shared Overloads Function GetDataTable(
                                        ByVal lngAssetID As Long) As DataTable
 
         Dim dtResults As DataTable
@@ -281,7 +281,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' <param name="strOrderBy">Fields and order to be sorted by.</param>
     ''' <param name="lngAssetID">eaAsset primary key field(s).</param>
     ''' <returns>DataTable object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataTableSort(
+    Friend Shared Overloads Function GetDataTableSort(
                                            ByVal strOrderBy As String, ByVal lngAssetID As Long) As DataTable
 
         Dim dtResults As DataTable
@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class clseaAsset
     '''     Load all data into the eaAsset table returning a populated eaAsset DataSet object.
     ''' </summary>
     ''' <returns>DataSet object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataSet() As DataSet
+    Friend Shared Overloads Function GetDataSet() As DataSet
 
         Dim dsResults As DataSet
         Try
@@ -349,7 +349,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="strOrderBy">Fields and order to be sorted by.</param>
     ''' <returns>DataSet object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataSetSort(
+    Friend Shared Overloads Function GetDataSetSort(
                                          ByVal strOrderBy As String) As DataSet
 
         Dim dsResults As DataSet
@@ -386,7 +386,7 @@ Partial Friend NotInheritable Class clseaAsset
     '''     resultset.
     ''' </param>
     ''' <returns>DataSet object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
         Dim dsResults As DataSet
         Try
@@ -439,7 +439,7 @@ Partial Friend NotInheritable Class clseaAsset
     '''     resultset.
     ''' </param>
     ''' <returns>DataSet object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataSetSort(
+    Friend Shared Overloads Function GetDataSetSort(
                                          ByVal strOrderBy As String,
                                          ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
@@ -494,7 +494,7 @@ Partial Friend NotInheritable Class clseaAsset
     '''     resultset.
     ''' </param>
     ''' <returns>DataSet object containing the requested eaAsset data.</returns>
-    Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
         Dim dsResults As DataSet
         Try

@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' Returns eaAsset rows filtered by the given parameters and ordered by strOrderBy, in a
     ''' DataSet. This method opens and closes its own connection from gConnectionString.
     ''' </summary>
-    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Try
             ' Columns come back in the order listed, with AssetUserDefined3 ahead of
             ' AssetUserDefined2, so code reading columns by position must allow for that.
@@ -140,7 +140,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' Returns the rows whose AssetID equals lngAssetID in a DataSet table named "eaAsset", which
     ''' is empty when no row has that ID.
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal lngAssetID As Int64) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal lngAssetID As Int64) As DataSet
         Try
             Dim strSQL As String
 
@@ -212,7 +212,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' Same query as GetDataSet(Int64) with an ORDER BY added. The sort order is checked before any
     ''' SQL is built or connection opened.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngAssetID As Int64) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngAssetID As Int64) As DataSet
         Try
             Dim strSQL As String
 
@@ -875,7 +875,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' Returns every eaAsset row in a table named "eaAsset", using the caller's connection without
     ''' closing it.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As DataTable
         Try
             Dim strSQL As String
 
@@ -939,7 +939,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' Returns every eaAsset row ordered by strOrderBy on the caller's connection. The sort order
     ''' comes first here, ahead of the connection, unlike the GetDataRow overloads.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
         Try
             Dim strSQL As String
 

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
     ''' <param name="aspParams">A list of SqlParameters for the WHERE clause</param>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataTable
         ' Each parameter doubles as a column filter. Its name without the "@" must be an [eaAsset]
         ' column, so "@AssetNo" produces "[AssetNo] = @AssetNo". Filters are joined with AND. With
         ' no parameters the WHERE is left off and every row is returned.
@@ -84,7 +84,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
     ''' <param name="aspParams">A list of SqlParameters for the WHERE clause</param>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataTable
         ' Uses the same filters as GetDataTable, followed by an ORDER BY taken from strOrderBy,
         ' for example "[AssetNo] DESC, [AssetID]".
         Try
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
     ''' <param name="aspParams">A list of SqlParameters for the WHERE clause</param>
-    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataTable
         ' Works like GetDataTable, except that filters whose value is a String are compared with
         ' LIKE. The caller puts any % or _ wildcards in the value itself, for example "LAP%" for
         ' [AssetNo].
@@ -202,7 +202,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
     ''' <param name="aspParams">A list of SqlParameters for the WHERE clause</param>
-    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataTable
         ' Combines the LIKE filters of GetDataTableLike with the checked ORDER BY of
         ' GetDataTableSort.
         Try
@@ -264,7 +264,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
     ''' <param name="lngAssetID">Value for [AssetID] in the WHERE clause</param>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal lngAssetID As Long) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal lngAssetID As Long) As DataTable
         ' Returns the rows whose [AssetID] equals lngAssetID. An unknown ID gives an empty table,
         ' not an error.
         Try
@@ -299,7 +299,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
     ''' <param name="lngAssetID">Value for [AssetID] in the WHERE clause</param>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngAssetID As Long) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngAssetID As Long) As DataTable
         ' Reads by [AssetID] like the overload above, with the ORDER BY taken from strOrderBy.
         Try
             Dim dt As DataTable
@@ -343,7 +343,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' SELECT * FROM [eaAsset] (DataSet containing a DataTable)
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
         ' Reads every [eaAsset] row without a filter and returns it inside a new DataSet.
         Try
             Dim ds As DataSet
@@ -374,7 +374,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' SELECT * FROM [eaAsset] (DataSet containing a DataTable)
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
         ' Reads every row like GetDataSet, ordered by strOrderBy.
         Try
             Dim ds As DataSet
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
     ''' <param name="aspParams">A list of SqlParameters for the WHERE clause</param>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataSet
         ' Applies the same filtering rules as the GetDataTable overload that takes parameters;
         ' only the returned container differs.
         Try
@@ -464,7 +464,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
     ''' <param name="aspParams">A list of SqlParameters for the WHERE clause</param>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataSet
         ' Combines the filters of the GetDataSet overload above with an ORDER BY taken from
         ' strOrderBy.
         Try
@@ -521,7 +521,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
     ''' <param name="aspParams">A list of SqlParameters for the WHERE clause</param>
-    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataSet
         ' Compares String values with LIKE and everything else with "=", as in GetDataTableLike,
         ' and returns the rows inside a DataSet.
         Try
@@ -577,7 +577,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' </summary>
     ''' <param name="scConnection">An open SqlConnection</param>
     ''' <param name="aspParams">A list of SqlParameters for the WHERE clause</param>
-    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataSet
         ' Combines the LIKE filters of GetDataSetLike with the checked ORDER BY used by the other
         ' Sort variants.
         Try

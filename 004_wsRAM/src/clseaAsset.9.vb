@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' <param name="lngAssetID">Asset ID</param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal lngAssetID As Long) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal lngAssetID As Long) As DataSet
 
         ' Reads one asset by ID into a new DataSet table named "eaAsset". A missing ID gives zero
         ' rows rather than an exception. Fill opens a closed connection and closes it again
@@ -73,7 +73,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' <param name="lngAssetID">Asset ID</param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngAssetID As Long) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngAssetID As Long) As DataSet
 
         ' Same as GetDataSet, with the rows sorted by strOrderBy. The sort string is checked while
         ' the SQL is built inside this Try, so an invalid one surfaces as a wrapped
@@ -699,7 +699,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' <param name="scConnection">The Sql Connection.</param>
     ''' <param name="stTransaction">The sql transaction.</param>
     ''' <remarks></remarks>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
 
         ' Returns every asset row inside the caller's transaction. An empty table gives a
         ' DataTable with no rows rather than Nothing.
@@ -748,7 +748,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' <param name="scConnection">The Sql Connection.</param>
     ''' <param name="stTransaction">The sql transaction.</param>
     ''' <remarks></remarks>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
 
         ' Same as GetDataTable, with the rows sorted by strOrderBy. Null, empty or unlisted sort
         ' text throws before the query runs and is wrapped below.
@@ -798,7 +798,7 @@ Partial Friend NotInheritable Class clseaAsset
     ''' <param name="stTransaction">Sql Transction</param>
     ''' <param name="aspParams">Comma Separated Parameter Array to Retrieve a Datatable.</param>
     ''' <remarks></remarks>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
         ' Returns every row matching all parameters, inside the caller's transaction. No
         ' parameters gives the whole table. Pass new SqlParameter instances on each call, because

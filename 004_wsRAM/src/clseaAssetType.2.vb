@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clseaAssetType
   ''' transaction is set, so this overload cannot run while a local transaction is pending on the
   ''' connection.
   ''' </summary>
-  Friend Shared Sub Update(scConnection As SqlConnection, lngAssetTypeID As Long, ParamArray aspParams() As SqlParameter)
+  Friend Shared Overloads Sub Update(scConnection As SqlConnection, lngAssetTypeID As Long, ParamArray aspParams() As SqlParameter)
     Dim strSQL As String
     Dim asUpdateList As New List(Of String)
 
@@ -58,7 +58,7 @@ Partial Friend NotInheritable Class clseaAssetType
   ''' Writes every column of the row in one statement. The connection and transaction belong to the
   ''' caller, as in the other overloads.
   ''' </summary>
-  Friend Shared Sub Update(scConnection As SqlConnection, stTransaction As SqlTransaction, lngAssetTypeID As Long, _
+  Friend Shared Overloads Sub Update(scConnection As SqlConnection, stTransaction As SqlTransaction, lngAssetTypeID As Long, _
                            strAssetTypeName As String, strAssetTypeDescription As String, strAssetTypeModel As String, _
                            intAssetTypeLength As Integer, intAssetTypeWidth As Integer, intAssetTypeHeight As Integer, _
                            intAssetTypeWeight As Integer, intAssetTypeCheckoutLength As Integer, _
@@ -101,7 +101,7 @@ Partial Friend NotInheritable Class clseaAssetType
   ''' Same as the overload without a transaction, but the command is enlisted in stTransaction.
   ''' Committing or rolling back stays with the caller, as does opening and closing scConnection.
   ''' </summary>
-  Friend Shared Sub Update(scConnection As SqlConnection, stTransaction As SqlTransaction, lngAssetTypeID As Long, ParamArray aspParams() As SqlParameter)
+  Friend Shared Overloads Sub Update(scConnection As SqlConnection, stTransaction As SqlTransaction, lngAssetTypeID As Long, ParamArray aspParams() As SqlParameter)
     Dim strSQL As String
     Dim asUpdateList As New List(Of String)
 

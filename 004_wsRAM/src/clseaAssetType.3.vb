@@ -5,26 +5,6 @@ Partial Friend NotInheritable Class clseaAssetType
 
 #Region "Public Shared Finder Methods"
 
-    ''' <summary>
-    ''' Checks that a sort expression holds only column names, brackets, commas and sort directions.
-    ''' </summary>
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Nothing is turned into an empty string, and the pattern needs at least one character, so
-        ' Nothing or "" is rejected just like a bad character. Letters, digits, underscore, square
-        ' brackets, dots, whitespace and commas are allowed. "[AssetTypeName] DESC, AssetTypeID"
-        ' passes, but anything holding a quote, semicolon, dash or parenthesis fails. Column names
-        ' are not checked against the table, so an unknown name passes here and fails later on the
-        ' server.
-        If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\.\s,]+$") Then
-            ' Every caller runs this check inside its own Try, so callers only ever see this as
-            ' the inner exception of an ApplicationException.
-            Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-        End If
-        ' The expression is returned unchanged and goes straight into the SQL text, so the pattern
-        ' above is the only check on it. Widening the pattern widens what can reach the query.
-        Return strOrderBy
-    End Function
-
 #Region "Methods that populate a DataTable"
 
     ''' <summary>

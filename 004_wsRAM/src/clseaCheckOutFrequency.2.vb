@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ''' order. Passing Nothing instead of an empty argument list makes the loop throw, which
     ''' surfaces wrapped as an ApplicationException.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataTable
         Try
             Dim strSQL As String
             Dim aspParam As SqlClient.SqlParameter
@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ''' Same filter as GetDataTable with parameters, with the result sorted by strOrderBy once it
     ''' passes CheckOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataTable
         Try
             Dim strSQL As String
             Dim aspParam As SqlClient.SqlParameter
@@ -222,7 +222,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ''' <summary>
     ''' Returns the rows with this id in a DataTable. The table is empty when no row has it.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal guidCheckOutFrequencyID As System.Guid) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal guidCheckOutFrequencyID As System.Guid) As DataTable
         Try
             Dim strSQL As String
 
@@ -254,7 +254,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ''' Id lookup with the same sort check as the other sorted methods. The order only matters if
     ''' more than one row carries the id.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidCheckOutFrequencyID As System.Guid) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidCheckOutFrequencyID As System.Guid) As DataTable
         Try
             Dim strSQL As String
 

@@ -157,7 +157,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ' GetDataRow 
     ' Retrieves all the field values for the first record in the table
     '-------------------------------------------------------------------------------
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As DataRow
         ' This overload reads the whole table but keeps only the first row. With no ORDER BY,
         ' which row comes first is up to SQL Server. The result is Nothing when the table is
         ' empty, so callers must test for Nothing.
@@ -213,7 +213,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ' GetDataRow
     ' Retrieves all the field values for the first record in the table
     '-------------------------------------------------------------------------------
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
         ByVal ParamArray aspParams() As SqlParameter) As DataRow
         ' Filters with = on each parameter, as GetRecord does, but on the caller's connection.
         ' When several rows match, only the first is returned, and without ordering which one that
@@ -283,7 +283,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ' GetDataRowLike
     ' Retrieves all the field values for the first record in the table
     '-------------------------------------------------------------------------------
-    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
+    Friend Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, _
         ByVal ParamArray aspParams() As SqlParameter) As DataRow
         ' Like the overload above, but String values use LIKE. A broad pattern such as "%" can
         ' match many rows, of which only the first is kept.
@@ -358,7 +358,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ' GetDataRow
     ' Retrieves all the field values for the selected record in the table
     '-------------------------------------------------------------------------------
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
         ByVal guidCheckOutFrequencyID As Guid) As DataRow
 
         ' Looks a single row up by CheckOutFrequencyID. AddWithValue infers the type from the
@@ -416,7 +416,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ' GetDataTable
     ' Retrieves all the records in the table
     '-------------------------------------------------------------------------------
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As DataTable
 
         ' Returns the whole table with no ordering. When there are no rows the result is an empty
         ' DataTable rather than Nothing. The DataTable is not in a Using block because it is
@@ -459,7 +459,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ' Retrieves all the records in the table
     ' Sort        : based on supplied Order By field list
     '-------------------------------------------------------------------------------
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
         ' strOrderBy is pasted into the SQL text rather than passed as a parameter, so it is
         ' checked first. Only letters, digits, underscore, square brackets, dots, commas and
         ' whitespace pass. "ContactID DESC, [CheckOutFrequencyDateTime]" is accepted. Anything
@@ -511,7 +511,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ' GetDataTable
     ' Retrieves a set of records based on the supplied key criteria
     '-------------------------------------------------------------------------------
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
 
         ' Returns every row matching all the parameters with =. An empty table means no match, and
@@ -571,7 +571,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ' Retrieves a set of records based on the supplied key criteria
     ' Sort        : based on supplied Order By field list
     '-------------------------------------------------------------------------------
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
         ' The sort expression is checked before any SQL is built, so a refused expression never
         ' reaches the server.
         Try
@@ -769,7 +769,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ' GetDataTable
     ' Retrieves a record for the supplied key
     '-------------------------------------------------------------------------------
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidCheckOutFrequencyID As Guid) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidCheckOutFrequencyID As Guid) As DataTable
 
         ' Returns the key lookup as a DataTable rather than a DataRow. The table is empty, not
         ' Nothing, when no row has that ID.
@@ -815,7 +815,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ' GetDataTable
     ' Sort        : based on supplied Order By field list
     '-------------------------------------------------------------------------------
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidCheckOutFrequencyID As Guid) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidCheckOutFrequencyID As Guid) As DataTable
 
         ' The key filter and the checked sort expression are both fixed in one statement, with
         ' WHERE before ORDER BY.

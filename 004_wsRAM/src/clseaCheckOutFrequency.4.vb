@@ -330,7 +330,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
 #Region "Retrieve One Row"
 
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataRow
 
         ' Nothing is the result whenever the query returns no rows.
         GetDataRow = Nothing
@@ -374,7 +374,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ''' <summary>
     ''' Equality filter inside the caller's transaction, returning only the first match or Nothing.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataRow
 
         GetDataRow = Nothing
 
@@ -423,7 +423,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ''' String parameters use LIKE, so a pattern that matches several rows still yields only the
     ''' first, in no defined order.
     ''' </summary>
-    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataRow
+    Friend Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataRow
 
         GetDataRowLike = Nothing
 
@@ -475,7 +475,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ''' <summary>
     ''' Lookup by key inside the caller's transaction. Nothing means no row has this ID.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidCheckOutFrequencyID As Guid) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidCheckOutFrequencyID As Guid) As DataRow
 
         GetDataRow = Nothing
 
@@ -512,7 +512,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
 #Region "Retrieve DataTable"
 
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
 
         Try
 
@@ -542,7 +542,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ''' <summary>
     ''' The sort text is checked by BuildOrderBy before the command is created.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
 
         Try
 
@@ -567,7 +567,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
     End Function
 
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
         Try
 
@@ -610,7 +610,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ''' The WHERE clause has to be appended before ORDER BY. Reversing the two steps would produce
     ''' invalid SQL.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
         Try
 

@@ -135,7 +135,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         End Try
     End Function
     'Primary Key
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidCheckOutFrequencyID As Guid) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidCheckOutFrequencyID As Guid) As DataTable
         Try
             Dim strSQL As String
 
@@ -166,7 +166,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ''' <summary>
     ''' The filter is a single id, so strOrderBy only affects rows that share that id.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction,
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction,
      ByVal guidCheckOutFrequencyID As Guid) As DataTable
         Try
             Dim strSQL As String
@@ -595,7 +595,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         End Try
     End Function
 
-    Friend Shared Sub Fill(ByVal dsDataSet As DataSet)
+    Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet)
         ' Uses its own connection from gConnectionString and no transaction, so it takes no part
         ' in any transaction a caller holds open. Rows are added to the caller's DataSet. If that
         ' DataSet already has a TABLE_NAME table, Fill reuses it. Without a primary key on that
@@ -631,7 +631,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         End Try
     End Sub
 
-    Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String)
+    Friend Shared Overloads Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String)
         ' The same rules as Fill apply. ORDER BY only orders the newly fetched rows; rows already
         ' in the caller's table are not re-sorted.
         Try

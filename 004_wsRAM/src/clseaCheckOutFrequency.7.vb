@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
   ''' Parameters in aspParams represent equality conditions that are combined by AND, in a WHERE clause.
   ''' Parameter names correspond to column names and must start with '@'.
   ''' </remarks>
-  Friend Shared Sub FillSort( _
+  Friend Shared Overloads Sub FillSort( _
     ByVal dsDataSet As DataSet, _
     ByVal strOrderBy As String, _
     ByVal scConnection As SqlConnection, _
@@ -82,7 +82,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
   ''' Parameters in aspParams represent conditions that are combined by AND, in a WHERE clause: LIKE for string values, equality otherwise.
   ''' Parameter names correspond to column names and must start with '@'.
   ''' </remarks>
-  Friend Shared Sub FillLike( _
+  Friend Shared Overloads Sub FillLike( _
    ByVal dsDataSet As DataSet, _
    ByVal scConnection As SqlConnection, _
    ByVal stTransaction As SqlTransaction, _
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
   ''' Parameters in aspParams represent conditions that are combined by AND, in a WHERE clause: LIKE for string values, equality otherwise.
   ''' Parameter names correspond to column names and must start with '@'.
   ''' </remarks>
-  Friend Shared Sub FillLikeSort( _
+  Friend Shared Overloads Sub FillLikeSort( _
     ByVal dsDataSet As DataSet, _
     ByVal strOrderBy As String, _
     ByVal scConnection As SqlConnection, _
@@ -200,7 +200,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
   ''' <param name="scConnection">SqlConnection object to be used for fill. A closed connection is opened for the fill and closed again afterwards.</param>
   ''' <param name="stTransaction">SqlTransaction object to be used for fill.</param>
   ''' <param name="guidCheckOutFrequencyID">Parameter for field "CheckOutFrequencyID"</param>
-  Friend Shared Sub Fill( _
+  Friend Shared Overloads Sub Fill( _
     ByVal dsDataSet As DataSet, _
     ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction, _

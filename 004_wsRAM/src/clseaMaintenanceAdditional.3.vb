@@ -946,67 +946,6 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
 
     End Function
 
-    ''' <summary>
-    ''' These are the columns that can be sorted on, and they match the SELECT lists in this class.
-    ''' A column added to those SELECT lists cannot be sorted on until it is also added here.
-    ''' </summary>
-    Private Shared ReadOnly astrSortColumns As String() = {"MaintenanceAdditionalID", "AdditionalDateTime", "MaintenanceDateTime", _
-                                                           "AssetID", "AdditionalNote", "AdditionalGroupID", _
-                                                           "AdditionalAction", "AdditionalAssignTo"}
-
-    ''' <summary>
-    ''' Turns the caller's sort text into an ORDER BY list built only from names in astrSortColumns
-    ''' and the words ASC or DESC, so the text from strOrderBy is never appended as written.
-    ''' Example: "assetid desc, [AdditionalNote]" becomes "[AssetID] DESC, [AdditionalNote]".
-    ''' </summary>
-    Private Shared Function BuildOrderBy(ByVal strOrderBy As String) As String
-
-        Dim alstParts As New List(Of String)
-
-        ' Each comma-separated part is checked on its own. An empty string, a trailing comma or
-        ' ",," gives an empty part, which has no tokens and throws. A Nothing argument fails at
-        ' Split with NullReferenceException.
-        For Each strPart As String In strOrderBy.Split(","c)
-            Dim astrTokens As String() = strPart.Trim().Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
-            ' A part may hold only a column and an optional direction, split on spaces or tabs. A
-            ' third token, as in "AssetID DESC X", throws.
-            If astrTokens.Length = 0 OrElse astrTokens.Length > 2 Then
-                Throw New System.ArgumentException("Invalid sort expression: " & strOrderBy)
-            End If
-
-            Dim strColumn As String = astrTokens(0)
-            ' Square brackets are removed only when both are present. "[AssetID]" matches, but
-            ' "[AssetID" is looked up as written and rejected.
-            If strColumn.Length > 1 AndAlso strColumn.StartsWith("[") AndAlso strColumn.EndsWith("]") Then
-                strColumn = strColumn.Substring(1, strColumn.Length - 2)
-            End If
-
-            Dim strName As String = strColumn
-            ' The match ignores case, and the name written into the SQL is the one from the list.
-            ' The output therefore always uses the list's spelling, whatever case the caller used.
-            Dim strMatch As String = Array.Find(astrSortColumns, Function(s As String) String.Equals(s, strName, StringComparison.OrdinalIgnoreCase))
-            If strMatch Is Nothing Then
-                Throw New System.ArgumentException("Invalid sort column: " & astrTokens(0))
-            End If
-
-            Dim strItem As String = "[" & strMatch & "]"
-            ' With no direction the part is left bare and SQL Server sorts it ascending. A
-            ' direction is accepted in any case and written in upper case.
-            If astrTokens.Length = 2 Then
-                Dim strDirection As String = astrTokens(1).ToUpperInvariant()
-                If strDirection <> "ASC" AndAlso strDirection <> "DESC" Then
-                    Throw New System.ArgumentException("Invalid sort direction: " & astrTokens(1))
-                End If
-                strItem &= " " & strDirection
-            End If
-
-            alstParts.Add(strItem)
-        Next
-
-        Return String.Join(", ", alstParts.ToArray)
-
-    End Function
-
 #End Region
 
 End Class

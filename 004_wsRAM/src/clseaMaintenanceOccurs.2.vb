@@ -854,26 +854,6 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
     End Function
 
-    '''<Summary>
-    ''' Accepts only a list of column names, each optionally followed by ASC or DESC
-    '''</Summary>
-    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-
-        ' Each item is a column name with an optional single prefix and a dot, each part
-        ' optionally in square brackets, then optionally ASC or DESC. Items are separated by
-        ' commas. For example "[MaintenanceOccursDescription] DESC, MaintenanceOccursID" passes,
-        ' while quotes, semicolons, parentheses, spaces inside a name and SQL comment markers all
-        ' fail.
-        Const cItem As String = "(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?"
-
-        ' The sort text is concatenated straight into the SQL, so this pattern is the only thing
-        ' limiting what can follow ORDER BY. Nothing, an empty string and all-whitespace text are
-        ' rejected because each item needs at least one word character. Note that \w also admits
-        ' non-ASCII letters and digits.
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^\s*" & cItem & "(\s*,\s*" & cItem & ")*\s*$", RegexOptions.IgnoreCase) Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-
-    End Sub
-
 #End Region
 
 End Class

@@ -148,7 +148,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Get data from table eaMaintenanceOccurs as a DataTable</summary>
 	''' <returns>A System.Data.DataTable object containing the requested data</returns>
-	Friend Shared Function GetDataTable(scConnection As SqlConnection) As DataTable
+	Friend Shared Overloads Function GetDataTable(scConnection As SqlConnection) As DataTable
 		' Reads every row of the table, unfiltered and in no set order.
 		Try
 			Dim sbSQL As String
@@ -172,7 +172,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Get data from table eaMaintenanceOccurs as a DataTable, applying a sort</summary>
 	''' <returns>A System.Data.DataTable object containing the requested data</returns>
-	Friend Shared Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection) As DataTable
+	Friend Shared Overloads Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection) As DataTable
 		' The sort text cannot be sent as a parameter, which is why it goes through CheckOrderBy
 		' before being appended.
 		Try
@@ -195,7 +195,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Get data from table eaMaintenanceOccurs as a DataTable</summary>
 	''' <returns>A System.Data.DataTable object containing the requested data</returns>
-	Friend Shared Function GetDataTable(scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataTable
+	Friend Shared Overloads Function GetDataTable(scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataTable
 		' An empty parameter list makes this the same as the unfiltered GetDataTable.
 		Try
 			Dim sbSQL As String
@@ -229,7 +229,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Get data from table eaMaintenanceOccurs as a DataTable, applying a sort</summary>
 	''' <returns>A System.Data.DataTable object containing the requested data</returns>
-	Friend Shared Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataTable
+	Friend Shared Overloads Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataTable
 		Try
 			Dim sbSQL As String
 			Dim spThis As SqlParameter
@@ -344,7 +344,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Gets a single row from table eaMaintenanceOccurs based on the primary key field</summary>
 	''' <returns>A DataTable object containing the relevant row from the table</returns>
-	Friend Shared Function GetDataTable(scConnection As SqlConnection, lngMaintenanceOccursID As Long) As DataTable
+	Friend Shared Overloads Function GetDataTable(scConnection As SqlConnection, lngMaintenanceOccursID As Long) As DataTable
 		' Returns a table rather than a row, so "not found" shows as zero rows instead of Nothing.
 		Try
 			Dim sbSQL As String
@@ -367,7 +367,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Gets a single row from table eaMaintenanceOccurs based on the primary key field, sorted using the specified 'order by' string</summary>
 	''' <returns>A DataTable object containing the relevant row from the table</returns>
-	Friend Shared Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection, lngMaintenanceOccursID As Long) As DataTable
+	Friend Shared Overloads Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection, lngMaintenanceOccursID As Long) As DataTable
 		' Same key lookup as GetDataTable by ID, with the checked sort appended after the WHERE.
 		Try
 			Dim sbSQL As String
@@ -390,7 +390,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Get data from table eaMaintenanceOccurs as a DataSet</summary>
 	''' <returns>A System.Data.DataSet object containing the requested data</returns>
-	Friend Shared Function GetDataSet(scConnection As SqlConnection) As DataSet
+	Friend Shared Overloads Function GetDataSet(scConnection As SqlConnection) As DataSet
 		' Reads every row into a new DataSet holding a single table.
 		Try
 			Dim sbSQL As String
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Get data from table eaMaintenanceOccurs as a DataSet, applying a sort</summary>
 	''' <returns>A System.Data.DataSet object containing the requested data</returns>
-	Friend Shared Function GetDataSetSort(strOrderBy As String, scConnection As SqlConnection) As DataSet
+	Friend Shared Overloads Function GetDataSetSort(strOrderBy As String, scConnection As SqlConnection) As DataSet
 		Try
 			Dim sbSQL As String
 			sbSQL = "SELECT [MaintenanceOccursID], [MaintenanceOccursDescription], [MaintenanceOccursNoOfDays], [MaintenanceOccursNoOfMonths], [MaintenanceOccursIsActive], [MaintenanceOccursNoOfWeeks], [MaintenanceOccursDayOfTheWeek], [MaintenanceOccursUseMonthMethod1], [MaintenanceOccursTabSelected] FROM [eaMaintenanceOccurs] ORDER BY " & CheckOrderBy(strOrderBy)
@@ -431,7 +431,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Gets records from eaMaintenanceOccurs that have matching field values</summary>
 	''' <returns>A System.Data.DataSet object containing the requested data</returns>
-	Friend Shared Function GetDataSet(scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataSet
+	Friend Shared Overloads Function GetDataSet(scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataSet
 		' Filters with "=" for every value, strings included; there is no LIKE variant returning a
 		' DataSet.
 		Try
@@ -465,7 +465,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Gets records from eaMaintenanceOccurs that have matching field values, applying a sort</summary>
 	''' <returns>A System.Data.DataSet object containing the requested data</returns>
-	Friend Shared Function GetDataSetSort(strOrderBy As String, scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataSet
+	Friend Shared Overloads Function GetDataSetSort(strOrderBy As String, scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataSet
 		' Filters as GetDataSet with parameters, then appends the checked sort.
 		Try
 			Dim sbSQL As String

@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 #Region " Public Methods "
 
-	Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, _
+	Friend Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, _
 	  ByVal ParamArray aspParams() As SqlParameter) As DataSet
 		' This function returns a dataset containing all rows and colums of the record(s)
 		' contained within the table that match the provided parameters.  If the provided
@@ -89,7 +89,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	End Function
 
-	Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+	Friend Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
 	  ByVal ParamArray aspParams() As SqlParameter) As DataSet
 		' This function returns a dataset containing all rows and colums of the record(s)
 		' contained within the table that match the provided parameters.  If the provided
@@ -153,7 +153,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 	''' <summary>
 	''' Returns a data set with one table, which is empty when no row has this ID.
 	''' </summary>
-	Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
+	Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, _
 	  ByVal lngMaintenanceOccursID As Int64) As DataSet
 		' This function returns a dataset containing all rows and colums of the record
 		' contained within the table that has the provided primary key value.
@@ -200,7 +200,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	End Function
 
-	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+	Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
 	ByVal lngMaintenanceOccursID As Int64) As DataSet
 		' This function returns a dataset containing all rows and colums of the record
 		' contained within the table that has the provided primary key value.
@@ -250,7 +250,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 	''' Runs the same query and returns the same result as GetDataSet by ID; only the method name in
 	''' the error message differs.
 	''' </summary>
-	Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+	Friend Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, _
   ByVal lngMaintenanceOccursID As Int64) As DataSet
 		' This function returns a dataset containing all rows and colums of the record
 		' contained within the table that has the provided primary key value.
@@ -300,7 +300,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 	''' Unlike the Like variants, every parameter is compared with "=", strings included. Wildcard
 	''' characters in a value are therefore matched literally.
 	''' </summary>
-	Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+	Friend Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, _
 	  ByVal ParamArray aspParams() As SqlParameter) As DataSet
 		' This function returns a dataset containing all rows and colums of the record(s)
 		' contained within the table that match the provided parameters exactly.
@@ -351,7 +351,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 	End Function
 
 
-	Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
+	Friend Shared Overloads Function GetRecordLike(ByVal scConnection As SqlConnection, _
 		  ByVal ParamArray aspParams() As SqlParameter) As DataSet
 		' This function returns a dataset containing all rows and colums of the record(s)
 		' contained within the table that match the provided parameters.  If the provided
@@ -623,7 +623,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	End Function
 
-	Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+	Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
 		ByVal stTransaction As SqlTransaction) As DataTable
 		' This function returns a datatable containing all rows and colums of the table.
 
@@ -666,7 +666,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	End Function
 
-	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+	Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
 		ByVal stTransaction As SqlTransaction) As DataTable
 		' This function returns a datatable containing all rows and colums of the table,
 		' sorted by the provided order.
@@ -709,7 +709,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 	''' <summary>
 	''' With no parameters, this returns the same rows as GetDataTable without a filter.
 	''' </summary>
-	Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+	Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
 		ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataTable
 		' This function returns a datatable containing all rows and colums of the record(s)
 		' contained within the table that match the provided parameters exactly.

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 #Region "GetData"
 
 #Region "GetDataTable"
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlClient.SqlConnection, _
                                             ByVal stTransaction As SqlClient.SqlTransaction, _
                                             ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataTable
@@ -150,7 +150,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' <summary>
     ''' Looks up a single ID. It returns an empty table rather than Nothing when no row has this ID.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, _
                                         ByVal stTransaction As SqlClient.SqlTransaction, _
                                         ByVal lngMaintenanceOccursID As Long) As DataTable
         Dim dtData As DataTable
@@ -179,7 +179,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' ID lookup with a sort list applied. The sort matters only if more than one row shares the
     ''' ID.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlClient.SqlConnection, _
                                             ByVal stTransaction As SqlClient.SqlTransaction, _
                                             ByVal lngMaintenanceOccursID As Long) As DataTable
@@ -213,7 +213,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' Returns the whole table, unfiltered and unsorted, inside a DataSet. A call with only a
     ''' connection and a transaction binds to this overload rather than the ParamArray one.
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
                                       ByVal stTransaction As SqlClient.SqlTransaction) As DataSet
         Dim dsData As DataSet
         Try
@@ -240,7 +240,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' Returns the whole table sorted by strOrderBy. The sort text goes in as given, with the same
     ''' rules as in GetDataTableSort.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, _
                                       ByVal stTransaction As SqlClient.SqlTransaction) As DataSet
         Dim dsData As DataSet
         Try
@@ -267,7 +267,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' case only arises when an empty array is passed explicitly, since a call with no extra
     ''' arguments binds to the two-argument overload.
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
                                       ByVal stTransaction As SqlClient.SqlTransaction, _
                                       ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Dim dsData As DataSet
@@ -301,7 +301,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' <summary>
     ''' Exact-match filters followed by a sort. With no parameters this returns every row, sorted.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                           ByVal scConnection As SqlClient.SqlConnection, _
                                           ByVal stTransaction As SqlClient.SqlTransaction, _
                                           ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
@@ -338,7 +338,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' LIKE for String values and "=" for all others, returned as a DataSet. Rows come back in
     ''' server order.
     ''' </summary>
-    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, _
                                           ByVal stTransaction As SqlClient.SqlTransaction, _
                                           ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Dim dsData As DataSet
@@ -378,7 +378,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' <summary>
     ''' LIKE filtering plus a sort list. The WHERE clause is built before ORDER BY is appended.
     ''' </summary>
-    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
+    Friend Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, _
                                       ByVal scConnection As SqlClient.SqlConnection, _
                                       ByVal stTransaction As SqlClient.SqlTransaction, _
                                       ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
@@ -418,7 +418,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' <summary>
     ''' ID lookup returned as a DataSet. It runs the same query as GetRecord with an ID.
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
                                       ByVal stTransaction As SqlClient.SqlTransaction, _
                                       ByVal lngMaintenanceOccursID As Long) As DataSet
         Dim dsData As DataSet
@@ -446,7 +446,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' Returns a DataSet rather than a row. Its table is empty when the ID is not present, so check
     ''' the row count before reading Rows(0).
     ''' </summary>
-    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Overloads Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, _
                                      ByVal stTransaction As SqlClient.SqlTransaction, _
                                      ByVal lngMaintenanceOccursID As Long) As DataSet
         Dim dsData As DataSet
@@ -474,7 +474,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' Builds exact-match filters from the parameters. With none it returns every row, so callers
     ''' must pass at least one filter to narrow the result to a record.
     ''' </summary>
-    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Overloads Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, _
                                      ByVal stTransaction As SqlClient.SqlTransaction, _
                                      ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Dim dsData As DataSet

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     ''' use LIKE, so the caller supplies any wildcards; without them the match is effectively exact.
     ''' With no parameters the whole table is returned.
     ''' </summary>
-    Friend Shared Function GetRecordLike(
+    Friend Shared Overloads Function GetRecordLike(
         ByVal scConnection As SqlConnection,
         ByVal stTransaction As SqlTransaction,
         ByVal ParamArray aspParams() As SqlParameter
@@ -318,7 +318,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     End Function
 
 
-    Friend Shared Sub Update(ByVal SqlConnection As SqlConnection, ByVal lngAssetID As Long, ByVal dtNextMaintenanceDate As Date)
+    Friend Shared Overloads Sub Update(ByVal SqlConnection As SqlConnection, ByVal lngAssetID As Long, ByVal dtNextMaintenanceDate As Date)
         Dim strSQL As String
         ' The recurrence row is reached through the asset's maintenance record. Any other
         ' maintenance record pointing at the same MaintenanceOccursID sees the new description

@@ -451,7 +451,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
   ''' <para>Throws ApplicationException if an error occurs.</para></summary>
   ''' <returns>Returns a table matching the arguments.</returns>
   ''' <remarks>Use DBTable.GetDataTable method to specify arguments. By default, all records are returned.</remarks>
-  Friend Shared Function GetDataTable() As DataTable
+  Friend Shared Overloads Function GetDataTable() As DataTable
     'Variables
     Dim dtbDataTable As DataTable
     ' The caller owns the returned table. Fill creates the columns even when no rows come back, so
@@ -498,7 +498,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
   ''' <para>Each column may optionally end with "ASC" or "DESC".</para></param>
   ''' <returns>Returns a table matching the arguments.</returns>
   ''' <remarks>Use DBTable.GetDataTable method to specify arguments. By default, all records are returned.</remarks>
-  Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
+  Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
     'Variables
     Dim dtbDataTable As DataTable
     ' The sort list is spliced into the SQL text because ORDER BY columns cannot be passed as
@@ -554,7 +554,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
   ''' <para>The parameter values are ANDed together for the table select.</para></param>
   ''' <returns>Returns a table matching the arguments.</returns>
   ''' <remarks>Use DBTable.GetDataTable method to specify arguments. By default, all records are returned.</remarks>
-  Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As DataTable
+  Friend Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As DataTable
     'Variables
     Dim dtbDataTable As DataTable
     Dim strSQL As String
@@ -613,7 +613,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
   ''' <para>The parameter values are ANDed together for the table select.</para></param>
   ''' <returns>Returns a table matching the arguments.</returns>
   ''' <remarks>Use DBTable.GetDataTable method to specify arguments. By default, all records are returned.</remarks>
-  Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+  Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
     'Variables
     Dim dtbDataTable As DataTable
     Dim strSQL As String

@@ -191,7 +191,7 @@ Partial Friend Class clseaMobileMaintenance
 	''' and Nothing when the table is empty. It opens its own connection, so it runs outside any
 	''' transaction the caller holds.
 	''' </summary>
-	Friend Shared Function GetDataRow() As DataRow
+	Friend Shared Overloads Function GetDataRow() As DataRow
 
 		Dim drData As DataRow = Nothing
 
@@ -235,7 +235,7 @@ Partial Friend Class clseaMobileMaintenance
 	''' joined with AND. With no parameters every row qualifies and the first one is returned. A
 	''' DBNull value never matches, since "column = NULL" is not true in SQL.
 	''' </summary>
-	Friend Shared Function GetDataRow(ParamArray aspParams As SqlParameter()) As DataRow
+	Friend Shared Overloads Function GetDataRow(ParamArray aspParams As SqlParameter()) As DataRow
 
 		Dim drData As DataRow = Nothing
 
@@ -294,7 +294,7 @@ Partial Friend Class clseaMobileMaintenance
 	''' caller supplies wildcards such as "%". A string without wildcards matches only text equal to
 	''' it. Values of other types still use "=".
 	''' </summary>
-	Friend Shared Function GetDataRowLike(ParamArray aspParams As SqlParameter()) As DataRow
+	Friend Shared Overloads Function GetDataRowLike(ParamArray aspParams As SqlParameter()) As DataRow
 
 		Dim drData As DataRow = Nothing
 
@@ -355,7 +355,7 @@ Partial Friend Class clseaMobileMaintenance
 	''' <summary>
 	''' Returns the record with this ID, or Nothing when none exists.
 	''' </summary>
-	Friend Shared Function GetDataRow(lngMobileMaintenanceID As Long) As DataRow
+	Friend Shared Overloads Function GetDataRow(lngMobileMaintenanceID As Long) As DataRow
 
 		Dim drData As DataRow = Nothing
 
@@ -403,7 +403,7 @@ Partial Friend Class clseaMobileMaintenance
 	''' <summary>
 	''' Returns all rows, or an empty table, never Nothing, when there are none.
 	''' </summary>
-	Friend Shared Function GetDataTable() As DataTable
+	Friend Shared Overloads Function GetDataTable() As DataTable
 
 		Dim dtData As DataTable
 
@@ -442,7 +442,7 @@ Partial Friend Class clseaMobileMaintenance
 	''' square brackets, dots, commas and whitespace. "[MaintenanceNumber] DESC, ContactID" passes;
 	''' quotes, semicolons, parentheses and hyphens are rejected.
 	''' </summary>
-	Friend Shared Function GetDataTableSort(strOrderBy As String) As DataTable
+	Friend Shared Overloads Function GetDataTableSort(strOrderBy As String) As DataTable
 
 		Dim dtData As DataTable
 
@@ -490,7 +490,7 @@ Partial Friend Class clseaMobileMaintenance
 	''' Returns every row whose columns equal the given parameter values, with the tests joined by
 	''' AND. With no parameters it returns the whole table.
 	''' </summary>
-	Friend Shared Function GetDataTable(ParamArray aspParams As SqlParameter()) As DataTable
+	Friend Shared Overloads Function GetDataTable(ParamArray aspParams As SqlParameter()) As DataTable
 
 		Dim dtData As DataTable
 
@@ -543,7 +543,7 @@ Partial Friend Class clseaMobileMaintenance
 	''' GetDataTableSort(String). The WHERE clause is built before ORDER BY because SQL requires
 	''' that order.
 	''' </summary>
-	Friend Shared Function GetDataTableSort(strOrderBy As String, ParamArray aspParams As SqlParameter()) As DataTable
+	Friend Shared Overloads Function GetDataTableSort(strOrderBy As String, ParamArray aspParams As SqlParameter()) As DataTable
 
 		Dim dtData As DataTable
 

@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
 
 #Region "GET DATA TABLE"
 
-    Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Try
             Dim strSQL As String
             Dim aParams As New List(Of String)
@@ -95,7 +95,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' <summary>
     ''' Same filtering as GetDataTableLike, followed by ORDER BY strOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Try
             Dim strSQL As String
             Dim aParams As New List(Of String)
@@ -167,7 +167,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Returns the rows whose MobileMaintenanceID equals the given id. An id with no row gives an
     ''' empty table that still has all columns.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal lngMobileMaintenanceID As Long) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal lngMobileMaintenanceID As Long) As DataTable
         Try
             Dim strSQL As String
 
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Same as GetDataTable, sorted by strOrderBy. The sort text is checked against the same
     ''' pattern as in GetDataTableLikeSort before the query is built.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngMobileMaintenanceID As Long) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngMobileMaintenanceID As Long) As DataTable
         Try
             Dim strSQL As String
 

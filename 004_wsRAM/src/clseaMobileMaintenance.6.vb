@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Works like the parameter overload of GetRecord, except that string values are matched with
     ''' LIKE.
     ''' </summary>
-    Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Try
             Dim strSQLGetRecord As String
             Dim sp As SqlParameter
@@ -136,7 +136,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Returns the first row of the whole table over the caller's connection, or Nothing when the
     ''' table is empty.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As DataRow
         ' The result stays Nothing when the table has no rows, so callers check for Nothing before
         ' reading columns. Failures throw instead of returning Nothing.
         GetDataRow = Nothing
@@ -169,7 +169,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' <summary>
     ''' Returns the first row matching every parameter by equality, or Nothing when none match.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataRow
         GetDataRow = Nothing
         Try
             Dim strSQLGetRecord As String
@@ -206,7 +206,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Returns the first row matching the filters, with LIKE for string values, or Nothing when
     ''' none match.
     ''' </summary>
-    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataRow
+    Friend Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataRow
         GetDataRowLike = Nothing
         Try
             Dim strSQLGetRecord As String
@@ -247,7 +247,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Returns the row for one MobileMaintenanceID over the caller's connection, or Nothing when
     ''' the ID is absent.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal lngMobileMaintenanceID As Long) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal lngMobileMaintenanceID As Long) As DataRow
         GetDataRow = Nothing
         Try
             Dim strSQLGetRecord As String = _
@@ -274,7 +274,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Returns the whole table over the caller's connection. When there are no rows, the result is
     ''' an empty table rather than Nothing.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As DataTable
         Try
             Dim strSQLGetRecord As String = _
             "SELECT [MobileMaintenanceID], [MobileMaintenanceAssetNo], [MobileMaintenanceNotes], [MobileMaintenanceCompletionDate], [ConditionID], [ContactID], [CustomerID], [MaintenanceNumber], [MaintenanceMachine], [MaintenanceFilterType], [MaintenanceAirHumidity], [MaintenanceDirtyWetWgt], [MaintenanceDirtyDriedWgt], [MaintenanceDirtyDriedBackPressure], [MaintenanceDirtyDriedHumidity], [MaintenanceCleanDriedWgt], [MaintenanceCleanDriedBackPressure], [MaintenanceCleanDriedHumidity], [MaintenanceStartHours], [MaintenanceEndHours] FROM [eaMobileMaintenance]"
@@ -294,7 +294,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' <summary>
     ''' Returns the whole table in the order given by strOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
         Try
             ' strOrderBy is copied as-is after ORDER BY, so it must be a complete sort list such
             ' as "[MaintenanceNumber] DESC". An empty string leaves a syntax error that surfaces
@@ -318,7 +318,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Returns the rows matching every parameter by equality, or all rows when no parameters are
     ''' passed.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Try
             Dim strSQLGetRecord As String
             Dim sp As SqlParameter
@@ -349,7 +349,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' <summary>
     ''' Returns the rows matching every parameter by equality, sorted by strOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Try
             Dim strSQLGetRecord As String
             Dim sp As SqlParameter
@@ -384,7 +384,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Returns the rows matching the filters, with LIKE for string values and "=" for everything
     ''' else.
     ''' </summary>
-    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Try
             Dim strSQLGetRecord As String
             Dim sp As SqlParameter

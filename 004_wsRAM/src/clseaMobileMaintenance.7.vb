@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' is never closed or disposed here. SqlDataAdapter.Fill opens it for the call only when it
     ''' arrives closed.
     ''' </summary>
-    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+    Friend Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Try
             Dim strQuery As String
             Dim Parameter As SqlParameter
@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Fetches the record with the given ID. An ID that does not exist gives an empty table rather
     ''' than an error.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal lngMobileMaintenanceID As Long) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal lngMobileMaintenanceID As Long) As DataTable
         Try
             Dim strQuery As String
 
@@ -94,7 +94,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Same ID filter as GetDataTable. strOrderBy is validated by BuildOrderBy before the query
     ''' text is complete.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngMobileMaintenanceID As Long) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngMobileMaintenanceID As Long) As DataTable
         Try
             Dim strQuery As String
 

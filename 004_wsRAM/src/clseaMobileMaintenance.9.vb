@@ -81,7 +81,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' Reads one record by ID into a DataTable named "eaMobileMaintenance", with the caller's sort
     ''' appended. An ID with no record returns the table with its columns and no rows.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal lngMobileMaintenanceID As Int64) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal lngMobileMaintenanceID As Int64) As DataTable
 
         ' ValidatedOrderBy runs inside this Try. A bad sort expression therefore reaches the
         ' caller wrapped in a second ApplicationException with this method's prefix.
@@ -750,7 +750,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     ''' <summary>
     ''' String values are matched with LIKE and other values with "=", as in GetDataSetLike.
     ''' </summary>
-    Friend Shared Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
         Try
 

@@ -373,7 +373,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' no ORDER BY, so which row comes first is up to SQL Server and can differ between calls. Every
   ''' row is read into memory in order to return one.
   ''' </summary>
-  Friend Shared Function GetDataRow() As DataRow
+  Friend Shared Overloads Function GetDataRow() As DataRow
     Dim drFindRow As DataRow = Nothing
 
     Try
@@ -439,7 +439,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' AND. With no parameters there is no WHERE clause, and any row may come back. A parameter
   ''' holding DBNull matches no row, since = is never true against NULL.
   ''' </summary>
-  Friend Shared Function GetDataRow(ParamArray aspParams As SqlParameter()) As DataRow
+  Friend Shared Overloads Function GetDataRow(ParamArray aspParams As SqlParameter()) As DataRow
     Dim drFindRow As DataRow = Nothing
 
     Try
@@ -604,7 +604,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <summary>
   ''' Returns the row with this TransactionID, or Nothing when no such row exists.
   ''' </summary>
-  Friend Shared Function GetDataRow(lngTransactionID As Long) As DataRow
+  Friend Shared Overloads Function GetDataRow(lngTransactionID As Long) As DataRow
     Dim drFindRow As DataRow = Nothing
 
     Try
@@ -673,7 +673,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' Returns every row in a new DataTable that the caller owns. When there are no rows, the result
   ''' is an empty table, not Nothing.
   ''' </summary>
-  Friend Shared Function GetDataTable() As DataTable
+  Friend Shared Overloads Function GetDataTable() As DataTable
     Dim dtFillTable As DataTable
 
     Try

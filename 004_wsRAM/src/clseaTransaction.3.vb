@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' If an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataTableSort(strOrderBy As String) As DataTable
+  Friend Shared Overloads Function GetDataTableSort(strOrderBy As String) As DataTable
 
     ' Returns every row of eaTransaction in the order given by strOrderBy, as a DataTable named
     ' "eaTransaction".
@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataTable(ParamArray aspParams() As SqlParameter) As DataTable
+  Friend Shared Overloads Function GetDataTable(ParamArray aspParams() As SqlParameter) As DataTable
 
     Dim dtb As DataTable
 
@@ -153,7 +153,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataTableSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As DataTable
+  Friend Shared Overloads Function GetDataTableSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As DataTable
 
     Dim dtb As DataTable
 
@@ -225,7 +225,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataTableLike(ParamArray aspParams() As SqlParameter) As DataTable
+  Friend Shared Overloads Function GetDataTableLike(ParamArray aspParams() As SqlParameter) As DataTable
 
     Dim dtb As DataTable
 
@@ -299,7 +299,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataTableLikeSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As DataTable
+  Friend Shared Overloads Function GetDataTableLikeSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As DataTable
 
     Dim dtb As DataTable
 
@@ -376,7 +376,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataTable(ByVal lngTransactionID As Long) As DataTable
+  Friend Shared Overloads Function GetDataTable(ByVal lngTransactionID As Long) As DataTable
 
     Dim dtb As DataTable
 
@@ -429,7 +429,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngTransactionID As Long) As DataTable
+  Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngTransactionID As Long) As DataTable
 
     Dim dtb As DataTable
 
@@ -486,7 +486,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataSet() As DataSet
+  Friend Shared Overloads Function GetDataSet() As DataSet
 
     Dim dts As DataSet
 
@@ -536,7 +536,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataSetSort(strOrderBy As String) As DataSet
+  Friend Shared Overloads Function GetDataSetSort(strOrderBy As String) As DataSet
 
     Dim dts As DataSet
 
@@ -591,7 +591,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataSet(ParamArray aspParams() As SqlParameter) As DataSet
+  Friend Shared Overloads Function GetDataSet(ParamArray aspParams() As SqlParameter) As DataSet
 
     Dim dts As DataSet
 
@@ -656,7 +656,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataSetSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As DataSet
+  Friend Shared Overloads Function GetDataSetSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As DataSet
 
     Dim dts As DataSet
 
@@ -726,7 +726,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataSetLike(ParamArray aspParams() As SqlParameter) As DataSet
+  Friend Shared Overloads Function GetDataSetLike(ParamArray aspParams() As SqlParameter) As DataSet
 
     Dim dts As DataSet
 
@@ -795,7 +795,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataSetLikeSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As DataSet
+  Friend Shared Overloads Function GetDataSetLikeSort(strOrderBy As String, ParamArray aspParams() As SqlParameter) As DataSet
 
     Dim dts As DataSet
 
@@ -869,7 +869,7 @@ Partial Friend NotInheritable Class clseaTransaction
   ''' <exception cref="System.ApplicationException">
   ''' Thrown if an error occurs while reading from the database. The actual <see cref="Exception"/> error is given in the Message property.
   ''' </exception>
-  Friend Shared Function GetDataSet(ByVal lngTransactionID As Long) As DataSet
+  Friend Shared Overloads Function GetDataSet(ByVal lngTransactionID As Long) As DataSet
 
     Dim dts As DataSet
 

@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' DataSet with one table named "eaTransaction", holding the rows whose TransactionID equals
     ''' the argument, sorted by a strOrderBy that BuildOrderBy accepts.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngTransactionID As Long) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngTransactionID As Long) As DataSet
         Try
             ' BuildOrderBy runs while the statement is built. An invalid sort expression therefore
             ' throws before any connection is opened, and it reaches the caller wrapped in the
@@ -170,7 +170,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' state works. Returns the first row of the whole table, or Nothing when the table is empty.
     ''' Without ORDER BY, the server decides which row comes first.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As DataRow
         Dim rowData As DataRow = Nothing
         Try
             Const strSQL As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction]"
@@ -196,7 +196,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' Returns the first row that matches every parameter, or Nothing when none does. The filter
     ''' rules are the same as in GetRecord with parameters.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataRow
         Dim rowData As DataRow = Nothing
         Try
             Dim spParam As SqlParameter
@@ -280,7 +280,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' <summary>
     ''' Returns the row for one TransactionID, or Nothing when that ID does not exist.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal lngTransactionID As Long) As DataRow
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal lngTransactionID As Long) As DataRow
         Dim rowData As DataRow = Nothing
         Try
             Const strSQL As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction] WHERE [TransactionID] = @TransactionID"
@@ -308,7 +308,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' Returns the whole table, unsorted, on the caller's connection. An empty table is returned
     ''' rather than Nothing.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As DataTable
         Try
             Const strSQL As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction]"
             Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -329,7 +329,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' Returns the whole table in the order given by a BuildOrderBy expression. The sort string is
     ''' checked before the command is created.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
         Try
             Dim strSQL As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction] ORDER BY " & BuildOrderBy(strOrderBy)
             Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -349,7 +349,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' <summary>
     ''' Exact-match filter on the caller's connection. With no parameters, every row is returned.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Try
             Dim spParam As SqlParameter
             Dim lstWhere As New List(Of String)
@@ -384,7 +384,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' Exact-match filter and sort combined. A bad parameter name or sort term throws before the
     ''' query runs.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Try
             Dim spParam As SqlParameter
             Dim lstWhere As New List(Of String)
@@ -422,7 +422,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' <summary>
     ''' LIKE filter that returns all matching rows as a table, in the order the server returns them.
     ''' </summary>
-    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataTable
+    Friend Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Try
             Dim spParam As SqlParameter
             Dim lstWhere As New List(Of String)
@@ -462,7 +462,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' LIKE filter with sorting. Filter rules are as in GetDataTableLike, and sort rules are as in
     ''' BuildOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataTable
+    Friend Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Try
             Dim spParam As SqlParameter
             Dim lstWhere As New List(Of String)
@@ -502,7 +502,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' <summary>
     ''' Returns a table with the rows for one TransactionID, which is empty when there are none.
     ''' </summary>
-    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal lngTransactionID As Long) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal lngTransactionID As Long) As DataTable
         Try
             Const strSQL As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction] WHERE [TransactionID] = @TransactionID"
             Using scCommand As New SqlCommand(strSQL, scConnection)

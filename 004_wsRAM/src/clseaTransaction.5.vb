@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' Returns a DataTable named "eaTransaction" holding the rows whose TransactionID matches,
     ''' ordered by strOrderBy. strOrderBy must pass IsSafeOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngTransactionID As Long) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngTransactionID As Long) As DataTable
         Dim dtReturn As DataTable
 
         'This query gets all the fields/values for the given lngTransactionID
@@ -57,7 +57,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' No filter is applied, so the whole eaTransaction table is loaded into the returned DataSet
     ''' under the table name "eaTransaction".
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
         Dim dsReturn As DataSet
 
         'This query gets all the fields/values by default
@@ -91,7 +91,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' Same as the unfiltered GetDataSet but sorted. A strOrderBy that fails IsSafeOrderBy stops
     ''' the call before any query runs.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
         Dim dsReturn As DataSet
 
         'This query gets all the fields/values by default
@@ -121,7 +121,7 @@ Partial Friend NotInheritable Class clseaTransaction
 
     End Function
 
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Dim dsReturn As DataSet
 
         Try
@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' Parameter filter plus sort. The WHERE clause is built and the parameter names are checked
     ''' before the sort order is validated.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Dim dsReturn As DataSet
 
         Try
@@ -242,7 +242,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' Same as the parameter filter in GetDataSet, except that String values are matched with LIKE
     ''' instead of =.
     ''' </summary>
-    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Dim dsReturn As DataSet
 
         Try
@@ -303,7 +303,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' LIKE filter plus sort. The sort check runs only after every parameter name has passed its
     ''' check.
     ''' </summary>
-    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Dim dsReturn As DataSet
 
         Try
@@ -364,7 +364,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' A TransactionID with no matching row gives a DataSet whose "eaTransaction" table has no
     ''' rows, rather than Nothing.
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal lngTransactionID As Long) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal lngTransactionID As Long) As DataSet
         Dim dsReturn As DataSet
 
         'This query gets all the fields/values for the given lngTransactionID
@@ -397,7 +397,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' <summary>
     ''' The sort only changes the result when more than one row shares the given TransactionID.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngTransactionID As Long) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngTransactionID As Long) As DataSet
         Dim dsReturn As DataSet
 
         'This query gets all the fields/values for the given lngTransactionID
@@ -577,7 +577,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' With no WHERE or ORDER BY, this returns whichever row the server yields first, or Nothing
     ''' when the table is empty. Any further rows are discarded.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction) As DataRow
 
         Dim drReturn As DataRow = Nothing
@@ -616,7 +616,7 @@ Partial Friend NotInheritable Class clseaTransaction
     ''' that transaction is set. Nothing is accepted when no transaction is open. Only the first
     ''' matching row is returned, and Nothing when no row matches.
     ''' </summary>
-    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Friend Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction, _
     ByVal ParamArray aspParams() As SqlParameter) As DataRow
 

@@ -4,7 +4,7 @@ Imports System.Globalization
 Partial Friend NotInheritable Class clseaTransaction
 
 #Region "GetDataSet"
-  Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal lngTransactionID As Long) As DataSet
+  Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal lngTransactionID As Long) As DataSet
     Dim dsDataSet As DataSet
 
     Try

@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' commits by itself and cannot join a caller's transaction. Every method here wraps errors other
   ''' than a thread abort in an ApplicationException that keeps the original as InnerException.
   ''' </summary>
-  Friend Shared Sub Update(ByVal declnkBookingAssetID As Decimal, ByVal ParamArray aspParams() As SqlParameter)
+  Friend Shared Overloads Sub Update(ByVal declnkBookingAssetID As Decimal, ByVal ParamArray aspParams() As SqlParameter)
     Dim strSQL As String
     Dim colSQL As New List(Of String)
     Try
@@ -52,7 +52,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' caller. If it has a pending transaction, SqlClient rejects this command because it carries
   ''' none, so use the overload that takes one.
   ''' </summary>
-  Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal declnkBookingAssetID As Decimal, ByVal decAssetInventoryID As Decimal, ByVal decLocationID As Decimal, ByVal decBookingID As Decimal, ByVal blnlnkBookingAssetIsActive As Boolean, ByVal declnkBookingAssetQty As Decimal, ByVal declnkBookingAssetEnteredBy As Decimal, ByVal blnlnkBookingAssetIsConsumable As Boolean, ByVal declnkBookingReturnQty As Decimal, ByVal blnlnkBookingIsCheckedOut As Boolean, ByVal declnkBookingCheckedOutQty As Decimal, ByVal decInventoryID? As Decimal, ByVal decAssetID? As Decimal)
+  Friend Shared Overloads Sub Update(ByVal scConnection As SqlConnection, ByVal declnkBookingAssetID As Decimal, ByVal decAssetInventoryID As Decimal, ByVal decLocationID As Decimal, ByVal decBookingID As Decimal, ByVal blnlnkBookingAssetIsActive As Boolean, ByVal declnkBookingAssetQty As Decimal, ByVal declnkBookingAssetEnteredBy As Decimal, ByVal blnlnkBookingAssetIsConsumable As Boolean, ByVal declnkBookingReturnQty As Decimal, ByVal blnlnkBookingIsCheckedOut As Boolean, ByVal declnkBookingCheckedOutQty As Decimal, ByVal decInventoryID? As Decimal, ByVal decAssetID? As Decimal)
     Dim strSQL As String
     Try
       strSQL = "UPDATE [ilnkBookingAsset] SET " & _
@@ -106,7 +106,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' which is left open afterwards. A pending transaction on that connection makes SqlClient reject
   ''' the command.
   ''' </summary>
-  Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal declnkBookingAssetID As Decimal, ByVal ParamArray aspParams() As SqlParameter)
+  Friend Shared Overloads Sub Update(ByVal scConnection As SqlConnection, ByVal declnkBookingAssetID As Decimal, ByVal ParamArray aspParams() As SqlParameter)
     Dim strSQL As String
     Dim colSQL As New List(Of String)
     Try
@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' Full-row update inside the caller's transaction, which must belong to scConnection. Committing
   ''' or rolling back is left to the caller.
   ''' </summary>
-  Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal declnkBookingAssetID As Decimal, ByVal decAssetInventoryID As Decimal, ByVal decLocationID As Decimal, ByVal decBookingID As Decimal, ByVal blnlnkBookingAssetIsActive As Boolean, ByVal declnkBookingAssetQty As Decimal, ByVal declnkBookingAssetEnteredBy As Decimal, ByVal blnlnkBookingAssetIsConsumable As Boolean, ByVal declnkBookingReturnQty As Decimal, ByVal blnlnkBookingIsCheckedOut As Boolean, ByVal declnkBookingCheckedOutQty As Decimal, ByVal decInventoryID? As Decimal, ByVal decAssetID? As Decimal)
+  Friend Shared Overloads Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal declnkBookingAssetID As Decimal, ByVal decAssetInventoryID As Decimal, ByVal decLocationID As Decimal, ByVal decBookingID As Decimal, ByVal blnlnkBookingAssetIsActive As Boolean, ByVal declnkBookingAssetQty As Decimal, ByVal declnkBookingAssetEnteredBy As Decimal, ByVal blnlnkBookingAssetIsConsumable As Boolean, ByVal declnkBookingReturnQty As Decimal, ByVal blnlnkBookingIsCheckedOut As Boolean, ByVal declnkBookingCheckedOutQty As Decimal, ByVal decInventoryID? As Decimal, ByVal decAssetID? As Decimal)
     Dim strSQL As String
     Try
       strSQL = "UPDATE [ilnkBookingAsset] SET " & _
@@ -185,7 +185,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' Column-by-parameter update inside the caller's transaction. The same rules on names, the key
   ''' parameter and reuse of parameter instances apply.
   ''' </summary>
-  Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal declnkBookingAssetID As Decimal, ByVal ParamArray aspParams() As SqlParameter)
+  Friend Shared Overloads Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal declnkBookingAssetID As Decimal, ByVal ParamArray aspParams() As SqlParameter)
     Dim strSQL As String
     Dim colSQL As New List(Of String)
     Try
@@ -211,7 +211,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' There is no WHERE or ORDER BY, so the row returned is whichever the server sends first, with
   ''' no defined order. Returns Nothing when the table is empty.
   ''' </summary>
-  Friend Shared Function GetDataRow() As DataRow
+  Friend Shared Overloads Function GetDataRow() As DataRow
     Dim strSQL As String
     Dim drRow As DataRow = Nothing
     Try
@@ -244,7 +244,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' Equality filter on the columns named by the parameters, joined with AND. With no parameters
   ''' every row qualifies and the first one sent is taken. Returns Nothing when nothing matches.
   ''' </summary>
-  Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As DataRow
+  Friend Shared Overloads Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As DataRow
     Dim strSQL As String
     Dim drRow As DataRow = Nothing
     Try
@@ -291,7 +291,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' supplies any wildcards; for example "Abc%" matches values starting with Abc, and without a
   ''' wildcard the test acts mostly as equality. Returns Nothing when nothing matches.
   ''' </summary>
-  Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As DataRow
+  Friend Shared Overloads Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As DataRow
     Dim strSQL As String
     Dim drRow As DataRow = Nothing
     Try
@@ -340,7 +340,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' <summary>
   ''' Lookup by key. Returns Nothing when no row has that ID.
   ''' </summary>
-  Friend Shared Function GetDataRow(ByVal declnkBookingAssetID As Decimal) As DataRow
+  Friend Shared Overloads Function GetDataRow(ByVal declnkBookingAssetID As Decimal) As DataRow
     Dim strSQL As String
     Dim drRow As DataRow = Nothing
     Try
@@ -373,7 +373,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' <summary>
   ''' Returns every row, or an empty table (never Nothing) when there are none.
   ''' </summary>
-  Friend Shared Function GetDataTable() As DataTable
+  Friend Shared Overloads Function GetDataTable() As DataTable
     Dim strSQL As String
     Dim dtDataTable As DataTable
     Try
@@ -404,7 +404,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' DESC, LocationID" passes, while anything containing a quote, semicolon or parenthesis is
   ''' rejected before a connection is opened.
   ''' </summary>
-  Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
+  Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
     Dim strSQL As String
     Dim dtDataTable As DataTable
     Try
@@ -438,7 +438,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' Equality filter joined with AND, as in GetDataRow. No parameters returns the whole table, and
   ''' an empty table rather than Nothing means no match.
   ''' </summary>
-  Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As DataTable
+  Friend Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As DataTable
     Dim strSQL As String
     Dim dtDataTable As DataTable
     Try
@@ -478,7 +478,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
   ''' Builds the filter first, then the sort. Both are checked before a connection is opened, so an
   ''' invalid parameter name or sort expression never reaches the server.
   ''' </summary>
-  Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
+  Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
     Dim strSQL As String
     Dim dtDataTable As DataTable
     Try

@@ -5,7 +5,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' <summary>
     ''' This method will return a dataset containing all records in table ilnkBookingAsset
     ''' </summary>
-    Friend Shared Function GetDataSet() As DataSet
+    Friend Shared Overloads Function GetDataSet() As DataSet
         ' This column list is repeated in every method of the class. The column order of every
         ' returned table follows it, so a change must be made in all of them.
         Const strSql = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset]"
@@ -42,7 +42,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' <summary>
     ''' Returns every row of the table, ordered by the raw ORDER BY text in strOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As DataSet
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset]"
 
         Try
@@ -185,7 +185,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 #Region "Methods: Public Methods - Used obtain a dataset based on its primary key/s (declnkBookingAssetID)"
 
     ' https://docs.devart.com/dotconnect/dcsql-datatype-mapping.htm
-    Friend Shared Function GetDataTable(ByVal declnkBookingAssetID As Decimal) As DataTable
+    Friend Shared Overloads Function GetDataTable(ByVal declnkBookingAssetID As Decimal) As DataTable
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset] WHERE [lnkBookingAssetID] = @lnkBookingAssetID"
 
         Try
@@ -215,7 +215,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' <summary>
     ''' Same lookup by key as GetDataTable, with strOrderBy appended after the WHERE clause.
     ''' </summary>
-    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal declnkBookingAssetID As Decimal) As DataTable
+    Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal declnkBookingAssetID As Decimal) As DataTable
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset] WHERE [lnkBookingAssetID] = @lnkBookingAssetID"
 
         Try
@@ -246,7 +246,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' Lookup by key returning a DataSet whose single table is "ilnkBookingAsset". An unknown key
     ''' gives that table with no rows.
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal declnkBookingAssetID As Decimal) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal declnkBookingAssetID As Decimal) As DataSet
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset] WHERE [lnkBookingAssetID] = @lnkBookingAssetID"
 
         Try
@@ -273,7 +273,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' <summary>
     ''' Lookup by key as a DataSet, ordered by strOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal declnkBookingAssetID As Decimal) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal declnkBookingAssetID As Decimal) As DataSet
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset] WHERE [lnkBookingAssetID] = @lnkBookingAssetID"
 
         Try
@@ -308,7 +308,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' Returns a DataSet filtered by exact equality on each parameter's column. With no parameters
     ''' it returns all rows.
     ''' </summary>
-    Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Dim strWhere As String
         Dim lstWhere As New List(Of String)()
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset]"
@@ -350,7 +350,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' <summary>
     ''' Exact-match filter as in GetDataSet, then ordered by strOrderBy.
     ''' </summary>
-    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Dim strWhere As String
         Dim lstWhere As New List(Of String)()
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset]"
@@ -391,7 +391,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' <summary>
     ''' DataSet form of GetDataTableLike: LIKE for string values, "=" for all others.
     ''' </summary>
-    Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Dim strWhere As String
         Dim lstWhere As New List(Of String)()
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset]"
@@ -435,7 +435,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' <summary>
     ''' DataSet form of GetDataTableLikeSort.
     ''' </summary>
-    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
+    Friend Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Dim strWhere As String
         Dim lstWhere As New List(Of String)()
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset]"
@@ -482,7 +482,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' <summary>
     ''' Runs the same query as GetDataSet(Decimal) and returns its result in the same shape.
     ''' </summary>
-    Friend Shared Function GetRecord(ByVal declnkBookingAssetID As Decimal) As DataSet
+    Friend Shared Overloads Function GetRecord(ByVal declnkBookingAssetID As Decimal) As DataSet
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset] WHERE [lnkBookingAssetID] = @lnkBookingAssetID"
 
         Try
@@ -510,7 +510,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     ''' Runs the same exact-match filter as GetDataSet with parameters. All matching rows are
     ''' returned, not just one.
     ''' </summary>
-    Friend Shared Function GetRecord(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
+    Friend Shared Overloads Function GetRecord(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Dim strWhere As String
         Dim lstWhere As New List(Of String)()
         Const strQuery As String = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset]"

@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' </summary>
 	''' <param name="aspParams">SqlParams for the WHERE predicate</param>
 	''' <returns>A DataSet containing a DataTable named "ilnkBookingAsset"</returns>
-	Friend Shared Function GetRecordLike(ParamArray aspParams As SqlParameter()) As DataSet
+	Friend Shared Overloads Function GetRecordLike(ParamArray aspParams As SqlParameter()) As DataSet
 
 		Try
 			Dim strSql As String
@@ -90,7 +90,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' </summary>
 	''' <param name="scConnection">Connection object to use for the query</param>
 	''' <returns>A DataRow if the table holds a record, otherwise Nothing</returns>
-	Friend Shared Function GetDataRow(scConnection As SqlConnection) As DataRow
+	Friend Shared Overloads Function GetDataRow(scConnection As SqlConnection) As DataRow
 
 		' Nothing is still the result when the table holds no rows. A failure throws instead of
 		' returning Nothing.
@@ -135,7 +135,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="scConnection">Connection object to use for the query</param>
 	''' <param name="aspParams">SqlParams for the WHERE predicate</param>
 	''' <returns>A DataRow if a record matches the WHERE predicate, otherwise Nothing</returns>
-	Friend Shared Function GetDataRow(scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataRow
+	Friend Shared Overloads Function GetDataRow(scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataRow
 
 		GetDataRow = Nothing
 
@@ -193,7 +193,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="scConnection">Connection object to use for the query</param>
 	''' <param name="aspParams">SqlParams for the WHERE predicate</param>
 	''' <returns>A DataRow if a record matches the WHERE predicate, otherwise Nothing</returns>
-	Friend Shared Function GetDataRowLike(scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataRow
+	Friend Shared Overloads Function GetDataRowLike(scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataRow
 
 		GetDataRowLike = Nothing
 
@@ -256,7 +256,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="scConnection">Connection object to use for the query</param>
 	''' <param name="declnkBookingAssetID">Key of record to retrieve</param>
 	''' <returns>A DataRow if a record has the key, otherwise Nothing</returns>
-	Friend Shared Function GetDataRow(scConnection As SqlConnection, declnkBookingAssetID As Decimal) As DataRow
+	Friend Shared Overloads Function GetDataRow(scConnection As SqlConnection, declnkBookingAssetID As Decimal) As DataRow
 
 		GetDataRow = Nothing
 
@@ -297,7 +297,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' </summary>
 	''' <param name="scConnection">Connection object to use for the query</param>
 	''' <returns>A DataTable containing all records</returns>
-	Friend Shared Function GetDataTable(scConnection As SqlConnection) As DataTable
+	Friend Shared Overloads Function GetDataTable(scConnection As SqlConnection) As DataTable
 
 		Try
 			Dim strSql As String
@@ -328,7 +328,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' Returns every record as a DataTable sorted by strOrderBy. strOrderBy is pasted into the SQL
 	''' text, so it has to be valid ORDER BY text over the selected columns.
 	''' </summary>
-	Friend Shared Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection) As DataTable
+	Friend Shared Overloads Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection) As DataTable
 
 		Try
 			Dim strSql As String
@@ -368,7 +368,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="scConnection">Connection object to use for the query</param>
 	''' <param name="aspParams">SqlParams for the WHERE predicate</param>
 	''' <returns>A DataTable containing records that match the WHERE predicate</returns>
-	Friend Shared Function GetDataTable(scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataTable
+	Friend Shared Overloads Function GetDataTable(scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataTable
 
 		Try
 			Dim strSql As String
@@ -414,7 +414,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' Returns the records matching aspParams with '=' on every value, sorted by strOrderBy. Both
 	''' the column names and the sort text end up in the SQL text.
 	''' </summary>
-	Friend Shared Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataTable
+	Friend Shared Overloads Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection, ParamArray aspParams As SqlParameter()) As DataTable
 
 		Try
 			Dim strSql As String
@@ -576,7 +576,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="scConnection">Connection object to use for the query</param>
 	''' <param name="declnkBookingAssetID">Key of record to retrieve</param>
 	''' <returns>A DataTable containing the record with the key, if any</returns>
-	Friend Shared Function GetDataTable(scConnection As SqlConnection, declnkBookingAssetID As Decimal) As DataTable
+	Friend Shared Overloads Function GetDataTable(scConnection As SqlConnection, declnkBookingAssetID As Decimal) As DataTable
 
 		Try
 			Dim strSql As String
@@ -608,7 +608,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' Returns the records with the given key, sorted by strOrderBy. The key is passed as a
 	''' parameter, and the sort text is pasted into the SQL.
 	''' </summary>
-	Friend Shared Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection, declnkBookingAssetID As Decimal) As DataTable
+	Friend Shared Overloads Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection, declnkBookingAssetID As Decimal) As DataTable
 
 		Try
 			Dim strSql As String
@@ -649,7 +649,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' </summary>
 	''' <param name="scConnection">Connection object to use for the query</param>
 	''' <returns>A DataSet containing a DataTable named "ilnkBookingAsset"</returns>
-	Friend Shared Function GetDataSet(scConnection As SqlConnection) As DataSet
+	Friend Shared Overloads Function GetDataSet(scConnection As SqlConnection) As DataSet
 
 		Try
 			Dim strSql As String
@@ -684,7 +684,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' Returns every record in a DataSet table named "ilnkBookingAsset", sorted by strOrderBy after
 	''' the same character check used for the DataTable methods.
 	''' </summary>
-	Friend Shared Function GetDataSetSort(strOrderBy As String, scConnection As SqlConnection) As DataSet
+	Friend Shared Overloads Function GetDataSetSort(strOrderBy As String, scConnection As SqlConnection) As DataSet
 
 		Try
 			Dim strSql As String

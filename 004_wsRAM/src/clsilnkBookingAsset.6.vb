@@ -18,7 +18,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="stTransaction">SQL transaction to be used.  Set to <b>Nothing</b>
 	''' if transaction is not required.</param>
 	''' <returns>A DataTable containing the records retrieved.</returns>
-	Friend Shared Function GetDataTable( _
+	Friend Shared Overloads Function GetDataTable( _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction, _
 	 ByVal ParamArray aspParams() As SqlParameter _
@@ -92,7 +92,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="stTransaction">SQL transaction to be used.  Set to <b>Nothing</b>
 	''' if transaction is not required.</param>
 	''' <returns>A DataTable containing the records retrieved.</returns>
-	Friend Shared Function GetDataTableSort( _
+	Friend Shared Overloads Function GetDataTableSort( _
 	 ByVal strOrderBy As String, _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction, _
@@ -291,7 +291,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' if transaction is not required.</param>
 	''' <param name="declnkBookingAssetID">Used to select records to be retrieved.</param>
 	''' <returns>A DataTable containing the records retrieved.</returns>
-	Friend Shared Function GetDataTable( _
+	Friend Shared Overloads Function GetDataTable( _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction, _
 	 ByVal declnkBookingAssetID As Decimal _
@@ -322,7 +322,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 		End Try
 
 	End Function
-	Friend Shared Function GetDataTableSort( _
+	Friend Shared Overloads Function GetDataTableSort( _
 	ByVal strOrderBy As String, _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction, _
@@ -371,7 +371,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="stTransaction">SQL transaction to be used.  Set to <b>Nothing</b>
 	''' if transaction is not required.</param>
 	''' <returns>A DataSet containing the records retrieved.</returns>
-	Friend Shared Function GetDataSet( _
+	Friend Shared Overloads Function GetDataSet( _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction _
 	) As DataSet
@@ -409,7 +409,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="stTransaction">SQL transaction to be used.  Set to <b>Nothing</b>
 	''' if transaction is not required.</param>
 	''' <returns>A DataSet containing the records retrieved.</returns>
-	Friend Shared Function GetDataSetSort( _
+	Friend Shared Overloads Function GetDataSetSort( _
 	 ByVal strOrderBy As String, _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction _
@@ -451,7 +451,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="stTransaction">SQL transaction to be used.  Set to <b>Nothing</b>
 	''' if transaction is not required.</param>
 	''' <returns>A DataSet containing the records retrieved.</returns>
-	Friend Shared Function GetDataSet( _
+	Friend Shared Overloads Function GetDataSet( _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction, _
 	 ByVal ParamArray aspParams() As SqlParameter _
@@ -510,7 +510,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="stTransaction">SQL transaction to be used.  Set to <b>Nothing</b>
 	''' if transaction is not required.</param>
 	''' <returns>A DataSet containing the records retrieved.</returns>
-	Friend Shared Function GetDataSetSort( _
+	Friend Shared Overloads Function GetDataSetSort( _
 	 ByVal strOrderBy As String, _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction, _
@@ -571,7 +571,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="stTransaction">SQL transaction to be used.  Set to <b>Nothing</b>
 	''' if transaction is not required.</param>
 	''' <returns>A DataSet containing the records retrieved.</returns>
-	Friend Shared Function GetDataSetLike( _
+	Friend Shared Overloads Function GetDataSetLike( _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction, _
 	 ByVal ParamArray aspParams() As SqlParameter _
@@ -632,7 +632,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' <param name="stTransaction">SQL transaction to be used.  Set to <b>Nothing</b>
 	''' if transaction is not required.</param>
 	''' <returns>A DataSet containing the records retrieved.</returns>
-	Friend Shared Function GetDataSetLikeSort( _
+	Friend Shared Overloads Function GetDataSetLikeSort( _
 	 ByVal strOrderBy As String, _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction, _
@@ -698,7 +698,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' if transaction is not required.</param>
 	''' <param name="declnkBookingAssetID">Used to select records to be retrieved.</param>
 	''' <returns>A DataSet containing the records retrieved.</returns>
-	Friend Shared Function GetDataSet( _
+	Friend Shared Overloads Function GetDataSet( _
 	 ByVal scConnection As SqlConnection, _
 	 ByVal stTransaction As SqlTransaction, _
 	 ByVal declnkBookingAssetID As Decimal _
@@ -743,7 +743,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 	''' if transaction is not required.</param>
 	''' <param name="declnkBookingAssetID">Used to select records to be retrieved.</param>
 	''' <returns>A DataSet containing the records retrieved.</returns>
-	Friend Shared Function GetRecord( _
+	Friend Shared Overloads Function GetRecord( _
 		ByVal scConnection As SqlConnection, _
 		ByVal stTransaction As SqlTransaction, _
 		ByVal declnkBookingAssetID As Decimal _

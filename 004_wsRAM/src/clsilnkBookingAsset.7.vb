@@ -28,7 +28,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     '''<returns>
     '''<para>DataSet - The result of the SELECT []  FROM [ilnkBookingAsset] typed as DataSet</para>
     '''</returns>
-    Friend Shared Function GetRecord( _
+    Friend Shared Overloads Function GetRecord( _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter() _
@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     '''<returns>
     '''<para>DataSet - The result of the SELECT [] FROM [ilnkBookingAsset] typed as DataSet</para>
     '''</returns>
-    Friend Shared Function GetRecordLike( _
+    Friend Shared Overloads Function GetRecordLike( _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter() _

@@ -714,27 +714,6 @@ Partial Friend NotInheritable Class clsrptSAPExport
 
 #Region "Private Methods"
 
-    ' ORDER BY may only hold column names, each with an optional ASC or DESC, separated by commas
-    Private Shared Function CheckedOrderBy(ByVal strOrderBy As String) As String
-        ' Null, empty or blank input is returned unchanged without the pattern check. Every Sort
-        ' method therefore needs a non-empty expression, or its statement ends in a bare ORDER BY
-        ' that the server rejects.
-        If String.IsNullOrWhiteSpace(strOrderBy) Then Return strOrderBy
-        ' Each item is a column name, optionally in brackets and optionally dotted, followed by an
-        ' optional ASC or DESC in any case. Items are separated by commas. For example,
-        ' "[SAPExportCode] DESC, SAPExportQuantity" passes. "LEN(SAPExportCode)" fails, and so
-        ' does any text holding a semicolon or a quote, because only word characters, dots,
-        ' brackets, spaces and commas can match.
-        If Not Regex.IsMatch(strOrderBy,
-                             "^\s*\[?[\w\.]+\]?(\s+(ASC|DESC))?(\s*,\s*\[?[\w\.]+\]?(\s+(ASC|DESC))?)*\s*$",
-                             RegexOptions.IgnoreCase) Then
-            ' Every caller runs this inside its own Try, so the caller receives this exception
-            ' wrapped in an ApplicationException, as its InnerException.
-            Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-        End If
-        Return strOrderBy
-    End Function
-
 #End Region
 End Class
 

@@ -701,7 +701,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
 	' ----------------------------------------------------------------------------
 	' Fill a dataset containing all records from database table
 	' ----------------------------------------------------------------------------
-	Friend Shared Sub Fill(ByVal dsDataSet As DataSet)
+	Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet)
 
 		Try
 
@@ -799,7 +799,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
 	' Fill a dataset containing records from database table satisfying the 
 	' search criteria
 	' ----------------------------------------------------------------------------
-	Friend Shared Sub Fill(ByVal dsDataSet As DataSet, ByVal ParamArray aspParams() As SqlParameter)
+	Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet, ByVal ParamArray aspParams() As SqlParameter)
 
 		Try
 

@@ -78,7 +78,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
     ''' Works like FillLike, then sorts the result. strOrderBy must pass CheckOrderBy or the method
     ''' throws before the query runs.
     ''' </summary>
-    Friend Shared Sub FillLikeSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Overloads Sub FillLikeSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter)
         Try
             Dim strSQLQuery As String
             Dim objParam As SqlParameter
@@ -126,7 +126,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
     ''' Fills the rows whose SAPExportID equals the given id, over a new connection. If nothing
     ''' matches, no rows are added.
     ''' </summary>
-    Friend Shared Sub Fill(ByVal dsDataSet As DataSet, ByVal guidSAPExportID As Guid)
+    Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet, ByVal guidSAPExportID As Guid)
         Try
             Dim strSQLQuery As String
 
@@ -185,7 +185,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
     ''' Fills every row over the caller's connection. The adapter opens a closed connection and
     ''' closes it again afterwards, and leaves an open connection open.
     ''' </summary>
-    Friend Shared Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As SqlConnection)
+    Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As SqlConnection)
         Try
             Dim strSQLQuery As String
 
@@ -232,7 +232,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
     ''' Filters over the caller's connection. Unlike FillLike, string values are also compared with
     ''' =, so wildcards in them are matched literally.
     ''' </summary>
-    Friend Shared Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter)
         Try
             Dim strSQLQuery As String
             Dim objParam As SqlParameter
@@ -349,7 +349,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
     ''' <summary>
     ''' Works like the FillLike above, then sorts by validated strOrderBy.
     ''' </summary>
-    Friend Shared Sub FillLikeSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Overloads Sub FillLikeSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter)
         Try
             Dim strSQLQuery As String
             Dim objParam As SqlParameter
@@ -391,7 +391,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
     ''' <summary>
     ''' Fills the rows with the given SAPExportID over the caller's connection.
     ''' </summary>
-    Friend Shared Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As SqlConnection, ByVal guidSAPExportID As Guid)
+    Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As SqlConnection, ByVal guidSAPExportID As Guid)
         Try
             Dim strSQLQuery As String
 
@@ -440,7 +440,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
     ''' <summary>
     ''' Fills every row inside the caller's transaction on the caller's connection.
     ''' </summary>
-    Friend Shared Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction)
+    Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction)
         Try
             Dim strSQLQuery As String
 
@@ -487,7 +487,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
     ''' <summary>
     ''' Filters with equality only, inside the caller's transaction.
     ''' </summary>
-    Friend Shared Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter)
         Try
             Dim strSQLQuery As String
             Dim objParam As SqlParameter

@@ -1391,30 +1391,6 @@ Partial Class clsxErrorLogging
 
   End Function
 
-  '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-  ' Allow only known columns, each with an optional direction, as sort order.
-  '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-  Private Shared Sub ValidateOrderBy(ByVal strOrderBy As String)
-
-    Dim strPiece As String
-
-    ' Split on commas and check each piece on its own, so a multi-column sort is allowed. An empty
-    ' sort string still gives one empty piece, which the pattern rejects, so an empty sort is
-    ' never accepted.
-    For Each strPiece In Split(strOrderBy, ",")
-      ' Each piece must be one known column, optionally in brackets and optionally prefixed by the
-      ' table name, followed by an optional ASC or DESC, with case ignored. "LogDate DESC,
-      ' [UserID]" and "[xErrorLogging].[LogDate] asc" pass. "LogDate DESC, " fails, because the
-      ' blank piece after the comma holds no column name.
-      If Not Regex.IsMatch(strPiece, "^\s*(\[?xErrorLogging\]?\.)?\[?(LogId|LogDescription|LogDate|UserID)\]?(\s+(ASC|DESC))?\s*$", RegexOptions.IgnoreCase) Then
-        ' This is thrown inside the callers' Try blocks, so callers receive it wrapped in a second
-        ' ApplicationException that carries the method prefix.
-        Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-      End If
-    Next
-
-  End Sub
-
 #End Region
 
 End Class

@@ -892,20 +892,4 @@ Partial Friend NotInheritable Class clsxErrorLogging
 
 #End Region
 
-	' //-----------------------------------------------------------------------
-	' //  Sort order check: column names with optional ASC/DESC only
-	' //-----------------------------------------------------------------------
-	Private Shared Sub ValidateOrderBy(ByVal strOrderBy As String)
-		' Accepts one or more comma-separated column names made only of letters, digits,
-		' underscores, brackets and dots, each with an optional ASC or DESC. "[LogDate] DESC,
-		' LogId" passes. "LEN(UserID)", "LogDate DESC NULLS LAST" and an empty string fail, and
-		' Nothing is rejected before the regex runs.
-		If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^\s*[\w\[\]\.]+(\s+(ASC|DESC))?(\s*,\s*[\w\[\]\.]+(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
-			' Callers run this inside their Try, so this exception reaches them wrapped in the
-			' "Error retrieving data" ApplicationException.
-			Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-		End If
-	End Sub
-
-
 End Class

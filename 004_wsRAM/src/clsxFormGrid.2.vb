@@ -355,7 +355,7 @@ Partial Friend NotInheritable Class clsxFormGrid
     ''' <param name="guidFormGridID">A System.Guid object representing the primary key for the record to be updated.</param>
     ''' <param name="strFormName">A string representing the value of the FormName field.</param>
     ''' <param name="strFormGridColumName">A string representing the value of the FormGridColumName field.</param>
-    Friend Shared Sub Update(
+    Friend Shared Overloads Sub Update(
             ByVal guidFormGridID As Guid, ByVal strFormName As String, ByVal strFormGridName As String, _
             ByVal strFormGridColumName As String, ByVal blnFormGridColumVisible As System.Nullable(Of Boolean), _
             ByVal blnFormGridColumSort As System.Nullable(Of Boolean), ByVal intFormGridColumOrder As System.Nullable(Of Integer), _
@@ -455,7 +455,7 @@ Partial Friend NotInheritable Class clsxFormGrid
     ''' connection outside any caller transaction. An unmatched key updates nothing and raises no
     ''' error.
     ''' </summary>
-    Friend Shared Sub Update(ByVal drRow As DataRow)
+    Friend Shared Overloads Sub Update(ByVal drRow As DataRow)
 
         Dim strStoredProc As String
 
@@ -503,7 +503,7 @@ Partial Friend NotInheritable Class clsxFormGrid
 
     End Sub
 
-    Friend Shared Sub Update(ByVal guidFormGridID As Guid, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Overloads Sub Update(ByVal guidFormGridID As Guid, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
 
         Dim strStoredProc As String
         Dim lstParamAssignments As New List(Of String)

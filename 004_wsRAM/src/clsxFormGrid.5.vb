@@ -643,24 +643,5 @@ Partial Friend NotInheritable Class clsxFormGrid
         End Try
     End Function
 
-    ''' <summary>Checks that an ORDER BY list holds only column names, each optionally followed by ASC or DESC.</summary>
-    ''' <param name="strOrderBy">string containing fields for sorting and the sort method asc, desc</param>
-    ''' <returns>The unchanged ORDER BY list.</returns>
-    Private Shared Function ValidatedOrderBy(ByVal strOrderBy As String) As String
-        ' Each item is an optional "name." qualifier, then a column name with optional square
-        ' brackets, then an optional ASC or DESC. Only the shape is checked, so an unknown column
-        ' still reaches the server and fails there.
-        Const strItem As String = "(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?\s*"
-        ' The whole list must match, so null, an empty string, a semicolon, a comment marker or a
-        ' second statement all throw. For example, "FormName ASC, [FormGridColumOrder] DESC"
-        ' passes, and so does "xFormGrid.FormGridColumWidth". A name containing a space, even in
-        ' brackets, fails, because \w does not match a space.
-        If (strOrderBy Is Nothing) OrElse Not Regex.IsMatch(strOrderBy, "^\s*" & strItem & "(,\s*" & strItem & ")*$", RegexOptions.IgnoreCase) Then
-            Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-        End If
-        ' The text is returned exactly as passed, with its case, brackets and spacing, and it is
-        ' then concatenated into the statement.
-        Return strOrderBy
-    End Function
 #End Region
 End Class

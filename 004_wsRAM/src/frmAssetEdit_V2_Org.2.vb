@@ -1,7 +1,7 @@
 Partial Public Class frmAssetEdit_V2_Org
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Private WithEvents BackgroundWorker1 As New System.ComponentModel.BackgroundWorker
 
     ''' <summary>
     ''' Calls the thread that returns the data from the RFiD read

@@ -333,13 +333,13 @@ Partial Public Class frmAssetEdit_V2_Org
         Return dateMonth
     End Function
 
-    Private Sub calAnuallyStart_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub calAnuallyStart_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles calAnuallyStart.ValueChanged
         ' DateAdd clamps to the month end, so a start of 29 Feb 2024 gives a next date of 28 Feb
         ' 2025.
         txtNextDate.Text = DateAdd(DateInterval.Year, 1.0, calAnuallyStart.Value)
     End Sub
 
-    Private Sub calNextDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub calNextDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles calNextDate.ValueChanged
         ' An empty date is replaced with the current time so the next date shown is never blank.
         If calNextDate.Value = Nothing Then
             calNextDate.Value = DateTime.Now

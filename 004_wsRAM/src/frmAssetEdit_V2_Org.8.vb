@@ -141,14 +141,14 @@ Partial Public Class frmAssetEdit_V2_Org
         End Try
     End Sub
 
-    Private Sub cbMonthlyDay1_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub cbMonthlyDay1_ValueChanged(sender As Object, e As EventArgs) Handles cbMonthlyDay1.ValueChanged
         MonthlyValueChange()
     End Sub
 
-    Private Sub cbMonthlyMonth1_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub cbMonthlyMonth1_ValueChanged(sender As Object, e As EventArgs) Handles cbMonthlyMonth1.ValueChanged
         MonthlyValueChange()
     End Sub
-    Private Sub calMonthlyStart_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub calMonthlyStart_ValueChanged(sender As Object, e As EventArgs) Handles calMonthlyStart.ValueChanged
         MonthlyValueChange()
     End Sub
     Private Sub cbMonthlyDay2_ValueChanged(sender As Object, e As EventArgs) Handles cbMonthlyDay2.ValueChanged
@@ -157,7 +157,7 @@ Partial Public Class frmAssetEdit_V2_Org
     Private Sub cbMonthlyDay3_ValueChanged(sender As Object, e As EventArgs) Handles cbMonthlyDay3.ValueChanged
         MonthlyValueChange()
     End Sub
-    Private Sub cbMonthlyMonth2_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub cbMonthlyMonth2_ValueChanged(sender As Object, e As EventArgs) Handles cbMonthlyMonth2.ValueChanged
         MonthlyValueChange()
     End Sub
 
@@ -196,7 +196,7 @@ Partial Public Class frmAssetEdit_V2_Org
         Return dSet
     End Function
 
-    Private Sub btnAssetType_Click(sender As Object, e As EventArgs)
+    Private Sub btnAssetType_Click(sender As Object, e As EventArgs) Handles btnAssetType.Click
         Dim frmSelect As New frmAssetTypeSelect
 
         frmSelect.ShowDialog()
@@ -226,7 +226,7 @@ Partial Public Class frmAssetEdit_V2_Org
         PopulateZone()
     End Sub
 
-    Private Sub btnSite_Click(sender As Object, e As EventArgs)
+    Private Sub btnSite_Click(sender As Object, e As EventArgs) Handles btnSite.Click
         Dim frmSelect As New frmSiteSelect
 
         frmSelect.ShowDialog()
@@ -234,7 +234,7 @@ Partial Public Class frmAssetEdit_V2_Org
         PopulateSite()
     End Sub
 
-    Private Sub btnLocation_Click(sender As Object, e As EventArgs)
+    Private Sub btnLocation_Click(sender As Object, e As EventArgs) Handles btnLocation.Click
         ' gSiteID is loaded from the combo before the picker opens, and the picker is blocked
         ' until a site is chosen.
         gSiteID = cbSite.Value
@@ -248,7 +248,7 @@ Partial Public Class frmAssetEdit_V2_Org
         cbLocation.Value = gLocationID
         PopulateLocation()
     End Sub
-    Private Sub btnDeptCode_Click(sender As Object, e As EventArgs)
+    Private Sub btnDeptCode_Click(sender As Object, e As EventArgs) Handles btnDeptCode.Click
         Dim frmSelect As New frmDepartmentSelect
 
         frmSelect.ShowDialog()
@@ -268,7 +268,7 @@ Partial Public Class frmAssetEdit_V2_Org
 
     End Sub
 
-    Private Sub UltraExplorerBar1_ItemClick(sender As Object, e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs)
+    Private Sub UltraExplorerBar1_ItemClick(sender As Object, e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles lstbarAction.ItemClick
         Try
             ' Dispatch is on the group and item captions, so renaming an explorer bar item
             ' silently disables its action.

@@ -110,7 +110,7 @@ Partial Public Class frmAudit
                                             New SqlParameter("@AssetNo", If(strAssetNo, "")), _
                                             New SqlParameter("@RegionName", If(cmbRegion.Text, "")), _
                                             New SqlParameter("@ZoneName", If(cmbZone.Text, ""))}
-            Dim ds As System.Data.DataSet = ExecuteDataSet(gConnectionString, CommandType.Text, strSQL, sparms)
+            Dim ds As System.Data.DataSet = SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, strSQL, sparms)
             If Not ds Is Nothing Then
                 ' Binding the whole DataSet shows its first table.
                 dgInventory.DataSource = ds

@@ -38,30 +38,14 @@ Partial Public Class frmAutoCheckInOut
     Private WithEvents m_tmrSyncTimer As New System.Windows.Forms.Timer
     Private WithEvents m_tmrLockKeyboard As New System.Windows.Forms.Timer
     Private m_blnEnableSyncToHQ As Boolean = False
-    ''' <summary>
-    ''' These workers are declared without WithEvents, so Handles clauses cannot bind to them and
-    ''' their handlers must be attached with AddHandler. DoWork runs off the UI thread, and
-    ''' RunWorkerAsync throws while the same worker is still busy.
-    ''' </summary>
-    Dim bg_SyncTransactions As New System.ComponentModel.BackgroundWorker
-    ''' <summary>
-    ''' Public, so code outside this form can reach this worker.
-    ''' </summary>
-    Public bg_GenerateReport As New System.ComponentModel.BackgroundWorker
-    Dim FolderBrowser As New System.Windows.Forms.FolderBrowserDialog
-    Dim bg_UploadLookupData As New System.ComponentModel.BackgroundWorker
+    ' bg_SyncTransactions, bg_GenerateReport, FolderBrowser, bg_UploadLookupData, bg_SaveTansaction and
+    ' m_tmrSync are declared once, WithEvents and created, in frmAutoCheckInOut.vb.
     Dim m_blnInsert As Boolean = False
-    Dim bg_SaveTansaction As New System.ComponentModel.BackgroundWorker
     ''' <summary>
     ''' Field initializers run before the constructor body, so this dataset already exists when
     ''' InitializeComponent runs.
     ''' </summary>
     Dim m_dsDisplay As New DataSet
-    ''' <summary>
-    ''' Unlike the timers above, this one lacks WithEvents, so its Tick handler can only be attached
-    ''' with AddHandler.
-    ''' </summary>
-    Dim m_tmrSync As New System.Windows.Forms.Timer
 
 
 End Class

@@ -95,15 +95,15 @@ Partial Public Class frmAutoCheckInOut
     ''' controls directly. ProgressChanged and RunWorkerCompleted come back on the UI thread when
     ''' RunWorkerAsync is called from it.
     ''' </summary>
-    Private WithEvents bg_SyncTransactions As System.ComponentModel.BackgroundWorker
+    Private WithEvents bg_SyncTransactions As New System.ComponentModel.BackgroundWorker
 
     Private ws As wsRAM.Cyrofen_Asset_Web_Service_V101
 
     Private m_strURL As String
 
-    Private WithEvents bg_GenerateReport As System.ComponentModel.BackgroundWorker
+    Public WithEvents bg_GenerateReport As New System.ComponentModel.BackgroundWorker
     Private m_strErrorMsg As String
-    Private WithEvents FolderBrowser As System.Windows.Forms.FolderBrowserDialog
+    Private WithEvents FolderBrowser As New System.Windows.Forms.FolderBrowserDialog
     Private m_strReportFolder As String
     Private m_strReportSchedule1 As String
     Private m_strReportSchedule2 As String
@@ -112,16 +112,16 @@ Partial Public Class frmAutoCheckInOut
     Private m_dsCheckIn As DataSet
     Private m_dsCheckOut As DataSet
 
-    Private WithEvents bg_UploadLookupData As System.ComponentModel.BackgroundWorker
+    Private WithEvents bg_UploadLookupData As New System.ComponentModel.BackgroundWorker
     Private m_dsAssets As DataSet
     Private m_dsContacts As DataSet
     Private m_dsInventory As DataSet
 
-    Private WithEvents bg_SaveTansaction As System.ComponentModel.BackgroundWorker
+    Private WithEvents bg_SaveTansaction As New System.ComponentModel.BackgroundWorker
     Private m_lngAssetID As Long
     Private m_strAssetNo As String
     Private m_strContact As String
-    Private WithEvents m_tmrSync As System.Windows.Forms.Timer
+    Private WithEvents m_tmrSync As New System.Windows.Forms.Timer
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -23,7 +23,7 @@ Partial Public Class frmAuto_Job_Emp_Item
     Private intMode As Integer = -1
 
 
-    Private WithEvents scScanner1 As clsOPOS, scScanner2 As clsOPOS
+    Private WithEvents scScanner1 As clsOPOS
     Private WithEvents m_tmrCallReceive As New System.Windows.Forms.Timer
 
 

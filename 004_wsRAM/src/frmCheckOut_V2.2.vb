@@ -25,11 +25,7 @@ Partial Public Class frmCheckOut_V2
     ''' assigned later.
     ''' </summary>
     Private m_strLocation As String = ""
-    ''' <summary>
-    ''' The initializer runs after MyBase.New and before InitializeComponent, so every instance
-    ''' already has its own worker when the constructor body starts.
-    ''' </summary>
-    Private Property BackgroundWorker1 As New BackgroundWorker
+    ' BackgroundWorker1: declared once, WithEvents and created, in frmCheckOut_V2.3.vb.
 
     Public Sub New(ByRef frm As System.Windows.Forms.Form)
         MyBase.New()

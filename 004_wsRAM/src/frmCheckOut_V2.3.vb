@@ -161,7 +161,7 @@ Partial Public Class frmCheckOut_V2
 
     End Sub
 
-    Private WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Private WithEvents BackgroundWorker1 As New System.ComponentModel.BackgroundWorker
 
     Private Sub CallRFiDMonitor()
 

@@ -39,7 +39,7 @@ Public Class frmDatabaseConnectionRemote
     Private Function TestDBConnection() As Boolean
         Try
             If Not Settings.ConnectionString Is Nothing Then
-                Dim dtbResult As DataTable = clsxCompanyTypes.GetDataSet("", True)
+                Dim dtbResult As DataSet = clsxCompanyTypes.GetDataSet("", True)
                 Return True
             End If
             Return False

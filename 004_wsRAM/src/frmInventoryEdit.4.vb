@@ -135,7 +135,7 @@ Partial Public Class frmInventoryEdit
     ''' Columns are addressed by position. Columns 0 and 1 are hidden, 2 is the file name and 3 is
     ''' the type. This depends on the column order returned by AssetAttachmentGetDataset.
     ''' </summary>
-    Private Sub dgAttachment_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub dgAttachment_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dgAttachment.InitializeLayout
         dgAttachment.DisplayLayout.BorderStyle = Infragistics.Win.UIElementBorderStyle.Dotted
         dgAttachment.DisplayLayout.Bands(0).Columns(0).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
         dgAttachment.DisplayLayout.Bands(0).Columns(1).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
@@ -173,7 +173,7 @@ Partial Public Class frmInventoryEdit
     ''' The column indexes run to 8, so the dataset must have at least nine columns. Only columns 2,
     ''' 6 and 8 stay visible.
     ''' </summary>
-    Private Sub dgMaintenanceHistory_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub dgMaintenanceHistory_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dgMaintenanceHistory.InitializeLayout
         dgMaintenanceHistory.DisplayLayout.BorderStyle = Infragistics.Win.UIElementBorderStyle.Dotted
         dgMaintenanceHistory.DisplayLayout.Bands(0).AutoPreviewEnabled = True
         dgMaintenanceHistory.DisplayLayout.Bands(0).Columns(0).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
@@ -202,7 +202,7 @@ Partial Public Class frmInventoryEdit
         dgMaintenanceHistory.DisplayLayout.Bands(0).Columns(8).Width = 250
     End Sub
 
-    Private Sub dgMaintenanceHistory_MouseDoubleClick(sender As Object, e As MouseEventArgs)
+    Private Sub dgMaintenanceHistory_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles dgMaintenanceHistory.MouseDoubleClick
         Try
 
             ' If no row is active this throws, and the catch turns that into the "Must Select"
@@ -310,7 +310,7 @@ Partial Public Class frmInventoryEdit
     ''' Columns 1 to 3 (the to-location, from-location and asset IDs) are hidden. Column 4, the user
     ''' name, keeps its database header.
     ''' </summary>
-    Private Sub dgTransactionHistory_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub dgTransactionHistory_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dgTransactionHistory.InitializeLayout
         dgTransactionHistory.DisplayLayout.Bands(0).Columns(0).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
         dgTransactionHistory.DisplayLayout.Bands(0).Columns(1).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
         dgTransactionHistory.DisplayLayout.Bands(0).Columns(2).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit

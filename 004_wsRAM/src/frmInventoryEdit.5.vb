@@ -122,7 +122,7 @@ Partial Public Class frmInventoryEdit
     ''' <summary>
     ''' Site columns are named, so the layout does not depend on their order.
     ''' </summary>
-    Private Sub cbSite_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbSite_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbSite.InitializeLayout
         cbSite.DisplayLayout.Bands(0).Columns("SiteID").Hidden = True
         cbSite.DisplayLayout.Bands(0).Columns("SiteName").Width = 200
         cbSite.DisplayLayout.Bands(0).Columns("SiteName").Header.Caption = "Site"
@@ -137,7 +137,7 @@ Partial Public Class frmInventoryEdit
     ''' A new site makes any location invalid. The location picker is cleared and enabled for the
     ''' new list.
     ''' </summary>
-    Private Sub cbSite_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub cbSite_ValueChanged(sender As Object, e As EventArgs) Handles cbSite.ValueChanged
         Try
             ' PopulateLocation filters by gSiteID, so it must be set first.
             gSiteID = CLng(Me.cbSite.Value)
@@ -168,7 +168,7 @@ Partial Public Class frmInventoryEdit
         End Try
     End Sub
 
-    Private Sub cbLocation_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbLocation_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbLocation.InitializeLayout
         ' Columns are addressed by position, so this depends on the column order returned by
         ' clseaLocation.GetDataSet.
         cbLocation.DisplayLayout.Bands(0).Columns(0).Hidden = True
@@ -180,7 +180,7 @@ Partial Public Class frmInventoryEdit
         cbLocation.DisplayLayout.Bands(0).Columns(4).Hidden = True
     End Sub
 
-    Private Sub cbLocation_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub cbLocation_ValueChanged(sender As Object, e As EventArgs) Handles cbLocation.ValueChanged
         Application.DoEvents()
         Application.DoEvents()
     End Sub
@@ -222,7 +222,7 @@ Partial Public Class frmInventoryEdit
             MessageBox.Show("Error Populating PopulateAssignedTo :" & ex.Message)
         End Try
     End Sub
-    Private Sub cbAssignedTo_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbAssignedTo_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbAssignedTo.InitializeLayout
         ' Only the first two columns are shown. Columns 2 and 3 are hidden and given zero width.
         cbAssignedTo.DisplayLayout.Bands(0).Columns(0).Width = 150
         cbAssignedTo.DisplayLayout.Bands(0).Columns(1).Width = 150
@@ -247,7 +247,7 @@ Partial Public Class frmInventoryEdit
         End Try
     End Sub
 
-    Private Sub cbType_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbType_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbType.InitializeLayout
         ' Positional layout: only column 2 stays visible, and every other column up to 11 is
         ' hidden.
         cbType.DisplayLayout.Bands(0).Columns(0).Width = 0
@@ -278,7 +278,7 @@ Partial Public Class frmInventoryEdit
         cbType.DisplayLayout.Bands(0).Columns(11).Width = 0
         cbType.DisplayLayout.Bands(0).Columns(11).Hidden = True
     End Sub
-    Private Sub cbType_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub cbType_ValueChanged(sender As Object, e As EventArgs) Handles cbType.ValueChanged
         Dim ds As DataSet
 
         Dim lAssetManufacturerID As Long = 0
@@ -355,7 +355,7 @@ Partial Public Class frmInventoryEdit
         End Try
     End Sub
 
-    Private Sub cbCondition_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbCondition_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbCondition.InitializeLayout
         cbCondition.DisplayLayout.Bands(0).Columns(0).Width = 0
         cbCondition.DisplayLayout.Bands(0).Columns(0).Hidden = True
         cbCondition.DisplayLayout.Bands(0).Columns(1).Width = 150
@@ -377,7 +377,7 @@ Partial Public Class frmInventoryEdit
             MessageBox.Show("Error Populating PopulateDepartmentCode :" & ex.Message)
         End Try
     End Sub
-    Private Sub cbDeptCode_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbDeptCode_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbDeptCode.InitializeLayout
         cbDeptCode.DisplayLayout.Bands(0).Columns(0).Width = 0
         cbDeptCode.DisplayLayout.Bands(0).Columns(0).Hidden = True
         cbDeptCode.DisplayLayout.Bands(0).Columns(1).Width = 100

@@ -118,7 +118,7 @@ Partial Public Class frmInventoryEdit
         End Try
     End Sub
 
-    Private Sub cbAssignedTo_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbAssignedTo_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbAssignedTo.ValueChanged
 
         Dim lngContactID As Long = 0
         lngContactID = cbAssignedTo.Value
@@ -199,7 +199,7 @@ Partial Public Class frmInventoryEdit
 
     End Sub
 
-    Private Sub tabAsset_ActiveTabChanged(ByVal sender As Object, ByVal e As ActiveTabChangedEventArgs)
+    Private Sub tabAsset_ActiveTabChanged(ByVal sender As Object, ByVal e As ActiveTabChangedEventArgs) Handles tabAsset.ActiveTabChanged
         Try
 
             Select Case tabAsset.ActiveTab.Key
@@ -336,7 +336,7 @@ Partial Public Class frmInventoryEdit
 
     End Sub
 
-    Private Sub chkMaintainAsset_AfterCheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkMaintainAsset_AfterCheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMaintainAsset.AfterCheckStateChanged
 
         If chkMaintainAsset.Checked Then
             EnableMaintenance()

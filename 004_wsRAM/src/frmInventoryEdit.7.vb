@@ -297,7 +297,7 @@ Partial Public Class frmInventoryEdit
     End Function
 
 
-    Private Sub calAnuallyStart_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub calAnuallyStart_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles calAnuallyStart.ValueChanged
 
 
         ' DateAdd clamps invalid dates, so 29 Feb gives 28 Feb the following year.
@@ -305,7 +305,7 @@ Partial Public Class frmInventoryEdit
 
     End Sub
 
-    Private Sub calNextDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub calNextDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles calNextDate.ValueChanged
 
 
         ' An empty calendar value is replaced with the current date and time so the next date is
@@ -454,15 +454,15 @@ Partial Public Class frmInventoryEdit
         End If
     End Sub
 
-    Private Sub cbMonthlyDay1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbMonthlyDay1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbMonthlyDay1.ValueChanged
         MonthlyValueChange()
     End Sub
 
-    Private Sub cbMonthlyMonth1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbMonthlyMonth1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbMonthlyMonth1.ValueChanged
         MonthlyValueChange()
     End Sub
 
-    Private Sub calMonthlyStart_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub calMonthlyStart_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles calMonthlyStart.ValueChanged
         MonthlyValueChange()
     End Sub
 
@@ -474,7 +474,7 @@ Partial Public Class frmInventoryEdit
         MonthlyValueChange()
     End Sub
 
-    Private Sub cbMonthlyMonth2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbMonthlyMonth2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbMonthlyMonth2.ValueChanged
 
 
         MonthlyValueChange()
@@ -522,7 +522,7 @@ Partial Public Class frmInventoryEdit
         Return DS
     End Function
 
-    Private Sub btnAssetType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAssetType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAssetType.Click
         ' The current selection goes into the shared variables before the dialog opens, and the
         ' result is read back from the same variables afterwards.
         ApplicationVariables.gAssetTypeID = cbType.Value
@@ -565,7 +565,7 @@ Partial Public Class frmInventoryEdit
         Call PopulateZone()
     End Sub
 
-    Private Sub btnSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSite.Click
         ApplicationVariables.gZoneID = cmbZone.Value
 
         If ApplicationVariables.gZoneID = 0 Then
@@ -579,7 +579,7 @@ Partial Public Class frmInventoryEdit
         Call PopulateSite()
     End Sub
 
-    Private Sub btnLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLocation.Click
         ApplicationVariables.gSiteID = cbSite.Value
 
         If ApplicationVariables.gSiteID = 0 Then
@@ -593,7 +593,7 @@ Partial Public Class frmInventoryEdit
         Call PopulateLocation()
     End Sub
 
-    Private Sub btnDeptCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDeptCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeptCode.Click
         Call New frmDepartmentSelect().ShowDialog()
 
         cbDeptCode.Value = ApplicationVariables.gDepartmentID

@@ -11,7 +11,7 @@ Partial Public Class frmInventoryEdit
 #End Region
 
 #Region "Form Methods"
-    Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs)
+    Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles lstbarAction.ItemClick
         Try
             ' Dispatch is by caption, so the group and item texts must match the explorer bar
             ' exactly.

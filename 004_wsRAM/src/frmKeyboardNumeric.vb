@@ -11,8 +11,18 @@ Public Class frmKeyboardNumeric
         m_dsAssets = dsAsset
     End Sub
 
+    ''' <summary>
+    ''' Prompt as the title and the item's name in the description box (SRM check in/out).
+    ''' </summary>
+    Public Sub New(strPrompt As String, strDescription As String)
+
+        InitializeComponent()
+        Me.Text = strPrompt
+        txtDescription.Text = strDescription
+    End Sub
+
     Private Sub frmKeyboardNumeric_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        If m_dsAssets Is Nothing Then txtDescription.Text = "Enter Quantity"
+        If m_dsAssets Is Nothing AndAlso String.IsNullOrEmpty(txtDescription.Text) Then txtDescription.Text = "Enter Quantity"
         txtData.Focus()
     End Sub
 

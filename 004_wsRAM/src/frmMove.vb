@@ -113,7 +113,7 @@ Partial Public Class frmMove
 
         Try
             Dim ds As DataSet
-            ds = ZenlaRixBusinessFramework.clsGeneralMethods.returnSQLDataset("SELECT eaAsset.AssetID, eaAsset.AssetNo, eaAsset.AssetSerialNo, eaAssetType.AssetTypeDescription, eaRegion.RegionName, eaZone.ZoneName, eaSite.SiteName, eaLocation.LocationName, xDepartment.DepartmentName, eaCondition.ConditionDescription, eaAssetCategory.AssetCategoryDescription, eaAsset.AssetIsDisposed, eaAsset.AssetIsCheckedOut " & _
+            ds = ZenlaRixBusinessFramework.DatabaseConfiguration.clsGeneralMethods.returnSQLDataset("SELECT eaAsset.AssetID, eaAsset.AssetNo, eaAsset.AssetSerialNo, eaAssetType.AssetTypeDescription, eaRegion.RegionName, eaZone.ZoneName, eaSite.SiteName, eaLocation.LocationName, xDepartment.DepartmentName, eaCondition.ConditionDescription, eaAssetCategory.AssetCategoryDescription, eaAsset.AssetIsDisposed, eaAsset.AssetIsCheckedOut " & _
    "FROM eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID INNER JOIN eaLocation ON eaAsset.LocationID = eaLocation.LocationID INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN " & _
                    "eaCondition ON eaAsset.ConditionID = eaCondition.ConditionID INNER JOIN xDepartment ON eaAsset.DepartmentID = xDepartment.DepartmentID INNER JOIN eaAssetCategory ON " & _
                    "eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON eaZone.RegionID = eaRegion.RegionID " & _
@@ -231,7 +231,7 @@ Partial Public Class frmMove
             ' Location comes from iInventory.LocationID, so each inventory record is its own row.
             ' An asset stocked at two locations appears twice, with its rows kept together by the
             ' ORDER BY on AssetNo.
-            ds = ZenlaRixBusinessFramework.clsGeneralMethods.returnSQLDataset("SELECT iInventory.InventoryID, eaAsset.AssetID, eaAsset.AssetNo, eaAssetType.AssetTypeDescription, eaRegion.RegionName, " &
+            ds = ZenlaRixBusinessFramework.DatabaseConfiguration.clsGeneralMethods.returnSQLDataset("SELECT iInventory.InventoryID, eaAsset.AssetID, eaAsset.AssetNo, eaAssetType.AssetTypeDescription, eaRegion.RegionName, " &
                                                                                   "eaZone.ZoneName, eaSite.SiteName, eaLocation.LocationName, xDepartment.DepartmentName, eaAssetCategory.AssetCategoryDescription," &
                                                                                   " iInventory.InventoryInStockQty FROM xDepartment INNER JOIN eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = " &
                                                                                   "eaAssetType.AssetTypeID ON xDepartment.DepartmentID = eaAsset.DepartmentID INNER JOIN eaAssetCategory ON " &

@@ -121,7 +121,7 @@ Public Class frmRegionSelect
                             PopulateDG("")
                             ' The list is reloaded unfiltered, dropping any search text, so the
                             ' newly added region is present to be selected by name.
-                            SelectRowByColumnValue(dg, "RegionName", gRegionName)
+                            dg.SelectRowByColumnValue("RegionName", gRegionName)
 
                         Case "Exit"
                             Me.Close()

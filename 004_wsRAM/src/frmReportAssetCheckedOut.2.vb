@@ -80,7 +80,7 @@ Partial Public Class frmReportAssetCheckedOut
 
             Dim lngCompanyTypeID As Integer
             Select Case enType
-                Case CompanyType.Internal
+                Case CompanyType.Employer
                     lngCompanyTypeID = clsxCompanyTypes.GetID("Internal", True)
                 Case CompanyType.Customer
                     lngCompanyTypeID = clsxCompanyTypes.GetID("Customer", True)
@@ -141,7 +141,7 @@ Partial Public Class frmReportAssetCheckedOut
 
             Dim lngCompanyTypeID As Integer
             Select Case enType
-                Case CompanyType.Internal
+                Case CompanyType.Employer
                     lngCompanyTypeID = clsxCompanyTypes.GetID("Internal", True)
                 Case CompanyType.Customer
                     lngCompanyTypeID = clsxCompanyTypes.GetID("Customer", True)

@@ -31,6 +31,10 @@ Public Class frmReportsViewer
     ''' strExportPath decides the output when the form loads. Nothing or empty previews or prints;
     ''' anything else exports a PDF.
     ''' </summary>
+    Public Sub New()
+        Me.New("")
+    End Sub
+
     Public Sub New(ByVal strExportPath As String)
 
         ' This call is required by the designer.

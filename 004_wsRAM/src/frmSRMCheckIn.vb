@@ -568,7 +568,7 @@ Public Class frmSRMCheckIn
     ''' <summary>
     ''' Entry is submitted as soon as the keypad returns OK.
     ''' </summary>
-    Private Sub txtAsset_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtAsset_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtAsset.MouseClick
         If g_blnEnableKeyboard Then
             Using frm As New frmKeypadAlpha("Please enter an asset number:", txtAsset.Text)
 

@@ -538,7 +538,7 @@ Public Class frmSRMCheckOut
         End If
         Application.DoEvents()
     End Sub
-    Private Sub txtAsset_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtAsset_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtAsset.MouseClick
         If g_blnEnableKeyboard = True Then
             Using Keyboard = New frmKeypadAlpha("Please enter an asset number:", txtAsset.Text)
                 If Keyboard.ShowDialog() = DialogResult.OK Then

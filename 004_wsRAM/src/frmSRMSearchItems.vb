@@ -140,7 +140,7 @@ Public Class frmSRMSearchItems
 	End Sub
 
     '***********************************************************************************************************************************************
-    Private Sub txtSearch_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtSearch_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtSearch.MouseClick
         ' The on-screen keyboard opens only when g_blnEnableKeyboard is set. Otherwise a click
         ' leaves normal typing unchanged.
         If g_blnEnableKeyboard Then

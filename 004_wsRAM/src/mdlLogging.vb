@@ -57,6 +57,20 @@ Module mdlLogging
     End Sub
 
     ''' <summary>
+    ''' Appends one time-stamped line to SyncLog.txt beside the program; the sync screens trace the
+    ''' records they process with it. A failed write goes to the database log.
+    ''' </summary>
+    Public Sub WriteToTextFile(strText As String)
+        Try
+            Using objFile As StreamWriter = New StreamWriter(Path.Combine(Application.StartupPath, "SyncLog.txt"), True)
+                objFile.WriteLine(Now() & " - " & strText)
+            End Using
+        Catch ex As Exception
+            LogError("mdlLogging - WriteToTextFile:" & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Retrieves the method name of the calling sub or function.
     ''' Uses CallerMemberName to get the method name automatically based on caller.
     ''' </summary>

@@ -331,6 +331,8 @@ sealed partial class Session : IContext
             string decl = raw.sqlite3_column_decltype(st, i).utf8_to_string();
             string tbl = raw.sqlite3_column_table_name(st, i).utf8_to_string();
             string org = raw.sqlite3_column_origin_name(st, i).utf8_to_string();
+            if (org != null && name.Length > org.Length + 1 && name[org.Length] == ':' && name.StartsWith(org, StringComparison.OrdinalIgnoreCase) && name[(org.Length + 1)..].All(char.IsDigit))
+                name = name[..org.Length];   // "col:1": SQLite's name for a repeated column inside a parenthesized join
             ColType t = null; bool ident = false;
             TableInfo ti = null;
             if (tbl != null && tables != null) tables.TryGetValue(tbl, out ti);

@@ -186,9 +186,12 @@ sealed partial class Session
         if (s.Count == 0) return;
         string kw = s[0].T == TT.Word && !s[0].Q ? s[0].S.ToUpperInvariant() : "";
         string kw2 = s.Count > 1 && s[1].T == TT.Word ? s[1].S.ToUpperInvariant() : "";
+        int dml = kw == "WITH" ? Top(s, x => x.Is("INSERT") || x.Is("UPDATE") || x.Is("DELETE")) : -1;   // WITH cte AS (...) INSERT/UPDATE/DELETE
         if (fmtOnly && kw is "INSERT" or "UPDATE" or "DELETE" or "MERGE" or "TRUNCATE") { Done(w, rpc, 0, null); return; }   // SET FMTONLY ON: metadata only, nothing changes
         switch (kw)
         {
+            case "WITH" when dml > 0:
+                Plain(st, w, rpc, s[dml].Is("INSERT") ? CmdInsert : s[dml].Is("UPDATE") ? CmdUpdate : CmdDelete, null); return;
             case "SELECT": case "WITH": Select(st, s, w, rpc); return;
             case "INSERT" when kw2 == "BULK":
                 bulkTable = s[2].S;

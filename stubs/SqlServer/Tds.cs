@@ -114,7 +114,7 @@ sealed class TdsWriter
         foreach (var c in cols)
         {
             UInt(c.Type.Kind == Kind.RowVersion ? 80u : 0u);
-            int flags = 0x01 | 0x08;                         // nullable, updateability unknown
+            int flags = (c.Identity ? 0 : 0x01) | 0x08;                         // nullable, updateability unknown
             if (c.Identity) flags |= 0x10;
             UShort(flags);
             TypeInfo(c.Type);

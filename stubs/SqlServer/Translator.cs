@@ -123,6 +123,7 @@ static class Translator
             {
                 string u = t.S.ToUpperInvariant();
                 if (u == "GO" && blockDepth == 0) { Flush(); continue; }
+                if (head == "WITH" && prev != null && prev.IsOp(")") && u is "SELECT" or "INSERT" or "UPDATE" or "DELETE" or "MERGE") { head = u; cur.Add(t); prev = t; continue; }   // WITH cte AS (...) <statement>
                 if (head != null && Starters.Contains(u) && blockDepth == 0 && !Continues(u, head, prev, seenSet, seenBody))
                 {
                     if (head == "IF" && !ifBody) { ifBody = true; head = u; if (u == "BEGIN") blockDepth = 1; cur.Add(t); prev = t; continue; }
@@ -288,7 +289,8 @@ static class Translator
         }
         t = RewriteTop(t);
         RewritePlus(t, ctx);
-        if (t.Any(x => x.Is("JOIN")) && Sig(t).FirstOrDefault() is { } first && (first.Is("SELECT") || first.Is("INSERT") || first.Is("UPDATE") || first.Is("DELETE") || first.IsOp("(")))
+        RewriteDateCompare(t, ctx);
+        if (t.Any(x => x.Is("JOIN")) && Sig(t).FirstOrDefault() is { } first && (first.Is("SELECT") || first.Is("WITH") || first.Is("INSERT") || first.Is("UPDATE") || first.Is("DELETE") || first.IsOp("(")))
             t = NestJoins(t);
         return t;
     }
@@ -387,7 +389,7 @@ static class Translator
             if (!t[i].IsOp("+")) continue;
             int l = PrevSig(t, i), r = NextSig(t, i);
             if (l < 0 || r < 0) continue;
-            if (IsTextOperand(t, l, ctx, true) || IsTextOperand(t, r, ctx, false)) t[i] = new Tok(TT.Op, "||");
+            if ((IsTextOperand(t, l, ctx, true) || IsTextOperand(t, r, ctx, false)) && !IsNumberOperand(t, l, ctx) && !IsNumberOperand(t, r, ctx)) t[i] = new Tok(TT.Op, "||");
         }
         // a chain a || b + c: once text, stays text
         for (int i = 0; i < t.Count; i++)
@@ -398,7 +400,46 @@ static class Translator
         }
     }
 
+    /// <summary>A datetime column compared with a string literal or text parameter: the string is read as a date (stored dates are 'yyyy-MM-dd HH:mm:ss.fff' text).</summary>
+    static void RewriteDateCompare(List<Tok> t, IContext ctx)
+    {
+        bool IsDateCol(int i) => i >= 0 && t[i].T == TT.Word && ctx.ColumnType(t[i].S)?.Kind == Kind.DateTime && !(NextSig(t, i) is int n && n > 0 && t[n].IsOp("("));
+        int ColumnAt(int i, bool left) { if (i < 0 || t[i].T != TT.Word) return -1; if (left) return i; int n = NextSig(t, i); return n > 0 && t[n].IsOp(".") ? NextSig(t, n) : i; }
+        void ToDate(int i)
+        {
+            if (t[i].T == TT.Str && Conv.ParseDate(t[i].S) is DateTime d) t[i] = new Tok(TT.Str, Conv.DateText(d));
+            else if (t[i].T == TT.Var && ctx.ParamType(t[i].S)?.IsText == true) t[i] = new Tok(TT.Word, "__convert('DATETIME', " + t[i].S + ")");
+        }
+        for (int i = 0; i < t.Count; i++)
+        {
+            if (t[i].T == TT.Op && t[i].S is "=" or "<>" or "!=" or "<" or ">" or "<=" or ">=")
+            {
+                int l = PrevSig(t, i), r = NextSig(t, i);
+                if (l < 0 || r < 0) continue;
+                int b = PrevSig(t, l); if (b > 0 && t[b].IsOp(".")) b = PrevSig(t, PrevSig(t, b));
+                if (t[i].S == "=" && b >= 0 && (t[b].Is("SET") || t[b].IsOp(","))) continue;   // an assignment: the column's own rules store it
+                if (IsDateCol(ColumnAt(l, true))) ToDate(r);
+                else if (IsDateCol(ColumnAt(r, false))) ToDate(l);
+            }
+            else if (t[i].Is("BETWEEN") && IsDateCol(ColumnAt(PrevSig(t, i), true)))
+            {
+                int lo = NextSig(t, i), and = lo > 0 ? NextSig(t, lo) : -1, hi = and > 0 ? NextSig(t, and) : -1;
+                if (lo > 0) ToDate(lo);
+                if (hi > 0 && t[and].Is("AND")) ToDate(hi);
+            }
+        }
+    }
+
     static readonly HashSet<string> TextFunctions = new(StringComparer.OrdinalIgnoreCase) { "upper", "lower", "ltrim", "rtrim", "trim", "substr", "replace", "char", "nchar", "quotename", "space", "replicate" };
+
+    /// <summary>A number literal, a numeric parameter or a numeric column: with it '+' adds (int outranks nvarchar in T-SQL).</summary>
+    static bool IsNumberOperand(List<Tok> t, int i, IContext ctx) => t[i].T switch
+    {
+        TT.Num => true,
+        TT.Var => ctx.ParamType(t[i].S) is { } p && p.Kind is Kind.Int or Kind.BigInt or Kind.SmallInt or Kind.TinyInt or Kind.Decimal or Kind.Money or Kind.Float or Kind.Real,
+        TT.Word => !(NextSig(t, i) is int n && n > 0 && (t[n].IsOp("(") || t[n].IsOp("."))) && ctx.ColumnType(t[i].S) is { } c && c.Kind is Kind.Int or Kind.BigInt or Kind.SmallInt or Kind.TinyInt or Kind.Decimal or Kind.Money or Kind.Float or Kind.Real,
+        _ => false,
+    };
 
     static bool IsTextOperand(List<Tok> t, int i, IContext ctx, bool left)
     {

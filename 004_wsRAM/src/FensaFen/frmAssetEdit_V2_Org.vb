@@ -6,22 +6,11 @@ Imports Infragistics.Win.UltraWinToolTip
 Imports Infragistics.Win
 Imports System.Net.Mail
 Imports Infragistics.Win.UltraWinTabControl
-Imports FensaFen.ucProfileGridFilter
-Imports FensaFen.ucAssetImportControl
 
 
-Namespace FensaFen
+' The form's New and Dispose (the global class: its components, m_str* fields and BackgroundWorker1 are declared in its other parts).
 Partial Public Class frmAssetEdit_V2_Org
     Inherits System.Windows.Forms.Form
-
-    'Required by the Windows Form Designer
-    Private components As System.ComponentModel.IContainer
-
-    Private m_strRegion As String = ""
-    Private m_strZone As String = ""
-    Private m_strSite As String = ""
-    Private m_strLocation As String = ""
-    Private WithEvents BackgroundWorker1 As New System.ComponentModel.BackgroundWorker
 
     Public Sub New()
         InitializeComponent()
@@ -44,4 +33,3 @@ Partial Public Class frmAssetEdit_V2_Org
     End Sub
 
 End Class
-End Namespace

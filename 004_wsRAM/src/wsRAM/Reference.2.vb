@@ -1187,4 +1187,64 @@ Namespace wsRAM
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
     Public Delegate Sub GetYearForDeviceCompletedEventHandler(ByVal sender As Object, ByVal e As GetYearForDeviceCompletedEventArgs)
     
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetAssetCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetAssetCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetAssetTypeCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetAssetTypeCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetAssetWithBarcodeCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetAssetWithBarcodeCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetCategoryCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetCategoryCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetConditionCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetConditionCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetContactCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetContactCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetDepartmentCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetDepartmentCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetInventoryCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetInventoryCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetLocationCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetLocationCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetReasonCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetReasonCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetRegionCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetRegionCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetSiteCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetSiteCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetUserCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetUserCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub ToDeviceGetZoneCompletedEventHandler(ByVal sender As Object, ByVal e As ToDeviceGetZoneCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3752.0")>  _
+    Public Delegate Sub TransactionsTransferCompletedEventHandler(ByVal sender As Object, ByVal e As TransactionsTransferCompletedEventArgs)
+    
 End Namespace

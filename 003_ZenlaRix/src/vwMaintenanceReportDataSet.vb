@@ -1,0 +1,213 @@
+Option Strict Off
+Option Explicit On
+
+Imports System
+Imports System.Data
+Imports System.Runtime.Serialization
+
+''' <summary>
+''' Typed DataSet of vwMaintenanceReportDataAdapter: the table eaAsset with the columns the adapter fills.
+''' </summary>
+<Serializable()> _
+Public Class vwMaintenanceReportDataSet
+    Inherits DataSet
+
+    Private tableeaAsset As eaAssetDataTable
+
+    <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)> _
+    Public ReadOnly Property eaAsset() As eaAssetDataTable
+        Get
+            Return Me.tableeaAsset
+        End Get
+    End Property
+
+    Public Sub New()
+        MyBase.New()
+        Me.BeginInit()
+        Me.InitClass()
+        Dim schemaChangedHandler As New System.ComponentModel.CollectionChangeEventHandler( _
+                    AddressOf Me.SchemaChanged)
+        AddHandler MyBase.Tables.CollectionChanged, schemaChangedHandler
+        AddHandler MyBase.Relations.CollectionChanged, schemaChangedHandler
+        Me.EndInit()
+    End Sub
+
+    ''' <summary>
+    ''' The base clone is re-bound so its cached table and column fields point at its own objects
+    ''' and not at this instance's.
+    ''' </summary>
+    Public Overrides Function Clone() As DataSet
+        Dim cln As vwMaintenanceReportDataSet = CType(MyBase.Clone, vwMaintenanceReportDataSet)
+        cln.InitVars()
+        Return cln
+    End Function
+
+    Friend Sub InitVars()
+        Me.tableeaAsset = CType(MyBase.Tables("eaAsset"), eaAssetDataTable)
+        If (Not (Me.tableeaAsset) Is Nothing) Then
+            Me.tableeaAsset.InitVars()
+        End If
+    End Sub
+
+    Private Sub SchemaChanged(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
+        If (e.Action = System.ComponentModel.CollectionChangeAction.Remove) Then
+            Me.InitVars()
+        End If
+    End Sub
+
+    Private Sub InitClass()
+        Me.DataSetName = "vwMaintenanceReportDataSet"
+        Me.Namespace = "http://www.tempuri.org/vwMaintenanceReport"
+        Dim extProps As PropertyCollection = ExtendedProperties()
+        extProps.Add("DataAdapterName", "vwMaintenanceReportDataAdapter")
+        extProps.Add("DataSetName", "vwMaintenanceReportDataSet")
+        extProps.Add("DataAdapterInterfaceName", "IvwMaintenanceReportDataAdapter")
+        extProps.Add("ObjectName", "vwMaintenanceReport")
+        extProps.Add("NameSpace", "ZenlaRix")
+        Me.tableeaAsset = New eaAssetDataTable()
+        MyBase.Tables.Add(Me.tableeaAsset)
+    End Sub
+
+#Region "eaAssetDataTable"
+
+    '''<summary>
+    '''Represents the strongly named DataTable class.
+    '''</summary>
+    <Serializable()> _
+    Public Class eaAssetDataTable
+        Inherits DataTable
+        Implements System.Collections.IEnumerable
+
+        Private columnAssetNo As DataColumn
+
+        Private columnAssetTypeDescription As DataColumn
+
+        Private columnAssetSerialNo As DataColumn
+
+        Private columnAssetNextMaintenance As DataColumn
+
+        Private columnConditionDescription As DataColumn
+
+        Private columnAssetIsMaintained As DataColumn
+
+        Private columnAssetIsDisposed As DataColumn
+
+        Public Sub New()
+            MyBase.New()
+            Me.TableName = "eaAsset"
+            Me.BeginInit()
+            Me.InitClass()
+            Me.EndInit()
+        End Sub
+
+        Protected Sub New(ByVal info As SerializationInfo, ByVal context As StreamingContext)
+            MyBase.New(info, context)
+            Me.InitVars()
+        End Sub
+
+        <System.ComponentModel.Browsable(False)> _
+        Public ReadOnly Property Count() As Integer
+            Get
+                Return Me.Rows.Count
+            End Get
+        End Property
+
+        Public Default ReadOnly Property Item(ByVal index As Integer) As eaAssetRow
+            Get
+                Return CType(Me.Rows(index), eaAssetRow)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Rows in the Deleted state are included until AcceptChanges runs.
+        ''' </summary>
+        Public Function GetEnumerator() As System.Collections.IEnumerator Implements System.Collections.IEnumerable.GetEnumerator
+            Return Me.Rows.GetEnumerator
+        End Function
+
+        Public Overrides Function Clone() As DataTable
+            Dim cln As eaAssetDataTable = CType(MyBase.Clone, eaAssetDataTable)
+            cln.InitVars()
+            Return cln
+        End Function
+
+        Public Sub AddeaAssetRow(ByVal row As eaAssetRow)
+            Me.Rows.Add(row)
+        End Sub
+
+        Public Function NeweaAssetRow() As eaAssetRow
+            Return CType(Me.NewRow(), eaAssetRow)
+        End Function
+
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
+            Return New eaAssetRow(builder)
+        End Function
+
+        Protected Overrides Function GetRowType() As System.Type
+            Return GetType(eaAssetRow)
+        End Function
+
+        Friend Sub InitVars()
+            Me.columnAssetNo = MyBase.Columns("AssetNo")
+            Me.columnAssetTypeDescription = MyBase.Columns("AssetTypeDescription")
+            Me.columnAssetSerialNo = MyBase.Columns("AssetSerialNo")
+            Me.columnAssetNextMaintenance = MyBase.Columns("AssetNextMaintenance")
+            Me.columnConditionDescription = MyBase.Columns("ConditionDescription")
+            Me.columnAssetIsMaintained = MyBase.Columns("AssetIsMaintained")
+            Me.columnAssetIsDisposed = MyBase.Columns("AssetIsDisposed")
+        End Sub
+
+        Private Sub InitClass()
+            Me.columnAssetNo = New DataColumn("AssetNo", GetType(String), "", System.Data.MappingType.Element)
+            Me.columnAssetNo.Caption = "Asset No"
+            MyBase.Columns.Add(Me.columnAssetNo)
+
+            Me.columnAssetTypeDescription = New DataColumn("AssetTypeDescription", GetType(String), "", System.Data.MappingType.Element)
+            Me.columnAssetTypeDescription.Caption = "Asset Type Description"
+            MyBase.Columns.Add(Me.columnAssetTypeDescription)
+
+            Me.columnAssetSerialNo = New DataColumn("AssetSerialNo", GetType(String), "", System.Data.MappingType.Element)
+            Me.columnAssetSerialNo.Caption = "Asset Serial No"
+            MyBase.Columns.Add(Me.columnAssetSerialNo)
+
+            Me.columnAssetNextMaintenance = New DataColumn("AssetNextMaintenance", GetType(DateTime), "", System.Data.MappingType.Element)
+            Me.columnAssetNextMaintenance.Caption = "Asset Next Maintenance"
+            MyBase.Columns.Add(Me.columnAssetNextMaintenance)
+
+            Me.columnConditionDescription = New DataColumn("ConditionDescription", GetType(String), "", System.Data.MappingType.Element)
+            Me.columnConditionDescription.Caption = "Condition Description"
+            MyBase.Columns.Add(Me.columnConditionDescription)
+
+            Me.columnAssetIsMaintained = New DataColumn("AssetIsMaintained", GetType(Boolean), "", System.Data.MappingType.Element)
+            Me.columnAssetIsMaintained.Caption = "Asset Is Maintained"
+            MyBase.Columns.Add(Me.columnAssetIsMaintained)
+
+            Me.columnAssetIsDisposed = New DataColumn("AssetIsDisposed", GetType(Boolean), "", System.Data.MappingType.Element)
+            Me.columnAssetIsDisposed.Caption = "Asset Is Disposed"
+            MyBase.Columns.Add(Me.columnAssetIsDisposed)
+
+            Dim extProps As PropertyCollection = ExtendedProperties()
+            extProps.Add("LevelName", "eaAsset")
+        End Sub
+
+    End Class
+
+#End Region
+
+#Region "eaAssetRow"
+
+    Public Class eaAssetRow
+        Inherits DataRow
+
+        Private tableeaAsset As eaAssetDataTable
+
+        Friend Sub New(ByVal rb As DataRowBuilder)
+            MyBase.New(rb)
+            Me.tableeaAsset = CType(Me.Table, eaAssetDataTable)
+        End Sub
+
+    End Class
+
+#End Region
+
+End Class
