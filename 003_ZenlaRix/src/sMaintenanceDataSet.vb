@@ -137,6 +137,12 @@ Public Class sMaintenanceDataSet
             Return GetType(eaMaintenanceRow)
         End Function
 
+        Public ReadOnly Property MaintenanceIDColumn() As DataColumn
+            Get
+                Return Me.columnMaintenanceID
+            End Get
+        End Property
+
         Friend Sub InitVars()
             Me.columnMaintenanceOccursID = MyBase.Columns("MaintenanceOccursID")
             Me.columnMaintenanceID = MyBase.Columns("MaintenanceID")
@@ -170,6 +176,19 @@ Public Class sMaintenanceDataSet
             MyBase.New(rb)
             Me.tableeaMaintenance = CType(Me.Table, eaMaintenanceDataTable)
         End Sub
+
+        Public Property MaintenanceID() As Int64
+            Get
+                Try
+                    Return CType(Me(Me.tableeaMaintenance.MaintenanceIDColumn), Int64)
+                Catch e As InvalidCastException
+                    Throw New StrongTypingException("Cannot get value MaintenanceID because it is DBNull.", e)
+                End Try
+            End Get
+            Set(ByVal value As Int64)
+                Me(Me.tableeaMaintenance.MaintenanceIDColumn) = value
+            End Set
+        End Property
 
     End Class
 

@@ -60,7 +60,7 @@ Public Class clsCreateReports
             strFirstName = gFirstName
             strLastName = gLastName
 
-            ds = New ZenlaRix.sAssetDataSet
+            ds = New ZenlaRix.sAssetViewDataSet
 
             ' CheckedOut asset due back date
             If gStatus = "Checked Out" Then
@@ -115,9 +115,9 @@ Public Class clsCreateReports
     ''' </summary>
     Public Function rptAssets()
         Try
-            ds = New ZenlaRix.sAssetDataSet()
+            ds = New ZenlaRix.sAssetViewDataSet()
 
-            Dim oReports As New sAssetDataAdapter
+            Dim oReports As New ZenlaRix.sAssetViewDataAdapter
             ' Only the location and site filters are passed; the other filters are empty or False.
             oReports.Fill(ds, gLocationName, gSiteName, _
                       "", "", "", _

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Partial Friend Class clseaAssetType
 
-    Friend Shared Function GetID(ByVal strAssetTypeName As String) As Long
+    Public Shared Function GetID(ByVal strAssetTypeName As String) As Long
 
         Dim lngID As Long = 0
 
@@ -42,7 +42,7 @@ Partial Friend Class clseaAssetType
     ''' <summary>
     ''' Expects an already open connection. Returns 0 when no type has this name.
     ''' </summary>
-    Friend Shared Function GetID(ByVal cnn As SqlConnection, ByVal strAssetTypeName As String) As Long
+    Public Shared Function GetID(ByVal cnn As SqlConnection, ByVal strAssetTypeName As String) As Long
 
         Dim lngID As Long = 0
 
@@ -77,7 +77,7 @@ Partial Friend Class clseaAssetType
     ''' Returns the given ID when that type exists and 0 otherwise, so it works as an existence
     ''' check.
     ''' </summary>
-    Friend Shared Function GetID(ByVal cnn As SqlConnection, ByVal lngAssetypeID As Long) As Long
+    Public Shared Function GetID(ByVal cnn As SqlConnection, ByVal lngAssetypeID As Long) As Long
 
         Dim lngID As Long = 0
 

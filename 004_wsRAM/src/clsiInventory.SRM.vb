@@ -56,4 +56,24 @@ Partial Friend NotInheritable Class clsiInventory
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Update the columns named by the parameters ("@" + column) of one iInventory record on the caller's open connection.
+    ''' </summary>
+    Friend Overloads Shared Sub Update(ByVal scConnection As SqlConnection, ByVal lngInventoryID As Long, ByVal ParamArray aspParams() As SqlParameter)
+        Dim lstSetFields As New List(Of String)
+        Try
+            For Each spParam As SqlParameter In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                lstSetFields.Add("[" & spParam.ParameterName.TrimStart("@"c) & "] = " & spParam.ParameterName)
+            Next spParam
+            Using cmd As New SqlCommand("UPDATE [iInventory] SET " & String.Join(", ", lstSetFields.ToArray) & " WHERE [InventoryID] = @InventoryID", scConnection)
+                cmd.Parameters.Add("@InventoryID", SqlDbType.BigInt).Value = lngInventoryID
+                cmd.Parameters.AddRange(aspParams)
+                cmd.ExecuteNonQuery()
+            End Using
+        Catch ex As Exception
+            Throw New ApplicationException("clsiInventory.Update: Error updating record in table ""iInventory"": " & ex.Message, ex)
+        End Try
+    End Sub
+
 End Class

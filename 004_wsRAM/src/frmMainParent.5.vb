@@ -16,7 +16,7 @@ Partial Public Class frmMainParent
     ''' The error and cancel branches do nothing, so a failed or cancelled transit stage never
     ''' starts the location stage.
     ''' </summary>
-    Private Sub bg_TransistsImport_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub bg_TransistsImport_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bg_TransistsImport.RunWorkerCompleted
         If e.Error IsNot Nothing Then
         ElseIf e.Cancelled = True Then
         Else

@@ -289,6 +289,16 @@ Public Class frmReportAsset
         Me.cbLocation.Value = gLocationID
     End Sub
 
+    ''' <summary>
+    ''' The "..." button beside the department list: the department picker, as the other filters have.
+    ''' </summary>
+    Private Sub UltraButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UltraButton1.Click
+        gDepartmentID = 0
+        Dim frm As New frmDepartmentSelect
+        frm.ShowDialog()
+        If gDepartmentID <> 0 Then Me.cmbDepartment.Value = gDepartmentID
+    End Sub
+
     Private Sub frmReportAsset_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' FormParent must be set through the constructor that takes a form. The parameterless
         ' constructor leaves it Nothing, and this line then fails.

@@ -116,7 +116,9 @@ Public Module mdlStartUp
         ''' finds "&lt;ConnectionString&gt;value&lt;/ConnectionString&gt;" whole on one line.
         ''' </summary>
         Public Sub SaveSettings()
-            Dim strFolder As String = Path.GetDirectoryName(m_strFile)
+            'The folder as Windows names it, so that MONO_IOMAP maps it the same way as the file
+            Dim intSlash As Integer = m_strFile.LastIndexOfAny(New Char() {"\"c, "/"c})
+            Dim strFolder As String = If(intSlash > 0, m_strFile.Substring(0, intSlash), "")
             If Not String.IsNullOrEmpty(strFolder) AndAlso Not Directory.Exists(strFolder) Then Directory.CreateDirectory(strFolder)
             Dim xwsSettings As New XmlWriterSettings With {.Indent = True, .IndentChars = "", .NewLineChars = Environment.NewLine}
             Using xwWriter As XmlWriter = XmlWriter.Create(m_strFile, xwsSettings)

@@ -51,12 +51,14 @@ namespace Deklarit.Data
         public DbAccess Db { get { return db; } }
 
         /// <summary>
-        /// A connection for the caller's statements. With a transaction, its connection is used and
-        /// the statements run in it; else a new connection is opened (the thread's transaction slot
-        /// is the caller's to read, see the adapters' Initialize).
+        /// A connection for the caller's statements. With a transaction (the one given, else the one
+        /// left in the thread's named data slot), its connection is used and the statements run in it;
+        /// else a new connection is opened, which Dispose closes.
         /// </summary>
         public ReadWriteConnection GetReadWriteConnection(IDbTransaction transaction)
         {
+            if (transaction == null && !string.IsNullOrEmpty(transactionSlotName))
+                transaction = System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(transactionSlotName)) as IDbTransaction;
             ReadWriteConnection rw;
             if (transaction != null && transaction.Connection != null)
             {
@@ -108,7 +110,6 @@ namespace Deklarit.Data
         public object GetInt64(IDataReader reader, int i) { return Read(reader, i, v => Convert.ToInt64(v)); }
         public object GetBoolean(IDataReader reader, int i) { return Read(reader, i, v => Convert.ToBoolean(v)); }
         public object GetDateTime(IDataReader reader, int i) { return Read(reader, i, v => Convert.ToDateTime(v)); }
-        public object GetDecimal(IDataReader reader, int i) { return Read(reader, i, v => Convert.ToDecimal(v)); }
         public object GetBinary(IDataReader reader, int i) { return Read(reader, i, v => v is byte[] ? v : (object)DBNull.Value); }
 
         // The same reads typed: a NULL column gives the type's empty value and sets isNull.
@@ -127,17 +128,18 @@ namespace Deklarit.Data
         public byte[] GetBinary(IDataReader reader, int i, ref bool isNull) { return Read(reader, i, ref isNull, v => v as byte[]); }
     }
 
-    /// <summary>
-    /// A connection as the adapters see it. Commands are kept per statement text, so an adapter
-    /// adds a command's parameters once. BeginTransaction/Commit/Rollback act on a transaction of its
-    /// own; on a connection that runs in a caller's transaction they leave that transaction to its owner.
-    /// </summary>
     /// <summary>A connection of the store (the runtime's base of ReadWriteConnection).</summary>
     public abstract class Connection
     {
         /// <summary>Closes the connection if the store opened it (not one that belongs to a caller's transaction).</summary>
         public abstract void Close();
     }
+
+    /// <summary>
+    /// A connection as the adapters see it. Commands are kept per statement text, so an adapter
+    /// adds a command's parameters once. BeginTransaction/Commit/Rollback act on a transaction of its
+    /// own; on a connection that runs in a caller's transaction they leave that transaction to its owner.
+    /// </summary>
 
     public class ReadWriteConnection : Connection
     {
@@ -166,7 +168,7 @@ namespace Deklarit.Data
                 cmd = new ReadWriteCommand(this, dbCommand);
                 commands.Add(sql, cmd);
             }
-            cmd.ErrorMask = ErrorMask.None;
+            cmd.ErrorMask = 0;
             return cmd;
         }
 
@@ -256,7 +258,7 @@ namespace Deklarit.Data
         /// <summary>The last run hit a foreign key violation (reported so when ErrorMask has ForeignKey).</summary>
         public bool ForeignKeyError { get; private set; }
 
-        /// <summary>The last run could not get its lock in time.</summary>
+        /// <summary>The last fetch could not get its lock in time (SQL Server 1222).</summary>
         public bool Locked { get; private set; }
 
         private void Prepare()
@@ -268,8 +270,11 @@ namespace Deklarit.Data
             IDbCommand.Transaction = connection.CurrentTransaction;
         }
 
-        /// <summary>Sets the flag for a reported error; false when the error is to be thrown.</summary>
-        private bool Report(DbException ex)
+        /// <summary>
+        /// Sets the flag for a reported error; false when the error is to be thrown. A lock timeout is
+        /// reported on a fetch (the adapters read Locked after their UPDLOCK reads) or when ErrorMask has Lock.
+        /// </summary>
+        private bool Report(DbException ex, bool fetching)
         {
             SqlException sql = ex as SqlException;
             if (sql == null) return false;
@@ -287,6 +292,7 @@ namespace Deklarit.Data
                         ForeignKeyError = true;
                         return true;
                     case 1222:
+                        if (!fetching && (ErrorMask & ErrorMask.Lock) == 0) return false;
                         Locked = true;
                         return true;
                 }
@@ -328,7 +334,7 @@ namespace Deklarit.Data
             }
             catch (DbException ex)
             {
-                if (!Report(ex)) throw;
+                if (!Report(ex, true)) throw;
             }
             if (tables.Count == 0) tables.Add(new DataTable());
             DataTableReader result = new DataTableReader(tables.ToArray());
@@ -343,11 +349,6 @@ namespace Deklarit.Data
             return IDbCommand.ExecuteReader(behavior);
         }
 
-        public IDataReader ExecuteReader()
-        {
-            return ExecuteReader(CommandBehavior.Default);
-        }
-
         /// <summary>Runs a statement that returns no rows; gives the number of rows it changed (0 after a reported error).</summary>
         public int ExecuteStmt()
         {
@@ -358,7 +359,7 @@ namespace Deklarit.Data
             }
             catch (DbException ex)
             {
-                if (!Report(ex)) throw;
+                if (!Report(ex, false)) throw;
                 return 0;
             }
         }

@@ -8,15 +8,13 @@ namespace Deklarit.Data
     /// names; each name below belongs to one kind:
     /// NotFound (1): no row is not an error (the runtime never throws for it);
     /// ForeignKey (2): an FK violation (SQL Server 547) sets Command.ForeignKeyError instead of throwing;
-    /// Lock (4): a lock timeout (1222) sets Command.Locked (always reported that way);
+    /// Lock (4): a lock timeout (1222) sets Command.Locked instead of throwing (always so on a fetch);
     /// DuplicateKey (16): a unique key violation (2627/2601) sets Command.DupKey instead of throwing.
     /// The remaining names carry no behaviour here.
     /// </summary>
     [Flags]
     public enum ErrorMask
     {
-        None = 0,
-
         // no data found is not an error
         NotFound = 1,
         RecordNotFound = 1, NO_DATA_FOUND = 1, NoData = 1, NoRecord = 1, NoDataFound = 1,

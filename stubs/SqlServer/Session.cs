@@ -22,7 +22,7 @@ sealed class ResultSet
 sealed class TableInfo
 {
     public string Name; public bool Temp;
-    public List<(string Name, string Decl, ColType Type)> Cols = new();
+    public List<(string Name, string Decl, ColType Type, bool NotNull)> Cols = new();
     public string IdentCol; public ColType IdentType; public bool IdentAlias; public long Seed = 1;
     public List<string> Keys = new();
 }
@@ -276,7 +276,7 @@ sealed partial class Session : IContext
                     }
                     if (rc != raw.SQLITE_DONE) throw Error(sql);
                 }
-                if (n > 0) last = Describe(stmt, n, rows, hints);
+                if (n > 0) last = Describe(stmt, n, rows, hints, System.Text.RegularExpressions.Regex.IsMatch(sql, @"\b(LEFT|RIGHT|FULL)\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase));
                 if (!readOnly) { long ch = raw.sqlite3_changes(db); changes?.Add(ch); }
             }
         }
@@ -320,8 +320,8 @@ sealed partial class Session : IContext
         }
     }
 
-    /// <summary>Result columns with their T-SQL types: declared type of the column, else the hint for the expression, else from the values.</summary>
-    ResultSet Describe(sqlite3_stmt st, int n, List<object[]> rows, List<Hint> hints)
+    /// <summary>Result columns with their T-SQL types: declared type of the column, else the hint for the expression, else from the values; NOT NULL where the base column is (not under an outer join).</summary>
+    ResultSet Describe(sqlite3_stmt st, int n, List<object[]> rows, List<Hint> hints, bool outerJoin)
     {
         var rs = new ResultSet { Rows = rows };
         if (!loadingSchema && catalog != null) EnsureSchema();
@@ -349,6 +349,7 @@ sealed partial class Session : IContext
             var col = new Column(name, t, ident);
             if (tbl != null && ti != null && !tbl.StartsWith("__") && !tbl.StartsWith('@'))
             { col.BaseTable = ti.Name; col.BaseColumn = org; col.Key = ti.Keys.Contains(org, StringComparer.OrdinalIgnoreCase); }
+            if (ti != null && org != null && !outerJoin) col.NotNull = ident || ti.Cols.Any(c => c.NotNull && c.Name.Equals(org, StringComparison.OrdinalIgnoreCase));
             rs.Cols.Add(col);
         }
         return rs;
@@ -384,7 +385,7 @@ sealed partial class Session : IContext
                 foreach (var c in Run($"PRAGMA {(info.Temp ? "temp" : "main")}.table_info({Translator.Quote(info.Name)})", null, null)?.Rows ?? new())
                 {
                     string decl = Conv.ToText(c[2]);
-                    info.Cols.Add(((string)c[1], decl, ColType.Parse(decl)));
+                    info.Cols.Add(((string)c[1], decl, ColType.Parse(decl), Conv.ToLong(c[3]) > 0 || Conv.ToLong(c[5]) > 0));
                     if (Conv.ToLong(c[5]) > 0) info.Keys.Add((string)c[1]);
                 }
                 var id = info.Temp ? (tempIdent.TryGetValue(info.Name, out var x) ? x : null) : null;

@@ -172,6 +172,7 @@ sealed partial class Session
 
     void Result(TdsWriter w, bool rpc, ResultSet rs)
     {
+        for (int i = 0; i < rs.Cols.Count; i++) rs.Cols[i].NotNull = rs.Cols[i].NotNull && rs.Rows.All(r => TdsWriter.HasValue(rs.Cols[i].Type, r[i]));
         w.ColMetadata(rs.Cols);
         if (browse && rs.Cols.Any(c => c.BaseTable != null)) w.BrowseInfo(rs.Cols);
         foreach (var row in rs.Rows) w.Row(rs.Cols, row);

@@ -114,7 +114,7 @@ sealed class TdsWriter
         foreach (var c in cols)
         {
             UInt(c.Type.Kind == Kind.RowVersion ? 80u : 0u);
-            int flags = (c.Identity ? 0 : 0x01) | 0x08;                         // nullable, updateability unknown
+            int flags = (c.NotNull ? 0 : 0x01) | 0x08;       // nullable, updateability unknown
             if (c.Identity) flags |= 0x10;
             UShort(flags);
             TypeInfo(c.Type);
@@ -166,12 +166,25 @@ sealed class TdsWriter
     public void Row(IList<Column> cols, object[] row)
     {
         Byte(0xD1);
-        for (int i = 0; i < cols.Count; i++) Value(cols[i].Type, row[i]);
+        for (int i = 0; i < cols.Count; i++) Value(cols[i].Type, row[i], cols[i].NotNull);
     }
 
-    /// <summary>Writes one value (as SQLite holds it: long, double, string, byte[] or null) in the column's type.</summary>
-    public void Value(ColType t, object v)
+    /// <summary>Whether v gives a value (not NULL) of the type.</summary>
+    public static bool HasValue(ColType t, object v) => t.Kind switch
     {
+        Kind.Int or Kind.BigInt or Kind.SmallInt or Kind.TinyInt => Conv.ToLong(v) != null,
+        Kind.Bit => Conv.ToBool(v) != null,
+        Kind.DateTime => Conv.ToDate(v) != null,
+        Kind.Decimal or Kind.Money => Conv.ToDecimal(v) != null,
+        Kind.Float or Kind.Real => Conv.ToDouble(v) != null,
+        Kind.Guid => Conv.ToGuid(v) != null,
+        _ => v != null,
+    };
+
+    /// <summary>Writes one value (as SQLite holds it: long, double, string, byte[] or null) in the column's type; a NOT NULL column of a fixed-size type is read by the client without the length byte.</summary>
+    public void Value(ColType t, object v, bool notNull = false)
+    {
+        void Len(int n) { if (!notNull) Byte(n); }
         switch (t.Kind)
         {
             case Kind.Int: case Kind.BigInt: case Kind.SmallInt: case Kind.TinyInt:
@@ -179,14 +192,14 @@ sealed class TdsWriter
                 long? l = Conv.ToLong(v);
                 int size = t.Kind switch { Kind.Int => 4, Kind.BigInt => 8, Kind.SmallInt => 2, _ => 1 };
                 if (l == null) { Byte(0); break; }
-                Byte(size);
+                Len(size);
                 if (size == 8) Long(l.Value); else if (size == 4) Int((int)l.Value); else if (size == 2) UShort((int)l.Value); else Byte((int)l.Value);
                 break;
             }
             case Kind.Bit:
             {
                 bool? b = Conv.ToBool(v);
-                if (b == null) Byte(0); else { Byte(1); Byte(b.Value ? 1 : 0); }
+                if (b == null) Byte(0); else { Len(1); Byte(b.Value ? 1 : 0); }
                 break;
             }
             case Kind.DateTime:
@@ -197,7 +210,7 @@ sealed class TdsWriter
                 int days = (int)(dt.Date - new DateTime(1900, 1, 1)).TotalDays;
                 long ticks = (long)Math.Round((dt - dt.Date).Ticks / 10000.0 * 0.3);
                 if (ticks >= 25920000) { days++; ticks = 0; }
-                Byte(8); Int(days); UInt((uint)ticks);
+                Len(8); Int(days); UInt((uint)ticks);
                 break;
             }
             case Kind.Guid:
@@ -225,15 +238,15 @@ sealed class TdsWriter
                 decimal? m = Conv.ToDecimal(v);
                 if (m == null) { Byte(0); break; }
                 long x = (long)Math.Round(m.Value * 10000m);
-                Byte(8); Int((int)(x >> 32)); UInt((uint)(x & 0xFFFFFFFF));
+                Len(8); Int((int)(x >> 32)); UInt((uint)(x & 0xFFFFFFFF));
                 break;
             }
             case Kind.Float: case Kind.Real:
             {
                 double? f = Conv.ToDouble(v);
                 if (f == null) { Byte(0); break; }
-                if (t.Kind == Kind.Real) { Byte(4); Span<byte> b = stackalloc byte[4]; BinaryPrimitives.WriteSingleLittleEndian(b, (float)f.Value); Bytes(b); }
-                else { Byte(8); Span<byte> b = stackalloc byte[8]; BinaryPrimitives.WriteDoubleLittleEndian(b, f.Value); Bytes(b); }
+                if (t.Kind == Kind.Real) { Len(4); Span<byte> b = stackalloc byte[4]; BinaryPrimitives.WriteSingleLittleEndian(b, (float)f.Value); Bytes(b); }
+                else { Len(8); Span<byte> b = stackalloc byte[8]; BinaryPrimitives.WriteDoubleLittleEndian(b, f.Value); Bytes(b); }
                 break;
             }
             case Kind.NVarChar:
@@ -270,6 +283,7 @@ sealed class TdsWriter
 sealed class Column
 {
     public string Name; public ColType Type; public bool Identity;
+    public bool NotNull;                                        // the base column is NOT NULL and every value is there: sent as such
     public string BaseTable, BaseColumn; public bool Key;       // browse mode (NO_BROWSETABLE ON): where the column comes from
     public Column(string name, ColType type, bool identity = false) { Name = name; Type = type; Identity = identity; }
 }

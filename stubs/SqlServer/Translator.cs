@@ -290,8 +290,7 @@ static class Translator
         t = RewriteTop(t);
         RewritePlus(t, ctx);
         RewriteDateCompare(t, ctx);
-        if (t.Any(x => x.Is("JOIN")) && Sig(t).FirstOrDefault() is { } first && (first.Is("SELECT") || first.Is("WITH") || first.Is("INSERT") || first.Is("UPDATE") || first.Is("DELETE") || first.IsOp("(")))
-            t = NestJoins(t);
+        if (t.Any(x => x.Is("JOIN"))) t = NestJoins(t);
         return t;
     }
 
@@ -433,13 +432,19 @@ static class Translator
     static readonly HashSet<string> TextFunctions = new(StringComparer.OrdinalIgnoreCase) { "upper", "lower", "ltrim", "rtrim", "trim", "substr", "replace", "char", "nchar", "quotename", "space", "replicate" };
 
     /// <summary>A number literal, a numeric parameter or a numeric column: with it '+' adds (int outranks nvarchar in T-SQL).</summary>
-    static bool IsNumberOperand(List<Tok> t, int i, IContext ctx) => t[i].T switch
+    static bool IsNumberOperand(List<Tok> t, int i, IContext ctx)
     {
-        TT.Num => true,
-        TT.Var => ctx.ParamType(t[i].S) is { } p && p.Kind is Kind.Int or Kind.BigInt or Kind.SmallInt or Kind.TinyInt or Kind.Decimal or Kind.Money or Kind.Float or Kind.Real,
-        TT.Word => !(NextSig(t, i) is int n && n > 0 && (t[n].IsOp("(") || t[n].IsOp("."))) && ctx.ColumnType(t[i].S) is { } c && c.Kind is Kind.Int or Kind.BigInt or Kind.SmallInt or Kind.TinyInt or Kind.Decimal or Kind.Money or Kind.Float or Kind.Real,
-        _ => false,
-    };
+        static bool Num(ColType c) => c?.Kind is Kind.Int or Kind.BigInt or Kind.SmallInt or Kind.TinyInt or Kind.Decimal or Kind.Money or Kind.Float or Kind.Real;
+        int n = NextSig(t, i);
+        if (t[i].T == TT.Word && n > 0 && t[n].IsOp(".")) { i = NextSig(t, n); n = i > 0 ? NextSig(t, i) : -1; if (i < 0) return false; }   // alias.column
+        return t[i].T switch
+        {
+            TT.Num => true,
+            TT.Var => Num(ctx.ParamType(t[i].S)),
+            TT.Word => !(n > 0 && t[n].IsOp("(")) && Num(ctx.ColumnType(t[i].S)),
+            _ => false,
+        };
+    }
 
     static bool IsTextOperand(List<Tok> t, int i, IContext ctx, bool left)
     {
@@ -475,6 +480,7 @@ static class Translator
     {
         var s = Sig(st);
         int i = s.FindIndex(x => x.Is("SELECT"));
+        if (s.Count > 0 && s[0].Is("WITH")) { int d = 0; i = s.FindIndex(x => (d += x.IsOp("(") ? 1 : x.IsOp(")") ? -1 : 0) == 0 && x.Is("SELECT")); }   // the main SELECT after the CTEs
         if (i < 0) return null;
         i++;
         if (i < s.Count && (s[i].Is("DISTINCT") || s[i].Is("ALL"))) i++;

@@ -105,7 +105,10 @@ namespace WebService
             using (var command = new SqlCommand(strQry, connection))
             {
                 object value = command.ExecuteScalar();
-                return value == null || value is DBNull ? null : Convert.ToString(value, CultureInfo.InvariantCulture);
+                if (value == null || value is DBNull) return null;
+                // a date goes back in the one form every culture's CDate reads (frmSync_Mon: SELECT GETDATE())
+                if (value is DateTime) return ((DateTime)value).ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture);
+                return Convert.ToString(value, CultureInfo.InvariantCulture);
             }
         }
 

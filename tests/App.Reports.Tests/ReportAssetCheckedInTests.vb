@@ -1,8 +1,5 @@
 Imports System.Data.SqlClient
-Imports System.Threading
-Imports System.Windows.Forms
-Imports CrystalDecisions.CrystalReports.Engine
-Imports CrystalDecisions.Windows.Forms
+Imports System.Diagnostics
 Imports Xunit
 
 ''' <summary>
@@ -21,7 +18,7 @@ Public Class ReportAssetCheckedInTests
     <Fact>
     Public Sub Open_ViewerHoldsTheCheckInsOfTheLastWeek()
         m_db.Execute("INSERT INTO xCompanyTypes (CompanyTypeName, CompanyTypeShow) VALUES (N'Internal', 1)")
-        m_db.Execute("INSERT INTO xCompanies (CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'Head Office', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Internal'")
+        m_db.Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'HO', N'Head Office', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Internal'")
         ' The logo was imported before, so the viewer reads xLogo as it is.
         m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'ReportLogo', N'logo.png;;Imported', N'')")
         m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeIsActive) VALUES (N'Drill', N'Cordless drill', 1)")
@@ -36,84 +33,31 @@ Public Class ReportAssetCheckedInTests
         AddTransaction(strTransaction, Now.AddDays(-1), "A-100", "Check In", "back yesterday")
         AddTransaction(strTransaction, Now.AddDays(-20), "A-200", "Check In", "back long ago")
 
-        Dim dtRows As DataTable = Nothing
-        Dim strCompany As String = Nothing
-        Dim lstOtherDialogs As New List(Of String)
-        Dim exUi As Exception = Nothing
+        ' The viewer finds its layout beside the program (Application.StartupPath), so the
+        ' screens run in a process started from this folder, as the program is (ReportJob).
+        Dim strExe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.Reports.Tests.exe")
+        Dim psiJob As New ProcessStartInfo("mono", """" & strExe & """ """ & m_db.ConnectionString & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
+            .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim astrLines() As String
+        Using prcJob As Process = Process.Start(psiJob)
+            Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
+            Dim tskErr = prcJob.StandardError.ReadToEndAsync()
+            If Not prcJob.WaitForExit(60000) Then
+                prcJob.Kill()
+                Assert.Fail("the report screens did not close")
+            End If
+            astrLines = tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.TrimEnd(ChrW(13))).ToArray()
+            Assert.True(prcJob.ExitCode = 0, tskOut.Result & tskErr.Result)
+        End Using
 
-        ' The forms run on their own thread, so a dialog left open fails the test instead of
-        ' hanging it.
-        Dim thUi As New Thread(
-            Sub()
-                Try
-                    Using frmMain As New Form(), frmReport As New frmReportAssetCheckedIn(frmMain)
-                        frmReport.Show()
-                        Application.DoEvents()
-
-                        ' The viewer is modal: a timer reads it once it has loaded, then closes it.
-                        Using tmrWatch As New System.Windows.Forms.Timer With {.Interval = 100}
-                            AddHandler tmrWatch.Tick,
-                                Sub()
-                                    For Each frmOpen As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                        If TypeOf frmOpen Is frmReportsViewer Then
-                                            Dim rdReport As ReportDocument = CType(FindControl(Of CrystalReportViewer)(frmOpen).ReportSource, ReportDocument)
-                                            If rdReport IsNot Nothing Then
-                                                dtRows = rdReport.DataSource
-                                                strCompany = CType(rdReport.ReportDefinition.ReportObjects("txtCompanyName"), TextObject).Text
-                                            End If
-                                            frmOpen.Close()
-                                        ElseIf frmOpen IsNot frmMain AndAlso frmOpen IsNot frmReport Then
-                                            lstOtherDialogs.Add(frmOpen.Text)
-                                            frmOpen.Close()
-                                        End If
-                                    Next
-                                End Sub
-                            tmrWatch.Start()
-                            FindButton(frmReport, "Open").PerformClick()
-                            tmrWatch.Stop()
-                        End Using
-                        frmReport.Close()
-                    End Using
-                Catch ex As Exception
-                    exUi = ex
-                End Try
-            End Sub) With {.IsBackground = True}
-        thUi.SetApartmentState(ApartmentState.STA)
-        thUi.Start()
-        Assert.True(thUi.Join(TimeSpan.FromSeconds(60)), "the report screens did not close")
-        Assert.Null(exUi)
-        Assert.Empty(lstOtherDialogs)
-
-        Assert.NotNull(dtRows)
-        Assert.Equal({"A-100"}, dtRows.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("AssetNo"))).ToArray())
-        Assert.Equal("Check In", CStr(dtRows.Rows(0)("TransactionTypeDescription")))
-        Assert.Equal("Head Office", strCompany)
+        Assert.Equal({"ROW A-100|Check In", "COMPANY Head Office"}, astrLines)
     End Sub
 
     Private Sub AddTransaction(ByVal strSql As String, ByVal dtDate As Date, ByVal strAssetNo As String, ByVal strType As String, ByVal strComments As String)
         m_db.Execute(strSql, New SqlParameter("@Date", dtDate), New SqlParameter("@AssetNo", strAssetNo),
                      New SqlParameter("@Comments", strComments), New SqlParameter("@Type", strType))
     End Sub
-
-    Private Shared Function FindControl(Of T As Control)(ByVal ctlParent As Control) As T
-        For Each ctl As Control In ctlParent.Controls
-            If TypeOf ctl Is T Then Return CType(ctl, T)
-            Dim ctlFound As T = FindControl(Of T)(ctl)
-            If ctlFound IsNot Nothing Then Return ctlFound
-        Next
-        Return Nothing
-    End Function
-
-    ''' <summary>
-    ''' The action bar's item button with this caption.
-    ''' </summary>
-    Private Shared Function FindButton(ByVal ctlParent As Control, ByVal strText As String) As Button
-        For Each ctl As Control In ctlParent.Controls
-            If TypeOf ctl Is Button AndAlso ctl.Text = strText Then Return CType(ctl, Button)
-            Dim btnFound As Button = FindButton(ctl, strText)
-            If btnFound IsNot Nothing Then Return btnFound
-        Next
-        Return Nothing
-    End Function
 
 End Class

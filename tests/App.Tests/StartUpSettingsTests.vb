@@ -29,7 +29,11 @@ Public Class StartUpSettingsTests
             Assert.Equal("One", objReloaded.strSerialStopBit)
         Finally
             Directory.SetCurrentDirectory(strOldFolder)
-            Directory.Delete(strFolder, True)
+            Try
+                Directory.Delete(strFolder, True)
+            Catch ex As IOException
+                ' Mono's MONO_IOMAP can refuse a recursive delete; the temp folder stays.
+            End Try
         End Try
     End Sub
 

@@ -1,0 +1,67 @@
+Imports System.Data.SqlClient
+Imports Microsoft.VisualBasic.ApplicationServices
+
+'The start tests (tests/App.Start.Tests) call the first-run and login code directly
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("App.Start.Tests")>
+
+Namespace My
+
+    ' The following events are available for MyApplication:
+    '
+    ' Startup: Raised when the application starts, before the startup form is created.
+    ' Shutdown: Raised after all application forms are closed.  This event is not raised if the application terminates abnormally.
+    ' UnhandledException: Raised if the application encounters an unhandled exception.
+    ' StartupNextInstance: Raised when launching a single-instance application and the application is already active. 
+    ' NetworkAvailabilityChanged: Raised when the network connection is connected or disconnected.
+    Partial Friend Class MyApplication
+
+        ''' <summary>
+        ''' First run creates the database from the program's scripts; then the user logs in (five
+        ''' tries, as at log off) before the main window opens.
+        ''' </summary>
+        Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As StartupEventArgs) Handles Me.Startup
+            Try
+                If IsFirstRun() Then
+                    CreateDatabase(ApplicationVariables.gConnectionString)
+                    mdlStartUp.Settings.FirstRun = "False"
+                    mdlStartUp.Settings.SaveSettings()
+                End If
+            Catch ex As Exception
+                MessageBox.Show("The database could not be created: " & ex.Message, "First Run", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                e.Cancel = True
+                Exit Sub
+            End Try
+
+            Dim intCount As Integer
+            Do
+                intCount += 1
+                Dim frmLogin As New frmLogin(False, g_blnDemoMode)
+                frmLogin.ShowDialog()
+                frmLogin.Dispose()
+                Application.DoEvents()
+            Loop While ApplicationVariables.gResult <= 0 AndAlso intCount < 5
+
+            If ApplicationVariables.gResult <= 0 Then e.Cancel = True
+        End Sub
+
+        Friend Shared Function IsFirstRun() As Boolean
+            Dim blnFirstRun As Boolean
+            Return Boolean.TryParse(ApplicationVariables.gStrFirstTimeRun, blnFirstRun) AndAlso blnFirstRun
+        End Function
+
+        ''' <summary>
+        ''' Runs the database script on the server's master catalog, then the tables script on the
+        ''' new catalog named by the connection string. The script paths are written with Windows
+        ''' separators; they are read with this system's.
+        ''' </summary>
+        Friend Shared Sub CreateDatabase(ByVal strConnectionString As String)
+            Dim scbMaster As New SqlConnectionStringBuilder(strConnectionString)
+            scbMaster.InitialCatalog = "master"
+
+            SQLHelper.ExecuteNonQuery(scbMaster.ConnectionString, CommandType.Text, IO.File.ReadAllText(ApplicationVariables.gStrCreateDBFilePath.Replace("\"c, IO.Path.DirectorySeparatorChar)))
+            SQLHelper.ExecuteNonQuery(strConnectionString, CommandType.Text, IO.File.ReadAllText(ApplicationVariables.gStrCreateTableFilePath.Replace("\"c, IO.Path.DirectorySeparatorChar)))
+        End Sub
+
+    End Class
+
+End Namespace
