@@ -96,17 +96,20 @@ Public Module mdlStartUp
         Public Shared Function Load(ByVal strFile As String) As clsStartUpSettings
             Dim objSettings As New clsStartUpSettings
             objSettings.m_strFile = strFile
-            If File.Exists(strFile) Then
-                Dim xdDoc As New XmlDocument
-                'Through a stream: the Windows path is no URI on every platform
+            Dim xdDoc As New XmlDocument
+            Try
+                'Through a stream: the Windows path is no URI on every platform, and opening maps it
+                'where File.Exists would not (MONO_IOMAP)
                 Using fsFile As FileStream = File.OpenRead(strFile)
                     xdDoc.Load(fsFile)
                 End Using
-                If xdDoc.DocumentElement IsNot Nothing Then
-                    For Each xnNode As XmlNode In xdDoc.DocumentElement.ChildNodes
-                        If xnNode.NodeType = XmlNodeType.Element Then objSettings.m_dicValues(xnNode.Name) = xnNode.InnerText
-                    Next
-                End If
+            Catch ex As Exception When TypeOf ex Is FileNotFoundException OrElse TypeOf ex Is DirectoryNotFoundException
+                Return objSettings
+            End Try
+            If xdDoc.DocumentElement IsNot Nothing Then
+                For Each xnNode As XmlNode In xdDoc.DocumentElement.ChildNodes
+                    If xnNode.NodeType = XmlNodeType.Element Then objSettings.m_dicValues(xnNode.Name) = xnNode.InnerText
+                Next
             End If
             Return objSettings
         End Function
@@ -118,7 +121,7 @@ Public Module mdlStartUp
         Public Sub SaveSettings()
             'The folder as Windows names it, so that MONO_IOMAP maps it the same way as the file
             Dim intSlash As Integer = m_strFile.LastIndexOfAny(New Char() {"\"c, "/"c})
-            Dim strFolder As String = If(intSlash > 0, m_strFile.Substring(0, intSlash), "")
+            Dim strFolder As String = If(intSlash > 0, m_strFile.Substring(0, intSlash).Replace("\"c, Path.DirectorySeparatorChar), "")
             If Not String.IsNullOrEmpty(strFolder) AndAlso Not Directory.Exists(strFolder) Then Directory.CreateDirectory(strFolder)
             Dim xwsSettings As New XmlWriterSettings With {.Indent = True, .IndentChars = "", .NewLineChars = Environment.NewLine}
             Using xwWriter As XmlWriter = XmlWriter.Create(m_strFile, xwsSettings)

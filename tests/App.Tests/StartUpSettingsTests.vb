@@ -1,6 +1,9 @@
 Imports System.IO
 Imports Xunit
 
+' This test changes the process's working folder, so no other test may run beside it.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class StartUpSettingsTests
 
     ' The start stores the connection string through Settings.SaveSettings; the ZenlaRix data
@@ -20,9 +23,9 @@ Public Class StartUpSettingsTests
             objSettings.SerialStopBit = "One"
             objSettings.SaveSettings()
 
-            Assert.Equal(objSettings.ConnectionString, New ZenlaRix.DefaultConfigurationProvider().ConnectionString)
-
             Dim objReloaded = mdlStartUp.clsStartUpSettings.Load(mdlStartUp.clsStartUpSettings.SettingsFile)
+            Dim strProviderValue As String = New ZenlaRix.DefaultConfigurationProvider().ConnectionString
+            Assert.Equal(objSettings.ConnectionString, strProviderValue)
             Assert.Equal(objSettings.ConnectionString, objReloaded.ConnectionString)
             Assert.Equal("calvevik", objReloaded.Customer)
             ' The serial port screen saves SerialStopBit; the serial ports read strSerialStopBit.
