@@ -236,6 +236,25 @@ Partial Public Class frmMainParent
         frm.Show()
     End Sub
 
+    ''' <summary>
+    ''' The MDI client lies behind SplitContainer1, which fills the window; while children are open it
+    ''' is laid over the right-hand panel, beside the explorer bar.
+    ''' </summary>
+    Private Sub frmMainParent_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
+        For Each ctlClient As Control In Me.Controls
+            If TypeOf ctlClient Is MdiClient Then
+                If Me.ActiveMdiChild Is Nothing Then
+                    ctlClient.SendToBack()
+                Else
+                    ctlClient.Dock = DockStyle.None
+                    ctlClient.Bounds = Me.RectangleToClient(SplitContainer1.Panel2.RectangleToScreen(SplitContainer1.Panel2.ClientRectangle))
+                    ctlClient.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+                    ctlClient.BringToFront()
+                End If
+            End If
+        Next
+    End Sub
+
     Private Sub ShowModal(ByVal frmDialog As Form)
         frmDialog.ShowDialog(Me)
         frmDialog.Dispose()

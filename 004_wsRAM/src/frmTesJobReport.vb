@@ -415,6 +415,19 @@ Public Class frmTesJobReport
     End Sub
 
 
+    ''' <summary>
+    ''' Reloads the costs with the asset and description filters, for the location last chosen in the tree.
+    ''' </summary>
+    Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
+        Try
+            Cursor.Current = Cursors.WaitCursor
+            PopulateDatagrid()
+        Catch ex As Exception
+        Finally
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
     Private Sub frmTesJobReport_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         ' This follows the parent form's window state. FormParent comes from the constructor and
