@@ -41,7 +41,15 @@ Namespace My
                 Application.DoEvents()
             Loop While ApplicationVariables.gResult <= 0 AndAlso intCount < 5
 
-            If ApplicationVariables.gResult <= 0 Then e.Cancel = True
+            If ApplicationVariables.gResult <= 0 Then
+                e.Cancel = True
+                Exit Sub
+            End If
+
+            ' The main window switches its customer screens on these; the database holds them
+            ' (the status bar shows the same "Customer")
+            g_strCustomer = clsxConfigurations.GetValue("Customer")
+            ApplicationVariables.g_strMasterMachine = clsxConfigurations.GetValue("Master Machine")
         End Sub
 
         Friend Shared Function IsFirstRun() As Boolean

@@ -258,6 +258,21 @@ Public Class clsExoInterface
     End Function
 
 
+    ' Function to download data from Exo: every active stock item, whatever its classification
+    Public Function DownloadStockData(ByVal scConnection As SqlConnection) As DataTable
+
+        Dim dtStockList As New DataTable("Stock")
+        Dim strSQL As String = "SELECT STOCKCODE AS StockCode, DESCRIPTION AS StockDescription, STOCK_CLASSIFICATION, BINCODE FROM STOCK_ITEMS WHERE (ISACTIVE = 'Y') ORDER BY StockCode"
+
+        Using objCommand As New SqlCommand(strSQL, scConnection)
+            Using Adapter As New SqlDataAdapter(objCommand)
+                Adapter.Fill(dtStockList)
+            End Using
+        End Using
+
+        Return dtStockList
+    End Function
+
     ' Function to download location data from Exo
     Public Function DownloadLocations(ByVal scConnection As SqlConnection) As DataTable
 

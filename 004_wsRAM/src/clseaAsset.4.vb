@@ -471,14 +471,14 @@ Partial Friend NotInheritable Class clseaAsset
 	''' <summary>
 	''' Update a record in the eaAsset table.
 	''' </summary>
-	''' <returns>Nothing.</returns>
+	''' <returns>True when the asset row was updated.</returns>
 	''' <param name="scConnection">An open SqlConnection to be used for the update.</param>
 	''' <param name="lngAssetID">A Long containing the AssetID.</param>
 	''' <param name="aspParams">An array of SqlParameter objects to which the updated fields should be assigned.</param>
 	''' <remarks>
 	''' For each ApplicationException thrown, there will be an inner Exception containing the actual underlying Exception.
 	''' </remarks>
-	Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal lngAssetID As Long, ByVal ParamArray aspParams() As SqlParameter)
+	Friend Shared Function Update(ByVal scConnection As SqlConnection, ByVal lngAssetID As Long, ByVal ParamArray aspParams() As SqlParameter) As Boolean
 
 		' Partial update on the caller's open connection. The column naming, empty-list and
 		' parameter-reuse rules are those of the partial overload that opens its own connection.
@@ -507,8 +507,8 @@ Partial Friend NotInheritable Class clseaAsset
 					.Parameters.Add("@AssetID", SqlDbType.BigInt).Value = lngAssetID
 					' Add any additional parameters passed in.
 					.Parameters.AddRange(aspParams)
-					' Execute the update statement.
-					.ExecuteNonQuery()
+					' Execute the update statement; True when the asset row was found and updated.
+					Update = .ExecuteNonQuery() > 0
 				End With
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -517,7 +517,7 @@ Partial Friend NotInheritable Class clseaAsset
 			Throw New System.ApplicationException("clseaAsset.Update: Error updating record in table ""eaAsset"": " & ex.Message, ex)
 		End Try
 
-	End Sub
+	End Function
 
 #End Region
 

@@ -378,6 +378,10 @@ Partial Public Class frmMainParent
     End Sub
 
     ' File
+    Private Sub ConfigurationToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConfigurationToolStripMenuItem.Click
+        ShowModal(New frmDatabaseSelect_V2)
+    End Sub
+
     Private Sub BackupToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BackupToolStripMenuItem.Click
         ShowModal(New frmSQLBackupRestore_Auto("Backup"))
     End Sub
@@ -431,6 +435,14 @@ Partial Public Class frmMainParent
 
     Private Sub SetLabelPathToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetLabelPathToolStripMenuItem.Click
         BrowseLabelFile()
+    End Sub
+
+    ' The folder the reports are exported to (frmReports' email attachments)
+    Private Sub OutputFolderToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OutputFolderToolStripMenuItem.Click
+        Using fbdFolder As New FolderBrowserDialog
+            fbdFolder.SelectedPath = clsxConfigurations.GetValue("ReportExportFilePath")
+            If fbdFolder.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then SetConfiguration("ReportExportFilePath", fbdFolder.SelectedPath)
+        End Using
     End Sub
 
     Private Sub ApplicationConfigurationsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplicationConfigurationsToolStripMenuItem.Click

@@ -43,6 +43,10 @@ Public Class StartServerFixture
         ConnectionString = "Data Source=127.0.0.1," & intPort & ";Initial Catalog=" & ApplicationVariables.gStrDatabaseName & ";User ID=sa;Password=sa;Pooling=false"
         ApplicationVariables.gConnectionString = ConnectionString
 
+        ' The program names its scripts beside its executable; under the test host they sit beside the tests
+        Dim strScripts As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\Asset System\SQL Scripts\"
+        ApplicationVariables.gStrCreateDBFilePath = strScripts & "FensaFen_CreateDatabase.sql"
+        ApplicationVariables.gStrCreateTableFilePath = strScripts & "FensaFen_CreateTables.sql"
         Global.My.MyApplication.CreateDatabase(ConnectionString)
     End Sub
 

@@ -42,7 +42,7 @@ namespace Infragistics.Win.UltraWinGrid
 
 	public enum UltraGridAction
 	{
-		FirstRowInGrid, LastRowInGrid, FirstRowInBand, LastRowInBand, PrevRow, NextRow, PrevRowInGrid, NextRowInGrid,
+		FirstRowInGrid, LastRowInGrid, FirstRowInBand, LastRowInBand, PrevRow, NextRow, PrevRowInGrid, NextRowInGrid, PrevRowInBand, NextRowInBand,
 		AboveRow, BelowRow, AboveCell, BelowCell, FirstCellInGrid, LastCellInGrid, FirstRowFirstCell, LastColumn,
 		DownInGroupEndCell, AfterRowRegionScroll
 	}
@@ -744,8 +744,14 @@ namespace Infragistics.Win.UltraWinGrid
 		/// <summary>Deletes the row from the bound list.</summary>
 		public bool Delete()
 		{
+			return Delete(true);
+		}
+
+		/// <summary>Deletes the row from the bound list, asking first only when displayPrompt is true.</summary>
+		public bool Delete(bool displayPrompt)
+		{
 			UltraGrid grid = Grid;
-			if (grid != null && !grid.RaiseBeforeRowsDeleted(new UltraGridRow[] { this }, true))
+			if (grid != null && !grid.RaiseBeforeRowsDeleted(new UltraGridRow[] { this }, displayPrompt))
 				return false;
 			DataRowView drv = ListObject as DataRowView;
 			if (drv != null)
@@ -1091,6 +1097,7 @@ namespace Infragistics.Win.UltraWinGrid
 					break;
 				case UltraGridAction.NextRow:
 				case UltraGridAction.NextRowInGrid:
+				case UltraGridAction.NextRowInBand:
 				case UltraGridAction.BelowRow:
 				case UltraGridAction.BelowCell:
 				case UltraGridAction.DownInGroupEndCell:
@@ -1098,6 +1105,7 @@ namespace Infragistics.Win.UltraWinGrid
 					break;
 				case UltraGridAction.PrevRow:
 				case UltraGridAction.PrevRowInGrid:
+				case UltraGridAction.PrevRowInBand:
 				case UltraGridAction.AboveRow:
 				case UltraGridAction.AboveCell:
 					target = i < 0 ? -1 : NextVisible(i, -1);

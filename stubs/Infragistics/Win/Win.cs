@@ -163,6 +163,10 @@ namespace Infragistics.Win
 		{
 			props = null;
 			IList list = null;
+			// A BindingSource over a whole DataSet shows the DataSet's first table, as the DataSet itself does.
+			System.Windows.Forms.BindingSource bs = dataSource as System.Windows.Forms.BindingSource;
+			if (bs != null && string.IsNullOrEmpty(bs.DataMember) && string.IsNullOrEmpty(dataMember) && bs.DataSource is System.Data.DataSet)
+				dataSource = bs.DataSource;
 			System.Data.DataSet ds = dataSource as System.Data.DataSet;
 			if (ds != null)
 			{

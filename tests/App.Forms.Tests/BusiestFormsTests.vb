@@ -1,0 +1,59 @@
+Imports System.Diagnostics
+Imports Xunit
+
+''' <summary>
+''' The three busiest screens as the main window opens them, each with one of its joined events
+''' fired: the asset list's "Select All" item, the asset editor's weekly schedule boxes (opened from
+''' the list's "Edit" item), and check-out's "Select" button.
+''' </summary>
+Public Class BusiestFormsTests
+    Implements IClassFixture(Of FormsDatabase)
+
+    Private ReadOnly m_db As FormsDatabase
+
+    Public Sub New(ByVal db As FormsDatabase)
+        m_db = db
+    End Sub
+
+    <Fact>
+    Public Sub AssetListEditorAndCheckOut_EventsChangeTheirScreens()
+        m_db.Execute("INSERT INTO eaRegion (RegionName) VALUES (N'North')")
+        m_db.Execute("INSERT INTO eaZone (ZoneName, RegionID) SELECT N'Z1', RegionID FROM eaRegion")
+        m_db.Execute("INSERT INTO eaSite (SiteName, SiteDescription, ZoneID) SELECT N'Depot', N'Depot', ZoneID FROM eaZone")
+        m_db.Execute("INSERT INTO eaLocation (LocationName, LocationDescription, SiteID) SELECT N'Store', N'Store', SiteID FROM eaSite")
+        m_db.Execute("INSERT INTO eaCondition (ConditionDescription) VALUES (N'Good')")
+        m_db.Execute("INSERT INTO xDepartment (DepartmentName) VALUES (N'Works')")
+        m_db.Execute("INSERT INTO eaAssetCategory (AssetCategoryDescription) VALUES (N'Tools')")
+        m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeIsActive, AssetCategoryID) SELECT N'Drill', N'Cordless drill', 1, AssetCategoryID FROM eaAssetCategory")
+        For Each strAssetNo As String In {"A-100", "A-200"}
+            m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetSerialNo, AssetTypeID, LocationID, ConditionID, DepartmentID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut) " &
+                         "SELECT N'" & strAssetNo & "', N'S', AssetTypeID, (SELECT LocationID FROM eaLocation), (SELECT ConditionID FROM eaCondition), (SELECT DepartmentID FROM xDepartment), 0, 0, 0 FROM eaAssetType")
+        Next
+        ' The list opens the editor of this version.
+        m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceVersion', N'2', N'')")
+
+        Dim strExe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.Forms.Tests.exe")
+        Dim psiJob As New ProcessStartInfo("mono", """" & strExe & """ """ & m_db.ConnectionString & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
+            .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim astrLines() As String
+        Using prcJob As Process = Process.Start(psiJob)
+            Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
+            Dim tskErr = prcJob.StandardError.ReadToEndAsync()
+            If Not prcJob.WaitForExit(120000) Then
+                prcJob.Kill()
+                Assert.Fail("the screens did not close")
+            End If
+            astrLines = tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.TrimEnd(ChrW(13))).ToArray()
+            Assert.True(prcJob.ExitCode = 0, tskOut.Result & tskErr.Result)
+        End Using
+
+        Assert.Equal({"VIEW before A-100=False|A-200=False",
+                      "VIEW after A-100=True|A-200=True",
+                      "EDIT A-100 Mon=True,False Wed=True",
+                      "CHECKOUT before A-100=False|A-200=False",
+                      "CHECKOUT after A-100=True|A-200=True"}, astrLines)
+    End Sub
+
+End Class

@@ -1,0 +1,156 @@
+Imports System.Threading
+Imports System.Windows.Forms
+
+''' <summary>
+''' Runs the three busiest screens as the main window opens them, in a process of its own so that
+''' Application.StartupPath is this folder: frmAssetView_V2(frm) and frmCheckOut_V2(frm) as MDI
+''' children, frmAssetEdit_V2 from the asset list's "Edit" item. Fires one event on each and prints
+''' what it changed: "VIEW", "EDIT", "CHECKOUT" lines, and "DIALOG text" for any other window.
+''' </summary>
+Module FormsJob
+
+    Function Main(ByVal astrArgs() As String) As Integer
+        FormsDatabase.SetGlobal("gConnectionString", astrArgs(0))
+
+        Dim lstOut As New List(Of String)
+        Dim exUi As Exception = Nothing
+        ' The forms run on their own thread, so a dialog left open ends the job instead of hanging it.
+        Dim thUi As New Thread(Sub() exUi = RunScreens(lstOut)) With {.IsBackground = True}
+        thUi.SetApartmentState(ApartmentState.STA)
+        thUi.Start()
+        Dim blnDone As Boolean = thUi.Join(TimeSpan.FromSeconds(90))
+        SyncLock lstOut
+            For Each strLine As String In lstOut
+                Console.WriteLine(strLine)
+            Next
+        End SyncLock
+        If Not blnDone Then
+            Console.WriteLine("TIMEOUT")
+            Return 2
+        End If
+        If exUi IsNot Nothing Then
+            Console.WriteLine("ERROR " & exUi.ToString())
+            Return 1
+        End If
+        Return 0
+    End Function
+
+    Private Function RunScreens(ByVal lstOut As List(Of String)) As Exception
+        Try
+            ' Label printing switched on, as the main window's Options menu does (the bulk print
+            ' and select items of the asset list show only then).
+            Dim objSettings As Object = GetType(frmAssetView_V2).Assembly.GetType("mdlStartUp", True).GetProperty("Settings").GetValue(Nothing)
+            objSettings.LabelActivate = "True"
+
+            Using frmMain As New Form() With {.IsMdiContainer = True, .Width = 1280, .Height = 900}, tmrWatch As New System.Windows.Forms.Timer With {.Interval = 200}
+                AddHandler tmrWatch.Tick, Sub() Watch(frmMain, lstOut)
+                tmrWatch.Start()
+                frmMain.Show()
+
+                ' The asset list: the timer its Load starts fills the grid; "Select All" ticks every row.
+                Dim frmView As New frmAssetView_V2(frmMain) With {.MdiParent = frmMain}
+                frmView.Show()
+                Dim dgView As Object = FindControl(frmView, "dg")
+                WaitFor(Function() dgView.Rows.Count > 0)
+                Add(lstOut, "VIEW before " & GridColumn(dgView, "Select"))
+                FindButton(frmView, "Select All").PerformClick()
+                Add(lstOut, "VIEW after " & GridColumn(dgView, "Select"))
+
+                ' The asset editor from the list's "Edit" item, on the first row; Watch works it.
+                dgView.ActiveRow = dgView.Rows(0)
+                FindButton(frmView, "Edit").PerformClick()
+                frmView.Close()
+
+                ' Check out: "Select" ticks every asset in stock.
+                Dim frmOut As New frmCheckOut_V2(frmMain) With {.MdiParent = frmMain}
+                frmOut.Show()
+                Dim dgOut As Object = FindControl(frmOut, "dg")
+                WaitFor(Function() dgOut.Rows.Count > 0)
+                Add(lstOut, "CHECKOUT before " & GridColumn(dgOut, "Selected"))
+                CType(FindControl(frmOut, "btnSelect"), Button).PerformClick()
+                Add(lstOut, "CHECKOUT after " & GridColumn(dgOut, "Selected"))
+                frmOut.Close()
+
+                tmrWatch.Stop()
+                frmMain.Close()
+            End Using
+            Return Nothing
+        Catch ex As Exception
+            Return ex
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Works the modal windows: in the asset editor ticks Monday, then Wednesday, of the weekly
+    ''' schedule and prints both boxes; any other window is printed and closed.
+    ''' </summary>
+    Private Sub Watch(ByVal frmMain As Form, ByVal lstOut As List(Of String))
+        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If frmOpen Is frmMain OrElse frmOpen.MdiParent Is frmMain OrElse Not frmOpen.Visible Then Continue For
+            If TypeOf frmOpen Is frmAssetEdit_V2 Then
+                Dim chkMon As CheckBox = CType(FindControl(frmOpen, "chkWeeklyMon"), CheckBox)
+                Dim chkWed As CheckBox = CType(FindControl(frmOpen, "chkWeeklyWed"), CheckBox)
+                chkMon.Checked = True
+                Dim blnMonFirst As Boolean = chkMon.Checked
+                chkWed.Checked = True
+                Add(lstOut, "EDIT " & CStr(FindControl(frmOpen, "txtAssetNo").Text) & " Mon=" & blnMonFirst & "," & chkMon.Checked & " Wed=" & chkWed.Checked)
+            Else
+                Add(lstOut, "DIALOG " & frmOpen.Text & DialogMessage(frmOpen))
+            End If
+            frmOpen.Close()
+        Next
+    End Sub
+
+    Private Sub Add(ByVal lstOut As List(Of String), ByVal strLine As String)
+        SyncLock lstOut
+            lstOut.Add(strLine)
+        End SyncLock
+    End Sub
+
+    Private Sub WaitFor(ByVal fnDone As Func(Of Boolean))
+        Dim dtEnd As Date = Now.AddSeconds(20)
+        While Not fnDone() AndAlso Now < dtEnd
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' "AssetNo=value" of each row of the grid, in row order.
+    ''' </summary>
+    Private Function GridColumn(ByVal dgGrid As Object, ByVal strColumn As String) As String
+        Dim lstCells As New List(Of String)
+        For intRow As Integer = 0 To CInt(dgGrid.Rows.Count) - 1
+            lstCells.Add(CStr(dgGrid.Rows(intRow).Cells("AssetNo").Value) & "=" & CStr(dgGrid.Rows(intRow).Cells(strColumn).Value))
+        Next
+        Return String.Join("|", lstCells)
+    End Function
+
+    ''' <summary>
+    ''' The message of a message box left open (Mono keeps it in a field of its dialog form).
+    ''' </summary>
+    Private Function DialogMessage(ByVal frmDialog As Form) As String
+        Dim fiText As Reflection.FieldInfo = frmDialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If fiText Is Nothing Then Return ""
+        Return " " & CStr(fiText.GetValue(frmDialog))
+    End Function
+
+    Private Function FindControl(ByVal ctlParent As Control, ByVal strName As String) As Control
+        Dim actlFound() As Control = ctlParent.Controls.Find(strName, True)
+        If actlFound.Length = 0 Then Throw New InvalidOperationException(strName & " not found on " & ctlParent.Name)
+        Return actlFound(0)
+    End Function
+
+    ''' <summary>
+    ''' The action bar's item button with this caption.
+    ''' </summary>
+    Private Function FindButton(ByVal ctlParent As Control, ByVal strText As String) As Button
+        For Each ctl As Control In ctlParent.Controls
+            If TypeOf ctl Is Button AndAlso ctl.Text = strText Then Return CType(ctl, Button)
+            Dim btnFound As Button = FindButton(ctl, strText)
+            If btnFound IsNot Nothing Then Return btnFound
+        Next
+        Return Nothing
+    End Function
+
+End Module
