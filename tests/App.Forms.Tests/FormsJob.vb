@@ -1,11 +1,13 @@
 Imports System.Threading
 Imports System.Windows.Forms
+Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>
 ''' Runs the three busiest screens as the main window opens them, in a process of its own so that
 ''' Application.StartupPath is this folder: frmAssetView_V2(frm) and frmCheckOut_V2(frm) as MDI
 ''' children, frmAssetEdit_V2 from the asset list's "Edit" item. Fires one event on each and prints
-''' what it changed: "VIEW", "EDIT", "CHECKOUT" lines, and "DIALOG text" for any other window.
+''' what it changed: "> VIEW", "> EDIT", "> CHECKOUT" lines, and "> DIALOG text" for any other window
+''' (the program's own log lines go to the same output).
 ''' </summary>
 Module FormsJob
 
@@ -21,15 +23,15 @@ Module FormsJob
         Dim blnDone As Boolean = thUi.Join(TimeSpan.FromSeconds(90))
         SyncLock lstOut
             For Each strLine As String In lstOut
-                Console.WriteLine(strLine)
+                Console.WriteLine("> " & strLine)
             Next
         End SyncLock
         If Not blnDone Then
-            Console.WriteLine("TIMEOUT")
+            Console.WriteLine("> TIMEOUT")
             Return 2
         End If
         If exUi IsNot Nothing Then
-            Console.WriteLine("ERROR " & exUi.ToString())
+            Console.WriteLine("> ERROR " & exUi.ToString().Replace(vbLf, " "))
             Return 1
         End If
         Return 0
@@ -50,7 +52,7 @@ Module FormsJob
                 ' The asset list: the timer its Load starts fills the grid; "Select All" ticks every row.
                 Dim frmView As New frmAssetView_V2(frmMain) With {.MdiParent = frmMain}
                 frmView.Show()
-                Dim dgView As Object = FindControl(frmView, "dg")
+                Dim dgView As UltraGrid = CType(FindControl(frmView, "dg"), UltraGrid)
                 WaitFor(Function() dgView.Rows.Count > 0)
                 Add(lstOut, "VIEW before " & GridColumn(dgView, "Select"))
                 FindButton(frmView, "Select All").PerformClick()
@@ -64,7 +66,7 @@ Module FormsJob
                 ' Check out: "Select" ticks every asset in stock.
                 Dim frmOut As New frmCheckOut_V2(frmMain) With {.MdiParent = frmMain}
                 frmOut.Show()
-                Dim dgOut As Object = FindControl(frmOut, "dg")
+                Dim dgOut As UltraGrid = CType(FindControl(frmOut, "dg"), UltraGrid)
                 WaitFor(Function() dgOut.Rows.Count > 0)
                 Add(lstOut, "CHECKOUT before " & GridColumn(dgOut, "Selected"))
                 CType(FindControl(frmOut, "btnSelect"), Button).PerformClick()
@@ -85,18 +87,23 @@ Module FormsJob
     ''' schedule and prints both boxes; any other window is printed and closed.
     ''' </summary>
     Private Sub Watch(ByVal frmMain As Form, ByVal lstOut As List(Of String))
-        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If frmOpen Is frmMain OrElse frmOpen.MdiParent Is frmMain OrElse Not frmOpen.Visible Then Continue For
-            If TypeOf frmOpen Is frmAssetEdit_V2 Then
-                Dim chkMon As CheckBox = CType(FindControl(frmOpen, "chkWeeklyMon"), CheckBox)
-                Dim chkWed As CheckBox = CType(FindControl(frmOpen, "chkWeeklyWed"), CheckBox)
-                chkMon.Checked = True
-                Dim blnMonFirst As Boolean = chkMon.Checked
-                chkWed.Checked = True
-                Add(lstOut, "EDIT " & CStr(FindControl(frmOpen, "txtAssetNo").Text) & " Mon=" & blnMonFirst & "," & chkMon.Checked & " Wed=" & chkWed.Checked)
-            Else
-                Add(lstOut, "DIALOG " & frmOpen.Text & DialogMessage(frmOpen))
-            End If
+        Dim lstOpen As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot frmMain AndAlso f.MdiParent IsNot frmMain AndAlso f.Visible).ToList()
+        ' Message boxes first: the editor is worked once its Load has run to the end.
+        Dim blnOtherOpen As Boolean = False
+        For Each frmOpen As Form In lstOpen
+            If TypeOf frmOpen Is frmAssetEdit_V2 Then Continue For
+            blnOtherOpen = True
+            Add(lstOut, "DIALOG " & frmOpen.Text & DialogMessage(frmOpen))
+            frmOpen.Close()
+        Next
+        If blnOtherOpen Then Exit Sub
+        For Each frmOpen As Form In lstOpen.Where(Function(f) TypeOf f Is frmAssetEdit_V2)
+            Dim chkMon As CheckBox = CType(FindControl(frmOpen, "chkWeeklyMon"), CheckBox)
+            Dim chkWed As CheckBox = CType(FindControl(frmOpen, "chkWeeklyWed"), CheckBox)
+            chkMon.Checked = True
+            Dim blnMonFirst As Boolean = chkMon.Checked
+            chkWed.Checked = True
+            Add(lstOut, "EDIT " & FindControl(frmOpen, "txtAssetNo").Text & " Mon=" & blnMonFirst & "," & chkMon.Checked & " Wed=" & chkWed.Checked)
             frmOpen.Close()
         Next
     End Sub
@@ -118,9 +125,9 @@ Module FormsJob
     ''' <summary>
     ''' "AssetNo=value" of each row of the grid, in row order.
     ''' </summary>
-    Private Function GridColumn(ByVal dgGrid As Object, ByVal strColumn As String) As String
+    Private Function GridColumn(ByVal dgGrid As UltraGrid, ByVal strColumn As String) As String
         Dim lstCells As New List(Of String)
-        For intRow As Integer = 0 To CInt(dgGrid.Rows.Count) - 1
+        For intRow As Integer = 0 To dgGrid.Rows.Count - 1
             lstCells.Add(CStr(dgGrid.Rows(intRow).Cells("AssetNo").Value) & "=" & CStr(dgGrid.Rows(intRow).Cells(strColumn).Value))
         Next
         Return String.Join("|", lstCells)
