@@ -50,7 +50,26 @@ Namespace My
             ' (the status bar shows the same "Customer")
             g_strCustomer = clsxConfigurations.GetValue("Customer")
             ApplicationVariables.g_strMasterMachine = clsxConfigurations.GetValue("Master Machine")
+            LoadLookups()
         End Sub
+
+        ''' <summary>
+        ''' Fills the description-to-ID lookups that FindReasonID, FindTransactionTypeID and
+        ''' FindConditionID read (mdlGeneralFunctions.vb).
+        ''' </summary>
+        Friend Shared Sub LoadLookups()
+            ApplicationVariables.ReasonsLookup = ReadLookup("SELECT [ReasonDescription], [ReasonID] FROM [eaReason]")
+            ApplicationVariables.TransactionTypeLookup = ReadLookup("SELECT [TransactionTypeDescription], [TransactionTypeID] FROM [eaTransactionTypes]")
+            ApplicationVariables.ConditionLookup = ReadLookup("SELECT [ConditionDescription], [ConditionID] FROM [eaCondition]")
+        End Sub
+
+        Private Shared Function ReadLookup(ByVal strSQL As String) As Dictionary(Of String, Long)
+            Dim dicLookup As New Dictionary(Of String, Long)
+            For Each drRow As DataRow In SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSQL).Tables(0).Rows
+                If Not IsDBNull(drRow(0)) AndAlso Not dicLookup.ContainsKey(CStr(drRow(0))) Then dicLookup.Add(CStr(drRow(0)), CLng(drRow(1)))
+            Next
+            Return dicLookup
+        End Function
 
         Friend Shared Function IsFirstRun() As Boolean
             Dim blnFirstRun As Boolean

@@ -183,9 +183,10 @@ Module ApplicationVariables
 
     Public g_strMenuHeader As String
 
-    Public g_strRegion As String
-    Public g_strZone As String
-    Public g_strSite As String
+    ' The names the main window gives its Region, Zone and Site items (SetSettings)
+    Public g_strRegion As String = "Region"
+    Public g_strZone As String = "Zone"
+    Public g_strSite As String = "Site"
     Public g_strLocation As String
     ''' <summary>
     ''' Held as text, not as a Date, so it must be parsed before any date comparison.
@@ -210,7 +211,8 @@ Module ApplicationVariables
     ''' </summary>
     Public g_guidJobID As Guid
 
-    Public g_strLocationName As String
+    ' The name shown for locations: the main window's Location item and the grids' location columns
+    Public g_strLocationName As String = "Location"
     Public g_strDepartment As String
 
     Public g_strCompanyName As String

@@ -102,8 +102,7 @@ Partial Public Class frmAssetView_V2
                         End If
                     End If
                 Case "Print"
-                    UltraGridPrintDocument1.Grid = dgConsumables
-                    UltraPrintPreviewDialog1.Document = UltraGridPrintDocument1
+                    ' The preview's document prints the consumables grid (designer).
                     UltraPrintPreviewDialog1.ShowDialog()
                 Case "View Transactions"
                     ' Shown only for two customers (Load): as "SAP order Export" or as "Welding Consumables".

@@ -235,7 +235,7 @@ Partial Public Class frmAuto_Job_Emp_Item
         ' This is today at midnight, so the difference counts whole days. For example, if an item
         ' was due back on the 1st and today is the 4th, Days is 3. With the default warning of 1,
         ' 3 > 1 marks it red. An item one day late is not marked.
-        Dim strToday As Date = Format(Now, "dd/MM/yyyy 00:00:00")
+        Dim strToday As Date = Now.Date
         Dim tsDiff As TimeSpan
         Try
             ' Rows from PopulateDGAssets have no AssetDueBackDate column, and a null due date

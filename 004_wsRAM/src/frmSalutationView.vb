@@ -33,7 +33,7 @@ Public Class frmSalutationView
         Try
             Dim ds As DataSet
 
-            ds = clsxSalutation.GetDataSetLikeSort("SalutationName", New SqlParameter("@SalutationName", strSalutation)) 'Pass the sort column
+            ds = clsxSalutation.GetDataSetLikeSort("SalutationName", New SqlParameter("@SalutationName", "%" & strSalutation & "%")) 'Pass the sort column
 
             dg.DataSource = ds
             dg.DataBind()

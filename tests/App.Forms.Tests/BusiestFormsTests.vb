@@ -26,12 +26,12 @@ Public Class BusiestFormsTests
         m_db.Execute("INSERT INTO eaAssetCategory (AssetCategoryDescription) VALUES (N'Tools')")
         m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeModel, AssetTypeIsActive, AssetCategoryID, AssetManufacturerID, CompanyID) SELECT N'Drill', N'Cordless drill', N'D1', 1, AssetCategoryID, 0, 0 FROM eaAssetCategory")
         For Each strAssetNo As String In {"A-100", "A-200"}
-            ' As the editor saves an asset: every text field set, the dates today.
+            ' As the editor saves an asset: every field it reads back set (texts empty, numbers 0, dates today).
             m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetSerialNo, AssetTypeID, LocationID, ConditionID, DepartmentID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, " &
                          "AssetIsMaintained, AssetAdditionalInfo, AssetUserDefined1, AssetUserDefined2, AssetUserDefined3, AssetUserDefined4, AssetUserDefined5, AssetUserDefined6, " &
                          "AssetUserDefined7, AssetUserDefined8, AssetUserDefined9, AssetUserDefined10, AssetUserDefined11, AssetUserDefined12, AssetUserDefined13, AssetUserDefined14, AssetUserDefined15) " &
                          "SELECT N'" & strAssetNo & "', N'S', AssetTypeID, (SELECT LocationID FROM eaLocation), (SELECT ConditionID FROM eaCondition), (SELECT DepartmentID FROM xDepartment), 0, 0, 0, " &
-                         "0, N'i', N'u', N'', N'', N'', N'', N'', N'', N'', N'', 0, GETDATE(), GETDATE(), GETDATE(), GETDATE(), GETDATE() FROM eaAssetType")
+                         "0, N'', N'', N'', N'', N'', N'', N'', 0, 0, 0, 0, GETDATE(), GETDATE(), GETDATE(), GETDATE(), GETDATE() FROM eaAssetType")
         Next
         ' The list opens the editor of this version, with one maintenance schedule per asset.
         m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceVersion', N'2', N'')")
@@ -52,14 +52,14 @@ Public Class BusiestFormsTests
             End If
             astrLines = tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2).TrimEnd(ChrW(13))).ToArray()
             Assert.True(prcJob.ExitCode = 0, tskOut.Result & tskErr.Result)
-            IO.File.WriteAllText("/tmp/formsA/child.txt", tskOut.Result & tskErr.Result) 'DEBUG
         End Using
 
+        ' Message boxes the screens raise on the way ("DIALOG" lines) are not the events' effects.
         Assert.Equal({"VIEW before A-100=False|A-200=False",
                       "VIEW after A-100=True|A-200=True",
                       "EDIT A-100 Mon=True,False Wed=True",
                       "CHECKOUT before A-100=False|A-200=False",
-                      "CHECKOUT after A-100=True|A-200=True"}, astrLines)
+                      "CHECKOUT after A-100=True|A-200=True"}, astrLines.Where(Function(s) Not s.StartsWith("DIALOG ")))
     End Sub
 
 End Class

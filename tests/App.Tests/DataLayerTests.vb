@@ -65,4 +65,21 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    ' Kiosk check-in/out: the names the screens pass resolve through the lookups the start fills
+    ' after login, the same IDs as the tables hold.
+    <Fact>
+    Public Sub StartLookups_ResolveReasonTransactionTypeAndConditionNames()
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Using cmd As New SqlCommand("INSERT INTO [eaReason] ([ReasonDescription]) VALUES (N'Damaged'); INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription]) VALUES (N'Check Out'); INSERT INTO [eaCondition] ([ConditionDescription]) VALUES (N'Good')", scConnection)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Global.My.MyApplication.LoadLookups()
+
+        Assert.Equal(CLng(clseaReason.GetID("Damaged")), FindReasonID("Damaged"))
+        Assert.Equal(CLng(clseaTransactionTypes.GetID("Check Out")), FindTransactionTypeID("Check Out"))
+        Assert.Equal(CLng(clseaCondition.GetID("Good")), FindConditionID("Good"))
+    End Sub
+
 End Class

@@ -101,6 +101,13 @@ namespace Infragistics.Win.UltraWinEditors
 			}
 		}
 
+		/// <summary>The checked item's display text ("" when none is checked).</summary>
+		public override string Text
+		{
+			get { return checkedIndex >= 0 && checkedIndex < items.Count ? items[checkedIndex].DisplayText : ""; }
+			set { }
+		}
+
 		private void BuildButtons()
 		{
 			SuspendLayout();

@@ -1,0 +1,128 @@
+Imports System.Data.SqlClient
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports Xunit
+
+''' <summary>
+''' Starts the SQL Server stand-in (stubs/SqlServer) on a free loopback port with a fresh data
+''' folder, creates the program's database from its own scripts, and runs the jobs (AdminJob) in
+''' processes started from this folder, with a work folder holding the program's settings file.
+''' </summary>
+Public Class AdminDatabase
+    Implements IDisposable
+
+    Private ReadOnly m_prcServer As Process
+    Public ReadOnly Property DataFolder As String
+    Public ReadOnly Property WorkFolder As String
+    Public ReadOnly Property ConnectionString As String
+
+    Public Sub New()
+        Dim strRoot As String = FindRepositoryRoot()
+        Dim strDll As String = Path.Combine(strRoot, "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServer.dll")
+        If Not File.Exists(strDll) Then
+            Using prcBuild As Process = Process.Start(New ProcessStartInfo("dotnet", "build """ & Path.Combine(strRoot, "stubs", "SqlServer") & """ -v q") With {.UseShellExecute = False})
+                prcBuild.WaitForExit()
+            End Using
+        End If
+
+        Dim tlFree As New TcpListener(IPAddress.Loopback, 0)
+        tlFree.Start()
+        Dim intPort As Integer = CType(tlFree.LocalEndpoint, IPEndPoint).Port
+        tlFree.Stop()
+
+        Dim strBase As String = Path.Combine(Path.GetTempPath(), "app-jobs-admin-tests-" & Guid.NewGuid().ToString("N"))
+        DataFolder = Path.Combine(strBase, "sql")
+        WorkFolder = Path.Combine(strBase, "work")
+        Directory.CreateDirectory(DataFolder)
+        m_prcServer = Process.Start(New ProcessStartInfo("dotnet", """" & strDll & """ " & intPort & " """ & DataFolder & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .CreateNoWindow = True})
+        Dim strLine As String = m_prcServer.StandardOutput.ReadLine()
+        If strLine Is Nothing OrElse Not strLine.StartsWith("listening on") Then
+            Throw New InvalidOperationException("SQL Server stand-in did not start: " & strLine & " " & m_prcServer.StandardError.ReadToEnd())
+        End If
+
+        ConnectionString = "Data Source=127.0.0.1," & intPort & ";Initial Catalog=" & ApplicationVariables.gStrDatabaseName & ";User ID=sa;Password=sa;Pooling=false"
+        Dim strScripts As String = Path.Combine(strRoot, "004_wsRAM", "src", "Asset System", "SQL Scripts")
+        ApplicationVariables.gStrCreateDBFilePath = Path.Combine(strScripts, "FensaFen_CreateDatabase.sql")
+        ApplicationVariables.gStrCreateTableFilePath = Path.Combine(strScripts, "FensaFen_CreateTables.sql")
+        Global.My.MyApplication.CreateDatabase(ConnectionString)
+
+        ' The program's settings file, where a Windows path lands under MONO_IOMAP: below the work folder.
+        Dim strSettings As String = Path.Combine(WorkFolder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager")
+        Directory.CreateDirectory(strSettings)
+        File.WriteAllText(Path.Combine(strSettings, "settings.xml"),
+                          "<?xml version=""1.0"" encoding=""utf-8""?>" & vbLf & "<Settings>" & vbLf &
+                          "<ConnectionString>" & ConnectionString & "</ConnectionString>" & vbLf & "<LabelActivate>True</LabelActivate>" & vbLf & "</Settings>" & vbLf)
+    End Sub
+
+    Public Sub Execute(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
+        Using scConnection As New SqlConnection(ConnectionString)
+            scConnection.Open()
+            Using scCommand As New SqlCommand(strSql, scConnection)
+                scCommand.Parameters.AddRange(aspParams)
+                scCommand.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Public Function Scalar(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter) As Object
+        Using scConnection As New SqlConnection(ConnectionString)
+            scConnection.Open()
+            Using scCommand As New SqlCommand(strSql, scConnection)
+                scCommand.Parameters.AddRange(aspParams)
+                Return scCommand.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Runs one job (AdminJob) in a process of its own and returns its "> " lines; fails the test
+    ''' when the job throws or hangs.
+    ''' </summary>
+    Public Function RunJob(ByVal ParamArray astrArgs() As String) As String()
+        Dim strExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.Jobs.Admin.Tests.exe")
+        Dim psiJob As New ProcessStartInfo("mono", """" & strExe & """ " & String.Join(" ", astrArgs.Select(Function(s) """" & s & """"))) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = WorkFolder}
+        psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
+        Using prcJob As Process = Process.Start(psiJob)
+            Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
+            Dim tskErr = prcJob.StandardError.ReadToEndAsync()
+            If Not prcJob.WaitForExit(120000) Then
+                prcJob.Kill()
+                Assert.Fail("the job's screens did not close: " & tskOut.Result)
+            End If
+            Assert.True(prcJob.ExitCode = 0, tskOut.Result & tskErr.Result)
+            Return tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2).TrimEnd(ChrW(13))).ToArray()
+        End Using
+    End Function
+
+    Private Shared Function FindRepositoryRoot() As String
+        Dim diFolder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While diFolder IsNot Nothing AndAlso Not File.Exists(Path.Combine(diFolder.FullName, "Enterprise.sln"))
+            diFolder = diFolder.Parent
+        End While
+        If diFolder Is Nothing Then Throw New DirectoryNotFoundException("Enterprise.sln not found above " & AppDomain.CurrentDomain.BaseDirectory)
+        Return diFolder.FullName
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            If Not m_prcServer.HasExited Then m_prcServer.Kill()
+            m_prcServer.WaitForExit(5000)
+        Catch ex As InvalidOperationException
+        End Try
+        m_prcServer.Dispose()
+        Try
+            Directory.Delete(Path.GetDirectoryName(DataFolder), True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+End Class
+
+<CollectionDefinition("AdminDatabase")>
+Public Class AdminDatabaseCollection
+    Implements ICollectionFixture(Of AdminDatabase)
+End Class

@@ -1,0 +1,276 @@
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Infragistics.Win.UltraWinGrid
+
+''' <summary>
+''' Runs one job of the main window's administration items in a process of its own (so that
+''' Application.StartupPath is this folder, where the program's files are copied): logs in through
+''' frmLogin, opens frmMainParent, clicks the job's explorer item or menu item and works its screens.
+''' Prints "> " lines: what the job's screens show ("GRID ..."), "DIALOG text" for each message box
+''' (answered OK/Yes), "FORM name" for any other window closed unworked.
+''' </summary>
+Module AdminJob
+
+    Private ReadOnly m_lstOut As New List(Of String)
+    ' Handlers for the next modal windows, in the order they open.
+    Private ReadOnly m_quHandlers As New Queue(Of Action(Of Form))
+    Private ReadOnly m_hsSeen As New HashSet(Of Form)
+    Private m_frmMain As frmMainParent
+
+    Function Main(ByVal astrArgs() As String) As Integer
+        Dim exUi As Exception = Nothing
+        ' The screens run on their own thread, so a window left open ends the job instead of hanging it.
+        Dim thUi As New Thread(Sub() exUi = RunJob(astrArgs)) With {.IsBackground = True}
+        thUi.SetApartmentState(ApartmentState.STA)
+        thUi.Start()
+        Dim blnDone As Boolean = thUi.Join(TimeSpan.FromSeconds(90))
+        SyncLock m_lstOut
+            For Each strLine As String In m_lstOut
+                Console.WriteLine("> " & strLine)
+            Next
+        End SyncLock
+        If Not blnDone Then
+            Console.WriteLine("> TIMEOUT")
+            Return 2
+        End If
+        If exUi IsNot Nothing Then
+            Console.WriteLine("> ERROR " & exUi.ToString().Replace(vbLf, " "))
+            Return 1
+        End If
+        Return 0
+    End Function
+
+    Private Function RunJob(ByVal astrArgs() As String) As Exception
+        Try
+            Using tmrWatch As New System.Windows.Forms.Timer With {.Interval = 100}
+                AddHandler tmrWatch.Tick, AddressOf Watch
+                tmrWatch.Start()
+                Select Case astrArgs(0)
+                    Case "login" : Login(astrArgs(1), astrArgs(2))
+                    Case Else
+                        If Not Login("admin", "admin") Then Throw New InvalidOperationException("admin could not log in")
+                        m_frmMain = New frmMainParent
+                        m_frmMain.Show()
+                        Application.DoEvents()
+                        Select Case astrArgs(0)
+                            Case "lookup" : Lookup(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7), astrArgs(8))
+                        End Select
+                        m_frmMain.Close()
+                End Select
+                tmrWatch.Stop()
+            End Using
+            Return Nothing
+        Catch ex As Exception
+            Return ex
+        End Try
+    End Function
+
+#Region " Jobs "
+
+    ''' <summary>
+    ''' The login window as the start shows it: name, password, OK. Prints "LOGIN name ok|refused".
+    ''' </summary>
+    Private Function Login(ByVal strUser As String, ByVal strPassword As String) As Boolean
+        Using frmLog As New frmLogin(True, False)
+            Expect(Sub(f)
+                       Fill(f, "txtUserName=" & strUser & ";txtPassword=" & strPassword)
+                       Button(f, "OK").PerformClick()
+                   End Sub)
+            frmLog.ShowDialog()
+        End Using
+        Dim blnOk As Boolean = ApplicationVariables.gResult > 0
+        Add("LOGIN " & strUser & " " & If(blnOk, "ok", "refused"))
+        Return blnOk
+    End Function
+
+    ''' <summary>
+    ''' A look-up list from the explorer bar: its own fields set (a parent picked), "Add" with the add fields, "Edit" on the row showing
+    ''' strEditRow with the edit fields, "Delete" on the row showing strDeleteRow (each skipped when
+    ''' empty); the edit window is saved with its button strSave. Prints the grid after each.
+    ''' </summary>
+    Private Sub Lookup(ByVal strGroup As String, ByVal strItem As String, ByVal strSave As String, ByVal strViewFields As String, ByVal strAddFields As String,
+                       ByVal strEditRow As String, ByVal strEditFields As String, ByVal strDeleteRow As String)
+        Dim frmView As Form = OpenItem(strGroup, strItem)
+        Dim dg As UltraGrid = Grid(frmView)
+        Fill(frmView, strViewFields)
+        If strAddFields <> "" Then
+            Expect(Sub(f) FillAndSave(f, strAddFields, strSave))
+            Button(frmView, "Add").PerformClick()
+            PrintGrid("ADD", dg)
+        End If
+        If strEditRow <> "" Then
+            SelectRow(dg, strEditRow)
+            Expect(Sub(f) FillAndSave(f, strEditFields, strSave))
+            Button(frmView, "Edit").PerformClick()
+            PrintGrid("EDIT", dg)
+        End If
+        If strDeleteRow <> "" Then
+            SelectRow(dg, strDeleteRow)
+            Button(frmView, "Delete").PerformClick()
+            PrintGrid("DELETE", dg)
+        End If
+        frmView.Close()
+    End Sub
+
+#End Region
+
+#Region " Screens "
+
+    ''' <summary>
+    ''' Clicks the item's button on the main window's explorer bar (opening its group first) and
+    ''' returns the child window it opened.
+    ''' </summary>
+    Private Function OpenItem(ByVal strGroup As String, ByVal strItem As String) As Form
+        Dim ctlBar As Control = m_frmMain.UltraExplorerBar1
+        Application.DoEvents()
+        Dim btnItem As Button = Button(ctlBar, strItem, False)
+        If btnItem Is Nothing Then
+            Button(ctlBar, strGroup).PerformClick()
+            Application.DoEvents()
+            btnItem = Button(ctlBar, strItem)
+        End If
+        btnItem.PerformClick()
+        Application.DoEvents()
+        If m_frmMain.ActiveMdiChild Is Nothing Then Throw New InvalidOperationException(strItem & " opened no window")
+        Return m_frmMain.ActiveMdiChild
+    End Function
+
+    Private Sub FillAndSave(ByVal frmEdit As Form, ByVal strFields As String, ByVal strSave As String)
+        Fill(frmEdit, strFields)
+        Dim actlSave() As Control = frmEdit.Controls.Find(strSave, True)
+        If actlSave.Length > 0 AndAlso TypeOf actlSave(0) Is Button Then
+            CType(actlSave(0), Button).PerformClick()
+        Else
+            Button(frmEdit, strSave).PerformClick()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Sets "name=value;..." on the window's controls as a person would: ticks boxes, picks the
+    ''' combo entry showing the value, types the rest.
+    ''' </summary>
+    Private Sub Fill(ByVal frmEdit As Form, ByVal strFields As String)
+        For Each strField As String In strFields.Split(";"c)
+            If strField = "" Then Continue For
+            Dim intEq As Integer = strField.IndexOf("="c)
+            Dim strName As String = strField.Substring(0, intEq)
+            Dim strValue As String = strField.Substring(intEq + 1)
+            Dim actlFound() As Control = frmEdit.Controls.Find(strName, True)
+            If actlFound.Length = 0 Then Throw New InvalidOperationException(strName & " not found on " & frmEdit.Name)
+            Dim ctl As Control = actlFound(0)
+            If TypeOf ctl Is CheckBox Then
+                CType(ctl, CheckBox).Checked = CBool(strValue)
+            ElseIf TypeOf ctl Is ComboBox Then
+                Dim cb As ComboBox = CType(ctl, ComboBox)
+                Dim intIndex As Integer = cb.FindStringExact(strValue)
+                If intIndex >= 0 Then cb.SelectedIndex = intIndex Else cb.Text = strValue
+            ElseIf TypeOf ctl Is DateTimePicker Then
+                CType(ctl, DateTimePicker).Value = CDate(strValue)
+            Else
+                ctl.Text = strValue
+            End If
+        Next
+    End Sub
+
+    Private Function Grid(ByVal frmView As Form) As UltraGrid
+        Return CType(frmView.Controls.Find("dg", True)(0), UltraGrid)
+    End Function
+
+    Private Sub SelectRow(ByVal dg As UltraGrid, ByVal strText As String)
+        For intRow As Integer = 0 To dg.Rows.Count - 1
+            For Each objCell As Object In RowValues(dg.Rows(intRow))
+                If CStr(objCell) = strText Then
+                    dg.ActiveRow = dg.Rows(intRow)
+                    Exit Sub
+                End If
+            Next
+        Next
+        Throw New InvalidOperationException("no row shows " & strText)
+    End Sub
+
+    Private Function RowValues(ByVal drRow As UltraGridRow) As List(Of String)
+        Dim lstValues As New List(Of String)
+        For Each ugcColumn As UltraGridColumn In drRow.Band.Columns
+            If ugcColumn.Hidden Then Continue For
+            Dim objValue As Object = drRow.Cells(ugcColumn.Key).Value
+            lstValues.Add(If(objValue Is Nothing OrElse IsDBNull(objValue), "", CStr(objValue)))
+        Next
+        Return lstValues
+    End Function
+
+    ''' <summary>
+    ''' "GRID step: a|b|c" per row, the visible columns in order.
+    ''' </summary>
+    Private Sub PrintGrid(ByVal strStep As String, ByVal dg As UltraGrid)
+        For intRow As Integer = 0 To dg.Rows.Count - 1
+            Add("GRID " & strStep & ": " & String.Join("|", RowValues(dg.Rows(intRow))))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The button with this caption (an action bar's item or a plain button).
+    ''' </summary>
+    Private Function Button(ByVal ctlParent As Control, ByVal strText As String, Optional ByVal blnRequired As Boolean = True) As Button
+        Dim btnFound As Button = FindButton(ctlParent, strText)
+        If btnFound Is Nothing AndAlso blnRequired Then Throw New InvalidOperationException("no button " & strText & " on " & ctlParent.Name)
+        Return btnFound
+    End Function
+
+    Private Function FindButton(ByVal ctlParent As Control, ByVal strText As String) As Button
+        For Each ctl As Control In ctlParent.Controls
+            If TypeOf ctl Is Button AndAlso (ctl.Text = strText OrElse ctl.Text.Replace("&", "") = strText) Then Return CType(ctl, Button)
+            Dim btnFound As Button = FindButton(ctl, strText)
+            If btnFound IsNot Nothing Then Return btnFound
+        Next
+        Return Nothing
+    End Function
+
+#End Region
+
+#Region " Watching the windows "
+
+    Private Sub Expect(ByVal actHandler As Action(Of Form))
+        m_quHandlers.Enqueue(actHandler)
+    End Sub
+
+    ''' <summary>
+    ''' Answers message boxes (OK or Yes) and hands each other new modal window to the next expected
+    ''' handler; a window nobody expects is closed.
+    ''' </summary>
+    Private Sub Watch(ByVal sender As Object, ByVal e As EventArgs)
+        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If frmOpen Is m_frmMain OrElse frmOpen.IsMdiChild OrElse Not frmOpen.Visible OrElse Not frmOpen.Modal Then Continue For
+            If m_hsSeen.Contains(frmOpen) Then Continue For
+            m_hsSeen.Add(frmOpen)
+            Dim strMessage As String = DialogMessage(frmOpen)
+            If strMessage IsNot Nothing Then
+                Add("DIALOG " & frmOpen.Text & ": " & strMessage)
+                Dim btnAnswer As Button = If(FindButton(frmOpen, "OK"), FindButton(frmOpen, "Yes"))
+                If btnAnswer IsNot Nothing Then btnAnswer.PerformClick() Else frmOpen.Close()
+            ElseIf m_quHandlers.Count > 0 Then
+                m_quHandlers.Dequeue()(frmOpen)
+            Else
+                Add("FORM " & frmOpen.Name)
+                frmOpen.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The message of a message box (Mono keeps it in a field of its dialog form); Nothing for other windows.
+    ''' </summary>
+    Private Function DialogMessage(ByVal frmDialog As Form) As String
+        Dim fiText As Reflection.FieldInfo = frmDialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If fiText Is Nothing Then Return Nothing
+        Return CStr(fiText.GetValue(frmDialog))
+    End Function
+
+    Private Sub Add(ByVal strLine As String)
+        SyncLock m_lstOut
+            m_lstOut.Add(strLine)
+        End SyncLock
+    End Sub
+
+#End Region
+
+End Module

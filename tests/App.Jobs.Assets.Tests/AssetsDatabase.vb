@@ -1,0 +1,161 @@
+Imports System.Data.SqlClient
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports Xunit
+
+''' <summary>
+''' Starts the SQL Server stand-in (stubs/SqlServer) on a free loopback port with a fresh data
+''' folder, creates the program's database from its own scripts (FensaFen_CreateDatabase.sql on
+''' master, FensaFen_CreateTables.sql on the new catalog) and seeds the look-up rows the asset
+''' screens pick from: region North, zone Z1, site Depot with locations Store and Yard, condition
+''' Good, department Works, category Tools, asset type Drill, employee Smith of Head Office.
+''' </summary>
+Public Class AssetsDatabase
+    Implements IDisposable
+
+    Private ReadOnly m_prcServer As Process
+    Private ReadOnly m_strDataFolder As String
+    Public ReadOnly Property ConnectionString As String
+
+    Public Sub New()
+        Dim strRoot As String = FindRepositoryRoot()
+        Dim strDll As String = Path.Combine(strRoot, "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServer.dll")
+        If Not File.Exists(strDll) Then Run("dotnet", "build """ & Path.Combine(strRoot, "stubs", "SqlServer") & """ -v q")
+
+        Dim tlFree As New TcpListener(IPAddress.Loopback, 0)
+        tlFree.Start()
+        Dim intPort As Integer = CType(tlFree.LocalEndpoint, IPEndPoint).Port
+        tlFree.Stop()
+
+        m_strDataFolder = Path.Combine(Path.GetTempPath(), "app-jobs-assets-tests-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(m_strDataFolder)
+        m_prcServer = Process.Start(New ProcessStartInfo("dotnet", """" & strDll & """ " & intPort & " """ & m_strDataFolder & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .CreateNoWindow = True})
+        Dim strLine As String = m_prcServer.StandardOutput.ReadLine()
+        If strLine Is Nothing OrElse Not strLine.StartsWith("listening on") Then
+            Throw New InvalidOperationException("SQL Server stand-in did not start: " & strLine & " " & m_prcServer.StandardError.ReadToEnd())
+        End If
+
+        Dim strScripts As String = Path.Combine(strRoot, "004_wsRAM", "src", "Asset System", "SQL Scripts")
+        Dim strServer As String = "Data Source=127.0.0.1," & intPort & ";User ID=sa;Password=sa;Pooling=false;"
+        Execute(strServer & "Initial Catalog=master", File.ReadAllText(Path.Combine(strScripts, "FensaFen_CreateDatabase.sql")))
+        ConnectionString = strServer & "Initial Catalog=CyrofenAssetConsumableManagement"
+        Execute(ConnectionString, File.ReadAllText(Path.Combine(strScripts, "FensaFen_CreateTables.sql")))
+
+        Execute("INSERT INTO eaRegion (RegionName) VALUES (N'North')")
+        Execute("INSERT INTO eaZone (ZoneName, RegionID) SELECT N'Z1', RegionID FROM eaRegion")
+        Execute("INSERT INTO eaSite (SiteName, SiteDescription, ZoneID) SELECT N'Depot', N'Depot', ZoneID FROM eaZone")
+        Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'Store', N'Store', 1, SiteID FROM eaSite")
+        Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'Yard', N'Yard', 1, SiteID FROM eaSite")
+        Execute("INSERT INTO eaCondition (ConditionDescription, ConditionIsActive) VALUES (N'Good', 1)")
+        Execute("INSERT INTO xDepartment (DepartmentName) VALUES (N'Works')")
+        Execute("INSERT INTO eaAssetCategory (AssetCategoryDescription) VALUES (N'Tools')")
+        Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeModel, AssetTypeCheckoutLength, AssetTypeIsActive, AssetCategoryID, AssetManufacturerID, CompanyID) " &
+                "SELECT N'Drill', N'Cordless drill', N'D1', 30, 1, AssetCategoryID, 0, 0 FROM eaAssetCategory")
+        Execute("INSERT INTO xCompanyTypes (CompanyTypeName, CompanyTypeShow) VALUES (N'Internal', 1)")
+        Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'HO', N'Head Office', 1, CompanyTypeID FROM xCompanyTypes")
+        Execute("INSERT INTO xContacts (ContactCode, ContactFirstName, ContactLastName, ContactIsActive, ContactIsEmployee, CompanyID, DepartmentID) " &
+                "SELECT N'E1', N'Sam', N'Smith', 1, 1, CompanyID, (SELECT DepartmentID FROM xDepartment) FROM xCompanies")
+    End Sub
+
+    Public Sub Execute(ByVal strConnection As String, ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
+        Using scConnection As New SqlConnection(strConnection)
+            scConnection.Open()
+            Using scCommand As New SqlCommand(strSql, scConnection)
+                scCommand.Parameters.AddRange(aspParams)
+                scCommand.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Public Sub Execute(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
+        Execute(ConnectionString, strSql, aspParams)
+    End Sub
+
+    ''' <summary>
+    ''' The first column of the first row, or Nothing when there is no row.
+    ''' </summary>
+    Public Function Scalar(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter) As Object
+        Using scConnection As New SqlConnection(ConnectionString)
+            scConnection.Open()
+            Using scCommand As New SqlCommand(strSql, scConnection)
+                scCommand.Parameters.AddRange(aspParams)
+                Dim objValue As Object = scCommand.ExecuteScalar()
+                If objValue Is DBNull.Value Then Return Nothing
+                Return objValue
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' An asset of type Drill at a location of the Depot, as the asset editor saves one (the fields
+    ''' it reads back set: texts empty, numbers 0, dates today).
+    ''' </summary>
+    Public Sub AddAsset(ByVal strAssetNo As String, ByVal strLocation As String, Optional ByVal blnCheckedOut As Boolean = False)
+        Execute("INSERT INTO eaAsset (AssetNo, AssetSerialNo, AssetTypeID, LocationID, ConditionID, DepartmentID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, " &
+                "AssetIsMaintained, AssetAdditionalInfo, AssetUserDefined1, AssetUserDefined2, AssetUserDefined3, AssetUserDefined4, AssetUserDefined5, AssetUserDefined6, " &
+                "AssetUserDefined7, AssetUserDefined8, AssetUserDefined9, AssetUserDefined10, AssetUserDefined11, AssetUserDefined12, AssetUserDefined13, AssetUserDefined14, AssetUserDefined15) " &
+                "SELECT @AssetNo, N'S-' + @AssetNo, AssetTypeID, (SELECT LocationID FROM eaLocation WHERE LocationName = @Location), (SELECT ConditionID FROM eaCondition), " &
+                "(SELECT DepartmentID FROM xDepartment), 0, 0, @CheckedOut, 0, N'', N'', N'', N'', N'', N'', N'', 0, 0, 0, 0, GETDATE(), GETDATE(), GETDATE(), GETDATE(), GETDATE() FROM eaAssetType",
+                New SqlParameter("@AssetNo", strAssetNo), New SqlParameter("@Location", strLocation), New SqlParameter("@CheckedOut", blnCheckedOut))
+    End Sub
+
+    ''' <summary>
+    ''' Runs one job of AssetJobs in a process started from this folder, as the program is started
+    ''' from its own (Application.StartupPath), and returns its "> " lines.
+    ''' </summary>
+    Public Function RunJob(ByVal ParamArray astrJob() As String) As String()
+        Dim strExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.Jobs.Assets.Tests.exe")
+        Dim strArgs As String = """" & strExe & """ """ & ConnectionString & """ " & String.Join(" ", astrJob.Select(Function(s) """" & s & """"))
+        Dim psiJob As New ProcessStartInfo("mono", strArgs) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
+            .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
+        Using prcJob As Process = Process.Start(psiJob)
+            Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
+            Dim tskErr = prcJob.StandardError.ReadToEndAsync()
+            If Not prcJob.WaitForExit(120000) Then
+                prcJob.Kill()
+                Assert.Fail("the job's screens did not close: " & String.Join(" ", astrJob))
+            End If
+            Assert.True(prcJob.ExitCode = 0, tskOut.Result & tskErr.Result)
+            Return tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2).TrimEnd(ChrW(13))).ToArray()
+        End Using
+    End Function
+
+    Private Shared Function FindRepositoryRoot() As String
+        Dim diFolder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While diFolder IsNot Nothing AndAlso Not File.Exists(Path.Combine(diFolder.FullName, "Enterprise.sln"))
+            diFolder = diFolder.Parent
+        End While
+        If diFolder Is Nothing Then Throw New DirectoryNotFoundException("Enterprise.sln not found above " & AppDomain.CurrentDomain.BaseDirectory)
+        Return diFolder.FullName
+    End Function
+
+    Private Shared Sub Run(ByVal strFile As String, ByVal strArguments As String)
+        Using prcBuild As Process = Process.Start(New ProcessStartInfo(strFile, strArguments) With {.UseShellExecute = False})
+            prcBuild.WaitForExit()
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            If Not m_prcServer.HasExited Then m_prcServer.Kill()
+            m_prcServer.WaitForExit(5000)
+        Catch ex As InvalidOperationException
+        End Try
+        m_prcServer.Dispose()
+        Try
+            Directory.Delete(m_strDataFolder, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+End Class
+
+<CollectionDefinition("AssetsDatabase")>
+Public Class AssetsDatabaseCollection
+    Implements ICollectionFixture(Of AssetsDatabase)
+End Class

@@ -1,0 +1,86 @@
+Imports System.IO
+Imports System.IO.Compression
+Imports System.Net
+Imports System.Net.Sockets
+Imports Handheld
+Imports Valtatia.BinarySerialization
+Imports Xunit
+
+' The row versions a handheld sends after its records (MobileSync's TableDownloadRowVersion).
+Public Class RowVersionRecord
+    Public Property ID As Guid
+    Public Property Version As ULong
+End Class
+
+''' <summary>
+''' The handheld sync that the main window starts (InitialiseSync: MobileSync over Bluetooth), with
+''' the handheld stand-in on the other end of the Bluetooth stand-in's loopback port.
+''' </summary>
+<Collection("SyncServers")>
+Public Class HandheldSyncTests
+
+    Private ReadOnly m_servers As SyncServers
+
+    Public Sub New(ByVal servers As SyncServers)
+        m_servers = servers
+        ApplicationVariables.gConnectionString = servers.ConnectionString
+    End Sub
+
+    <Fact>
+    Public Sub Handheld_DownloadsTheActiveConditionsAndUploadsAJob()
+        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO eaCondition (ConditionDescription, ConditionIsActive) VALUES (N'Good', 1), (N'Retired', 0)")
+        Dim objJob As New DbJJob With {.JobNumber = "J-100", .JobDate = New Date(2024, 5, 1), .JobIsActive = True, .JobDescription = "Site survey", .JobGuid = Guid.NewGuid()}
+        Dim mbUpload As New MultiBlock
+        mbUpload.EnqueueBlock(BinarySerializer.Serialize(New List(Of DbJJob) From {objJob}))
+        mbUpload.EnqueueBlock(BinarySerializer.Serialize(New List(Of RowVersionRecord)))
+
+        Dim intPort As Integer = SyncServers.FreePort()
+        Environment.SetEnvironmentVariable("BLUETOOTH_LOOPBACK_PORT", intPort.ToString())
+        ' The handhelds synchronise through the desktop, not via the web service ("0")
+        ApplicationVariables.gSyncMethod = ""
+
+        Dim abytConditions(), abytJobs() As Byte
+        Using frmMain As frmMainParent = MainWindow.Open()
+            Assert.Equal("Bluetooth: Bluetooth Listening...", frmMain.tslBluetoothSyncStatus.Text)
+            Dim tskDevice = Task.Run(
+                Sub()
+                    Using tcDevice As New TcpClient()
+                        tcDevice.Connect(IPAddress.Loopback, intPort)
+                        Using hdDevice As New HandheldDevice(tcDevice.GetStream()) With {.Timeout = 10000}
+                            abytConditions = hdDevice.Download("Condition", New Byte() {})
+                            abytJobs = hdDevice.Upload("Job", Compress(mbUpload.Serialize()))
+                        End Using
+                    End Using
+                End Sub)
+            Assert.True(MainWindow.WaitFor(Function() tskDevice.IsCompleted, 60), "the handheld's sync did not finish")
+            tskDevice.Wait()
+            frmMain.Close()
+        End Using
+
+        Console.WriteLine("DBG " & abytConditions.Length & " " & abytJobs.Length)
+        Assert.Equal({"Good"}, BinarySerializer.Deserialize(Of DbCondition)(Decompress(abytConditions)).Select(Function(c) c.ConditionDescription))
+        Dim objSaved As DbJJob = BinarySerializer.Deserialize(Of DbJJob)(Decompress(abytJobs)).Single()
+        Assert.Equal(objJob.JobGuid, objSaved.JobGuid)
+        Assert.Equal(CLng(m_servers.Scalar(m_servers.ConnectionString, "SELECT JobID FROM jJobs WHERE JobNumber = 'J-100'")), objSaved.JobID)
+    End Sub
+
+    ' Deflate, as the handheld and MobileSync pack their data.
+    Private Shared Function Compress(ByVal abytData As Byte()) As Byte()
+        Using msOutput As New MemoryStream
+            Using dsCompress As New DeflateStream(msOutput, CompressionMode.Compress)
+                dsCompress.Write(abytData, 0, abytData.Length)
+            End Using
+            Return msOutput.ToArray
+        End Using
+    End Function
+
+    Private Shared Function Decompress(ByVal abytData As Byte()) As Byte()
+        Using dsCompress As New DeflateStream(New MemoryStream(abytData), CompressionMode.Decompress)
+            Using msOutput As New MemoryStream
+                dsCompress.CopyTo(msOutput)
+                Return msOutput.ToArray
+            End Using
+        End Using
+    End Function
+
+End Class

@@ -1,0 +1,49 @@
+Imports System.Data.SqlClient
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' Mobility > Device Connect on the main window: frmSync_V2 pulls the head office's data through
+''' the head-office web service (configurations EnableSyncToHQ and SyncHQURL) and closes itself.
+''' </summary>
+<Collection("SyncServers")>
+Public Class WebServiceSyncTests
+
+    Private ReadOnly m_servers As SyncServers
+
+    Public Sub New(ByVal servers As SyncServers)
+        m_servers = servers
+        ApplicationVariables.gConnectionString = servers.ConnectionString
+    End Sub
+
+    <Fact>
+    Public Sub DeviceConnect_BringsTheHeadOfficeLocationsAndAssets()
+        Dim strHQ As String = m_servers.HQConnectionString
+        m_servers.Execute(strHQ, "INSERT INTO eaRegion (RegionName, RegionDescription, RegionIsActive) VALUES (N'North', N'North region', 1)")
+        m_servers.Execute(strHQ, "INSERT INTO eaZone (RegionID, ZoneName, ZoneDescription, ZoneIsActive) SELECT RegionID, N'Coast', N'Coast zone', 1 FROM eaRegion")
+        m_servers.Execute(strHQ, "INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID) SELECT N'Depot', N'Depot site', 1, ZoneID FROM eaZone")
+        m_servers.Execute(strHQ, "INSERT INTO eaLocation (SiteID, LocationName, LocationDescription, LocationIsActive) SELECT SiteID, N'Shelf 1', N'Shelf 1', 1 FROM eaSite")
+        m_servers.Execute(strHQ, "INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeIsActive) VALUES (N'Drill', N'Cordless drill', 1)")
+        For Each strAssetNo As String In {"HQ-1", "HQ-2"}
+            m_servers.Execute(strHQ, "INSERT INTO eaAsset (AssetNo, AssetTypeID, LocationID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, AssetIsMaintained) " &
+                              "SELECT @AssetNo, AssetTypeID, (SELECT LocationID FROM eaLocation), 0, 0, 0, 0 FROM eaAssetType", New SqlParameter("@AssetNo", strAssetNo))
+        Next
+        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'EnableSyncToHQ', N'True', N''), (N'SyncHQURL', @Url, N'')",
+                          New SqlParameter("@Url", m_servers.WebServiceUrl))
+
+        ' Device Connect shows when the handhelds synchronise via the web service (SynchronizationMethod "0")
+        ApplicationVariables.gSyncMethod = "0"
+        Using frmMain As frmMainParent = MainWindow.Open()
+            MainWindow.ClickExplorerItem(frmMain.UltraExplorerBar1, "Mobility", "Device Connect")
+            Dim frmSync As frmSync_V2 = frmMain.MdiChildren.OfType(Of frmSync_V2)().Single()
+            Assert.True(MainWindow.WaitFor(Function() frmSync.IsDisposed, 90), "the sync did not finish")
+            frmMain.Close()
+        End Using
+
+        Assert.Equal("North|Coast|Depot|Shelf 1", m_servers.Scalar(m_servers.ConnectionString,
+            "SELECT eaRegion.RegionName + '|' + eaZone.ZoneName + '|' + eaSite.SiteName + '|' + eaLocation.LocationName FROM eaLocation " &
+            "INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON eaZone.RegionID = eaRegion.RegionID"))
+        Assert.Equal(2, CInt(m_servers.Scalar(m_servers.ConnectionString, "SELECT COUNT(*) FROM eaAsset WHERE AssetNo IN (N'HQ-1', N'HQ-2')")))
+    End Sub
+
+End Class
