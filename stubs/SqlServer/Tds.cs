@@ -476,6 +476,8 @@ static class Conv
     public static long? ToLong(object v) => v switch
     {
         null => null, long l => l, double d => (long)d,
+        // SQL Server converts an empty or blank string to 0 for the integer types.
+        string s when s.Trim().Length == 0 => 0,
         string s => long.TryParse(s.Trim(), NumberStyles.Integer, CultureInfo.InvariantCulture, out var l) ? l : double.TryParse(s, NumberStyles.Float, CultureInfo.InvariantCulture, out var d) ? (long)d : null,
         byte[] b => b.Length == 0 ? 0 : b.Aggregate(0L, (a, x) => (a << 8) | x),
         _ => null,
@@ -489,6 +491,7 @@ static class Conv
     public static double? ToDouble(object v) => v switch
     {
         null => null, long l => l, double d => d,
+        string s when s.Trim().Length == 0 => 0,
         string s => double.TryParse(s, NumberStyles.Float, CultureInfo.InvariantCulture, out var d) ? d : null,
         _ => null,
     };
