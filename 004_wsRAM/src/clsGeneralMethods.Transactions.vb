@@ -6,9 +6,11 @@ Namespace ZenlaRixBusinessFramework.DatabaseConfiguration
     Partial Public Class clsGeneralMethods
 
         ''' <summary>
-        ''' Stores the due-back date of a checked-out asset.
+        ''' Marks the asset checked out and stores its due-back date (the check-out screens call this
+        ''' before logging the check-out; check-in clears the flag itself).
         ''' </summary>
         Public Shared Function SaveDateCheckedOut(ByVal lngAssetID As Long, ByVal dateDueBack As Date) As Boolean
+            clseaAsset.Update(lngAssetID, New SqlParameter("@AssetIsCheckedOut", True))
             Return clsDatabaseFunctions.AssetUpdateDateDueBack(lngAssetID, dateDueBack)
         End Function
 

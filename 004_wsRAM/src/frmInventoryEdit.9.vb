@@ -151,6 +151,9 @@ Partial Public Class frmInventoryEdit
 
         ' An empty setting hides label printing. Any other text must be something CBool accepts,
         ' such as "True", "False" or a number. Otherwise Load fails here.
+        ' This editor's bar has no "Asset" group with a Print Label item (its first group is
+        ' "Consumable": Save, Exit), so the toggle applies only where the bar has one.
+        If lstbarAction.Groups.Cast(Of Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup)().Any(Function(g) g.Key = "Asset") Then
         If String.IsNullOrEmpty(Settings.LabelActivate) Then
             lstbarAction.Groups("Asset").Items("Print Label").Visible = False
         Else
@@ -159,6 +162,7 @@ Partial Public Class frmInventoryEdit
             Else
                 lstbarAction.Groups("Asset").Items("Print Label").Visible = True
             End If
+        End If
         End If
         ' The shared strings are copied, then cleared, so each value is used by one opening of the
         ' form only.

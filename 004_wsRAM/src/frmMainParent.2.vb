@@ -210,6 +210,8 @@ Partial Public Class frmMainParent
 
         ' Items are looked up by key, so later code can still find "Region", "Site" and the rest
         ' after their text is replaced with the configured names.
+        ' The name this installation gives locations (configuration "Location", as frmReportConsumable reads it)
+        g_strLocationName = clsxConfigurations.GetValue("Location")
         Me.UltraExplorerBar1.Groups(Menu.Location).Items("Region").Text = g_strRegion
         Me.UltraExplorerBar1.Groups(Menu.Location).Items("Zone").Text = g_strZone
         Me.UltraExplorerBar1.Groups(Menu.Location).Items("Site").Text = g_strSite

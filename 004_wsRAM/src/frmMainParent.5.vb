@@ -57,7 +57,7 @@ Partial Public Class frmMainParent
 
         End If
     End Sub
-    Private Sub DesktopAlert_Transit(ByVal sender As System.Object, ByVal e As Infragistics.Win.Misc.DesktopAlertLinkClickedEventArgs)
+    Private Sub DesktopAlert_Transit(ByVal sender As System.Object, ByVal e As Infragistics.Win.Misc.DesktopAlertLinkClickedEventArgs) Handles DesktopAlertTransit.DesktopAlertLinkClicked
         ' ShowDialog blocks, so the location stage starts only after the user closes this dialog.
         ' It passes True where the location path passes False.
         Dim fInternal As New frmImportTransferFiles(m_ds, True)
@@ -503,7 +503,7 @@ Partial Public Class frmMainParent
             End If
         Next
     End Sub
-    Private Sub DesktopAlert_Location(ByVal sender As System.Object, ByVal e As Infragistics.Win.Misc.DesktopAlertLinkClickedEventArgs)
+    Private Sub DesktopAlert_Location(ByVal sender As System.Object, ByVal e As Infragistics.Win.Misc.DesktopAlertLinkClickedEventArgs) Handles DesktopAlertLocation.DesktopAlertLinkClicked
         ' This is the same table as the transit path, passed with False instead of True.
         Dim fInternal As New frmImportTransferFiles(m_ds, False)
         fInternal.ShowDialog()

@@ -218,8 +218,18 @@ Partial Public Class frmMainParent
         bg_CalibrationImport_Start()
     End Sub
 
+    ''' <summary>
+    ''' The head office's menu (shown only there): frmSync_V2 uploads this database to the head-office web service.
+    ''' </summary>
     Private Sub SynchDataToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SynchDataToolStripMenuItem.Click
-        If Not bgSynch.IsBusy Then bgSynch_Start()
+        ShowChild(New frmSync_V2)
+    End Sub
+
+    ''' <summary>
+    ''' Names the sync method; while the handhelds synchronise via the web service it runs that sync, as Device Connect does.
+    ''' </summary>
+    Private Sub SynchMethodToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SynchMethodToolStripMenuItem.Click
+        If ApplicationVariables.gSyncMethod = "0" Then ShowChild(New frmSync_V2)
     End Sub
 
 #End Region
@@ -344,8 +354,13 @@ Partial Public Class frmMainParent
                 Case "Launch Labeler" : LaunchLabeler()
                 Case "Browse to Label File" : BrowseLabelFile()
 
-                ' Contacts (frmCompanyView lists every company type)
-                Case "Companies", "Customers", "Employees", "Manufacturers", "Suppliers", "Contacts", "Vendors"
+                ' Contacts: frmCompanyView keeps to the company type gCompanyType names (employees work for
+                ' the Internal companies); the others list every type
+                Case "Customers" : gCompanyType = "Customer" : ShowChild(New frmCompanyView(Me))
+                Case "Employees" : gCompanyType = "Internal" : ShowChild(New frmCompanyView(Me))
+                Case "Manufacturers" : gCompanyType = "Manufacturer" : ShowChild(New frmCompanyView(Me))
+                Case "Suppliers" : gCompanyType = "Supplier" : ShowChild(New frmCompanyView(Me))
+                Case "Companies", "Contacts", "Vendors"
                     ShowChild(New frmCompanyView(Me))
 
                 ' Application Setup

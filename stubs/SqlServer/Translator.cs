@@ -510,7 +510,8 @@ static class Translator
             if (e.Count >= 3 && e[^2].Is("AS")) e = e.GetRange(0, e.Count - 2);
             else if (e.Count >= 2 && (e[^1].T == TT.Word || e[^1].T == TT.Str) && !e[^2].IsOp(".") && (e[^2].T is TT.Word or TT.Num or TT.Var or TT.Str || e[^2].IsOp(")")) && !e[^2].Is("DISTINCT")) e = e.GetRange(0, e.Count - 1);
             else if (e.Count >= 3 && e[1].IsOp("=") && e[0].T == TT.Word) e = e.GetRange(2, e.Count - 2);
-            bool plainColumn = e.Count == 1 && e[0].T == TT.Word || e.Count == 3 && e[1].IsOp(".") && e[2].T == TT.Word;
+            bool plainColumn = e.Count == 1 && e[0].T == TT.Word || e.Count == 3 && e[1].IsOp(".") && e[2].T == TT.Word
+                || e.Count == 5 && e[1].IsOp(".") && e[3].IsOp(".") && e[4].T == TT.Word;   // dbo.table.column
             res.Add(new Hint(ExprType(e, ctx), e == it && !plainColumn));
         }
         return res;

@@ -54,6 +54,10 @@ Module AdminJob
                         Application.DoEvents()
                         Select Case astrArgs(0)
                             Case "lookup" : Lookup(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7), astrArgs(8))
+                            Case "user" : AddUser(astrArgs(1), astrArgs(2), astrArgs(3))
+                            Case "menu" : Menu(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5))
+                            Case "restore" : Restore(astrArgs(1))
+                            Case "act" : Act(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7))
                         End Select
                         m_frmMain.Close()
                 End Select
@@ -79,7 +83,7 @@ Module AdminJob
             frmLog.ShowDialog()
         End Using
         Dim blnOk As Boolean = ApplicationVariables.gResult > 0
-        Add("LOGIN " & strUser & " " & If(blnOk, "ok", "refused"))
+        Add("LOGIN " & strUser & " " & If(blnOk, "ok " & ApplicationVariables.gPermission.ToString(), "refused"))
         Return blnOk
     End Function
 
@@ -111,6 +115,97 @@ Module AdminJob
         End If
         frmView.Close()
     End Sub
+
+    ''' <summary>
+    ''' One action of a list from the explorer bar: its own fields set, the row showing strRow
+    ''' picked (when given), the button strButton clicked; the window it opens gets strFields and
+    ''' is saved with strSave. Prints the grid after.
+    ''' </summary>
+    Private Sub Act(ByVal strGroup As String, ByVal strItem As String, ByVal strViewFields As String, ByVal strRow As String,
+                    ByVal strButton As String, ByVal strFields As String, ByVal strSave As String)
+        Dim frmView As Form = OpenItem(strGroup, strItem)
+        Dim dg As UltraGrid = Grid(frmView)
+        Fill(frmView, strViewFields)
+        If strRow <> "" Then SelectRow(dg, strRow)
+        Expect(Sub(f) FillAndSave(f, strFields, strSave))
+        Button(frmView, strButton).PerformClick()
+        PrintGrid(strButton.ToUpper(), dg)
+        frmView.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Administration > Users, "Add": the user's name, password and privilege, saved.
+    ''' </summary>
+    Private Sub AddUser(ByVal strUser As String, ByVal strPassword As String, ByVal strPrivilege As String)
+        Dim frmView As Form = OpenItem("Administration", "Users")
+        Expect(Sub(f) FillAndSave(f, "txtUserName=" & strUser & ";txtUserPassword=" & strPassword & ";cmbUserPrivilege=" & strPrivilege, "btnSaveExit"))
+        Button(frmView, "Add").PerformClick()
+        PrintGrid("USERS", Grid(frmView))
+        frmView.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A menu item of the main window (path "Options>Configurations>Report Logo"). A window the item
+    ''' opens modally gets strFields and is closed with strSave; a child window gets strViewFields,
+    ''' then its button strButton opens the window that gets strFields. Prints the child's grid.
+    ''' </summary>
+    Private Sub Menu(ByVal strPath As String, ByVal strViewFields As String, ByVal strButton As String, ByVal strFields As String, ByVal strSave As String)
+        ' A window that works by itself (no save button given) is left to it.
+        If strButton = "" Then Expect(Sub(f) If strSave <> "" Then FillAndSave(f, strFields, strSave))
+        Dim frmBefore As Form = m_frmMain.ActiveMdiChild
+        ClickMenu(strPath)
+        Dim frmView As Form = m_frmMain.ActiveMdiChild
+        If frmView Is Nothing OrElse frmView Is frmBefore Then Exit Sub
+        Add("CHILD " & frmView.Name)
+        Fill(frmView, strViewFields)
+        If strButton <> "" Then
+            Expect(Sub(f) FillAndSave(f, strFields, strSave))
+            Button(frmView, strButton).PerformClick()
+        End If
+        PrintGrid(strButton.ToUpper(), Grid(frmView))
+        frmView.Close()
+    End Sub
+
+    ''' <summary>
+    ''' File > Database > Restore: the backup file strFile picked in the file dialog; the window
+    ''' then restores it by itself.
+    ''' </summary>
+    Private Sub Restore(ByVal strFile As String)
+        Expect(Sub(f)
+               End Sub)
+        Expect(Sub(f) PickFile(f, strFile, "Open"))
+        ClickMenu("File>Database>Restore")
+    End Sub
+
+    ''' <summary>
+    ''' Types the file's full path into the file dialog's name box and presses its button.
+    ''' </summary>
+    Private Sub PickFile(ByVal frmDialog As Form, ByVal strFile As String, ByVal strButton As String)
+        Dim cbName As ComboBox = AllControls(frmDialog).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox))
+        cbName.Text = strFile
+        Button(frmDialog, strButton).PerformClick()
+    End Sub
+
+    Private Function AllControls(ByVal ctl As Control) As IEnumerable(Of Control)
+        Dim lstAll As New List(Of Control)
+        For Each c As Control In ctl.Controls
+            lstAll.Add(c)
+            lstAll.AddRange(AllControls(c))
+        Next
+        Return lstAll
+    End Function
+
+    Private Sub ClickMenu(ByVal strPath As String)
+        Dim tsmiItem As ToolStripMenuItem = Nothing
+        Dim tsicItems As ToolStripItemCollection = m_frmMain.MainMenuStrip.Items
+        For Each strText As String In strPath.Split(">"c)
+            tsmiItem = tsicItems.OfType(Of ToolStripMenuItem)().First(Function(t) t.Text.Replace("&", "").Trim() = strText)
+            tsicItems = tsmiItem.DropDownItems
+        Next
+        tsmiItem.PerformClick()
+        Application.DoEvents()
+    End Sub
+
 
 #End Region
 
@@ -248,7 +343,11 @@ Module AdminJob
                 Dim btnAnswer As Button = If(FindButton(frmOpen, "OK"), FindButton(frmOpen, "Yes"))
                 If btnAnswer IsNot Nothing Then btnAnswer.PerformClick() Else frmOpen.Close()
             ElseIf m_quHandlers.Count > 0 Then
-                m_quHandlers.Dequeue()(frmOpen)
+                ' After this tick, so that the windows the handler opens are watched in turn.
+                Dim actHandler As Action(Of Form) = m_quHandlers.Dequeue()
+                Dim frmHandled As Form = frmOpen
+                If Environment.GetEnvironmentVariable("ADMINJOB_TRACE") = "1" Then Add("HANDLE " & frmOpen.Name)
+                frmOpen.BeginInvoke(New MethodInvoker(Sub() actHandler(frmHandled)))
             Else
                 Add("FORM " & frmOpen.Name)
                 frmOpen.Close()

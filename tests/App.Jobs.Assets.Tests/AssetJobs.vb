@@ -14,19 +14,29 @@ Imports Infragistics.Win.UltraWinGrid
 Module AssetJobs
 
     Private m_lstOut As New List(Of String)
-    ''' <summary>Works the job's own modal window when it opens; True once done with it.</summary>
+    ''' <summary>The button pressed in the message box of this title (the others are closed).</summary>
+    Private m_dicAnswers As New Dictionary(Of String, String)
+    ''' <summary>True for the job's own modal window, which m_subWork then works.</summary>
     Private m_fnDialog As Func(Of Form, Boolean)
+    Private m_subWork As Action(Of Form)
+    ''' <summary>The job's own windows (by name), left open by the watch.</summary>
+    Private m_astrOwnDialogs() As String = {"frmAssetEdit", "frmInventoryEdit"}
 
     Function Main(ByVal astrArgs() As String) As Integer
         Dim tyGlobals As Type = GetType(frmMainParent).Assembly.GetType("ApplicationVariables", True)
         tyGlobals.GetField("gConnectionString", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, astrArgs(0))
+        ' The program's settings file (under this folder with MONO_IOMAP), where the data adapters
+        ' read the connection string.
+        Dim objSettings As Object = tyGlobals.Assembly.GetType("mdlStartUp", True).GetProperty("Settings").GetValue(Nothing)
+        objSettings.ConnectionString = astrArgs(0)
+        objSettings.SaveSettings()
 
         Dim exUi As Exception = Nothing
         ' The forms run on their own thread, so a window left open ends the job instead of hanging it.
         Dim thUi As New Thread(Sub() exUi = RunJob(astrArgs(1), astrArgs.Skip(2).ToArray())) With {.IsBackground = True}
         thUi.SetApartmentState(ApartmentState.STA)
         thUi.Start()
-        Dim blnDone As Boolean = thUi.Join(TimeSpan.FromSeconds(90))
+        Dim blnDone As Boolean = thUi.Join(TimeSpan.FromSeconds(60))
         SyncLock m_lstOut
             For Each strLine As String In m_lstOut
                 Console.WriteLine("> " & strLine)
@@ -34,7 +44,7 @@ Module AssetJobs
         End SyncLock
         If Not blnDone Then
             Console.WriteLine("> TIMEOUT")
-            Return 2
+            Environment.Exit(2)
         End If
         If exUi IsNot Nothing Then
             Console.WriteLine("> ERROR " & exUi.ToString().Replace(vbLf, " "))
@@ -51,6 +61,8 @@ Module AssetJobs
             If Not CBool(asmApp.GetType("frmLogin", True).GetMethod("CheckLogin", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {dsUser})) Then
                 Throw New InvalidOperationException("admin could not log in")
             End If
+            ' Then, as the start does, the look-ups that FindReasonID and the like read.
+            asmApp.GetType("My.MyApplication", True).GetMethod("LoadLookups", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
 
             Using frmMain As New frmMainParent, tmrWatch As New System.Windows.Forms.Timer With {.Interval = 200}
                 AddHandler tmrWatch.Tick, Sub() Watch(frmMain)
@@ -60,7 +72,15 @@ Module AssetJobs
 
                 Select Case strJob
                     Case "AddAsset" : AddAsset(frmMain, astrValues)
+                    Case "AddConsumable" : AddConsumable(frmMain, astrValues)
                     Case "CheckOut" : CheckOut(frmMain, astrValues)
+                    Case "CheckIn" : CheckIn(frmMain, astrValues)
+                    Case "Move" : Move(frmMain, astrValues)
+                    Case "Dispose" : Dispose(frmMain, astrValues)
+                    Case "Maintenance" : Maintenance(frmMain, astrValues)
+                    Case "Audit" : Audit(frmMain, astrValues)
+                    Case "Booking" : Booking(frmMain, "Schedule Booking", astrValues)
+                    Case "Return" : Booking(frmMain, "Return", astrValues)
                     Case Else : Throw New ArgumentException("no job " & strJob)
                 End Select
 
@@ -81,22 +101,47 @@ Module AssetJobs
     ''' </summary>
     Private Sub AddAsset(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
         Dim frmView As Form = OpenJob(frmMain, "List Assets")
-        m_fnDialog = Function(frmEdit As Form)
-                         If Not frmEdit.Name.StartsWith("frmAssetEdit") Then Return False
-                         FindControl(frmEdit, "txtAssetNo").Text = astrValues(0)
-                         FindControl(frmEdit, "cbType").Text = "Drill"
-                         FindControl(frmEdit, "cmbRegion").Text = "North"
-                         FindControl(frmEdit, "cmbZone").Text = "Z1"
-                         FindControl(frmEdit, "cbSite").Text = "Depot"
-                         FindControl(frmEdit, "cbLocation").Text = astrValues(1)
-                         FindControl(frmEdit, "cbCondition").Text = "Good"
-                         FindControl(frmEdit, "cmbDeptCode").Text = "Works"
-                         ClickItem(frmEdit, "lstbarAction", "Asset", "Save")
-                         Add("SAVED " & frmEdit.Name)
-                         frmEdit.Close()
-                         Return True
-                     End Function
+        m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
+        m_subWork = Sub(frmEdit As Form)
+                        FindControl(frmEdit, "txtAssetNo").Text = astrValues(0)
+                        PickEntry(frmEdit, "cbType", "Drill")
+                        PickEntry(frmEdit, "cmbRegion", "North")
+                        PickEntry(frmEdit, "cmbZone", "Z1")
+                        PickEntry(frmEdit, "cbSite", "Depot")
+                        PickEntry(frmEdit, "cbLocation", astrValues(1))
+                        PickEntry(frmEdit, "cbCondition", "Good")
+                        PickEntry(frmEdit, "cmbDeptCode", "Works")
+                        ClickItem(frmEdit, "lstbarAction", "Asset", "Save")
+                        Add("SAVED " & frmEdit.Name)
+                        frmEdit.Close()
+                    End Sub
         ClickItem(frmView, "UltraExplorerBar1", Nothing, "Add")
+    End Sub
+
+    ''' <summary>
+    ''' List Assets, "AddConsumable": fills the consumable editor (number, type, place, condition,
+    ''' department, stock) and saves. Values: number, location, quantity in stock.
+    ''' </summary>
+    Private Sub AddConsumable(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmView As Form = OpenJob(frmMain, "List Assets")
+        m_fnDialog = Function(frmEdit As Form) frmEdit.Name = "frmInventoryEdit"
+        m_subWork = Sub(frmEdit As Form)
+                        FindControl(frmEdit, "txtAssetNo").Text = astrValues(0)
+                        Dim dsT As Object = CType(FindControl(frmEdit, "cbType"), Infragistics.Win.UltraWinGrid.UltraCombo).DataSource
+                        Add("DEBUG " & If(dsT Is Nothing, "null", dsT.GetType().Name & " " & CType(dsT, DataSet).Tables(0).Rows.Count) & " " & CType(FindControl(frmEdit, "cbType"), ComboBox).Items.Count)
+                        PickEntry(frmEdit, "cbType", "Drill")
+                        PickEntry(frmEdit, "cmbRegion", "North")
+                        PickEntry(frmEdit, "cmbZone", "Z1")
+                        PickEntry(frmEdit, "cbSite", "Depot")
+                        PickEntry(frmEdit, "cbLocation", astrValues(1))
+                        PickEntry(frmEdit, "cbCondition", "Good")
+                        PickEntry(frmEdit, "cbDeptCode", "Works")
+                        FindControl(frmEdit, "txtQtyInStock").Text = astrValues(2)
+                        ClickItem(frmEdit, "lstbarAction", "Consumable", "Save")
+                        Add("SAVED " & frmEdit.Name)
+                        frmEdit.Close()
+                    End Sub
+        ClickItem(frmView, "UltraExplorerBar1", Nothing, "AddConsumable")
     End Sub
 
     ''' <summary>
@@ -108,10 +153,106 @@ Module AssetJobs
         Dim dgOut As UltraGrid = CType(FindControl(frmOut, "dg"), UltraGrid)
         WaitFor(Function() dgOut.Rows.Count > 0)
         TickRow(dgOut, "Selected", astrValues(0))
-        PickEntry(CType(FindControl(frmOut, "cbCheckedOutTo"), ComboBox), "Smith")
+        PickEntry(frmOut, "cbCheckedOutTo", "Smith")
         ClickItem(frmOut, "UltraExplorerBar1", Nothing, "Check Out")
         Add("STATUS " & FindControl(frmOut, "lblStatus").Text)
         frmOut.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Check In/Restock: ticks the checked-out asset's row and presses "Check In". Values: asset number.
+    ''' </summary>
+    Private Sub CheckIn(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmIn As Form = OpenJob(frmMain, "Check In")
+        Dim dgIn As UltraGrid = CType(FindControl(frmIn, "dg"), UltraGrid)
+        WaitFor(Function() dgIn.Rows.Count > 0)
+        TickRow(dgIn, "Selected", astrValues(0))
+        ClickItem(frmIn, "UltraExplorerBar1", Nothing, "Check In")
+        Add("STATUS " & FindControl(frmIn, "lblStatus").Text)
+        frmIn.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Move: picks the place to move to, ticks the asset's row and presses "Move".
+    ''' Values: asset number, location to move to.
+    ''' </summary>
+    Private Sub Move(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmMove As Form = OpenJob(frmMain, "Move")
+        Dim dgMove As UltraGrid = CType(FindControl(frmMove, "dg"), UltraGrid)
+        WaitFor(Function() dgMove.Rows.Count > 0)
+        PickEntry(frmMove, "cmbRegionTo", "North")
+        PickEntry(frmMove, "cmbZoneTo", "Z1")
+        PickEntry(frmMove, "cbSiteTo", "Depot")
+        PickEntry(frmMove, "cbLocationTo", astrValues(1))
+        TickRow(dgMove, "Selected", astrValues(0))
+        ClickItem(frmMove, "UltraExplorerBar1", Nothing, "Move")
+        frmMove.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Dispose: ticks the asset's row and presses "Dispose". Values: asset number.
+    ''' </summary>
+    Private Sub Dispose(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmDispose As Form = OpenJob(frmMain, "Dispose")
+        Dim dgDispose As UltraGrid = CType(FindControl(frmDispose, "dg"), UltraGrid)
+        WaitFor(Function() dgDispose.Rows.Count > 0)
+        TickRow(dgDispose, "Selected", astrValues(0))
+        ClickItem(frmDispose, "UltraExplorerBar1", Nothing, "Dispose")
+        Add("STATUS " & FindControl(frmDispose, "lblStatus").Text)
+        frmDispose.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Maintenance Entry: searches the asset, ticks it, picks who did it and the condition, saves
+    ''' (answering Yes when the one picked is not the one assigned). Values: asset number.
+    ''' </summary>
+    Private Sub Maintenance(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        m_dicAnswers("Maintnence Warning") = "Yes"
+        Dim frmEntry As Form = OpenJob(frmMain, "Maintenance Entry")
+        Dim dgEntry As UltraGrid = CType(FindControl(frmEntry, "dg"), UltraGrid)
+        FindControl(frmEntry, "txtAsset").Text = astrValues(0)
+        CType(FindControl(frmEntry, "btnSearch"), Button).PerformClick()
+        WaitFor(Function() dgEntry.Rows.Count > 0)
+        TickRow(dgEntry, "Selected", astrValues(0))
+        PickEntry(frmEntry, "cbAssignedTo", "Smith")
+        PickEntry(frmEntry, "cbCondition", "Good")
+        FindControl(frmEntry, "txtDescription").Text = "Serviced"
+        ClickItem(frmEntry, "UltraExplorerBar1", Nothing, "Save")
+        Add("STATUS " & FindControl(frmEntry, "lblStatus").Text)
+        frmEntry.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Schedule Booking (check-out of a booking) or Return: the booking chosen (gBookingID, as a
+    ''' booking list sets it), its asset ticked, then the form's button. Values: booking id, asset number.
+    ''' </summary>
+    Private Sub Booking(ByVal frmMain As frmMainParent, ByVal strItemKey As String, ByVal astrValues() As String)
+        GetType(frmMainParent).Assembly.GetType("ApplicationVariables", True).GetField("gBookingID", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, CLng(astrValues(0)))
+        Dim frmBooking As Form = OpenJob(frmMain, strItemKey)
+        Dim dgBooking As UltraGrid = CType(FindControl(frmBooking, "dg"), UltraGrid)
+        WaitFor(Function() dgBooking.Rows.Count > 0)
+        TickRow(dgBooking, "Selected", astrValues(1))
+        CType(FindControl(frmBooking, "btnCheckOut"), Button).PerformClick()
+        Add("STATUS " & FindControl(frmBooking, "lblMsg").Text)
+        frmBooking.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Audit: double-clicks the location in the tree, starts a new audit (OK to clearing the old
+    ''' data), enters the asset number found there. Values: location, asset number.
+    ''' </summary>
+    Private Sub Audit(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        m_dicAnswers("Complete") = "OK"
+        Dim frmAudit As Form = OpenJob(frmMain, "Audit")
+        Dim tvTree As TreeView = CType(FindControl(frmAudit, "tvLocationMenu"), TreeView)
+        Dim tnNode As TreeNode = tvTree.Nodes(0).Nodes("North").Nodes("Z1").Nodes("Depot").Nodes(astrValues(0))
+        tvTree.SelectedNode = tnNode
+        GetType(TreeView).GetMethod("OnNodeMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tvTree, {New TreeNodeMouseClickEventArgs(tnNode, MouseButtons.Left, 2, 0, 0)})
+        ClickItem(frmAudit, "UltraExplorerBar1", Nothing, "New Audit")
+        FindControl(frmAudit, "txtAsset").Text = astrValues(1)
+        CType(FindControl(frmAudit, "btnEnter"), Button).PerformClick()
+        Application.DoEvents()
+        frmAudit.Close()
     End Sub
 
 #End Region
@@ -191,27 +332,49 @@ Module AssetJobs
     ''' <summary>
     ''' Picks the entry with this text from a combo's list, as a click in its drop-down does.
     ''' </summary>
-    Private Sub PickEntry(ByVal cbCombo As ComboBox, ByVal strText As String)
+    Private Sub PickEntry(ByVal frmForm As Form, ByVal strCombo As String, ByVal strText As String)
+        Dim cbCombo As ComboBox = CType(FindControl(frmForm, strCombo), ComboBox)
         Dim intIndex As Integer = cbCombo.FindStringExact(strText)
+        If intIndex < 0 Then intIndex = cbCombo.FindString(strText)
+        If intIndex < 0 Then intIndex = cbCombo.Items.Cast(Of Object)().ToList().FindIndex(Function(o) CStr(o.ToString()).Contains(strText))
         If intIndex < 0 Then Throw New InvalidOperationException(strText & " is not listed on " & cbCombo.Name & ": " & String.Join("|", cbCombo.Items.Cast(Of Object)()))
         cbCombo.SelectedIndex = intIndex
         Application.DoEvents()
     End Sub
 
     ''' <summary>
-    ''' Works the job's modal window once it has shown; closes and prints any other window.
+    ''' Works the job's modal window once it has shown (after this tick, so that the timer goes on
+    ''' ticking under the message boxes it raises); closes and prints any other window.
     ''' </summary>
     Private Sub Watch(ByVal frmMain As Form)
         For Each frmOpen As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If frmOpen Is frmMain OrElse frmOpen.MdiParent Is frmMain OrElse Not frmOpen.Visible Then Continue For
             If m_fnDialog IsNot Nothing AndAlso m_fnDialog(frmOpen) Then
+                Dim fnDialog As Func(Of Form, Boolean) = m_fnDialog
                 m_fnDialog = Nothing
+                Dim frmDialog As Form = frmOpen
+                frmMain.BeginInvoke(New MethodInvoker(Sub() WorkDialog(frmDialog)))
                 Continue For
             End If
-            If frmOpen.Name.StartsWith("frmAssetEdit") Then Continue For
+            If m_astrOwnDialogs.Any(Function(s) frmOpen.Name.StartsWith(s)) Then Continue For
             Add("DIALOG " & frmOpen.Text & DialogMessage(frmOpen))
-            frmOpen.Close()
+            Dim btnAnswer As Button = Nothing
+            If m_dicAnswers.ContainsKey(frmOpen.Text) Then btnAnswer = frmOpen.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = m_dicAnswers(frmOpen.Text))
+            If btnAnswer IsNot Nothing Then
+                btnAnswer.PerformClick()
+            Else
+                frmOpen.Close()
+            End If
         Next
+    End Sub
+
+    Private Sub WorkDialog(ByVal frmDialog As Form)
+        Try
+            m_subWork(frmDialog)
+        Catch ex As Exception
+            Add("ERROR " & ex.ToString().Replace(vbLf, " "))
+            frmDialog.Close()
+        End Try
     End Sub
 
     Private Sub Add(ByVal strLine As String)

@@ -44,14 +44,14 @@ Public Class AssetsDatabase
         ConnectionString = strServer & "Initial Catalog=CyrofenAssetConsumableManagement"
         Execute(ConnectionString, File.ReadAllText(Path.Combine(strScripts, "FensaFen_CreateTables.sql")))
 
-        Execute("INSERT INTO eaRegion (RegionName) VALUES (N'North')")
-        Execute("INSERT INTO eaZone (ZoneName, RegionID) SELECT N'Z1', RegionID FROM eaRegion")
-        Execute("INSERT INTO eaSite (SiteName, SiteDescription, ZoneID) SELECT N'Depot', N'Depot', ZoneID FROM eaZone")
+        Execute("INSERT INTO eaRegion (RegionName, RegionIsActive) VALUES (N'North', 1)")
+        Execute("INSERT INTO eaZone (ZoneName, ZoneIsActive, RegionID) SELECT N'Z1', 1, RegionID FROM eaRegion")
+        Execute("INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID) SELECT N'Depot', N'Depot', 1, ZoneID FROM eaZone")
         Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'Store', N'Store', 1, SiteID FROM eaSite")
         Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'Yard', N'Yard', 1, SiteID FROM eaSite")
         Execute("INSERT INTO eaCondition (ConditionDescription, ConditionIsActive) VALUES (N'Good', 1)")
-        Execute("INSERT INTO xDepartment (DepartmentName) VALUES (N'Works')")
-        Execute("INSERT INTO eaAssetCategory (AssetCategoryDescription) VALUES (N'Tools')")
+        Execute("INSERT INTO xDepartment (DepartmentCode, DepartmentName) VALUES (N'WK', N'Works')")
+        Execute("INSERT INTO eaAssetCategory (AssetCategoryDescription, AssetCategoryIsActive) VALUES (N'Tools', 1)")
         Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeModel, AssetTypeCheckoutLength, AssetTypeIsActive, AssetCategoryID, AssetManufacturerID, CompanyID) " &
                 "SELECT N'Drill', N'Cordless drill', N'D1', 30, 1, AssetCategoryID, 0, 0 FROM eaAssetCategory")
         Execute("INSERT INTO xCompanyTypes (CompanyTypeName, CompanyTypeShow) VALUES (N'Internal', 1)")
@@ -90,6 +90,25 @@ Public Class AssetsDatabase
     End Function
 
     ''' <summary>
+    ''' The errors the program logged (xErrorLogging) since the given log id, one per line.
+    ''' </summary>
+    Public Function LoggedErrors(ByVal lngSinceLogId As Long) As String
+        Dim lstErrors As New List(Of String)
+        Using scConnection As New SqlConnection(ConnectionString)
+            scConnection.Open()
+            Using scCommand As New SqlCommand("SELECT LogDescription FROM xErrorLogging WHERE LogId > @LogId ORDER BY LogId", scConnection)
+                scCommand.Parameters.AddWithValue("@LogId", lngSinceLogId)
+                Using drError As SqlDataReader = scCommand.ExecuteReader()
+                    While drError.Read()
+                        lstErrors.Add(CStr(drError(0)))
+                    End While
+                End Using
+            End Using
+        End Using
+        Return String.Join(vbLf, lstErrors)
+    End Function
+
+    ''' <summary>
     ''' An asset of type Drill at a location of the Depot, as the asset editor saves one (the fields
     ''' it reads back set: texts empty, numbers 0, dates today).
     ''' </summary>
@@ -116,7 +135,7 @@ Public Class AssetsDatabase
         Using prcJob As Process = Process.Start(psiJob)
             Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
             Dim tskErr = prcJob.StandardError.ReadToEndAsync()
-            If Not prcJob.WaitForExit(120000) Then
+            If Not prcJob.WaitForExit(90000) Then
                 prcJob.Kill()
                 Assert.Fail("the job's screens did not close: " & String.Join(" ", astrJob))
             End If

@@ -46,6 +46,10 @@ Public Class HandheldSyncTests
                 Sub()
                     Using tcDevice As New TcpClient()
                         tcDevice.Connect(IPAddress.Loopback, intPort)
+                        ' MobileSync joins its handlers to the connection's SyncServer only after the server's
+                        ' receive thread has started; a device asking at once can find none there, so it waits
+                        ' as a handheld does after connecting.
+                        Threading.Thread.Sleep(500)
                         Using hdDevice As New HandheldDevice(tcDevice.GetStream()) With {.Timeout = 10000}
                             abytConditions = hdDevice.Download("Condition", New Byte() {})
                             abytJobs = hdDevice.Upload("Job", Compress(mbUpload.Serialize()))
@@ -57,7 +61,6 @@ Public Class HandheldSyncTests
             frmMain.Close()
         End Using
 
-        Console.WriteLine("DBG " & abytConditions.Length & " " & abytJobs.Length)
         Assert.Equal({"Good"}, BinarySerializer.Deserialize(Of DbCondition)(Decompress(abytConditions)).Select(Function(c) c.ConditionDescription))
         Dim objSaved As DbJJob = BinarySerializer.Deserialize(Of DbJJob)(Decompress(abytJobs)).Single()
         Assert.Equal(objJob.JobGuid, objSaved.JobGuid)

@@ -7,6 +7,8 @@ Public Module MainWindow
 
     Public Function Open() As frmMainParent
         If Not frmLogin.CheckLogin(clsxUsers.GetDatasetLogon("admin", "admin")) Then Throw New InvalidOperationException("the administrator's login failed")
+        ' What the start reads after the login
+        Global.My.MyApplication.LoadLookups()
         Dim frmMain As New frmMainParent
         frmMain.Show()
         Application.DoEvents()

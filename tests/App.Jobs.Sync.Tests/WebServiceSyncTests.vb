@@ -3,8 +3,9 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' Mobility > Device Connect on the main window: frmSync_V2 pulls the head office's data through
-''' the head-office web service (configurations EnableSyncToHQ and SyncHQURL) and closes itself.
+''' The web-service sync (frmSync_V2) from the main window, through the head-office web service
+''' (configurations EnableSyncToHQ and SyncHQURL): Mobility > Device Connect on a client pulls the
+''' head office's data; Synch Data on the head office uploads its own. The form closes itself.
 ''' </summary>
 <Collection("SyncServers")>
 Public Class WebServiceSyncTests
@@ -20,16 +21,15 @@ Public Class WebServiceSyncTests
     Public Sub DeviceConnect_BringsTheHeadOfficeLocationsAndAssets()
         Dim strHQ As String = m_servers.HQConnectionString
         m_servers.Execute(strHQ, "INSERT INTO eaRegion (RegionName, RegionDescription, RegionIsActive) VALUES (N'North', N'North region', 1)")
-        m_servers.Execute(strHQ, "INSERT INTO eaZone (RegionID, ZoneName, ZoneDescription, ZoneIsActive) SELECT RegionID, N'Coast', N'Coast zone', 1 FROM eaRegion")
-        m_servers.Execute(strHQ, "INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID) SELECT N'Depot', N'Depot site', 1, ZoneID FROM eaZone")
-        m_servers.Execute(strHQ, "INSERT INTO eaLocation (SiteID, LocationName, LocationDescription, LocationIsActive) SELECT SiteID, N'Shelf 1', N'Shelf 1', 1 FROM eaSite")
+        m_servers.Execute(strHQ, "INSERT INTO eaZone (RegionID, ZoneName, ZoneDescription, ZoneIsActive) SELECT RegionID, N'Coast', N'Coast zone', 1 FROM eaRegion WHERE RegionName = N'North'")
+        m_servers.Execute(strHQ, "INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID) SELECT N'Depot', N'Depot site', 1, ZoneID FROM eaZone WHERE ZoneName = N'Coast'")
+        m_servers.Execute(strHQ, "INSERT INTO eaLocation (SiteID, LocationName, LocationDescription, LocationIsActive) SELECT SiteID, N'Shelf 1', N'Shelf 1', 1 FROM eaSite WHERE SiteName = N'Depot'")
         m_servers.Execute(strHQ, "INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeIsActive) VALUES (N'Drill', N'Cordless drill', 1)")
         For Each strAssetNo As String In {"HQ-1", "HQ-2"}
             m_servers.Execute(strHQ, "INSERT INTO eaAsset (AssetNo, AssetTypeID, LocationID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, AssetIsMaintained) " &
-                              "SELECT @AssetNo, AssetTypeID, (SELECT LocationID FROM eaLocation), 0, 0, 0, 0 FROM eaAssetType", New SqlParameter("@AssetNo", strAssetNo))
+                              "SELECT @AssetNo, AssetTypeID, (SELECT LocationID FROM eaLocation WHERE LocationName = N'Shelf 1'), 0, 0, 0, 0 FROM eaAssetType WHERE AssetTypeName = N'Drill'", New SqlParameter("@AssetNo", strAssetNo))
         Next
-        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'EnableSyncToHQ', N'True', N''), (N'SyncHQURL', @Url, N'')",
-                          New SqlParameter("@Url", m_servers.WebServiceUrl))
+        EnableSyncToHQ()
 
         ' Device Connect shows when the handhelds synchronise via the web service (SynchronizationMethod "0")
         ApplicationVariables.gSyncMethod = "0"
@@ -42,8 +42,35 @@ Public Class WebServiceSyncTests
 
         Assert.Equal("North|Coast|Depot|Shelf 1", m_servers.Scalar(m_servers.ConnectionString,
             "SELECT eaRegion.RegionName + '|' + eaZone.ZoneName + '|' + eaSite.SiteName + '|' + eaLocation.LocationName FROM eaLocation " &
-            "INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON eaZone.RegionID = eaRegion.RegionID"))
+            "INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON eaZone.RegionID = eaRegion.RegionID WHERE eaLocation.LocationName = N'Shelf 1'"))
         Assert.Equal(2, CInt(m_servers.Scalar(m_servers.ConnectionString, "SELECT COUNT(*) FROM eaAsset WHERE AssetNo IN (N'HQ-1', N'HQ-2')")))
+    End Sub
+
+    <Fact>
+    Public Sub SynchData_OnTheHeadOffice_UploadsItsRegions()
+        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO eaRegion (RegionName, RegionIsActive) VALUES (N'West', 1)")
+        EnableSyncToHQ()
+
+        mdlStartUp.g_strHeadQuarter = "True"
+        Try
+            Using frmMain As frmMainParent = MainWindow.Open()
+                Assert.True(frmMain.SynchDataToolStripMenuItem.Visible)
+                frmMain.SynchDataToolStripMenuItem.PerformClick()
+                Dim frmSync As frmSync_V2 = frmMain.MdiChildren.OfType(Of frmSync_V2)().Single()
+                Assert.True(MainWindow.WaitFor(Function() frmSync.IsDisposed, 90), "the upload did not finish")
+                frmMain.Close()
+            End Using
+        Finally
+            mdlStartUp.g_strHeadQuarter = "False"
+        End Try
+
+        Assert.Equal(1, CInt(m_servers.Scalar(m_servers.HQConnectionString, "SELECT COUNT(*) FROM eaRegion WHERE RegionName = N'West'")))
+    End Sub
+
+    Private Sub EnableSyncToHQ()
+        m_servers.Execute(m_servers.ConnectionString, "DELETE FROM xConfigurations WHERE ConfigurationKey IN (N'EnableSyncToHQ', N'SyncHQURL')")
+        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'EnableSyncToHQ', N'True', N''), (N'SyncHQURL', @Url, N'')",
+                          New SqlParameter("@Url", m_servers.WebServiceUrl))
     End Sub
 
 End Class

@@ -9,7 +9,7 @@ Imports CrystalDecisions.Windows.Forms
 ''' this folder, where the program's report layouts are copied: logs in as admin, shows the main
 ''' window, clicks each item of its "Reports" group, then the action ("Open" unless given) on the
 ''' report screen that opened, and reads frmReportsViewer's report.
-''' Arguments: the connection string, then one "Item=Column,Column[=Action]" per item.
+''' Arguments: the connection string, then one "Item=Column,Column[=Action[=control:value;...]]" per item.
 ''' Prints "ITEM item" before each item's lines, "ROW value|value" per report row (the named
 ''' columns), "COMPANY name", "SAVED file" for a file the action saved, and "DIALOG text" for any other window.
 ''' </summary>
@@ -22,7 +22,6 @@ Module ReportJob
 
     Function Main(ByVal astrArgs() As String) As Integer
         ReportsDatabase.SetGlobal("gConnectionString", astrArgs(0))
-        AddHandler AppDomain.CurrentDomain.FirstChanceException, Sub(o, e) If Environment.GetEnvironmentVariable("REPORT_TRACE") IsNot Nothing AndAlso e.Exception.Message.Contains(Environment.GetEnvironmentVariable("REPORT_TRACE")) Then Console.Error.WriteLine("FIRST " & e.Exception.ToString() & vbLf & Environment.StackTrace)
 
         Dim lstOut As New List(Of String)
         Dim exUi As Exception = Nothing
@@ -81,6 +80,15 @@ Module ReportJob
                         Continue For
                     End If
                     Application.DoEvents()
+                    ' What the person enters first: "control:value;control:value".
+                    If astrParts.Length > 3 Then
+                        For Each strSetting As String In astrParts(3).Split(";"c)
+                            Dim astrSetting() As String = strSetting.Split(":"c)
+                            Dim ctlInput As Control = frmReport.Controls.Find(astrSetting(0), True).First()
+                            SetValue(ctlInput, astrSetting(1))
+                        Next
+                        Application.DoEvents()
+                    End If
                     Dim btnAction As Button = FindButton(frmReport, If(astrParts.Length > 2, astrParts(2), "Open"))
                     If btnAction Is Nothing Then
                         Add(lstOut, "NO ACTION")
@@ -100,20 +108,19 @@ Module ReportJob
         End Try
     End Function
 
+    ''' <summary>
+    ''' The columns of the current item's rows to print.
+    ''' </summary>
     Private m_astrColumns() As String
 
     Private Sub Watch(ByVal frmMain As Form, ByVal lstOut As List(Of String))
         For Each frmOpen As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If TypeOf frmOpen Is frmReportsViewer Then
-                Dim rdReport As ReportDocument = CType(FindControl(Of CrystalReportViewer)(frmOpen).ReportSource, ReportDocument)
-                If rdReport IsNot Nothing Then Add(lstOut, "TITLE " & rdReport.Title)
-                If rdReport IsNot Nothing AndAlso rdReport.DataSource IsNot Nothing Then
-                    If m_astrColumns(0) = "?" Then m_astrColumns = rdReport.DataSource.Columns.Cast(Of DataColumn)().Select(Function(dc) dc.ColumnName).ToArray()
-                    For Each drRow As DataRow In rdReport.DataSource.Rows
-                        Add(lstOut, "ROW " & String.Join("|", m_astrColumns.Select(Function(strColumn) Convert.ToString(drRow(strColumn)))))
-                    Next
-                End If
-                If rdReport IsNot Nothing Then Add(lstOut, "COMPANY " & CType(rdReport.ReportDefinition.ReportObjects("txtCompanyName"), TextObject).Text)
+                Try
+                    ReadViewer(frmOpen, lstOut)
+                Catch ex As Exception
+                    Add(lstOut, "VIEWER " & ex.Message)
+                End Try
                 frmOpen.Close()
             ElseIf TypeOf frmOpen Is frmMainParent OrElse frmOpen.IsMdiChild Then
             ElseIf m_strSaveAs IsNot Nothing AndAlso AnswerSaveDialog(frmOpen) Then
@@ -123,6 +130,25 @@ Module ReportJob
                 frmOpen.Close()
             End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' The viewer's report: its title, rows (the item's columns) and company line.
+    ''' </summary>
+    Private Sub ReadViewer(ByVal frmViewer As Form, ByVal lstOut As List(Of String))
+        Dim rdReport As ReportDocument = CType(FindControl(Of CrystalReportViewer)(frmViewer).ReportSource, ReportDocument)
+        If rdReport Is Nothing Then Return
+        Add(lstOut, "TITLE " & rdReport.Title)
+        Dim tyG = GetType(frmReportsViewer).Assembly.GetType("ApplicationVariables", True)
+        For Each strG In {"gRegionName", "gZoneName", "gSiteName", "gLocationName", "gStatus", "gCompanyString", "gContactCode", "gdtFrom", "gdtTo"}
+            Add(lstOut, "DBG " & strG & "=" & Convert.ToString(tyG.GetField(strG, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)))
+        Next
+        If rdReport.DataSource IsNot Nothing Then
+            For Each drRow As DataRow In rdReport.DataSource.Rows
+                Add(lstOut, "ROW " & String.Join("|", m_astrColumns.Select(Function(strColumn) Convert.ToString(drRow(strColumn)))))
+            Next
+        End If
+        Add(lstOut, "COMPANY " & CType(rdReport.ReportDefinition.ReportObjects("txtCompanyName"), TextObject).Text)
     End Sub
 
     ''' <summary>
@@ -136,6 +162,21 @@ Module ReportJob
         btnSave.PerformClick()
         Return True
     End Function
+
+    ''' <summary>
+    ''' Sets the control's Value (its most derived one: combos and calendars), as picking it does.
+    ''' </summary>
+    Private Sub SetValue(ByVal ctlInput As Control, ByVal strValue As String)
+        Dim tyControl As Type = ctlInput.GetType()
+        Do
+            Dim piValue As PropertyInfo = tyControl.GetProperty("Value", BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            If piValue IsNot Nothing Then
+                piValue.SetValue(ctlInput, If(piValue.PropertyType Is GetType(Date), CObj(Date.Parse(strValue)), strValue))
+                Return
+            End If
+            tyControl = tyControl.BaseType
+        Loop
+    End Sub
 
     Private Sub Add(ByVal lstOut As List(Of String), ByVal strLine As String)
         SyncLock lstOut

@@ -15,8 +15,12 @@ Public Class ReportsDatabase
     Implements IDisposable
 
     Private ReadOnly m_prcServer As Process
-    Private ReadOnly m_strDataFolder As String
+    Private ReadOnly m_strBaseFolder As String
     Public ReadOnly Property ConnectionString As String
+    ''' <summary>
+    ''' The working folder of the report screens' process: the program's settings file lies below it.
+    ''' </summary>
+    Public ReadOnly Property WorkFolder As String
 
     Public Sub New()
         Dim strRoot As String = FindRepositoryRoot()
@@ -28,9 +32,11 @@ Public Class ReportsDatabase
         Dim intPort As Integer = CType(tlFree.LocalEndpoint, IPEndPoint).Port
         tlFree.Stop()
 
-        m_strDataFolder = Path.Combine(Path.GetTempPath(), "app-reports-tests-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_strDataFolder)
-        m_prcServer = Process.Start(New ProcessStartInfo("dotnet", """" & strDll & """ " & intPort & " """ & m_strDataFolder & """") With {
+        m_strBaseFolder = Path.Combine(Path.GetTempPath(), "app-reports-tests-" & Guid.NewGuid().ToString("N"))
+        Dim strDataFolder As String = Path.Combine(m_strBaseFolder, "sql")
+        WorkFolder = Path.Combine(m_strBaseFolder, "work")
+        Directory.CreateDirectory(strDataFolder)
+        m_prcServer = Process.Start(New ProcessStartInfo("dotnet", """" & strDll & """ " & intPort & " """ & strDataFolder & """") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .CreateNoWindow = True})
         Dim strLine As String = m_prcServer.StandardOutput.ReadLine()
         If strLine Is Nothing OrElse Not strLine.StartsWith("listening on") Then
@@ -44,6 +50,14 @@ Public Class ReportsDatabase
         Execute(ConnectionString, File.ReadAllText(Path.Combine(strScripts, "FensaFen_CreateTables.sql")))
 
         SetGlobal("gConnectionString", ConnectionString)
+
+        ' The program's settings file (the generated data adapters read the connection string from it),
+        ' where its Windows path lands under MONO_IOMAP: below the working folder.
+        Dim strSettings As String = Path.Combine(WorkFolder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager")
+        Directory.CreateDirectory(strSettings)
+        File.WriteAllText(Path.Combine(strSettings, "settings.xml"),
+                          "<?xml version=""1.0"" encoding=""utf-8""?>" & vbLf & "<Settings>" & vbLf &
+                          "<ConnectionString>" & ConnectionString & "</ConnectionString>" & vbLf & "</Settings>" & vbLf)
     End Sub
 
     Public Sub Execute(ByVal strConnection As String, ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
@@ -91,7 +105,7 @@ Public Class ReportsDatabase
         End Try
         m_prcServer.Dispose()
         Try
-            Directory.Delete(m_strDataFolder, True)
+            Directory.Delete(m_strBaseFolder, True)
         Catch ex As IOException
         End Try
     End Sub

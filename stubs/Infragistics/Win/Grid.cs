@@ -212,7 +212,7 @@ namespace Infragistics.Win.UltraWinGrid
 				return;
 			foreach (PropertyDescriptor p in props)
 			{
-				if (!typeof(IList).IsAssignableFrom(p.PropertyType))
+				if (!typeof(IList).IsAssignableFrom(p.PropertyType) || p.PropertyType.IsArray)
 					continue;
 				UltraGridBand child = next < bands.Count ? bands[next] : bands.Add(new UltraGridBand(p.Name, parent.Index));
 				next++;
@@ -329,7 +329,8 @@ namespace Infragistics.Win.UltraWinGrid
 			columns.Items.Clear();
 			foreach (PropertyDescriptor p in props)
 			{
-				if (typeof(IList).IsAssignableFrom(p.PropertyType))
+				// A byte array (a picture) is a column of its own, not a child list.
+				if (typeof(IList).IsAssignableFrom(p.PropertyType) && !p.PropertyType.IsArray)
 					continue;
 				UltraGridColumn col = old.Find(c => string.Equals(c.Key, p.Name, StringComparison.OrdinalIgnoreCase)) ?? new UltraGridColumn(p.Name);
 				col.Property = p;

@@ -67,6 +67,8 @@ namespace Infragistics.Win.Misc
 		public int AutoCloseDelay { get; set; }
 		public Size FixedSize { get; set; }
 
+		public event EventHandler<DesktopAlertLinkClickedEventArgs> DesktopAlertLinkClicked;
+
 		public void Show(UltraDesktopAlertShowWindowInfo info)
 		{
 			Size size = FixedSize.IsEmpty ? new Size(300, 100) : FixedSize;
@@ -79,7 +81,10 @@ namespace Infragistics.Win.Misc
 				Text = info.Caption ?? "",
 				Size = size,
 			};
-			window.Controls.Add(new Label { Dock = DockStyle.Fill, Text = info.Text ?? "", Padding = new Padding(6) });
+			// The alert's text is a link: clicking it raises DesktopAlertLinkClicked and closes the window.
+			LinkLabel text = new LinkLabel { Dock = DockStyle.Fill, Text = info.Text ?? "", Padding = new Padding(6) };
+			text.LinkClicked += (s, e) => { window.Close(); DesktopAlertLinkClicked?.Invoke(this, new DesktopAlertLinkClickedEventArgs()); };
+			window.Controls.Add(text);
 			Rectangle wa = Screen.PrimaryScreen.WorkingArea;
 			bool left = info.ScreenPosition == ScreenPosition.BottomLeft || info.ScreenPosition == ScreenPosition.TopLeft;
 			bool top = info.ScreenPosition == ScreenPosition.TopLeft || info.ScreenPosition == ScreenPosition.TopRight;

@@ -881,5 +881,27 @@ CREATE TABLE [xUsers] (
 -- The administrator: the login checks xUsers joined to xPrivileges (clsxUsers.GetDatasetLogon); PrivilegeLevel 1 is Permission.Admin;
 -- the password is kept as typed, as frmUserEdit stores it.
 INSERT INTO [xPrivileges] ([PrivilegeLevel], [PrivilegeDescription]) VALUES (1, N'Administrator');
+-- The other levels the main window knows (ApplicationVariables.Permission), offered to new users in frmUserEdit.
+INSERT INTO [xPrivileges] ([PrivilegeLevel], [PrivilegeDescription]) VALUES (2, N'User');
+INSERT INTO [xPrivileges] ([PrivilegeLevel], [PrivilegeDescription]) VALUES (3, N'Viewer');
+INSERT INTO [xPrivileges] ([PrivilegeLevel], [PrivilegeDescription]) VALUES (4, N'Power User');
+INSERT INTO [xPrivileges] ([PrivilegeLevel], [PrivilegeDescription]) VALUES (5, N'Super User');
 INSERT INTO [xUsers] ([UserName], [UserPassword], [UserIsActive], [PrivilegeID], [DomainUser])
     SELECT N'admin', N'admin', 1, [PrivilegeID], N'' FROM [xPrivileges] WHERE [PrivilegeLevel] = 1;
+
+-- The name the screens give locations (the main window's Location items, the consumable report's label).
+INSERT INTO [xConfigurations] ([ConfigurationKey], [ConfigurationValue], [ConfigurationPC]) VALUES (N'Location', N'Location', N'');
+
+-- The transaction types: the screens find a type by its number (getTransactionTypeID(n), the enums in
+-- Enumerations.Transactions.vb) and the reports filter on the same numbers as TransactionTypeID
+-- (3 check out, 4 check in, 6 dispose), so each row's ID is its number.
+INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Maintenance', N'1');
+INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Move', N'2');
+INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Check Out', N'3');
+INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Check In', N'4');
+INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Adjustment', N'5');
+INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Dispose', N'6');
+INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Recall', N'7');
+INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Missing Location', N'8');
+INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Found Location', N'9');
+INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Asset Location Change', N'10');
