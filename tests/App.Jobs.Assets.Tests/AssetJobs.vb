@@ -128,6 +128,8 @@ Module AssetJobs
         m_subWork = Sub(frmEdit As Form)
                         FindControl(frmEdit, "txtAssetNo").Text = astrValues(0)
                         Dim dsT As Object = CType(FindControl(frmEdit, "cbType"), Infragistics.Win.UltraWinGrid.UltraCombo).DataSource
+                        Dim dsX As DataSet = clsDatabaseFunctions.AssetTypeGetDataset("", "")
+                        Add("DEBUG2 " & If(dsX Is Nothing, "null", CStr(dsX.Tables(0).Rows.Count)))
                         Add("DEBUG " & If(dsT Is Nothing, "null", dsT.GetType().Name & " " & CType(dsT, DataSet).Tables(0).Rows.Count) & " " & CType(FindControl(frmEdit, "cbType"), ComboBox).Items.Count)
                         PickEntry(frmEdit, "cbType", "Drill")
                         PickEntry(frmEdit, "cmbRegion", "North")
