@@ -170,8 +170,9 @@ Module ApplicationVariables
     Public gstrOption As String  'Full Consumable or Incremental
 
     'The label key used for contacts (ie Employee, Customer, Supplier, Agent)
-    Public g_strProductLabel As String
-    Public g_strEmployeeLabel As String
+    ' The label layouts chosen on this machine (mdlGeneralBartender.FindLabelPath keeps them in the settings)
+    Public g_strProductLabel As String = mdlStartUp.Settings.AssetLabel
+    Public g_strEmployeeLabel As String = mdlStartUp.Settings.EmployeeLabel
 
     'Default Settings
     Public g_strDefaultRegion As String

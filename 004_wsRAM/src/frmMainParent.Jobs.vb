@@ -350,7 +350,10 @@ Partial Public Class frmMainParent
 
                 ' Labels
                 Case "Asset Tags" : ShowChild(New frmBulkPrintLabel(False, True))
-                Case "Employee Badges" : ShowChild(New frmBulkPrintLabel(True))
+                Case "Employee Badges"
+                    ' The badges list the contacts of gCompanyID: the employees of the internal company
+                    gCompanyID = clsxCompanies.GetInternalCompanyID()
+                    ShowChild(New frmBulkPrintLabel(True))
                 Case "Launch Labeler" : LaunchLabeler()
                 Case "Browse to Label File" : BrowseLabelFile()
 

@@ -52,7 +52,8 @@ Public Module mdlStartUp
     Public g_blnSRMEnable As Boolean
     'Connection string built by the database connection dialogs
     Public g_strResult As String = ""
-    Public g_strBartenderPath As String = ""
+    'The label program chosen on this machine (mdlGeneralBartender.FindBartenderPath keeps it in the settings)
+    Public g_strBartenderPath As String = Settings.BartenderPath
     'Milliseconds after which the kiosk screens close; empty or 0 = never
     Public g_strCloseFormInterval As String = ""
     Public g_blnStripOPOSBarcode As Boolean

@@ -33,9 +33,8 @@ Public Class BusiestFormsTests
                          "SELECT N'" & strAssetNo & "', N'S', AssetTypeID, (SELECT LocationID FROM eaLocation), (SELECT ConditionID FROM eaCondition), (SELECT DepartmentID FROM xDepartment), 0, 0, 0, " &
                          "0, N'', N'', N'', N'', N'', N'', N'', 0, 0, 0, 0, GETDATE(), GETDATE(), GETDATE(), GETDATE(), GETDATE() FROM eaAssetType")
         Next
-        ' The list opens the editor of this version, with one maintenance schedule per asset.
+        ' The list opens the editor of this version (MaintenanceMultiple False, one schedule per asset, comes with the schema).
         m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceVersion', N'2', N'')")
-        m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceMultiple', N'False', N'')")
 
         Dim strExe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.Forms.Tests.exe")
         Dim psiJob As New ProcessStartInfo("mono", """" & strExe & """ """ & m_db.ConnectionString & """") With {

@@ -54,7 +54,8 @@ Public Class AdminDatabase
         Directory.CreateDirectory(strSettings)
         File.WriteAllText(Path.Combine(strSettings, "settings.xml"),
                           "<?xml version=""1.0"" encoding=""utf-8""?>" & vbLf & "<Settings>" & vbLf &
-                          "<ConnectionString>" & ConnectionString & "</ConnectionString>" & vbLf & "<LabelActivate>True</LabelActivate>" & vbLf & "</Settings>" & vbLf)
+                          "<ConnectionString>" & ConnectionString & "</ConnectionString>" & vbLf & "<LabelActivate>True</LabelActivate>" & vbLf &
+                          "<BartenderPath>/bin/true</BartenderPath>" & vbLf & "<csvLabelPath>" & Path.Combine(WorkFolder, "labels.csv") & "</csvLabelPath>" & vbLf & "</Settings>" & vbLf)
     End Sub
 
     Public Sub Execute(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
@@ -82,6 +83,14 @@ Public Class AdminDatabase
     ''' when the job throws or hangs.
     ''' </summary>
     Public Function RunJob(ByVal ParamArray astrArgs() As String) As String()
+        Return RunJob(False, astrArgs)
+    End Function
+
+    ''' <summary>
+    ''' Runs one job; with blnMayFail the job may end in an error ("ERROR ..." line), and every line
+    ''' of its output is returned (the program's own console lines too).
+    ''' </summary>
+    Public Function RunJob(ByVal blnMayFail As Boolean, ByVal ParamArray astrArgs() As String) As String()
         Dim strExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.Jobs.Admin.Tests.exe")
         Dim psiJob As New ProcessStartInfo("mono", """" & strExe & """ " & String.Join(" ", astrArgs.Select(Function(s) """" & s & """"))) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = WorkFolder}
@@ -93,8 +102,10 @@ Public Class AdminDatabase
                 prcJob.Kill()
                 Assert.Fail("the job's screens did not close: " & tskOut.Result)
             End If
+            Dim astrLines() As String = tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.TrimEnd(ChrW(13))).ToArray()
+            If blnMayFail Then Return astrLines.Select(Function(s) If(s.StartsWith("> "), s.Substring(2), s)).ToArray()
             Assert.True(prcJob.ExitCode = 0, tskOut.Result & tskErr.Result)
-            Return tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2).TrimEnd(ChrW(13))).ToArray()
+            Return astrLines.Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2)).ToArray()
         End Using
     End Function
 

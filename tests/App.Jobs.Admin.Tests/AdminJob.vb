@@ -1,3 +1,4 @@
+Imports System.Diagnostics
 Imports System.Threading
 Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinGrid
@@ -15,9 +16,12 @@ Module AdminJob
     ' Handlers for the next modal windows, in the order they open.
     Private ReadOnly m_quHandlers As New Queue(Of Action(Of Form))
     Private ReadOnly m_hsSeen As New HashSet(Of Form)
+    ' Message boxes whose text holds one of these are answered No.
+    Private ReadOnly m_lstAnswerNo As New List(Of String)
     Private m_frmMain As frmMainParent
 
     Function Main(ByVal astrArgs() As String) As Integer
+        astrArgs = ApplySettings(astrArgs)
         Dim exUi As Exception = Nothing
         ' The screens run on their own thread, so a window left open ends the job instead of hanging it.
         Dim thUi As New Thread(Sub() exUi = RunJob(astrArgs)) With {.IsBackground = True}
@@ -40,12 +44,30 @@ Module AdminJob
         Return 0
     End Function
 
+    ''' <summary>
+    ''' Leading "--Name=value" arguments are this machine's settings for the job, set before the
+    ''' program's globals read them; returns the other arguments.
+    ''' </summary>
+    Private Function ApplySettings(ByVal astrArgs() As String) As String()
+        While astrArgs(0).StartsWith("--")
+            Dim strSetting As String = astrArgs(0).Substring(2)
+            Dim intEq As Integer = strSetting.IndexOf("="c)
+            Dim piSetting = GetType(mdlStartUp.clsStartUpSettings).GetProperty(strSetting.Substring(0, intEq))
+            piSetting.SetValue(mdlStartUp.Settings, Convert.ChangeType(strSetting.Substring(intEq + 1), piSetting.PropertyType))
+            astrArgs = astrArgs.Skip(1).ToArray()
+        End While
+        Return astrArgs
+    End Function
+
     Private Function RunJob(ByVal astrArgs() As String) As Exception
         Try
+            ' The label printer (stand-in) reports each job to the trace.
+            Trace.Listeners.Add(New TraceLines)
             Using tmrWatch As New System.Windows.Forms.Timer With {.Interval = 100}
                 AddHandler tmrWatch.Tick, AddressOf Watch
                 tmrWatch.Start()
                 Select Case astrArgs(0)
+                    Case "sql" : SQLHelper.ExecuteNonQuery(ApplicationVariables.gConnectionString, CommandType.Text, astrArgs(1))
                     Case "login" : Login(astrArgs(1), astrArgs(2))
                     Case Else
                         If Not Login("admin", "admin") Then Throw New InvalidOperationException("admin could not log in")
@@ -57,6 +79,19 @@ Module AdminJob
                             Case "user" : AddUser(astrArgs(1), astrArgs(2), astrArgs(3))
                             Case "menu" : Menu(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5))
                             Case "restore" : Restore(astrArgs(1))
+                            Case "labels" : Labels(astrArgs(1))
+                            Case "scanner" : Scanner(astrArgs(1), astrArgs(2))
+                            Case "master" : ClickMenu("Options>Configurations>Set Master") : Add("MASTER " & m_frmMain.lblMaster.Text & " " & m_frmMain.lblMaster.Visible)
+                            Case "hq"
+                                ClickMenu("Options>Configurations>Set As HQ")
+                                Add("HQ " & m_frmMain.lblHQ.Text & " " & m_frmMain.lblHQ.Visible & " menu " & m_frmMain.SetAsHQToolStripMenuItem.Text)
+                            Case "import"
+                                ' Administration > Import: the file, then the import type (another first: the screen opens on
+                                ' Asset), whose choice builds the field mapping
+                                Dim frmImport As Form = OpenItem("Administration", "Import")
+                                Fill(frmImport, "txtLocation=" & astrArgs(1) & ";cmbType=Consumable;cmbType=" & astrArgs(2))
+                                PrintGrid("MAPPING", CType(frmImport.Controls.Find("dgMapping", True)(0), UltraGrid))
+                                frmImport.Close()
                             Case "act" : Act(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7))
                         End Select
                         m_frmMain.Close()
@@ -207,6 +242,41 @@ Module AdminJob
     End Sub
 
 
+    ''' <summary>
+    ''' Labels > Asset Tags or Employee Badges: "Select All", then "Print".
+    ''' </summary>
+    Private Sub Labels(ByVal strItem As String)
+        ' The designer hides the Labels group and no code shows it, so its item is handed to the
+        ' main window's item handler as a click would.
+        Dim ubiItem = m_frmMain.UltraExplorerBar1.Groups(ApplicationVariables.Group.Labels).Items(strItem)
+        m_frmMain.GetType().GetMethod("UltraExplorerBar1_ItemClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(m_frmMain, {m_frmMain.UltraExplorerBar1, New Infragistics.Win.UltraWinExplorerBar.ItemEventArgs(ubiItem)})
+        Application.DoEvents()
+        Dim frmLabels As Form = m_frmMain.ActiveMdiChild
+        Button(frmLabels, "Select All").PerformClick()
+        PrintGrid("LABELS", Grid(frmLabels))
+        Button(frmLabels, "Print").PerformClick()
+        Application.DoEvents()
+        frmLabels.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Options > Configurations > Configure Scanner: port and baud rate typed, the other lists'
+    ''' first entries picked, saved; the restart question answered No.
+    ''' </summary>
+    Private Sub Scanner(ByVal strPort As String, ByVal strBaudRate As String)
+        m_lstAnswerNo.Add("restart")
+        Expect(Sub(f)
+                   Fill(f, "cmbPortName=" & strPort & ";cmbBaudRate=" & strBaudRate)
+                   For Each strList As String In {"cmbDataBits", "cmbStopBits", "cmbHandshake", "cmbParity"}
+                       Dim cb As ComboBox = CType(f.Controls.Find(strList, True)(0), ComboBox)
+                       If cb.Items.Count > 0 Then cb.SelectedIndex = 0
+                   Next
+                   FillAndSave(f, "", "btnSave")
+               End Sub)
+        ClickMenu("Options>Configurations>Configure Scanner")
+    End Sub
+
 #End Region
 
 #Region " Screens "
@@ -341,13 +411,20 @@ Module AdminJob
             If strMessage IsNot Nothing Then
                 Add("DIALOG " & frmOpen.Text & ": " & strMessage)
                 Dim btnAnswer As Button = If(FindButton(frmOpen, "OK"), FindButton(frmOpen, "Yes"))
+                If m_lstAnswerNo.Any(Function(t) strMessage.Contains(t)) Then btnAnswer = FindButton(frmOpen, "No")
                 If btnAnswer IsNot Nothing Then btnAnswer.PerformClick() Else frmOpen.Close()
             ElseIf m_quHandlers.Count > 0 Then
                 ' After this tick, so that the windows the handler opens are watched in turn.
                 Dim actHandler As Action(Of Form) = m_quHandlers.Dequeue()
                 Dim frmHandled As Form = frmOpen
                 If Environment.GetEnvironmentVariable("ADMINJOB_TRACE") = "1" Then Add("HANDLE " & frmOpen.Name)
-                frmOpen.BeginInvoke(New MethodInvoker(Sub() actHandler(frmHandled)))
+                frmOpen.BeginInvoke(New MethodInvoker(Sub()
+                                                          Try
+                                                              actHandler(frmHandled)
+                                                          Catch ex As Exception
+                                                              Add("HANDLER ERROR " & ex.ToString().Replace(vbLf, " "))
+                                                          End Try
+                                                      End Sub))
             Else
                 Add("FORM " & frmOpen.Name)
                 frmOpen.Close()
@@ -373,3 +450,19 @@ Module AdminJob
 #End Region
 
 End Module
+
+''' <summary>
+''' Trace output as "TRACE text" lines.
+''' </summary>
+Friend Class TraceLines
+    Inherits TraceListener
+
+    Public Overrides Sub Write(ByVal strMessage As String)
+        WriteLine(strMessage)
+    End Sub
+
+    Public Overrides Sub WriteLine(ByVal strMessage As String)
+        Console.WriteLine("> TRACE " & strMessage)
+    End Sub
+
+End Class

@@ -1,5 +1,12 @@
+Imports System.Data.SqlClient
+Imports System.IO
 Imports Xunit
 
+''' <summary>
+''' The main window's administration, look-up, contact, set-up, label and database jobs, each run
+''' as a person would (AdminJob: login, main window, the item, its screens) against the SQL Server
+''' stand-in; the database (or the file the job writes) is checked after.
+''' </summary>
 <Collection("AdminDatabase")>
 Public Class AdminJobsTests
 
@@ -7,6 +14,177 @@ Public Class AdminJobsTests
 
     Public Sub New(ByVal db As AdminDatabase)
         m_db = db
+    End Sub
+
+    Private Function Count(ByVal strSql As String) As Integer
+        Return CInt(m_db.Scalar(strSql))
+    End Function
+
+    ''' <summary>
+    ''' The View/Edit look-up lists share one path: the list from the explorer bar, "Add", the
+    ''' edit window's fields, its save button; the new row is in the table and in the list.
+    ''' </summary>
+    <Theory>
+    <InlineData("Maintenance", "Department", "btnSaveExit", "", "txtDepartmentCode=FIN;txtDepartmentName=Finance", "Finance", "SELECT COUNT(*) FROM xDepartment WHERE DepartmentCode = 'FIN' AND DepartmentName = 'Finance'")>
+    <InlineData("Maintenance", "Salutation", "btnSaveExit", "", "txtSalutation=Dr", "Dr", "SELECT COUNT(*) FROM xSalutation WHERE SalutationName = 'Dr'")>
+    <InlineData("Maintenance", "Attachment Type", "btnSaveExit", "", "txtName=Photo", "Photo", "SELECT COUNT(*) FROM xAttachmentType WHERE AttachmentTypeDescription = 'Photo'")>
+    <InlineData("Maintenance", "Jobs", "btnSaveExit", "chkIsActive=True", "txtJobNumber=J100;txtDescription=Fit out", "J100|Fit out", "SELECT COUNT(*) FROM jJobs WHERE JobNumber = 'J100' AND JobDescription = 'Fit out' AND JobIsActive = 1")>
+    <InlineData("Application Setup", "Category", "btnSaveExit", "", "txtAssetCategoryCode=TL;txtCategoryDescription=Tools", "TL|Tools", "SELECT COUNT(*) FROM eaAssetCategory WHERE AssetCategoryCode = 'TL' AND AssetCategoryDescription = 'Tools'")>
+    <InlineData("Application Setup", "Region", "btnSaveExit", "", "txtName=North;txtDescription=Northern", "North|Northern", "SELECT COUNT(*) FROM eaRegion WHERE RegionName = 'North' AND RegionDescription = 'Northern'")>
+    <InlineData("Application Setup", "Zone", "btnSaveExit", "cmbRegion=South", "txtName=Z1;txtDescription=Zone one", "Z1|Zone one", "SELECT COUNT(*) FROM eaZone z JOIN eaRegion r ON r.RegionID = z.RegionID WHERE z.ZoneName = 'Z1' AND r.RegionName = 'South'")>
+    <InlineData("Application Setup", "Site", "btnSaveExit", "cmbRegion=West;cmbZone=W1", "txtName=Depot;txtDescription=Main depot", "Depot|Main depot|", "SELECT COUNT(*) FROM eaSite s JOIN eaZone z ON z.ZoneID = s.ZoneID WHERE s.SiteName = 'Depot' AND z.ZoneName = 'W1'")>
+    <InlineData("Application Setup", "Asset Type", "Save", "", "txtTypeName=Ladder;txtTypeDescription=Step ladder;cbCategory=Access;cbSupplier=Bolts Ltd;cbManufacturer=Ladders Inc", "Ladder|Step ladder", "SELECT COUNT(*) FROM eaAssetType WHERE AssetTypeName = 'Ladder' AND AssetTypeDescription = 'Step ladder'")>
+    <InlineData("Contacts", "Suppliers", "btnSaveExit", "", "txtCode=S9;txtName=Nuts Ltd", "S9|Nuts Ltd|", "SELECT COUNT(*) FROM xCompanies c JOIN xCompanyTypes t ON t.CompanyTypeID = c.CompanyTypeID WHERE c.CompanyName = 'Nuts Ltd' AND t.CompanyTypeName = 'Supplier'")>
+    Public Sub LookupList_AddSavesTheRowAndListsIt(ByVal strGroup As String, ByVal strItem As String, ByVal strSave As String, ByVal strViewFields As String,
+                                                   ByVal strFields As String, ByVal strListed As String, ByVal strCheck As String)
+        SeedParents()
+        Dim astrLines() As String = m_db.RunJob("lookup", strGroup, strItem, strSave, strViewFields, strFields, "", "", "")
+
+        Assert.Equal(1, Count(strCheck))
+        Assert.Contains("GRID ADD: " & strListed, astrLines)
+        Assert.DoesNotContain(astrLines, Function(s) s.StartsWith("DIALOG "))
+    End Sub
+
+    ''' <summary>
+    ''' The rows the look-ups pick from: regions and a zone, a category, and the companies an
+    ''' asset type names (the company types the program names: Supplier, Manufacturer, ...).
+    ''' </summary>
+    Private Sub SeedParents()
+        If Count("SELECT COUNT(*) FROM eaRegion WHERE RegionName = 'South'") > 0 Then Exit Sub
+        m_db.Execute("INSERT INTO eaRegion (RegionName, RegionDescription, RegionIsActive) VALUES (N'South', N'Southern', 1)")
+        m_db.Execute("INSERT INTO eaRegion (RegionName, RegionDescription, RegionIsActive) VALUES (N'West', N'Western', 1)")
+        m_db.Execute("INSERT INTO eaZone (RegionID, ZoneName, ZoneDescription, ZoneIsActive) SELECT RegionID, N'W1', N'West one', 1 FROM eaRegion WHERE RegionName = N'West'")
+        m_db.Execute("INSERT INTO eaAssetCategory (AssetCategoryCode, AssetCategoryDescription, AssetCategoryIsActive) VALUES (N'AC', N'Access', 1)")
+        SeedCompanyTypes()
+        m_db.Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'S1', N'Bolts Ltd', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Supplier'")
+        m_db.Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'M1', N'Ladders Inc', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Manufacturer'")
+    End Sub
+
+    Private Sub SeedCompanyTypes()
+        If Count("SELECT COUNT(*) FROM xCompanyTypes") > 0 Then Exit Sub
+        For Each strType As String In {"Customer", "Supplier", "Manufacturer", "Internal"}
+            m_db.Execute("INSERT INTO xCompanyTypes (CompanyTypeName, CompanyTypeShow) VALUES (@Type, 1)", New SqlParameter("@Type", strType))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Customers_AddContact_SavesTheContactOfTheCompany()
+        SeedCompanyTypes()
+        m_db.Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'C1', N'Acme', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Customer'")
+        m_db.Execute("INSERT INTO xSalutation (SalutationName) VALUES (N'Ms')")
+
+        m_db.RunJob("act", "Contacts", "Customers", "", "Acme", "Add Contact", "txtCode=P1;txtFirstName=Pat;txtLastName=Lee;cmbSalutation=Ms;txtEmail=pat@acme.test", "btnSaveExit")
+
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM xContacts k JOIN xCompanies c ON c.CompanyID = k.CompanyID JOIN xSalutation s ON s.SalutationID = k.SalutationID " &
+                              "WHERE k.ContactFirstName = 'Pat' AND k.ContactEmail = 'pat@acme.test' AND c.CompanyName = 'Acme' AND s.SalutationName = 'Ms'"))
+    End Sub
+
+    <Fact>
+    Public Sub Users_AddedUserLogsInWithThePrivilegeGiven()
+        Dim astrAdd() As String = m_db.RunJob("user", "kim", "secret", "User")
+        Assert.Contains("GRID USERS: kim|secret|User|True", astrAdd)
+
+        Assert.Equal({"LOGIN kim ok User"}, m_db.RunJob("login", "kim", "secret"))
+        Assert.Contains("LOGIN kim refused", m_db.RunJob("login", "kim", "wrong"))
+    End Sub
+
+    <Fact>
+    Public Sub Configurations_AddAndEditAKey()
+        m_db.RunJob("lookup", "Administration", "Configurations", "btnSaveExit", "", "txtKey=OverDueDayWarning;txtValue=3", "OverDueDayWarning", "txtValue=5", "")
+
+        Assert.Equal("5", CStr(m_db.Scalar("SELECT ConfigurationValue FROM xConfigurations WHERE ConfigurationKey = 'OverDueDayWarning'")))
+    End Sub
+
+    <Fact>
+    Public Sub MachineMenu_ReportLogoSetMasterSetAsHQ()
+        ' Options > Configurations > Report Logo lists the defaults; "Add" saves one
+        m_db.RunJob("menu", "Options>Configurations>Report Logo", "", "Add", "txtKey=LogoFile;txtValue=logo.png", "btnSaveExit")
+        Assert.Equal("logo.png", CStr(m_db.Scalar("SELECT DefaultValue FROM xDefaults WHERE DefaultKey = 'LogoFile'")))
+
+        ' Set Master makes this machine the master; Set As HQ turns the head quarter items on
+        Assert.Contains("MASTER Master False", m_db.RunJob("master"))
+        Assert.Equal(Environment.MachineName, CStr(m_db.Scalar("SELECT ConfigurationValue FROM xConfigurations WHERE ConfigurationKey = 'Master Machine'")))
+        Assert.Contains("HQ Head Quarter True menu Set As Client", m_db.RunJob("hq"))
+    End Sub
+
+    <Fact>
+    Public Sub ConfigureScanner_SavesThePortInTheSettings()
+        Dim astrLines() As String = m_db.RunJob("scanner", "COM7", "9600")
+
+        Assert.Contains(astrLines, Function(s) s.StartsWith("DIALOG Restart Program"))
+        Dim strSettings As String = File.ReadAllText(Path.Combine(m_db.WorkFolder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager", "settings.xml"))
+        Assert.Contains("<ScannerPortName>COM7</ScannerPortName>", strSettings)
+        Assert.Contains("<ScannerBaudRate>9600</ScannerBaudRate>", strSettings)
+    End Sub
+
+    <Fact>
+    Public Sub Import_MapsTheFileColumnsToTheAssetFields()
+        m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'ImportAssetColumnHeader', N'Asset Number,Type,Site', N'')")
+        Dim strFile As String = Path.Combine(m_db.WorkFolder, "import.csv")
+        File.WriteAllText(strFile, "Asset Number,Type,Serial" & vbLf & "A-300,Drill,S1" & vbLf)
+
+        Dim astrLines() As String = m_db.RunJob("import", strFile, "Asset")
+
+        Assert.Equal({"GRID MAPPING: Asset Number|Asset Number", "GRID MAPPING: Site|", "GRID MAPPING: Type|Type"}, astrLines.Where(Function(s) s.StartsWith("GRID")))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM aImportLinkField WHERE ImportLinkFieldType = 'Asset' AND ImportLinkFieldCyrofen = 'Site' AND ImportLinkFieldExcel = ''"))
+    End Sub
+
+    ''' <summary>
+    ''' Asset Tags lists the assets in stock; Select All and Print write them to the label CSV
+    ''' (then hand the label to the label program); with the SDK chosen they go to the printer.
+    ''' </summary>
+    <Fact>
+    Public Sub AssetTags_PrintWritesTheLabelCsv()
+        SeedParents()
+        m_db.Execute("INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID) SELECT N'Yard', N'Yard', 1, ZoneID FROM eaZone WHERE ZoneName = N'W1'")
+        m_db.Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'Bay 1', N'Bay 1', 1, SiteID FROM eaSite WHERE SiteName = N'Yard'")
+        m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeIsActive) VALUES (N'Saw', N'Circular saw', 1)")
+        For Each strAssetNo As String In {"T-2", "T-1"}
+            m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetTypeID, LocationID, AssetIsConsumable, AssetIsDisposed) " &
+                         "SELECT @AssetNo, (SELECT AssetTypeID FROM eaAssetType WHERE AssetTypeName = N'Saw'), LocationID, 0, 0 FROM eaLocation WHERE LocationName = N'Bay 1'",
+                         New SqlParameter("@AssetNo", strAssetNo))
+        Next
+
+        m_db.RunJob("labels", "Asset Tags")
+
+        Dim astrCsv() As String = File.ReadAllLines(Path.Combine(m_db.WorkFolder, "labels.csv"))
+        Assert.Equal("AssetNo,Description,Quantity", astrCsv(0))
+        Assert.Equal({"""T-1"",""Saw"",""1""", """T-2"",""Saw"",""1"""}, astrCsv.Skip(1).OrderBy(Function(s) s))
+
+        Assert.Contains("TRACE Label /labels/asset.lbl: 2 row(s) x 1 copies to ''",
+                        m_db.RunJob("--PrintFromExLabelSdk=True", "--AssetLabel=/labels/asset.lbl", "labels", "Asset Tags"))
+    End Sub
+
+    ''' <summary>
+    ''' File > Database > Backup backs the catalog up to the configured file, then stops at the zip
+    ''' step: the zip component's licence is refused, so the zip the backup moves is missing.
+    ''' </summary>
+    <Fact>
+    Public Sub Backup_RunsTheBackupAndStopsAtTheZipLicence()
+        m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'SQLBackupFileName', @Name, N'')",
+                     New SqlParameter("@Name", Path.Combine(m_db.WorkFolder, "Cyrofen")))
+
+        Dim astrLines() As String = m_db.RunJob(True, "menu", "File>Database>Backup", "", "", "", "")
+
+        ' The backup's progress, as the window prints it
+        Assert.Contains(astrLines, Function(s) s.StartsWith("BACKUP " & ApplicationVariables.gStrDatabaseName & ": BACKUP DATABASE successfully processed"))
+        Assert.Contains("DIALOG : UnlockComponent: the unlock code was not accepted.", astrLines)
+        Assert.Contains(astrLines, Function(s) s.StartsWith("ERROR System.IO.FileNotFoundException") AndAlso s.Contains(".zip"))
+    End Sub
+
+    ''' <summary>
+    ''' File > Database > Restore: the backup file picked in the file dialog replaces the catalog.
+    ''' </summary>
+    <Fact>
+    Public Sub Restore_PutsTheBackupBack()
+        Dim strBackup As String = Path.Combine(m_db.WorkFolder, "restore.bak")
+        m_db.Execute("INSERT INTO xDepartment (DepartmentCode, DepartmentName) VALUES (N'KEEP', N'Kept')")
+        m_db.Execute("BACKUP DATABASE @Name TO DISK = @File", New SqlParameter("@Name", ApplicationVariables.gStrDatabaseName), New SqlParameter("@File", strBackup))
+        m_db.Execute("UPDATE xDepartment SET DepartmentName = N'Changed' WHERE DepartmentCode = N'KEEP'")
+
+        m_db.RunJob("restore", strBackup)
+
+        Assert.Equal("Kept", CStr(m_db.Scalar("SELECT DepartmentName FROM xDepartment WHERE DepartmentCode = N'KEEP'")))
     End Sub
 
 End Class

@@ -9,7 +9,8 @@ Imports Infragistics.Win.UltraWinGrid
 ''' own so that Application.StartupPath is this folder: logs in as admin, opens the main window,
 ''' clicks the job's item, works the screen it opens and presses its main button. Arguments: the
 ''' connection string, the job, the job's values. Prints "> " lines: what the job reports, and
-''' "> DIALOG title text" for each message box it raises (closed, which answers Cancel/No).
+''' "> DIALOG title text" for each message box it raises (answered as the job sets in m_dicAnswers,
+''' else closed, which answers Cancel/No).
 ''' </summary>
 Module AssetJobs
 
@@ -127,10 +128,6 @@ Module AssetJobs
         m_fnDialog = Function(frmEdit As Form) frmEdit.Name = "frmInventoryEdit"
         m_subWork = Sub(frmEdit As Form)
                         FindControl(frmEdit, "txtAssetNo").Text = astrValues(0)
-                        Dim dsT As Object = CType(FindControl(frmEdit, "cbType"), Infragistics.Win.UltraWinGrid.UltraCombo).DataSource
-                        Dim dsX As DataSet = clsDatabaseFunctions.AssetTypeGetDataset("", "")
-                        Add("DEBUG2 " & If(dsX Is Nothing, "null", CStr(dsX.Tables(0).Rows.Count)))
-                        Add("DEBUG " & If(dsT Is Nothing, "null", dsT.GetType().Name & " " & CType(dsT, DataSet).Tables(0).Rows.Count) & " " & CType(FindControl(frmEdit, "cbType"), ComboBox).Items.Count)
                         PickEntry(frmEdit, "cbType", "Drill")
                         PickEntry(frmEdit, "cmbRegion", "North")
                         PickEntry(frmEdit, "cmbZone", "Z1")
@@ -349,16 +346,12 @@ Module AssetJobs
     ''' ticking under the message boxes it raises); closes and prints any other window.
     ''' </summary>
     Private Sub Watch(ByVal frmMain As Form)
-        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If frmOpen Is frmMain OrElse frmOpen.MdiParent Is frmMain OrElse Not frmOpen.Visible Then Continue For
-            If m_fnDialog IsNot Nothing AndAlso m_fnDialog(frmOpen) Then
-                Dim fnDialog As Func(Of Form, Boolean) = m_fnDialog
-                m_fnDialog = Nothing
-                Dim frmDialog As Form = frmOpen
-                frmMain.BeginInvoke(New MethodInvoker(Sub() WorkDialog(frmDialog)))
-                Continue For
-            End If
+        Dim lstOpen As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot frmMain AndAlso f.MdiParent IsNot frmMain AndAlso f.Visible).ToList()
+        ' Message boxes first: the job's window is worked once its Load has run to the end.
+        Dim blnOtherOpen As Boolean = False
+        For Each frmOpen As Form In lstOpen
             If m_astrOwnDialogs.Any(Function(s) frmOpen.Name.StartsWith(s)) Then Continue For
+            blnOtherOpen = True
             Add("DIALOG " & frmOpen.Text & DialogMessage(frmOpen))
             Dim btnAnswer As Button = Nothing
             If m_dicAnswers.ContainsKey(frmOpen.Text) Then btnAnswer = frmOpen.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = m_dicAnswers(frmOpen.Text))
@@ -366,6 +359,17 @@ Module AssetJobs
                 btnAnswer.PerformClick()
             Else
                 frmOpen.Close()
+            End If
+        Next
+        If blnOtherOpen OrElse m_fnDialog Is Nothing Then Exit Sub
+        ' A Load that lets events run (DoEvents) ticks the timer too: its window waits until Load is done.
+        If New Diagnostics.StackTrace().GetFrames().Any(Function(f) f.GetMethod().Name = "OnLoad") Then Exit Sub
+        For Each frmOpen As Form In lstOpen
+            If m_fnDialog(frmOpen) Then
+                m_fnDialog = Nothing
+                Dim frmDialog As Form = frmOpen
+                frmMain.BeginInvoke(New MethodInvoker(Sub() WorkDialog(frmDialog)))
+                Exit For
             End If
         Next
     End Sub

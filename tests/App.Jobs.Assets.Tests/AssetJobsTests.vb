@@ -27,6 +27,17 @@ Public Class AssetJobsTests
         Dim lngLog As Long = LastLogId()
         Dim astrLines() As String = m_db.RunJob("AddAsset", "N-1", "Yard")
         Assert.True("Yard" = CStr(AssetValue("LocationName", "N-1")), String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog))
+        Assert.Contains("SAVED frmAssetEdit", astrLines)
+
+        ' The editor of maintenance version 2, as the configuration chooses it.
+        m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceVersion', N'2', N'')")
+        Try
+            astrLines = m_db.RunJob("AddAsset", "N-2", "Store")
+        Finally
+            m_db.Execute("DELETE FROM xConfigurations WHERE ConfigurationKey = N'MaintenanceVersion'")
+        End Try
+        Assert.True("Store" = CStr(AssetValue("LocationName", "N-2")), String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog))
+        Assert.Contains("SAVED frmAssetEdit_V2", astrLines)
     End Sub
 
     <Fact>

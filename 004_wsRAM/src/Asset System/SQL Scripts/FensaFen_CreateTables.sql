@@ -891,6 +891,8 @@ INSERT INTO [xUsers] ([UserName], [UserPassword], [UserIsActive], [PrivilegeID],
 
 -- The name the screens give locations (the main window's Location items, the consumable report's label).
 INSERT INTO [xConfigurations] ([ConfigurationKey], [ConfigurationValue], [ConfigurationPC]) VALUES (N'Location', N'Location', N'');
+-- One maintenance schedule per asset: the version 2 asset editor reads this as a Boolean when it opens (CBool, no default).
+INSERT INTO [xConfigurations] ([ConfigurationKey], [ConfigurationValue], [ConfigurationPC]) VALUES (N'MaintenanceMultiple', N'False', N'');
 
 -- The transaction types: the screens find a type by its number (getTransactionTypeID(n), the enums in
 -- Enumerations.Transactions.vb) and the reports filter on the same numbers as TransactionTypeID
