@@ -246,13 +246,8 @@ Module AdminJob
     ''' Labels > Asset Tags or Employee Badges: "Select All", then "Print".
     ''' </summary>
     Private Sub Labels(ByVal strItem As String)
-        ' The designer hides the Labels group and no code shows it, so its item is handed to the
-        ' main window's item handler as a click would.
-        Dim ubiItem = m_frmMain.UltraExplorerBar1.Groups(ApplicationVariables.Group.Labels).Items(strItem)
-        m_frmMain.GetType().GetMethod("UltraExplorerBar1_ItemClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(m_frmMain, {m_frmMain.UltraExplorerBar1, New Infragistics.Win.UltraWinExplorerBar.ItemEventArgs(ubiItem)})
-        Application.DoEvents()
-        Dim frmLabels As Form = m_frmMain.ActiveMdiChild
+        ' The designer hides the Labels group and no code shows it
+        Dim frmLabels As Form = OpenHiddenItem("Labels", strItem)
         Button(frmLabels, "Select All").PerformClick()
         PrintGrid("LABELS", Grid(frmLabels))
         Button(frmLabels, "Print").PerformClick()
@@ -286,6 +281,7 @@ Module AdminJob
     ''' returns the child window it opened.
     ''' </summary>
     Private Function OpenItem(ByVal strGroup As String, ByVal strItem As String) As Form
+        If strItem.StartsWith("hidden:") Then Return OpenHiddenItem(strGroup, strItem.Substring(7))
         Dim ctlBar As Control = m_frmMain.UltraExplorerBar1
         Application.DoEvents()
         Dim btnItem As Button = Button(ctlBar, strItem, False)
@@ -297,6 +293,18 @@ Module AdminJob
         btnItem.PerformClick()
         Application.DoEvents()
         If m_frmMain.ActiveMdiChild Is Nothing Then Throw New InvalidOperationException(strItem & " opened no window")
+        Return m_frmMain.ActiveMdiChild
+    End Function
+
+    ''' <summary>
+    ''' An item the designer hides (no button shows it) handed to the main window's item handler
+    ''' as a click would; returns the child window it opened.
+    ''' </summary>
+    Private Function OpenHiddenItem(ByVal strGroup As String, ByVal strKey As String) As Form
+        Dim ubiItem = m_frmMain.UltraExplorerBar1.Groups(strGroup).Items(strKey)
+        m_frmMain.GetType().GetMethod("UltraExplorerBar1_ItemClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(m_frmMain, {m_frmMain.UltraExplorerBar1, New Infragistics.Win.UltraWinExplorerBar.ItemEventArgs(ubiItem)})
+        Application.DoEvents()
         Return m_frmMain.ActiveMdiChild
     End Function
 

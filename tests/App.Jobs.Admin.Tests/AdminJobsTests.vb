@@ -130,11 +130,12 @@ Public Class AdminJobsTests
     End Sub
 
     ''' <summary>
-    ''' Asset Tags lists the assets in stock; Select All and Print write them to the label CSV
-    ''' (then hand the label to the label program); with the SDK chosen they go to the printer.
+    ''' Asset Tags lists the assets in stock, Employee Badges the employees; Select All and Print
+    ''' write them to the label CSV (then hand the label to the label program); with the SDK chosen
+    ''' they go to the printer.
     ''' </summary>
     <Fact>
-    Public Sub AssetTags_PrintWritesTheLabelCsv()
+    Public Sub Labels_PrintWritesTheLabelCsv()
         SeedParents()
         m_db.Execute("INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID) SELECT N'Yard', N'Yard', 1, ZoneID FROM eaZone WHERE ZoneName = N'W1'")
         m_db.Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'Bay 1', N'Bay 1', 1, SiteID FROM eaSite WHERE SiteName = N'Yard'")
@@ -145,11 +146,19 @@ Public Class AdminJobsTests
                          New SqlParameter("@AssetNo", strAssetNo))
         Next
 
-        m_db.RunJob("labels", "Asset Tags")
+        ' The label program named in the settings takes the labels (no window asks for it)
+        Assert.DoesNotContain(m_db.RunJob("labels", "Asset Tags"), Function(s) s.StartsWith("FORM ") OrElse s.StartsWith("DIALOG "))
 
         Dim astrCsv() As String = File.ReadAllLines(Path.Combine(m_db.WorkFolder, "labels.csv"))
         Assert.Equal("AssetNo,Description,Quantity", astrCsv(0))
         Assert.Equal({"""T-1"",""Saw"",""1""", """T-2"",""Saw"",""1"""}, astrCsv.Skip(1).OrderBy(Function(s) s))
+
+        ' Employee Badges: the employees, contacts of the internal company
+        SeedCompanyTypes()
+        m_db.Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'HO', N'Head Office', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Internal'")
+        m_db.Execute("INSERT INTO xContacts (ContactCode, ContactFirstName, ContactLastName, ContactIsActive, CompanyID) SELECT N'E1', N'Sam', N'Smith', 1, CompanyID FROM xCompanies WHERE CompanyName = N'Head Office'")
+        m_db.RunJob("labels", "Employee Badges")
+        Assert.Equal({"AssetNo,Description,Quantity", """E1"",""Smith, Sam"",""1"""}, File.ReadAllLines(Path.Combine(m_db.WorkFolder, "labels.csv")))
 
         Assert.Contains("TRACE Label /labels/asset.lbl: 2 row(s) x 1 copies to ''",
                         m_db.RunJob("--PrintFromExLabelSdk=True", "--AssetLabel=/labels/asset.lbl", "labels", "Asset Tags"))

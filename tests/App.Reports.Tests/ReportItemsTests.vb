@@ -22,7 +22,7 @@ Public Class ReportItemsTests
     ''' the viewer holds the report's rows (the named columns) under the internal company's name.
     ''' </summary>
     <Theory>
-    <InlineData("Asset Report", "Assets", "A-100", "A-200")>
+    <InlineData("Asset Report", "Assets", "A-100", "A-200", "A-400")>
     <InlineData("Asset Type Report", "Asset Type", "Drill", "Gloves")>
     <InlineData("Customers Report", "Customers", "Acme Builders|1 Main St")>
     <InlineData("Employee Report", "Employee", "Jane|Smith")>
@@ -33,7 +33,7 @@ Public Class ReportItemsTests
     <InlineData("Check Out Customer Report", "Check Out Company", "A-200|out to Acme")>
     <InlineData("Check Out Employee Report", "Check Out Employee", "A-200|Client", "A-100|Smith", "C-500|Smith", "C-500|Smith")>
     <InlineData("Asset Checked In", "Asset Checked In", "A-200|Check In")>
-    <InlineData("Maintenance Report", "Maintenance By Asset", "A-100|Smith")>
+    <InlineData("Maintenance Report", "Maintenance By Asset", "A-200|Smith")>
     <InlineData("Bookings Report", "Booking", "Smith|A-200")>
     <InlineData("Temp Asset", "Temp Asset", "T-1|Loan drill")>
     <InlineData("Disposal Report", "Disposal", "A-300|Smith, Jane")>
@@ -45,12 +45,13 @@ Public Class ReportItemsTests
     End Sub
 
     ''' <summary>
-    ''' Checked out: only assets out now (the current check-out), due back, within the dates; the
-    ''' company line names the chosen contacts (none chosen: empty).
+    ''' Checked out: only assets out now (their current transaction a check-out), due back, within the
+    ''' dates; the layout's department and category fields carry the date and the contact's company,
+    ''' and its company line names the chosen contacts (none chosen: empty).
     ''' </summary>
     <Fact>
     Public Sub AssetCheckedOut_ListsTheCurrentCheckOutsOnly()
-        Assert.Equal("", String.Join(vbLf, m_run.Lines("Asset Checked Out")))
+        Assert.Equal({"TITLE Asset Checked Out", "ROW A-100|Smith|Head Office", "COMPANY "}, m_run.Lines("Asset Checked Out"))
     End Sub
 
     ''' <summary>
@@ -63,19 +64,22 @@ Public Class ReportItemsTests
     End Sub
 
     ''' <summary>
-    ''' None usage: "Excel" saves the assets not used in the chosen period to the named workbook.
+    ''' None usage: "Excel" saves the assets whose last transaction is older than the chosen period
+    ''' (A-400, four months) to the named workbook, and none used since.
     ''' </summary>
     <Fact>
     Public Sub NoneUsage_ExcelSavesTheUnusedAssets()
         Assert.Equal({"SAVED " & Path.GetFileName(m_run.ExcelFile)}, m_run.Lines("None Usage Report"))
-        Dim strSheet As String
+        Dim strSheet As String = ""
         Using zaBook As ZipArchive = ZipFile.OpenRead(m_run.ExcelFile)
-            Using srStrings As New StreamReader(zaBook.GetEntry("xl/sharedStrings.xml").Open())
-                strSheet = srStrings.ReadToEnd()
-            End Using
+            For Each zeEntry As ZipArchiveEntry In zaBook.Entries.Where(Function(z) z.FullName.StartsWith("xl/"))
+                Using srEntry As New StreamReader(zeEntry.Open())
+                    strSheet &= srEntry.ReadToEnd()
+                End Using
+            Next
         End Using
-        Assert.Contains("A-200", strSheet)
-        Assert.DoesNotContain("A-100", strSheet)
+        Assert.Contains("A-400", strSheet)
+        Assert.DoesNotContain("A-200", strSheet)
     End Sub
 
 End Class
@@ -89,9 +93,11 @@ Public Class ReportItemsRun
     Private ReadOnly m_dicLines As New Dictionary(Of String, List(Of String))
     Public ReadOnly Property ExcelFile As String
 
+    ' Disposal runs first: the viewer's disposal branch refills its rows with consumable transactions
+    ' once an earlier report (the consumable transaction ones) has left gReportFilter set.
     Private Shared ReadOnly s_astrItems() As String = {
         "Disposal Report=AssetNo,Name",
-        "Asset Checked Out=AssetNo,ContactLastName,DepartmentName",
+        "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription",
         "Asset Report=AssetNo",
         "Asset Type Report=AssetTypeName",
         "Customers Report=CompanyName,AddressLine1",
@@ -110,14 +116,25 @@ Public Class ReportItemsRun
         "None Usage Report=AssetNo=Excel=cmbSalute:3 Months"}
 
     Public Sub New()
-        Seed(Me)
         ExcelFile = Path.Combine(WorkFolder, "none-usage.xlsx")
+        Try
+            Run()
+        Catch
+            Dispose()
+            Throw
+        End Try
+    End Sub
+
+    Private Sub Run()
+        Seed(Me)
 
         Dim strExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.Reports.Tests.exe")
         Dim psiJob As New ProcessStartInfo("mono", """" & strExe & """ """ & ConnectionString & """ " & String.Join(" ", s_astrItems.Select(Function(s) """" & s & """"))) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = WorkFolder}
         psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
         psiJob.EnvironmentVariables("REPORT_SAVE_AS") = ExcelFile
+        ' The program's dates are written day first (dd/MM/yyyy) and read back through the culture.
+        psiJob.EnvironmentVariables("LANG") = "en_AU.UTF-8"
         Using prcJob As Process = Process.Start(psiJob)
             Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
             Dim tskErr = prcJob.StandardError.ReadToEndAsync()
@@ -145,7 +162,8 @@ Public Class ReportItemsRun
     ''' <summary>
     ''' One region, zone, site and two locations; a tool type and a consumable type of one supplier;
     ''' A-100 out to employee Jane, A-200 out to customer Acme and back, A-300 disposed, consumable
-    ''' C-500 taken twice today; a maintenance, a booking, a returned temporary asset.
+    ''' C-500 taken twice today, A-400 last moved four months ago; a maintenance, a booking, a returned
+    ''' temporary asset.
     ''' </summary>
     Friend Shared Sub Seed(ByVal db As ReportsDatabase)
         For Each strSql As String In {
@@ -167,7 +185,7 @@ Public Class ReportItemsRun
             "INSERT INTO eaAssetCategory (AssetCategoryDescription, AssetCategoryIsActive) VALUES (N'Power Tools', 1)",
             "INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetCategoryID, CompanyID, AssetTypeIsActive) VALUES (N'Drill', N'Cordless drill', 1, 3, 1), (N'Gloves', N'Work gloves', 1, 3, 1)",
             "INSERT INTO eaAsset (AssetNo, AssetSerialNo, AssetItemBarCode, AssetTypeID, LocationID, DepartmentID, ConditionID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, AssetDueBackDate) VALUES " &
-                "(N'A-100', N'', N'', 1, 1, 1, 1, 0, 0, 1, @InFiveDays), (N'A-200', N'', N'', 1, 2, 1, 1, 0, 0, 0, NULL), (N'C-500', N'', N'', 2, 1, 1, 1, 1, 0, 0, NULL), (N'A-300', N'', N'', 1, 1, 1, 1, 0, 1, 0, NULL)",
+                "(N'A-100', N'', N'', 1, 1, 1, 1, 0, 0, 1, @InFiveDays), (N'A-200', N'', N'', 1, 2, 1, 1, 0, 0, 0, NULL), (N'C-500', N'', N'', 2, 1, 1, 1, 1, 0, 0, NULL), (N'A-300', N'', N'', 1, 1, 1, 1, 0, 1, 0, NULL), (N'A-400', N'', N'', 1, 2, 1, 1, 0, 0, 0, NULL)",
             "INSERT INTO iInventory (AssetID, LocationID, InventoryInStockQty, InventoryMinStockQty, InventoryCost, InventoryUnit) VALUES (3, 1, 40, 10, 2.5, N'pair')",
             "INSERT INTO xContacts (ContactCode, ContactFirstName, ContactLastName, ContactIsActive, CompanyID, DepartmentID, ContactIsEmployee) VALUES (N'E1', N'Jane', N'Smith', 1, 1, 1, 1), (N'K1', N'Bob', N'Client', 1, 2, 1, 0)",
             "INSERT INTO eaTransaction (TransactionDate, AssetID, UserID, TransactionComments, TransactionTypeID, ContactID, TransactionLocationFromID, TransactionLocationToID, TransactionAssignedType, TransactionIsCurrent, ReasonID) VALUES " &
@@ -176,13 +194,14 @@ Public Class ReportItemsRun
                 "(@Yesterday, 2, 1, N'back from Acme', 4, 2, NULL, 2, N'Customer', 1, NULL), " &
                 "(@Today, 3, 1, N'2 Item(s) for the site', 3, 1, 1, NULL, N'Employee', 1, NULL), " &
                 "(@Today, 3, 1, N'3 Item(s)', 3, 1, 1, NULL, N'Employee', 1, NULL), " &
-                "(@Today, 1, 1, N'serviced', 1, 1, NULL, NULL, N'', 0, NULL), " &
-                "(@Yesterday, 4, 1, N'broken', 6, 1, NULL, NULL, N'', 1, 1)",
+                "(@Today, 2, 1, N'serviced', 1, 1, NULL, NULL, N'', 1, NULL), " &
+                "(@Yesterday, 4, 1, N'broken', 6, 1, NULL, NULL, N'', 1, 1), " &
+                "(@FourMonthsAgo, 5, 1, N'back long ago', 4, 1, NULL, 2, N'Employee', 1, NULL)",
             "INSERT INTO iBookingSchedule (BookingDateTime, ContactID, BookingReturnDate, BookingIsComplete) VALUES (@Today, 1, @InFiveDays, 0)",
             "INSERT INTO ilnkBookingAsset (BookingID, AssetID, lnkBookingAssetQty, lnkBookingAssetIsConsumable) VALUES (1, 2, 1, 0)",
             "INSERT INTO aTemporyAsset (TemporyAssetID, TemporyAssetCode, TemporyAssetDescription, TemporyAssetReceivedDate, TemporyAssetReceivedBy, TemporyAssetFor, TemporyAssetIsActive) VALUES (NEWID(), N'T-1', N'Loan drill', @Yesterday, N'Jane', N'Site', 0)"}
             db.Execute(strSql, New SqlParameter("@Today", Now), New SqlParameter("@Yesterday", Now.AddDays(-1)), New SqlParameter("@TwoDaysAgo", Now.AddDays(-2)),
-                    New SqlParameter("@ThreeDaysAgo", Now.AddDays(-3)), New SqlParameter("@InFiveDays", Now.AddDays(5)))
+                    New SqlParameter("@ThreeDaysAgo", Now.AddDays(-3)), New SqlParameter("@InFiveDays", Now.AddDays(5)), New SqlParameter("@FourMonthsAgo", Now.AddMonths(-4)))
         Next
     End Sub
 

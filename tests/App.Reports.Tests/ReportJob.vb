@@ -10,7 +10,7 @@ Imports CrystalDecisions.Windows.Forms
 ''' window, clicks each item of its "Reports" group, then the action ("Open" unless given) on the
 ''' report screen that opened, and reads frmReportsViewer's report.
 ''' Arguments: the connection string, then one "Item=Column,Column[=Action[=control:value;...]]" per item.
-''' Prints "ITEM item" before each item's lines, "ROW value|value" per report row (the named
+''' Prints "ITEM item" before each item's lines, then the viewer's "TITLE title", "ROW value|value" per report row (the named
 ''' columns), "COMPANY name", "SAVED file" for a file the action saved, and "DIALOG text" for any other window.
 ''' </summary>
 Module ReportJob
@@ -139,10 +139,6 @@ Module ReportJob
         Dim rdReport As ReportDocument = CType(FindControl(Of CrystalReportViewer)(frmViewer).ReportSource, ReportDocument)
         If rdReport Is Nothing Then Return
         Add(lstOut, "TITLE " & rdReport.Title)
-        Dim tyG = GetType(frmReportsViewer).Assembly.GetType("ApplicationVariables", True)
-        For Each strG In {"gRegionName", "gZoneName", "gSiteName", "gLocationName", "gStatus", "gCompanyString", "gContactCode", "gdtFrom", "gdtTo"}
-            Add(lstOut, "DBG " & strG & "=" & Convert.ToString(tyG.GetField(strG, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)))
-        Next
         If rdReport.DataSource IsNot Nothing Then
             For Each drRow As DataRow In rdReport.DataSource.Rows
                 Add(lstOut, "ROW " & String.Join("|", m_astrColumns.Select(Function(strColumn) Convert.ToString(drRow(strColumn)))))
