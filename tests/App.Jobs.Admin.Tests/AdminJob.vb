@@ -283,14 +283,15 @@ Module AdminJob
     Private Function OpenItem(ByVal strGroup As String, ByVal strItem As String) As Form
         If strItem.StartsWith("hidden:") Then Return OpenHiddenItem(strGroup, strItem.Substring(7))
         Dim ctlBar As Control = m_frmMain.UltraExplorerBar1
+        ' The group headers are the bold buttons (the Contacts group has a Contacts item).
+        Dim fnItem As Func(Of Button) = Function() ctlBar.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = strItem AndAlso Not b.Font.Bold)
         Application.DoEvents()
-        Dim btnItem As Button = Button(ctlBar, strItem, False)
-        If btnItem Is Nothing Then
-            Button(ctlBar, strGroup).PerformClick()
+        If fnItem() Is Nothing Then
+            ctlBar.Controls.OfType(Of Button)().First(Function(b) b.Text = strGroup AndAlso b.Font.Bold).PerformClick()
             Application.DoEvents()
-            btnItem = Button(ctlBar, strItem)
         End If
-        btnItem.PerformClick()
+        If fnItem() Is Nothing Then Throw New InvalidOperationException("no item " & strItem & " in " & strGroup)
+        fnItem().PerformClick()
         Application.DoEvents()
         If m_frmMain.ActiveMdiChild Is Nothing Then Throw New InvalidOperationException(strItem & " opened no window")
         Return m_frmMain.ActiveMdiChild

@@ -22,7 +22,8 @@ Public Class AdminJobsTests
 
     ''' <summary>
     ''' The View/Edit look-up lists share one path: the list from the explorer bar, "Add", the
-    ''' edit window's fields, its save button; the new row is in the table and in the list.
+    ''' edit window's fields, its save button; the new row is in the table and in the list. The
+    ''' items the designer hides ("hidden:") go to the main window's item handler directly.
     ''' </summary>
     <Theory>
     <InlineData("Maintenance", "Department", "btnSaveExit", "", "txtDepartmentCode=FIN;txtDepartmentName=Finance", "Finance", "SELECT COUNT(*) FROM xDepartment WHERE DepartmentCode = 'FIN' AND DepartmentName = 'Finance'")>
@@ -35,6 +36,10 @@ Public Class AdminJobsTests
     <InlineData("Application Setup", "Site", "btnSaveExit", "cmbRegion=West;cmbZone=W1", "txtName=Depot;txtDescription=Main depot", "Depot|Main depot|", "SELECT COUNT(*) FROM eaSite s JOIN eaZone z ON z.ZoneID = s.ZoneID WHERE s.SiteName = 'Depot' AND z.ZoneName = 'W1'")>
     <InlineData("Application Setup", "Asset Type", "Save", "", "txtTypeName=Ladder;txtTypeDescription=Step ladder;cbCategory=Access;cbSupplier=Bolts Ltd;cbManufacturer=Ladders Inc", "Ladder|Step ladder", "SELECT COUNT(*) FROM eaAssetType WHERE AssetTypeName = 'Ladder' AND AssetTypeDescription = 'Step ladder'")>
     <InlineData("Contacts", "Suppliers", "btnSaveExit", "", "txtCode=S9;txtName=Nuts Ltd", "S9|Nuts Ltd|", "SELECT COUNT(*) FROM xCompanies c JOIN xCompanyTypes t ON t.CompanyTypeID = c.CompanyTypeID WHERE c.CompanyName = 'Nuts Ltd' AND t.CompanyTypeName = 'Supplier'")>
+    <InlineData("Contacts", "Contacts", "btnSaveExit", "", "txtCode=X1;txtName=Misc Co;cmbType=Customer", "X1|Misc Co|", "SELECT COUNT(*) FROM xCompanies WHERE CompanyName = 'Misc Co'")>
+    <InlineData("Maintenance", "hidden:Condition", "btnSaveExit", "", "txtDescription=Worn", "Worn", "SELECT COUNT(*) FROM eaCondition WHERE ConditionDescription = 'Worn'")>
+    <InlineData("Maintenance", "hidden:Company Types", "btnSaveExit", "", "txtName=Vendor", "Vendor|True", "SELECT COUNT(*) FROM xCompanyTypes WHERE CompanyTypeName = 'Vendor'")>
+    <InlineData("Maintenance", "hidden:Defaults", "btnSaveExit", "", "txtKey=Shift;txtValue=Day", "Shift|Day", "SELECT COUNT(*) FROM xDefaults WHERE DefaultKey = 'Shift' AND DefaultValue = 'Day'")>
     Public Sub LookupList_AddSavesTheRowAndListsIt(ByVal strGroup As String, ByVal strItem As String, ByVal strSave As String, ByVal strViewFields As String,
                                                    ByVal strFields As String, ByVal strListed As String, ByVal strCheck As String)
         SeedParents()
