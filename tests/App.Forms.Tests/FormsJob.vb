@@ -1,4 +1,3 @@
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinGrid
 
@@ -12,29 +11,12 @@ Imports Infragistics.Win.UltraWinGrid
 Module FormsJob
 
     Function Main(ByVal astrArgs() As String) As Integer
-        FormsDatabase.SetGlobal("gConnectionString", astrArgs(0))
+        SetGlobal("gConnectionString", astrArgs(0))
 
         Dim lstOut As New List(Of String)
         Dim exUi As Exception = Nothing
-        ' The forms run on their own thread, so a dialog left open ends the job instead of hanging it.
-        Dim thUi As New Thread(Sub() exUi = RunScreens(lstOut)) With {.IsBackground = True}
-        thUi.SetApartmentState(ApartmentState.STA)
-        thUi.Start()
-        Dim blnDone As Boolean = thUi.Join(TimeSpan.FromSeconds(90))
-        SyncLock lstOut
-            For Each strLine As String In lstOut
-                Console.WriteLine("> " & strLine)
-            Next
-        End SyncLock
-        If Not blnDone Then
-            Console.WriteLine("> TIMEOUT")
-            Return 2
-        End If
-        If exUi IsNot Nothing Then
-            Console.WriteLine("> ERROR " & exUi.ToString().Replace(vbLf, " "))
-            Return 1
-        End If
-        Return 0
+        Dim blnDone As Boolean = RunOnUiThread(Function() RunScreens(lstOut), 90, exUi)
+        Return PrintJob(lstOut, "> ", blnDone, exUi)
     End Function
 
     Private Function RunScreens(ByVal lstOut As List(Of String)) As Exception
@@ -108,20 +90,6 @@ Module FormsJob
         Next
     End Sub
 
-    Private Sub Add(ByVal lstOut As List(Of String), ByVal strLine As String)
-        SyncLock lstOut
-            lstOut.Add(strLine)
-        End SyncLock
-    End Sub
-
-    Private Sub WaitFor(ByVal fnDone As Func(Of Boolean))
-        Dim dtEnd As Date = Now.AddSeconds(20)
-        While Not fnDone() AndAlso Now < dtEnd
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-    End Sub
-
     ''' <summary>
     ''' "AssetNo=value" of each row of the grid, in row order.
     ''' </summary>
@@ -131,33 +99,6 @@ Module FormsJob
             lstCells.Add(CStr(dgGrid.Rows(intRow).Cells("AssetNo").Value) & "=" & CStr(dgGrid.Rows(intRow).Cells(strColumn).Value))
         Next
         Return String.Join("|", lstCells)
-    End Function
-
-    ''' <summary>
-    ''' The message of a message box left open (Mono keeps it in a field of its dialog form).
-    ''' </summary>
-    Private Function DialogMessage(ByVal frmDialog As Form) As String
-        Dim fiText As Reflection.FieldInfo = frmDialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If fiText Is Nothing Then Return ""
-        Return " " & CStr(fiText.GetValue(frmDialog))
-    End Function
-
-    Private Function FindControl(ByVal ctlParent As Control, ByVal strName As String) As Control
-        Dim actlFound() As Control = ctlParent.Controls.Find(strName, True)
-        If actlFound.Length = 0 Then Throw New InvalidOperationException(strName & " not found on " & ctlParent.Name)
-        Return actlFound(0)
-    End Function
-
-    ''' <summary>
-    ''' The action bar's item button with this caption.
-    ''' </summary>
-    Private Function FindButton(ByVal ctlParent As Control, ByVal strText As String) As Button
-        For Each ctl As Control In ctlParent.Controls
-            If TypeOf ctl Is Button AndAlso ctl.Text = strText Then Return CType(ctl, Button)
-            Dim btnFound As Button = FindButton(ctl, strText)
-            If btnFound IsNot Nothing Then Return btnFound
-        Next
-        Return Nothing
     End Function
 
 End Module

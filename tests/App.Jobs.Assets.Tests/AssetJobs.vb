@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinExplorerBar
 Imports Infragistics.Win.UltraWinGrid
@@ -24,44 +23,25 @@ Module AssetJobs
     Private m_astrOwnDialogs() As String = {"frmAssetEdit", "frmInventoryEdit"}
 
     Function Main(ByVal astrArgs() As String) As Integer
-        Dim tyGlobals As Type = GetType(frmMainParent).Assembly.GetType("ApplicationVariables", True)
-        tyGlobals.GetField("gConnectionString", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, astrArgs(0))
+        SetGlobal("gConnectionString", astrArgs(0))
         ' The program's settings file (under this folder with MONO_IOMAP), where the data adapters
         ' read the connection string.
-        Dim objSettings As Object = tyGlobals.Assembly.GetType("mdlStartUp", True).GetProperty("Settings").GetValue(Nothing)
+        Dim objSettings As Object = GetType(frmMainParent).Assembly.GetType("mdlStartUp", True).GetProperty("Settings").GetValue(Nothing)
         objSettings.ConnectionString = astrArgs(0)
         objSettings.SaveSettings()
 
         Dim exUi As Exception = Nothing
-        ' The forms run on their own thread, so a window left open ends the job instead of hanging it.
-        Dim thUi As New Thread(Sub() exUi = RunJob(astrArgs(1), astrArgs.Skip(2).ToArray())) With {.IsBackground = True}
-        thUi.SetApartmentState(ApartmentState.STA)
-        thUi.Start()
-        Dim blnDone As Boolean = thUi.Join(TimeSpan.FromSeconds(60))
-        SyncLock m_lstOut
-            For Each strLine As String In m_lstOut
-                Console.WriteLine("> " & strLine)
-            Next
-        End SyncLock
-        If Not blnDone Then
-            Console.WriteLine("> TIMEOUT")
-            Environment.Exit(2)
-        End If
-        If exUi IsNot Nothing Then
-            Console.WriteLine("> ERROR " & exUi.ToString().Replace(vbLf, " "))
-            Return 1
-        End If
-        Return 0
+        Dim blnDone As Boolean = RunOnUiThread(Function() RunJob(astrArgs(1), astrArgs.Skip(2).ToArray()), 60, exUi)
+        Dim intExit As Integer = PrintJob(m_lstOut, "> ", blnDone, exUi)
+        If intExit = 2 Then Environment.Exit(2)
+        Return intExit
     End Function
 
     Private Function RunJob(ByVal strJob As String, ByVal astrValues() As String) As Exception
         Try
             ' The login screen's own check (frmLogin.CheckLogin on the user's row) sets the user globals.
+            If Not LogIn("admin", "admin") Then Throw New InvalidOperationException("admin could not log in")
             Dim asmApp As Assembly = GetType(frmMainParent).Assembly
-            Dim dsUser As Object = asmApp.GetType("clsxUsers", True).GetMethod("GetDatasetLogon", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(String), GetType(String)}, Nothing).Invoke(Nothing, {"admin", "admin"})
-            If Not CBool(asmApp.GetType("frmLogin", True).GetMethod("CheckLogin", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {dsUser})) Then
-                Throw New InvalidOperationException("admin could not log in")
-            End If
             ' Then, as the start does, the look-ups that FindReasonID and the like read.
             asmApp.GetType("My.MyApplication", True).GetMethod("LoadLookups", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
 
@@ -226,7 +206,7 @@ Module AssetJobs
     ''' booking list sets it), its asset ticked, then the form's button. Values: booking id, asset number.
     ''' </summary>
     Private Sub Booking(ByVal frmMain As frmMainParent, ByVal strItemKey As String, ByVal astrValues() As String)
-        GetType(frmMainParent).Assembly.GetType("ApplicationVariables", True).GetField("gBookingID", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, CLng(astrValues(0)))
+        SetGlobal("gBookingID", CLng(astrValues(0)))
         Dim frmBooking As Form = OpenJob(frmMain, strItemKey)
         Dim dgBooking As UltraGrid = CType(FindControl(frmBooking, "dg"), UltraGrid)
         WaitFor(Function() dgBooking.Rows.Count > 0)
@@ -384,33 +364,8 @@ Module AssetJobs
     End Sub
 
     Private Sub Add(ByVal strLine As String)
-        SyncLock m_lstOut
-            m_lstOut.Add(strLine)
-        End SyncLock
+        Screens.Add(m_lstOut, strLine)
     End Sub
-
-    Private Sub WaitFor(ByVal fnDone As Func(Of Boolean))
-        Dim dtEnd As Date = Now.AddSeconds(20)
-        While Not fnDone() AndAlso Now < dtEnd
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-    End Sub
-
-    ''' <summary>
-    ''' The message of a message box left open (Mono keeps it in a field of its dialog form).
-    ''' </summary>
-    Private Function DialogMessage(ByVal frmDialog As Form) As String
-        Dim fiText As FieldInfo = frmDialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-        If fiText Is Nothing Then Return ""
-        Return " " & CStr(fiText.GetValue(frmDialog))
-    End Function
-
-    Private Function FindControl(ByVal ctlParent As Control, ByVal strName As String) As Control
-        Dim actlFound() As Control = ctlParent.Controls.Find(strName, True)
-        If actlFound.Length = 0 Then Throw New InvalidOperationException(strName & " not found on " & ctlParent.Name)
-        Return actlFound(0)
-    End Function
 
 #End Region
 

@@ -1,48 +1,23 @@
 Imports System.Data.SqlClient
 Imports System.Diagnostics
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports Xunit
 
 ''' <summary>
-''' Starts the SQL Server stand-in (stubs/SqlServer) on a free loopback port with a fresh data
-''' folder, creates the program's database from its own scripts (FensaFen_CreateDatabase.sql on
-''' master, FensaFen_CreateTables.sql on the new catalog) and seeds the look-up rows the asset
+''' Starts the SQL Server stand-in (Shared/StandIns.vb), creates the program's database from its own
+''' scripts (FensaFen_CreateDatabase.sql on master, FensaFen_CreateTables.sql on the new catalog) and seeds the look-up rows the asset
 ''' screens pick from: region North, zone Z1, site Depot with locations Store and Yard, condition
 ''' Good, department Works, category Tools, asset type Drill, employee Smith of Head Office.
 ''' </summary>
 Public Class AssetsDatabase
     Implements IDisposable
 
-    Private ReadOnly m_prcServer As Process
-    Private ReadOnly m_strDataFolder As String
+    Private ReadOnly m_sqlServer As SqlServerStandIn
     Public ReadOnly Property ConnectionString As String
 
     Public Sub New()
-        Dim strRoot As String = FindRepositoryRoot()
-        Dim strDll As String = Path.Combine(strRoot, "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServer.dll")
-        If Not File.Exists(strDll) Then Run("dotnet", "build """ & Path.Combine(strRoot, "stubs", "SqlServer") & """ -v q")
-
-        Dim tlFree As New TcpListener(IPAddress.Loopback, 0)
-        tlFree.Start()
-        Dim intPort As Integer = CType(tlFree.LocalEndpoint, IPEndPoint).Port
-        tlFree.Stop()
-
-        m_strDataFolder = Path.Combine(Path.GetTempPath(), "app-jobs-assets-tests-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_strDataFolder)
-        m_prcServer = Process.Start(New ProcessStartInfo("dotnet", """" & strDll & """ " & intPort & " """ & m_strDataFolder & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .CreateNoWindow = True})
-        Dim strLine As String = m_prcServer.StandardOutput.ReadLine()
-        If strLine Is Nothing OrElse Not strLine.StartsWith("listening on") Then
-            Throw New InvalidOperationException("SQL Server stand-in did not start: " & strLine & " " & m_prcServer.StandardError.ReadToEnd())
-        End If
-
-        Dim strScripts As String = Path.Combine(strRoot, "004_wsRAM", "src", "Asset System", "SQL Scripts")
-        Dim strServer As String = "Data Source=127.0.0.1," & intPort & ";User ID=sa;Password=sa;Pooling=false;"
-        Execute(strServer & "Initial Catalog=master", File.ReadAllText(Path.Combine(strScripts, "FensaFen_CreateDatabase.sql")))
-        ConnectionString = strServer & "Initial Catalog=CyrofenAssetConsumableManagement"
-        Execute(ConnectionString, File.ReadAllText(Path.Combine(strScripts, "FensaFen_CreateTables.sql")))
+        m_sqlServer = New SqlServerStandIn("app-jobs-assets-tests-")
+        ConnectionString = m_sqlServer.CreateProgramCatalog()
 
         Execute("INSERT INTO eaRegion (RegionName, RegionIsActive) VALUES (N'North', 1)")
         Execute("INSERT INTO eaZone (ZoneName, ZoneIsActive, RegionID) SELECT N'Z1', 1, RegionID FROM eaRegion")
@@ -54,24 +29,13 @@ Public Class AssetsDatabase
         Execute("INSERT INTO eaAssetCategory (AssetCategoryDescription, AssetCategoryIsActive) VALUES (N'Tools', 1)")
         Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeModel, AssetTypeCheckoutLength, AssetTypeIsActive, AssetCategoryID, AssetManufacturerID, CompanyID) " &
                 "SELECT N'Drill', N'Cordless drill', N'D1', 30, 1, AssetCategoryID, 0, 0 FROM eaAssetCategory")
-        Execute("INSERT INTO xCompanyTypes (CompanyTypeName, CompanyTypeShow) VALUES (N'Internal', 1)")
-        Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'HO', N'Head Office', 1, CompanyTypeID FROM xCompanyTypes")
+        Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'HO', N'Head Office', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Internal'")
         Execute("INSERT INTO xContacts (ContactCode, ContactFirstName, ContactLastName, ContactIsActive, ContactIsEmployee, CompanyID, DepartmentID) " &
                 "SELECT N'E1', N'Sam', N'Smith', 1, 1, CompanyID, (SELECT DepartmentID FROM xDepartment) FROM xCompanies")
     End Sub
 
-    Public Sub Execute(ByVal strConnection As String, ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
-        Using scConnection As New SqlConnection(strConnection)
-            scConnection.Open()
-            Using scCommand As New SqlCommand(strSql, scConnection)
-                scCommand.Parameters.AddRange(aspParams)
-                scCommand.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     Public Sub Execute(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
-        Execute(ConnectionString, strSql, aspParams)
+        ExecuteSql(ConnectionString, strSql, aspParams)
     End Sub
 
     ''' <summary>
@@ -144,32 +108,8 @@ Public Class AssetsDatabase
         End Using
     End Function
 
-    Private Shared Function FindRepositoryRoot() As String
-        Dim diFolder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While diFolder IsNot Nothing AndAlso Not File.Exists(Path.Combine(diFolder.FullName, "Enterprise.sln"))
-            diFolder = diFolder.Parent
-        End While
-        If diFolder Is Nothing Then Throw New DirectoryNotFoundException("Enterprise.sln not found above " & AppDomain.CurrentDomain.BaseDirectory)
-        Return diFolder.FullName
-    End Function
-
-    Private Shared Sub Run(ByVal strFile As String, ByVal strArguments As String)
-        Using prcBuild As Process = Process.Start(New ProcessStartInfo(strFile, strArguments) With {.UseShellExecute = False})
-            prcBuild.WaitForExit()
-        End Using
-    End Sub
-
     Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            If Not m_prcServer.HasExited Then m_prcServer.Kill()
-            m_prcServer.WaitForExit(5000)
-        Catch ex As InvalidOperationException
-        End Try
-        m_prcServer.Dispose()
-        Try
-            Directory.Delete(m_strDataFolder, True)
-        Catch ex As IOException
-        End Try
+        m_sqlServer.Dispose()
     End Sub
 
 End Class

@@ -34,7 +34,7 @@ Public Class ConfirmFromMobileTests
                           "SELECT ContactID, N'C-1', @Scanned, 3, N'Yard', N'Bin A' FROM xContacts WHERE ContactCode = N'PAT'", New SqlParameter("@Scanned", Now.AddHours(-1)))
 
         Using frmMain As frmMainParent = MainWindow.Open()
-            MainWindow.ClickExplorerItem(frmMain.UltraExplorerBar1, "Mobility", "Confirm From Mobile")
+            ClickExplorerItem(frmMain.UltraExplorerBar1, "Mobility", "Confirm From Mobile")
             Assert.Contains(frmMain.MdiChildren, Function(f) TypeOf f Is frmDataManipulation)
             frmMain.Close()
         End Using

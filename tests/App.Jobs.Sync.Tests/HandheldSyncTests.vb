@@ -34,7 +34,7 @@ Public Class HandheldSyncTests
         mbUpload.EnqueueBlock(BinarySerializer.Serialize(New List(Of DbJJob) From {objJob}))
         mbUpload.EnqueueBlock(BinarySerializer.Serialize(New List(Of RowVersionRecord)))
 
-        Dim intPort As Integer = SyncServers.FreePort()
+        Dim intPort As Integer = StandIns.FreePort()
         Environment.SetEnvironmentVariable("BLUETOOTH_LOOPBACK_PORT", intPort.ToString())
         ' The handhelds synchronise through the desktop, not via the web service ("0")
         ApplicationVariables.gSyncMethod = ""
@@ -56,7 +56,7 @@ Public Class HandheldSyncTests
                         End Using
                     End Using
                 End Sub)
-            Assert.True(MainWindow.WaitFor(Function() tskDevice.IsCompleted, 60), "the handheld's sync did not finish")
+            Assert.True(WaitFor(Function() tskDevice.IsCompleted, 60), "the handheld's sync did not finish")
             tskDevice.Wait()
             frmMain.Close()
         End Using

@@ -34,9 +34,9 @@ Public Class WebServiceSyncTests
         ' Device Connect shows when the handhelds synchronise via the web service (SynchronizationMethod "0")
         ApplicationVariables.gSyncMethod = "0"
         Using frmMain As frmMainParent = MainWindow.Open()
-            MainWindow.ClickExplorerItem(frmMain.UltraExplorerBar1, "Mobility", "Device Connect")
+            ClickExplorerItem(frmMain.UltraExplorerBar1, "Mobility", "Device Connect")
             Dim frmSync As frmSync_V2 = frmMain.MdiChildren.OfType(Of frmSync_V2)().Single()
-            Assert.True(MainWindow.WaitFor(Function() frmSync.IsDisposed, 90), "the sync did not finish")
+            Assert.True(WaitFor(Function() frmSync.IsDisposed, 90), "the sync did not finish")
             frmMain.Close()
         End Using
 
@@ -57,7 +57,7 @@ Public Class WebServiceSyncTests
                 Assert.True(frmMain.SynchDataToolStripMenuItem.Visible)
                 frmMain.SynchDataToolStripMenuItem.PerformClick()
                 Dim frmSync As frmSync_V2 = frmMain.MdiChildren.OfType(Of frmSync_V2)().Single()
-                Assert.True(MainWindow.WaitFor(Function() frmSync.IsDisposed, 90), "the upload did not finish")
+                Assert.True(WaitFor(Function() frmSync.IsDisposed, 90), "the upload did not finish")
                 frmMain.Close()
             End Using
         Finally

@@ -167,7 +167,6 @@ Public Class ReportItemsRun
     ''' </summary>
     Friend Shared Sub Seed(ByVal db As ReportsDatabase)
         For Each strSql As String In {
-            "INSERT INTO xCompanyTypes (CompanyTypeName, CompanyTypeShow) VALUES (N'Internal', 1), (N'Customer', 1), (N'Supplier', 1)",
             "INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) VALUES (N'HO', N'Head Office', 1, 1), (N'ACME', N'Acme Builders', 1, 2), (N'TS', N'Tool Supply', 1, 3)",
             "INSERT INTO xSuburbs (SuburbName) VALUES (N'Springfield')",
             "INSERT INTO xStates (StateName) VALUES (N'QLD')",

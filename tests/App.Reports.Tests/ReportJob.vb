@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Threading
 Imports System.Windows.Forms
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Windows.Forms
@@ -21,37 +20,18 @@ Module ReportJob
     Private ReadOnly m_strSaveAs As String = Environment.GetEnvironmentVariable("REPORT_SAVE_AS")
 
     Function Main(ByVal astrArgs() As String) As Integer
-        ReportsDatabase.SetGlobal("gConnectionString", astrArgs(0))
+        SetGlobal("gConnectionString", astrArgs(0))
 
         Dim lstOut As New List(Of String)
         Dim exUi As Exception = Nothing
-        ' The forms run on their own thread, so a dialog left open ends the job instead of hanging it.
-        Dim thUi As New Thread(Sub() exUi = RunReports(astrArgs.Skip(1).ToArray(), lstOut)) With {.IsBackground = True}
-        thUi.SetApartmentState(ApartmentState.STA)
-        thUi.Start()
-        Dim blnDone As Boolean = thUi.Join(TimeSpan.FromSeconds(90))
-        SyncLock lstOut
-            For Each strLine As String In lstOut
-                Console.WriteLine(strLine)
-            Next
-        End SyncLock
-        If Not blnDone Then
-            Console.WriteLine("TIMEOUT")
-            Return 2
-        End If
-        If exUi IsNot Nothing Then
-            Console.WriteLine("ERROR " & exUi.ToString())
-            Return 1
-        End If
-        Return 0
+        Dim blnDone As Boolean = RunOnUiThread(Function() RunReports(astrArgs.Skip(1).ToArray(), lstOut), 90, exUi)
+        Return PrintJob(lstOut, "", blnDone, exUi)
     End Function
 
     Private Function RunReports(ByVal astrItems() As String, ByVal lstOut As List(Of String)) As Exception
         Try
             ' The login screen's check, as frmLogin runs it.
-            Dim tyLogin As Type = GetType(frmReportsViewer).Assembly.GetType("frmLogin", True)
-            Dim miCheck As MethodInfo = tyLogin.GetMethod("CheckLogin", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
-            If Not CBool(miCheck.Invoke(Nothing, {clsxUsers.GetDatasetLogon("admin", "admin")})) Then Throw New InvalidOperationException("login refused")
+            If Not LogIn("admin", "admin") Then Throw New InvalidOperationException("login refused")
 
             Using frmMain As New frmMainParent, tmrWatch As New System.Windows.Forms.Timer With {.Interval = 100}
                 ' The viewer and the dialogs are modal: the timer reads and closes them.
@@ -174,58 +154,11 @@ Module ReportJob
         Loop
     End Sub
 
-    Private Sub Add(ByVal lstOut As List(Of String), ByVal strLine As String)
-        SyncLock lstOut
-            lstOut.Add(strLine)
-        End SyncLock
-    End Sub
-
-    ''' <summary>
-    ''' Clicks the item's button on the bar, opening its group first when the group is closed;
-    ''' False when the bar shows no such item.
-    ''' </summary>
-    Private Function ClickExplorerItem(ByVal ctlBar As Control, ByVal strGroup As String, ByVal strItem As String) As Boolean
-        Application.DoEvents()
-        Dim btnItem As Button = FindButton(ctlBar, strItem, False)
-        If btnItem Is Nothing Then
-            FindButton(ctlBar, strGroup, False).PerformClick()
-            Application.DoEvents()
-            btnItem = FindButton(ctlBar, strItem, False)
-        End If
-        If btnItem Is Nothing Then Return False
-        btnItem.PerformClick()
-        Application.DoEvents()
-        Return True
-    End Function
-
-    ''' <summary>
-    ''' The message of a message box left open (Mono keeps it in a field of its dialog form).
-    ''' </summary>
-    Private Function DialogMessage(ByVal frmDialog As Form) As String
-        Dim fiText As FieldInfo = frmDialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-        If fiText Is Nothing Then Return ""
-        Return " " & CStr(fiText.GetValue(frmDialog))
-    End Function
-
     Private Function FindControl(Of T As Control)(ByVal ctlParent As Control, Optional ByVal fnFits As Func(Of T, Boolean) = Nothing) As T
         For Each ctl As Control In ctlParent.Controls
             If TypeOf ctl Is T AndAlso (fnFits Is Nothing OrElse fnFits(CType(ctl, T))) Then Return CType(ctl, T)
             Dim ctlFound As T = FindControl(Of T)(ctl, fnFits)
             If ctlFound IsNot Nothing Then Return ctlFound
-        Next
-        Return Nothing
-    End Function
-
-    ''' <summary>
-    ''' The button with this caption (an action bar's items are buttons), searched in depth unless told.
-    ''' </summary>
-    Private Function FindButton(ByVal ctlParent As Control, ByVal strText As String, Optional ByVal blnDeep As Boolean = True) As Button
-        For Each ctl As Control In ctlParent.Controls
-            If TypeOf ctl Is Button AndAlso ctl.Text = strText Then Return CType(ctl, Button)
-            If blnDeep Then
-                Dim btnFound As Button = FindButton(ctl, strText)
-                If btnFound IsNot Nothing Then Return btnFound
-            End If
         Next
         Return Nothing
     End Function

@@ -52,26 +52,4 @@ Public Class StartTests
         End Using
     End Sub
 
-    ''' <summary>
-    ''' Clicks the item's button on the bar, opening its group first when the group is closed.
-    ''' </summary>
-    Private Shared Sub ClickExplorerItem(ByVal ctlBar As Control, ByVal strGroup As String, ByVal strItem As String)
-        Application.DoEvents()
-        Dim btnItem As Button = FindButton(ctlBar, strItem)
-        If btnItem Is Nothing Then
-            FindButton(ctlBar, strGroup).PerformClick()
-            Application.DoEvents()
-            btnItem = FindButton(ctlBar, strItem)
-        End If
-        btnItem.PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function FindButton(ByVal ctlBar As Control, ByVal strText As String) As Button
-        For Each ctlChild As Control In ctlBar.Controls
-            If TypeOf ctlChild Is Button AndAlso ctlChild.Text = strText Then Return DirectCast(ctlChild, Button)
-        Next
-        Return Nothing
-    End Function
-
 End Class

@@ -886,6 +886,12 @@ INSERT INTO [xPrivileges] ([PrivilegeLevel], [PrivilegeDescription]) VALUES (2, 
 INSERT INTO [xPrivileges] ([PrivilegeLevel], [PrivilegeDescription]) VALUES (3, N'Viewer');
 INSERT INTO [xPrivileges] ([PrivilegeLevel], [PrivilegeDescription]) VALUES (4, N'Power User');
 INSERT INTO [xPrivileges] ([PrivilegeLevel], [PrivilegeDescription]) VALUES (5, N'Super User');
+
+-- The company types the Contacts items open (Employees are the Internal company's contacts).
+INSERT INTO [xCompanyTypes] ([CompanyTypeName], [CompanyTypeShow]) VALUES (N'Internal', 1);
+INSERT INTO [xCompanyTypes] ([CompanyTypeName], [CompanyTypeShow]) VALUES (N'Customer', 1);
+INSERT INTO [xCompanyTypes] ([CompanyTypeName], [CompanyTypeShow]) VALUES (N'Supplier', 1);
+INSERT INTO [xCompanyTypes] ([CompanyTypeName], [CompanyTypeShow]) VALUES (N'Manufacturer', 1);
 INSERT INTO [xUsers] ([UserName], [UserPassword], [UserIsActive], [PrivilegeID], [DomainUser])
     SELECT N'admin', N'admin', 1, [PrivilegeID], N'' FROM [xPrivileges] WHERE [PrivilegeLevel] = 1;
 
