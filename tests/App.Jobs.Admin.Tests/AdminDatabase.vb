@@ -1,8 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Diagnostics
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports Xunit
 
 ''' <summary>
@@ -13,38 +11,16 @@ Imports Xunit
 Public Class AdminDatabase
     Implements IDisposable
 
-    Private ReadOnly m_prcServer As Process
-    Public ReadOnly Property DataFolder As String
+    Private ReadOnly m_sqlServer As SqlServerStandIn
     Public ReadOnly Property WorkFolder As String
     Public ReadOnly Property ConnectionString As String
 
     Public Sub New()
-        Dim strRoot As String = FindRepositoryRoot()
-        Dim strDll As String = Path.Combine(strRoot, "stubs", "SqlServer", "bin", "Debug", "net10.0", "SqlServer.dll")
-        If Not File.Exists(strDll) Then
-            Using prcBuild As Process = Process.Start(New ProcessStartInfo("dotnet", "build """ & Path.Combine(strRoot, "stubs", "SqlServer") & """ -v q") With {.UseShellExecute = False})
-                prcBuild.WaitForExit()
-            End Using
-        End If
+        m_sqlServer = New SqlServerStandIn("app-jobs-admin-tests-", "sql")
+        WorkFolder = Path.Combine(m_sqlServer.Folder, "work")
 
-        Dim tlFree As New TcpListener(IPAddress.Loopback, 0)
-        tlFree.Start()
-        Dim intPort As Integer = CType(tlFree.LocalEndpoint, IPEndPoint).Port
-        tlFree.Stop()
-
-        Dim strBase As String = Path.Combine(Path.GetTempPath(), "app-jobs-admin-tests-" & Guid.NewGuid().ToString("N"))
-        DataFolder = Path.Combine(strBase, "sql")
-        WorkFolder = Path.Combine(strBase, "work")
-        Directory.CreateDirectory(DataFolder)
-        m_prcServer = Process.Start(New ProcessStartInfo("dotnet", """" & strDll & """ " & intPort & " """ & DataFolder & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .CreateNoWindow = True})
-        Dim strLine As String = m_prcServer.StandardOutput.ReadLine()
-        If strLine Is Nothing OrElse Not strLine.StartsWith("listening on") Then
-            Throw New InvalidOperationException("SQL Server stand-in did not start: " & strLine & " " & m_prcServer.StandardError.ReadToEnd())
-        End If
-
-        ConnectionString = "Data Source=127.0.0.1," & intPort & ";Initial Catalog=" & ApplicationVariables.gStrDatabaseName & ";User ID=sa;Password=sa;Pooling=false"
-        Dim strScripts As String = Path.Combine(strRoot, "004_wsRAM", "src", "Asset System", "SQL Scripts")
+        ConnectionString = m_sqlServer.Server & "Initial Catalog=" & ApplicationVariables.gStrDatabaseName
+        Dim strScripts As String = Path.Combine(FindRepositoryRoot(), "004_wsRAM", "src", "Asset System", "SQL Scripts")
         ApplicationVariables.gStrCreateDBFilePath = Path.Combine(strScripts, "FensaFen_CreateDatabase.sql")
         ApplicationVariables.gStrCreateTableFilePath = Path.Combine(strScripts, "FensaFen_CreateTables.sql")
         Global.My.MyApplication.CreateDatabase(ConnectionString)
@@ -59,13 +35,7 @@ Public Class AdminDatabase
     End Sub
 
     Public Sub Execute(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
-        Using scConnection As New SqlConnection(ConnectionString)
-            scConnection.Open()
-            Using scCommand As New SqlCommand(strSql, scConnection)
-                scCommand.Parameters.AddRange(aspParams)
-                scCommand.ExecuteNonQuery()
-            End Using
-        End Using
+        ExecuteSql(ConnectionString, strSql, aspParams)
     End Sub
 
     Public Function Scalar(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter) As Object
@@ -109,26 +79,8 @@ Public Class AdminDatabase
         End Using
     End Function
 
-    Private Shared Function FindRepositoryRoot() As String
-        Dim diFolder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While diFolder IsNot Nothing AndAlso Not File.Exists(Path.Combine(diFolder.FullName, "Enterprise.sln"))
-            diFolder = diFolder.Parent
-        End While
-        If diFolder Is Nothing Then Throw New DirectoryNotFoundException("Enterprise.sln not found above " & AppDomain.CurrentDomain.BaseDirectory)
-        Return diFolder.FullName
-    End Function
-
     Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            If Not m_prcServer.HasExited Then m_prcServer.Kill()
-            m_prcServer.WaitForExit(5000)
-        Catch ex As InvalidOperationException
-        End Try
-        m_prcServer.Dispose()
-        Try
-            Directory.Delete(Path.GetDirectoryName(DataFolder), True)
-        Catch ex As IOException
-        End Try
+        m_sqlServer.Dispose()
     End Sub
 
 End Class

@@ -1,5 +1,4 @@
 Imports System.Diagnostics
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinGrid
 
@@ -24,24 +23,8 @@ Module AdminJob
         astrArgs = ApplySettings(astrArgs)
         Dim exUi As Exception = Nothing
         ' The screens run on their own thread, so a window left open ends the job instead of hanging it.
-        Dim thUi As New Thread(Sub() exUi = RunJob(astrArgs)) With {.IsBackground = True}
-        thUi.SetApartmentState(ApartmentState.STA)
-        thUi.Start()
-        Dim blnDone As Boolean = thUi.Join(TimeSpan.FromSeconds(90))
-        SyncLock m_lstOut
-            For Each strLine As String In m_lstOut
-                Console.WriteLine("> " & strLine)
-            Next
-        End SyncLock
-        If Not blnDone Then
-            Console.WriteLine("> TIMEOUT")
-            Return 2
-        End If
-        If exUi IsNot Nothing Then
-            Console.WriteLine("> ERROR " & exUi.ToString().Replace(vbLf, " "))
-            Return 1
-        End If
-        Return 0
+        Dim blnDone As Boolean = RunOnUiThread(Function() RunJob(astrArgs), 90, exUi)
+        Return PrintJob(m_lstOut, "> ", blnDone, exUi)
     End Function
 
     ''' <summary>
@@ -90,7 +73,7 @@ Module AdminJob
                                 ' Asset), whose choice builds the field mapping
                                 Dim frmImport As Form = OpenItem("Administration", "Import")
                                 Fill(frmImport, "txtLocation=" & astrArgs(1) & ";cmbType=Consumable;cmbType=" & astrArgs(2))
-                                PrintGrid("MAPPING", CType(frmImport.Controls.Find("dgMapping", True)(0), UltraGrid))
+                                PrintGrid("MAPPING", CType(FindControl(frmImport, "dgMapping"), UltraGrid))
                                 frmImport.Close()
                             Case "act" : Act(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7))
                         End Select
@@ -264,7 +247,7 @@ Module AdminJob
         Expect(Sub(f)
                    Fill(f, "cmbPortName=" & strPort & ";cmbBaudRate=" & strBaudRate)
                    For Each strList As String In {"cmbDataBits", "cmbStopBits", "cmbHandshake", "cmbParity"}
-                       Dim cb As ComboBox = CType(f.Controls.Find(strList, True)(0), ComboBox)
+                       Dim cb As ComboBox = CType(FindControl(f, strList), ComboBox)
                        If cb.Items.Count > 0 Then cb.SelectedIndex = 0
                    Next
                    FillAndSave(f, "", "btnSave")
@@ -329,9 +312,7 @@ Module AdminJob
             Dim intEq As Integer = strField.IndexOf("="c)
             Dim strName As String = strField.Substring(0, intEq)
             Dim strValue As String = strField.Substring(intEq + 1)
-            Dim actlFound() As Control = frmEdit.Controls.Find(strName, True)
-            If actlFound.Length = 0 Then Throw New InvalidOperationException(strName & " not found on " & frmEdit.Name)
-            Dim ctl As Control = actlFound(0)
+            Dim ctl As Control = FindControl(frmEdit, strName)
             If TypeOf ctl Is CheckBox Then
                 CType(ctl, CheckBox).Checked = CBool(strValue)
             ElseIf TypeOf ctl Is ComboBox Then
@@ -347,7 +328,7 @@ Module AdminJob
     End Sub
 
     Private Function Grid(ByVal frmView As Form) As UltraGrid
-        Return CType(frmView.Controls.Find("dg", True)(0), UltraGrid)
+        Return CType(FindControl(frmView, "dg"), UltraGrid)
     End Function
 
     Private Sub SelectRow(ByVal dg As UltraGrid, ByVal strText As String)
@@ -382,21 +363,13 @@ Module AdminJob
     End Sub
 
     ''' <summary>
-    ''' The button with this caption (an action bar's item or a plain button).
+    ''' The button with this caption (an action bar's item or a plain button), else the one whose
+    ''' caption is this with an access key ("&OK").
     ''' </summary>
     Private Function Button(ByVal ctlParent As Control, ByVal strText As String, Optional ByVal blnRequired As Boolean = True) As Button
-        Dim btnFound As Button = FindButton(ctlParent, strText)
+        Dim btnFound As Button = If(FindButton(ctlParent, strText), AllControls(ctlParent).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = strText))
         If btnFound Is Nothing AndAlso blnRequired Then Throw New InvalidOperationException("no button " & strText & " on " & ctlParent.Name)
         Return btnFound
-    End Function
-
-    Private Function FindButton(ByVal ctlParent As Control, ByVal strText As String) As Button
-        For Each ctl As Control In ctlParent.Controls
-            If TypeOf ctl Is Button AndAlso (ctl.Text = strText OrElse ctl.Text.Replace("&", "") = strText) Then Return CType(ctl, Button)
-            Dim btnFound As Button = FindButton(ctl, strText)
-            If btnFound IsNot Nothing Then Return btnFound
-        Next
-        Return Nothing
     End Function
 
 #End Region
@@ -416,11 +389,13 @@ Module AdminJob
             If frmOpen Is m_frmMain OrElse frmOpen.IsMdiChild OrElse Not frmOpen.Visible OrElse Not frmOpen.Modal Then Continue For
             If m_hsSeen.Contains(frmOpen) Then Continue For
             m_hsSeen.Add(frmOpen)
+            ' A message box's message comes with a leading space; other windows give "".
             Dim strMessage As String = DialogMessage(frmOpen)
-            If strMessage IsNot Nothing Then
+            If strMessage <> "" Then
+                strMessage = strMessage.Substring(1)
                 Add("DIALOG " & frmOpen.Text & ": " & strMessage)
-                Dim btnAnswer As Button = If(FindButton(frmOpen, "OK"), FindButton(frmOpen, "Yes"))
-                If m_lstAnswerNo.Any(Function(t) strMessage.Contains(t)) Then btnAnswer = FindButton(frmOpen, "No")
+                Dim btnAnswer As Button = If(Button(frmOpen, "OK", False), Button(frmOpen, "Yes", False))
+                If m_lstAnswerNo.Any(Function(t) strMessage.Contains(t)) Then btnAnswer = Button(frmOpen, "No", False)
                 If btnAnswer IsNot Nothing Then btnAnswer.PerformClick() Else frmOpen.Close()
             ElseIf m_quHandlers.Count > 0 Then
                 ' After this tick, so that the windows the handler opens are watched in turn.
@@ -441,19 +416,8 @@ Module AdminJob
         Next
     End Sub
 
-    ''' <summary>
-    ''' The message of a message box (Mono keeps it in a field of its dialog form); Nothing for other windows.
-    ''' </summary>
-    Private Function DialogMessage(ByVal frmDialog As Form) As String
-        Dim fiText As Reflection.FieldInfo = frmDialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If fiText Is Nothing Then Return Nothing
-        Return CStr(fiText.GetValue(frmDialog))
-    End Function
-
     Private Sub Add(ByVal strLine As String)
-        SyncLock m_lstOut
-            m_lstOut.Add(strLine)
-        End SyncLock
+        Screens.Add(m_lstOut, strLine)
     End Sub
 
 #End Region
