@@ -98,6 +98,10 @@ Partial Public Class frmMainParent
         If String.IsNullOrEmpty(Settings.LabelActivate) OrElse CBool(Settings.LabelActivate) Then
             Me.DeactivateLabelPrintingToolStripMenuItem.Visible = True
             Me.ActivateLabelPrintingToolStripMenuItem1.Visible = False
+            ' Activated again after a deactivation: the items and the label it hid come back.
+            Me.SetBartenderToolStripMenuItem.Visible = True
+            Me.SetLabelPathToolStripMenuItem.Visible = True
+            Me.lblLabelPrinting.Visible = True
             Me.lblLabelPrinting.Text = "Label Printing: Active"
         Else
             Me.ActivateLabelPrintingToolStripMenuItem1.Visible = True

@@ -546,7 +546,8 @@ Partial Public Class frmMainParent
 
     Private Sub CheckedOutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedOutToolStripMenuItem.Click
         gCheckedOutWarning = True
-        ShowChild(New frmCheckIn(Me))
+        ' The check in list of Assets > Check In: it lists the checked out assets as it opens (frmCheckIn opens on none)
+        ShowChild(New frmCheckIn_V2(Me))
     End Sub
 
     Private Sub ConsumablesLowToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConsumablesLowToolStripMenuItem.Click

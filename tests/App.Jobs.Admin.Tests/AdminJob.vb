@@ -76,8 +76,9 @@ Module AdminJob
                                 PrintGrid("MAPPING", CType(FindControl(frmImport, "dgMapping"), UltraGrid))
                                 frmImport.Close()
                             Case "act" : Act(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7))
+                            Case "click" : Click(astrArgs(1), astrArgs(2), astrArgs(3))
                         End Select
-                        m_frmMain.Close()
+                        If Not m_frmMain.IsDisposed Then m_frmMain.Close()
                 End Select
                 tmrWatch.Stop()
             End Using
@@ -182,6 +183,78 @@ Module AdminJob
         End If
         PrintGrid(strButton.ToUpper(), Grid(frmView))
         frmView.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Menu items (paths split by "|"; the status strip's link is "status>RESET SYNC") clicked; the first window they open
+    ''' modally gets strFields and strSave (when given; "file=path" picks the file, "input=text" answers the input box, "wait" gives the window 1.5 s before strSave,
+    ''' "tree=A\B" double-clicks that node then presses strSave). Prints "CHILD name" and its grids for a child
+    ''' window opened, "MAIN closed" when the main window closed, and the label printing state.
+    ''' </summary>
+    Private Sub Click(ByVal strPaths As String, ByVal strFields As String, ByVal strSave As String)
+        If strFields.StartsWith("file=") Then
+            Expect(Sub(f) PickFile(f, strFields.Substring(5), "Open"))
+        ElseIf strFields.StartsWith("input=") Then
+            ' The input box: its one text box, OK
+            Expect(Sub(f)
+                       AllControls(f).OfType(Of TextBox)().First().Text = strFields.Substring(6)
+                       Button(f, "OK").PerformClick()
+                   End Sub)
+        ElseIf strFields = "wait" Then
+            ' A window that works by itself: its work given time, then strSave
+            Expect(Sub(f)
+                       Wait()
+                       Button(f, strSave).PerformClick()
+                   End Sub)
+        ElseIf strFields.StartsWith("tree=") Then
+            ' A tree's node double-clicked, then strSave
+            Expect(Sub(f)
+                       Dim tvTree As TreeView = AllControls(f).OfType(Of TreeView)().First()
+                       Dim tnNode As TreeNode = tvTree.Nodes(0)
+                       For Each strNode As String In strFields.Substring(5).Split("\"c)
+                           tnNode = tnNode.Nodes(strNode)
+                       Next
+                       tvTree.SelectedNode = tnNode
+                       tvTree.GetType().GetMethod("OnNodeMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                           Invoke(tvTree, {New TreeNodeMouseClickEventArgs(tnNode, MouseButtons.Left, 2, 0, 0)})
+                       Button(f, strSave).PerformClick()
+                   End Sub)
+        ElseIf strSave <> "" Then
+            Expect(Sub(f) FillAndSave(f, strFields, strSave))
+        End If
+        For Each strPath As String In strPaths.Split("|"c)
+            If strPath = "wait" Then
+                ' The main window's warnings worker has its first round
+                Wait()
+                Continue For
+            ElseIf strPath.StartsWith("status>") Then
+                m_frmMain.StatusStrip1.Items.Cast(Of ToolStripItem)().First(Function(t) t.Text = strPath.Substring(7)).PerformClick()
+                Application.DoEvents()
+            Else
+                ClickMenu(strPath)
+            End If
+            If m_frmMain.IsDisposed OrElse Not m_frmMain.Visible Then
+                Add("MAIN closed")
+                Exit Sub
+            End If
+            Dim frmChild As Form = m_frmMain.ActiveMdiChild
+            If frmChild IsNot Nothing Then
+                Add("CHILD " & frmChild.Name)
+                For Each dg As UltraGrid In AllControls(frmChild).OfType(Of UltraGrid)()
+                    PrintGrid("CHILD", dg)
+                Next
+            End If
+            Add("LABELS " & mdlStartUp.Settings.LabelActivate & " " & m_frmMain.lblLabelPrinting.Text & " " & m_frmMain.lblLabelPrinting.Available & " paths " & m_frmMain.SetLabelPathToolStripMenuItem.Available)
+            Add("MAIN " & m_frmMain.tstlUserName.Text & " children " & m_frmMain.MdiChildren.Length)
+        Next
+    End Sub
+
+    Private Sub Wait()
+        Dim dtUntil As Date = Now.AddSeconds(1.5)
+        While Now < dtUntil
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
     End Sub
 
     ''' <summary>

@@ -1,0 +1,163 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' The main window's menu strip items: File (Logout, Exit), Options > Label Printing, the
+''' configuration items that set one value, Set Defaults and the Warnings list, each clicked as a
+''' person would (AdminJob "click"); the settings file or the database is checked after.
+''' </summary>
+<Collection("AdminDatabase")>
+Public Class MenuStripJobsTests
+
+    Private ReadOnly m_db As AdminDatabase
+
+    Public Sub New(ByVal db As AdminDatabase)
+        m_db = db
+    End Sub
+
+    Private Function Count(ByVal strSql As String) As Integer
+        Return CInt(m_db.Scalar(strSql))
+    End Function
+
+    Private Sub SeedSite()
+        If Count("SELECT COUNT(*) FROM eaRegion WHERE RegionName = N'DefR'") > 0 Then Exit Sub
+        m_db.Execute("INSERT INTO eaRegion (RegionName, RegionDescription, RegionIsActive) VALUES (N'DefR', N'Default region', 1)")
+        m_db.Execute("INSERT INTO eaZone (RegionID, ZoneName, ZoneDescription, ZoneIsActive) SELECT RegionID, N'DefZ', N'Default zone', 1 FROM eaRegion WHERE RegionName = N'DefR'")
+        m_db.Execute("INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID) SELECT N'DefS', N'Default site', 1, ZoneID FROM eaZone WHERE ZoneName = N'DefZ'")
+    End Sub
+
+    Private ReadOnly Property SettingsText As String
+        Get
+            Return File.ReadAllText(Path.Combine(m_db.WorkFolder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager", "settings.xml"))
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub Logout_LogsInAgainAndExit_ClosesTheMainWindow()
+        If Count("SELECT COUNT(*) FROM xUsers WHERE UserName = N'lee'") = 0 Then
+            m_db.Execute("INSERT INTO xUsers (UserName, UserPassword, UserIsActive, PrivilegeID) SELECT N'lee', N'pw', 1, PrivilegeID FROM xPrivileges WHERE PrivilegeLevel = 1")
+        End If
+        ' The windows close, the login asks again, the main window names the new user
+        Dim astrLines() As String = m_db.RunJob("click", "Options>Configurations>Configurations - Application|File>Logout", "txtUserName=lee;txtPassword=pw", "OK")
+        Assert.Contains("CHILD frmConfigurationView", astrLines)
+        Assert.Equal("MAIN Username: lee children 0", astrLines.Last())
+
+        Assert.Contains("MAIN closed", m_db.RunJob("click", "File>Exit", "", ""))
+    End Sub
+
+    ''' <summary>
+    ''' Deactivate hides the label status and the label path items; Activate (mended) brings them back.
+    ''' </summary>
+    <Fact>
+    Public Sub LabelPrinting_DeactivateThenActivate()
+        Dim astrLines() As String = m_db.RunJob("click", "Options>Label Printing>Deactivate Label Printing|Options>Label Printing>Activate Label Printing", "", "")
+
+        Assert.Equal({"LABELS False Label Printing: Active False paths False", "LABELS True Label Printing: Active True paths True"},
+                     astrLines.Where(Function(s) s.StartsWith("LABELS")))
+        Assert.Contains("<LabelActivate>True</LabelActivate>", SettingsText)
+    End Sub
+
+    ''' <summary>
+    ''' Set Bartender Path / Set Label Path: the file picked is kept in the settings.
+    ''' </summary>
+    <Theory>
+    <InlineData("Set Bartender Path", "bartender.exe", "BartenderPath")>
+    <InlineData("Set Label Path", "asset.btw", "csvLabelPath")>
+    Public Sub LabelPaths_KeepThePickedFile(ByVal strItem As String, ByVal strFile As String, ByVal strSetting As String)
+        Dim strOld As String = SettingsText
+        Dim strPicked As String = Path.Combine(m_db.WorkFolder, strFile)
+        File.WriteAllText(strPicked, "")
+        Try
+            m_db.RunJob("click", "Options>Label Printing>" & strItem, "file=" & strPicked, "")
+            Assert.Contains("<" & strSetting & ">" & strPicked & "</" & strSetting & ">", SettingsText)
+        Finally
+            ' The other label jobs use the fixture's label program and file
+            File.WriteAllText(Path.Combine(m_db.WorkFolder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager", "settings.xml"), strOld)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Customer and Maintenance Warning No. of days ask for the value and keep it in xConfigurations.
+    ''' </summary>
+    <Theory>
+    <InlineData("Customer", "Acme Hire", "Customer")>
+    <InlineData("Maintenance Warning No. of days", "7", "MaintenanceWarningNoDaysAdvance")>
+    Public Sub ConfigurationValue_IsAskedAndSaved(ByVal strItem As String, ByVal strValue As String, ByVal strKey As String)
+        Try
+            m_db.RunJob("click", "Options>Configurations>" & strItem, "input=" & strValue, "")
+            Assert.Equal(strValue, CStr(m_db.Scalar("SELECT ConfigurationValue FROM xConfigurations WHERE ConfigurationKey = @Key", New SqlParameter("@Key", strKey))))
+        Finally
+            ' The customer's name changes the menus of the other jobs
+            m_db.Execute("DELETE FROM xConfigurations WHERE ConfigurationKey = @Key", New SqlParameter("@Key", strKey))
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Set Defaults: the site double-clicked in the location tree, Select; the settings keep its region, zone and site.
+    ''' </summary>
+    <Fact>
+    Public Sub SetDefaults_KeepsThePickedSite()
+        SeedSite()
+        Dim strOld As String = SettingsText
+        Try
+            m_db.RunJob("click", "Options>Configurations>Set Defaults", "tree=DefR\DefZ\DefS", "Select")
+            Dim strNew As String = SettingsText
+            Assert.Contains("<DefaultRegion>DefR</DefaultRegion>", strNew)
+            Assert.Contains("<DefaultZone>DefZ</DefaultZone>", strNew)
+            Assert.Contains("<DefaultSite>DefS</DefaultSite>", strNew)
+        Finally
+            File.WriteAllText(Path.Combine(m_db.WorkFolder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager", "settings.xml"), strOld)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Warnings: an asset due for maintenance and overdue back, a consumable under its minimum and an audit
+    ''' discrepancy are reported at the start and turn their items on; each opens its screen, Checked Out
+    ''' the check in list with the asset.
+    ''' </summary>
+    <Fact>
+    Public Sub Warnings_OpenTheirLists()
+        SeedSite()
+        If Count("SELECT COUNT(*) FROM eaLocation WHERE LocationName = N'DefL'") = 0 Then
+            m_db.Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'DefL', N'Default location', 1, SiteID FROM eaSite WHERE SiteName = N'DefS'")
+            m_db.Execute("INSERT INTO eaAssetCategory (AssetCategoryCode, AssetCategoryDescription, AssetCategoryIsActive) VALUES (N'WC', N'Warned', 1)")
+            m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeIsActive, AssetCategoryID) SELECT N'Hoist', N'Chain hoist', 1, AssetCategoryID FROM eaAssetCategory WHERE AssetCategoryCode = N'WC'")
+            m_db.Execute("INSERT INTO eaCondition (ConditionDescription) VALUES (N'Fair')")
+            m_db.Execute("INSERT INTO xDepartment (DepartmentCode, DepartmentName) VALUES (N'OPS', N'Operations')")
+        End If
+        m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetTypeID, LocationID, ConditionID, DepartmentID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, AssetDueBackDate, AssetNextMaintenance) " &
+                     "SELECT N'W-1', (SELECT AssetTypeID FROM eaAssetType WHERE AssetTypeName = N'Hoist'), LocationID, (SELECT ConditionID FROM eaCondition WHERE ConditionDescription = N'Fair'), " &
+                     "(SELECT DepartmentID FROM xDepartment WHERE DepartmentCode = N'OPS'), 0, 0, 1, @Due, @Due FROM eaLocation WHERE LocationName = N'DefL'", New SqlParameter("@Due", Date.Today.AddDays(-2)))
+        m_db.Execute("INSERT INTO iInventory (InventoryMinStockQty, InventoryInStockQty) VALUES (5, 1)")
+        m_db.Execute("INSERT INTO eaDiscrepancy (LocationID, DiscrepancyAssetNo) SELECT LocationID, N'W-2' FROM eaLocation WHERE LocationName = N'DefL'")
+        Try
+            Dim astrLines() As String = m_db.RunJob("click", "wait|Warnings>Maintenance|Warnings>Checked Out|Warnings>Consumables Low|Warnings>Audit - Discrepancy", "", "")
+            Assert.Contains("DIALOG WARNINGS: Warnings - ", astrLines)
+            Assert.Contains("CHILD frmMaintenanceEntry_V2", astrLines)
+            ' The check in list (as Assets > Check In shows it) with the overdue asset
+            Assert.Contains("CHILD frmCheckIn_V2", astrLines)
+            Assert.Contains(astrLines, Function(s) s.StartsWith("GRID CHILD: W-1|Chain hoist|DefR|DefZ|DefS|DefL|"))
+            Assert.Contains("CHILD frmAssetView_V2", astrLines)
+            Assert.Contains("CHILD frmAudit_V2", astrLines)
+        Finally
+            ' Warnings at the start would show in the other jobs
+            m_db.Execute("DELETE FROM eaAsset WHERE AssetNo = N'W-1'")
+            m_db.Execute("DELETE FROM iInventory WHERE InventoryMinStockQty = 5 AND InventoryInStockQty = 1")
+            m_db.Execute("DELETE FROM eaDiscrepancy WHERE DiscrepancyAssetNo = N'W-2'")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Clean Asset Type takes the quotes out of the asset type names as it opens.
+    ''' </summary>
+    <Fact>
+    Public Sub CleanAssetType_DropsTheQuotesFromTheNames()
+        m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeIsActive) VALUES (N'3"" Pipe''s', N'Pipe''s 3""', 1)")
+
+        m_db.RunJob("click", "Options>Configurations>Clean Asset Type", "wait", "Cancel")
+
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM eaAssetType WHERE AssetTypeName = N'3 Pipes' AND AssetTypeDescription = N'Pipes 3'"))
+    End Sub
+
+End Class
