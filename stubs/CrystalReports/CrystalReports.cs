@@ -91,7 +91,6 @@ namespace CrystalDecisions.CrystalReports.Engine
     {
         private readonly List<ReportDocument> m_lstReports = new List<ReportDocument>();
         public ReportDocument this[int index] => m_lstReports[index];
-        public int Count => m_lstReports.Count;
         internal void Add(ReportDocument report) => m_lstReports.Add(report);
     }
 

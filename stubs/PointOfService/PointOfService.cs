@@ -15,7 +15,6 @@ namespace Microsoft.PointOfService
     public class DeviceCollection : IEnumerable
     {
         private readonly List<DeviceInfo> m_lstDevices = new List<DeviceInfo>();
-        public int Count => m_lstDevices.Count;
         public IEnumerator GetEnumerator() => m_lstDevices.GetEnumerator();
     }
 
@@ -34,7 +33,7 @@ namespace Microsoft.PointOfService
         }
     }
 
-    public enum ErrorCode { Success = 0, Closed = 101, Claimed = 102, NotClaimed = 103, NoService = 104, Disabled = 105, NoHardware = 107 }
+    public enum ErrorCode { NoService = 104 }
 
     public class PosControlException : Exception
     {
