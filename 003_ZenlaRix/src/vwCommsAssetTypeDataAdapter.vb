@@ -4,7 +4,6 @@ Imports System.Resources
 Imports System.Reflection
 Imports System.Threading
 
-Imports Deklarit.Data
 
 
 Public Class vwCommsAssetTypeDataAdapter

@@ -2,7 +2,6 @@ Imports System.Data.Common
 Imports System.Data.SqlClient
 Imports System.Resources
 
-Imports Deklarit.Data
 
 
 ''' <summary>

@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Imports Deklarit.Data
-Imports System.Threading.Thread
 
 ''' <summary>
 ''' Opens a forward data reader over the same joined query as the adapter, with filter and order

@@ -171,7 +171,7 @@ Partial Public Class frmAssetEdit_V2
     Private Function CheckDepreciation(lngAssetID As Long) As Long
         Dim dSet As DataSet
         Try
-            dSet = clsGeneralMethods.returnSQLDataset("SELECT DepreciationID FROM eaDepreciation WHERE AssetID = " & lngAssetID, "table")
+            dSet = clsGeneralMethods.SqlDataSet("SELECT DepreciationID FROM eaDepreciation WHERE AssetID = @AssetID", "table", New SqlClient.SqlParameter("@AssetID", lngAssetID))
             If dSet.Tables(0).Rows.Count >= 1 Then
                 CheckDepreciation = dSet.Tables(0).Rows(0).Item(0)
             Else

@@ -287,7 +287,7 @@ Partial Public Class frmAuto_Job_Emp_Item
                 "eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID INNER JOIN " & _
                 "eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN " & _
                 "eaCondition ON eaAsset.ConditionID = eaCondition.ConditionID " & _
-                "WHERE (eaTransaction.TransactionDate BETWEEN CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd") & " 00:00:00', 102) AND CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd") & " 23:59:59', 102))" & _
+                "WHERE (eaTransaction.TransactionDate BETWEEN @DayStart AND @DayEnd)" & _
                 " AND (eaAsset.AssetIsDisposed = @AssetIsDisposed) " & _
                 "AND (eaAsset.AssetIsConsumable = @AssetIsConsumable) " & _
                 "AND (xContacts.ContactID >= @ContactID) " & _
@@ -312,7 +312,7 @@ Partial Public Class frmAuto_Job_Emp_Item
                 "eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID INNER JOIN " & _
                 "eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN " & _
                 "eaCondition ON eaAsset.ConditionID = eaCondition.ConditionID " & _
-                "WHERE (eaTransaction.TransactionDate BETWEEN CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd") & " 00:00:00', 102) AND CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd") & " 23:59:59', 102))" & _
+                "WHERE (eaTransaction.TransactionDate BETWEEN @DayStart AND @DayEnd)" & _
                 " AND (eaAsset.AssetIsDisposed = @AssetIsDisposed) " & _
                 "AND (eaAsset.AssetIsConsumable = @AssetIsConsumable) " & _
                 "AND (xContacts.ContactID = @ContactID) " & _
@@ -325,6 +325,8 @@ Partial Public Class frmAuto_Job_Emp_Item
                 .Parameters.AddWithValue("@AssetIsConsumable", True).Value = True
                 .Parameters.AddWithValue("@ContactID", strContact).Value = strContact
                 .Parameters.AddWithValue("@TransactionTypeID", lngTransactionType).Value = lngTransactionType
+                .Parameters.AddWithValue("@DayStart", Today)
+                .Parameters.AddWithValue("@DayEnd", Today.AddSeconds(86399))
             End With
             da = New SqlDataAdapter(SelectCMD)
             da.Fill(ds, "tConsumables")

@@ -950,6 +950,7 @@ sealed partial class Session
         int disk = s.FindIndex(x => x.Is("DISK"));
         string path = Conv.ToText(Operand(s[disk + 2]));
         if (path.Contains('\\') && !path.Contains('/')) path = path.Replace('\\', '/');
+        path = Path.GetFullPath(path);   // a connection string trims a leading space of a bare name: keep the exact name given
         if (kw == "BACKUP")
         {
             string cat = srv.FindCatalog(name) ?? throw new SqlError(911, $"Database '{name}' does not exist. Make sure that the name is entered correctly.");
