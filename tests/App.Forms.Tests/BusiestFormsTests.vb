@@ -30,8 +30,8 @@ Public Class BusiestFormsTests
             m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetSerialNo, AssetTypeID, LocationID, ConditionID, DepartmentID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, " &
                          "AssetIsMaintained, AssetAdditionalInfo, AssetUserDefined1, AssetUserDefined2, AssetUserDefined3, AssetUserDefined4, AssetUserDefined5, AssetUserDefined6, " &
                          "AssetUserDefined7, AssetUserDefined8, AssetUserDefined9, AssetUserDefined10, AssetUserDefined11, AssetUserDefined12, AssetUserDefined13, AssetUserDefined14, AssetUserDefined15) " &
-                         "SELECT N'" & strAssetNo & "', N'S', AssetTypeID, (SELECT LocationID FROM eaLocation), (SELECT ConditionID FROM eaCondition), (SELECT DepartmentID FROM xDepartment), 0, 0, 0, " &
-                         "0, N'', N'', N'', N'', N'', N'', N'', 0, 0, 0, 0, GETDATE(), GETDATE(), GETDATE(), GETDATE(), GETDATE() FROM eaAssetType")
+                         "SELECT @AssetNo, N'S', AssetTypeID, (SELECT LocationID FROM eaLocation), (SELECT ConditionID FROM eaCondition), (SELECT DepartmentID FROM xDepartment), 0, 0, 0, " &
+                         "0, N'', N'', N'', N'', N'', N'', N'', 0, 0, 0, 0, GETDATE(), GETDATE(), GETDATE(), GETDATE(), GETDATE() FROM eaAssetType", New Data.SqlClient.SqlParameter("@AssetNo", strAssetNo))
         Next
         ' The list opens the editor of this version (MaintenanceMultiple False, one schedule per asset, comes with the schema).
         m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceVersion', N'2', N'')")

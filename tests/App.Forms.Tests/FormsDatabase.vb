@@ -14,8 +14,8 @@ Public Class FormsDatabase
         ConnectionString = m_sqlServer.CreateProgramCatalog()
     End Sub
 
-    Public Sub Execute(ByVal strSql As String)
-        ExecuteSql(ConnectionString, strSql)
+    Public Sub Execute(ByVal strSql As String, ByVal ParamArray aspParams() As Data.SqlClient.SqlParameter)
+        ExecuteSql(ConnectionString, strSql, aspParams)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

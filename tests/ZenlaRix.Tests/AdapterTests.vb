@@ -95,7 +95,7 @@ Public Class AdapterTests
 
         Dim dsStale As New xContactAttachmentTypeDataSet
         daTypes.Fill(dsStale, lngID)
-        m_fxDatabase.Execute("UPDATE [xAttachmentType] SET [AttachmentTypeDescription] = N'Guarantee' WHERE [AttachmentTypeID] = " & lngID)
+        ExecuteSql(m_fxDatabase.ConnectionString, "UPDATE [xAttachmentType] SET [AttachmentTypeDescription] = N'Guarantee' WHERE [AttachmentTypeID] = @ID", New Data.SqlClient.SqlParameter("@ID", lngID))
         dsStale.xAttachmentType(0).AttachmentTypeDescription = "Warranty card"
         Assert.Throws(Of xContactAttachmentTypeDataAdapter.xAttachmentTypeDataChangedException)(Sub() daTypes.Update(dsStale))
         Assert.Equal({"Guarantee"}, Descriptions())
