@@ -336,7 +336,7 @@ Partial Public Class frmMainParent
                 Case "User Defined" : ShowChild(New frmUserDefinedView(Me))
                 Case "File Share" : ShowChild(New frmFileShareView(Me))
                 Case "Serial Port" : ShowModal(New frmSerialPortConfiguration)
-                Case "Import" : ShowChild(New frmImportExport_V2(Me))
+                Case "Import" : ShowChild(New frmImportExport(Me))
 
                 ' Maintenance
                 Case "Privileges" : ShowChild(New frmPrivilegeView(Me))
@@ -488,7 +488,7 @@ Partial Public Class frmMainParent
     End Sub
 
     Private Sub ImportDataToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImportDataToolStripMenuItem1.Click
-        ShowChild(New frmImportExport_V2(Me))
+        ShowChild(New frmImportExport(Me))
     End Sub
 
     Private Sub MaintenanceWarningNoOfDaysToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MaintenanceWarningNoOfDaysToolStripMenuItem1.Click

@@ -54,6 +54,7 @@ Module AdminJob
                     Case "login" : Login(astrArgs(1), astrArgs(2))
                     Case Else
                         If Not Login("admin", "admin") Then Throw New InvalidOperationException("admin could not log in")
+                        Global.My.MyApplication.LoadLookups()
                         m_frmMain = New frmMainParent
                         m_frmMain.Show()
                         Application.DoEvents()
@@ -69,11 +70,17 @@ Module AdminJob
                                 ClickMenu("Options>Configurations>Set As HQ")
                                 Add("HQ " & m_frmMain.lblHQ.Text & " " & m_frmMain.lblHQ.Visible & " menu " & m_frmMain.SetAsHQToolStripMenuItem.Text)
                             Case "import"
-                                ' Administration > Import: the file, then the import type (another first: the screen opens on
-                                ' Asset), whose choice builds the field mapping
+                                ' Administration > Import (type Asset): the file, Validate Data, Import; the error view's rows
                                 Dim frmImport As Form = OpenItem("Administration", "Import")
-                                Fill(frmImport, "txtLocation=" & astrArgs(1) & ";cmbType=Consumable;cmbType=" & astrArgs(2))
-                                PrintGrid("MAPPING", CType(FindControl(frmImport, "dgMapping"), UltraGrid))
+                                Fill(frmImport, "txtLocation=" & astrArgs(1))
+                                Expect(Sub(f)
+                                           PrintGrid("ERRORS", Grid(f))
+                                           Button(f, "Close").PerformClick()
+                                       End Sub)
+                                For Each strItem As String In {"Validate Data", "Import"}
+                                    FindControl(frmImport, "UltraExplorerBar1").Controls.OfType(Of Button)().First(Function(b) b.Text = strItem AndAlso Not b.Font.Bold).PerformClick()
+                                Next
+                                Add("SUMMARY " & FindControl(frmImport, "lblSummary").Text)
                                 frmImport.Close()
                             Case "act" : Act(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7))
                             Case "click" : Click(astrArgs(1), astrArgs(2), astrArgs(3))

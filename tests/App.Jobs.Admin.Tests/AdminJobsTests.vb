@@ -122,16 +122,24 @@ Public Class AdminJobsTests
         Assert.Contains("<ScannerBaudRate>9600</ScannerBaudRate>", strSettings)
     End Sub
 
+    ''' <summary>
+    ''' Administration > Import reads a CSV file of assets: each row with a new asset number becomes an
+    ''' asset, a row repeating one is listed in the error view.
+    ''' </summary>
     <Fact>
-    Public Sub Import_MapsTheFileColumnsToTheAssetFields()
-        m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'ImportAssetColumnHeader', N'Asset Number,Type,Site', N'')")
+    Public Sub Import_AddsTheGoodRowsAndShowsTheBadOne()
         Dim strFile As String = Path.Combine(m_db.WorkFolder, "import.csv")
-        File.WriteAllText(strFile, "Asset Number,Type,Serial" & vbLf & "A-300,Drill,S1" & vbLf)
+        Dim strRow As String = "W.A.,Karratha,Warehouse,Shelf3,Tools,Power Tool,Drill,GSB 18VE,Bosch,"
+        File.WriteAllText(strFile, "Region,Zone,Site,Location,Department,Category,Type,Model,Manufacturer,Asset Number,Barcode,Serial Number,Additional Information,Qty" & vbLf &
+                          strRow & "IMP-1,B1,S1,,1" & vbLf & strRow & "IMP-1,B1,S1,,1" & vbLf & strRow & "IMP-2,B2,S2,,1" & vbLf)
 
-        Dim astrLines() As String = m_db.RunJob("import", strFile, "Asset")
+        Dim astrLines() As String = m_db.RunJob("import", strFile)
 
-        Assert.Equal({"GRID MAPPING: Asset Number|Asset Number", "GRID MAPPING: Site|", "GRID MAPPING: Type|Type"}, astrLines.Where(Function(s) s.StartsWith("GRID")))
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM aImportLinkField WHERE ImportLinkFieldType = 'Asset' AND ImportLinkFieldCyrofen = 'Site' AND ImportLinkFieldExcel = ''"))
+        Assert.Equal(2, Count("SELECT COUNT(*) FROM eaAsset a JOIN eaAssetType t ON t.AssetTypeID = a.AssetTypeID WHERE a.AssetNo IN ('IMP-1', 'IMP-2') AND t.AssetTypeName = 'Drill'"))
+        Assert.StartsWith("GRID ERRORS: IMP-1|Asset Number already exists...|", Assert.Single(astrLines.Where(Function(s) s.StartsWith("GRID ERRORS"))))
+        Assert.Contains("SUMMARY File imported with errors... Total records: 3   Successful: 2   Failed: 1", astrLines)
+        ' The other jobs' lists (asset labels) show only their own assets
+        m_db.Execute("DELETE FROM eaAsset WHERE AssetNo IN ('IMP-1', 'IMP-2')")
     End Sub
 
     ''' <summary>
