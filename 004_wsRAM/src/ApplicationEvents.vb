@@ -17,7 +17,7 @@ Namespace My
 
         ''' <summary>
         ''' First run creates the database from the program's scripts; then the user logs in (five
-        ''' tries, as at log off) before the main window opens.
+        ''' tries, as at log off) before the main window, or in front-end mode the kiosk, opens.
         ''' </summary>
         Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As StartupEventArgs) Handles Me.Startup
             Try
@@ -50,7 +50,20 @@ Namespace My
             ' (the status bar shows the same "Customer")
             g_strCustomer = clsxConfigurations.GetValue("Customer")
             ApplicationVariables.g_strMasterMachine = clsxConfigurations.GetValue("Master Machine")
+            ' The SRM integration as its options form (frmIntegrationOptionsSRM) saves it
+            g_blnSRMEnable = InStr(clsxConfigurations.GetValue("IntegrationSRM"), "Enabled") > 0
             LoadLookups()
+
+            ' Front-end (kiosk) mode, the machine setting that Options > Configurations > Mode Front End
+            ' sets to "1" and the kiosk's change-mode password back to "0": the kiosk screen opens in
+            ' place of the main window, the SRM store's for the SRM integration, else the job kiosk.
+            If mdlStartUp.Settings.Mode = "1" Then
+                If g_blnSRMEnable Then
+                    Me.MainForm = New frmSRMAutoCheckInOut
+                Else
+                    Me.MainForm = New frmAuto_Job_Emp_Item(False)
+                End If
+            End If
         End Sub
 
         ''' <summary>

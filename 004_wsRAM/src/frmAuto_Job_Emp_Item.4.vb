@@ -502,6 +502,24 @@ Partial Public Class frmAuto_Job_Emp_Item
 
         Try
             Dim strAssetNo As String = Trim(strReceivedData)
+
+            ' The configured passwords, compared as the SRM check-in screen does (case ignored): change
+            ' mode returns to the main window, then scanner selection, exit.
+            If LCase(strReceivedData) = LCase(clsxConfigurations.GetValue("PasswordChangeMode")) Then
+                Settings.Mode = "0"
+                Settings.SaveSettings()
+                Application.Restart()
+                Exit Sub
+            ElseIf LCase(strReceivedData) = LCase(clsxConfigurations.GetValue("PasswordSelectScanner")) Then
+                Dim frmScanner As New frmScannerSelect
+                frmScanner.ShowDialog()
+                Application.Restart()
+                Exit Sub
+            ElseIf LCase(strReceivedData) = LCase(clsxConfigurations.GetValue("PasswordExitProgram")) Then
+                Application.Exit()
+                Exit Sub
+            End If
+
             Dim lngAssetID As Long = clseaAsset.GetID(strAssetNo)
 
             If lngAssetID = 0 Then

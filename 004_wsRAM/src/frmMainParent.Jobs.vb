@@ -496,6 +496,13 @@ Partial Public Class frmMainParent
         If IsNumeric(strDays) Then SetConfiguration("MaintenanceWarningNoDaysAdvance", strDays)
     End Sub
 
+    ' The machine's front-end mode, which the start reads to open the kiosk screen in place of this window
+    Private Sub ModeFrontEndToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModeFrontEndToolStripMenuItem.Click
+        Settings.Mode = "1"
+        Settings.SaveSettings()
+        Application.Restart()
+    End Sub
+
     Private Sub ReportLogoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReportLogoToolStripMenuItem.Click
         ShowChild(New frmImageLogo(Me))
     End Sub

@@ -899,6 +899,9 @@ INSERT INTO [xUsers] ([UserName], [UserPassword], [UserIsActive], [PrivilegeID],
 INSERT INTO [xConfigurations] ([ConfigurationKey], [ConfigurationValue], [ConfigurationPC]) VALUES (N'Location', N'Location', N'');
 -- One maintenance schedule per asset: the version 2 asset editor reads this as a Boolean when it opens (CBool, no default).
 INSERT INTO [xConfigurations] ([ConfigurationKey], [ConfigurationValue], [ConfigurationPC]) VALUES (N'MaintenanceMultiple', N'False', N'');
+-- The password that, typed or scanned on the front-end (kiosk) screen, returns this machine to the main window
+-- (Settings.Mode "0"); without it the kiosk has no way back. Change it under Configurations - Application.
+INSERT INTO [xConfigurations] ([ConfigurationKey], [ConfigurationValue], [ConfigurationPC]) VALUES (N'PasswordChangeMode', N'changemode', N'');
 
 -- The transaction types: the screens find a type by its number (getTransactionTypeID(n), the enums in
 -- Enumerations.Transactions.vb) and the reports filter on the same numbers as TransactionTypeID
