@@ -1,0 +1,133 @@
+Imports System.Windows.Forms
+Imports Infragistics.Win.UltraWinGrid
+
+''' <summary>
+''' Runs the program's start (My.MyApplication, as App.exe runs it) in a process of its own and works
+''' the windows it opens as a person does; Application.Restart starts the next run of the same job.
+''' Arguments: the connection string, the job, the job's values. The first run writes the machine
+''' settings (the working folder's settings file under MONO_IOMAP). Prints "> " lines: "START mode m"
+''' for each run, "LOGIN" for each login, "OPENED name" for the window the start opened, "STATUS text"
+''' after each code typed into the kiosk's scan box, "DIALOG title text" for any other window (closed).
+''' </summary>
+Module StartJobs
+
+    Private m_lstOut As New List(Of String)
+    Private m_strJob As String
+    Private m_astrValues() As String
+    Private m_blnFirstRun As Boolean
+    Private m_setSeen As New HashSet(Of Form)
+
+    Function Main(ByVal astrArgs() As String) As Integer
+        m_strJob = astrArgs(1)
+        m_astrValues = astrArgs.Skip(2).ToArray()
+        ' The job's first run: this machine's database, no scanner, and the mode the job starts in.
+        m_blnFirstRun = String.IsNullOrEmpty(mdlStartUp.Settings.ConnectionString)
+        If m_blnFirstRun Then
+            mdlStartUp.Settings.ConnectionString = astrArgs(0)
+            mdlStartUp.Settings.FirstRun = "False"
+            mdlStartUp.Settings.Scanner = "Set"
+            mdlStartUp.Settings.Scanner1 = "-"
+            mdlStartUp.Settings.Scanner2 = "-"
+            If m_strJob = "KioskCheckOut" Then mdlStartUp.Settings.Mode = "1"
+            mdlStartUp.Settings.SaveSettings()
+        End If
+        Add("START mode " & mdlStartUp.Settings.Mode)
+
+        Dim exUi As Exception = Nothing
+        Dim blnDone As Boolean = RunOnUiThread(Function() RunStart(astrArgs), 60, exUi)
+        Dim intExit As Integer = PrintJob(m_lstOut, "> ", blnDone, exUi)
+        If intExit = 2 Then Environment.Exit(2)
+        Return intExit
+    End Function
+
+    Private Function RunStart(ByVal astrArgs() As String) As Exception
+        Try
+            Using tmrWatch As New Timer With {.Interval = 200}
+                AddHandler tmrWatch.Tick, AddressOf Watch
+                tmrWatch.Start()
+                Call New Global.My.MyApplication().Run(astrArgs)
+            End Using
+            Return Nothing
+        Catch ex As Exception
+            Return ex
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Works each window once it has shown; the window the start opened once its Load (which shows
+    ''' dialogs of its own) has run to the end.
+    ''' </summary>
+    Private Sub Watch(ByVal sender As Object, ByVal e As EventArgs)
+        Dim blnInLoad As Boolean = New Diagnostics.StackTrace().GetFrames().Any(Function(f) f.GetMethod().Name = "OnLoad")
+        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso Not m_setSeen.Contains(f)).ToList()
+            If blnInLoad AndAlso (frmOpen.Name = "frmMainParent" OrElse frmOpen.Name = "frmAuto_Job_Emp_Item") Then Continue For
+            m_setSeen.Add(frmOpen)
+            Dim frmWork As Form = frmOpen
+            Select Case frmOpen.Name
+                Case "frmLogin"
+                    Add("LOGIN")
+                    FindControl(frmOpen, "txtUserName").Text = "admin"
+                    FindControl(frmOpen, "txtPassword").Text = "admin"
+                    CType(FindControl(frmOpen, "OK"), Button).PerformClick()
+                Case "frmSelectEmployee"
+                    Dim dgEmployees As UltraGrid = CType(FindControl(frmOpen, "dg"), UltraGrid)
+                    dgEmployees.ActiveRow = dgEmployees.Rows.Cast(Of UltraGridRow)().First(Function(r) CStr(r.Cells("ContactCode").Value) = m_astrValues(1))
+                    CType(FindControl(frmOpen, "btnSelect"), Button).PerformClick()
+                Case "frmMainParent", "frmAuto_Job_Emp_Item"
+                    frmOpen.BeginInvoke(New MethodInvoker(Sub() Work(frmWork)))
+                Case Else
+                    Add("DIALOG " & frmOpen.Text & DialogMessage(frmOpen))
+                    frmOpen.Close()
+            End Select
+        Next
+    End Sub
+
+    Private Sub Work(ByVal frmStart As Form)
+        Try
+            Add("OPENED " & frmStart.Name)
+            Select Case m_strJob
+                Case "ModeSwitch"
+                    ' The first run's main window: Options > Configurations > Mode Front End; the kiosk:
+                    ' the change-mode password; a later main window: the end.
+                    If TypeOf frmStart Is frmAuto_Job_Emp_Item Then
+                        Scan(frmStart, m_astrValues(0))
+                    ElseIf m_blnFirstRun Then
+                        CType(frmStart, frmMainParent).ModeFrontEndToolStripMenuItem.PerformClick()
+                    Else
+                        frmStart.Close()
+                    End If
+                Case "KioskCheckOut"
+                    ' Values: job number, employee code, two asset numbers. The job from the list, the
+                    ' employee from the chooser, the assets typed in to check out, then in, then Log Off.
+                    Dim cbJobs As ComboBox = CType(FindControl(frmStart, "cmbJobs"), ComboBox)
+                    cbJobs.SelectedIndex = cbJobs.FindStringExact(m_astrValues(0))
+                    CType(FindControl(frmStart, "btnAssignedTo"), Button).PerformClick()
+                    Scan(frmStart, m_astrValues(2))
+                    Scan(frmStart, m_astrValues(3))
+                    CType(FindControl(frmStart, "btncheckIn"), Button).PerformClick()
+                    Scan(frmStart, m_astrValues(2))
+                    Scan(frmStart, m_astrValues(3))
+                    CType(FindControl(frmStart, "btnLogOff"), Button).PerformClick()
+                    frmStart.Close()
+            End Select
+        Catch ex As Exception
+            Add("ERROR " & ex.ToString().Replace(vbLf, " "))
+            Application.Exit()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Types the code into the kiosk's scan box and presses Enter (a restart closes the kiosk).
+    ''' </summary>
+    Private Sub Scan(ByVal frmKiosk As Form, ByVal strCode As String)
+        FindControl(frmKiosk, "txtAsset").Text = strCode
+        CType(FindControl(frmKiosk, "btnEnter"), Button).PerformClick()
+        If frmKiosk.IsDisposed Then Exit Sub
+        Add("STATUS " & FindControl(frmKiosk, "lblStatus").Text)
+    End Sub
+
+    Private Sub Add(ByVal strLine As String)
+        Screens.Add(m_lstOut, strLine)
+    End Sub
+
+End Module
