@@ -405,7 +405,7 @@ Friend NotInheritable Class clseaAssetCategory
         ''' cannot be used while the connection has a pending local transaction; use the
         ''' stTransaction overload instead.
         ''' </summary>
-        Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal lngAssetCategoryID As Long, ByVal strAssetCategoryDescription As String, ByVal blnAssetCategoryIsActive As Boolean, ByVal strAssetCategoryCode As String)
+        Public Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal lngAssetCategoryID As Long, ByVal strAssetCategoryDescription As String, ByVal blnAssetCategoryIsActive As Boolean, ByVal strAssetCategoryCode As String)
 
             Try
 

@@ -645,7 +645,7 @@ Partial Friend NotInheritable Class clseaAssetType
   ''' Updates a record in the eaAssetType table.
   ''' </summary>
   ''' <remarks>This version does NOT call an overloaded version.</remarks>
-  Friend Overloads Shared Sub Update( _
+  Public Overloads Shared Sub Update( _
     ByVal scConnection As SqlClient.SqlConnection, _
     ByVal lngAssetTypeID As Long, _
     ByVal strAssetTypeName As String, _

@@ -348,7 +348,7 @@ Friend NotInheritable Class clseaLocation
     ''' <summary>
     ''' Full-row update on the caller's open connection, which must have no pending transaction.
     ''' </summary>
-    Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal lngLocationID As Long, ByVal lngSiteID As Long, ByVal strLocationName As String, ByVal strLocationDescription As String, ByVal strLocationNotes As String, ByVal blnLocationIsActive As Boolean)
+    Public Shared Sub Update(ByVal scConnection As SqlConnection, ByVal lngLocationID As Long, ByVal lngSiteID As Long, ByVal strLocationName As String, ByVal strLocationDescription As String, ByVal strLocationNotes As String, ByVal blnLocationIsActive As Boolean)
         Try
             Dim strSQL As String
 

@@ -390,7 +390,7 @@ Friend NotInheritable Class clseaRegion
     ''' <summary>
     ''' Full-row update on the caller's open connection, which stays open afterwards.
     ''' </summary>
-    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal lngRegionID As Long, ByVal strRegionName As String, ByVal strRegionDescription As String, ByVal strRegionNote As String, ByVal blnRegionIsActive As Boolean)
+    Public Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal lngRegionID As Long, ByVal strRegionName As String, ByVal strRegionDescription As String, ByVal strRegionNote As String, ByVal blnRegionIsActive As Boolean)
 
         Try
 

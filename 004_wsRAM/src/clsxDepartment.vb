@@ -383,7 +383,7 @@ Friend NotInheritable Class clsxDepartment
     ''' Full update on the caller's open connection with no transaction. As in the own-connection
     ''' version, an unknown ID changes no row and reports nothing.
     ''' </summary>
-    Friend Shared Sub Update(scConnection As SqlConnection, lngDepartmentID As Long, strDepartmentCode As String, strDepartmentName As String)
+    Public Shared Sub Update(scConnection As SqlConnection, lngDepartmentID As Long, strDepartmentCode As String, strDepartmentName As String)
         Try
             Dim strSQL As String = "UPDATE [xDepartment] SET [DepartmentCode] = @DepartmentCode, [DepartmentName] = @DepartmentName WHERE [DepartmentID] = @DepartmentID"
 

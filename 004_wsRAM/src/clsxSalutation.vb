@@ -260,7 +260,7 @@ Friend NotInheritable Class clsxSalutation
   ''' Same update on the caller's connection, which must already be open. If a transaction is
   ''' pending on it, the transaction overload must be used instead.
   ''' </summary>
-  Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal lngSalutationID As Long, ByVal strSalutationName As String)
+  Public Shared Sub Update(ByVal scConnection As SqlConnection, ByVal lngSalutationID As Long, ByVal strSalutationName As String)
     Try
       Const strSQL As String = "UPDATE [xSalutation] SET " & _
        "[SalutationName] = @SalutationName " & _
