@@ -354,7 +354,7 @@ Public Class frmContactEdit_V2
                 If gContactID = 0 Then
                     ' gContactID takes the new ID so the default-contact setting below stores the
                     ' inserted contact, not 0.
-                    gContactID = clsxContacts.Insert(Me.txtCode.Text.Trim(), Me.txtPosition.Text.Trim(), Me.txtFirstName.Text.Trim(), Me.txtLastName.Text.Trim(), Me.txtInitials.Text.Trim(), Me.txtPhone1.Text.Trim(), Me.txtPhone2.Text.Trim(), Me.txtMobile.Text.Trim(), Me.txtFax.Text.Trim(), Me.txtEmail.Text.Trim(), Me.txtNote.Text.Trim(), Me.chkIsActive.Checked, Me.cmbSalutation.Value, gCompanyID, Me.cmbDepartment.Value, gContactPicture, boolIsEmp, Nothing, Nothing)
+                    gContactID = clsxContacts.Insert(Me.txtCode.Text.Trim(), Me.txtPosition.Text.Trim(), Me.txtFirstName.Text.Trim(), Me.txtLastName.Text.Trim(), Me.txtInitials.Text.Trim(), Me.txtPhone1.Text.Trim(), Me.txtPhone2.Text.Trim(), Me.txtMobile.Text.Trim(), Me.txtFax.Text.Trim(), Me.txtEmail.Text.Trim(), Me.txtNote.Text.Trim(), Me.chkIsActive.Checked, Me.cmbSalutation.Value, gCompanyID, Me.cmbDepartment.Value, gContactPicture, boolIsEmp, Guid.NewGuid, Nothing)
 
 
                 Else 'update

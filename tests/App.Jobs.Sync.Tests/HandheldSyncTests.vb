@@ -2,7 +2,9 @@ Imports System.IO
 Imports System.IO.Compression
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Windows.Forms
 Imports Handheld
+Imports Infragistics.Win.UltraWinGrid
 Imports Valtatia.BinarySerialization
 Imports Xunit
 
@@ -65,6 +67,52 @@ Public Class HandheldSyncTests
         Dim objSaved As DbJJob = BinarySerializer.Deserialize(Of DbJJob)(Decompress(abytJobs)).Single()
         Assert.Equal(objJob.JobGuid, objSaved.JobGuid)
         Assert.Equal(CLng(m_servers.Scalar(m_servers.ConnectionString, "SELECT JobID FROM jJobs WHERE JobNumber = 'J-100'")), objSaved.JobID)
+    End Sub
+
+    <Fact>
+    Public Sub Handheld_DownloadsAContactSavedOnTheContactScreen()
+        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'K1', N'Kestrel', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Customer'")
+        Dim intPort As Integer = StandIns.FreePort()
+        Environment.SetEnvironmentVariable("BLUETOOTH_LOOPBACK_PORT", intPort.ToString())
+        ApplicationVariables.gSyncMethod = ""
+
+        Dim abytContacts() As Byte = Nothing
+        Using frmMain As frmMainParent = MainWindow.Open(), tmrContact As New Timer With {.Interval = 200}
+            ' Contacts > Customers, the company's row, Add Contact: the contact screen (modal) gets a code and names, Save/Exit
+            ClickExplorerItem(frmMain.UltraExplorerBar1, "Contacts", "Customers")
+            Dim frmView As frmCompanyView = frmMain.MdiChildren.OfType(Of frmCompanyView)().Single()
+            Dim dg As UltraGrid = CType(FindControl(frmView, "dg"), UltraGrid)
+            dg.ActiveRow = Enumerable.Range(0, dg.Rows.Count).Select(Function(i) dg.Rows(i)).Single(Function(r) CStr(r.Cells("CompanyName").Value) = "Kestrel")
+            AddHandler tmrContact.Tick, Sub()
+                                            Dim frmContact As frmContactEdit_V2 = Application.OpenForms.OfType(Of frmContactEdit_V2)().FirstOrDefault()
+                                            If frmContact Is Nothing OrElse Not frmContact.Visible Then Exit Sub
+                                            tmrContact.Stop()
+                                            FindControl(frmContact, "txtCode").Text = "K-7"
+                                            FindControl(frmContact, "txtFirstName").Text = "Kim"
+                                            FindControl(frmContact, "txtLastName").Text = "Ng"
+                                            CType(FindControl(frmContact, "btnSaveExit"), Button).PerformClick()
+                                        End Sub
+            tmrContact.Start()
+            FindButton(frmView, "Add Contact").PerformClick()
+
+            Dim tskDevice = Task.Run(
+                Sub()
+                    Using tcDevice As New TcpClient()
+                        tcDevice.Connect(IPAddress.Loopback, intPort)
+                        Threading.Thread.Sleep(500)
+                        Using hdDevice As New HandheldDevice(tcDevice.GetStream()) With {.Timeout = 10000}
+                            abytContacts = hdDevice.Download("Contact", New Byte() {})
+                        End Using
+                    End Using
+                End Sub)
+            Assert.True(WaitFor(Function() tskDevice.IsCompleted, 60), "the handheld's sync did not finish")
+            tskDevice.Wait()
+            frmMain.Close()
+        End Using
+
+        Dim objContact As DbContact = BinarySerializer.Deserialize(Of DbContact)(Decompress(abytContacts)).Single(Function(c) c.ContactCode = "K-7")
+        Assert.Equal("Kim", objContact.ContactFirstName)
+        Assert.Equal(m_servers.Scalar(m_servers.ConnectionString, "SELECT ContactGUID FROM xContacts WHERE ContactCode = N'K-7'"), CObj(objContact.ContactGUID))
     End Sub
 
     ' Deflate, as the handheld and MobileSync pack their data.
