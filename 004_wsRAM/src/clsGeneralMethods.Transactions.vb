@@ -15,9 +15,10 @@ Namespace ZenlaRixBusinessFramework.DatabaseConfiguration
         End Function
 
         ''' <summary>
-        ''' Applies the asset check-outs and check-ins uploaded by the mobiles, oldest scan first, the
-        ''' way the consumable ones are applied: the asset flag, a transaction by mobile, then the
-        ''' mobile row is deleted. A row whose asset is not found stays for the grid.
+        ''' Applies what the mobiles uploaded to the eaMobile* tables: asset check-outs and check-ins
+        ''' (oldest scan first), moves, disposals, maintenance and audits, the way the consumable ones
+        ''' are applied: the asset, a transaction by mobile, then the mobile row is deleted. A row whose
+        ''' asset (or location) is not found stays.
         ''' </summary>
         Public Shared Sub RunAllFromMobileSynchs()
             Dim lngReasonID As Long = FindReasonID("No Reason")
@@ -33,7 +34,7 @@ Namespace ZenlaRixBusinessFramework.DatabaseConfiguration
                     If Not IsDBNull(drOut.Item("MobileCheckOutDueDate")) Then clsDatabaseFunctions.AssetUpdateDateDueBack(lngAssetID, CDate(drOut.Item("MobileCheckOutDueDate")))
                     Dim strNotes As String = "Item was Checked Out at " & CStr(drOut.Item("MobileCheckOutScannedDate")) & " - by mobile"
                     clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), Now, 0, intLocationID, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", clsxContacts.GetTypeByID(lngContactID), lngContactID, Nothing)
-                    nonquerySQL("DELETE FROM eaMobileCheckOut WHERE MobileCheckOutID = " & CLng(drOut.Item("MobileCheckOutID")))
+                    clsDatabaseFunctions.MobileCheckOutDelete(CLng(drOut.Item("MobileCheckOutID")))
                 Next
 
                 Dim dsIn As DataSet = returnSQLDataset("SELECT * FROM eaMobileCheckIn ORDER BY MobileCheckInScannedDate", "eaMobileCheckIn")
@@ -45,7 +46,51 @@ Namespace ZenlaRixBusinessFramework.DatabaseConfiguration
                     clseaAsset.Update(lngAssetID, New SqlParameter("@AssetIsCheckedOut", False))
                     Dim strNotes As String = "Item was Checked In at " & CStr(drIn.Item("MobileCheckInScannedDate")) & " - by mobile"
                     clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(4), Now, intLocationID, 0, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
-                    nonquerySQL("DELETE FROM eaMobileCheckIn WHERE MobileCheckInID = " & CLng(drIn.Item("MobileCheckInID")))
+                    clsDatabaseFunctions.MobileCheckInDelete(CLng(drIn.Item("MobileCheckInID")))
+                Next
+
+                For Each drMove As DataRow In clsDatabaseFunctions.MobileMoveGetDataset("").Tables(0).Rows
+                    Dim lngAssetID As Long = clsDatabaseFunctions.AssetGetID(Trim(CStr(drMove.Item("eaMobileMoveAssetNo"))))
+                    Dim lngNewSiteID As Long = clseaSite.GetID(CStr(drMove.Item("eaMobileMoveSiteCode")))
+                    Dim lngNewLocationID As Long = clsDatabaseFunctions.LocationGetID(CStr(drMove.Item("eaMobileMoveLocationCode")), lngNewSiteID)
+                    If lngAssetID <= 0 OrElse lngNewLocationID <= 0 Then Continue For
+                    Dim intSiteID, intLocationID As Integer
+                    clseaAsset.GetPreviousLocation(CInt(lngAssetID), intSiteID, intLocationID)
+                    clseaAsset.Update(lngAssetID, New SqlParameter("@LocationID", lngNewLocationID))
+                    Dim strNotes As String = "Move from " & clseaSite.GetSiteName(intSiteID) & " at " & clseaLocation.GetLocationName(intLocationID) & " - by mobile"
+                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(2), Now, lngNewLocationID, intLocationID, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+                    strNotes = "Move To " & clseaSite.GetSiteName(lngNewSiteID) & " at " & clseaLocation.GetLocationName(lngNewLocationID) & " - by mobile"
+                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(2), Now, lngNewLocationID, intLocationID, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+                    clsDatabaseFunctions.MobileMoveDelete(CLng(drMove.Item("eaMobileMoveID")))
+                Next
+
+                For Each drDispose As DataRow In clsDatabaseFunctions.MobileDisposeGetDataset().Tables(0).Rows
+                    Dim lngAssetID As Long = clsDatabaseFunctions.AssetGetID(Trim(CStr(drDispose.Item("MobileDisposeAssetNo"))))
+                    If lngAssetID <= 0 Then Continue For
+                    clsDatabaseFunctions.AssetDispose(lngAssetID)
+                    Dim lngDisposeReasonID As Long = If(IsDBNull(drDispose.Item("ReasonID")), lngReasonID, CLng(drDispose.Item("ReasonID")))
+                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(6), Now, 0, 0, lngAssetID, gUserID, lngDisposeReasonID, "Asset Disposed on " & Now & " - by mobile", 0, 0, "", "", "", gDefaultContactID, Nothing)
+                    clsDatabaseFunctions.MobileDisposeDelete(CLng(drDispose.Item("MobileDisposeID")))
+                Next
+
+                For Each drMaintenance As DataRow In clsDatabaseFunctions.MobileMaintenanceGetDataset().Tables(0).Rows
+                    Dim lngAssetID As Long = clsDatabaseFunctions.AssetGetID(Trim(CStr(drMaintenance.Item("MobileMaintenanceAssetNo"))))
+                    If lngAssetID <= 0 Then Continue For
+                    Dim lngContactID As Long = If(IsDBNull(drMaintenance.Item("ContactID")), 0, CLng(drMaintenance.Item("ContactID")))
+                    Dim dtCompleted As Date = If(IsDBNull(drMaintenance.Item("MobileMaintenanceCompletionDate")), Now, CDate(drMaintenance.Item("MobileMaintenanceCompletionDate")))
+                    If Not IsDBNull(drMaintenance.Item("ConditionID")) Then clseaAsset.Update(lngAssetID, New SqlParameter("@ConditionID", CLng(drMaintenance.Item("ConditionID"))))
+                    Dim strNotes As String = Format(dtCompleted, "dd/MM/yyyy") & " - " & If(IsDBNull(drMaintenance.Item("MobileMaintenanceNotes")), "", CStr(drMaintenance.Item("MobileMaintenanceNotes"))) & " - by mobile"
+                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(1), dtCompleted, 0, 0, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", clsxContacts.GetTypeByID(lngContactID), lngContactID, Nothing)
+                    clsDatabaseFunctions.MobileMaintenanceDelete(CLng(drMaintenance.Item("MobileMaintenanceID")))
+                Next
+
+                For Each drAudit As DataRow In clsDatabaseFunctions.MobileAuditGetDataset().Tables(0).Rows
+                    Dim lngAssetID As Long = clsDatabaseFunctions.AssetGetID(Trim(CStr(drAudit.Item("MobileAuditAssetNo"))))
+                    Dim lngLocationID As Long = clsDatabaseFunctions.LocationGetID(CStr(drAudit.Item("MobileAuditLocationCode")), clseaSite.GetID(CStr(drAudit.Item("MobileAuditSiteCode"))))
+                    If lngAssetID <= 0 Then Continue For
+                    Dim strNotes As String = "Audit at " & CStr(drAudit.Item("MobileAuditSiteCode")) & " " & CStr(drAudit.Item("MobileAuditLocationCode")) & " Qty: " & CStr(drAudit.Item("MobileAuditQty")) & " - by mobile"
+                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(CLng(drAudit.Item("MobileAuditTypeID"))), Now, lngLocationID, lngLocationID, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+                    clsDatabaseFunctions.MobileAuditDelete(CLng(drAudit.Item("MobileAuditID")))
                 Next
             Catch ex As Exception
                 LogError("RunAllFromMobileSynchs " & ex.Message)

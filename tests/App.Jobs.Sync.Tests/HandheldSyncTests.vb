@@ -116,7 +116,7 @@ Public Class HandheldSyncTests
     End Sub
 
     ' Deflate, as the handheld and MobileSync pack their data.
-    Private Shared Function Compress(ByVal abytData As Byte()) As Byte()
+    Friend Shared Function Compress(ByVal abytData As Byte()) As Byte()
         Using msOutput As New MemoryStream
             Using dsCompress As New DeflateStream(msOutput, CompressionMode.Compress)
                 dsCompress.Write(abytData, 0, abytData.Length)

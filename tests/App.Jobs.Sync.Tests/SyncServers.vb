@@ -22,6 +22,14 @@ Public Class SyncServers
         m_sqlServer = New SqlServerStandIn("app-jobs-sync-tests-")
         ConnectionString = m_sqlServer.CreateProgramCatalog()
         ApplicationVariables.gConnectionString = ConnectionString
+        ' The program's settings file (the generated data adapters read the connection string from it),
+        ' where its Windows path lands under MONO_IOMAP: below the working folder, here the stand-in's.
+        Dim strSettings As String = Path.Combine(m_sqlServer.Folder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager")
+        Directory.CreateDirectory(strSettings)
+        File.WriteAllText(Path.Combine(strSettings, "settings.xml"),
+                          "<?xml version=""1.0"" encoding=""utf-8""?>" & vbLf & "<Settings>" & vbLf &
+                          "<ConnectionString>" & ConnectionString & "</ConnectionString>" & vbLf & "</Settings>" & vbLf)
+        Environment.CurrentDirectory = m_sqlServer.Folder
 
         HQConnectionString = m_sqlServer.CreateCatalog("HQ")
         Execute(HQConnectionString, ReadSqlScript("FensaFen_CreateTables.sql"))
