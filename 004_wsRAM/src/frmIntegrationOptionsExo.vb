@@ -139,11 +139,15 @@ Public Class frmIntegrationOptionsExo
 
     End Sub
 
+    Private Sub btnSynchData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSynchData.Click
+        SynchData()
+    End Sub
+
     ''' <summary>
     ''' Imports sites, stock items, stock quantities and jobs from the Exo database into the local
-    ''' database.
+    ''' database (Synch Data, and the main window's Exo worker).
     ''' </summary>
-    Private Sub btnSynchData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSynchData.Click
+    Friend Shared Sub SynchData()
         Dim lExo As New clsExoInterface
 
 
@@ -237,6 +241,7 @@ Public Class frmIntegrationOptionsExo
             lConditionID = clseaCondition.GetID(lConnection2, "Good")
 
             'Insert Stocks
+            lDTStocks = lExo.DownloadStockData(lConnection1)
             lDSSite = clseaSite.GetDataSet(lConnection2)
             ' Each stock item is processed once per site, against that site's "Stock" location.
             For lRctr As Integer = 0 To lDSSite.Tables(0).Rows.Count - 1

@@ -517,7 +517,116 @@ Partial Public Class frmMainParent
         Me.bg_ExoInterface.CancelAsync()
     End Sub
 
+    ''' <summary>
+    ''' The Exo import of Options > Configurations > Integration > Exo (Synch Data): sites, stock,
+    ''' stock quantities and jobs from the Exo database saved there into this database.
+    ''' </summary>
+    Private Sub bg_ExoInterface_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bg_ExoInterface.DoWork
+        Me.bg_ExoInterface.ReportProgress(0, "Exo: importing")
+        frmIntegrationOptionsExo.SynchData()
+        Me.bg_ExoInterface.ReportProgress(100, "Exo: imported " & Format(Now, "HH:mm"))
+    End Sub
+
+    Private Sub bg_ExoInterface_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bg_ExoInterface.ProgressChanged
+        Me.lblStatus.Text = CStr(e.UserState)
+    End Sub
+
+    ''' <summary>
+    ''' The timer starts the next import a minute later (its Tick stops it before each run).
+    ''' </summary>
+    Private Sub bg_ExoInterface_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bg_ExoInterface.RunWorkerCompleted
+        If e.Error IsNot Nothing Then LogError("frmMainParent - bg_ExoInterface:" & e.Error.Message)
+        Me.m_tmrExoInterface.Interval = 60000
+        Me.m_tmrExoInterface.Enabled = True
+    End Sub
+
 #End Region
 
+#Region " Automatic reports "
+
+    ''' <summary>
+    ''' The folder the reports are written to: ReportExportFilePath (Options > Configurations > Auto
+    ''' Report > Output Folder), C:\Temp when unset, as frmReports' Email keeps it.
+    ''' </summary>
+    Private Function ReportFolder() As String
+        Dim strDirectory As String = clsxConfigurations.GetValue("ReportExportFilePath")
+        If String.IsNullOrWhiteSpace(strDirectory) Then
+            strDirectory = "C:\Temp"
+            clsxConfigurations.Insert("ReportExportFilePath", strDirectory, "")
+        End If
+        If Not Directory.Exists(strDirectory) Then Directory.CreateDirectory(strDirectory)
+        Return strDirectory
+    End Function
+
+    Private Sub tmrAutomateReport_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrAutomateReport.Tick
+        ' The timer stops while the worker looks whether the report is due.
+        Me.tmrAutomateReport.Enabled = False
+        If Not Me.m_bgAutomateReport.IsBusy Then Me.m_bgAutomateReport.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>
+    ''' The report is due AutomateReportIntervalDays days (1 when unset) after the day and hour it
+    ''' last started (AutomateReportLastStartDate, AutomateReportLastStartHour); never run, it is due.
+    ''' </summary>
+    Private Sub m_bgAutomateReport_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles m_bgAutomateReport.DoWork
+        m_strLastStartDate = clsxConfigurations.GetValue("AutomateReportLastStartDate")
+        m_strLastStartHour = clsxConfigurations.GetValue("AutomateReportLastStartHour")
+        m_strAutomateReportIntervalDays = clsxConfigurations.GetValue("AutomateReportIntervalDays")
+        If Not IsNumeric(m_strAutomateReportIntervalDays) Then m_strAutomateReportIntervalDays = "1"
+        e.Result = True
+        If IsDate(m_strLastStartDate) AndAlso IsNumeric(m_strLastStartHour) Then
+            e.Result = Now >= CDate(m_strLastStartDate).AddHours(CDbl(m_strLastStartHour)).AddDays(CDbl(m_strAutomateReportIntervalDays))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' When due, the Job Cost report of the explorer bar (all locations) is written into the report
+    ''' folder and emailed; the timer looks again a minute later.
+    ''' </summary>
+    Private Sub m_bgAutomateReport_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles m_bgAutomateReport.RunWorkerCompleted
+        Try
+            If e.Error IsNot Nothing Then Throw e.Error
+            If CBool(e.Result) Then
+                Dim strFile As String = Path.Combine(ReportFolder(), "Job Cost " & Format(Now, "yyyyMMddHHmmss") & ".xls")
+                Using frmReport As New frmTesJobReport(Me)
+                    frmReport.PopulateDatagrid()
+                    Me.UltraGridExcelExporter1.Export(frmReport.dg, strFile)
+                End Using
+                SetConfiguration("AutomateReportLastStartDate", Format(Now, "yyyy-MM-dd"))
+                SetConfiguration("AutomateReportLastStartHour", CStr(Now.Hour))
+                EmailReport(strFile)
+            End If
+        Catch ex As Exception
+            LogError("frmMainParent - m_bgAutomateReport:" & ex.Message)
+        End Try
+        Me.tmrAutomateReport.Interval = 60000
+        Me.tmrAutomateReport.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Every ExportReportInterval minutes: the SAP consumables order of Options > Export Report
+    ''' (frmSAPExport) for the days since the last export, written into the report folder and emailed.
+    ''' </summary>
+    Private Sub m_tmrCalvevikReport_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_tmrCalvevikReport.Tick
+        Try
+            Dim strFile As String = Path.Combine(ReportFolder(), "SAP Export " & Format(Now, "yyyyMMddHHmmss") & ".xls")
+            Using frmExport As New frmSAPExport
+                frmExport.dtFrom.Value = Now.AddMilliseconds(-Me.m_tmrCalvevikReport.Interval)
+                frmExport.dtTo.Value = Now
+                Me.dgExport.DataSource = frmExport.CreateDatset()
+                Me.dgExport.DataBind()
+            End Using
+            Me.UltraGridExcelExporter1.Export(Me.dgExport, strFile)
+            EmailReport(strFile)
+        Catch ex As Exception
+            LogError("frmMainParent - m_tmrCalvevikReport:" & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub ExportReportToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExportReportToolStripMenuItem1.Click
+        ShowModal(New frmSAPExport)
+    End Sub
+
+#End Region
 
 End Class

@@ -597,10 +597,30 @@ Partial Public Class frmMainParent
 
 #Region " bgRestore "
 
-    Private Sub bgRestore_Start()
+    Private Sub bgRestore_Start(ByVal strBackupFile As String)
         ' This must be set before CancelAsync is called, or CancelAsync throws.
         bgRestore.WorkerSupportsCancellation = True
-        bgRestore.RunWorkerAsync()
+        bgRestore.RunWorkerAsync(strBackupFile)
+    End Sub
+
+    ''' <summary>
+    ''' Restores the backup file File > Database > Restore picked over this window's catalog, with
+    ''' the restore of frmSQLBackupRestore_Auto (through master, single user while it runs).
+    ''' </summary>
+    Private Sub bgRestore_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgRestore.DoWork
+        Using frmRestore As New frmSQLBackupRestore_Auto(gConnectionString, "Restore", CStr(e.Argument))
+            frmRestore.RestoreDatabase(New SqlConnectionStringBuilder(gConnectionString).InitialCatalog, CStr(e.Argument))
+        End Using
+        e.Result = e.Argument
+    End Sub
+
+    Private Sub bgRestore_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgRestore.RunWorkerCompleted
+        If e.Error Is Nothing Then
+            MessageBox.Show("Database restored from " & CStr(e.Result) & ".", "Restore", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            LogError("frmMainParent - bgRestore:" & e.Error.Message)
+            MessageBox.Show("Restore failed - " & e.Error.Message, "Restore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
     End Sub
 
 #End Region

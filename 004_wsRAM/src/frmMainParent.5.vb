@@ -650,6 +650,54 @@ Partial Public Class frmMainParent
 
 #Region " Email Reports "
     Private WithEvents bg_EmailReports As System.ComponentModel.BackgroundWorker
+    ' The reports written by the automatic exports that are not emailed yet
+    Private ReadOnly m_lstEmailReports As New List(Of String)
+
+    Private Sub EmailReport(ByVal strFile As String)
+        m_lstEmailReports.Add(strFile)
+        bg_EmailReports_Start()
+    End Sub
+
+    Private Sub bg_EmailReports_Start()
+        Me.m_trmReportEmailing.Enabled = False
+        If Not Me.bg_EmailReports.IsBusy Then Me.bg_EmailReports.RunWorkerAsync(m_lstEmailReports.ToArray())
+    End Sub
+
+    Private Sub m_trmReportEmailing_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_trmReportEmailing.Tick
+        bg_EmailReports_Start()
+    End Sub
+
+    ''' <summary>
+    ''' Emails each report as frmReports' Email does (the file's name as subject, the report
+    ''' attached), to the configured recipient and SMTP server (clsSendEmail); returns the ones sent.
+    ''' </summary>
+    Private Sub bg_EmailReports_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bg_EmailReports.DoWork
+        Dim lstSent As New List(Of String)
+        For Each strFile As String In CType(e.Argument, String())
+            If clsSendEmail.SendEmail("", "", Path.GetFileNameWithoutExtension(strFile), "Cyrofen Asset Consumable Manager, Report attached.", strFile, False) Then lstSent.Add(strFile)
+        Next
+        e.Result = lstSent
+    End Sub
+
+    ''' <summary>
+    ''' Reports not sent (no recipient, the server not answering) are tried again a minute later;
+    ''' an error (SMTP settings missing) is logged and ends the round.
+    ''' </summary>
+    Private Sub bg_EmailReports_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bg_EmailReports.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            LogError("frmMainParent - bg_EmailReports:" & e.Error.Message)
+            m_lstEmailReports.Clear()
+            Exit Sub
+        End If
+        For Each strFile As String In CType(e.Result, List(Of String))
+            m_lstEmailReports.Remove(strFile)
+            Me.lblStatus.Text = "Emailed: " & Path.GetFileName(strFile)
+        Next
+        If m_lstEmailReports.Count > 0 Then
+            Me.m_trmReportEmailing.Interval = 60000
+            Me.m_trmReportEmailing.Enabled = True
+        End If
+    End Sub
 #End Region
 
 End Class

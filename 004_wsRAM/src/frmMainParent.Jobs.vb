@@ -404,8 +404,11 @@ Partial Public Class frmMainParent
         ShowModal(New frmSQLBackupRestore_Auto("Backup"))
     End Sub
 
+    ' The backup file picked as frmSQLBackupRestore_Auto picks it; the restore worker restores it
     Private Sub RestoreToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RestoreToolStripMenuItem.Click
-        ShowModal(New frmSQLBackupRestore_Auto("Restore"))
+        Using ofdBackup As New OpenFileDialog
+            If ofdBackup.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then bgRestore_Start(ofdBackup.FileName)
+        End Using
     End Sub
 
     Private Sub LogoutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LogoutToolStripMenuItem.Click

@@ -39,7 +39,7 @@ Public Class frmSAPExport
         End If
 
     End Sub
-    Private Function CreateDatset() As DataSet
+    Friend Function CreateDatset() As DataSet
         Dim strSQL As String
         Dim ds As DataSet
         Dim dr As DataRow

@@ -197,7 +197,7 @@ Public Class frmTesJobReport
         End Try
 
     End Sub
-    Private Sub PopulateDatagrid()
+    Friend Sub PopulateDatagrid()
 
         ' First populate the master datatable (for the locations)
         Dim strSQL As String

@@ -29,8 +29,13 @@ Public Module mdlStartUp
     Public g_blnDemoMode As Boolean
     'True on the head quarter machine; enables the HQ menu items
     Public g_strHeadQuarter As String = "False"
-    'True when the Exo interface runs
-    Public g_blnExoEnable As Boolean
+    'True when the Exo interface runs: the Integration configuration that Options > Configurations >
+    'Integration > Exo saves holds "Axo" (as that screen reads it)
+    Public ReadOnly Property g_blnExoEnable As Boolean
+        Get
+            Return InStr(clsxConfigurations.GetValue("Integration"), "Axo") > 0
+        End Get
+    End Property
     'Chosen reading hardware: "Barcode Scanner" or "RFiD GST3300"
     Public g_strHardware As String = ""
     'Number of characters of an RFiD tag that make the asset number
