@@ -34,6 +34,13 @@ Public Class AdminDatabase
                           "<BartenderPath>/bin/true</BartenderPath>" & vbLf & "<csvLabelPath>" & Path.Combine(WorkFolder, "labels.csv") & "</csvLabelPath>" & vbLf & "</Settings>" & vbLf)
     End Sub
 
+    ''' <summary>
+    ''' An empty catalog of this name on the same stand-in (an outside database); its connection string.
+    ''' </summary>
+    Public Function CreateCatalog(ByVal strName As String) As String
+        Return m_sqlServer.CreateCatalog(strName)
+    End Function
+
     Public Sub Execute(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
         ExecuteSql(ConnectionString, strSql, aspParams)
     End Sub
@@ -65,6 +72,10 @@ Public Class AdminDatabase
         Dim psiJob As New ProcessStartInfo("mono", """" & strExe & """ " & String.Join(" ", astrArgs.Select(Function(s) """" & s & """"))) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = WorkFolder}
         psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
+        ' Mono's file dialog keeps its last folder under HOME (~/.mono) and opens on HOME/Desktop first:
+        ' the jobs keep theirs in the work folder
+        psiJob.EnvironmentVariables("HOME") = WorkFolder
+        IO.Directory.CreateDirectory(Path.Combine(WorkFolder, "Desktop"))
         Using prcJob As Process = Process.Start(psiJob)
             Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
             Dim tskErr = prcJob.StandardError.ReadToEndAsync()

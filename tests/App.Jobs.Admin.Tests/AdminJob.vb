@@ -54,6 +54,9 @@ Module AdminJob
                     Case "login" : Login(astrArgs(1), astrArgs(2))
                     Case Else
                         If Not Login("admin", "admin") Then Throw New InvalidOperationException("admin could not log in")
+                        ' As the start does after the login
+                        g_strCustomer = clsxConfigurations.GetValue("Customer")
+                        ApplicationVariables.g_strMasterMachine = clsxConfigurations.GetValue("Master Machine")
                         m_frmMain = New frmMainParent
                         m_frmMain.Show()
                         Application.DoEvents()
@@ -77,6 +80,7 @@ Module AdminJob
                                 frmImport.Close()
                             Case "act" : Act(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7))
                             Case "click" : Click(astrArgs(1), astrArgs(2), astrArgs(3))
+                            Case "await" : Await(astrArgs(1), astrArgs(2))
                         End Select
                         If Not m_frmMain.IsDisposed Then m_frmMain.Close()
                 End Select
@@ -262,10 +266,34 @@ Module AdminJob
     ''' then restores it by itself.
     ''' </summary>
     Private Sub Restore(ByVal strFile As String)
-        Expect(Sub(f)
-               End Sub)
         Expect(Sub(f) PickFile(f, strFile, "Open"))
         ClickMenu("File>Database>Restore")
+        ' The restore worker reports when it is done
+        Dim dtUntil As Date = Now.AddSeconds(60)
+        While Now < dtUntil AndAlso Not m_lstOut.Any(Function(s) s.Contains("DIALOG Restore"))
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Leaves the main window to its timers and workers (up to a minute) until its status bar shows
+    ''' a text starting strPattern (strFolder "status") or a file matching strPattern is in strFolder;
+    ''' prints "STATUS text" or "FILE name".
+    ''' </summary>
+    Private Sub Await(ByVal strFolder As String, ByVal strPattern As String)
+        Dim dtUntil As Date = Now.AddSeconds(60)
+        While Now < dtUntil
+            Application.DoEvents()
+            If strFolder = "status" AndAlso m_frmMain.lblStatus.Text.StartsWith(strPattern) Then
+                Add("STATUS " & m_frmMain.lblStatus.Text)
+                Exit Sub
+            ElseIf strFolder <> "status" AndAlso IO.Directory.Exists(strFolder) AndAlso IO.Directory.GetFiles(strFolder, strPattern).Length > 0 Then
+                Add("FILE " & IO.Path.GetFileName(IO.Directory.GetFiles(strFolder, strPattern)(0)))
+                Exit Sub
+            End If
+            Threading.Thread.Sleep(50)
+        End While
     End Sub
 
     ''' <summary>
@@ -388,6 +416,8 @@ Module AdminJob
             Dim ctl As Control = FindControl(frmEdit, strName)
             If TypeOf ctl Is CheckBox Then
                 CType(ctl, CheckBox).Checked = CBool(strValue)
+            ElseIf TypeOf ctl Is RadioButton Then
+                CType(ctl, RadioButton).Checked = CBool(strValue)
             ElseIf TypeOf ctl Is ComboBox Then
                 Dim cb As ComboBox = CType(ctl, ComboBox)
                 Dim intIndex As Integer = cb.FindStringExact(strValue)

@@ -1,0 +1,206 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports Xunit
+
+''' <summary>
+''' The main window's timers and workers (AdminJob "await" leaves the window to them): the Exo
+''' import, the automatic Job Cost report, the SAP export on its interval, and the emailing of the
+''' exported reports; each job's configuration is reset after it.
+''' </summary>
+<Collection("AdminDatabase")>
+Public Class WorkerJobsTests
+
+    Private ReadOnly m_db As AdminDatabase
+    Private ReadOnly m_strFolder As String
+
+    Public Sub New(ByVal db As AdminDatabase)
+        m_db = db
+        m_strFolder = Path.Combine(db.WorkFolder, "reports-" & Guid.NewGuid().ToString("N"))
+    End Sub
+
+    Private Sub Configure(ByVal ParamArray astrKeyValues() As String)
+        For intKey As Integer = 0 To astrKeyValues.Length - 1 Step 2
+            m_db.Execute("DELETE FROM xConfigurations WHERE ConfigurationKey = @Key", New SqlParameter("@Key", astrKeyValues(intKey)))
+            If astrKeyValues(intKey + 1) IsNot Nothing Then
+                m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (@Key, @Value, N'')",
+                             New SqlParameter("@Key", astrKeyValues(intKey)), New SqlParameter("@Value", astrKeyValues(intKey + 1)))
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Options > Configurations > Integration > Exo saved with an outside Exo database; at the next
+    ''' start the Exo worker imports its location, stock and job.
+    ''' </summary>
+    <Fact>
+    Public Sub Exo_WorkerImportsTheExoDatabase()
+        Dim strExo As String = m_db.CreateCatalog("ExoTest")
+        For Each strSql As String In {
+            "CREATE TABLE STOCK_LOCATIONS (LOCNO int, LCODE nvarchar(10), LNAME nvarchar(40), ISACTIVE char(1))",
+            "CREATE TABLE STOCK_ITEMS (STOCKCODE nvarchar(20), DESCRIPTION nvarchar(40), STOCK_CLASSIFICATION int, BINCODE nvarchar(10), ISACTIVE char(1))",
+            "CREATE TABLE STOCK_LOC_INFO (STOCKCODE nvarchar(20), LOCATION int, MINSTOCK float, MAXSTOCK float, QTY float)",
+            "CREATE TABLE JOBCOST_HDR (JOBCODE nvarchar(20), TITLE nvarchar(40), STATUS int)",
+            "CREATE TABLE JOB_STATUS (STATUSKEY int, STATUSDESC nvarchar(20))",
+            "INSERT INTO STOCK_LOCATIONS VALUES (7, N'MAINST', N'Main store', 'Y')",
+            "INSERT INTO STOCK_ITEMS VALUES (N'BOLT10', N'Bolt 10mm', 1, N'A1', 'Y')",
+            "INSERT INTO STOCK_LOC_INFO VALUES (N'BOLT10', 7, 5, 100, 40)",
+            "INSERT INTO JOBCOST_HDR VALUES (N'J-77', N'Pump overhaul', 1)",
+            "INSERT INTO JOB_STATUS VALUES (1, N'IN PROGRESS')"}
+            ExecuteSql(strExo, strSql)
+        Next
+        Dim scbExo As New SqlConnectionStringBuilder(strExo)
+        Try
+            m_db.RunJob("menu", "Options>Configurations>Integration>Exo", "", "",
+                        "rbExo=True;txtSQLServer=" & scbExo.DataSource & ";txtDatabaseName=ExoTest;txtUserName=sa;txtPassword=sa", "btnSave")
+            Assert.Equal("Axo", CStr(m_db.Scalar("SELECT ConfigurationValue FROM xConfigurations WHERE ConfigurationKey = N'Integration'")))
+
+            Assert.Contains(m_db.RunJob("await", "status", "Exo: imported"), Function(s) s.StartsWith("STATUS Exo: imported"))
+
+            Assert.Equal(1, CInt(m_db.Scalar("SELECT COUNT(*) FROM eaSite WHERE SiteName = N'MAINST'")))
+            Assert.Equal(1, CInt(m_db.Scalar("SELECT COUNT(*) FROM eaAsset a JOIN eaAssetType t ON t.AssetTypeID = a.AssetTypeID WHERE a.AssetNo = N'BOLT10' AND t.AssetTypeName = N'Bolt 10mm'")))
+            Assert.Equal(40, CInt(m_db.Scalar("SELECT i.InventoryInStockQty FROM iInventory i JOIN eaAsset a ON a.AssetID = i.AssetID WHERE a.AssetNo = N'BOLT10'")))
+            Assert.Equal(1, CInt(m_db.Scalar("SELECT COUNT(*) FROM xContacts WHERE ContactCode = N'J-77'")))
+        Finally
+            Configure("Integration", "Disable")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' "tes electrical" on its master machine: the Job Cost report, never run before, is written
+    ''' into the report folder at once, and its run is kept.
+    ''' </summary>
+    <Fact>
+    Public Sub AutomaticReport_WritesTheJobCostReportIntoTheFolder()
+        Configure("Customer", "tes electrical", "Master Machine", Dns.GetHostName(), "ReportExportFilePath", m_strFolder, "AutomateReportLastStartDate", Nothing)
+        Try
+            Assert.Contains(m_db.RunJob("await", m_strFolder, "Job Cost *.xls"), Function(s) s.StartsWith("FILE Job Cost "))
+            Assert.Equal(Format(Now, "yyyy-MM-dd"), CStr(m_db.Scalar("SELECT ConfigurationValue FROM xConfigurations WHERE ConfigurationKey = N'AutomateReportLastStartDate'")))
+        Finally
+            Configure("Customer", Nothing, "Master Machine", Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A consumable checked out today ("3 Item(s)"): every ExportReportInterval minutes the SAP
+    ''' order is written into the report folder; "calvevik" sees Options > Export Report (frmSAPExport).
+    ''' </summary>
+    <Fact>
+    Public Sub CalvevikExport_WritesTheSapOrderIntoTheFolder()
+        SeedCheckOut()
+        Configure("Customer", "calvevik", "ExportReportInterval", "0.05", "ReportExportFilePath", m_strFolder)
+        Try
+            Assert.Contains("FORM frmSAPExport", m_db.RunJob("click", "Options>Export Report", "", ""))
+
+            Dim astrLines() As String = m_db.RunJob("await", m_strFolder, "SAP Export *.xls")
+            Assert.Contains(astrLines, Function(s) s.StartsWith("FILE SAP Export "))
+            Dim strSheet As String = SheetText(Directory.GetFiles(m_strFolder, "SAP Export *.xls")(0))
+            Assert.Contains("SAP77", strSheet)
+        Finally
+            Configure("Customer", Nothing, "ExportReportInterval", Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' With the SMTP configuration set, the exported report is emailed to the recipient (a loopback
+    ''' SMTP listener) with the report attached.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportEmailing_SendsTheExportedReport()
+        SeedCheckOut()
+        Using smtp As New LoopbackSmtp
+            Configure("ExportReportInterval", "0.05", "ReportExportFilePath", m_strFolder, "SMTPServer", "127.0.0.1", "SMTPPort", CStr(smtp.Port),
+                      "SMTPUser", "", "SMTPPassword", "", "SMTPTLS", "False", "SMTPEmailFrom", "store@example.com", "SMTPEmailTo", "buyer@example.com")
+            Try
+                Assert.Contains(m_db.RunJob("await", "status", "Emailed: SAP Export "), Function(s) s.StartsWith("STATUS Emailed: SAP Export "))
+                Dim strMessage As String = smtp.Message
+                Assert.Contains("buyer@example.com", strMessage)
+                Assert.Contains("Subject: SAP Export ", strMessage)
+                Assert.Contains(".xls", strMessage)
+            Finally
+                Configure("ExportReportInterval", Nothing, "SMTPServer", Nothing, "SMTPPort", Nothing, "SMTPEmailTo", Nothing)
+            End Try
+        End Using
+    End Sub
+
+    Private Sub SeedCheckOut()
+        If CInt(m_db.Scalar("SELECT COUNT(*) FROM eaAsset WHERE AssetNo = N'SAP77'")) > 0 Then Exit Sub
+        m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeIsActive) VALUES (N'Gloves', N'Gloves', 1)")
+        m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetTypeID, AssetIsConsumable) SELECT N'SAP77', AssetTypeID, 1 FROM eaAssetType WHERE AssetTypeName = N'Gloves'")
+        m_db.Execute("INSERT INTO eaTransaction (AssetID, TransactionDate, TransactionComments, TransactionTypeID) " &
+                     "SELECT a.AssetID, @Now, N'3 Item(s) issued', t.TransactionTypeID FROM eaAsset a, eaTransactionTypes t WHERE a.AssetNo = N'SAP77' AND t.TransactionTypeDescription = N'Check Out'",
+                     New SqlParameter("@Now", Now))
+    End Sub
+
+    ''' <summary>
+    ''' The text of the workbook's shared strings (the Excel export writes an xlsx).
+    ''' </summary>
+    Private Function SheetText(ByVal strFile As String) As String
+        Using zaBook As Compression.ZipArchive = Compression.ZipFile.OpenRead(strFile)
+            Using srStrings As New StreamReader(zaBook.GetEntry("xl/sharedStrings.xml").Open())
+                Return srStrings.ReadToEnd()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' An SMTP server on a free loopback port that takes one message and keeps its text.
+    ''' </summary>
+    Private Class LoopbackSmtp
+        Implements IDisposable
+
+        Private ReadOnly m_tlListener As New TcpListener(IPAddress.Loopback, 0)
+        Private ReadOnly m_tskMessage As Task(Of String)
+
+        Public ReadOnly Property Port As Integer
+
+        Public Sub New()
+            m_tlListener.Start()
+            Port = CType(m_tlListener.LocalEndpoint, IPEndPoint).Port
+            m_tskMessage = Task.Run(Function() Receive())
+        End Sub
+
+        Public ReadOnly Property Message As String
+            Get
+                Return If(m_tskMessage.Wait(10000), m_tskMessage.Result, "")
+            End Get
+        End Property
+
+        Private Function Receive() As String
+            Using tcClient As TcpClient = m_tlListener.AcceptTcpClient()
+                Dim srIn As New StreamReader(tcClient.GetStream())
+                Dim swOut As New StreamWriter(tcClient.GetStream()) With {.AutoFlush = True, .NewLine = vbCrLf}
+                Dim sbMessage As New Text.StringBuilder
+                swOut.WriteLine("220 localhost")
+                Do
+                    Dim strLine As String = srIn.ReadLine()
+                    If strLine Is Nothing Then Exit Do
+                    sbMessage.AppendLine(strLine)
+                    Dim strCommand As String = strLine.ToUpperInvariant()
+                    If strCommand.StartsWith("DATA") Then
+                        swOut.WriteLine("354 go on")
+                        Do
+                            strLine = srIn.ReadLine()
+                            If strLine Is Nothing OrElse strLine = "." Then Exit Do
+                            sbMessage.AppendLine(strLine)
+                        Loop
+                        swOut.WriteLine("250 queued")
+                    ElseIf strCommand.StartsWith("QUIT") Then
+                        swOut.WriteLine("221 bye")
+                        Exit Do
+                    Else
+                        swOut.WriteLine("250 ok")
+                    End If
+                Loop
+                Return sbMessage.ToString()
+            End Using
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            m_tlListener.Stop()
+        End Sub
+
+    End Class
+
+End Class
