@@ -73,9 +73,20 @@ Public Class WorkerJobsTests
     ''' </summary>
     <Fact>
     Public Sub AutomaticReport_WritesTheJobCostReportIntoTheFolder()
+        ' A cost of an asset at a location (as the check-outs write them)
+        m_db.Execute("INSERT INTO eaRegion (RegionName, RegionIsActive) VALUES (N'JCR', 1)")
+        m_db.Execute("INSERT INTO eaZone (RegionID, ZoneName, ZoneIsActive) SELECT RegionID, N'JCZ', 1 FROM eaRegion WHERE RegionName = N'JCR'")
+        m_db.Execute("INSERT INTO eaSite (SiteName, SiteIsActive, ZoneID) SELECT N'JCS', 1, ZoneID FROM eaZone WHERE ZoneName = N'JCZ'")
+        m_db.Execute("INSERT INTO eaLocation (LocationName, LocationIsActive, SiteID) SELECT N'Workshop', 1, SiteID FROM eaSite WHERE SiteName = N'JCS'")
+        m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeIsActive) VALUES (N'Welder', 1)")
+        m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetTypeID) SELECT N'JC1', AssetTypeID FROM eaAssetType WHERE AssetTypeName = N'Welder'")
+        m_db.Execute("INSERT INTO aCost (CostID, CostStartDate, LocationID, AssetID, CostRate, CostIsActive, CostTotal) " &
+                     "SELECT @ID, @Start, l.LocationID, a.AssetID, 12.5, 1, 25 FROM eaLocation l, eaAsset a WHERE l.LocationName = N'Workshop' AND a.AssetNo = N'JC1'",
+                     New SqlParameter("@ID", Guid.NewGuid()), New SqlParameter("@Start", Today.AddDays(-2)))
         Configure("Customer", "tes electrical", "Master Machine", Dns.GetHostName(), "ReportExportFilePath", m_strFolder, "AutomateReportLastStartDate", Nothing)
         Try
             Assert.Contains(m_db.RunJob("await", m_strFolder, "Job Cost *.xls"), Function(s) s.StartsWith("FILE Job Cost "))
+            Assert.Contains("Workshop", SheetText(Directory.GetFiles(m_strFolder, "Job Cost *.xls")(0)))
             Assert.Equal(Format(Now, "yyyy-MM-dd"), CStr(m_db.Scalar("SELECT ConfigurationValue FROM xConfigurations WHERE ConfigurationKey = N'AutomateReportLastStartDate'")))
         Finally
             Configure("Customer", Nothing, "Master Machine", Nothing)
