@@ -139,11 +139,15 @@ Public Class frmIntegrationOptionsExo
 
     End Sub
 
+    Private Sub btnSynchData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSynchData.Click
+        SynchData()
+    End Sub
+
     ''' <summary>
     ''' Imports sites, stock items, stock quantities and jobs from the Exo database into the local
-    ''' database.
+    ''' database (Synch Data, and the main window's Exo worker).
     ''' </summary>
-    Private Sub btnSynchData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSynchData.Click
+    Friend Shared Sub SynchData()
         Dim lExo As New clsExoInterface
 
 
@@ -237,9 +241,12 @@ Public Class frmIntegrationOptionsExo
             lConditionID = clseaCondition.GetID(lConnection2, "Good")
 
             'Insert Stocks
+            lDTStocks = lExo.DownloadStockData(lConnection1)
             lDSSite = clseaSite.GetDataSet(lConnection2)
             ' Each stock item is processed once per site, against that site's "Stock" location.
             For lRctr As Integer = 0 To lDSSite.Tables(0).Rows.Count - 1
+                ' A site keeps its Exo location number in its notes; a site made here has none
+                If Not IsNumeric(lDSSite.Tables(0).Rows(lRctr).Item("SiteNotes")) Then Continue For
 
                 lLocationID = clseaLocation.GetID(lConnection2, lDSSite.Tables(0).Rows(lRctr).Item("SiteID"), "Stock")
                 For lCtr As Integer = 0 To lDTStocks.Rows.Count - 1
