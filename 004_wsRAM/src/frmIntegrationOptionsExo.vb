@@ -245,8 +245,6 @@ Public Class frmIntegrationOptionsExo
             lDSSite = clseaSite.GetDataSet(lConnection2)
             ' Each stock item is processed once per site, against that site's "Stock" location.
             For lRctr As Integer = 0 To lDSSite.Tables(0).Rows.Count - 1
-                ' A site keeps its Exo location number in its notes; a site made here has none
-                If Not IsNumeric(lDSSite.Tables(0).Rows(lRctr).Item("SiteNotes")) Then Continue For
 
                 lLocationID = clseaLocation.GetID(lConnection2, lDSSite.Tables(0).Rows(lRctr).Item("SiteID"), "Stock")
                 For lCtr As Integer = 0 To lDTStocks.Rows.Count - 1
