@@ -353,8 +353,8 @@ Partial Public Class frmAssetEdit
         Dim frmSelect As New frmDepartmentSelect
 
         frmSelect.ShowDialog()
-        cmbDeptCode.Value = gDepartmentID
         PopulateDepartmentCode()
+        cmbDeptCode.Value = gDepartmentID
     End Sub
 
     Private Sub btnEmployee_Click(sender As Object, e As EventArgs) Handles btnEmployee.Click
@@ -434,6 +434,12 @@ Partial Public Class frmAssetEdit
                             Me.Close()
                         Case "Print Transactions"
                             UltraPrintPreviewDialog2.ShowDialog()
+                        Case "Export Excel"
+                            SaveFileDialog = New SaveFileDialog With {.Filter = "Excel File|*.xls|All Files|*.*", .Title = "Save Excel File"}
+                            If SaveFileDialog.ShowDialog() = DialogResult.OK Then
+                                Dim ugeeExporter As New Infragistics.Win.UltraWinGrid.ExcelExport.UltraGridExcelExporter
+                                ugeeExporter.Export(dgTransactionHistory, SaveFileDialog.FileName)
+                            End If
                         Case "Save"
                             If ValidateForm() Then
                                 SaveAsset()

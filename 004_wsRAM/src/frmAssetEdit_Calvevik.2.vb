@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Partial Public Class frmAssetEdit_Calvevik
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Private WithEvents BackgroundWorker1 As New System.ComponentModel.BackgroundWorker
 
 #Region "Read Tag"
 

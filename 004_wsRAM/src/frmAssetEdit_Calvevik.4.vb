@@ -9,7 +9,7 @@ Imports ApplicationVariables
 Partial Public Class frmAssetEdit_Calvevik
     Inherits System.Windows.Forms.Form
 
-    Private Sub dgAttachment_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs)
+    Private Sub dgAttachment_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs) Handles dgAttachment.InitializeLayout
         dgAttachment.DisplayLayout.BorderStyle = UIElementBorderStyle.Rounded4
         ' Every column is read-only. The grid only shows attachments and is not used to edit them.
         dgAttachment.DisplayLayout.Bands(0).Columns(0).CellActivation = Activation.NoEdit
@@ -45,7 +45,7 @@ Partial Public Class frmAssetEdit_Calvevik
         End Try
     End Sub
 
-    Private Sub dgMaintenanceHistory_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs)
+    Private Sub dgMaintenanceHistory_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs) Handles dgMaintenanceHistory.InitializeLayout
         ' this function is used for initializing the maintenance grid.
         dgMaintenanceHistory.DisplayLayout.BorderStyle = UIElementBorderStyle.Rounded4
 
@@ -82,7 +82,7 @@ Partial Public Class frmAssetEdit_Calvevik
 
     End Sub
 
-    Private Sub dgMaintenanceHistory_MouseDoubleClick(sender As System.Object, e As MouseEventArgs)
+    Private Sub dgMaintenanceHistory_MouseDoubleClick(sender As System.Object, e As MouseEventArgs) Handles dgMaintenanceHistory.MouseDoubleClick
         Try
             'This code handles the double click event for the maintenance grid.
 
@@ -213,7 +213,7 @@ Partial Public Class frmAssetEdit_Calvevik
             MessageBox.Show("Error Populate Region :" & ex.Message)
         End Try
     End Sub
-    Private Sub cmbRegion_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs)
+    Private Sub cmbRegion_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs) Handles cmbRegion.InitializeLayout
         ' Columns are found by name, so the region dataset must contain every column named here,
         ' or this throws.
         Me.cmbRegion.DisplayLayout.Bands(0).Columns("RegionID").Hidden = True
@@ -224,7 +224,7 @@ Partial Public Class frmAssetEdit_Calvevik
         Me.cmbRegion.DisplayLayout.Bands(0).Columns("RegionIsActive").Hidden = True
 
     End Sub
-    Private Sub cmbRegion_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub cmbRegion_ValueChanged(sender As Object, e As EventArgs) Handles cmbRegion.ValueChanged
         Try
             ' Lower pickers react only once the value is a Long id. Typed text or a cleared value
             ' leaves them as they are.
@@ -268,7 +268,7 @@ Partial Public Class frmAssetEdit_Calvevik
             MessageBox.Show("Error Populate Zone :" & ex.Message)
         End Try
     End Sub
-    Private Sub cmbZone_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs)
+    Private Sub cmbZone_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs) Handles cmbZone.InitializeLayout
         ' The zone dataset must contain every column named here.
         Me.cmbZone.DisplayLayout.Bands(0).Columns("ZoneID").Hidden = True
         Me.cmbZone.DisplayLayout.Bands(0).Columns("RegionID").Hidden = True
@@ -279,7 +279,7 @@ Partial Public Class frmAssetEdit_Calvevik
         Me.cmbZone.DisplayLayout.Bands(0).Columns("ZoneIsActive").Hidden = True
 
     End Sub
-    Private Sub cmbZone_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub cmbZone_ValueChanged(sender As Object, e As EventArgs) Handles cmbZone.ValueChanged
         Try
             If TypeOf (cmbZone.Value) Is Long Then
                 gZoneID = CType(cmbZone.Value, Long)
@@ -319,7 +319,7 @@ Partial Public Class frmAssetEdit_Calvevik
             mdlLogging.LogError("frmAssetView - PopulateSite:" & ex.Message)
         End Try
     End Sub
-    Private Sub cbSite_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbSite_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbSite.InitializeLayout
         ' The site table must contain every column named here.
         Me.cbSite.DisplayLayout.Bands(0).Columns("SiteID").Hidden = True
         Me.cbSite.DisplayLayout.Bands(0).Columns("SiteName").Width = 200
@@ -332,7 +332,7 @@ Partial Public Class frmAssetEdit_Calvevik
         cbSite.AlwaysInEditMode = True
 
     End Sub
-    Private Sub cbSite_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub cbSite_ValueChanged(sender As Object, e As EventArgs) Handles cbSite.ValueChanged
         ' This event handles the value change for site combo box
 
         Try
@@ -368,7 +368,7 @@ Partial Public Class frmAssetEdit_Calvevik
             mdlLogging.LogError("frmAssetView - PopulateLocation:" & ex.Message)
         End Try
     End Sub
-    Private Sub cbLocation_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbLocation_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbLocation.InitializeLayout
         ' Only column 2 is visible. The list shows the location name alone.
         Me.cbLocation.DisplayLayout.Bands(0).Columns(0).Hidden = True
         Me.cbLocation.DisplayLayout.Bands(0).Columns(1).Hidden = True
@@ -379,7 +379,7 @@ Partial Public Class frmAssetEdit_Calvevik
         Me.cbLocation.DisplayLayout.Bands(0).Columns(4).Hidden = True
 
     End Sub
-    Private Sub cbLocation_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub cbLocation_ValueChanged(sender As Object, e As EventArgs) Handles cbLocation.ValueChanged
 
         Application.DoEvents()
         Application.DoEvents()

@@ -268,4 +268,204 @@ Partial Public Class frmAssetEdit_Calvevik
         End Try
     End Function
 
+    ' The handlers this version's pickers, Auto Number, timer, next date and action bar lack, as
+    ' frmAssetEdit has them (.10.vb, .11.vb), with the picture and attachment helpers its action bar calls (.8.vb).
+
+    Private Sub calNextDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles calNextDate.ValueChanged
+        If calNextDate.Value = Nothing Then
+            calNextDate.Value = DateTime.Now
+        End If
+        txtNextDate.Text = calNextDate.Value
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer1.Tick
+        Timer1.Enabled = False
+        lblResult.Text = ""
+    End Sub
+
+    Private Sub btnAutoNumber_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAutoNumber.Click
+        If LCase(clsxConfigurations.GetValue("Customer")) = LCase("ZALVITIA_SOLOMON") Then
+            txtAssetNo.Text = UCase(txtAssetNo.Text) & clseaAsset.GetNextAssetNumberByPrefix(txtAssetNo.Text)
+        Else
+            If cbType.Value = Nothing Then
+                MessageBox.Show("Select your asset type first then get auto number..", "Auto number", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                Exit Sub
+            Else
+                txtAssetNo.Text = clseaAsset.GetNextAssetNumber(cbType.Value)
+            End If
+        End If
+    End Sub
+
+    Private Sub btnAssetType_Click(sender As Object, e As EventArgs) Handles btnAssetType.Click
+        Dim frmSelect As New frmAssetTypeSelect
+        frmSelect.ShowDialog()
+        If gAssetTypeID <> 0 Then
+            cbType.Value = gAssetTypeID
+            PopulateAssetType()
+        End If
+    End Sub
+
+    Private Sub btnRegion_Click(sender As Object, e As EventArgs) Handles btnRegion.Click
+        Dim frmSelect As New frmRegionSelect
+        frmSelect.ShowDialog()
+        cmbRegion.Value = gRegionID
+        PopulateRegion()
+    End Sub
+
+    Private Sub btnZone_Click(sender As Object, e As EventArgs) Handles btnZone.Click
+        Dim frmSelect As New frmZoneSelect
+        frmSelect.ShowDialog()
+        cmbZone.Value = gZoneID
+        PopulateZone()
+    End Sub
+
+    Private Sub btnSite_Click(sender As Object, e As EventArgs) Handles btnSite.Click
+        Dim frmSelect As New frmSiteSelect
+        frmSelect.ShowDialog()
+        cbSite.Value = gSiteID
+        PopulateSite()
+    End Sub
+
+    Private Sub btnLocation_Click(sender As Object, e As EventArgs) Handles btnLocation.Click
+        gSiteID = cbSite.Value
+        If gSiteID = 0 Then
+            MessageBox.Show("Select a Site.")
+            Exit Sub
+        End If
+        Dim frmSelect As New frmLocationSelect
+        frmSelect.ShowDialog()
+        cbLocation.Value = gLocationID
+        PopulateLocation()
+    End Sub
+
+    Private Sub btnDeptCode_Click(sender As Object, e As EventArgs) Handles btnDeptCode.Click
+        Dim frmSelect As New frmDepartmentSelect
+        frmSelect.ShowDialog()
+        PopulateDepartmentCode()
+        cmbDeptCode.Value = gDepartmentID
+    End Sub
+
+    Private Sub btnEmployee_Click(sender As Object, e As EventArgs) Handles btnEmployee.Click
+        gEmployeeID = 0
+        Dim frmSelect As New frmEmployeeSelect
+        frmSelect.ShowDialog()
+        If gEmployeeID <> 0 Then
+            cbAssignedTo.Value = gEmployeeID
+        End If
+    End Sub
+
+    Private Sub lstbarAction_ItemClick(sender As Object, e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles lstbarAction.ItemClick
+        Try
+            Select Case e.Item.Group.Text
+                Case "Asset"
+                    Select Case e.Item.Text
+                        Case "Save"
+                            If ValidateForm() Then
+                                SaveAsset()
+                            End If
+                        Case "Print Label"
+                            Try
+                                If String.IsNullOrEmpty(gAssetNo) Then
+                                    MessageBox.Show("Must save item first....")
+                                Else
+                                    clsPrintLabel.PrintProductLabel(gAssetNo, g_strProductLabel, 1, True, False)
+                                End If
+                            Catch ex As Exception
+                            End Try
+                        Case "Exit"
+                            Me.Close()
+                    End Select
+                Case "Picture"
+                    Select Case e.Item.Text
+                        Case "Add"
+                            addPicture()
+                        Case "Delete"
+                            m_objAssetPicture = Nothing
+                            pbAssetPicture.Image = Nothing
+                        Case "Cancel"
+                            Me.Close()
+                        Case "Save"
+                            If ValidateForm() Then
+                                SaveAsset()
+                            End If
+                    End Select
+                Case "Maintenance"
+                    Select Case e.Item.Text
+                        Case "Cancel"
+                            Me.Close()
+                        Case "Print History"
+                            UltraPrintPreviewDialog1.ShowDialog()
+                        Case "Save"
+                            If ValidateForm() Then
+                                SaveAsset()
+                            End If
+                    End Select
+                Case "Transaction History"
+                    Select Case e.Item.Text
+                        Case "Cancel"
+                            Me.Close()
+                        Case "Print Transactions"
+                            UltraPrintPreviewDialog2.ShowDialog()
+                        Case "Save"
+                            If ValidateForm() Then
+                                SaveAsset()
+                            End If
+                    End Select
+                Case "Attachment"
+                    Select Case e.Item.Text
+                        Case "Add"
+                            gAttachmentForeignID = gAssetID
+                            Dim dr As New frmAssetAttachmentEdit
+                            dr.ShowDialog()
+                            populateAttachmentDG()
+                        Case "Delete"
+                            If MsgBox("Are you sure you want to delete Attachment?", MsgBoxStyle.OkCancel, "Deleting Attachment") = vbOK Then
+                                Try
+                                    clseaAssetAttachment.Delete(dgAttachment.ActiveRow.Cells(0).Value)
+                                    System.IO.File.Delete(dgAttachment.ActiveRow.Cells(2).Value)
+                                    populateAttachmentDG()
+                                Catch ex As Exception
+                                    MessageBox.Show("Error Deleteing :" & ex.Message)
+                                End Try
+                            End If
+                        Case "View"
+                            OpenFile(dgAttachment.ActiveRow.Cells(2).Value)
+                    End Select
+            End Select
+            populateAttachmentDG()
+        Catch ex As Exception
+            MessageBox.Show("Error Saving Asset " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub OpenFile(ByVal strFileName As String)
+        Try
+            Dim myProcess As New Process()
+            Dim myProcessStartInfo As New ProcessStartInfo(strFileName)
+            myProcessStartInfo.UseShellExecute = True
+            myProcessStartInfo.WindowStyle = ProcessWindowStyle.Normal
+            myProcess.StartInfo = myProcessStartInfo
+            myProcess.Start()
+        Catch Ex As Exception
+            MessageBox.Show("Error OpenFile " & Ex.Message)
+        End Try
+    End Sub
+
+    Private Sub addPicture()
+        Dim fd As OpenFileDialog = New OpenFileDialog()
+        Try
+            fd.Title = "Add Picture"
+            fd.InitialDirectory = "c:\"
+            fd.Filter = "All files (*.*)|*.*|All files (*.*)|*.*"
+            fd.FilterIndex = 2
+            fd.RestoreDirectory = True
+            If fd.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                m_objAssetPicture = clsGeneralMethods.ReadImageToByteArray(fd.FileName, 0)
+                Me.pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(m_objAssetPicture)
+            End If
+        Catch Ex As Exception
+            MessageBox.Show("Error Saving picture " & Ex.Message)
+        End Try
+    End Sub
+
 End Class

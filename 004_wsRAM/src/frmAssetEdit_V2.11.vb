@@ -239,8 +239,8 @@ Partial Public Class frmAssetEdit_V2
         Dim frmSelect As New frmDepartmentSelect
 
         frmSelect.ShowDialog()
-        cmbDeptCode.Value = gDepartmentID
         PopulateDepartmentCode()
+        cmbDeptCode.Value = gDepartmentID
     End Sub
 
     Private Sub btnEmployee_Click(sender As Object, e As EventArgs) Handles btnEmployee.Click
@@ -320,6 +320,9 @@ Partial Public Class frmAssetEdit_V2
                             Me.Close()
                         Case "Print Transactions"
                             UltraPrintPreviewDialog2.ShowDialog()
+                        Case "Export Excel"
+                            SaveFileDialog = New SaveFileDialog With {.Filter = "Excel File|*.xls|All Files|*.*", .Title = "Save Excel File"}
+                            If SaveFileDialog.ShowDialog() = DialogResult.OK Then UltraGridExcelExporter1.Export(dgTransactionHistory, SaveFileDialog.FileName)
                         Case "Save"
                             If ValidateForm() Then
                                 SaveAsset()

@@ -91,6 +91,13 @@ namespace Infragistics.Win.UltraWinSchedule
 			}
 		}
 
+		/// <summary>The date as text: text set is read as a date in the current culture, as the control takes it (blank text empties it).</summary>
+		public new string Text
+		{
+			get { return base.Text; }
+			set { Value = value; }
+		}
+
 		private void ShowFormat()
 		{
 			if (isEmpty)
