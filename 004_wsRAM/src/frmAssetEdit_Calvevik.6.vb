@@ -132,7 +132,8 @@ Partial Public Class frmAssetEdit_Calvevik
     ''' <summary>
     ''' This version's schedule tabs are Date, 3 Monthly (key Weekly), 6 Monthly (key Monthly),
     ''' Annually, Bi-Annually (key Mileage) and Hours, stored with the tab's index as
-    ''' MaintenanceOccursTabSelected, as SaveMaintenance writes it.
+    ''' MaintenanceOccursTabSelected, as SaveMaintenance writes it; a period's next date is its start
+    ''' plus the period, as SaveMaintenance counts it.
     ''' </summary>
     Private Sub PopulateMaintenance()
 
@@ -164,19 +165,19 @@ Partial Public Class frmAssetEdit_Calvevik
                 Case 1
                     tcMaintainancePeriod.Tabs("Weekly").Selected = True
                     calWeekStart.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceStartDate")
-                    txtNextDate.Text = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceOccursDescription")
+                    txtNextDate.Text = DateAdd(DateInterval.Month, 3, CDate(calWeekStart.Value))
                 Case 2
                     tcMaintainancePeriod.Tabs("Monthly").Selected = True
                     calMonthlyStart.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceStartDate")
-                    txtNextDate.Text = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceOccursDescription")
+                    txtNextDate.Text = DateAdd(DateInterval.Month, 6, CDate(calMonthlyStart.Value))
                 Case 3
                     tcMaintainancePeriod.Tabs("Annually").Selected = True
                     calAnuallyStart.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceStartDate")
-                    txtNextDate.Text = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceOccursDescription")
+                    txtNextDate.Text = DateAdd(DateInterval.Month, 12, CDate(calAnuallyStart.Value))
                 Case 4
                     tcMaintainancePeriod.Tabs("Mileage").Selected = True
                     calBiAnnuallyStart.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceStartDate")
-                    txtNextDate.Text = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceOccursDescription")
+                    txtNextDate.Text = DateAdd(DateInterval.Month, 24, CDate(calBiAnnuallyStart.Value))
                 Case 5
                     ' An hours schedule has no calendar next date.
                     UltraLabel20.Visible = False

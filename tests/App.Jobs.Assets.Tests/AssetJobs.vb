@@ -21,6 +21,8 @@ Module AssetJobs
     Private m_subWork As Action(Of Form)
     ''' <summary>The job's own windows (by name), left open by the watch.</summary>
     Private m_astrOwnDialogs() As String = {"frmAssetEdit", "frmInventoryEdit"}
+    ''' <summary>The dialogs the job works (by name or title) once they have shown, each once.</summary>
+    Private m_dicDialogWork As New Dictionary(Of String, Action(Of Form))
 
     Function Main(ByVal astrArgs() As String) As Integer
         SetGlobal("gConnectionString", astrArgs(0))
@@ -62,6 +64,7 @@ Module AssetJobs
                     Case "Audit" : Audit(frmMain, astrValues)
                     Case "Booking" : Booking(frmMain, "Schedule Booking", astrValues)
                     Case "Return" : Booking(frmMain, "Return", astrValues)
+                    Case "EditAsset" : EditAsset(frmMain, astrValues)
                     Case Else : Throw New ArgumentException("no job " & strJob)
                 End Select
 
@@ -97,6 +100,38 @@ Module AssetJobs
                         frmEdit.Close()
                     End Sub
         ClickItem(frmView, "UltraExplorerBar1", Nothing, "Add")
+    End Sub
+
+    ''' <summary>
+    ''' List Assets, "Edit" on the asset's row: picks Smith from Assigned To and the department with its
+    ''' button (searched by code), exports the transaction history to the workbook when one is given,
+    ''' and saves. Values: asset number, department code, [workbook].
+    ''' </summary>
+    Private Sub EditAsset(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmView As Form = OpenJob(frmMain, "List Assets")
+        Dim dgView As UltraGrid = CType(FindControl(frmView, "dg"), UltraGrid)
+        WaitFor(Function() dgView.Rows.Count > 0)
+        dgView.ActiveRow = dgView.Rows.Cast(Of UltraGridRow)().First(Function(r) CStr(r.Cells("AssetNo").Value) = astrValues(0))
+        m_dicDialogWork("frmDepartmentSelect") = Sub(frmPick As Form)
+                                                     FindControl(frmPick, "txtName").Text = astrValues(1)
+                                                     CType(FindControl(frmPick, "btnSearch"), Button).PerformClick()
+                                                     ClickItem(frmPick, "UltraExplorerBar1", "Department", "Select")
+                                                 End Sub
+        ' Mono's save dialog: the file name typed in its name box, then Save.
+        m_dicDialogWork("Save Excel File") = Sub(frmSave As Form)
+                                                 frmSave.Controls.OfType(Of ComboBox)().First(Function(cb) cb.DropDownStyle = ComboBoxStyle.DropDown).Text = astrValues(2)
+                                                 FindButton(frmSave, "Save").PerformClick()
+                                             End Sub
+        m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
+        m_subWork = Sub(frmEdit As Form)
+                        PickEntry(frmEdit, If(frmEdit.Name = "frmAssetEdit_V2", "cmbAssignedTo", "cbAssignedTo"), "Smith")
+                        CType(FindControl(frmEdit, "btnDeptCode"), Button).PerformClick()
+                        If astrValues.Length > 2 Then ClickItem(frmEdit, "lstbarAction", "Transaction History", "Export Excel")
+                        ClickItem(frmEdit, "lstbarAction", "Asset", "Save")
+                        Add("SAVED " & frmEdit.Name)
+                        frmEdit.Close()
+                    End Sub
+        ClickItem(frmView, "UltraExplorerBar1", Nothing, "Edit")
     End Sub
 
     ''' <summary>
@@ -332,6 +367,15 @@ Module AssetJobs
         For Each frmOpen As Form In lstOpen
             If m_astrOwnDialogs.Any(Function(s) frmOpen.Name.StartsWith(s)) Then Continue For
             blnOtherOpen = True
+            Dim strWork As String = m_dicDialogWork.Keys.FirstOrDefault(Function(s) s = frmOpen.Name OrElse s = frmOpen.Text)
+            If strWork IsNot Nothing Then
+                Dim subDialog As Action(Of Form) = m_dicDialogWork(strWork)
+                If New Diagnostics.StackTrace().GetFrames().Any(Function(f) f.GetMethod().Name = "OnLoad") Then Continue For
+                m_dicDialogWork.Remove(strWork)
+                Dim frmDialog As Form = frmOpen
+                frmMain.BeginInvoke(New MethodInvoker(Sub() subDialog(frmDialog)))
+                Continue For
+            End If
             Add("DIALOG " & frmOpen.Text & DialogMessage(frmOpen))
             Dim btnAnswer As Button = Nothing
             If m_dicAnswers.ContainsKey(frmOpen.Text) Then btnAnswer = frmOpen.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = m_dicAnswers(frmOpen.Text))

@@ -96,6 +96,8 @@ Public Class AssetsDatabase
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
             .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
         psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
+        ' A home of its own: Mono's file dialogs start in the working folder, not in a shared config's last folder.
+        psiJob.EnvironmentVariables("HOME") = m_sqlServer.Folder
         Using prcJob As Process = Process.Start(psiJob)
             Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
             Dim tskErr = prcJob.StandardError.ReadToEndAsync()
