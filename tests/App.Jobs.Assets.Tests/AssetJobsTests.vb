@@ -43,7 +43,7 @@ Public Class AssetJobsTests
     End Sub
 
     ''' <summary>
-    ''' Editing an asset bought on 15/03/2024 that has a transaction, in both editors: the department
+    ''' Editing an asset bought at 10:30 on 15/03/2024 that has a transaction, in both editors: the department
     ''' picked with its button (the one it has) is saved, the purchase date stays without an error,
     ''' Assigned To lists Smith of the internal company and the history is exported to a workbook.
     ''' </summary>
@@ -56,7 +56,7 @@ Public Class AssetJobsTests
             m_db.AddAsset(strAssetNo, "Store")
             m_db.Execute("INSERT INTO eaDepreciation (DepreciationPurchaseOrder, DepreciationBeginDate, DepreciationPurchaseDate, DepreciationLastDepreciationDate, DepreciationPurchaseCost, " &
                          "DepreciationSalvageValue, AssetID, DepreciationPeriod, DepreciationCurrentValue) SELECT N'PO-1', @Bought, @Bought, @Bought, 500, 50, AssetID, 36, 500 FROM eaAsset WHERE AssetNo = @AssetNo",
-                         New SqlParameter("@Bought", New Date(2024, 3, 15)), New SqlParameter("@AssetNo", strAssetNo))
+                         New SqlParameter("@Bought", New Date(2024, 3, 15, 10, 30, 0)), New SqlParameter("@AssetNo", strAssetNo))
             m_db.Execute("INSERT INTO eaTransaction (TransactionDate, AssetID, UserID, ReasonID, TransactionComments, TransactionTypeID) " &
                          "SELECT GETDATE(), AssetID, (SELECT UserID FROM xUsers WHERE UserName = N'admin'), (SELECT MIN(ReasonID) FROM eaReason), N'Left at the yard', 2 FROM eaAsset WHERE AssetNo = @AssetNo",
                          New SqlParameter("@AssetNo", strAssetNo))
@@ -70,7 +70,7 @@ Public Class AssetJobsTests
             End Try
             Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
             Assert.True("Works" = CStr(m_db.Scalar("SELECT DepartmentName FROM eaAsset INNER JOIN xDepartment ON eaAsset.DepartmentID = xDepartment.DepartmentID WHERE AssetNo = @AssetNo", New SqlParameter("@AssetNo", strAssetNo))), strWhy)
-            Assert.True(New Date(2024, 3, 15) = CDate(m_db.Scalar("SELECT DepreciationPurchaseDate FROM eaDepreciation INNER JOIN eaAsset ON eaDepreciation.AssetID = eaAsset.AssetID WHERE AssetNo = @AssetNo", New SqlParameter("@AssetNo", strAssetNo))).Date, strWhy)
+            Assert.True(New Date(2024, 3, 15, 10, 30, 0) = CDate(m_db.Scalar("SELECT DepreciationPurchaseDate FROM eaDepreciation INNER JOIN eaAsset ON eaDepreciation.AssetID = eaAsset.AssetID WHERE AssetNo = @AssetNo", New SqlParameter("@AssetNo", strAssetNo))), strWhy)
             ' (The version 2 editor's weeks combo lays out a column its list lacks: a fault of its own.)
             Assert.Equal({"OPENED frmAssetView_V2", "SAVED " & If(strVersion = "1", "frmAssetEdit", "frmAssetEdit_V2")}, astrLines.Where(Function(s) Not s.Contains("PopulateWeeklyComboBox")))
             Assert.Contains("Left at the yard", ReadWorkbook(strBook))
