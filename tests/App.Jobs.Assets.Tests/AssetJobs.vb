@@ -367,15 +367,14 @@ Module AssetJobs
         For Each frmOpen As Form In lstOpen
             If m_astrOwnDialogs.Any(Function(s) frmOpen.Name.StartsWith(s)) Then Continue For
             blnOtherOpen = True
+            ' A dialog the job works: once its Load is done, after this tick (the message boxes it raises go on being answered).
             Dim strWork As String = m_dicDialogWork.Keys.FirstOrDefault(Function(s) s = frmOpen.Name OrElse s = frmOpen.Text)
-            If strWork IsNot Nothing Then
-                Dim subDialog As Action(Of Form) = m_dicDialogWork(strWork)
-                If New Diagnostics.StackTrace().GetFrames().Any(Function(f) f.GetMethod().Name = "OnLoad") Then Continue For
+            If strWork IsNot Nothing AndAlso Not New Diagnostics.StackTrace().GetFrames().Any(Function(f) f.GetMethod().Name = "OnLoad") Then
+                Dim subDialog As Action(Of Form) = m_dicDialogWork(strWork), frmDialog As Form = frmOpen
                 m_dicDialogWork.Remove(strWork)
-                Dim frmDialog As Form = frmOpen
                 frmMain.BeginInvoke(New MethodInvoker(Sub() subDialog(frmDialog)))
-                Continue For
             End If
+            If strWork IsNot Nothing Then Continue For
             Add("DIALOG " & frmOpen.Text & DialogMessage(frmOpen))
             Dim btnAnswer As Button = Nothing
             If m_dicAnswers.ContainsKey(frmOpen.Text) Then btnAnswer = frmOpen.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = m_dicAnswers(frmOpen.Text))
