@@ -169,7 +169,7 @@ Partial Public Class clsDatabaseFunctions
     End Function
 
     ''' <summary>
-    ''' Stock of every consumable (not disposed) by region, zone, site and location whose names
+    ''' Stock of every consumable (not disposed) below its minimum, by region, zone, site and location whose names
     ''' start with the given texts.
     ''' </summary>
     Public Shared Function GetDatasetStockLevelSite(ByVal strRegion As String, ByVal strZone As String, ByVal strSiteName As String, ByVal strLocationName As String) As DataSet
@@ -180,7 +180,7 @@ Partial Public Class clsDatabaseFunctions
                 "INNER JOIN eaAssetCategory ON eaAssetCategory.AssetCategoryID = eaAssetType.AssetCategoryID INNER JOIN eaLocation ON eaLocation.LocationID = iInventory.LocationID " & _
                 "INNER JOIN eaSite ON eaSite.SiteID = eaLocation.SiteID INNER JOIN eaZone ON eaZone.ZoneID = eaSite.ZoneID INNER JOIN eaRegion ON eaRegion.RegionID = eaZone.RegionID " & _
                 "LEFT JOIN xDepartment ON xDepartment.DepartmentID = iInventory.DepartmentID " & _
-                "WHERE (eaAsset.AssetIsConsumable = 1) AND (eaAsset.AssetIsDisposed = 0) AND (eaRegion.RegionName LIKE @Region + N'%') AND (eaZone.ZoneName LIKE @Zone + N'%') " & _
+                "WHERE (eaAsset.AssetIsConsumable = 1) AND (eaAsset.AssetIsDisposed = 0) AND (iInventory.InventoryInStockQty < iInventory.InventoryMinStockQty) AND (eaRegion.RegionName LIKE @Region + N'%') AND (eaZone.ZoneName LIKE @Zone + N'%') " & _
                 "AND (eaSite.SiteName LIKE @SiteName + N'%') AND (eaLocation.LocationName LIKE @LocationName + N'%') ORDER BY eaAsset.AssetNo", "table1", _
                 New SqlParameter("@Region", If(strRegion, "")), New SqlParameter("@Zone", If(strZone, "")), New SqlParameter("@SiteName", If(strSiteName, "")), New SqlParameter("@LocationName", If(strLocationName, "")))
         Catch ex As Exception

@@ -172,6 +172,8 @@ Partial Public Class frmAssetView_V2
             LogError("frmAssetView_V2 - m_tmrWaring_Tick:" & ex.Message)
         Finally
             m_blnLoading = False
+            ' The stock-warning list is shown once; the searches and later asset lists use the plain queries.
+            ApplicationVariables.gStockWarning = False
             Cursor.Current = Cursors.Default
         End Try
     End Sub

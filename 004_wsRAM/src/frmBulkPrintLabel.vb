@@ -206,11 +206,17 @@ Public Class frmBulkPrintLabel
         ' If nothing is ticked, an empty table is still passed on.
         dsObject.Tables.Add(dtObject)
 
+        ' One copy of each label; a layout not found on this machine is asked for (and kept).
+        g_intQuantity = 1
+        Dim objBartender As New mdlGeneralBartender
+
         ' Only assets use the product layout; contacts and consumables both take the employee
         ' layout.
         If m_blnIsAsset = True Then
+            If Not IO.File.Exists(ApplicationVariables.g_strProductLabel) Then ApplicationVariables.g_strProductLabel = objBartender.FindLabelPath("Select the asset label.", ApplicationVariables.g_strProductLabel, "AssetLabel")
             Call clsPrintLabel.PrintBulkLabels(dsObject, ApplicationVariables.g_strProductLabel)
         Else
+            If Not IO.File.Exists(ApplicationVariables.g_strEmployeeLabel) Then ApplicationVariables.g_strEmployeeLabel = objBartender.FindLabelPath("Select the employee label.", ApplicationVariables.g_strEmployeeLabel, "EmployeeLabel")
             Call clsPrintLabel.PrintBulkLabels(dsObject, ApplicationVariables.g_strEmployeeLabel)
         End If
     End Sub

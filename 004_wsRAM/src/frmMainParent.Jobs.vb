@@ -83,14 +83,22 @@ Partial Public Class frmMainParent
     End Function
 
     ''' <summary>
-    ''' Assets whose next maintenance falls within MaintenanceWarningNoDaysAdvance days (1 when unset).
+    ''' Assets whose next maintenance falls within MaintenanceWarningNoDaysAdvance days (1 when unset),
+    ''' counted as the warning's list (frmMaintenanceEntry_V2) shows them: maintained, in stock, not
+    ''' disposed, on a date schedule, in the default region, zone and site.
     ''' </summary>
     Public Function CheckOverdueMaintenance() As String
         Dim intDays As Integer = 1
         Dim strDays As String = clsxConfigurations.GetValue("MaintenanceWarningNoDaysAdvance")
         If IsNumeric(strDays) Then intDays = CInt(strDays)
 
-        Dim intCount As Integer = CountRows("SELECT COUNT(*) FROM eaAsset WHERE AssetNextMaintenance < @Date", New SqlParameter("@Date", Date.Today.AddDays(intDays + 1)))
+        Dim intCount As Integer = CountRows("SELECT COUNT(*) FROM eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID INNER JOIN eaLocation ON eaAsset.LocationID = eaLocation.LocationID " &
+                                            "INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN eaCondition ON eaAsset.ConditionID = eaCondition.ConditionID INNER JOIN xDepartment ON eaAsset.DepartmentID = xDepartment.DepartmentID " &
+                                            "INNER JOIN eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON eaZone.RegionID = eaRegion.RegionID " &
+                                            "INNER JOIN eaMaintenance ON eaAsset.MaintenanceID = eaMaintenance.MaintenanceID INNER JOIN eaMaintenanceOccurs ON eaMaintenance.MaintenanceOccursID = eaMaintenanceOccurs.MaintenanceOccursID " &
+                                            "WHERE eaAsset.AssetIsDisposed = 0 AND eaAsset.AssetIsMaintained = 1 AND eaAsset.AssetIsCheckedOut = 0 AND eaMaintenanceOccurs.MaintenanceOccursTabSelected < 4 AND eaAsset.AssetNextMaintenance < @Date " &
+                                            "AND eaRegion.RegionName LIKE @Region AND eaZone.ZoneName LIKE @Zone AND eaSite.SiteName LIKE @Site", New SqlParameter("@Date", Date.Today.AddDays(intDays + 1)),
+                                            New SqlParameter("@Region", g_strDefaultRegion & "%"), New SqlParameter("@Zone", g_strDefaultZone & "%"), New SqlParameter("@Site", g_strDefaultSite & "%"))
         ShowWarning(MaintenanceToolStripMenuItem, intCount > 0)
         If intCount > 0 Then Return intCount & " asset(s) due for maintenance."
         Return ""
@@ -425,6 +433,8 @@ Partial Public Class frmMainParent
         If ApplicationVariables.gResult <= 0 Then
             Application.Exit()
         Else
+            ' Only a Viewer's permissions turn Warnings off (SetSettings); the next user starts with it on
+            WarningsToolStripMenuItem.Enabled = True
             RefreshMainForm()
         End If
     End Sub
@@ -480,11 +490,16 @@ Partial Public Class frmMainParent
     End Sub
 
     Private Sub TestEmailToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TestEmailToolStripMenuItem.Click
-        If clsSendEmail.SendEmail(Settings.SMTPEmailFrom, Settings.SMTPEmailTo, "Test Email", "Test Email") Then
-            MessageBox.Show("Test email sent.", "Test Email", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        Else
-            MessageBox.Show("Test email failed.", "Test Email", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End If
+        Try
+            If clsSendEmail.SendEmail(Settings.SMTPEmailFrom, Settings.SMTPEmailTo, "Test Email", "Test Email") Then
+                MessageBox.Show("Test email sent.", "Test Email", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                MessageBox.Show("Test email failed.", "Test Email", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
+        Catch ex As Exception
+            LogError("frmMainParent - TestEmailToolStripMenuItem_Click:" & ex.Message)
+            MessageBox.Show(ex.Message, "Test Email", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub ImportDataToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImportDataToolStripMenuItem1.Click

@@ -62,7 +62,8 @@ Public Module mdlStartUp
     Public g_strWelderNumber As String = ""
     Public g_strMELVIMEXIsActive As String = "False"
     Public g_intDefaultGridRowHeightSRM As Integer = 20
-    Public g_strLowStockLevel As String = ""
+    'The level the Consumables Low warning lists the stock at (frmAssetView_V2 loads the "Site" list)
+    Public g_strLowStockLevel As String = "Site"
     Public g_strEnableShowQtyWindow As String = "False"
     Public g_blnSorted As Boolean
     Public IsWelbeRix As Boolean
