@@ -31,7 +31,11 @@ Public Class AdminDatabase
         File.WriteAllText(Path.Combine(strSettings, "settings.xml"),
                           "<?xml version=""1.0"" encoding=""utf-8""?>" & vbLf & "<Settings>" & vbLf &
                           "<ConnectionString>" & ConnectionString & "</ConnectionString>" & vbLf & "<LabelActivate>True</LabelActivate>" & vbLf &
-                          "<BartenderPath>/bin/true</BartenderPath>" & vbLf & "<csvLabelPath>" & Path.Combine(WorkFolder, "labels.csv") & "</csvLabelPath>" & vbLf & "</Settings>" & vbLf)
+                          "<BartenderPath>/bin/true</BartenderPath>" & vbLf & "<csvLabelPath>" & Path.Combine(WorkFolder, "labels.csv") & "</csvLabelPath>" & vbLf &
+                          "<AssetLabel>" & Path.Combine(WorkFolder, "asset.btw") & "</AssetLabel>" & vbLf & "<EmployeeLabel>" & Path.Combine(WorkFolder, "employee.btw") & "</EmployeeLabel>" & vbLf & "</Settings>" & vbLf)
+        ' The label layouts the settings name
+        File.WriteAllText(Path.Combine(WorkFolder, "asset.btw"), "")
+        File.WriteAllText(Path.Combine(WorkFolder, "employee.btw"), "")
     End Sub
 
     Public Sub Execute(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)

@@ -186,7 +186,7 @@ Module AdminJob
     End Sub
 
     ''' <summary>
-    ''' Menu items (paths split by "|"; the status strip's link is "status>RESET SYNC") clicked; the first window they open
+    ''' Menu items (paths split by "|"; the status strip's link is "status>RESET SYNC", an explorer bar item "bar>group>item") clicked; the first window they open
     ''' modally gets strFields and strSave (when given; "file=path" picks the file, "input=text" answers the input box, "wait" gives the window 1.5 s before strSave,
     ''' "tree=A\B" double-clicks that node then presses strSave). Prints "CHILD name" and its grids for a child
     ''' window opened, "MAIN closed" when the main window closed, and the label printing state.
@@ -224,9 +224,11 @@ Module AdminJob
         End If
         For Each strPath As String In strPaths.Split("|"c)
             If strPath = "wait" Then
-                ' The main window's warnings worker has its first round
+                ' The main window's warnings worker has its first round, a child window its first load
                 Wait()
-                Continue For
+            ElseIf strPath.StartsWith("bar>") Then
+                ' An explorer bar item: "bar>group>item"
+                OpenItem(strPath.Split(">"c)(1), strPath.Split(">"c)(2))
             ElseIf strPath.StartsWith("status>") Then
                 m_frmMain.StatusStrip1.Items.Cast(Of ToolStripItem)().First(Function(t) t.Text = strPath.Substring(7)).PerformClick()
                 Application.DoEvents()

@@ -165,8 +165,8 @@ Public Class AdminJobsTests
         m_db.RunJob("labels", "Employee Badges")
         Assert.Equal({"AssetNo,Description,Quantity", """E1"",""Smith, Sam"",""1"""}, File.ReadAllLines(Path.Combine(m_db.WorkFolder, "labels.csv")))
 
-        Assert.Contains("TRACE Label /labels/asset.lbl: 2 row(s) x 1 copies to ''",
-                        m_db.RunJob("--PrintFromExLabelSdk=True", "--AssetLabel=/labels/asset.lbl", "labels", "Asset Tags"))
+        Assert.Contains("TRACE Label " & Path.Combine(m_db.WorkFolder, "asset.btw") & ": 2 row(s) x 1 copies to ''",
+                        m_db.RunJob("--PrintFromExLabelSdk=True", "labels", "Asset Tags"))
     End Sub
 
     ''' <summary>

@@ -112,9 +112,10 @@ Public Class MenuStripJobsTests
     End Sub
 
     ''' <summary>
-    ''' Warnings: an asset due for maintenance and overdue back, a consumable under its minimum and an audit
-    ''' discrepancy are reported at the start and turn their items on; each opens its screen, Checked Out
-    ''' the check in list with the asset.
+    ''' Warnings: an asset due for maintenance, one overdue back, a consumable under its minimum and an audit
+    ''' discrepancy are reported at the start and turn their items on; each opens its list: Maintenance the
+    ''' maintained asset (it stays off while only assets its list leaves out are due), Checked Out the check
+    ''' in list with the asset, Consumables Low the low consumable alone; the asset list opened after lists all.
     ''' </summary>
     <Fact>
     Public Sub Warnings_OpenTheirLists()
@@ -126,26 +127,49 @@ Public Class MenuStripJobsTests
             m_db.Execute("INSERT INTO eaCondition (ConditionDescription) VALUES (N'Fair')")
             m_db.Execute("INSERT INTO xDepartment (DepartmentCode, DepartmentName) VALUES (N'OPS', N'Operations')")
         End If
-        m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetTypeID, LocationID, ConditionID, DepartmentID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, AssetDueBackDate, AssetNextMaintenance) " &
-                     "SELECT N'W-1', (SELECT AssetTypeID FROM eaAssetType WHERE AssetTypeName = N'Hoist'), LocationID, (SELECT ConditionID FROM eaCondition WHERE ConditionDescription = N'Fair'), " &
-                     "(SELECT DepartmentID FROM xDepartment WHERE DepartmentCode = N'OPS'), 0, 0, 1, @Due, @Due FROM eaLocation WHERE LocationName = N'DefL'", New SqlParameter("@Due", Date.Today.AddDays(-2)))
-        m_db.Execute("INSERT INTO iInventory (InventoryMinStockQty, InventoryInStockQty) VALUES (5, 1)")
+        ' Flags: consumable, checked out, maintained, schedule; each asset due (back and for maintenance) two days ago
+        Dim subAsset = Sub(strAssetNo As String, strFlags As String) m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetTypeID, LocationID, ConditionID, DepartmentID, AssetIsDisposed, AssetDueBackDate, AssetNextMaintenance, AssetIsConsumable, AssetIsCheckedOut, AssetIsMaintained, MaintenanceID) " &
+                     "SELECT @No, (SELECT AssetTypeID FROM eaAssetType WHERE AssetTypeName = N'Hoist'), LocationID, (SELECT ConditionID FROM eaCondition WHERE ConditionDescription = N'Fair'), " &
+                     "(SELECT DepartmentID FROM xDepartment WHERE DepartmentCode = N'OPS'), 0, @Due, @Due, " & strFlags & " FROM eaLocation WHERE LocationName = N'DefL'", New SqlParameter("@No", strAssetNo), New SqlParameter("@Due", Date.Today.AddDays(-2)))
+        subAsset("W-1", "0, 1, 0, NULL")
+        subAsset("W-4", "1, 0, 0, NULL")
+        subAsset("W-5", "1, 0, 0, NULL")
+        m_db.Execute("INSERT INTO iInventory (AssetID, LocationID, DepartmentID, InventoryMinStockQty, InventoryInStockQty) SELECT AssetID, LocationID, DepartmentID, 5, CASE AssetNo WHEN N'W-4' THEN 1 ELSE 9 END FROM eaAsset WHERE AssetNo IN (N'W-4', N'W-5')")
         m_db.Execute("INSERT INTO eaDiscrepancy (LocationID, DiscrepancyAssetNo) SELECT LocationID, N'W-2' FROM eaLocation WHERE LocationName = N'DefL'")
         Try
-            Dim astrLines() As String = m_db.RunJob("click", "wait|Warnings>Maintenance|Warnings>Checked Out|Warnings>Consumables Low|Warnings>Audit - Discrepancy", "", "")
+            Assert.DoesNotContain("CHILD frmMaintenanceEntry_V2", m_db.RunJob("click", "wait|Warnings>Maintenance", "", ""))
+            m_db.Execute("INSERT INTO eaMaintenanceOccurs (MaintenanceOccursDescription, MaintenanceOccursTabSelected) VALUES (N'W-3 days', 0)")
+            m_db.Execute("INSERT INTO eaMaintenance (MaintenanceOccursID, MaintenanceIsActive) SELECT MaintenanceOccursID, 1 FROM eaMaintenanceOccurs WHERE MaintenanceOccursDescription = N'W-3 days'")
+            subAsset("W-3", "0, 0, 1, (SELECT MAX(MaintenanceID) FROM eaMaintenance)")
+
+            Dim astrLines() As String = m_db.RunJob("click", "wait|Warnings>Maintenance|Warnings>Checked Out|Warnings>Consumables Low|wait|bar>Assets/Consumables>Assets/Consumables|wait|Warnings>Audit - Discrepancy", "", "")
+            ' The grids printed after a window's line; the asset lists' once loaded (after "wait")
+            Dim fnGrids = Function(intChild As Integer) String.Join(vbLf, astrLines.Skip(intChild + 1).TakeWhile(Function(s) s.StartsWith("GRID ")))
+            Dim aintAssetLists() As Integer = Enumerable.Range(0, astrLines.Length).Where(Function(i) astrLines(i) = "CHILD frmAssetView_V2").ToArray()
             Assert.Contains("DIALOG WARNINGS: Warnings - ", astrLines)
-            Assert.Contains("CHILD frmMaintenanceEntry_V2", astrLines)
+            Assert.Contains("W-3|", fnGrids(Array.IndexOf(astrLines, "CHILD frmMaintenanceEntry_V2")))
             ' The check in list (as Assets > Check In shows it) with the overdue asset
             Assert.Contains("CHILD frmCheckIn_V2", astrLines)
             Assert.Contains(astrLines, Function(s) s.StartsWith("GRID CHILD: W-1|Chain hoist|DefR|DefZ|DefS|DefL|"))
-            Assert.Contains("CHILD frmAssetView_V2", astrLines)
+            Assert.Matches("^[^\n]*W-4\|[^\n]*$", fnGrids(aintAssetLists(1)))
+            Assert.All({"W-1|", "W-3|", "W-4|", "W-5|"}, Sub(s) Assert.Contains(s, fnGrids(aintAssetLists.Last())))
             Assert.Contains("CHILD frmAudit_V2", astrLines)
         Finally
             ' Warnings at the start would show in the other jobs
-            m_db.Execute("DELETE FROM eaAsset WHERE AssetNo = N'W-1'")
-            m_db.Execute("DELETE FROM iInventory WHERE InventoryMinStockQty = 5 AND InventoryInStockQty = 1")
+            m_db.Execute("DELETE FROM iInventory WHERE AssetID IN (SELECT AssetID FROM eaAsset WHERE AssetNo LIKE N'W-%')")
+            m_db.Execute("DELETE FROM eaAsset WHERE AssetNo LIKE N'W-%'")
             m_db.Execute("DELETE FROM eaDiscrepancy WHERE DiscrepancyAssetNo = N'W-2'")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Options > Configurations > Email > Test Email without SMTP settings: the error is shown, the main window stays.
+    ''' </summary>
+    <Fact>
+    Public Sub TestEmail_WithoutSettingsShowsTheErrorAndStaysUp()
+        Dim astrLines() As String = m_db.RunJob("click", "Options>Configurations>Email>Test Email", "", "")
+        Assert.Contains(astrLines, Function(s) s.StartsWith("DIALOG Test Email: "))
+        Assert.Contains("MAIN Username: admin children 0", astrLines)
     End Sub
 
     ''' <summary>
