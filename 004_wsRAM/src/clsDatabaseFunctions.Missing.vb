@@ -169,13 +169,15 @@ Partial Public Class clsDatabaseFunctions
     End Function
 
     ''' <summary>
-    ''' Stock of every consumable (not disposed) below its minimum, by region, zone, site and location whose names
+    ''' Stock (and the user-defined fields the consumables grid shows) of every consumable (not disposed) below its minimum, by region, zone, site and location whose names
     ''' start with the given texts.
     ''' </summary>
     Public Shared Function GetDatasetStockLevelSite(ByVal strRegion As String, ByVal strZone As String, ByVal strSiteName As String, ByVal strLocationName As String) As DataSet
         Try
             Return clsGeneralMethods.SqlDataSet("SELECT iInventory.InventoryID, eaAsset.AssetID, eaAsset.AssetNo, eaAssetType.AssetTypeDescription, eaRegion.RegionName, eaZone.ZoneName, eaSite.SiteName, eaLocation.LocationName, " & _
-                "xDepartment.DepartmentName, eaAssetCategory.AssetCategoryDescription, iInventory.InventoryInStockQty, iInventory.InventoryMinStockQty, iInventory.InventoryMaxStockQty " & _
+                "xDepartment.DepartmentName, eaAssetCategory.AssetCategoryDescription, iInventory.InventoryInStockQty, iInventory.InventoryMinStockQty, iInventory.InventoryMaxStockQty, " & _
+                "eaAsset.AssetUserDefined1, eaAsset.AssetUserDefined2, eaAsset.AssetUserDefined3, eaAsset.AssetUserDefined4, eaAsset.AssetUserDefined5, eaAsset.AssetUserDefined6, eaAsset.AssetUserDefined7, eaAsset.AssetUserDefined8, " & _
+                "eaAsset.AssetUserDefined9, eaAsset.AssetUserDefined10, eaAsset.AssetUserDefined11, eaAsset.AssetUserDefined12, eaAsset.AssetUserDefined13, eaAsset.AssetUserDefined14, eaAsset.AssetUserDefined15 " & _
                 "FROM iInventory INNER JOIN eaAsset ON eaAsset.AssetID = iInventory.AssetID INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID " & _
                 "INNER JOIN eaAssetCategory ON eaAssetCategory.AssetCategoryID = eaAssetType.AssetCategoryID INNER JOIN eaLocation ON eaLocation.LocationID = iInventory.LocationID " & _
                 "INNER JOIN eaSite ON eaSite.SiteID = eaLocation.SiteID INNER JOIN eaZone ON eaZone.ZoneID = eaSite.ZoneID INNER JOIN eaRegion ON eaRegion.RegionID = eaZone.RegionID " & _

@@ -241,6 +241,8 @@ Partial Public Class frmAssetView_V2
         End Select
 
 
+        ' A layout not found on this machine is asked for (and kept)
+        If Not IO.File.Exists(ApplicationVariables.g_strProductLabel) Then ApplicationVariables.g_strProductLabel = New mdlGeneralBartender().FindLabelPath("Select the asset label.", ApplicationVariables.g_strProductLabel, "AssetLabel")
         clsPrintLabel.PrintBulkLabels(ds, ApplicationVariables.g_strProductLabel)
 
     End Sub

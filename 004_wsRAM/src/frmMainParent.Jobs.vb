@@ -458,7 +458,8 @@ Partial Public Class frmMainParent
 
     Private Sub SetBartenderToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetBartenderToolStripMenuItem.Click
         Dim objBartender As New mdlGeneralBartender
-        objBartender.FindBartenderPath("")
+        ' The label commands go to g_strBartenderPath (mdlGeneralBartender.SendCommandsToBartender)
+        g_strBartenderPath = objBartender.FindBartenderPath("")
     End Sub
 
     Private Sub SetLabelPathToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetLabelPathToolStripMenuItem.Click
