@@ -142,7 +142,7 @@ namespace Infragistics.Win.UltraWinGrid
 
 	public class AddNewBox
 	{
-		public bool Hidden { get; set; }
+		public bool Hidden { get; set; } = true;
 		public UIElementButtonStyle ButtonStyle { get; set; }
 		public AddNewBoxStyle Style { get; set; }
 		public string Prompt { get; set; }
@@ -1297,7 +1297,8 @@ namespace Infragistics.Win.UltraWinGrid
 			CellClickAction click = b.CellClickAction != CellClickAction.Default ? b.CellClickAction : o.CellClickAction;
 			ReadOnly = allowUpdate == DefaultableBoolean.False;
 			AllowUserToDeleteRows = allowDelete == DefaultableBoolean.True;
-			AllowUserToAddRows = allowAddNew != AllowAddNew.Default && allowAddNew != AllowAddNew.No;
+			// Yes adds rows through the add-new box (the view's new row stands for it) only when that box is shown; the template values show an add row.
+			AllowUserToAddRows = allowAddNew > AllowAddNew.Yes || (allowAddNew == AllowAddNew.Yes && !layout.AddNewBox.Hidden);
 			SelectionMode = click == CellClickAction.RowSelect ? DataGridViewSelectionMode.FullRowSelect : DataGridViewSelectionMode.RowHeaderSelect;
 		}
 
