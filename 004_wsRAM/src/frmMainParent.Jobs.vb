@@ -251,6 +251,8 @@ Partial Public Class frmMainParent
         frm = frmChild
         frm.MdiParent = Me
         m_ChildFormNumber += 1
+        ' Beside the explorer bar before the child sizes itself to the MDI client
+        LayOutMdiClient(True)
         frm.Show()
     End Sub
 
@@ -259,9 +261,13 @@ Partial Public Class frmMainParent
     ''' is laid over the right-hand panel, beside the explorer bar.
     ''' </summary>
     Private Sub frmMainParent_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
+        LayOutMdiClient(Me.ActiveMdiChild IsNot Nothing)
+    End Sub
+
+    Private Sub LayOutMdiClient(ByVal blnChildOpen As Boolean)
         For Each ctlClient As Control In Me.Controls
             If TypeOf ctlClient Is MdiClient Then
-                If Me.ActiveMdiChild Is Nothing Then
+                If Not blnChildOpen Then
                     ctlClient.SendToBack()
                 Else
                     ctlClient.Dock = DockStyle.None
