@@ -184,10 +184,12 @@ Module ApplicationVariables
 
     Public g_strMenuHeader As String
 
+    ' The region, zone and site the next asset or consumable editor opens on (it clears them)
+    Public g_strRegion As String
+    Public g_strZone As String
+    Public g_strSite As String
     ' The names the main window gives its Region, Zone and Site items (SetSettings)
-    Public g_strRegion As String = "Region"
-    Public g_strZone As String = "Zone"
-    Public g_strSite As String = "Site"
+    Public g_strRegionName As String = "Region", g_strZoneName As String = "Zone", g_strSiteName As String = "Site"
     Public g_strLocation As String
     ''' <summary>
     ''' Held as text, not as a Date, so it must be parsed before any date comparison.

@@ -80,6 +80,7 @@ Partial Public Class frmAssetView_V2
                 Case "AddConsumable"
                     gAssetID = 0
                     gInventoryID = 0
+                    gAssetNo = ""
                     Dim objInventoryEdit As New frmInventoryEdit
                     objInventoryEdit.ShowDialog()
                     PopulatedgConsumables(m_strRegion, m_strZone, m_strLocation, m_strSite, "", "", txtAsset.Text, txtTypeDescription.Text, False)

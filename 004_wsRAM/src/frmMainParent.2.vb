@@ -216,9 +216,9 @@ Partial Public Class frmMainParent
         ' after their text is replaced with the configured names.
         ' The name this installation gives locations (configuration "Location", as frmReportConsumable reads it)
         g_strLocationName = clsxConfigurations.GetValue("Location")
-        Me.UltraExplorerBar1.Groups(Menu.Location).Items("Region").Text = g_strRegion
-        Me.UltraExplorerBar1.Groups(Menu.Location).Items("Zone").Text = g_strZone
-        Me.UltraExplorerBar1.Groups(Menu.Location).Items("Site").Text = g_strSite
+        Me.UltraExplorerBar1.Groups(Menu.Location).Items("Region").Text = g_strRegionName
+        Me.UltraExplorerBar1.Groups(Menu.Location).Items("Zone").Text = g_strZoneName
+        Me.UltraExplorerBar1.Groups(Menu.Location).Items("Site").Text = g_strSiteName
         Me.UltraExplorerBar1.Groups(Menu.Location).Items("Location").Text = g_strLocationName
         Me.UltraExplorerBar1.Groups(Menu.Report).Items("Location Report").Text = g_strLocationName & " Report"
 

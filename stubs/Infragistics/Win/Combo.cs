@@ -30,6 +30,8 @@ namespace Infragistics.Win
 		private string valueMember = "";
 		private object lastValue;
 		private bool loading;
+		// A value set while the list does not hold it: matched once the list holds it, as the real control does.
+		private object pendingValue;
 
 		public event EventHandler ValueChanged;
 
@@ -90,6 +92,7 @@ namespace Infragistics.Win
 
 		private void SelectValue(object value)
 		{
+			pendingValue = null;
 			if (value == null || value is DBNull)
 			{
 				SelectedIndex = -1;
@@ -106,6 +109,7 @@ namespace Infragistics.Win
 				}
 			}
 			SelectedIndex = -1;
+			pendingValue = value;
 			if (DropDownStyle != ComboBoxStyle.DropDownList)
 				Text = Convert.ToString(value);
 		}
@@ -129,6 +133,8 @@ namespace Infragistics.Win
 		{
 			object keep = SelectedEntry != null ? SelectedEntry.Value : null;
 			string keepText = Text;
+			if (keep == null)
+				keep = pendingValue;
 			loading = true;
 			try
 			{
@@ -198,6 +204,8 @@ namespace Infragistics.Win
 		protected override void OnTextChanged(EventArgs e)
 		{
 			base.OnTextChanged(e);
+			if (!loading && pendingValue != null && Text != Convert.ToString(pendingValue))
+				pendingValue = null;
 			if (CharacterCasing != CharacterCasing.Normal && DropDownStyle != ComboBoxStyle.DropDownList)
 			{
 				string cased = CharacterCasing == CharacterCasing.Upper ? Text.ToUpper() : Text.ToLower();
@@ -264,9 +272,16 @@ namespace Infragistics.Win.UltraWinGrid
 		internal override void OnDataSourceSet()
 		{
 			layout.Bind(DataSource, "");
-			if (DataSource != null && InitializeLayout != null)
-				InitializeLayout(this, new InitializeLayoutEventArgs(layout));
-			Reload();
+			// The rows come from the bound data even when a handler of InitializeLayout fails.
+			try
+			{
+				if (DataSource != null && InitializeLayout != null)
+					InitializeLayout(this, new InitializeLayoutEventArgs(layout));
+			}
+			finally
+			{
+				Reload();
+			}
 		}
 
 		internal override List<ComboEntry> BuildEntries()

@@ -396,9 +396,11 @@ namespace Infragistics.Win.UltraWinGrid
 			CellAppearance = new Appearance();
 		}
 
+		// The designer writes a bound column with index -1 (or none), an unbound one of the layout with its index.
 		public UltraGridColumn(string key, int index)
 			: this(key)
 		{
+			IsUnbound = index >= 0;
 		}
 
 		public UltraGridColumn(string key, int index, object valueList, int sortIndex, SortIndicator sortIndicator, bool hidden)
@@ -407,6 +409,7 @@ namespace Infragistics.Win.UltraWinGrid
 			this.valueList = valueList as IValueList;
 			this.sortIndicator = sortIndicator;
 			this.hidden = hidden;
+			IsUnbound = index >= 0;
 		}
 
 		public string Key { get; private set; }
