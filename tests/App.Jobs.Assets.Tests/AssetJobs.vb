@@ -20,7 +20,10 @@ Module AssetJobs
     Private m_fnDialog As Func(Of Form, Boolean)
     Private m_subWork As Action(Of Form)
     ''' <summary>The job's own windows (by name), left open by the watch.</summary>
-    Private m_astrOwnDialogs() As String = {"frmAssetEdit", "frmInventoryEdit"}
+    Private m_astrOwnDialogs() As String = {"frmAssetEdit", "frmInventoryEdit", "frmAssetTypeSelect", "frmRegionSelect", "frmZoneSelect", "frmSiteSelect", "frmLocationSelect", "frmLocationEdit"}
+    ''' <summary>Works the window of this name (a picker, or the picker's Add window) once it opens.</summary>
+    Private m_strPicker As String
+    Private m_subPicker As Action(Of Form)
 
     Function Main(ByVal astrArgs() As String) As Integer
         SetGlobal("gConnectionString", astrArgs(0))
@@ -54,6 +57,8 @@ Module AssetJobs
                 Select Case strJob
                     Case "AddAsset" : AddAsset(frmMain, astrValues)
                     Case "AddConsumable" : AddConsumable(frmMain, astrValues)
+                    Case "EditAsset" : EditAsset(frmMain, astrValues)
+                    Case "EditConsumable" : EditConsumable(frmMain, astrValues)
                     Case "CheckOut" : CheckOut(frmMain, astrValues)
                     Case "CheckIn" : CheckIn(frmMain, astrValues)
                     Case "Move" : Move(frmMain, astrValues)
@@ -77,7 +82,8 @@ Module AssetJobs
 #Region " Jobs "
 
     ''' <summary>
-    ''' List Assets, "Add": fills the asset editor (number, type, place, condition, department) and saves.
+    ''' List Assets, "Add": fills the asset editor (number, type and place through the "..." pickers,
+    ''' condition, department), prints what its boxes and type labels show, and saves.
     ''' Values: asset number, location.
     ''' </summary>
     Private Sub AddAsset(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
@@ -85,13 +91,14 @@ Module AssetJobs
         m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
         m_subWork = Sub(frmEdit As Form)
                         FindControl(frmEdit, "txtAssetNo").Text = astrValues(0)
-                        PickEntry(frmEdit, "cbType", "Drill")
-                        PickEntry(frmEdit, "cmbRegion", "North")
-                        PickEntry(frmEdit, "cmbZone", "Z1")
-                        PickEntry(frmEdit, "cbSite", "Depot")
-                        PickEntry(frmEdit, "cbLocation", astrValues(1))
+                        PickThrough(frmEdit, "btnAssetType", "frmAssetTypeSelect", "Drill")
+                        PickThrough(frmEdit, "btnRegion", "frmRegionSelect", "North")
+                        PickThrough(frmEdit, "btnZone", "frmZoneSelect", "Z1")
+                        PickThrough(frmEdit, "btnSite", "frmSiteSelect", "Depot")
+                        PickThrough(frmEdit, "btnLocation", "frmLocationSelect", astrValues(1))
                         PickEntry(frmEdit, "cbCondition", "Good")
                         PickEntry(frmEdit, "cmbDeptCode", "Works")
+                        AddShown(frmEdit, "cbType", "cmbRegion", "cmbZone", "cbSite", "cbLocation", "lblDescription", "lblModel", "lblCategory")
                         ClickItem(frmEdit, "lstbarAction", "Asset", "Save")
                         Add("SAVED " & frmEdit.Name)
                         frmEdit.Close()
@@ -100,24 +107,79 @@ Module AssetJobs
     End Sub
 
     ''' <summary>
-    ''' List Assets, "AddConsumable": fills the consumable editor (number, type, place, condition,
-    ''' department, stock) and saves. Values: number, location, quantity in stock.
+    ''' List Assets, "AddConsumable": prints the number the consumable editor opens with, fills it
+    ''' (number, type and place through the "..." pickers, condition, department, stock), prints
+    ''' what its boxes show and saves. Values: number, location, quantity in stock.
     ''' </summary>
     Private Sub AddConsumable(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
         Dim frmView As Form = OpenJob(frmMain, "List Assets")
         m_fnDialog = Function(frmEdit As Form) frmEdit.Name = "frmInventoryEdit"
         m_subWork = Sub(frmEdit As Form)
+                        AddShown(frmEdit, "txtAssetNo")
                         FindControl(frmEdit, "txtAssetNo").Text = astrValues(0)
-                        PickEntry(frmEdit, "cbType", "Drill")
-                        PickEntry(frmEdit, "cmbRegion", "North")
-                        PickEntry(frmEdit, "cmbZone", "Z1")
-                        PickEntry(frmEdit, "cbSite", "Depot")
-                        PickEntry(frmEdit, "cbLocation", astrValues(1))
+                        PickThrough(frmEdit, "btnAssetType", "frmAssetTypeSelect", "Drill")
+                        PickThrough(frmEdit, "btnArea", "frmRegionSelect", "North")
+                        PickThrough(frmEdit, "btnZone", "frmZoneSelect", "Z1")
+                        PickThrough(frmEdit, "btnSite", "frmSiteSelect", "Depot")
+                        PickThrough(frmEdit, "btnLocation", "frmLocationSelect", astrValues(1))
                         PickEntry(frmEdit, "cbCondition", "Good")
                         PickEntry(frmEdit, "cbDeptCode", "Works")
                         FindControl(frmEdit, "txtQtyInStock").Text = astrValues(2)
+                        AddShown(frmEdit, "cbType", "cmbRegion", "cmbZone", "cbSite", "cbLocation", "lblDescription", "lblModel", "lblCategory")
                         ClickItem(frmEdit, "lstbarAction", "Consumable", "Save")
                         Add("SAVED " & frmEdit.Name)
+                        frmEdit.Close()
+                    End Sub
+        ClickItem(frmView, "UltraExplorerBar1", Nothing, "AddConsumable")
+    End Sub
+
+    ''' <summary>
+    ''' List Assets, the asset's row, "Edit": prints what the editor's boxes show; on the Maintenance
+    ''' tab ticks Maintain Asset and sets a weekly schedule (every 2 weeks on Monday), saves.
+    ''' Values: asset number.
+    ''' </summary>
+    Private Sub EditAsset(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmView As Form = OpenJob(frmMain, "List Assets")
+        Dim dgAssets As UltraGrid = CType(FindControl(frmView, "dg"), UltraGrid)
+        WaitFor(Function() dgAssets.Rows.Count > 0)
+        TickRow(dgAssets, "Select", astrValues(0))
+        m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
+        m_subWork = Sub(frmEdit As Form)
+                        AddShown(frmEdit, "cbType", "cmbRegion", "cmbZone", "cbSite", "cbLocation", "cbCondition")
+                        CType(FindControl(frmEdit, "chkMaintainAsset"), CheckBox).Checked = True
+                        CObj(FindControl(frmEdit, "tcMaintainancePeriod")).Tabs("Weekly").Selected = True
+                        PickEntry(frmEdit, "cbNoOfWeeks", "2")
+                        CType(FindControl(frmEdit, "chkWeeklyMon"), CheckBox).Checked = True
+                        ClickItem(frmEdit, "lstbarAction", "Asset", "Save")
+                        Add("SAVED " & frmEdit.Name)
+                        frmEdit.Close()
+                    End Sub
+        ClickItem(frmView, "UltraExplorerBar1", Nothing, "Edit")
+    End Sub
+
+    ''' <summary>
+    ''' List Assets, the consumable's row, "EditConsumable": sets the stock and saves; then
+    ''' "AddConsumable", printing the number the new consumable's editor opens with.
+    ''' Values: number, quantity in stock.
+    ''' </summary>
+    Private Sub EditConsumable(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmView As Form = OpenJob(frmMain, "List Assets")
+        Dim dgConsumables As UltraGrid = CType(FindControl(frmView, "dgConsumables"), UltraGrid)
+        WaitFor(Function() dgConsumables.Rows.Count > 0)
+        TickRow(dgConsumables, "Select", astrValues(0))
+        m_fnDialog = Function(frmEdit As Form) frmEdit.Name = "frmInventoryEdit"
+        m_subWork = Sub(frmEdit As Form)
+                        AddShown(frmEdit, "cbType", "cmbRegion", "cmbZone", "cbSite", "cbLocation")
+                        FindControl(frmEdit, "txtQtyInStock").Text = astrValues(1)
+
+                        ClickItem(frmEdit, "lstbarAction", "Consumable", "Save")
+                        Add("SAVED " & frmEdit.Name)
+                        frmEdit.Close()
+                    End Sub
+        ClickItem(frmView, "UltraExplorerBar1", Nothing, "EditConsumable")
+        m_fnDialog = Function(frmEdit As Form) frmEdit.Name = "frmInventoryEdit"
+        m_subWork = Sub(frmEdit As Form)
+                        AddShown(frmEdit, "txtAssetNo")
                         frmEdit.Close()
                     End Sub
         ClickItem(frmView, "UltraExplorerBar1", Nothing, "AddConsumable")
@@ -322,6 +384,37 @@ Module AssetJobs
     End Sub
 
     ''' <summary>
+    ''' Presses the "..." button beside a box; in the picker it opens (strPicker), the row showing
+    ''' this text is chosen and "Select" pressed (Watch). A location not listed is added first
+    ''' through the picker's "Add" (name, Save and Exit).
+    ''' </summary>
+    Private Sub PickThrough(ByVal frmForm As Form, ByVal strButton As String, ByVal strPicker As String, ByVal strText As String)
+        m_strPicker = strPicker
+        m_subPicker = Sub(frmPicker As Form)
+                          Dim dgPick As UltraGrid = CType(FindControl(frmPicker, "dg"), UltraGrid)
+                          Dim fnRow As Func(Of UltraGridRow) = Function() dgPick.Rows.Cast(Of UltraGridRow)().FirstOrDefault(Function(r) r.Cells.Cast(Of UltraGridCell)().Any(Function(c) c.Text = strText))
+                          WaitFor(Function() dgPick.Rows.Count > 0)
+                          If fnRow() Is Nothing AndAlso strPicker = "frmLocationSelect" Then
+                              m_strPicker = "frmLocationEdit"
+                              m_subPicker = Sub(frmNew As Form)
+                                                FindControl(frmNew, "txtName").Text = strText
+                                                CType(FindControl(frmNew, "btnSaveExit"), Button).PerformClick()
+                                            End Sub
+                              ClickItem(frmPicker, "UltraExplorerBar1", Nothing, "Add")
+                          End If
+                          dgPick.ActiveRow = fnRow()
+                          ClickItem(frmPicker, "UltraExplorerBar1", Nothing, "Select")
+                      End Sub
+        CType(FindControl(frmForm, strButton), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Prints "SHOWN" and the text each named control shows, "|" between.</summary>
+    Private Sub AddShown(ByVal frmForm As Form, ByVal ParamArray astrControls() As String)
+        Add("SHOWN " & String.Join("|", astrControls.Select(Function(s) FindControl(frmForm, s).Text)))
+    End Sub
+
+    ''' <summary>
     ''' Works the job's modal window once it has shown (after this tick, so that the timer goes on
     ''' ticking under the message boxes it raises); closes and prints any other window.
     ''' </summary>
@@ -341,9 +434,27 @@ Module AssetJobs
                 frmOpen.Close()
             End If
         Next
-        If blnOtherOpen OrElse m_fnDialog Is Nothing Then Exit Sub
+        If blnOtherOpen Then Exit Sub
         ' A Load that lets events run (DoEvents) ticks the timer too: its window waits until Load is done.
         If New Diagnostics.StackTrace().GetFrames().Any(Function(f) f.GetMethod().Name = "OnLoad") Then Exit Sub
+        Dim frmPicker As Form = lstOpen.FirstOrDefault(Function(f) f.Name = m_strPicker)
+
+        If frmPicker IsNot Nothing AndAlso m_subPicker IsNot Nothing Then
+            Dim subPicker As Action(Of Form) = m_subPicker
+            m_subPicker = Nothing
+            frmMain.BeginInvoke(New MethodInvoker(Sub()
+                                                      Try
+                                                          subPicker(frmPicker)
+                                                      Catch ex As Exception
+                                                          Add("ERROR " & ex.ToString().Replace(vbLf, " "))
+                                                          frmPicker.Close()
+                                                      End Try
+                                                  End Sub))
+
+            Exit Sub
+        End If
+        If m_fnDialog Is Nothing Then Exit Sub
+
         For Each frmOpen As Form In lstOpen
             If m_fnDialog(frmOpen) Then
                 m_fnDialog = Nothing

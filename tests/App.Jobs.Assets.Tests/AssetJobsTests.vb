@@ -22,12 +22,19 @@ Public Class AssetJobsTests
         Return m_db.Scalar("SELECT " & strColumn & " FROM eaAsset LEFT JOIN eaLocation ON eaAsset.LocationID = eaLocation.LocationID WHERE AssetNo = @AssetNo", New SqlParameter("@AssetNo", strAssetNo))
     End Function
 
+    ''' <summary>
+    ''' The pickers' choices (a location added in its picker) stay in their boxes, shown by name, with
+    ''' the type's details; the asset is saved with the type, location and condition picked.
+    ''' </summary>
     <Fact>
     Public Sub ListAssets_AddSavesTheAssetAtItsLocation()
         Dim lngLog As Long = LastLogId()
-        Dim astrLines() As String = m_db.RunJob("AddAsset", "N-1", "Yard")
-        Assert.True("Yard" = CStr(AssetValue("LocationName", "N-1")), String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog))
+        Dim astrLines() As String = m_db.RunJob("AddAsset", "N-1", "Shelf")
+        Assert.True("Shelf" = CStr(AssetValue("LocationName", "N-1")), String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog))
         Assert.Contains("SAVED frmAssetEdit", astrLines)
+        Assert.Contains("SHOWN Drill|North|Z1|Depot|Shelf|Cordless drill|D1|Tools", astrLines)
+        Assert.True("Drill|Good" = CStr(m_db.Scalar("SELECT AssetTypeName + N'|' + ConditionDescription FROM eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID " &
+                                                   "INNER JOIN eaCondition ON eaAsset.ConditionID = eaCondition.ConditionID WHERE AssetNo = N'N-1'")), String.Join(vbLf, astrLines))
 
         ' The editor of maintenance version 2, as the configuration chooses it.
         m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceVersion', N'2', N'')")
@@ -40,6 +47,10 @@ Public Class AssetJobsTests
         Assert.Contains("SAVED frmAssetEdit_V2", astrLines)
     End Sub
 
+    ''' <summary>
+    ''' The consumable editor opens without a message and empty; the pickers' choices are shown by
+    ''' name and the stock is saved at the location picked.
+    ''' </summary>
     <Fact>
     Public Sub ListAssets_AddConsumableSavesItsStockAtTheLocation()
         Dim lngLog As Long = LastLogId()
@@ -47,7 +58,40 @@ Public Class AssetJobsTests
         Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
         Assert.True(12 = CInt(If(m_db.Scalar("SELECT InventoryInStockQty FROM iInventory INNER JOIN eaAsset ON iInventory.AssetID = eaAsset.AssetID " &
                                              "INNER JOIN eaLocation ON iInventory.LocationID = eaLocation.LocationID WHERE AssetNo = N'C-1' AND LocationName = N'Store'"), 0)), strWhy)
+        Assert.DoesNotContain(astrLines, Function(s) s.StartsWith("DIALOG"))
+        Assert.Equal({"SHOWN ", "SHOWN Drill|North|Z1|Depot|Store|Cordless drill|D1|Tools"}, astrLines.Where(Function(s) s.StartsWith("SHOWN")).ToArray())
     End Sub
+
+    ''' <summary>
+    ''' An edited consumable is shown by name and its stock saved; the next new consumable does not
+    ''' open with its number.
+    ''' </summary>
+    <Fact>
+    Public Sub ListAssets_EditConsumableSavesItsStock()
+        m_db.RunJob("AddConsumable", "C-2", "Yard", "5")
+        Dim lngLog As Long = LastLogId()
+        Dim astrLines() As String = m_db.RunJob("EditConsumable", "C-2", "9")
+        Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+        Assert.True(9 = CInt(If(m_db.Scalar("SELECT InventoryInStockQty FROM iInventory INNER JOIN eaAsset ON iInventory.AssetID = eaAsset.AssetID WHERE AssetNo = N'C-2'"), 0)), strWhy)
+        Assert.Equal({"SHOWN Drill|North|Z1|Depot|Yard", "SHOWN "}, astrLines.Where(Function(s) s.StartsWith("SHOWN")).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Edit, Maintenance tab: a schedule every 2 weeks on Monday is saved as the asset's maintenance.
+    ''' </summary>
+    <Fact>
+    Public Sub ListAssets_EditSavesAWeeklyMaintenanceSchedule()
+        m_db.AddAsset("W-1", "Store")
+        Dim lngLog As Long = LastLogId()
+        Dim astrLines() As String = m_db.RunJob("EditAsset", "W-1")
+        Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+        Assert.Contains("SHOWN Drill|North|Z1|Depot|Store|Good", astrLines)
+
+        Assert.True("2|1|1" = CStr(m_db.Scalar("SELECT CAST(MaintenanceOccursNoOfWeeks AS NVARCHAR(10)) + N'|' + CAST(MaintenanceOccursDayOfTheWeek AS NVARCHAR(10)) + N'|' + CAST(MaintenanceOccursTabSelected AS NVARCHAR(10)) " &
+                                               "FROM eaAsset INNER JOIN eaMaintenance ON eaAsset.MaintenanceID = eaMaintenance.MaintenanceID " &
+                                               "INNER JOIN eaMaintenanceOccurs ON eaMaintenance.MaintenanceOccursID = eaMaintenanceOccurs.MaintenanceOccursID WHERE AssetNo = N'W-1'")), strWhy)
+    End Sub
+
 
     <Fact>
     Public Sub CheckOut_RecordsTheTransactionAndMarksTheAssetOut()

@@ -7,7 +7,7 @@ Imports Xunit
 ''' Starts the SQL Server stand-in (Shared/StandIns.vb), creates the program's database from its own
 ''' scripts (FensaFen_CreateDatabase.sql on master, FensaFen_CreateTables.sql on the new catalog) and seeds the look-up rows the asset
 ''' screens pick from: region North, zone Z1, site Depot with locations Store and Yard, condition
-''' Good, department Works, category Tools, asset type Drill, employee Smith of Head Office.
+''' Good, department Works, category Tools, asset type Drill of supplier Bolts Ltd, employee Smith of Head Office.
 ''' </summary>
 Public Class AssetsDatabase
     Implements IDisposable
@@ -32,6 +32,9 @@ Public Class AssetsDatabase
         Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'HO', N'Head Office', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Internal'")
         Execute("INSERT INTO xContacts (ContactCode, ContactFirstName, ContactLastName, ContactIsActive, ContactIsEmployee, CompanyID, DepartmentID) " &
                 "SELECT N'E1', N'Sam', N'Smith', 1, 1, CompanyID, (SELECT DepartmentID FROM xDepartment) FROM xCompanies")
+        Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'BL', N'Bolts Ltd', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Supplier'")
+        Execute("UPDATE eaAssetType SET CompanyID = (SELECT CompanyID FROM xCompanies WHERE CompanyCode = N'BL')")
+
     End Sub
 
     Public Sub Execute(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
