@@ -182,7 +182,8 @@ Module ApplicationVariables
     'release version
     Public g_intReleaseVersion As Integer = 0
 
-    Public g_strMenuHeader As String
+    ' The caption of the location trees' root node, under which their regions, zones, sites and locations lie
+    Public g_strMenuHeader As String = "Assets"
 
     ' The region, zone and site the next asset or consumable editor opens on (it clears them)
     Public g_strRegion As String
