@@ -79,7 +79,10 @@ Module FormsJob
             frmOpen.Close()
         Next
         If blnOtherOpen Then Exit Sub
+        ' A Load that lets events run (DoEvents) ticks the timer too: the editor waits until Load is done.
+        If New Diagnostics.StackTrace().GetFrames().Any(Function(f) f.GetMethod().Name = "OnLoad") Then Exit Sub
         For Each frmOpen As Form In lstOpen.Where(Function(f) TypeOf f Is frmAssetEdit_V2)
+
             Dim chkMon As CheckBox = CType(FindControl(frmOpen, "chkWeeklyMon"), CheckBox)
             Dim chkWed As CheckBox = CType(FindControl(frmOpen, "chkWeeklyWed"), CheckBox)
             chkMon.Checked = True
