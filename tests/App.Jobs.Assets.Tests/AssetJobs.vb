@@ -82,12 +82,16 @@ Module AssetJobs
 #Region " Jobs "
 
     ''' <summary>
-    ''' List Assets, "Add": fills the asset editor (number, type and place through the "..." pickers,
-    ''' condition, department), prints what its boxes and type labels show, and saves.
+    ''' List Assets (printing its location tree's root and first region), "Add": fills the asset editor
+    ''' (number, type and place through the "..." pickers, condition, department), prints what its
+    ''' boxes and type labels show, and saves.
+
     ''' Values: asset number, location.
     ''' </summary>
     Private Sub AddAsset(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
         Dim frmView As Form = OpenJob(frmMain, "List Assets")
+        Dim tnRoot As TreeNode = CType(FindControl(frmView, "tvLocationMenu"), TreeView).Nodes(0)
+        Add("TREE " & tnRoot.Text & "\" & tnRoot.Nodes(0).Text)
         m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
         m_subWork = Sub(frmEdit As Form)
                         FindControl(frmEdit, "txtAssetNo").Text = astrValues(0)

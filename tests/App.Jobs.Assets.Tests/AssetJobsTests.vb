@@ -23,8 +23,10 @@ Public Class AssetJobsTests
     End Function
 
     ''' <summary>
-    ''' The pickers' choices (a location added in its picker) stay in their boxes, shown by name, with
-    ''' the type's details; the asset is saved with the type, location and condition picked.
+    ''' The list's location tree has its captioned root; the pickers' choices (a location added in its
+    ''' picker) stay in their boxes, shown by name, with the type's details; the asset is saved with
+    ''' the type, location and condition picked.
+
     ''' </summary>
     <Fact>
     Public Sub ListAssets_AddSavesTheAssetAtItsLocation()
@@ -33,6 +35,7 @@ Public Class AssetJobsTests
         Assert.True("Shelf" = CStr(AssetValue("LocationName", "N-1")), String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog))
         Assert.Contains("SAVED frmAssetEdit", astrLines)
         Assert.Contains("SHOWN Drill|North|Z1|Depot|Shelf|Cordless drill|D1|Tools", astrLines)
+        Assert.Contains("TREE Assets\North", astrLines)
         Assert.True("Drill|Good" = CStr(m_db.Scalar("SELECT AssetTypeName + N'|' + ConditionDescription FROM eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID " &
                                                    "INNER JOIN eaCondition ON eaAsset.ConditionID = eaCondition.ConditionID WHERE AssetNo = N'N-1'")), String.Join(vbLf, astrLines))
 
