@@ -34,7 +34,6 @@ Public Class AssetsDatabase
                 "SELECT N'E1', N'Sam', N'Smith', 1, 1, CompanyID, (SELECT DepartmentID FROM xDepartment) FROM xCompanies")
         Execute("INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'BL', N'Bolts Ltd', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Supplier'")
         Execute("UPDATE eaAssetType SET CompanyID = (SELECT CompanyID FROM xCompanies WHERE CompanyCode = N'BL')")
-
     End Sub
 
     Public Sub Execute(ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)
