@@ -175,9 +175,9 @@ Module ApplicationVariables
     Public g_strEmployeeLabel As String = mdlStartUp.Settings.EmployeeLabel
 
     'Default Settings
-    Public g_strDefaultRegion As String
-    Public g_strDefaultZone As String
-    Public g_strDefaultSite As String
+    Public g_strDefaultRegion As String = mdlStartUp.Settings.DefaultRegion
+    Public g_strDefaultZone As String = mdlStartUp.Settings.DefaultZone
+    Public g_strDefaultSite As String = mdlStartUp.Settings.DefaultSite
 
     'release version
     Public g_intReleaseVersion As Integer = 0

@@ -281,12 +281,12 @@ Namespace ZenlaRixBusinessFramework.DatabaseConfiguration
         End Function
 
         ''' <summary>
-        ''' Leaves exactly one current transaction per asset: its latest (by date, then ID). The
+        ''' Leaves one current transaction per asset: its latest Check Out (by date, then ID), as TransactionInsert marks them. The
         ''' reports join eaTransaction on TransactionIsCurrent = 1.
         ''' </summary>
         Public Shared Sub MarkCurrentTransactions()
             nonquerySQL("UPDATE t SET TransactionIsCurrent = CASE WHEN t.TransactionID = (" & _
-                        "SELECT TOP 1 l.TransactionID FROM eaTransaction l WHERE l.AssetID = t.AssetID " & _
+                        "SELECT TOP 1 l.TransactionID FROM eaTransaction l WHERE l.AssetID = t.AssetID AND l.TransactionTypeID IN (SELECT TransactionTypeID FROM eaTransactionTypes WHERE TransactionTypeNo = N'3') " & _
                         "ORDER BY l.TransactionDate DESC, l.TransactionID DESC) THEN 1 ELSE 0 END FROM eaTransaction t")
         End Sub
 

@@ -57,6 +57,8 @@ Public Class AssetJobsTests
         Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
         Assert.True(CBool(AssetValue("AssetIsCheckedOut", "O-1")), strWhy)
         Assert.True(1 = CInt(TransactionCount("O-1", "Check Out")), strWhy)
+        ' The check-out is the asset's current transaction, the one the checked-out lists and reports show.
+        Assert.True(CBool(m_db.Scalar("SELECT TransactionIsCurrent FROM eaTransaction INNER JOIN eaAsset ON eaTransaction.AssetID = eaAsset.AssetID WHERE AssetNo = N'O-1'")), strWhy)
     End Sub
 
     <Fact>

@@ -29,6 +29,8 @@ Module StartJobs
             mdlStartUp.Settings.Scanner1 = "-"
             mdlStartUp.Settings.Scanner2 = "-"
             If m_strJob = "KioskCheckOut" Then mdlStartUp.Settings.Mode = "1"
+            ' The kiosk's site, as an earlier run's Select Default Site saved it.
+            If m_strJob = "KioskCheckOut" Then mdlStartUp.Settings.DefaultRegion = "North" : mdlStartUp.Settings.DefaultZone = "Z1" : mdlStartUp.Settings.DefaultSite = "Depot"
             mdlStartUp.Settings.SaveSettings()
         End If
         Add("START mode " & mdlStartUp.Settings.Mode)

@@ -93,10 +93,12 @@ Public Class StartTests
         Assert.True(astrLines.Count(Function(s) s.StartsWith("STATUS Checked In - K-")) = 2, strWhy)
         ' The start's login, then the one Log Off shows.
         Assert.True(astrLines.Count(Function(s) s = "LOGIN") = 2, strWhy)
+        ' The site chosen on an earlier run (StartJobs) is not asked for again.
+        Assert.False(astrLines.Any(Function(s) s.StartsWith("DIALOG Select Default Site")), strWhy)
         Using scConnection As New SqlConnection(m_fixture.ConnectionString)
             scConnection.Open()
             Using scCommand As New SqlCommand("SELECT COUNT(*) FROM eaTransaction INNER JOIN eaAsset ON eaTransaction.AssetID = eaAsset.AssetID " &
-                                              "WHERE AssetNo IN ('K-1', 'K-2') AND TransactionTypeID = 3 AND TransactionComments LIKE '%Job J-100'", scConnection)
+                                              "WHERE AssetNo IN ('K-1', 'K-2') AND TransactionTypeID = 3 AND TransactionIsCurrent = 1 AND TransactionComments LIKE '%Job J-100'", scConnection)
                 Assert.True(2 = CInt(scCommand.ExecuteScalar()), strWhy)
                 scCommand.CommandText = "SELECT COUNT(*) FROM eaTransaction INNER JOIN eaAsset ON eaTransaction.AssetID = eaAsset.AssetID WHERE AssetNo IN ('K-1', 'K-2') AND TransactionTypeID = 4"
                 Assert.True(2 = CInt(scCommand.ExecuteScalar()), strWhy)
