@@ -105,7 +105,7 @@ Partial Public Class frmMainParent
     End Function
 
     Public Function CheckOverDueCheckedOut() As String
-        Dim intCount As Integer = CountRows("SELECT COUNT(*) FROM eaAsset WHERE AssetIsCheckedOut = 1 AND AssetDueBackDate < @Date", New SqlParameter("@Date", Now))
+        Dim intCount As Integer = CInt(clsDatabaseFunctions.CheckedOutCheckOverDue())
         ShowWarning(CheckedOutToolStripMenuItem, intCount > 0)
         If intCount > 0 Then Return intCount & " checked out asset(s) overdue."
         Return ""
