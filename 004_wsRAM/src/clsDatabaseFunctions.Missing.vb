@@ -136,11 +136,11 @@ Partial Public Class clsDatabaseFunctions
     End Function
 
     ''' <summary>
-    ''' The LocationID the asset with this number is at; 0 when there is no such asset.
+    ''' The LocationID the asset with this number is at; -1 when there is no such asset (the audit's "not found").
     ''' </summary>
     Public Shared Function getLocationIDAssetInLocation(ByVal strAssetNo As String) As Long
         Dim objID As Object = clsGeneralMethods.ReturnIDSQL("SELECT TOP 1 LocationID FROM eaAsset WHERE (AssetNo = @AssetNo) ORDER BY AssetID", New SqlParameter("@AssetNo", If(strAssetNo, "")))
-        Return If(objID Is Nothing, 0, CLng(objID))
+        Return If(objID Is Nothing, -1, CLng(objID))
     End Function
 
     ''' <summary>

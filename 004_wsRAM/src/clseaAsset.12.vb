@@ -129,7 +129,7 @@ Partial Friend NotInheritable Class clseaAsset
     End Function
 
     ''' <summary>
-    ''' Every filter is a LIKE, so callers pass "%" for "any". A NULL column fails LIKE even against
+    ''' Every filter is a LIKE on the value's start, so "" matches any value. A NULL column fails LIKE even against
     ''' "%", so an asset with no serial number never appears. The inner joins also drop assets
     ''' lacking a location, condition, department, type or category row.
     ''' </summary>
@@ -188,6 +188,8 @@ Partial Friend NotInheritable Class clseaAsset
                 ' Disposal state is matched exactly, so active and disposed assets are never
                 ' returned together.
                 .Parameters.AddWithValue("@AssetIsDisposed", blnIsDisposed).Value = blnIsDisposed
+                For Each prm As SqlParameter In .Parameters : If TypeOf prm.Value Is String Then prm.Value &= "%"
+                Next
 
                 '   Get Data Adapter Collection
                 da = New SqlDataAdapter(cmd)

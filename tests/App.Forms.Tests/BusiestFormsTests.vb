@@ -21,7 +21,6 @@ Public Class BusiestFormsTests
         m_db.Execute("INSERT INTO eaZone (ZoneName, RegionID) SELECT N'Z1', RegionID FROM eaRegion")
         m_db.Execute("INSERT INTO eaSite (SiteName, SiteDescription, ZoneID) SELECT N'Depot', N'Depot', ZoneID FROM eaZone")
         m_db.Execute("INSERT INTO eaLocation (LocationName, LocationDescription, SiteID) SELECT N'Store', N'Store', SiteID FROM eaSite")
-        m_db.Execute("INSERT INTO eaCondition (ConditionDescription) VALUES (N'Good')")
         m_db.Execute("INSERT INTO xDepartment (DepartmentName) VALUES (N'Works')")
         m_db.Execute("INSERT INTO eaAssetCategory (AssetCategoryDescription) VALUES (N'Tools')")
         m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeModel, AssetTypeIsActive, AssetCategoryID, AssetManufacturerID, CompanyID) SELECT N'Drill', N'Cordless drill', N'D1', 1, AssetCategoryID, 0, 0 FROM eaAssetCategory")

@@ -218,7 +218,8 @@ Module AssetJobs
 
     ''' <summary>
     ''' Audit: double-clicks the location in the tree, starts a new audit (OK to clearing the old
-    ''' data), enters the asset number found there. Values: location, asset number.
+    ''' data), enters each asset number found there, completes it (OK) and prints the discrepancies
+    ''' it lists ("LISTED number status"). Values: location, asset numbers.
     ''' </summary>
     Private Sub Audit(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
         m_dicAnswers("Complete") = "OK"
@@ -228,8 +229,14 @@ Module AssetJobs
         tvTree.SelectedNode = tnNode
         GetType(TreeView).GetMethod("OnNodeMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tvTree, {New TreeNodeMouseClickEventArgs(tnNode, MouseButtons.Left, 2, 0, 0)})
         ClickItem(frmAudit, "UltraExplorerBar1", Nothing, "New Audit")
-        FindControl(frmAudit, "txtAsset").Text = astrValues(1)
-        CType(FindControl(frmAudit, "btnEnter"), Button).PerformClick()
+        For Each strAssetNo As String In astrValues.Skip(1)
+            FindControl(frmAudit, "txtAsset").Text = strAssetNo
+            CType(FindControl(frmAudit, "btnEnter"), Button).PerformClick()
+        Next
+        ClickItem(frmAudit, "UltraExplorerBar1", Nothing, "Complete")
+        For Each drRow As UltraGridRow In CType(FindControl(frmAudit, "dgEnteredItems"), UltraGrid).Rows
+            Add("LISTED " & CStr(drRow.Cells("DiscrepancyAssetNo").Value) & " " & CStr(drRow.Cells("DiscrepancyStatusDescription").Value))
+        Next
         Application.DoEvents()
         frmAudit.Close()
     End Sub

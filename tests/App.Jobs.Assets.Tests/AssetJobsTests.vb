@@ -99,6 +99,25 @@ Public Class AssetJobsTests
     End Sub
 
     <Fact>
+    Public Sub Audit_ListsTheAssetNotScannedAsMissing()
+        m_db.AddAsset("U-2", "Yard")
+        m_db.AddAsset("U-3", "Yard")
+        Dim lngLog As Long = LastLogId()
+        Dim astrLines() As String = m_db.RunJob("Audit", "Yard", "U-2")
+        Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+        Assert.True(astrLines.Contains("LISTED U-3 Missing Asset"), strWhy)
+        Assert.False(astrLines.Any(Function(s) s.StartsWith("LISTED U-2 ")), strWhy)
+    End Sub
+
+    <Fact>
+    Public Sub Audit_ListsAnUnknownNumberAsUnknown()
+        Dim lngLog As Long = LastLogId()
+        Dim astrLines() As String = m_db.RunJob("Audit", "Yard", "X-404")
+        Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+        Assert.True(astrLines.Contains("LISTED X-404 Unknown Asset"), strWhy)
+    End Sub
+
+    <Fact>
     Public Sub MaintenanceEntry_RecordsTheMaintenance()
         m_db.AddAsset("S-1", "Store")
         m_db.Execute("UPDATE eaAsset SET AssetIsMaintained = 1 WHERE AssetNo = N'S-1'")

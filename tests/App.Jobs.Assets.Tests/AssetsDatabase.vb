@@ -6,8 +6,8 @@ Imports Xunit
 ''' <summary>
 ''' Starts the SQL Server stand-in (Shared/StandIns.vb), creates the program's database from its own
 ''' scripts (FensaFen_CreateDatabase.sql on master, FensaFen_CreateTables.sql on the new catalog) and seeds the look-up rows the asset
-''' screens pick from: region North, zone Z1, site Depot with locations Store and Yard, condition
-''' Good, department Works, category Tools, asset type Drill, employee Smith of Head Office.
+''' screens pick from: region North, zone Z1, site Depot with locations Store and Yard (condition
+''' Good comes with the schema), department Works, category Tools, asset type Drill, employee Smith of Head Office.
 ''' </summary>
 Public Class AssetsDatabase
     Implements IDisposable
@@ -24,7 +24,6 @@ Public Class AssetsDatabase
         Execute("INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID) SELECT N'Depot', N'Depot', 1, ZoneID FROM eaZone")
         Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'Store', N'Store', 1, SiteID FROM eaSite")
         Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'Yard', N'Yard', 1, SiteID FROM eaSite")
-        Execute("INSERT INTO eaCondition (ConditionDescription, ConditionIsActive) VALUES (N'Good', 1)")
         Execute("INSERT INTO xDepartment (DepartmentCode, DepartmentName) VALUES (N'WK', N'Works')")
         Execute("INSERT INTO eaAssetCategory (AssetCategoryDescription, AssetCategoryIsActive) VALUES (N'Tools', 1)")
         Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeModel, AssetTypeCheckoutLength, AssetTypeIsActive, AssetCategoryID, AssetManufacturerID, CompanyID) " &

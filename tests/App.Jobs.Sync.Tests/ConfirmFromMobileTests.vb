@@ -29,7 +29,6 @@ Public Class ConfirmFromMobileTests
                           "SELECT 1, 20, 2, 1, 10, AssetID, LocationID, 1 FROM eaAsset WHERE AssetNo = N'C-1'")
         m_servers.Execute(strDb, "INSERT INTO xContacts (ContactCode, ContactFirstName, ContactLastName, ContactIsActive, ContactIsEmployee) VALUES (N'PAT', N'Pat', N'Lee', 1, 1)")
         m_servers.Execute(strDb, "INSERT INTO eaTransactionTypes (TransactionTypeDescription, TransactionTypeNo) SELECT N'Check Out', N'3' WHERE NOT EXISTS (SELECT * FROM eaTransactionTypes WHERE TransactionTypeNo = N'3')")
-        m_servers.Execute(strDb, "INSERT INTO eaReason (ReasonDescription) VALUES (N'No Reason')")
         m_servers.Execute(strDb, "INSERT INTO eaMobileInvCheckOut (ContactID, MobileInvCheckOutAssetNo, MobileInvCheckOutScannedDate, MobileInvCheckOutQty, MobileInvCheckOutSite, MobileInvCheckOutLocation) " &
                           "SELECT ContactID, N'C-1', @Scanned, 3, N'Yard', N'Bin A' FROM xContacts WHERE ContactCode = N'PAT'", New SqlParameter("@Scanned", Now.AddHours(-1)))
 

@@ -28,7 +28,7 @@ Public Class HandheldSyncTests
 
     <Fact>
     Public Sub Handheld_DownloadsTheActiveConditionsAndUploadsAJob()
-        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO eaCondition (ConditionDescription, ConditionIsActive) VALUES (N'Good', 1), (N'Retired', 0)")
+        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO eaCondition (ConditionDescription, ConditionIsActive) VALUES (N'Retired', 0)")
         Dim objJob As New DbJJob With {.JobNumber = "J-100", .JobDate = New Date(2024, 5, 1), .JobIsActive = True, .JobDescription = "Site survey", .JobGuid = Guid.NewGuid()}
         Dim mbUpload As New MultiBlock
         mbUpload.EnqueueBlock(BinarySerializer.Serialize(New List(Of DbJJob) From {objJob}))

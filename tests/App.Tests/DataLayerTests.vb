@@ -66,12 +66,12 @@ Public Class DataLayerTests
     End Sub
 
     ' Kiosk check-in/out: the names the screens pass resolve through the lookups the start fills
-    ' after login, the same IDs as the tables hold (the transaction types come with the schema).
+    ' after login, the same IDs as the tables hold (the transaction types and condition Good come with the schema).
     <Fact>
     Public Sub StartLookups_ResolveReasonTransactionTypeAndConditionNames()
         Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
             scConnection.Open()
-            Using cmd As New SqlCommand("INSERT INTO [eaReason] ([ReasonDescription]) VALUES (N'Damaged'); INSERT INTO [eaCondition] ([ConditionDescription]) VALUES (N'Good')", scConnection)
+            Using cmd As New SqlCommand("INSERT INTO [eaReason] ([ReasonDescription]) VALUES (N'Damaged')", scConnection)
                 cmd.ExecuteNonQuery()
             End Using
         End Using

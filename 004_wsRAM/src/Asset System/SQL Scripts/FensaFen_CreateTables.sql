@@ -913,3 +913,15 @@ INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionType
 INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Missing Location', N'8');
 INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Found Location', N'9');
 INSERT INTO [eaTransactionTypes] ([TransactionTypeDescription], [TransactionTypeNo]) VALUES (N'Asset Location Change', N'10');
+
+-- The report logo the report viewer reads first (the ReportLogo% row, "file;;Imported"): no file to import, so the reports show no logo.
+INSERT INTO [xConfigurations] ([ConfigurationKey], [ConfigurationValue], [ConfigurationPC]) VALUES (N'ReportLogo', N';;Imported', N'');
+-- The condition the code gives a new asset (FindConditionID("Good") in the imports and integrations); the asset lists join eaCondition.
+INSERT INTO [eaCondition] ([ConditionDescription], [ConditionIsActive]) VALUES (N'Good', 1);
+-- The reason every transaction screen writes (FindReasonID("No Reason")): ID and number 1, the reason the audit writes and Dispose selects.
+INSERT INTO [eaReason] ([ReasonDescription], [ReasonNo]) VALUES (N'No Reason', 1);
+-- The audit's discrepancy kinds, each ID its kind (frmAudit_V2): 1 an unknown asset number, 2 an asset of another location,
+-- 3 an asset not scanned when the audit is completed; its lists filter on these descriptions.
+INSERT INTO [DiscrepancyStatus] ([DiscrepancyStatusDescription]) VALUES (N'Unknown Asset');
+INSERT INTO [DiscrepancyStatus] ([DiscrepancyStatusDescription]) VALUES (N'Wrong Location');
+INSERT INTO [DiscrepancyStatus] ([DiscrepancyStatusDescription]) VALUES (N'Missing Asset');
