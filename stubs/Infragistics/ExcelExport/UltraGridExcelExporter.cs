@@ -1,4 +1,4 @@
-// Stand-in for the grid's Excel exporter component: writes the grid's visible columns and rows to a workbook through EPPlus.
+// Stand-in for the grid's Excel exporter component: writes the grid's visible columns and rows (with their child rows) to a workbook through EPPlus.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -9,7 +9,8 @@ namespace Infragistics.Win.UltraWinGrid.ExcelExport
 {
 	/// <summary>
 	/// Exports an UltraGrid to a spreadsheet file: a bold header row of column captions, then one row per
-	/// grid row, for the columns that are not hidden. The file is written as an Office Open XML workbook
+	/// grid row, for the columns that are not hidden; under a row with child rows, their band's header and rows,
+	/// one column further right. The file is written as an Office Open XML workbook
 	/// under the name the caller gives (also when that name ends in .xls); an existing file is replaced.
 	/// </summary>
 	public class UltraGridExcelExporter : Component
@@ -51,9 +52,38 @@ namespace Infragistics.Win.UltraWinGrid.ExcelExport
 					for (int c = 0; c < columns.Count; c++)
 						SetCell(sheet.Cells[r, c + 1], row.Cells[columns[c].Key].Value);
 					r++;
+					WriteChildRows(sheet, row, 1, ref r);
 				}
 
 				package.SaveAs(new FileInfo(fileName));
+			}
+		}
+
+		private static void WriteChildRows(ExcelWorksheet sheet, UltraGridRow parent, int level, ref int r)
+		{
+			UltraGridRow row = parent.GetChild(ChildRow.First);
+			if (row == null)
+				return;
+			List<UltraGridColumn> columns = new List<UltraGridColumn>();
+			foreach (UltraGridColumn column in row.Band.Columns)
+			{
+				if (!column.Hidden)
+					columns.Add(column);
+			}
+			for (int c = 0; c < columns.Count; c++)
+			{
+				sheet.Cells[r, level + c + 1].Value = columns[c].Header.Caption;
+				sheet.Cells[r, level + c + 1].Style.Font.Bold = true;
+			}
+			r++;
+			for (; row != null; row = row.HasNextSibling() ? row.GetSibling(SiblingRow.Next) : null)
+			{
+				if (row.Hidden)
+					continue;
+				for (int c = 0; c < columns.Count; c++)
+					SetCell(sheet.Cells[r, level + c + 1], row.Cells[columns[c].Key].Value);
+				r++;
+				WriteChildRows(sheet, row, level + 1, ref r);
 			}
 		}
 
