@@ -35,7 +35,6 @@ Public Class ConfirmFromMobileTests
         m_servers.Execute(strDb, "INSERT INTO xContacts (ContactCode, ContactPosition, ContactFirstName, ContactLastName, ContactInitials, ContactPhone1, ContactPhone2, ContactMobile, ContactFax, ContactEmail, ContactNote, ContactIsActive, SalutationID, CompanyID, DepartmentID, ContactIsEmployee, ContactGUID) " &
                           "VALUES (N'PAT', N'', N'Pat', N'Lee', N'', N'', N'', N'', N'', N'', N'', 1, 0, 0, 0, 1, NEWID())")
         m_servers.Execute(strDb, "INSERT INTO eaTransactionTypes (TransactionTypeDescription, TransactionTypeNo) SELECT N'Check Out', N'3' WHERE NOT EXISTS (SELECT * FROM eaTransactionTypes WHERE TransactionTypeNo = N'3')")
-        m_servers.Execute(strDb, "INSERT INTO eaReason (ReasonDescription) VALUES (N'No Reason')")
         m_servers.Execute(strDb, "INSERT INTO eaMobileInvCheckOut (ContactID, MobileInvCheckOutAssetNo, MobileInvCheckOutScannedDate, MobileInvCheckOutQty, MobileInvCheckOutSite, MobileInvCheckOutLocation) " &
                           "SELECT ContactID, N'C-1', @Scanned, 3, N'Yard', N'Bin A' FROM xContacts WHERE ContactCode = N'PAT'", New SqlParameter("@Scanned", Now.AddHours(-1)))
 
