@@ -129,7 +129,7 @@ Partial Friend NotInheritable Class clseaAsset
     End Function
 
     ''' <summary>
-    ''' Every filter is a LIKE on the value's start, so "" matches any value. A NULL column fails LIKE even against
+    ''' Every filter is a LIKE, and a filter left "" is matched as "%", any value. A NULL column fails LIKE even against
     ''' "%", so an asset with no serial number never appears. The inner joins also drop assets
     ''' lacking a location, condition, department, type or category row.
     ''' </summary>
@@ -188,7 +188,9 @@ Partial Friend NotInheritable Class clseaAsset
                 ' Disposal state is matched exactly, so active and disposed assets are never
                 ' returned together.
                 .Parameters.AddWithValue("@AssetIsDisposed", blnIsDisposed).Value = blnIsDisposed
-                For Each prm As SqlParameter In .Parameters : If TypeOf prm.Value Is String Then prm.Value &= "%"
+                ' A filter left empty ("") matches any value
+                For Each prm As SqlParameter In .Parameters
+                    If TypeOf prm.Value Is String AndAlso prm.Value = "" Then prm.Value = "%"
                 Next
 
                 '   Get Data Adapter Collection
