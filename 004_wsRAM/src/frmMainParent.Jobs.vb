@@ -525,6 +525,10 @@ Partial Public Class frmMainParent
     Private Sub ModeFrontEndToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModeFrontEndToolStripMenuItem.Click
         Settings.Mode = "1"
         Settings.SaveSettings()
+        ' The open screens first, as Logout closes them (their closing handlers need the database)
+        For Each frmChild As Form In Me.MdiChildren
+            frmChild.Close()
+        Next
         Application.Restart()
     End Sub
 
@@ -578,7 +582,7 @@ Partial Public Class frmMainParent
 
     Private Sub CheckedOutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedOutToolStripMenuItem.Click
         gCheckedOutWarning = True
-        ' The check in list of Assets > Check In: it lists the checked out assets as it opens (frmCheckIn opens on none)
+        ' The check in list of Assets > Check In, laid out for the warning once (frmCheckIn opens on none)
         ShowChild(New frmCheckIn_V2(Me))
     End Sub
 
