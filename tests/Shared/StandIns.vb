@@ -27,12 +27,24 @@ Public Module StandIns
         Return File.ReadAllText(Path.Combine(FindRepositoryRoot(), "004_wsRAM", "src", "Asset System", "SQL Scripts", strName))
     End Function
 
+    Private ReadOnly s_rndPort As New Random(Process.GetCurrentProcess().Id Xor Environment.TickCount)
+
+    ''' <summary>
+    ''' A free loopback port below the ephemeral range (32768 up), from which the clients' own connections
+    ''' of the test projects running beside this one take theirs: a port handed out there may be taken
+    ''' before the stand-in binds it.
+    ''' </summary>
     Public Function FreePort() As Integer
-        Dim tlFree As New TcpListener(IPAddress.Loopback, 0)
-        tlFree.Start()
-        Dim intPort As Integer = CType(tlFree.LocalEndpoint, IPEndPoint).Port
-        tlFree.Stop()
-        Return intPort
+        Do
+            Dim intPort As Integer = s_rndPort.Next(20000, 32000)
+            Try
+                Dim tlFree As New TcpListener(IPAddress.Loopback, intPort)
+                tlFree.Start()
+                tlFree.Stop()
+                Return intPort
+            Catch ex As SocketException
+            End Try
+        Loop
     End Function
 
     Public Sub ExecuteSql(ByVal strConnection As String, ByVal strSql As String, ByVal ParamArray aspParams() As SqlParameter)

@@ -366,6 +366,11 @@ namespace Infragistics.Win.UltraWinExplorerBar
 			}
 			for (int k = stack.Count - 1; k >= 0; k--)
 				Controls.Add(stack[k]);
+			// Docked buttons give AutoScroll no extent of their own: the bar scrolls over their whole height.
+			int height = 0;
+			foreach (Control c in stack)
+				height += c.Height;
+			AutoScrollMinSize = new Size(0, height);
 			ResumeLayout();
 		}
 
