@@ -67,12 +67,12 @@ Namespace My
         End Sub
 
         ''' <summary>
-        ''' Fills the description-to-ID lookups that FindReasonID, FindTransactionTypeID and
-        ''' FindConditionID read (mdlGeneralFunctions.vb).
+        ''' Fills the lookups that FindReasonID and FindConditionID (by description) and
+        ''' FindTransactionTypeID (by type number, as TransactionInsert asks for type 3) read (mdlGeneralFunctions.vb).
         ''' </summary>
         Friend Shared Sub LoadLookups()
             ApplicationVariables.ReasonsLookup = ReadLookup("SELECT [ReasonDescription], [ReasonID] FROM [eaReason]")
-            ApplicationVariables.TransactionTypeLookup = ReadLookup("SELECT [TransactionTypeDescription], [TransactionTypeID] FROM [eaTransactionTypes]")
+            ApplicationVariables.TransactionTypeLookup = ReadLookup("SELECT [TransactionTypeNo], [TransactionTypeID] FROM [eaTransactionTypes]")
             ApplicationVariables.ConditionLookup = ReadLookup("SELECT [ConditionDescription], [ConditionID] FROM [eaCondition]")
         End Sub
 

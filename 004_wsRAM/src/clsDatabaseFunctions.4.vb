@@ -640,7 +640,7 @@ Partial Public Class clsDatabaseFunctions
             ' Only the type whose ID matches type number 3 marks the new row as current. Every
             ' current row for the asset is cleared first, so the new row becomes its only current
             ' one. All other types insert with the flag off and leave existing rows untouched.
-            If intTypeID = getTransactionTypeID(3) Then
+            If intTypeID = FindTransactionTypeID(3) Then
                 ' The current flag is cleared before the insert, and the two steps are not in one
                 ' transaction. If the insert then fails, the asset is left with no current
                 ' transaction.
@@ -658,7 +658,7 @@ Partial Public Class clsDatabaseFunctions
         Else
             ' Same rule as above, but the insert goes through the caller's connection while the
             ' flag is still cleared through nonquerySQL.
-            If intTypeID = getTransactionTypeID(3) Then
+            If intTypeID = FindTransactionTypeID(3) Then
                 Call nonquerySQL("UPDATE eaTransaction SET TransactionIsCurrent = 0 WHERE (TransactionIsCurrent = 1) AND (AssetID = " & intAssetID & ")")
                 lngTransactionID = clseaTransaction.Insert(SqlConnection, Now, intLocationToID, intLocationFromID, intAssetID,
                                                            intUserID, intReasonID, strComments, intTypeID, strPO, strInvoice,
