@@ -1,5 +1,6 @@
 // Stand-in for the grid's Excel exporter component: writes the grid's visible columns and rows (with their child rows) to a workbook through EPPlus.
 using System;
+using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.IO;
@@ -27,45 +28,20 @@ namespace Infragistics.Win.UltraWinGrid.ExcelExport
 
 		public void Export(UltraGrid grid, string fileName)
 		{
-			List<UltraGridColumn> columns = new List<UltraGridColumn>();
-			foreach (UltraGridColumn column in grid.DisplayLayout.Bands[0].Columns)
-			{
-				if (!column.Hidden)
-					columns.Add(column);
-			}
-
 			using (ExcelPackage package = new ExcelPackage())
 			{
 				ExcelWorksheet sheet = package.Workbook.Worksheets.Add("Sheet1");
-
-				for (int c = 0; c < columns.Count; c++)
-				{
-					sheet.Cells[1, c + 1].Value = columns[c].Header.Caption;
-					sheet.Cells[1, c + 1].Style.Font.Bold = true;
-				}
-
-				int r = 2;
-				foreach (UltraGridRow row in grid.Rows)
-				{
-					if (row.Hidden)
-						continue;
-					for (int c = 0; c < columns.Count; c++)
-						SetCell(sheet.Cells[r, c + 1], row.Cells[columns[c].Key].Value);
-					r++;
-					WriteChildRows(sheet, row, 1, ref r);
-				}
-
+				int r = 1;
+				WriteRows(sheet, grid.DisplayLayout.Bands[0], grid.Rows, 0, ref r);
 				package.SaveAs(new FileInfo(fileName));
 			}
 		}
 
-		private static void WriteChildRows(ExcelWorksheet sheet, UltraGridRow parent, int level, ref int r)
+		// The band's header (its visible columns' captions, bold), then each visible row, each followed by its child rows one column further right.
+		private static void WriteRows(ExcelWorksheet sheet, UltraGridBand band, IEnumerable rows, int level, ref int r)
 		{
-			UltraGridRow row = parent.GetChild(ChildRow.First);
-			if (row == null)
-				return;
 			List<UltraGridColumn> columns = new List<UltraGridColumn>();
-			foreach (UltraGridColumn column in row.Band.Columns)
+			foreach (UltraGridColumn column in band.Columns)
 			{
 				if (!column.Hidden)
 					columns.Add(column);
@@ -76,15 +52,23 @@ namespace Infragistics.Win.UltraWinGrid.ExcelExport
 				sheet.Cells[r, level + c + 1].Style.Font.Bold = true;
 			}
 			r++;
-			for (; row != null; row = row.HasNextSibling() ? row.GetSibling(SiblingRow.Next) : null)
+			foreach (UltraGridRow row in rows)
 			{
 				if (row.Hidden)
 					continue;
 				for (int c = 0; c < columns.Count; c++)
 					SetCell(sheet.Cells[r, level + c + 1], row.Cells[columns[c].Key].Value);
 				r++;
-				WriteChildRows(sheet, row, level + 1, ref r);
+				UltraGridRow child = row.GetChild(ChildRow.First);
+				if (child != null)
+					WriteRows(sheet, child.Band, Siblings(child), level + 1, ref r);
 			}
+		}
+
+		private static IEnumerable<UltraGridRow> Siblings(UltraGridRow row)
+		{
+			for (; row != null; row = row.HasNextSibling() ? row.GetSibling(SiblingRow.Next) : null)
+				yield return row;
 		}
 
 		private static void SetCell(ExcelRange cell, object value)
