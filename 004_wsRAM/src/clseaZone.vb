@@ -184,10 +184,11 @@ Friend NotInheritable Class clseaZone
     End Function
 
     ''' <summary>
-    ''' The ZoneID with this name in this region; 0 when none matches or on any error. cnn must be
-    ''' open and is not closed here.
+    ''' The ZoneID with this name in this region; when none matches and blnAutoInsert is True, a new
+    ''' zone (the name as name and description, active) is created there, as clseaRegion.GetID
+    ''' does. 0 on any error. cnn must be open and is not closed here.
     ''' </summary>
-    Friend Shared Function GetIDInRegion(ByVal cnn As SqlClient.SqlConnection, ByVal lngRegionID As Long, ByVal strZoneName As String) As Long
+    Friend Shared Function GetIDInRegion(ByVal cnn As SqlClient.SqlConnection, ByVal lngRegionID As Long, ByVal strZoneName As String, Optional ByVal blnAutoInsert As Boolean = True) As Long
         Dim sID As Long = 0
         Try
             Using myCommand As New SqlClient.SqlCommand("SELECT ZoneID FROM eaZone WHERE (RegionID = @RegionID) AND (ZoneName LIKE @ZoneName)", cnn)
@@ -199,20 +200,21 @@ Friend NotInheritable Class clseaZone
                     End While
                 End Using
             End Using
+            If blnAutoInsert AndAlso sID = 0 Then sID = Insert(cnn, lngRegionID, strZoneName, strZoneName, "", True)
         Catch ex As Exception
         End Try
         Return sID
     End Function
 
     ''' <summary>
-    ''' The ZoneID with this name in this region; lngDefault when none matches or the query fails.
+    ''' The ZoneID with this name in this region (none is created); lngDefault when none matches or the query fails.
     ''' </summary>
     Friend Shared Function GetIDInRegion(ByVal lngRegionID As Long, ByVal strZoneName As String, Optional ByVal lngDefault As Long = 0) As Long
         Dim sID As Long = lngDefault
         Try
             Using cn As New SqlClient.SqlConnection(gConnectionString)
                 cn.Open()
-                Dim lngFound As Long = GetIDInRegion(cn, lngRegionID, strZoneName)
+                Dim lngFound As Long = GetIDInRegion(cn, lngRegionID, strZoneName, False)
                 If lngFound <> 0 Then sID = lngFound
             End Using
         Catch ex As Exception

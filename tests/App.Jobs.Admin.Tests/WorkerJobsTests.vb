@@ -32,7 +32,7 @@ Public Class WorkerJobsTests
 
     ''' <summary>
     ''' Options > Configurations > Integration > Exo saved with an outside Exo database; at the next
-    ''' start the Exo worker imports its location, stock and job.
+    ''' start the Exo worker imports its location (a site under Aus / WA), stock and job.
     ''' </summary>
     <Fact>
     Public Sub Exo_WorkerImportsTheExoDatabase()
@@ -58,7 +58,8 @@ Public Class WorkerJobsTests
 
             Assert.Contains(m_db.RunJob("await", "status", "Exo: imported"), Function(s) s.StartsWith("STATUS Exo: imported"))
 
-            Assert.Equal(1, CInt(m_db.Scalar("SELECT COUNT(*) FROM eaSite WHERE SiteName = N'MAINST'")))
+            ' The site under region Aus, zone WA (the zone made as the region is)
+            Assert.Equal(1, CInt(m_db.Scalar("SELECT COUNT(*) FROM eaSite s JOIN eaZone z ON z.ZoneID = s.ZoneID JOIN eaRegion r ON r.RegionID = z.RegionID WHERE s.SiteName = N'MAINST' AND z.ZoneName = N'WA' AND r.RegionName = N'Aus'")))
             Assert.Equal(1, CInt(m_db.Scalar("SELECT COUNT(*) FROM eaAsset a JOIN eaAssetType t ON t.AssetTypeID = a.AssetTypeID WHERE a.AssetNo = N'BOLT10' AND t.AssetTypeName = N'Bolt 10mm'")))
             Assert.Equal(40, CInt(m_db.Scalar("SELECT i.InventoryInStockQty FROM iInventory i JOIN eaAsset a ON a.AssetID = i.AssetID WHERE a.AssetNo = N'BOLT10'")))
             Assert.Equal(1, CInt(m_db.Scalar("SELECT COUNT(*) FROM xContacts WHERE ContactCode = N'J-77'")))
