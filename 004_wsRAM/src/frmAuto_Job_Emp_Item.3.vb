@@ -16,6 +16,7 @@ Partial Public Class frmAuto_Job_Emp_Item
 
     Private Sub frmAuto_Job_Emp_Item_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
+            Me.KeyPreview = True
             Using conCon As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 conCon.Open()
                 m_strintOffsetDay = clsxConfigurations.GetValueOrDefault(conCon, "OffsetDay", "1")

@@ -7,7 +7,8 @@ Imports Infragistics.Win.UltraWinGrid
 ''' Arguments: the connection string, the job, the job's values. The first run writes the machine
 ''' settings (the working folder's settings file under MONO_IOMAP). Prints "> " lines: "START mode m"
 ''' for each run, "LOGIN" for each login, "OPENED name" for the window the start opened, "STATUS text"
-''' after each code typed into the kiosk's scan box, "DIALOG title text" for any other window (closed).
+''' after each code typed into the kiosk's scan box, "VIEW text" after F1 and F2 in it, "DIALOG title text" for any
+''' other window (closed).
 ''' </summary>
 Module StartJobs
 
@@ -101,6 +102,11 @@ Module StartJobs
                 Case "KioskCheckOut"
                     ' Values: job number, employee code, two asset numbers. The job from the list, the
                     ' employee from the chooser, the assets typed in to check out, then in, then Log Off.
+                    ' F1 and F2 pressed in the scan box: the check-in view, then the check-out view.
+                    For Each kKey As Keys In {Keys.F1, Keys.F2}
+                        PressKey(FindControl(frmStart, "txtAsset"), kKey)
+                        Add("VIEW " & FindControl(frmStart, "lblOption").Text)
+                    Next
                     Dim cbJobs As ComboBox = CType(FindControl(frmStart, "cmbJobs"), ComboBox)
                     cbJobs.SelectedIndex = cbJobs.FindStringExact(m_astrValues(0))
                     CType(FindControl(frmStart, "btnAssignedTo"), Button).PerformClick()
@@ -126,6 +132,16 @@ Module StartJobs
         CType(FindControl(frmKiosk, "btnEnter"), Button).PerformClick()
         If frmKiosk.IsDisposed Then Exit Sub
         Add("STATUS " & FindControl(frmKiosk, "lblStatus").Text)
+    End Sub
+
+    ''' <summary>
+    ''' Presses the key in the control: its window gets the key down and key up messages.
+    ''' </summary>
+    Private Sub PressKey(ByVal ctl As Control, ByVal kKey As Keys)
+        Dim miWndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each intMsg As Integer In {&H100, &H101}
+            miWndProc.Invoke(ctl, {Message.Create(ctl.Handle, intMsg, New IntPtr(kKey), IntPtr.Zero)})
+        Next
     End Sub
 
     Private Sub Add(ByVal strLine As String)

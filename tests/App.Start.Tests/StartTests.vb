@@ -91,6 +91,7 @@ Public Class StartTests
         Dim strWhy As String = String.Join(vbLf, astrLines)
         Assert.True({"STATUS Checked Out - K-1 (Sam Smith)", "STATUS Checked Out - K-2 (Sam Smith)"}.All(Function(s) astrLines.Contains(s)), strWhy)
         Assert.True(astrLines.Count(Function(s) s.StartsWith("STATUS Checked In - K-")) = 2, strWhy)
+        Assert.True({"VIEW Check In - Scan Asset", "VIEW Check Out - Scan Employee Card"}.SequenceEqual(astrLines.Where(Function(s) s.StartsWith("VIEW "))), strWhy)
         ' The start's login, then the one Log Off shows.
         Assert.True(astrLines.Count(Function(s) s = "LOGIN") = 2, strWhy)
         ' The site chosen on an earlier run (StartJobs) is not asked for again.
