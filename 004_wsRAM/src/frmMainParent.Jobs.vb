@@ -120,7 +120,7 @@ Partial Public Class frmMainParent
     End Function
 
     Public Function CheckStockLevel() As String
-        Dim intCount As Integer = CountRows("SELECT COUNT(*) FROM iInventory WHERE InventoryInStockQty < InventoryMinStockQty")
+        Dim intCount As Integer = clsDatabaseFunctions.GetDatasetStockLevelSite(g_strDefaultRegion, g_strDefaultZone, g_strDefaultSite, "").Tables(0).Rows.Count
         ShowWarning(ConsumablesLowToolStripMenuItem, intCount > 0)
         If intCount > 0 Then Return intCount & " consumable(s) below minimum stock."
         Return ""

@@ -163,6 +163,30 @@ Public Class MenuStripJobsTests
     End Sub
 
     ''' <summary>
+    ''' With the default site DefS, a consumable under its minimum at another site leaves Consumables Low
+    ''' off, as its list (the default site's) would be empty.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsumablesLow_StaysOffForALowConsumableAtAnotherSite()
+        SeedSite()
+        m_db.Execute("INSERT INTO eaSite (SiteName, SiteIsActive, ZoneID) SELECT N'OthS', 1, ZoneID FROM eaZone WHERE ZoneName = N'DefZ'")
+        m_db.Execute("INSERT INTO eaLocation (LocationName, LocationIsActive, SiteID) SELECT N'OthL', 1, SiteID FROM eaSite WHERE SiteName = N'OthS'")
+        m_db.Execute("INSERT INTO eaAssetCategory (AssetCategoryCode, AssetCategoryDescription, AssetCategoryIsActive) VALUES (N'LC', N'Low', 1)")
+        m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeIsActive, AssetCategoryID) SELECT N'Glove', N'Gloves', 1, AssetCategoryID FROM eaAssetCategory WHERE AssetCategoryCode = N'LC'")
+        m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetTypeID, LocationID, AssetIsConsumable, AssetIsDisposed) SELECT N'L-1', AssetTypeID, (SELECT LocationID FROM eaLocation WHERE LocationName = N'OthL'), 1, 0 FROM eaAssetType WHERE AssetTypeName = N'Glove'")
+        m_db.Execute("INSERT INTO iInventory (AssetID, LocationID, InventoryMinStockQty, InventoryInStockQty) SELECT AssetID, LocationID, 5, 1 FROM eaAsset WHERE AssetNo = N'L-1'")
+        Dim strOld As String = SettingsText
+        Try
+            File.WriteAllText(Path.Combine(m_db.WorkFolder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager", "settings.xml"),
+                              strOld.Replace("</Settings>", "<DefaultRegion>DefR</DefaultRegion><DefaultZone>DefZ</DefaultZone><DefaultSite>DefS</DefaultSite></Settings>"))
+            Assert.DoesNotContain("CHILD frmAssetView_V2", m_db.RunJob("click", "wait|Warnings>Consumables Low", "", ""))
+        Finally
+            File.WriteAllText(Path.Combine(m_db.WorkFolder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager", "settings.xml"), strOld)
+            m_db.Execute("DELETE FROM iInventory WHERE AssetID IN (SELECT AssetID FROM eaAsset WHERE AssetNo = N'L-1')")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Options > Configurations > Email > Test Email without SMTP settings: the error is shown, the main window stays.
     ''' </summary>
     <Fact>
