@@ -320,7 +320,8 @@ Module AssetJobs
     ''' <summary>
     ''' Audit: double-clicks the location in the tree, starts a new audit (OK to clearing the old
     ''' data), enters each asset number found there, completes it (OK) and prints the discrepancies
-    ''' it lists ("LISTED number status"). Values: location, asset numbers.
+    ''' it lists ("LISTED number status"), then clicks the Missing and New Asset headers and prints
+    ''' what each lists ("GROUP header: number"). Values: location, asset numbers.
     ''' </summary>
     Private Sub Audit(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
         m_dicAnswers("Complete") = "OK"
@@ -337,6 +338,13 @@ Module AssetJobs
         ClickItem(frmAudit, "UltraExplorerBar1", Nothing, "Complete")
         For Each drRow As UltraGridRow In CType(FindControl(frmAudit, "dgEnteredItems"), UltraGrid).Rows
             Add("LISTED " & CStr(drRow.Cells("DiscrepancyAssetNo").Value) & " " & CStr(drRow.Cells("DiscrepancyStatusDescription").Value))
+        Next
+        For Each strGroup As String In {"Missing", "New Asset"}
+            FindItemButton(FindControl(frmAudit, "UltraExplorerBar1"), Nothing, strGroup).PerformClick()
+            Application.DoEvents()
+            For Each drRow As UltraGridRow In CType(FindControl(frmAudit, "dgEnteredItems"), UltraGrid).Rows
+                Add("GROUP " & strGroup & ": " & CStr(drRow.Cells("DiscrepancyAssetNo").Value))
+            Next
         Next
         Application.DoEvents()
         frmAudit.Close()

@@ -241,6 +241,14 @@ Public Class AssetJobsTests
     End Sub
 
     <Fact>
+    Public Sub Audit_GroupHeadersListTheirKindOfDiscrepancy()
+        m_db.Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'Bay', N'Bay', 1, SiteID FROM eaSite")
+        m_db.AddAsset("U-5", "Bay")
+        Dim astrLines() As String = m_db.RunJob("Audit", "Bay", "X-405")
+        Assert.True({"GROUP Missing: U-5", "GROUP New Asset: X-405"}.SequenceEqual(astrLines.Where(Function(s) s.StartsWith("GROUP "))), String.Join(vbLf, astrLines))
+    End Sub
+
+    <Fact>
     Public Sub MaintenanceEntry_RecordsTheMaintenance()
         m_db.AddAsset("S-1", "Store")
         m_db.Execute("UPDATE eaAsset SET AssetIsMaintained = 1 WHERE AssetNo = N'S-1'")

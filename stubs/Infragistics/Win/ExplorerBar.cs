@@ -8,7 +8,7 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinExplorerBar
 {
-	public enum UltraExplorerBarStyle { Default, ExplorerBar, Listbar, OutlookNavigationPane, Toolbox, VisualStudio2005Toolbox, Web }
+	public enum UltraExplorerBarStyle { ExplorerBar, Listbar, Toolbox, OutlookNavigationPane, VisualStudio2005Toolbox, Web }
 
 	public enum GroupStyle { Default, LargeImagesWithText, LargeImagesWithTextBelow, SmallImagesWithText, ControlContainer, ListView, Navigation, StaticList, Toolbar, LargeImages, SmallImages, ListAccessApplication, Window, Office2003Toolbar, Sidebar, LargeImagesList }
 
