@@ -68,7 +68,6 @@ Public Class frmLocationEdit
             End If
 
             Dim lngSiteID As Long = CLng(cmbSite.Value)
-            gLocationName = txtName.Text.Trim
 
             If gLocationID = 0 Then
                 gLocationID = clseaLocation.Insert(lngSiteID, txtName.Text.Trim, txtDescription.Text.Trim, txtNotes.Text.Trim, True)
