@@ -60,9 +60,9 @@ Partial Public Class frmAssetEdit
                 dtNext = DateAdd(DateInterval.Weekday, intDaysToAdd, dtNext)
                 txtNextDate.Text = dtNext
 
-                cbNoOfWeeks.Value = lngNoOfWeeks
-
                 SetDayOfWeekFromLong(lngDayOfWeek)
+
+                cbNoOfWeeks.Value = lngNoOfWeeks
             ElseIf dsMaintenance.Tables(0).Rows(0).Item("MaintenanceOccursTabSelected") = 2 Then
                 tcMaintainancePeriod.Tabs("Monthly").Selected = True
 

@@ -44,8 +44,8 @@ Partial Public Class frmAssetEdit_V2
                             DaysToAddForWeek = clsDatabaseFunctions.GetDaysOfWeekToAdd([cDate].DayOfWeek, MaintenanceDayOfTheWeek)
                             [cDate] = DateAdd(DateInterval.Weekday, DaysToAddForWeek, [cDate])
                             txtNextDate.Text = [cDate]
-                            cbNoOfWeeks.Value = MaintenanceNoOfWeeks
                             SetDayOfWeekFromLong(MaintenanceDayOfTheWeek)
+                            cbNoOfWeeks.Value = MaintenanceNoOfWeeks
                         Case "Month(1)"
                             tcMaintainancePeriod.Tabs("Monthly").Selected = True
                             calMonthlyStart.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceStartDate")
@@ -143,8 +143,8 @@ Partial Public Class frmAssetEdit_V2
                         DaysToAddForWeek = clsDatabaseFunctions.GetDaysOfWeekToAdd([cDate].DayOfWeek, MaintenanceDayOfTheWeek)
                         [cDate] = DateAdd(DateInterval.Weekday, DaysToAddForWeek, [cDate])
                         txtNextDate.Text = [cDate]
-                        cbNoOfWeeks.Value = MaintenanceNoOfWeeks
                         SetDayOfWeekFromLong(MaintenanceDayOfTheWeek)
+                        cbNoOfWeeks.Value = MaintenanceNoOfWeeks
                     Case 2 'Monthly
                         tcMaintainancePeriod.Tabs("Monthly").Selected = True
                         calMonthlyStart.Value = ds.Tables(0).Rows(0).Item("MaintenanceStartDate")
