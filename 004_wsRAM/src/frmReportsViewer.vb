@@ -1417,7 +1417,8 @@ Public Class frmReportsViewer
                 Case "\Reports\rptEmployee.rpt"
                     Try
                         ' An empty department code becomes "%" both in the query and in the
-                        ' global, and the layout then shows it as the department.
+                        ' global, and the layout then shows it as the department. The global is
+                        ' then cleared: the asset editors read it as a department ID.
                         If String.IsNullOrEmpty(gDeptCode) Then gDeptCode = "%"
 
                         ' Only contacts of companies typed Internal are listed. The code goes in
@@ -1434,6 +1435,7 @@ Public Class frmReportsViewer
 
                         objText = crReportDocument.ReportDefinition.ReportObjects("txtDepartment")
                         objText.Text = gDeptCode
+                        gDeptCode = Nothing
 
                     Catch ex As Exception
                         LogError("Error " & ex.Message)
