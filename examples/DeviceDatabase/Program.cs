@@ -15,7 +15,9 @@ static class Program
             pipe.OpenRAPI();
             using (SqlCeDatabase db = new SqlCeDatabase(pipe, DbFile))
             {
-                db.Create(true);
+                // 009's Create does not overwrite: a database left by an earlier run is deleted and made anew.
+                if (!db.Create(true) && pipe.DeleteFile(DbFile))
+                    db.Create(true);
                 Console.WriteLine("created " + DbFile);
                 using (SqlCeCmd2 cmd = new SqlCeCmd2(db, "CREATE TABLE Asset (AssetID int NOT NULL PRIMARY KEY, AssetNo nvarchar(20), Location nvarchar(50))"))
                     cmd.Execute();
