@@ -60,6 +60,9 @@ Module AssetJobs
                     Case "AddAsset" : AddAsset(frmMain, astrValues)
                     Case "AddConsumable" : AddConsumable(frmMain, astrValues)
                     Case "EditSchedule" : EditSchedule(frmMain, astrValues)
+                    Case "ReopenSchedule" : ReopenSchedule(frmMain, astrValues)
+                    Case "AddLocations" : AddLocations(frmMain, astrValues)
+                    Case "AddAfterEmployeeReport" : EmployeeReport(frmMain) : AddAsset(frmMain, astrValues)
                     Case "EditConsumable" : EditConsumable(frmMain, astrValues)
                     Case "CheckOut" : CheckOut(frmMain, astrValues)
                     Case "CheckIn" : CheckIn(frmMain, astrValues)
@@ -194,6 +197,67 @@ Module AssetJobs
                         frmEdit.Close()
                     End Sub
         ClickItem(frmView, "UltraExplorerBar1", Nothing, "Edit")
+    End Sub
+
+    ''' <summary>
+    ''' List Assets, the asset's row, "Edit": sets a weekly schedule (every 2 weeks on Friday from
+    ''' Monday 18/01/2027) and saves; "Edit" again: prints the next date the editor shows and saves
+    ''' untouched.
+    ''' Values: asset number.
+    ''' </summary>
+    Private Sub ReopenSchedule(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmView As Form = OpenJob(frmMain, "List Assets")
+        Dim dgAssets As UltraGrid = CType(FindControl(frmView, "dg"), UltraGrid)
+        WaitFor(Function() dgAssets.Rows.Count > 0)
+        For Each blnReopen As Boolean In {False, True}
+            dgAssets.ActiveRow = dgAssets.Rows.Cast(Of UltraGridRow)().First(Function(r) CStr(r.Cells("AssetNo").Value) = astrValues(0))
+            m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
+            m_subWork = Sub(frmEdit As Form)
+                            If blnReopen Then
+                                AddShown(frmEdit, "txtNextDate")
+                            Else
+                                CType(FindControl(frmEdit, "chkMaintainAsset"), CheckBox).Checked = True
+                                CObj(FindControl(frmEdit, "tcMaintainancePeriod")).Tabs("Weekly").Selected = True
+                                CType(FindControl(frmEdit, "chkWeeklyFri"), CheckBox).Checked = True
+                                PickEntry(frmEdit, "cbNoOfWeeks", "2")
+                                CObj(FindControl(frmEdit, "calWeekStart")).Value = New Date(2027, 1, 18)
+                            End If
+                            ClickItem(frmEdit, "lstbarAction", "Asset", "Save")
+                            frmEdit.Close()
+                        End Sub
+            ClickItem(frmView, "UltraExplorerBar1", Nothing, "Edit")
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' List Assets, "Add": after region, zone and site, adds each location through the location
+    ''' picker's "Add" (printing "SHOWN" and the name its editor opens with) and picks it.
+    ''' Values: location names.
+    ''' </summary>
+    Private Sub AddLocations(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmView As Form = OpenJob(frmMain, "List Assets")
+        m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
+        m_subWork = Sub(frmEdit As Form)
+                        PickThrough(frmEdit, "btnRegion", "frmRegionSelect", "North")
+                        PickThrough(frmEdit, "btnZone", "frmZoneSelect", "Z1")
+                        PickThrough(frmEdit, "btnSite", "frmSiteSelect", "Depot")
+                        For Each strLocation As String In astrValues
+                            PickThrough(frmEdit, "btnLocation", "frmLocationSelect", strLocation)
+                        Next
+                        frmEdit.Close()
+                    End Sub
+        ClickItem(frmView, "UltraExplorerBar1", Nothing, "Add")
+    End Sub
+
+    ''' <summary>
+    ''' Reports, "Employee Report": "Open" with no department chosen (the viewer is closed), then
+    ''' the report screen closed.
+    ''' </summary>
+    Private Sub EmployeeReport(ByVal frmMain As frmMainParent)
+        ClickItem(frmMain, "UltraExplorerBar1", "Reports", "Employee Report")
+        Dim frmReport As Form = frmMain.ActiveMdiChild
+        ClickItem(frmReport, "UltraExplorerBar1", Nothing, "Open")
+        frmReport.Close()
     End Sub
 
     ''' <summary>
@@ -443,6 +507,7 @@ Module AssetJobs
                           If fnRow() Is Nothing AndAlso strPicker = "frmLocationSelect" Then
                               m_strPicker = "frmLocationEdit"
                               m_subPicker = Sub(frmNew As Form)
+                                                AddShown(frmNew, "txtName")
                                                 FindControl(frmNew, "txtName").Text = strText
                                                 CType(FindControl(frmNew, "btnSaveExit"), Button).PerformClick()
                                             End Sub

@@ -170,6 +170,51 @@ Public Class AssetJobsTests
     End Sub
 
 
+    ''' <summary>
+    ''' A schedule every 2 weeks on Friday from Monday 18/01/2027 reopens, in both editors, with its
+    ''' own next date, Friday 05/02/2027, and a Save keeps it as the asset's next maintenance.
+    ''' </summary>
+    <Fact>
+    Public Sub ListAssets_ReopenedWeeklyScheduleKeepsItsNextDate()
+        For Each strVersion As String In {"1", "2"}
+            Dim strAssetNo As String = "W-F" & strVersion
+            m_db.AddAsset(strAssetNo, "Store")
+            m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceVersion', @Version, N'')", New SqlParameter("@Version", strVersion))
+            Dim lngLog As Long = LastLogId()
+            Dim astrLines() As String
+            Try
+                astrLines = m_db.RunJob("ReopenSchedule", strAssetNo)
+            Finally
+                m_db.Execute("DELETE FROM xConfigurations WHERE ConfigurationKey = N'MaintenanceVersion'")
+            End Try
+            Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+            Assert.True(astrLines.Contains("SHOWN " & CStr(New Date(2027, 2, 5))), strWhy)
+            Assert.True(New Date(2027, 2, 5) = CDate(AssetValue("AssetNextMaintenance", strAssetNo)), strWhy)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Two locations added one after the other through the asset editor's location picker: each
+    ''' opens with an empty name, and each is saved once.
+    ''' </summary>
+    <Fact>
+    Public Sub ListAssets_EachLocationAddedThroughThePickerOpensEmpty()
+        Dim astrLines() As String = m_db.RunJob("AddLocations", "Bay 1", "Bay 2")
+        Assert.Equal({"SHOWN ", "SHOWN "}, astrLines.Where(Function(s) s.StartsWith("SHOWN")).ToArray())
+        Assert.True(2 = CInt(m_db.Scalar("SELECT COUNT(*) FROM eaLocation WHERE LocationName IN (N'Bay 1', N'Bay 2')")), String.Join(vbLf, astrLines))
+    End Sub
+
+    ''' <summary>
+    ''' After Reports > Employee Report with no department chosen, List Assets > Add opens the asset
+    ''' editor and the asset is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub ListAssets_AddAfterTheEmployeeReportSavesTheAsset()
+        Dim lngLog As Long = LastLogId()
+        Dim astrLines() As String = m_db.RunJob("AddAfterEmployeeReport", "R-1", "Store")
+        Assert.True("Store" = CStr(AssetValue("LocationName", "R-1")), String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog))
+    End Sub
+
     <Fact>
     Public Sub CheckOut_RecordsTheTransactionAndMarksTheAssetOut()
         m_db.AddAsset("O-1", "Store")
