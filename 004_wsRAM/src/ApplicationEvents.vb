@@ -52,6 +52,9 @@ Namespace My
             ApplicationVariables.g_strMasterMachine = clsxConfigurations.GetValue("Master Machine")
             ' The SRM integration as its options form (frmIntegrationOptionsSRM) saves it
             g_blnSRMEnable = InStr(clsxConfigurations.GetValue("IntegrationSRM"), "Enabled") > 0
+            g_strSRMConnectionString = clsxConfigurations.GetValue("IntegrationConnectionStringSRM")
+            ' The SRM store files its locations under the default site the kiosk keeps
+            g_intDefaultSiteID = clseaSite.GetIDInZone(clseaZone.GetIDInRegion(clseaRegion.GetID(g_strDefaultRegion), g_strDefaultZone), g_strDefaultSite)
             LoadLookups()
 
             ' Front-end (kiosk) mode, the machine setting that Options > Configurations > Mode Front End

@@ -7,10 +7,11 @@ Imports System.Data.SqlClient
 Partial Friend NotInheritable Class clseaLocation
 
     ''' <summary>
-    ''' Insert a carrier location into eaLocation and return its new LocationID.
+    ''' Insert a carrier location into eaLocation and return its new LocationID; the position is DBNull
+    ''' for a carrier not in the rack.
     ''' </summary>
     Friend Shared Function Insert(ByVal lngSiteID As Long, ByVal strLocationName As String, ByVal strLocationDescription As String, ByVal strLocationNotes As String, ByVal blnLocationIsActive As Boolean, _
-                                  ByVal intSRMLcID As Integer, ByVal strSRMLcCode As String, ByVal intSRMAreaNo As Integer, ByVal intSRMXKO As Integer, ByVal intSRMYKO As Integer, ByVal intSRMZKO As Integer, ByVal intSRMSide As Integer) As Long
+                                  ByVal intSRMLcID As Integer, ByVal strSRMLcCode As String, ByVal intSRMAreaNo As Object, ByVal intSRMXKO As Object, ByVal intSRMYKO As Object, ByVal intSRMZKO As Object, ByVal intSRMSide As Object) As Long
         Try
             Dim objID As Object = clsGeneralMethods.ReturnIDSQL("INSERT INTO [eaLocation] ([SiteID], [LocationName], [LocationDescription], [LocationNotes], [LocationIsActive], [LocationGuid], [SRMLcID], [SRMLcCode], [SRMAreaNo], [SRMXKO], [SRMYKO], [SRMZKO], [SRMSide]) " & _
                                                                 "VALUES (@SiteID, @LocationName, @LocationDescription, @LocationNotes, @LocationIsActive, @LocationGuid, @SRMLcID, @SRMLcCode, @SRMAreaNo, @SRMXKO, @SRMYKO, @SRMZKO, @SRMSide); SELECT @@Identity", _
@@ -23,6 +24,15 @@ Partial Friend NotInheritable Class clseaLocation
         Catch ex As Exception
             Throw New ApplicationException("clseaLocation.Insert: Error inserting data into table ""eaLocation"": " & ex.Message, ex)
         End Try
+    End Function
+
+    ''' <summary>
+    ''' The LocationID of the site's location for one carrier (its SRMLcID), 0 when there is none.
+    ''' </summary>
+    Friend Shared Function GetID(ByVal lngSiteID As Long, ByVal intSRMLcID As Integer) As Long
+        Dim objID As Object = clsGeneralMethods.ReturnIDSQL("SELECT TOP 1 [LocationID] FROM [eaLocation] WHERE [SiteID] = @SiteID AND [SRMLcID] = @SRMLcID ORDER BY [LocationID]", _
+                                                            New SqlParameter("@SiteID", lngSiteID), New SqlParameter("@SRMLcID", intSRMLcID))
+        Return If(objID Is Nothing, 0, CLng(objID))
     End Function
 
     ''' <summary>

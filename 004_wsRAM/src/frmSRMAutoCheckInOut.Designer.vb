@@ -26,13 +26,15 @@ Partial Class frmSRMAutoCheckInOut
         Me.btnCheckOut = New System.Windows.Forms.Button()
         Me.btnCheckIn = New System.Windows.Forms.Button()
         Me.btnClose = New System.Windows.Forms.Button()
+        Me.pnlScreen = New System.Windows.Forms.Panel()
+        Me.bgwSync = New System.ComponentModel.BackgroundWorker()
         Me.SuspendLayout()
         '
         'lblOption
         '
         Me.lblOption.Location = New System.Drawing.Point(12, 12)
         Me.lblOption.Name = "lblOption"
-        Me.lblOption.Size = New System.Drawing.Size(476, 40)
+        Me.lblOption.Size = New System.Drawing.Size(1116, 40)
         Me.lblOption.TabIndex = 0
         Me.lblOption.Text = "Select Check Out or Check In"
         Me.lblOption.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Bold)
@@ -61,17 +63,29 @@ Partial Class frmSRMAutoCheckInOut
         Me.btnClose.TabIndex = 3
         Me.btnClose.Text = "Close"
         '
+        'pnlScreen
+        '
+        Me.pnlScreen.Location = New System.Drawing.Point(4, 170)
+        Me.pnlScreen.Name = "pnlScreen"
+        Me.pnlScreen.Size = New System.Drawing.Size(1132, 659)
+        Me.pnlScreen.TabIndex = 4
+        '
+        'bgwSync
+        '
+        Me.bgwSync.WorkerReportsProgress = True
+        '
         'frmSRMAutoCheckInOut
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(500, 170)
+        Me.ClientSize = New System.Drawing.Size(1140, 833)
+        Me.Controls.Add(Me.pnlScreen)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.btnCheckIn)
         Me.Controls.Add(Me.btnCheckOut)
         Me.Controls.Add(Me.lblOption)
         Me.Name = "frmSRMAutoCheckInOut"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Check In / Check Out"
         Me.ResumeLayout(False)
         Me.PerformLayout()
@@ -82,4 +96,6 @@ Partial Class frmSRMAutoCheckInOut
     Friend WithEvents btnCheckOut As System.Windows.Forms.Button
     Friend WithEvents btnCheckIn As System.Windows.Forms.Button
     Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents pnlScreen As System.Windows.Forms.Panel
+    Friend WithEvents bgwSync As System.ComponentModel.BackgroundWorker
 End Class

@@ -79,13 +79,16 @@ Public Class frmSRMCheckIn
                 Settings.SaveSettings()
 
                 Application.Restart()
+                Exit Sub
             ElseIf LCase(strBarcode) = LCase(strPasswordScannerSel) Then ' << scanner selection
                 Dim frmScanner As New frmScannerSelect
                 frmScanner.ShowDialog()
 
                 Application.Restart()
+                Exit Sub
             ElseIf LCase(strBarcode) = LCase(strPasswordExit) Then ' << exit
                 Application.Exit()
+                Exit Sub
             End If
 
             ' The scanner stays unloaded while this item is processed. The Finally block reloads
