@@ -28,9 +28,9 @@ Module StartJobs
             mdlStartUp.Settings.Scanner = "Set"
             mdlStartUp.Settings.Scanner1 = "-"
             mdlStartUp.Settings.Scanner2 = "-"
-            If m_strJob = "KioskCheckOut" Then mdlStartUp.Settings.Mode = "1"
+            If m_strJob <> "ModeSwitch" Then mdlStartUp.Settings.Mode = "1"
             ' The kiosk's site, as an earlier run's Select Default Site saved it.
-            If m_strJob = "KioskCheckOut" Then mdlStartUp.Settings.DefaultRegion = "North" : mdlStartUp.Settings.DefaultZone = "Z1" : mdlStartUp.Settings.DefaultSite = "Depot"
+            If m_strJob <> "ModeSwitch" Then mdlStartUp.Settings.DefaultRegion = "North" : mdlStartUp.Settings.DefaultZone = "Z1" : mdlStartUp.Settings.DefaultSite = "Depot"
             mdlStartUp.Settings.SaveSettings()
         End If
         Add("START mode " & mdlStartUp.Settings.Mode)
@@ -62,7 +62,7 @@ Module StartJobs
     Private Sub Watch(ByVal sender As Object, ByVal e As EventArgs)
         Dim blnInLoad As Boolean = New Diagnostics.StackTrace().GetFrames().Any(Function(f) f.GetMethod().Name = "OnLoad")
         For Each frmOpen As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso Not m_setSeen.Contains(f)).ToList()
-            If blnInLoad AndAlso (frmOpen.Name = "frmMainParent" OrElse frmOpen.Name = "frmAuto_Job_Emp_Item") Then Continue For
+            If blnInLoad AndAlso (frmOpen.Name = "frmMainParent" OrElse frmOpen.Name = "frmAuto_Job_Emp_Item" OrElse frmOpen.Name = "frmSRMAutoCheckInOut") Then Continue For
             m_setSeen.Add(frmOpen)
             Dim frmWork As Form = frmOpen
             Select Case frmOpen.Name
@@ -75,11 +75,17 @@ Module StartJobs
                     Dim dgEmployees As UltraGrid = CType(FindControl(frmOpen, "dg"), UltraGrid)
                     dgEmployees.ActiveRow = dgEmployees.Rows.Cast(Of UltraGridRow)().First(Function(r) CStr(r.Cells("ContactCode").Value) = m_astrValues(1))
                     CType(FindControl(frmOpen, "btnSelect"), Button).PerformClick()
-                Case "frmMainParent", "frmAuto_Job_Emp_Item"
+                Case "frmMainParent", "frmAuto_Job_Emp_Item", "frmSRMAutoCheckInOut"
                     frmOpen.BeginInvoke(New MethodInvoker(Sub() Work(frmWork)))
+                Case "frmSRMCheckOut", "frmSRMCheckIn"
+                    ' The SRM store's screens inside its start screen
+                Case "frmQuantityKeyboardNumeric"
+                    FindControl(frmOpen, "txtQuantity").Text = m_astrValues(2)
+                    CType(FindControl(frmOpen, "btnEnter"), Button).PerformClick()
                 Case Else
                     Add("DIALOG " & frmOpen.Text & DialogMessage(frmOpen))
-                    frmOpen.Close()
+                    ' The SRM check-in's "Are you sure you want to submit it?" (Move Pallet to Rack) is answered Yes
+                    If frmOpen.Text = "Confirmation" Then FindButton(frmOpen, "Yes").PerformClick() Else frmOpen.Close()
             End Select
         Next
     End Sub
@@ -111,6 +117,23 @@ Module StartJobs
                     Scan(frmStart, m_astrValues(3))
                     CType(FindControl(frmStart, "btnLogOff"), Button).PerformClick()
                     frmStart.Close()
+                Case "SrmStore"
+                    ' Values: employee badge, an item on the right conveyor's pallet, its quantity, an item not
+                    ' on it. Once the goods are copied: check out, check in (Move Pallet to Rack), change mode;
+                    ' the main window after the restart: the end.
+                    If Not TypeOf frmStart Is frmSRMAutoCheckInOut Then frmStart.Close() : Exit Sub
+                    WaitFor(Function() FindControl(frmStart, "btnCheckOut").Enabled, 60)
+                    CType(FindControl(frmStart, "btnCheckOut"), Button).PerformClick()
+                    WaitFor(Function() CType(FindControl(frmStart, "dgMain"), UltraGrid).Rows.Count > 0)
+                    For Each strCode As String In {m_astrValues(0), m_astrValues(1), m_astrValues(3)}
+                        Scan(frmStart, strCode)
+                    Next
+                    CType(FindControl(frmStart, "btnCheckIn"), Button).PerformClick()
+                    Dim frmCheckIn As Control = FindControl(frmStart, "pnlScreen").Controls(0)
+                    WaitFor(Function() CType(FindControl(frmCheckIn, "dgMain"), UltraGrid).Rows.Count > 0)
+                    Dim btnMove As Button = CType(FindControl(frmCheckIn, "btnCheckIn"), Button)
+                    btnMove.PerformClick()
+                    Scan(frmStart, "changemode")
             End Select
         Catch ex As Exception
             Add("ERROR " & ex.ToString().Replace(vbLf, " "))
