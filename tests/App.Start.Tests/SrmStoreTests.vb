@@ -47,7 +47,7 @@ Public Class SrmStoreTests
             Assert.Equal({"DIALOG Error The item 003 does not belong to this Pallet!", "DIALOG Confirmation Are you sure you want to submit it?"}, astrLines.Where(Function(s) s.StartsWith("DIALOG")).ToArray())
             Using scConnection As New SqlConnection(m_fixture.ConnectionString)
                 scConnection.Open()
-                Using scCommand As New SqlCommand("SELECT COUNT(*) FROM eaLocation INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID WHERE SiteName = 'Depot' AND SRMLcID IN (1, 2)", scConnection)
+                Using scCommand As New SqlCommand("SELECT COUNT(*) FROM eaLocation INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID WHERE SiteName = 'Depot' AND LocationName LIKE 'Pallet P-0_' AND SRMLcID IN (1, 2)", scConnection)
                     Assert.True(2 = CInt(scCommand.ExecuteScalar()), strWhy)
                     scCommand.CommandText = "SELECT InventoryInStockQty FROM iInventory INNER JOIN eaAsset ON iInventory.AssetID = eaAsset.AssetID WHERE AssetNo = '002'"
                     Assert.True(17 = CInt(scCommand.ExecuteScalar()), strWhy)
