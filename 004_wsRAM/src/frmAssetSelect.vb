@@ -186,7 +186,7 @@ Public Class frmAssetSelect
                     gAssetID = 0
                     gSiteID = 0
                     gLocationID = 0
-                    gDeptCode = ""
+                    gDeptCode = Nothing
                     gSerialNo = ""
                     gAssetNo = ""
                     gAssetTypeCode = ""

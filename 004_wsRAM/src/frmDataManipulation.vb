@@ -529,7 +529,7 @@ Public Class frmDataManipulation
             gLocationID = 0
             gAssetDescription = ""
             gSerialNo = ""
-            gDeptCode = ""
+            gDeptCode = Nothing
             gDepartmentID = 0
             PopulateAsset()
         Catch ex As Exception

@@ -20,7 +20,7 @@ Module AssetJobs
     Private m_fnDialog As Func(Of Form, Boolean)
     Private m_subWork As Action(Of Form)
     ''' <summary>The job's own windows (by name), left open by the watch.</summary>
-    Private m_astrOwnDialogs() As String = {"frmAssetEdit", "frmInventoryEdit", "frmAssetTypeSelect", "frmRegionSelect", "frmZoneSelect", "frmSiteSelect", "frmLocationSelect", "frmLocationEdit"}
+    Private m_astrOwnDialogs() As String = {"frmAssetEdit", "frmInventoryEdit", "frmAssetTypeSelect", "frmRegionSelect", "frmZoneSelect", "frmSiteSelect", "frmLocationSelect", "frmLocationEdit", "frmAssetSelect"}
     ''' <summary>The dialogs the job works (by name or title) once they have shown, each once.</summary>
     Private m_dicDialogWork As New Dictionary(Of String, Action(Of Form))
     ''' <summary>Works the window of this name (a picker, or the picker's Add window) once it opens.</summary>
@@ -63,6 +63,7 @@ Module AssetJobs
                     Case "ReopenSchedule" : ReopenSchedule(frmMain, astrValues)
                     Case "AddLocations" : AddLocations(frmMain, astrValues)
                     Case "AddAfterEmployeeReport" : EmployeeReport(frmMain) : AddAsset(frmMain, astrValues)
+                    Case "AddThroughAssetPicker" : AddThroughAssetPicker(frmMain, astrValues)
                     Case "EditConsumable" : EditConsumable(frmMain, astrValues)
                     Case "CheckOut" : CheckOut(frmMain, astrValues)
                     Case "CheckIn" : CheckIn(frmMain, astrValues)
@@ -99,7 +100,31 @@ Module AssetJobs
         Dim tnRoot As TreeNode = CType(FindControl(frmView, "tvLocationMenu"), TreeView).Nodes(0)
         Add("TREE " & tnRoot.Text & "\" & tnRoot.Nodes(0).Text)
         m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
-        m_subWork = Sub(frmEdit As Form)
+        m_subWork = NewAssetWork(astrValues)
+        ClickItem(frmView, "UltraExplorerBar1", Nothing, "Add")
+    End Sub
+
+    ''' <summary>
+    ''' Reports, "Bookings Report": its asset "..." opens the asset picker, whose "Add" opens the asset
+    ''' editor, worked as in AddAsset; then the picker is closed. Values: asset number, location.
+    ''' </summary>
+    Private Sub AddThroughAssetPicker(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        ClickItem(frmMain, "UltraExplorerBar1", "Reports", "Bookings Report")
+        Dim frmReport As Form = frmMain.ActiveMdiChild
+        m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
+        m_subWork = NewAssetWork(astrValues)
+        m_strPicker = "frmAssetSelect"
+        m_subPicker = Sub(frmPicker As Form)
+                          ClickItem(frmPicker, "UltraExplorerBar1", Nothing, "Add")
+                          frmPicker.Close()
+                      End Sub
+        CType(FindControl(frmReport, "btnAsset"), Button).PerformClick()
+        frmReport.Close()
+    End Sub
+
+    ''' <summary>The new asset's editor worked as in AddAsset: filled, its boxes printed, saved.</summary>
+    Private Function NewAssetWork(ByVal astrValues() As String) As Action(Of Form)
+        Return Sub(frmEdit As Form)
                         FindControl(frmEdit, "txtAssetNo").Text = astrValues(0)
                         PickThrough(frmEdit, "btnAssetType", "frmAssetTypeSelect", "Drill")
                         PickThrough(frmEdit, "btnRegion", "frmRegionSelect", "North")
@@ -113,8 +138,7 @@ Module AssetJobs
                         Add("SAVED " & frmEdit.Name)
                         frmEdit.Close()
                     End Sub
-        ClickItem(frmView, "UltraExplorerBar1", Nothing, "Add")
-    End Sub
+    End Function
 
     ''' <summary>
     ''' List Assets, "Edit" on the asset's row: picks Smith from Assigned To and the department with its

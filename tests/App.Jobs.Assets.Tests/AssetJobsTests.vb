@@ -215,6 +215,17 @@ Public Class AssetJobsTests
         Assert.True("Store" = CStr(AssetValue("LocationName", "R-1")), String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog))
     End Sub
 
+    ''' <summary>
+    ''' The asset picker's "Add" (here from the Bookings Report's asset "...") opens the asset editor
+    ''' and the asset is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub AssetPicker_AddSavesTheAsset()
+        Dim lngLog As Long = LastLogId()
+        Dim astrLines() As String = m_db.RunJob("AddThroughAssetPicker", "P-1", "Store")
+        Assert.True("Store" = CStr(AssetValue("LocationName", "P-1")), String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog))
+    End Sub
+
     <Fact>
     Public Sub CheckOut_RecordsTheTransactionAndMarksTheAssetOut()
         m_db.AddAsset("O-1", "Store")
