@@ -24,7 +24,7 @@ Public Class frmReportEmployee
             Dim dsSalesgroup As DataSet = clsDatabaseFunctions.DepartmentGetDataset("")
             cbDeptCode.DataSource = dsSalesgroup
 
-            cbDeptCode.ValueMember = "DepartmentID"
+            cbDeptCode.ValueMember = "DepartmentCode"
             cbDeptCode.DisplayMember = "DepartmentName"
             cbDeptCode.DataBind()
 
@@ -61,9 +61,8 @@ Public Class frmReportEmployee
             ' Open.
             Select Case Item
                 Case "Open"
-                    ' The display text, not the DepartmentID value, is stored; with nothing picked
-                    ' it is empty, as the filter label allows.
-                    gDeptCode = cbDeptCode.Text
+                    ' The picked department's code; with nothing picked it is empty (all departments).
+                    gDeptCode = cbDeptCode.Value
                     Dim f As New frmReportsViewer("")
                     f.ShowDialog()
 

@@ -25,7 +25,7 @@ Public Class ReportItemsTests
     <InlineData("Asset Report", "Assets", "A-100", "A-200", "A-400")>
     <InlineData("Asset Type Report", "Asset Type", "Drill", "Gloves")>
     <InlineData("Customers Report", "Customers", "Acme Builders|1 Main St")>
-    <InlineData("Employee Report", "Employee", "Jane|Smith")>
+    <InlineData("Employee Report", "Employee", "Jane|Smith", "Tom|Brown")>
     <InlineData("Location Report", "Location", "Main depot|Back yard", "Main depot|Store room")>
     <InlineData("Consumable Report", "Consumables", "C-500|40")>
     <InlineData("Transaction Consumable Report", "Consumable Transaction", "C-500|Check Out", "C-500|Check Out")>
@@ -55,12 +55,20 @@ Public Class ReportItemsTests
     End Sub
 
     ''' <summary>
+    ''' A department picked (by its name; the query takes its code): only its employees are listed.
+    ''' </summary>
+    <Fact>
+    Public Sub EmployeeReport_ListsThePickedDepartmentOnly()
+        Assert.Equal({"TITLE Employee", "ROW Tom|Brown", "COMPANY Head Office"}, m_run.Lines("Employee Report cbDeptCode:Warehouse"))
+    End Sub
+
+    ''' <summary>
     ''' Consumable usage by department: the quantities at the head of the check-out comments
     ''' ("n Item(s)") of one consumable are summed, today's only (the screen's dates).
     ''' </summary>
     <Fact>
     Public Sub ConsumableUsage_SumsTheQuantitiesOfTheDepartment()
-        Assert.Equal({"TITLE Consumable Usage", "ROW Operations|C-500|5", "COMPANY Head Office"}, m_run.Lines("Consumable Usage"))
+        Assert.Equal({"TITLE Consumable Usage", "ROW Operations|C-500|5", "COMPANY Head Office"}, m_run.Lines("Consumable Usage cmbDepartment:Operations"))
     End Sub
 
     ''' <summary>
@@ -69,7 +77,7 @@ Public Class ReportItemsTests
     ''' </summary>
     <Fact>
     Public Sub NoneUsage_ExcelSavesTheUnusedAssets()
-        Assert.Equal({"SAVED " & Path.GetFileName(m_run.ExcelFile)}, m_run.Lines("None Usage Report"))
+        Assert.Equal({"SAVED " & Path.GetFileName(m_run.ExcelFile)}, m_run.Lines("None Usage Report cmbSalute:3 Months"))
         Dim strSheet As String = ""
         Using zaBook As ZipArchive = ZipFile.OpenRead(m_run.ExcelFile)
             For Each zeEntry As ZipArchiveEntry In zaBook.Entries.Where(Function(z) z.FullName.StartsWith("xl/"))
@@ -102,6 +110,7 @@ Public Class ReportItemsRun
         "Asset Type Report=AssetTypeName",
         "Customers Report=CompanyName,AddressLine1",
         "Employee Report=ContactFirstName,ContactLastName",
+        "Employee Report=ContactFirstName,ContactLastName=Open=cbDeptCode:Warehouse",
         "Location Report=SiteDescription,LocationDescription",
         "Consumable Report=AssetNo,InventoryInStockQty",
         "Transaction Consumable Report=AssetNo,TransactionTypeDescription",
@@ -161,7 +170,7 @@ Public Class ReportItemsRun
 
     ''' <summary>
     ''' One region, zone, site and two locations; a tool type and a consumable type of one supplier;
-    ''' A-100 out to employee Jane, A-200 out to customer Acme and back, A-300 disposed, consumable
+    ''' A-100 out to employee Jane (Operations; Tom in Warehouse), A-200 out to customer Acme and back, A-300 disposed, consumable
     ''' C-500 taken twice today, A-400 last moved four months ago; a maintenance, a booking, a returned
     ''' temporary asset.
     ''' </summary>
@@ -177,13 +186,13 @@ Public Class ReportItemsRun
             "INSERT INTO eaZone (RegionID, ZoneName, ZoneIsActive) VALUES (1, N'Zone 1', 1)",
             "INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID) VALUES (N'Depot', N'Main depot', 1, 1)",
             "INSERT INTO eaLocation (SiteID, LocationName, LocationDescription, LocationIsActive) VALUES (1, N'Store', N'Store room', 1), (1, N'Yard', N'Back yard', 1)",
-            "INSERT INTO xDepartment (DepartmentCode, DepartmentName) VALUES (N'OPS', N'Operations')",
+            "INSERT INTO xDepartment (DepartmentCode, DepartmentName) VALUES (N'OPS', N'Operations'), (N'WH', N'Warehouse')",
             "INSERT INTO eaAssetCategory (AssetCategoryDescription, AssetCategoryIsActive) VALUES (N'Power Tools', 1)",
             "INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetCategoryID, CompanyID, AssetTypeIsActive) VALUES (N'Drill', N'Cordless drill', 1, 3, 1), (N'Gloves', N'Work gloves', 1, 3, 1)",
             "INSERT INTO eaAsset (AssetNo, AssetSerialNo, AssetItemBarCode, AssetTypeID, LocationID, DepartmentID, ConditionID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, AssetDueBackDate) VALUES " &
                 "(N'A-100', N'', N'', 1, 1, 1, 1, 0, 0, 1, @InFiveDays), (N'A-200', N'', N'', 1, 2, 1, 1, 0, 0, 0, NULL), (N'C-500', N'', N'', 2, 1, 1, 1, 1, 0, 0, NULL), (N'A-300', N'', N'', 1, 1, 1, 1, 0, 1, 0, NULL), (N'A-400', N'', N'', 1, 2, 1, 1, 0, 0, 0, NULL)",
             "INSERT INTO iInventory (AssetID, LocationID, InventoryInStockQty, InventoryMinStockQty, InventoryCost, InventoryUnit) VALUES (3, 1, 40, 10, 2.5, N'pair')",
-            "INSERT INTO xContacts (ContactCode, ContactFirstName, ContactLastName, ContactIsActive, CompanyID, DepartmentID, ContactIsEmployee) VALUES (N'E1', N'Jane', N'Smith', 1, 1, 1, 1), (N'K1', N'Bob', N'Client', 1, 2, 1, 0)",
+            "INSERT INTO xContacts (ContactCode, ContactFirstName, ContactLastName, ContactIsActive, CompanyID, DepartmentID, ContactIsEmployee) VALUES (N'E1', N'Jane', N'Smith', 1, 1, 1, 1), (N'K1', N'Bob', N'Client', 1, 2, 1, 0), (N'E2', N'Tom', N'Brown', 1, 1, 2, 1)",
             "INSERT INTO eaTransaction (TransactionDate, AssetID, UserID, TransactionComments, TransactionTypeID, ContactID, TransactionLocationFromID, TransactionLocationToID, TransactionAssignedType, TransactionIsCurrent, ReasonID) VALUES " &
                 "(@TwoDaysAgo, 1, 1, N'out to Jane', 3, 1, 1, NULL, N'Employee', 1, NULL), " &
                 "(@ThreeDaysAgo, 2, 1, N'out to Acme', 3, 2, 2, NULL, N'Customer', 0, NULL), " &

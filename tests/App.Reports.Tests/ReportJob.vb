@@ -9,7 +9,7 @@ Imports CrystalDecisions.Windows.Forms
 ''' window, clicks each item of its "Reports" group, then the action ("Open" unless given) on the
 ''' report screen that opened, and reads frmReportsViewer's report.
 ''' Arguments: the connection string, then one "Item=Column,Column[=Action[=control:value;...]]" per item.
-''' Prints "ITEM item" before each item's lines, then the viewer's "TITLE title", "ROW value|value" per report row (the named
+''' Prints "ITEM item" (and its input, if any) before each item's lines, then the viewer's "TITLE title", "ROW value|value" per report row (the named
 ''' columns), "COMPANY name", "SAVED file" for a file the action saved, and "DIALOG text" for any other window.
 ''' </summary>
 Module ReportJob
@@ -46,7 +46,7 @@ Module ReportJob
 
                 For Each strItem As String In astrItems
                     Dim astrParts() As String = strItem.Split("="c)
-                    Add(lstOut, "ITEM " & astrParts(0))
+                    Add(lstOut, "ITEM " & astrParts(0) & If(astrParts.Length > 3, " " & astrParts(3), ""))
                     m_astrColumns = astrParts(1).Split(","c)
                     ' The item by its key (the main window renames some items, e.g. "Location Report").
                     Dim ebiItem = frmMain.UltraExplorerBar1.Groups("Reports").Items(astrParts(0))
@@ -140,9 +140,15 @@ Module ReportJob
     End Function
 
     ''' <summary>
-    ''' Sets the control's Value (its most derived one: combos and calendars), as picking it does.
+    ''' Picks the combo's entry showing the text, else sets the control's Value (its most derived one:
+    ''' combos and calendars), as picking it does.
     ''' </summary>
     Private Sub SetValue(ByVal ctlInput As Control, ByVal strValue As String)
+        Dim cbInput As ComboBox = TryCast(ctlInput, ComboBox)
+        If cbInput IsNot Nothing AndAlso cbInput.FindStringExact(strValue) >= 0 Then
+            cbInput.SelectedIndex = cbInput.FindStringExact(strValue)
+            Return
+        End If
         Dim tyControl As Type = ctlInput.GetType()
         Do
             Dim piValue As PropertyInfo = tyControl.GetProperty("Value", BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
