@@ -62,9 +62,9 @@ Partial Public Class frmAuto_Job_Emp_Item
 
     Private Sub frmAuto_Job_Emp_Item_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         If e.KeyCode = Keys.F1 Then
-            Display(True)
+            btncheckIn_Click(sender, e)
         ElseIf e.KeyCode = Keys.F2 Then
-            Display(False)
+            btnCheckOut_Click(sender, e)
         End If
     End Sub
 

@@ -108,7 +108,7 @@ Module StartJobs
                 Case "KioskCheckOut"
                     ' Values: job number, employee code, two asset numbers. The job from the list, the
                     ' employee from the chooser, the assets typed in to check out, then in, then Log Off.
-                    ' F1 and F2 pressed in the scan box: the check-in view, then the check-out view.
+                    ' F1 and F2 pressed in the scan box: check in, then check out; F1 again to check in.
                     For Each kKey As Keys In {Keys.F1, Keys.F2}
                         PressKey(FindControl(frmStart, "txtAsset"), kKey)
                         Add("VIEW " & FindControl(frmStart, "lblOption").Text)
@@ -118,7 +118,7 @@ Module StartJobs
                     CType(FindControl(frmStart, "btnAssignedTo"), Button).PerformClick()
                     Scan(frmStart, m_astrValues(2))
                     Scan(frmStart, m_astrValues(3))
-                    CType(FindControl(frmStart, "btncheckIn"), Button).PerformClick()
+                    PressKey(FindControl(frmStart, "txtAsset"), Keys.F1)
                     Scan(frmStart, m_astrValues(2))
                     Scan(frmStart, m_astrValues(3))
                     CType(FindControl(frmStart, "btnLogOff"), Button).PerformClick()
