@@ -71,6 +71,7 @@ Public Class frmLocationSelect
               End If
             Case "Add"
               gLocationID = 0
+              gLocationName = ""
               Dim f As New frmLocationEdit
               f.ShowDialog()
               ' The grid is reloaded after the edit form closes, so a location added there is

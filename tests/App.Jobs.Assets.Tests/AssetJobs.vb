@@ -61,8 +61,8 @@ Module AssetJobs
                     Case "AddConsumable" : AddConsumable(frmMain, astrValues)
                     Case "EditSchedule" : EditSchedule(frmMain, astrValues)
                     Case "ReopenSchedule" : ReopenSchedule(frmMain, astrValues)
-                    Case "AddLocations" : AddLocations(frmMain, astrValues)
-                    Case "AddAfterEmployeeReport" : EmployeeReport(frmMain) : AddAsset(frmMain, astrValues)
+                    Case "AddLocations" : OpenReport(frmMain, "Asset Checked Out") : AddLocations(frmMain, astrValues)
+                    Case "AddAfterEmployeeReport" : OpenReport(frmMain, "Employee Report") : AddAsset(frmMain, astrValues)
                     Case "AddThroughAssetPicker" : AddThroughAssetPicker(frmMain, astrValues)
                     Case "EditConsumable" : EditConsumable(frmMain, astrValues)
                     Case "CheckOut" : CheckOut(frmMain, astrValues)
@@ -254,6 +254,7 @@ Module AssetJobs
     End Sub
 
     ''' <summary>
+    ''' After the Asset Checked Out report (which leaves its location filter in gLocationName),
     ''' List Assets, "Add": after region, zone and site, adds each location through the location
     ''' picker's "Add" (printing "SHOWN" and the name its editor opens with) and picks it.
     ''' Values: location names.
@@ -274,11 +275,11 @@ Module AssetJobs
     End Sub
 
     ''' <summary>
-    ''' Reports, "Employee Report": "Open" with no department chosen (the viewer is closed), then
-    ''' the report screen closed.
+    ''' Reports, this report: "Open" with nothing chosen (the viewer is closed), then the report
+    ''' screen closed.
     ''' </summary>
-    Private Sub EmployeeReport(ByVal frmMain As frmMainParent)
-        ClickItem(frmMain, "UltraExplorerBar1", "Reports", "Employee Report")
+    Private Sub OpenReport(ByVal frmMain As frmMainParent, ByVal strReport As String)
+        ClickItem(frmMain, "UltraExplorerBar1", "Reports", strReport)
         Dim frmReport As Form = frmMain.ActiveMdiChild
         ClickItem(frmReport, "UltraExplorerBar1", Nothing, "Open")
         frmReport.Close()

@@ -194,8 +194,8 @@ Public Class AssetJobsTests
     End Sub
 
     ''' <summary>
-    ''' Two locations added one after the other through the asset editor's location picker: each
-    ''' opens with an empty name, and each is saved once.
+    ''' After Reports > Asset Checked Out > Open, two locations added one after the other through the
+    ''' asset editor's location picker: each opens with an empty name, and each is saved once.
     ''' </summary>
     <Fact>
     Public Sub ListAssets_EachLocationAddedThroughThePickerOpensEmpty()
