@@ -132,10 +132,9 @@ Public Class frmSRMCheckIn
                                     With dtNewInventory.Rows.Item(0)
                                         lngNewInventoryID = .Item("InventoryID")
                                         lngAssetID = .Item("AssetID")
-                                        ' CType to Integer rounds to the nearest even number, so
-                                        ' 2.5 becomes 2. If this call throws, the box update below
-                                        ' is skipped.
-                                        doCheckInConsumables(lngLocationToID, lngNewInventoryID, lngAssetID, CType(sngScanned, Integer))
+                                        ' The amount just entered, not the running total. If this
+                                        ' call throws, the box update below is skipped.
+                                        doCheckInConsumables(lngLocationToID, lngNewInventoryID, lngAssetID, frmQtyKeyboard.Quantity)
                                         ' The box quantity becomes in-stock plus scanned, e.g. 10
                                         ' + 5 = 15. number_goods in the grid row is not changed
                                         ' here.

@@ -148,9 +148,9 @@ Public Class frmSRMCheckOut
                                 lngInventoryId = rowAssets("InventoryID")
                                 lngAssetId = rowAssets("AssetID")
 
-                                ' The quantity passed is the row's running scanned total, 5 in the
-                                ' example above, not only the amount just entered.
-                                doCheckOutConsumables(lngLocationToId, lngInventoryId, lngAssetId, Convert.ToInt32(decNumScanned))
+                                ' The quantity passed is the amount just entered, 1 in the example
+                                ' above, not the row's running scanned total.
+                                doCheckOutConsumables(lngLocationToId, lngInventoryId, lngAssetId, frmQty.Quantity)
                                 rowAssets = Nothing
                             End If
 
