@@ -16,7 +16,7 @@ Public Class SrmStoreTests
     End Sub
 
     <Fact>
-    Public Sub SrmStore_CopiesTheGoodsChecksOutFromTheRightPalletChecksInOnTheLeftAndChangesMode()
+    Public Sub SrmStore_CopiesTheGoodsChecksOutTwiceFromTheRightPalletPullsFromTheRackChecksInTwiceOnTheLeftAndChangesMode()
         Dim strFolder As String = Path.Combine(Path.GetTempPath(), "app-srm-tests-" & Guid.NewGuid().ToString("N"))
         Dim strPgBin As String = Directory.GetDirectories("/usr/lib/postgresql").Max() & "/bin/"
         Dim intPort As Integer = FreePort()
@@ -39,25 +39,31 @@ Public Class SrmStoreTests
                               New SqlParameter("@Value", "Driver={PostgreSQL Unicode};Server=127.0.0.1;Database=srm;Port=" & intPort & ";sslmode=disable;readonly=0;protocol=7.4;uid=postgres;password=x;"))
 
             ' The goods are numbered as copied (by carrier, then name): 001 drill, 002 gloves on P-01, 003 hat on P-02.
+            ' 3 gloves out twice, 3 hats in twice; the gloves pulled from the rack.
             Dim strSettings As String = Nothing
-            Dim astrLines() As String = m_fixture.RunStart(strSettings, "SrmStore", "B100", "002", "3", "003")
+            Dim astrLines() As String = m_fixture.RunStart(strSettings, "SrmStore", "B100", "002", "3", "003", "Gloves")
             Dim strWhy As String = String.Join(vbLf, astrLines)
             Assert.True({"START mode 1", "LOGIN", "OPENED frmSRMAutoCheckInOut", "START mode 0", "LOGIN", "OPENED frmMainParent"}.SequenceEqual(
                         astrLines.Where(Function(s) s.StartsWith("START") OrElse s.StartsWith("LOGIN") OrElse s.StartsWith("OPENED"))), strWhy)
-            Assert.Equal({"DIALOG Error The item 003 does not belong to this Pallet!", "DIALOG Confirmation Are you sure you want to submit it?"}, astrLines.Where(Function(s) s.StartsWith("DIALOG")).ToArray())
+            Assert.Equal({"DIALOG Error The item 003 does not belong to this Pallet!", "SEARCH Pallet P-01", "DIALOG Confirmation Are you sure you want to submit it?"},
+                         astrLines.Where(Function(s) s.StartsWith("DIALOG") OrElse s.StartsWith("SEARCH")).ToArray())
             Using scConnection As New SqlConnection(m_fixture.ConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand("SELECT COUNT(*) FROM eaLocation INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID WHERE SiteName = 'Depot' AND LocationName LIKE 'Pallet P-0_' AND SRMLcID IN (1, 2)", scConnection)
                     Assert.True(2 = CInt(scCommand.ExecuteScalar()), strWhy)
                     scCommand.CommandText = "SELECT InventoryInStockQty FROM iInventory INNER JOIN eaAsset ON iInventory.AssetID = eaAsset.AssetID WHERE AssetNo = '002'"
-                    Assert.True(17 = CInt(scCommand.ExecuteScalar()), strWhy)
+                    Assert.True(14 = CInt(scCommand.ExecuteScalar()), strWhy)
+                    scCommand.CommandText = scCommand.CommandText.Replace("'002'", "'003'")
+                    Assert.True(12 = CInt(scCommand.ExecuteScalar()), strWhy)
                     scCommand.CommandText = "SELECT COUNT(*) FROM eaTransaction INNER JOIN eaAsset ON eaTransaction.AssetID = eaAsset.AssetID INNER JOIN xContacts ON eaTransaction.ContactID = xContacts.ContactID " &
                                             "WHERE AssetNo = '002' AND TransactionTypeID = 3 AND ContactCode = 'B100'"
-                    Assert.True(1 = CInt(scCommand.ExecuteScalar()), strWhy)
+                    Assert.True(2 = CInt(scCommand.ExecuteScalar()), strWhy)
                 End Using
             End Using
-            ' The SRM boxes: 3 gloves fewer; the left pallet sent back to the rack.
-            Assert.Equal("17.00|false", Psql(intPort, "srm", "-tAc ""SELECT (SELECT number_goods FROM box WHERE id_good = 2) || '|' || (SELECT lock_new_target FROM lc WHERE id_lc = 2)::text"""))
+            ' The SRM boxes as the program's stock, also after the reloads; the gloves' carrier ordered to
+            ' conveyor 1; the left pallet sent back to the rack.
+            Assert.Equal("14.00|12.00|1 1|false", Psql(intPort, "srm", "-tAc ""SELECT (SELECT string_agg(number_goods::text, '|' ORDER BY id_good) FROM box WHERE id_good IN (2, 3)) || '|' || " &
+                         "(SELECT id_lc || ' ' || destconveyor FROM lc_move) || '|' || (SELECT lock_new_target FROM lc WHERE id_lc = 2)::text"""))
         Finally
             Pg(strPgBin & "pg_ctl", "-D """ & strFolder & "/data"" -m immediate stop")
             DeleteFolder(strFolder)

@@ -7,8 +7,8 @@ Imports Infragistics.Win.UltraWinGrid
 ''' Arguments: the connection string, the job, the job's values. The first run writes the machine
 ''' settings (the working folder's settings file under MONO_IOMAP). Prints "> " lines: "START mode m"
 ''' for each run, "LOGIN" for each login, "OPENED name" for the window the start opened, "STATUS text"
-''' after each code typed into the kiosk's scan box, "VIEW text" after F1 and F2 in it, "DIALOG title text" for any
-''' other window (closed).
+''' after each code typed into the kiosk's scan box, "VIEW text" after F1 and F2 in it, "SEARCH carriers"
+''' for the SRM store's Pull Items From Rack, "DIALOG title text" for any other window (closed).
 ''' </summary>
 Module StartJobs
 
@@ -80,6 +80,15 @@ Module StartJobs
                     frmOpen.BeginInvoke(New MethodInvoker(Sub() Work(frmWork)))
                 Case "frmSRMCheckOut", "frmSRMCheckIn"
                     ' The SRM store's screens inside its start screen
+                Case "frmSRMSearchItems"
+                    ' Pull Items From Rack: the good searched, the carriers listed, the first row's button
+                    FindControl(frmOpen, "txtSearch").Text = m_astrValues(4)
+                    CType(FindControl(frmOpen, "btnSearch"), Button).PerformClick()
+                    Dim dgStock As UltraGrid = CType(FindControl(frmOpen, "dgMain"), UltraGrid)
+                    Add("SEARCH " & String.Join(",", dgStock.Rows.Cast(Of UltraGridRow)().Select(Function(r) CStr(r.Cells("description_lc").Value))))
+                    GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                        Invoke(dgStock, {New DataGridViewCellEventArgs(CType(dgStock, DataGridView).Columns("col1").Index, 0)})
+                    frmOpen.Close()
                 Case "frmQuantityKeyboardNumeric"
                     FindControl(frmOpen, "txtQuantity").Text = m_astrValues(2)
                     CType(FindControl(frmOpen, "btnEnter"), Button).PerformClick()
@@ -124,19 +133,26 @@ Module StartJobs
                     CType(FindControl(frmStart, "btnLogOff"), Button).PerformClick()
                     frmStart.Close()
                 Case "SrmStore"
-                    ' Values: employee badge, an item on the right conveyor's pallet, its quantity, an item not
-                    ' on it. Once the goods are copied: check out, check in (Move Pallet to Rack), change mode;
-                    ' the main window after the restart: the end.
+                    ' Values: employee badge, an item on the right conveyor's pallet, its quantity (each time), an
+                    ' item not on it (on the left one's), a good to pull from the rack. Once the goods are copied:
+                    ' check out (the item twice), the reload, Pull Items From Rack, check in (the other item twice),
+                    ' the reload, Move Pallet to Rack, change mode; the main window after the restart: the end.
                     If Not TypeOf frmStart Is frmSRMAutoCheckInOut Then frmStart.Close() : Exit Sub
                     WaitFor(Function() FindControl(frmStart, "btnCheckOut").Enabled, 60)
                     CType(FindControl(frmStart, "btnCheckOut"), Button).PerformClick()
                     WaitFor(Function() CType(FindControl(frmStart, "dgMain"), UltraGrid).Rows.Count > 0)
-                    For Each strCode As String In {m_astrValues(0), m_astrValues(1), m_astrValues(3)}
+                    For Each strCode As String In {m_astrValues(0), m_astrValues(1), m_astrValues(1), m_astrValues(3)}
                         Scan(frmStart, strCode)
                     Next
+                    Dim frmCheckOut As Control = FindControl(frmStart, "pnlScreen").Controls(0)
+                    Reload(frmCheckOut)
+                    CType(FindControl(frmCheckOut, "btnSearchItems"), Button).PerformClick()
                     CType(FindControl(frmStart, "btnCheckIn"), Button).PerformClick()
                     Dim frmCheckIn As Control = FindControl(frmStart, "pnlScreen").Controls(0)
                     WaitFor(Function() CType(FindControl(frmCheckIn, "dgMain"), UltraGrid).Rows.Count > 0)
+                    Scan(frmStart, m_astrValues(3))
+                    Scan(frmStart, m_astrValues(3))
+                    Reload(frmCheckIn)
                     Dim btnMove As Button = CType(FindControl(frmCheckIn, "btnCheckIn"), Button)
                     btnMove.PerformClick()
                     Scan(frmStart, "changemode")
@@ -155,6 +171,16 @@ Module StartJobs
         CType(FindControl(frmKiosk, "btnEnter"), Button).PerformClick()
         If frmKiosk.IsDisposed Then Exit Sub
         Add("STATUS " & FindControl(frmKiosk, "lblStatus").Text)
+    End Sub
+
+    ''' <summary>
+    ''' The SRM screen's reload, as its two timers run it each minute: the pallet marked stale, then
+    ''' the data tick (SyncItemsToSRM, the grid read again).
+    ''' </summary>
+    Private Sub Reload(ByVal frmScreen As Control)
+        For Each strTick As String In {"tmrRefreshInternal_Tick", "tmrRefreshData_Tick"}
+            frmScreen.GetType().GetMethod(strTick, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmScreen, {Nothing, EventArgs.Empty})
+        Next
     End Sub
 
     ''' <summary>
