@@ -285,8 +285,7 @@ Public Class frmSRMCheckOut
             ' ProcessBarcode.
             strCheckedOutTo = (cbCheckedOutTo.SelectedRow.Cells(0).Text + " " + cbCheckedOutTo.Text)
 
-            ' The note text uses the global g_intQuantity, not intQty.
-            strNotes = g_intQuantity & " Item(s) was Checked Out To " & strCheckedOutTo & " - On " & Format(Now, "dd/MM/yyyy HH:mm:ss") & " -" & strMessage
+            strNotes = intQty & " Item(s) was Checked Out To " & strCheckedOutTo & " - On " & Format(Now, "dd/MM/yyyy HH:mm:ss") & " -" & strMessage
             ' A negative quantity lowers stock by intQty.
             clsDatabaseFunctions.InventoryUpdateQuantity(lngCurrentInventoryID, -intQty, True)
             clseaTransaction.Insert(Now(), lngLocationToID, 0, lngAssetID, lngUserID, lngActionId, strNotes, clsDatabaseFunctions.getTransactionTypeID(3), "", "", 0, 0, "Employee", cbCheckedOutTo.Value, True, Nothing, Nothing)

@@ -56,7 +56,7 @@ Public Class SrmStoreTests
                     scCommand.CommandText = scCommand.CommandText.Replace("'002'", "'003'")
                     Assert.True(12 = CInt(scCommand.ExecuteScalar()), strWhy)
                     scCommand.CommandText = "SELECT COUNT(*) FROM eaTransaction INNER JOIN eaAsset ON eaTransaction.AssetID = eaAsset.AssetID INNER JOIN xContacts ON eaTransaction.ContactID = xContacts.ContactID " &
-                                            "WHERE AssetNo = '002' AND TransactionTypeID = 3 AND ContactCode = 'B100'"
+                                            "WHERE AssetNo = '002' AND TransactionTypeID = 3 AND ContactCode = 'B100' AND TransactionComments LIKE '3 Item(s) %'"
                     Assert.True(2 = CInt(scCommand.ExecuteScalar()), strWhy)
                 End Using
             End Using
