@@ -20,10 +20,19 @@ Partial Public Class clsDatabaseFunctions
     End Function
 
     ''' <summary>
-    ''' The locations created on the mobiles that wait to be written to eaLocation.
+    ''' The locations created on the mobiles that wait to be written to eaLocation: MobileNewLocationCode,
+    ''' SiteName, MobileNewLocationID. On failure the error is logged and the set is returned empty.
     ''' </summary>
     Public Shared Function LocationMobileGetDataset() As DataSet
-        Return clsGeneralMethods.SqlDataSet("SELECT MobileNewLocationID, MobileNewLocationCode, SiteID FROM eaMobileNewLocations ORDER BY MobileNewLocationID", "eaMobileNewLocations")
+        Try
+            Dim dstLocation As New ZenlaRix.vwLocationMobileDataSet
+            LocationMobileGetDataset = dstLocation
+            Dim dtaLocation As New ZenlaRix.vwLocationMobileDataAdapter
+
+            dtaLocation.Fill(dstLocation)
+        Catch ex As Exception
+            LogError("Error " & ex.Message)
+        End Try
     End Function
 
     ''' <summary>

@@ -1,7 +1,9 @@
 Imports System.Data.SqlClient
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Windows.Forms
 Imports Handheld
+Imports Infragistics.Win.UltraWinGrid
 Imports Valtatia.BinarySerialization
 Imports Xunit
 
@@ -93,6 +95,35 @@ Public Class ConfirmFromMobileTests
         Assert.True(CBool(m_servers.Scalar(strDb, "SELECT AssetIsCheckedOut FROM eaAsset WHERE AssetNo = N'CO-1'")))
         Assert.Equal(0, CInt(m_servers.Scalar(strDb, "SELECT (SELECT COUNT(*) FROM eaMobileMove) + (SELECT COUNT(*) FROM eaMobileCheckOut)")))
         Assert.Equal(1, CInt(m_servers.Scalar(strDb, "SELECT COUNT(*) FROM eaTransaction WHERE TransactionComments = N'Move To Plant at Bay 2 - by mobile'")))
+    End Sub
+
+    <Fact>
+    Public Sub ConfirmFromMobile_ShowsALocationMadeOnTheHandheldAndOpensItInTheLocationEditor()
+        Dim strDb As String = m_servers.ConnectionString
+        m_servers.Execute(strDb, "INSERT INTO eaSite (SiteName, SiteDescription, SiteNotes, SiteIsActive) VALUES (N'Wharf', N'', N'', 1)")
+        m_servers.Execute(strDb, "INSERT INTO eaMobileNewLocations (MobileNewLocationCode, SiteID) SELECT N'Dock 7', SiteID FROM eaSite WHERE SiteName = N'Wharf'")
+
+        Dim strName As String = Nothing, objSite As Object = Nothing
+        Using frmMain As frmMainParent = MainWindow.Open(), tmrEditor As New Timer With {.Interval = 200}
+            ClickExplorerItem(frmMain.UltraExplorerBar1, "Mobility", "Confirm From Mobile")
+            Dim dg As UltraGrid = CType(FindControl(frmMain.MdiChildren.OfType(Of frmDataManipulation)().Single(), "dgNewLocation"), UltraGrid)
+            Assert.Equal({"Dock 7", "Wharf"}, {CStr(dg.Rows(0).Cells(0).Value), CStr(dg.Rows(0).Cells(1).Value)})
+            ' The row's double-click opens the location editor (modal): what it shows, then Exit
+            AddHandler tmrEditor.Tick, Sub()
+                                           Dim frmEditor As frmLocationEdit = Application.OpenForms.OfType(Of frmLocationEdit)().FirstOrDefault()
+                                           If frmEditor Is Nothing OrElse Not frmEditor.Visible Then Exit Sub
+                                           tmrEditor.Stop()
+                                           strName = FindControl(frmEditor, "txtName").Text
+                                           objSite = CType(FindControl(frmEditor, "cmbSite"), UltraCombo).Value
+                                           CType(FindControl(frmEditor, "btnExit"), Button).PerformClick()
+                                       End Sub
+            tmrEditor.Start()
+            GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dg, {New DataGridViewCellEventArgs(0, 0)})
+            frmMain.Close()
+        End Using
+
+        Assert.Equal("Dock 7", strName)
+        Assert.Equal(CLng(m_servers.Scalar(strDb, "SELECT SiteID FROM eaSite WHERE SiteName = N'Wharf'")), CLng(objSite))
     End Sub
 
     ' A handheld's upload: its records, then the row versions it holds (none).
