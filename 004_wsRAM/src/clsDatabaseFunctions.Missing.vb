@@ -21,7 +21,7 @@ Partial Public Class clsDatabaseFunctions
 
     ''' <summary>
     ''' The locations created on the mobiles that wait to be written to eaLocation: MobileNewLocationCode,
-    ''' SiteName, MobileNewLocationID. On failure the error is logged and the set is returned empty.
+    ''' SiteName, MobileNewLocationID. On failure the error is logged and the set is returned empty or partly filled.
     ''' </summary>
     Public Shared Function LocationMobileGetDataset() As DataSet
         Try
