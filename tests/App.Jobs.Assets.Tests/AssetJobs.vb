@@ -255,14 +255,17 @@ Module AssetJobs
 
     ''' <summary>
     ''' After the Asset Checked Out report (which leaves its location filter in gLocationName),
-    ''' List Assets, "Add": after region, zone and site, adds each location through the location
-    ''' picker's "Add" (printing "SHOWN" and the name its editor opens with) and picks it.
+    ''' List Assets, "Add": adds region East through the region picker's "Add" and picks it (printing
+    ''' "ZONE" and whether the zone box is enabled); after region, zone and site, adds each location
+    ''' through the location picker's "Add" (printing "SHOWN" and the name its editor opens with) and picks it.
     ''' Values: location names.
     ''' </summary>
     Private Sub AddLocations(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
         Dim frmView As Form = OpenJob(frmMain, "List Assets")
         m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
         m_subWork = Sub(frmEdit As Form)
+                        PickThrough(frmEdit, "btnRegion", "frmRegionSelect", "East")
+                        Add("ZONE " & FindControl(frmEdit, "cmbZone").Enabled)
                         PickThrough(frmEdit, "btnRegion", "frmRegionSelect", "North")
                         PickThrough(frmEdit, "btnZone", "frmZoneSelect", "Z1")
                         PickThrough(frmEdit, "btnSite", "frmSiteSelect", "Depot")
@@ -528,8 +531,8 @@ Module AssetJobs
 
     ''' <summary>
     ''' Presses the "..." button beside a box; in the picker it opens (strPicker), the row showing
-    ''' this text is chosen and "Select" pressed (Watch). A location not listed is added first
-    ''' through the picker's "Add" (name, Save and Exit).
+    ''' this text is chosen and "Select" pressed (Watch). A location or region not listed is added
+    ''' first through the picker's "Add" (name, the region's description the same, Save and Exit).
     ''' </summary>
     Private Sub PickThrough(ByVal frmForm As Form, ByVal strButton As String, ByVal strPicker As String, ByVal strText As String)
         m_strPicker = strPicker
@@ -544,6 +547,13 @@ Module AssetJobs
                                                 FindControl(frmNew, "txtName").Text = strText
                                                 CType(FindControl(frmNew, "btnSaveExit"), Button).PerformClick()
                                             End Sub
+                              ClickItem(frmPicker, "UltraExplorerBar1", Nothing, "Add")
+                          ElseIf fnRow() Is Nothing AndAlso strPicker = "frmRegionSelect" Then
+                              m_dicDialogWork("Region Add") = Sub(frmNew As Form)
+                                                                  FindControl(frmNew, "txtName").Text = strText
+                                                                  FindControl(frmNew, "txtDescription").Text = strText
+                                                                  CType(FindControl(frmNew, "btnSaveExit"), Button).PerformClick()
+                                                              End Sub
                               ClickItem(frmPicker, "UltraExplorerBar1", Nothing, "Add")
                           End If
                           dgPick.ActiveRow = fnRow()

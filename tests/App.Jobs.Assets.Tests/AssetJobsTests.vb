@@ -194,12 +194,14 @@ Public Class AssetJobsTests
     End Sub
 
     ''' <summary>
-    ''' After Reports > Asset Checked Out > Open, two locations added one after the other through the
-    ''' asset editor's location picker: each opens with an empty name, and each is saved once.
+    ''' After Reports > Asset Checked Out > Open, a region added through the asset editor's region
+    ''' picker opens the zone box; two locations added one after the other through the location
+    ''' picker: each opens with an empty name, and each is saved once.
     ''' </summary>
     <Fact>
     Public Sub ListAssets_EachLocationAddedThroughThePickerOpensEmpty()
         Dim astrLines() As String = m_db.RunJob("AddLocations", "Bay 1", "Bay 2")
+        Assert.True(astrLines.Contains("ZONE True"), String.Join(vbLf, astrLines))
         Assert.Equal({"SHOWN ", "SHOWN "}, astrLines.Where(Function(s) s.StartsWith("SHOWN")).ToArray())
         Assert.True(2 = CInt(m_db.Scalar("SELECT COUNT(*) FROM eaLocation WHERE LocationName IN (N'Bay 1', N'Bay 2')")), String.Join(vbLf, astrLines))
     End Sub

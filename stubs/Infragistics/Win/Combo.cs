@@ -70,7 +70,7 @@ namespace Infragistics.Win
 		public bool AlwaysInEditMode { get; set; }
 		public new AutoCompleteMode AutoCompleteMode { get; set; }
 
-		/// <summary>The selected entry's value; the typed text when no entry fits; Nothing when empty.</summary>
+		/// <summary>The selected entry's value; a value set that the list does not hold, as set; the typed text when no entry fits; Nothing when empty (an empty string set too).</summary>
 		public object Value
 		{
 			get
@@ -78,6 +78,8 @@ namespace Infragistics.Win
 				ComboEntry e = SelectedItem as ComboEntry;
 				if (e != null)
 					return e.Value;
+				if (pendingValue != null && !"".Equals(pendingValue))
+					return pendingValue;
 				string text = Text;
 				return DropDownStyle == ComboBoxStyle.DropDownList || string.IsNullOrEmpty(text) ? null : text;
 			}
