@@ -464,8 +464,8 @@ Public Class frmDispose
         End If
 
         Me.lblStatus.Visible = False
-        ' The location label text also comes from a global, g_strLocation.
-        Me.UltraLabel10.Text = g_strLocation & " :"
+        ' The location label text also comes from a global, g_strLocationName.
+        Me.UltraLabel10.Text = g_strLocationName & " :"
         PopulateComboBoxes()
         PopulateReason("")
         ' On first load the asset filter is empty and the disposed box is unchecked. The grid

@@ -42,11 +42,11 @@ Public Class frmLocationSelect
   Private Sub frmLocationSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
     Try
 
-      ' Only the displayed text follows g_strLocation. The group Key stays "Location", so the
+      ' Only the displayed text follows g_strLocationName. The group Key stays "Location", so the
       ' ItemClick match still works.
-      Me.Text = g_strLocation & " Select"
-      UltraLabel1.Text = g_strLocation & " :"
-      UltraExplorerBar1.Groups(0).Text = g_strLocation
+      Me.Text = g_strLocationName & " Select"
+      UltraLabel1.Text = g_strLocationName & " :"
+      UltraExplorerBar1.Groups(0).Text = g_strLocationName
 
       PopulateDG("")
     Catch ex As Exception

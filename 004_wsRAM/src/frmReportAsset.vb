@@ -308,8 +308,8 @@ Public Class frmReportAsset
             Me.WindowState = FormWindowState.Normal
         End If
 
-        ' The location label uses the configured term held in g_strLocation instead of fixed text.
-        lblLocation.Text = g_strLocation & " :"
+        ' The location label uses the configured term held in g_strLocationName instead of fixed text.
+        lblLocation.Text = g_strLocationName & " :"
         PopulateRegion()
         PopulateDepartment()
         PopulateCondition()
