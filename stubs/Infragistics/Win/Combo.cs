@@ -70,7 +70,7 @@ namespace Infragistics.Win
 		public bool AlwaysInEditMode { get; set; }
 		public new AutoCompleteMode AutoCompleteMode { get; set; }
 
-		/// <summary>The selected entry's value; a value set that the list does not hold, as set; the typed text when no entry fits; Nothing when empty (an empty string set too).</summary>
+		/// <summary>The selected entry's value; a value set that the list does not hold, as set; the typed text when no entry fits; Nothing when empty.</summary>
 		public object Value
 		{
 			get
@@ -78,7 +78,7 @@ namespace Infragistics.Win
 				ComboEntry e = SelectedItem as ComboEntry;
 				if (e != null)
 					return e.Value;
-				if (pendingValue != null && !"".Equals(pendingValue))
+				if (pendingValue != null)
 					return pendingValue;
 				string text = Text;
 				return DropDownStyle == ComboBoxStyle.DropDownList || string.IsNullOrEmpty(text) ? null : text;
@@ -111,7 +111,8 @@ namespace Infragistics.Win
 				}
 			}
 			SelectedIndex = -1;
-			pendingValue = value;
+			// An empty string is no value to wait for: it reads back as empty, as the empty text does.
+			pendingValue = "".Equals(value) ? null : value;
 			if (DropDownStyle != ComboBoxStyle.DropDownList)
 				Text = Convert.ToString(value);
 		}
