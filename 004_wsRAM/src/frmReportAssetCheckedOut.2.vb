@@ -402,7 +402,8 @@ Partial Public Class frmReportAssetCheckedOut
                     gRegionName = cmbRegion.Text & "%"
                     gZoneName = cmbZone.Text & "%"
                     gSiteName = cmbSite.Text & "%"
-                    gLocationName = cmbLocation.Text & "%"
+                    ' The location combo shows the description; the report compares the picked row's name.
+                    gLocationName = If(cmbLocation.SelectedRow Is Nothing, cmbLocation.Text, cmbLocation.SelectedRow.Cells("LocationName").Value) & "%"
 
                     ' Both are cleared so ticks from an earlier run do not carry into this report.
                     gContactCode = ""

@@ -47,11 +47,14 @@ Public Class ReportItemsTests
     ''' <summary>
     ''' Checked out: only assets out now (their current transaction a check-out), due back, within the
     ''' dates; the layout's department and category fields carry the date and the contact's company,
-    ''' and its company line names the chosen contacts (none chosen: empty).
+    ''' and its company line names the chosen contacts (none chosen: empty). A location picked by its
+    ''' shown description (Store room, named Store) keeps its asset; another location's asset is left out.
     ''' </summary>
     <Fact>
     Public Sub AssetCheckedOut_ListsTheCurrentCheckOutsOnly()
         Assert.Equal({"TITLE Asset Checked Out", "ROW A-100|Smith|Head Office", "COMPANY "}, m_run.Lines("Asset Checked Out"))
+        Assert.Equal({"TITLE Asset Checked Out", "ROW A-100|Smith|Head Office", "COMPANY "}, m_run.Lines("Asset Checked Out " & ReportItemsRun.AtLocation("Store room")))
+        Assert.Equal({"TITLE Asset Checked Out", "COMPANY "}, m_run.Lines("Asset Checked Out " & ReportItemsRun.AtLocation("Back yard")))
     End Sub
 
     ''' <summary>
@@ -106,6 +109,8 @@ Public Class ReportItemsRun
     Private Shared ReadOnly s_astrItems() As String = {
         "Disposal Report=AssetNo,Name",
         "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription",
+        "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription=Open=" & AtLocation("Store room"),
+        "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription=Open=" & AtLocation("Back yard"),
         "Asset Report=AssetNo",
         "Asset Type Report=AssetTypeName",
         "Customers Report=CompanyName,AddressLine1",
@@ -163,6 +168,13 @@ Public Class ReportItemsRun
             Next
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The Asset Checked Out screen's input down to a location, picked by its shown description.
+    ''' </summary>
+    Friend Shared Function AtLocation(ByVal strLocation As String) As String
+        Return "cmbRegion:North;cmbZone:Zone 1;cmbSite:Depot;cmbLocation:" & strLocation
+    End Function
 
     Public Function Lines(ByVal strItem As String) As List(Of String)
         Return m_dicLines(strItem)
