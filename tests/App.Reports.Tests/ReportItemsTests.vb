@@ -26,7 +26,7 @@ Public Class ReportItemsTests
     <InlineData("Asset Type Report", "Asset Type", "Drill", "Gloves")>
     <InlineData("Customers Report", "Customers", "Acme Builders|1 Main St")>
     <InlineData("Employee Report", "Employee", "Jane|Smith", "Tom|Brown")>
-    <InlineData("Location Report", "Location", "Main depot|Back yard", "Main depot|Store room")>
+    <InlineData("Location Report", "Location", "Main depot|", "Main depot|Back yard", "Main depot|Store room")>
     <InlineData("Consumable Report", "Consumables", "C-500|40")>
     <InlineData("Transaction Consumable Report", "Consumable Transaction", "C-500|Check Out", "C-500|Check Out")>
     <InlineData("Transaction Consumable Summary Report", "Consumable Transaction All", "C-500|Check Out", "C-500|Check Out")>
@@ -48,13 +48,15 @@ Public Class ReportItemsTests
     ''' Checked out: only assets out now (their current transaction a check-out), due back, within the
     ''' dates; the layout's department and category fields carry the date and the contact's company,
     ''' and its company line names the chosen contacts (none chosen: empty). A location picked by its
-    ''' shown description (Store room, named Store) keeps its asset; another location's asset is left out.
+    ''' shown description (Store room, named Store) keeps its asset; another location's asset is left out;
+    ''' the site picked with no location keeps all its locations' assets (one location has no description).
     ''' </summary>
     <Fact>
     Public Sub AssetCheckedOut_ListsTheCurrentCheckOutsOnly()
         Assert.Equal({"TITLE Asset Checked Out", "ROW A-100|Smith|Head Office", "COMPANY "}, m_run.Lines("Asset Checked Out"))
-        Assert.Equal({"TITLE Asset Checked Out", "ROW A-100|Smith|Head Office", "COMPANY "}, m_run.Lines("Asset Checked Out " & ReportItemsRun.AtLocation("Store room")))
-        Assert.Equal({"TITLE Asset Checked Out", "COMPANY "}, m_run.Lines("Asset Checked Out " & ReportItemsRun.AtLocation("Back yard")))
+        Assert.Equal({"TITLE Asset Checked Out", "ROW A-100|Smith|Head Office", "COMPANY "}, m_run.Lines("Asset Checked Out " & ReportItemsRun.AtSite & ";cmbLocation:Store room"))
+        Assert.Equal({"TITLE Asset Checked Out", "COMPANY "}, m_run.Lines("Asset Checked Out " & ReportItemsRun.AtSite & ";cmbLocation:Back yard"))
+        Assert.Equal({"TITLE Asset Checked Out", "ROW A-100|Smith|Head Office", "COMPANY "}, m_run.Lines("Asset Checked Out " & ReportItemsRun.AtSite))
     End Sub
 
     ''' <summary>
@@ -109,8 +111,9 @@ Public Class ReportItemsRun
     Private Shared ReadOnly s_astrItems() As String = {
         "Disposal Report=AssetNo,Name",
         "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription",
-        "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription=Open=" & AtLocation("Store room"),
-        "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription=Open=" & AtLocation("Back yard"),
+        "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription=Open=" & AtSite & ";cmbLocation:Store room",
+        "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription=Open=" & AtSite & ";cmbLocation:Back yard",
+        "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription=Open=" & AtSite,
         "Asset Report=AssetNo",
         "Asset Type Report=AssetTypeName",
         "Customers Report=CompanyName,AddressLine1",
@@ -170,18 +173,16 @@ Public Class ReportItemsRun
     End Sub
 
     ''' <summary>
-    ''' The Asset Checked Out screen's input down to a location, picked by its shown description.
+    ''' The Asset Checked Out screen's input down to the site.
     ''' </summary>
-    Friend Shared Function AtLocation(ByVal strLocation As String) As String
-        Return "cmbRegion:North;cmbZone:Zone 1;cmbSite:Depot;cmbLocation:" & strLocation
-    End Function
+    Friend Const AtSite As String = "cmbRegion:North;cmbZone:Zone 1;cmbSite:Depot"
 
     Public Function Lines(ByVal strItem As String) As List(Of String)
         Return m_dicLines(strItem)
     End Function
 
     ''' <summary>
-    ''' One region, zone, site and two locations; a tool type and a consumable type of one supplier;
+    ''' One region, zone, site and three locations (one with no description); a tool type and a consumable type of one supplier;
     ''' A-100 out to employee Jane (Operations; Tom in Warehouse), A-200 out to customer Acme and back, A-300 disposed, consumable
     ''' C-500 taken twice today, A-400 last moved four months ago; a maintenance, a booking, a returned
     ''' temporary asset.
@@ -197,7 +198,7 @@ Public Class ReportItemsRun
             "INSERT INTO eaRegion (RegionName, RegionIsActive) VALUES (N'North', 1)",
             "INSERT INTO eaZone (RegionID, ZoneName, ZoneIsActive) VALUES (1, N'Zone 1', 1)",
             "INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID) VALUES (N'Depot', N'Main depot', 1, 1)",
-            "INSERT INTO eaLocation (SiteID, LocationName, LocationDescription, LocationIsActive) VALUES (1, N'Store', N'Store room', 1), (1, N'Yard', N'Back yard', 1)",
+            "INSERT INTO eaLocation (SiteID, LocationName, LocationDescription, LocationIsActive) VALUES (1, N'Store', N'Store room', 1), (1, N'Yard', N'Back yard', 1), (1, N'Van', N'', 1)",
             "INSERT INTO xDepartment (DepartmentCode, DepartmentName) VALUES (N'OPS', N'Operations'), (N'WH', N'Warehouse')",
             "INSERT INTO eaAssetCategory (AssetCategoryDescription, AssetCategoryIsActive) VALUES (N'Power Tools', 1)",
             "INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetCategoryID, CompanyID, AssetTypeIsActive) VALUES (N'Drill', N'Cordless drill', 1, 3, 1), (N'Gloves', N'Work gloves', 1, 3, 1)",

@@ -98,7 +98,7 @@ namespace Infragistics.Win
 			if (value == null || value is DBNull)
 			{
 				SelectedIndex = -1;
-				Text = "";
+				ClearText();
 				return;
 			}
 			for (int i = 0; i < Items.Count; i++)
@@ -113,8 +113,20 @@ namespace Infragistics.Win
 			SelectedIndex = -1;
 			// An empty string is no value to wait for: it reads back as empty, as the empty text does.
 			pendingValue = "".Equals(value) ? null : value;
-			if (DropDownStyle != ComboBoxStyle.DropDownList)
+			if (pendingValue == null)
+				ClearText();
+			else if (DropDownStyle != ComboBoxStyle.DropDownList)
 				Text = Convert.ToString(value);
+		}
+
+		/// <summary>Empties the text with no entry selected: the ComboBox would select an entry whose text is empty.</summary>
+		private void ClearText()
+		{
+			bool wasLoading = loading;
+			loading = true;
+			Text = "";
+			SelectedIndex = -1;
+			loading = wasLoading;
 		}
 
 		/// <summary>Reads the DataSource again.</summary>
@@ -148,6 +160,8 @@ namespace Infragistics.Win
 				EndUpdate();
 				if (keep != null)
 					SelectValue(keep);
+				else if (keepText.Length == 0)
+					ClearText();
 				else if (DropDownStyle != ComboBoxStyle.DropDownList)
 					Text = keepText;
 			}
