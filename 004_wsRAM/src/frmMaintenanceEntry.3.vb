@@ -170,7 +170,7 @@ Partial Public Class frmMaintenanceEntry
         ' Setting the option fires ValueChanged, which loads the employee list into the
         ' assigned-to combo before the fields are cleared.
         osCheckedOutTo.Value = "Employee"
-        UltraLabel2.Text = g_strLocation & " :"
+        UltraLabel2.Text = g_strLocationName & " :"
 
         ClearFields()
 

@@ -372,7 +372,7 @@ Public Class frmMaintenanceEntry_V2
         dg.DisplayLayout.Bands(0).Columns("SiteName").CellActivation = Activation.NoEdit
 
         dg.DisplayLayout.Bands(0).Columns("LocationName").Width = 70
-        dg.DisplayLayout.Bands(0).Columns("LocationName").Header.Caption = g_strLocation
+        dg.DisplayLayout.Bands(0).Columns("LocationName").Header.Caption = g_strLocationName
         dg.DisplayLayout.Bands(0).Columns("LocationName").CellActivation = Activation.NoEdit
 
         dg.DisplayLayout.Bands(0).Columns("ConditionDescription").Hidden = True

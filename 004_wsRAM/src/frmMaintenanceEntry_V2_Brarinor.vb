@@ -433,7 +433,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
             .DisplayLayout.Bands(0).Columns("SiteName").CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
 
             .DisplayLayout.Bands(0).Columns("LocationName").Width = 70
-            .DisplayLayout.Bands(0).Columns("LocationName").Header.Caption = g_strLocation
+            .DisplayLayout.Bands(0).Columns("LocationName").Header.Caption = g_strLocationName
             .DisplayLayout.Bands(0).Columns("LocationName").CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
 
             .DisplayLayout.Bands(0).Columns("ConditionDescription").Hidden = True

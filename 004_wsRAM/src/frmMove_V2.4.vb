@@ -402,7 +402,7 @@ Partial Public Class frmMove_V2
             btnReadTag.Visible = False
         End If
 
-        lblToLocation.Text = "To " & ApplicationVariables.g_strLocation & " :"
+        lblToLocation.Text = "To " & ApplicationVariables.g_strLocationName & " :"
 
         txtAsset.SelectAll()
         txtAsset.Focus()

@@ -354,7 +354,7 @@ Partial Public Class frmReportAssetCheckedOut
         dtTo.Value = Now
         dgCompanies.Visible = False
         dgContacts.Visible = False
-        lblLocation.Text = ApplicationVariables.g_strLocation & " :"
+        lblLocation.Text = ApplicationVariables.g_strLocationName & " :"
         Call PopulateRegion()
         Call PopulateStatus()
         Call PopulateSalute()

@@ -165,9 +165,9 @@ Public Class frmReportAudit
         End If
 
         CustomerCustomise()
-        ' Set after CustomerCustomise, so this label always shows g_strLocation whatever the
+        ' Set after CustomerCustomise, so this label always shows g_strLocationName whatever the
         ' customer mapping.
-        lblLocation.Text = g_strLocation & " :"
+        lblLocation.Text = g_strLocationName & " :"
         PopulateAsset()
         PopulateSite()
         ' Both ends of the date range start at today and replace the fixed dates set in the

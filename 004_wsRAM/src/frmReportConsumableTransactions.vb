@@ -189,9 +189,9 @@ Public Class frmReportConsumableTransactions
             Me.WindowState = FormWindowState.Normal
         End If
 
-        ' The location caption follows the configured term in g_strLocation instead of the
+        ' The location caption follows the configured term in g_strLocationName instead of the
         ' designer text.
-        lblLocation.Text = g_strLocation & " :"
+        lblLocation.Text = g_strLocationName & " :"
 
         PopulateCategory()
 

@@ -171,7 +171,7 @@ Public Class frmReportConsumableTransactionsAll
         End If
 
         ' The caption uses the shared location term, with " :" appended to match the other labels.
-        lblLocation.Text = ApplicationVariables.g_strLocation & " :"
+        lblLocation.Text = ApplicationVariables.g_strLocationName & " :"
 
         ' Locations are not loaded here. They are filled only when a site value is chosen.
         PopulateEmployees()

@@ -228,11 +228,11 @@ Public Class frmReportLocation
         Else
             Me.WindowState = FormWindowState.Normal
         End If
-        ' The level name comes from g_strLocation, so the label, header and group text replace the
+        ' The level name comes from g_strLocationName, so the label, header and group text replace the
         ' designer's fixed "Location" wording.
-        lblLocation.Text = g_strLocation + " :"
-        lblHeader.Text = g_strLocation + " Report"
-        UltraExplorerBar1.Groups(0).Text = g_strLocation + " Report"
+        lblLocation.Text = g_strLocationName + " :"
+        lblHeader.Text = g_strLocationName + " Report"
+        UltraExplorerBar1.Groups(0).Text = g_strLocationName + " Report"
         cmbZone.Enabled = False
         cbSite.Enabled = False
         cbLocation.Enabled = False

@@ -845,7 +845,7 @@ Public Class frmReportsViewer
                     ' Filter values are echoed on the layout before the query runs.
                     CType(crReportDocument.ReportDefinition.ReportObjects("txtSite"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = gSiteName
                     CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = gLocationName
-                    CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation1"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = g_strLocation
+                    CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation1"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = g_strLocationName
 
                     If LCase(clsxConfigurations.GetValue("Customer")) = "brarinor" Then
                         ' For this Customer value, InventoryCost is the asset's depreciation
@@ -1307,7 +1307,7 @@ Public Class frmReportsViewer
                         CType(crReportDocument.ReportDefinition.ReportObjects("txtZone"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = gZoneName
                         CType(crReportDocument.ReportDefinition.ReportObjects("txtSite"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = gSiteName
                         CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = gLocationName
-                        CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation1"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = g_strLocation
+                        CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation1"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = g_strLocationName
 
                         dsData.Tables(0).TableName = "eaAsset"
                         dsData.DataSetName = "sAsset"
@@ -1327,7 +1327,7 @@ Public Class frmReportsViewer
                         CType(crReportDocument.ReportDefinition.ReportObjects("txtZone"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = gZoneName
                         CType(crReportDocument.ReportDefinition.ReportObjects("txtSite"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = gSiteName
                         CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = gLocationName
-                        CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation1"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = g_strLocation
+                        CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation1"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = g_strLocationName
 
 
                         dsData.Tables(0).TableName = "eaAsset"
@@ -1443,7 +1443,7 @@ Public Class frmReportsViewer
 
                 Case "\Reports\rptLocation.rpt"
                     Try
-                        CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation1"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = g_strLocation
+                        CType(crReportDocument.ReportDefinition.ReportObjects("txtLocation1"), CrystalDecisions.CrystalReports.Engine.TextObject).Text = g_strLocationName
 
                         dsData = clsDatabaseFunctions.LocationGetDatasetReport(gRegionID, gZoneID, gSiteID)
 
@@ -1585,7 +1585,7 @@ Public Class frmReportsViewer
 
                     Dim txtLocation1 As CrystalDecisions.CrystalReports.Engine.TextObject
                     txtLocation1 = crReportDocument.ReportDefinition.ReportObjects("txtLocation1")
-                    txtLocation1.Text = g_strLocation
+                    txtLocation1.Text = g_strLocationName
 
                     Dim txtBookingFrom As CrystalDecisions.CrystalReports.Engine.TextObject
                     txtBookingFrom = crReportDocument.ReportDefinition.ReportObjects("txtStartDate")

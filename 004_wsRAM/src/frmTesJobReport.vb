@@ -338,7 +338,7 @@ Public Class frmTesJobReport
         With dg.DisplayLayout.Bands(0)
 
             .Columns("LocationName").Width = 150
-            .Columns("LocationName").Header.Caption = g_strLocation
+            .Columns("LocationName").Header.Caption = g_strLocationName
             .Columns("LocationName").CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
 
         End With
