@@ -201,7 +201,7 @@ namespace Valtatia.BinarySerialization
 
             for (int i = 0; i < afFields.Length; i++)
             {
-                if (afFields[i].Prop != null && aobjValues[i] != null)
+                if (afFields[i].Prop != null && afFields[i].Prop.CanWrite && aobjValues[i] != null)
                 {
                     afFields[i].Prop.SetValue(objResult, aobjValues[i]);
                 }

@@ -18,6 +18,7 @@ namespace BinarySerialization.Tests
         public ulong AssetRowVersion { get; set; }
         public decimal Cost { get; set; }
         public byte[] Photo { get; set; }
+        public string Caption { get { return AssetDescription; } }
     }
 
     public class ReasonRecord
