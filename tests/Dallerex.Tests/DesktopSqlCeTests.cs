@@ -274,6 +274,9 @@ namespace Dallerex.Tests
                     db.GetConnectionString());
                 ArgumentException bad = Assert.Throws<ArgumentException>(() => new SqlCeConnectionString().Parse("data source = x; colour = red", db));
                 Assert.Contains("colour", bad.Message);
+                new SqlCeConnectionString().Parse("data source = \\O'Brien.sdf; default lock timeout = 7000", db);
+                Assert.Equal("\\O'Brien.sdf", db.FileName);
+                Assert.Equal(7000, db.LockTimeout);
             }
         }
 

@@ -24,8 +24,8 @@ namespace Dallerex.DesktopSqlCe
 		}
 		/// <summary>
 		/// Splits on semicolons that are outside quotes, so a quoted password or path may contain
-		/// ';'. A quote of one kind inside the other kind still toggles its own flag, so "a'b"
-		/// leaves the single-quote flag set and later semicolons are no longer split.
+		/// ';'. A single quote opens a quoted value only right after '=' and is ignored inside
+		/// double quotes; a double quote inside single quotes still toggles its own flag.
 		/// </summary>
 		List<string> Split(string strConn)
 		{
@@ -36,7 +36,7 @@ namespace Dallerex.DesktopSqlCe
 			for (i = 0; i < strConn.Length; i++)
 			{
 				char curC = strConn[i];
-				if (curC == '\'')
+				if (curC == '\'' && !inDoubleQuote && (inSingleQuote || IsValueStart(strConn, i)))
 				{
 					inSingleQuote = !inSingleQuote;
 				}
@@ -60,6 +60,15 @@ namespace Dallerex.DesktopSqlCe
 				ret.Add(strConn.Substring(lastSplit, strConn.Length - lastSplit));
 			}
 			return ret;
+		}
+		private bool IsValueStart(string strConn, int i)
+		{
+			int j = i - 1;
+			while (j >= 0 && char.IsWhiteSpace(strConn[j]))
+			{
+				j--;
+			}
+			return j >= 0 && strConn[j] == '=';
 		}
 		/// <summary>
 		/// Trims spaces, both quote kinds and line breaks from both ends only; quotes inside the
