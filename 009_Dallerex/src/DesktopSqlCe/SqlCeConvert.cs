@@ -37,8 +37,14 @@ namespace Dallerex.DesktopSqlCe
 		}
 		public static byte[] GetBytes(decimal d)
 		{
-			SqlDecimal dec = new SqlDecimal(d);
-			return dec.BinData;
+			// DECIMAL layout: reserved(2), scale(1), sign(1), Hi32, then Lo64 as low and mid words.
+			int[] bits = decimal.GetBits(d);
+			byte[] bytes = new byte[16];
+			BitConverter.GetBytes(bits[3]).CopyTo(bytes, 0);
+			BitConverter.GetBytes(bits[2]).CopyTo(bytes, 4);
+			BitConverter.GetBytes(bits[0]).CopyTo(bytes, 8);
+			BitConverter.GetBytes(bits[1]).CopyTo(bytes, 12);
+			return bytes;
 		}
 		/// <summary>
 		/// The 19-byte layout is precision, scale, sign (1 positive, 0 negative), then 16 bytes of
