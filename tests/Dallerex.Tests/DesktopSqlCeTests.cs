@@ -173,6 +173,11 @@ namespace Dallerex.Tests
                 conn.Open();
                 SqlCeDatabase db = conn.SqlCeDatabase;
                 Assert.Equal(new[] { "Asset", "Move", "Site" }, db.GetTableNames());
+                using (SqlCeDatabase other = new SqlCeDatabase(db.GetPipe(), "\\other.sdf"))
+                {
+                    Assert.True(other.Create(false) && other.Select());
+                    Assert.Equal(new[] { "Asset", "Move", "Site" }, db.GetTableNames());
+                }
                 db.LoadSchema();
                 Assert.Equal(3, db.Tables.Count);
 

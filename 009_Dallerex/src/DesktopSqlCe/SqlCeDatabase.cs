@@ -392,6 +392,7 @@ namespace Dallerex.DesktopSqlCe
         {
             List<string> list = new List<string>();
             string[] strArray = null;
+            Select();
             m_pipe.Write(CommandCode.SchemaGetTables);
 
             // Any reply other than the table list throws.
@@ -627,6 +628,7 @@ namespace Dallerex.DesktopSqlCe
             alter.nSeed = nSeed;
             alter.nIncr = nIncrement;
 
+            Select();
             return SqlCeApi.TableSetIdentity(m_pipe.PipePtr, ref alter);            
         }
 
