@@ -1,6 +1,6 @@
 Partial Friend NotInheritable Class clseaCheckOutFrequency
 
-    'Table and column names the Get methods of clseaCheckOutFrequency.5.vb build their SQL from
+    'Table and column names the Get methods of clseaCheckOutFrequency.GetDataSetAndRecordInTransaction.vb build their SQL from
     Private Const TABLE_NAME As String = "eaCheckOutFrequency"
     Private Const M_CHECKOUTFREQUENCYID As String = "CheckOutFrequencyID"
     Private Const M_CONTACTID As String = "ContactID"
