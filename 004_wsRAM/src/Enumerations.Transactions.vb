@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Transaction type numbers (eaTransactionTypes.TransactionTypeNo) under the names the V2 screens
-''' use; the older screens pass the same numbers to getTransactionTypeID directly (frmAudit.2.vb,
-''' frmMove.4.vb, frmMaintenanceEntry_V2.vb).
+''' use; the older screens pass the same numbers to getTransactionTypeID directly (frmAudit.LocationsAndAuditEntry.vb,
+''' frmMove.Movement.vb, frmMaintenanceEntry_V2.vb).
 ''' </summary>
 Public Enum ITransactionTypeEnum As Integer
     Adjustment = 5

@@ -2,7 +2,7 @@ Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 
 ' The members this version calls and lacks: the pickers' fillers and tab switches as its nearest version frmAssetEdit has them
-' (frmAssetEdit.8.vb), CheckDepreciation as frmAssetEdit_V2_Org.8.vb, and the schedule load/save for this version's own schedule tabs.
+' (frmAssetEdit.ComboBoxesAndPicture.vb), CheckDepreciation as frmAssetEdit_V2_Org.ScheduleHandlersAndActionBar.vb, and the schedule load/save for this version's own schedule tabs.
 Partial Public Class frmAssetEdit_Calvevik
     Inherits System.Windows.Forms.Form
 
@@ -270,7 +270,7 @@ Partial Public Class frmAssetEdit_Calvevik
     End Function
 
     ' The handlers this version's pickers, Auto Number, timer, next date and action bar lack, as
-    ' frmAssetEdit has them (.10.vb, .11.vb), with the picture and attachment helpers its action bar calls (.8.vb).
+    ' frmAssetEdit has them (.ReadTagAndAutoNumber.vb, .ScheduleHandlersAndActionBar.vb), with the picture and attachment helpers its action bar calls (.ComboBoxesAndPicture.vb).
 
     Private Sub calNextDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles calNextDate.ValueChanged
         If calNextDate.Value = Nothing Then

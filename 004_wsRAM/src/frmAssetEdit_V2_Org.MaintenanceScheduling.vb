@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinTabControl
 Imports ZenlaRix
 
-' The maintenance members this version lacks, as its version frmAssetEdit_V2 has them (frmAssetEdit_V2.8.vb).
+' The maintenance members this version lacks, as its version frmAssetEdit_V2 has them (frmAssetEdit_V2.MaintenanceScheduling.vb).
 Partial Public Class frmAssetEdit_V2_Org
     Inherits System.Windows.Forms.Form
 

@@ -4,7 +4,7 @@ Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 
 ' The kiosk's handlers, which no part of this form holds: this form is a designer copy of
-' frmAutoCheckInOut (.4, .5, .6 and .7.vb) with a job chooser (cmbJobs, btnJobs) added, and its
+' frmAutoCheckInOut (.ScannersAndSaveWorker, .Grids, .ButtonsAndKeyboard and .LoadAndCheckInOut.vb) with a job chooser (cmbJobs, btnJobs) added, and its
 ' handlers are those of that form, adapted to the controls this one has.
 Partial Public Class frmAuto_Job_Emp_Item
     Inherits System.Windows.Forms.Form

@@ -25,7 +25,7 @@ Partial Public Class frmCheckOut_V2
     ''' assigned later.
     ''' </summary>
     Private m_strLocation As String = ""
-    ' BackgroundWorker1: declared once, WithEvents and created, in frmCheckOut_V2.3.vb.
+    ' BackgroundWorker1: declared once, WithEvents and created, in frmCheckOut_V2.LocationTreeReaderAndGrid.vb.
 
     Public Sub New(ByRef frm As System.Windows.Forms.Form)
         MyBase.New()
