@@ -58,13 +58,13 @@ Partial Friend NotInheritable Class clsaMaintenance
                 Else
                     ' Only Nothing becomes NULL; an empty string is stored as an empty string. No
                     ' size is given, so SqlClient sizes the parameter from the value.
-                    scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = CType(strMaintenanceDescription, String)
+                    scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = strMaintenanceDescription
                 End If
 
                 If strMaintenanceSchedule Is Nothing Then
                     scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = System.DBNull.Value
                 Else
-                    scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = CType(strMaintenanceSchedule, String)
+                    scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = strMaintenanceSchedule
                 End If
 
                 If dtMaintenanceDate Is Nothing Then
@@ -130,7 +130,7 @@ Partial Friend NotInheritable Class clsaMaintenance
                 If strMaintenanceInstructions Is Nothing Then
                     scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = System.DBNull.Value
                 Else
-                    scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = CType(strMaintenanceInstructions, String)
+                    scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = strMaintenanceInstructions
                 End If
 
                 scCmd.ExecuteNonQuery()
@@ -192,13 +192,13 @@ Partial Friend NotInheritable Class clsaMaintenance
                 If strMaintenanceDescription Is Nothing Then
                     scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = System.DBNull.Value
                 Else
-                    scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = CType(strMaintenanceDescription, String)
+                    scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = strMaintenanceDescription
                 End If
 
                 If strMaintenanceSchedule Is Nothing Then
                     scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = System.DBNull.Value
                 Else
-                    scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = CType(strMaintenanceSchedule, String)
+                    scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = strMaintenanceSchedule
                 End If
 
                 If dtMaintenanceDate Is Nothing Then
@@ -258,7 +258,7 @@ Partial Friend NotInheritable Class clsaMaintenance
                 If strMaintenanceInstructions Is Nothing Then
                     scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = System.DBNull.Value
                 Else
-                    scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = CType(strMaintenanceInstructions, String)
+                    scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = strMaintenanceInstructions
                 End If
 
                 scCmd.ExecuteNonQuery()
@@ -328,13 +328,13 @@ Partial Friend NotInheritable Class clsaMaintenance
                     If strMaintenanceDescription Is Nothing Then
                         scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = System.DBNull.Value
                     Else
-                        scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = CType(strMaintenanceDescription, String)
+                        scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = strMaintenanceDescription
                     End If
 
                     If strMaintenanceSchedule Is Nothing Then
                         scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = System.DBNull.Value
                     Else
-                        scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = CType(strMaintenanceSchedule, String)
+                        scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = strMaintenanceSchedule
                     End If
 
                     If dtMaintenanceDate Is Nothing Then
@@ -394,7 +394,7 @@ Partial Friend NotInheritable Class clsaMaintenance
                     If strMaintenanceInstructions Is Nothing Then
                         scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = System.DBNull.Value
                     Else
-                        scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = CType(strMaintenanceInstructions, String)
+                        scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = strMaintenanceInstructions
                     End If
 
                     ' The affected row count is ignored, so an ID that matches no row leaves the
@@ -529,13 +529,13 @@ Partial Friend NotInheritable Class clsaMaintenance
                 If strMaintenanceDescription Is Nothing Then
                     scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = System.DBNull.Value
                 Else
-                    scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = CType(strMaintenanceDescription, String)
+                    scCmd.Parameters.Add("@MaintenanceDescription", SqlDbType.NVarChar).Value = strMaintenanceDescription
                 End If
 
                 If strMaintenanceSchedule Is Nothing Then
                     scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = System.DBNull.Value
                 Else
-                    scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = CType(strMaintenanceSchedule, String)
+                    scCmd.Parameters.Add("@MaintenanceSchedule", SqlDbType.NVarChar).Value = strMaintenanceSchedule
                 End If
 
                 If dtMaintenanceDate Is Nothing Then
@@ -595,7 +595,7 @@ Partial Friend NotInheritable Class clsaMaintenance
                 If strMaintenanceInstructions Is Nothing Then
                     scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = System.DBNull.Value
                 Else
-                    scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = CType(strMaintenanceInstructions, String)
+                    scCmd.Parameters.Add("@MaintenanceInstructions", SqlDbType.NVarChar).Value = strMaintenanceInstructions
                 End If
 
                 ' The affected row count is ignored, so an unknown ID is a silent no-op.

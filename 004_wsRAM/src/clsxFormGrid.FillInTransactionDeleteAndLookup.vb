@@ -338,7 +338,7 @@ Partial Friend NotInheritable Class clsxFormGrid
             ' use a SqlCommand to execute the SqlString
             Using cmdToExecute As New SqlCommand(strSql, scConnection, stTransaction)
                 ' add parameter(s)
-                cmdToExecute.Parameters.AddWithValue("@FormGridID", CType(guidFormGridID, Guid))
+                cmdToExecute.Parameters.AddWithValue("@FormGridID", guidFormGridID)
                 ' fill dataset
                 Using adpDataAdapter As New SqlDataAdapter(cmdToExecute)
                     ' FormGridID is the key, so this adds at most one row. An ID that does not
@@ -590,7 +590,7 @@ Partial Friend NotInheritable Class clsxFormGrid
             ' use a SqlCommand to execute the SqlString
             Using cmdToExecute As New SqlCommand(strSql, scConnection, stTransaction)
                 ' add parameter(s)
-                cmdToExecute.Parameters.AddWithValue("@FormGridID", CType(guidFormGridID, Guid))
+                cmdToExecute.Parameters.AddWithValue("@FormGridID", guidFormGridID)
                 ' execute
                 cmdToExecute.ExecuteNonQuery()
             End Using

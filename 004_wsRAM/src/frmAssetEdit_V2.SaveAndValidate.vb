@@ -425,7 +425,7 @@ Partial Public Class frmAssetEdit_V2
             ' validation straight away.
             If gAssetID <> 0 AndAlso Not Me.txtAssetNo.Text = gAssetNo Then
                 Dim dgrCheckToProceedReplacingNumber As System.Windows.Forms.DialogResult = MessageBox.Show(String.Format("You are about to change the item {0} Number. do you want to proceed?", ApplicationVariables.g_strAssetLabelText), String.Format("Warning Changing {0} Number.", ApplicationVariables.g_strAssetLabelText), MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
-                Select Case CType(dgrCheckToProceedReplacingNumber, DialogResult)
+                Select Case dgrCheckToProceedReplacingNumber
                     Case System.Windows.Forms.DialogResult.No
                         ValidateForm = False
                         Exit Try

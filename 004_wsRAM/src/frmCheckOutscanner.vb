@@ -548,7 +548,7 @@ Public Class frmCheckOutscanner
 
     Private Sub doCheckOut(ByVal intCurrentAssetId As Long)
         Try
-            Dim intAssetId As Long = CLng(intCurrentAssetId)
+            Dim intAssetId As Long = intCurrentAssetId
             Dim intUserId As Long = gUserID
             Dim intReasonId As Long = FindReasonID("No Reason")
             Dim strDescription As String = Me.txtNotes.Text

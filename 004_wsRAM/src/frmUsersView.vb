@@ -32,7 +32,7 @@ Public Class frmUsersView
     ' DATA GRID CONTROL
     ' ==========================================  
     Private Sub dg_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dg.MouseDoubleClick
-        Dim lngHeaderID As Object = CType(dg.ActiveRow.Cells(0).Value, Object)
+        Dim lngHeaderID As Object = dg.ActiveRow.Cells(0).Value
         Try
             ' If the cell value cannot be cast to Long, gUserID falls back to 0, the same value
             ' Add uses before opening frmUserEdit.
@@ -126,7 +126,7 @@ Public Class frmUsersView
                     frm.ShowDialog()
 
                 Case "Edit"
-                    Dim lngHeaderID As Object = CType(dg.ActiveRow.Cells(0).Value, Object)
+                    Dim lngHeaderID As Object = dg.ActiveRow.Cells(0).Value
                     Try
                         gUserID = CType(lngHeaderID, Long)
                     Catch ex As Exception
@@ -137,7 +137,7 @@ Public Class frmUsersView
 
                 Case "Delete"
                     If MsgBox("Are you sure you want to make user inactive?", MsgBoxStyle.OkCancel, "Inactive") = MsgBoxResult.Ok Then
-                        Dim lngHeaderID As Object = CType(dg.ActiveRow.Cells(0).Value, Object)
+                        Dim lngHeaderID As Object = dg.ActiveRow.Cells(0).Value
                         ' Only clears UserIsActive; the row stays in the data and is hidden only
                         ' while the Is Active filter is checked.
                         clsxUsers.Update(CType(lngHeaderID, Long), New SqlParameter("@UserIsActive", False))
