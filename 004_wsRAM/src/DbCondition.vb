@@ -400,36 +400,36 @@ Public Class DbCondition
     End Function
 
     Protected Shared Function LoadFromCommand(scCommand As SqlCommand) As DbCondition
-        Dim objParap As DbCondition = Nothing
+        Dim objRecord As DbCondition = Nothing
 
         Using drReader As SqlDataReader = scCommand.ExecuteReader
             Try
                 ' Only the first row is read; any further rows are ignored.
                 If drReader.Read Then
-                    objParap = New DbCondition(drReader)
+                    objRecord = New DbCondition(drReader)
                 End If
             Finally
                 drReader.Close()
             End Try
         End Using
 
-        Return objParap
+        Return objRecord
     End Function
 
     Protected Shared Function LoadFromCommandList(scCommand As SqlCommand) As List(Of DbCondition)
-        Dim lstParaps As New List(Of DbCondition)()
+        Dim lstRecords As New List(Of DbCondition)()
 
         Using drReader As SqlDataReader = scCommand.ExecuteReader
             Try
                 Do While drReader.Read
-                    lstParaps.Add(New DbCondition(drReader))
+                    lstRecords.Add(New DbCondition(drReader))
                 Loop
             Finally
                 drReader.Close()
             End Try
         End Using
 
-        Return lstParaps
+        Return lstRecords
     End Function
 
     Protected Shared Function CreateParam(strName As String, sdtType As SqlDbType, objValue As Object) As SqlParameter
@@ -803,35 +803,35 @@ Public Class DbCondition
     End Function
 
     Protected Shared Async Function LoadFromCommandAsync(scCommand As SqlCommand) As Task(Of DbCondition)
-        Dim objParap As DbCondition = Nothing
+        Dim objRecord As DbCondition = Nothing
 
         Using drReader As SqlDataReader = Await scCommand.ExecuteReaderAsync
             Try
                 If Await drReader.ReadAsync Then
-                    objParap = New DbCondition(drReader)
+                    objRecord = New DbCondition(drReader)
                 End If
             Finally
                 drReader.Close()
             End Try
         End Using
 
-        Return objParap
+        Return objRecord
     End Function
 
     Protected Shared Async Function LoadFromCommandListAsync(scCommand As SqlCommand) As Task(Of List(Of DbCondition))
-        Dim lstParaps As New List(Of DbCondition)()
+        Dim lstRecords As New List(Of DbCondition)()
 
         Using drReader As SqlDataReader = Await scCommand.ExecuteReaderAsync
             Try
                 While Await drReader.ReadAsync
-                    lstParaps.Add(New DbCondition(drReader))
+                    lstRecords.Add(New DbCondition(drReader))
                 End While
             Finally
                 drReader.Close()
             End Try
         End Using
 
-        Return lstParaps
+        Return lstRecords
     End Function
 
 #End Region

@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
   ByVal ParamArray aspParams() As SqlParameter)
 
     Dim strSQL As String
-    Dim sbjParam As SqlParameter
+    Dim spParam As SqlParameter
 
     Try
       ' Production of Select statement ripped off from Microsoft Visual Studio Dataset Designer wizard.
@@ -30,14 +30,14 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
       strSQL = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning] FROM [eaCheckOutFrequency]"
 
       ' Construct column filters and arguments.
-      For Each sbjParam In aspParams
+      For Each spParam In aspParams
         ' A name must start with '@' because it serves as both the placeholder and the source of
         ' the column name. The check runs before any SQL is sent.
-        If Not sbjParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & sbjParam.ParameterName)
+        If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
         ' The column name is the parameter name with every leading and trailing '@' trimmed, and
         ' the name itself stays as the placeholder. For example, "@ContactID" becomes "[ContactID]
         ' = @ContactID". Only names reach the SQL text; values travel as parameters.
-        lstrColumnFilters.Add("[" & sbjParam.ParameterName.Trim(New Char() {"@"}) & "] = " & sbjParam.ParameterName)
+        lstrColumnFilters.Add("[" & spParam.ParameterName.Trim(New Char() {"@"}) & "] = " & spParam.ParameterName)
       Next
 
       ' Append column filters to Where clause if necessary.
@@ -89,7 +89,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
   ByVal ParamArray aspParams() As SqlParameter)
 
     Dim strSQL As String
-    Dim sbjParam As SqlParameter
+    Dim spParam As SqlParameter
 
     Try
       ' Production of Select statement ripped off from Microsoft Visual Studio Dataset Designer wizard.
@@ -97,16 +97,16 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
       strSQL = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning] FROM [eaCheckOutFrequency]"
 
       ' Construct column filters and arguments.
-      For Each sbjParam In aspParams
-        If Not sbjParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & sbjParam.ParameterName)
-        If TypeOf sbjParam.Value Is String Then
+      For Each spParam In aspParams
+        If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+        If TypeOf spParam.Value Is String Then
           ' String values use LIKE, so the caller supplies any % or _ wildcards; without them a
           ' string matches much like equality. Other values use '='. A DBNull value therefore
           ' matches no row under SQL Server's default ANSI_NULLS setting, since '=' with NULL is
           ' never true.
-          lstrColumnFilters.Add("[" & sbjParam.ParameterName.Trim(New Char() {"@"}) & "] LIKE " & sbjParam.ParameterName)
+          lstrColumnFilters.Add("[" & spParam.ParameterName.Trim(New Char() {"@"}) & "] LIKE " & spParam.ParameterName)
         Else
-          lstrColumnFilters.Add("[" & sbjParam.ParameterName.Trim(New Char() {"@"}) & "] = " & sbjParam.ParameterName)
+          lstrColumnFilters.Add("[" & spParam.ParameterName.Trim(New Char() {"@"}) & "] = " & spParam.ParameterName)
         End If
       Next
 
@@ -150,7 +150,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
   ByVal ParamArray aspParams() As SqlParameter)
 
     Dim strSQL As String
-    Dim sbjParam As SqlParameter
+    Dim spParam As SqlParameter
 
     Try
       ' Production of Select statement ripped off from Microsoft Visual Studio Dataset Designer wizard.
@@ -158,14 +158,14 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
       strSQL = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning] FROM [eaCheckOutFrequency]"
 
       ' Construct column filters and arguments.
-      For Each sbjParam In aspParams
-        If Not sbjParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & sbjParam.ParameterName)
-        If TypeOf sbjParam.Value Is String Then
+      For Each spParam In aspParams
+        If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+        If TypeOf spParam.Value Is String Then
           ' String values use LIKE, so the caller supplies any % or _ wildcards. Other values use
           ' '='.
-          lstrColumnFilters.Add("[" & sbjParam.ParameterName.Trim(New Char() {"@"}) & "] LIKE " & sbjParam.ParameterName)
+          lstrColumnFilters.Add("[" & spParam.ParameterName.Trim(New Char() {"@"}) & "] LIKE " & spParam.ParameterName)
         Else
-          lstrColumnFilters.Add("[" & sbjParam.ParameterName.Trim(New Char() {"@"}) & "] = " & sbjParam.ParameterName)
+          lstrColumnFilters.Add("[" & spParam.ParameterName.Trim(New Char() {"@"}) & "] = " & spParam.ParameterName)
         End If
       Next
 
@@ -274,7 +274,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
   ByVal ParamArray aspParams() As SqlParameter)
 
     Dim strSQL As String
-    Dim sbjParam As SqlParameter
+    Dim spParam As SqlParameter
 
     Try
       ' Production of Delete statement ripped off from Microsoft Visual Studio Dataset Designer wizard.
@@ -287,9 +287,9 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         scmDelete.Open()
 
         ' Construct column filters and arguments.
-        For Each sbjParam In aspParams
-          If Not sbjParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & sbjParam.ParameterName)
-          lstrColumnFilters.Add("[" & sbjParam.ParameterName.Trim(New Char() {"@"}) & "] = " & sbjParam.ParameterName)
+        For Each spParam In aspParams
+          If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+          lstrColumnFilters.Add("[" & spParam.ParameterName.Trim(New Char() {"@"}) & "] = " & spParam.ParameterName)
         Next
 
         ' Append column filters to Where clause if necessary.
@@ -359,7 +359,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     ByVal ParamArray aspParams() As SqlParameter)
 
     Dim strSQL As String
-    Dim sbjParam As SqlParameter
+    Dim spParam As SqlParameter
 
     Try
       ' Production of Delete statement ripped off from Microsoft Visual Studio Dataset Designer wizard.
@@ -367,9 +367,9 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
       strSQL = "DELETE FROM [eaCheckOutFrequency]"
 
       ' Construct column filters and arguments.
-      For Each sbjParam In aspParams
-        If Not sbjParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & sbjParam.ParameterName)
-        lstrColumnFilters.Add("[" & sbjParam.ParameterName.Trim(New Char() {"@"}) & "] = " & sbjParam.ParameterName)
+      For Each spParam In aspParams
+        If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+        lstrColumnFilters.Add("[" & spParam.ParameterName.Trim(New Char() {"@"}) & "] = " & spParam.ParameterName)
       Next
 
       ' Append column filters to Where clause if necessary.
@@ -442,7 +442,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
   ByVal ParamArray aspParams() As SqlParameter)
 
     Dim strSQL As String
-    Dim sbjParam As SqlParameter
+    Dim spParam As SqlParameter
 
     Try
       ' Production of Delete statement ripped off from Microsoft Visual Studio Dataset Designer wizard.
@@ -450,9 +450,9 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
       strSQL = "DELETE FROM [eaCheckOutFrequency]"
 
       ' Construct column filters and arguments.
-      For Each sbjParam In aspParams
-        If Not sbjParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & sbjParam.ParameterName)
-        lstrColumnFilters.Add("[" & sbjParam.ParameterName.Trim(New Char() {"@"}) & "] = " & sbjParam.ParameterName)
+      For Each spParam In aspParams
+        If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+        lstrColumnFilters.Add("[" & spParam.ParameterName.Trim(New Char() {"@"}) & "] = " & spParam.ParameterName)
       Next
 
       ' Append column filters to Where clause if necessary.
@@ -493,27 +493,27 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     Dim lstrColumnFilters As New List(Of String)
 
     Try
-      For Each sbjParam As SqlParameter In aspParams
-        If Not sbjParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & sbjParam.ParameterName)
-        If TypeOf sbjParam.Value Is String Then
+      For Each spParam As SqlParameter In aspParams
+        If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+        If TypeOf spParam.Value Is String Then
           ' This builds a DataTable.Select expression, not SQL. Column names go unbracketed, and
           ' string values are quoted with embedded single quotes doubled, so O'Neil becomes
           ' 'O''Neil'.
-          lstrColumnFilters.Add(sbjParam.ParameterName.Substring(1) & " = '" & CStr(sbjParam.Value).Replace("'", "''") & "'")
-        ElseIf TypeOf sbjParam.Value Is Boolean Then
-          lstrColumnFilters.Add(sbjParam.ParameterName.Substring(1) & " = '" & CStr(CBool(sbjParam.Value)) & "'")
-        ElseIf TypeOf sbjParam.Value Is Date Then
-          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sbjParam.ParameterName.Substring(1) & " = {0}", sbjParam.Value))
-        ElseIf IsNumeric(sbjParam.Value) Then
+          lstrColumnFilters.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(spParam.Value).Replace("'", "''") & "'")
+        ElseIf TypeOf spParam.Value Is Boolean Then
+          lstrColumnFilters.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spParam.Value)) & "'")
+        ElseIf TypeOf spParam.Value Is Date Then
+          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+        ElseIf IsNumeric(spParam.Value) Then
           ' The invariant culture keeps '.' as the decimal point, so 1.5 is written "1.5" even
           ' where the current culture would give "1,5". The expression parser would not read "1,5"
           ' as one number.
-          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, sbjParam.ParameterName.Substring(1) & " = {0}", sbjParam.Value))
+          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
         Else
           ' A Guid or DBNull value reaches this branch, so CheckOutFrequencyID cannot serve as a
           ' lookup key here. A Nothing value fails on GetType instead. Either way the caller
           ' receives an ApplicationException.
-          Throw New ApplicationException("Cannot select by data type '" & sbjParam.Value.GetType.ToString & "' on field [" & sbjParam.ParameterName.Substring(1) & "]")
+          Throw New ApplicationException("Cannot select by data type '" & spParam.Value.GetType.ToString & "' on field [" & spParam.ParameterName.Substring(1) & "]")
         End If
       Next
 
@@ -553,7 +553,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
   ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
     Dim lstrColumnFilters As New List(Of String)
-    Dim sbjParam As SqlParameter
+    Dim spParam As SqlParameter
     Dim rowSource As DataRow
     Dim drows As DataRow()
     Dim dtDest As DataTable
@@ -561,22 +561,22 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     Try
       ' Construct column filters and arguments, with data types.
       dtDest = dtTable.Clone()
-      For Each sbjParam In aspParams
-        If Not sbjParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & sbjParam.ParameterName)
-        If TypeOf sbjParam.Value Is String Then
+      For Each spParam In aspParams
+        If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+        If TypeOf spParam.Value Is String Then
           ' Same expression rules as in LookupDataRowFromTable: unbracketed column names and
           ' doubled single quotes inside string values.
-          lstrColumnFilters.Add(sbjParam.ParameterName.Substring(1) & " = '" & CStr(sbjParam.Value).Replace("'", "''") & "'")
-        ElseIf TypeOf sbjParam.Value Is Boolean Then
-          lstrColumnFilters.Add(sbjParam.ParameterName.Substring(1) & " = '" & CStr(CBool(sbjParam.Value)) & "'")
-        ElseIf TypeOf sbjParam.Value Is Date Then
-          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sbjParam.ParameterName.Substring(1) & " = {0}", sbjParam.Value))
-        ElseIf IsNumeric(sbjParam.Value) Then
-          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, sbjParam.ParameterName.Substring(1) & " = {0}", sbjParam.Value))
+          lstrColumnFilters.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(spParam.Value).Replace("'", "''") & "'")
+        ElseIf TypeOf spParam.Value Is Boolean Then
+          lstrColumnFilters.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spParam.Value)) & "'")
+        ElseIf TypeOf spParam.Value Is Date Then
+          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+        ElseIf IsNumeric(spParam.Value) Then
+          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
         Else
           ' A Guid or DBNull value reaches this branch, and a Nothing value fails on GetType
           ' instead. Either way the caller receives an ApplicationException.
-          Throw New ApplicationException("Cannot select by data type '" & sbjParam.Value.GetType.ToString & "' on field [" & sbjParam.ParameterName.Substring(1) & "]")
+          Throw New ApplicationException("Cannot select by data type '" & spParam.Value.GetType.ToString & "' on field [" & spParam.ParameterName.Substring(1) & "]")
         End If
       Next
 
