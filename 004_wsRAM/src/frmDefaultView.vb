@@ -16,8 +16,8 @@ Public Class frmDefaultView
     End Sub
     Private Sub PopulateDG()
         Try
-            Dim gvueData As DataSet = clsxDefaults.GetDataSetSort("DefaultKey")
-            dg.DataSource = gvueData
+            Dim dsDefaults As DataSet = clsxDefaults.GetDataSetSort("DefaultKey")
+            dg.DataSource = dsDefaults
             dg.DataBind()
         Catch ex As Exception
             MessageBox.Show("Error Populate DG" + ex.Message)

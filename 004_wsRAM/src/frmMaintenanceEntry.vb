@@ -251,13 +251,13 @@ Partial Public Class frmMaintenanceEntry
                             ' IndexOf returns 0 when the comment starts with "Mileage", and that
                             ' fails the > 0 test, so such an asset stays listed. Only the latest
                             ' type 1 transaction per asset is checked.
-                            Dim strFoo As Integer = strS.IndexOf("Mileage")
-                            If strFoo > 0 Then
+                            Dim intMileageIndex As Integer = strS.IndexOf("Mileage")
+                            If intMileageIndex > 0 Then
                                 ' Skips the 7 letters of "Mileage" plus one separator, so
                                 ' "Purchased Mileage:45000" gives "45000". Text that is not a
                                 ' whole number throws, the outer Catch shows a message, and the
                                 ' grid is not loaded.
-                                iStart = strS.Substring(strFoo + 8)
+                                iStart = strS.Substring(intMileageIndex + 8)
                                 intLast = CInt(drServiceGrade("CurrentOdo"))
                                 ' For schedules with tab 4, the description is read as a
                                 ' whole-number interval here, but bgMaintenance_DoWork reads the

@@ -78,7 +78,7 @@ Public Class frmRFIDReaderView
                     SerialPort1.Open()
                 Case "Send Data"
                     Dim count As Integer
-                    Dim sjji As Integer
+                    Dim intChar As Integer
                     Dim ByteRead As String
                     Dim FoundA As String
                     Dim FoundB As String
@@ -93,8 +93,8 @@ Public Class frmRFIDReaderView
                         System.Windows.Forms.Application.DoEvents()
                         If SerialPort1.BytesToRead > 0 Then
                             For count = 0 To SerialPort1.BytesToRead - 1
-                                sjji = SerialPort1.ReadChar()
-                                ByteRead = ByteRead + Chr(sjji)
+                                intChar = SerialPort1.ReadChar()
+                                ByteRead = ByteRead + Chr(intChar)
                             Next
                             ' "+ " sequences are removed before the replies are compared.
                             ByteRead = Replace(ByteRead, "+ ", "", , , CompareMethod.Binary)

@@ -352,7 +352,7 @@ Public Class frmSRMCheckIn
     ''' </summary>
     Private Sub doCheckInConsumables(ByVal lngLocationToID As Long, ByVal lngCurrentInventoryID As Long, ByVal lngAssetID As Long, ByVal intQty As Integer)
         Dim lngEmployeeId As Long = ApplicationVariables.gUserID
-        Dim blnIsOnem As Long = 1
+        Dim lngReasonID As Long = 1
         Dim strTransactionDescription As String = ""
         Dim strComments As String = ""
         Dim lngContactID As Long = 0
@@ -364,7 +364,7 @@ Public Class frmSRMCheckIn
             strTransactionDescription = intQty & " Item(s) was Checked In at " & Date.Now & " -" & clsGeneralMethods.CleanInput(strComments)
 
             clsDatabaseFunctions.InventoryUpdateQuantity(lngCurrentInventoryID, intQty, True)
-            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(4), Date.Now, lngLocationToID, 0, lngAssetID, lngEmployeeId, blnIsOnem, strTransactionDescription, 0, 0, "", "", "", ApplicationVariables.gDefaultContactID)
+            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(4), Date.Now, lngLocationToID, 0, lngAssetID, lngEmployeeId, lngReasonID, strTransactionDescription, 0, 0, "", "", "", ApplicationVariables.gDefaultContactID)
 
         Catch ex As Exception
             Throw ex

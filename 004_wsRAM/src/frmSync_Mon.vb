@@ -273,8 +273,8 @@ Public Class frmSync_Mon
             End If
 
             ''Sync Transactions
-            Dim tntTransCount As Integer = 0
-            While tntTransCount <= 100
+            Dim intTransCount As Integer = 0
+            While intTransCount <= 100
                 Using cn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                     cn.Open()
 
@@ -329,7 +329,7 @@ Public Class frmSync_Mon
                 End Using
 
                 dsRS.Dispose()
-                tntTransCount += 1
+                intTransCount += 1
 
             End While
 
