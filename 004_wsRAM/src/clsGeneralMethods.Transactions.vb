@@ -58,9 +58,9 @@ Namespace ZenlaRixBusinessFramework.DatabaseConfiguration
                     clseaAsset.GetPreviousLocation(CInt(lngAssetID), intSiteID, intLocationID)
                     clseaAsset.Update(lngAssetID, New SqlParameter("@LocationID", lngNewLocationID))
                     Dim strNotes As String = "Move from " & clseaSite.GetSiteName(intSiteID) & " at " & clseaLocation.GetLocationName(intLocationID) & " - by mobile"
-                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(2), Now, lngNewLocationID, intLocationID, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(TransactionTypes.ttMove), Now, lngNewLocationID, intLocationID, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
                     strNotes = "Move To " & clseaSite.GetSiteName(lngNewSiteID) & " at " & clseaLocation.GetLocationName(lngNewLocationID) & " - by mobile"
-                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(2), Now, lngNewLocationID, intLocationID, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(TransactionTypes.ttMove), Now, lngNewLocationID, intLocationID, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
                     clsDatabaseFunctions.MobileMoveDelete(CLng(drMove.Item("eaMobileMoveID")))
                 Next
 
@@ -80,7 +80,7 @@ Namespace ZenlaRixBusinessFramework.DatabaseConfiguration
                     Dim dtCompleted As Date = If(IsDBNull(drMaintenance.Item("MobileMaintenanceCompletionDate")), Now, CDate(drMaintenance.Item("MobileMaintenanceCompletionDate")))
                     If Not IsDBNull(drMaintenance.Item("ConditionID")) Then clseaAsset.Update(lngAssetID, New SqlParameter("@ConditionID", CLng(drMaintenance.Item("ConditionID"))))
                     Dim strNotes As String = Format(dtCompleted, "dd/MM/yyyy") & " - " & If(IsDBNull(drMaintenance.Item("MobileMaintenanceNotes")), "", CStr(drMaintenance.Item("MobileMaintenanceNotes"))) & " - by mobile"
-                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(1), dtCompleted, 0, 0, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", clsxContacts.GetTypeByID(lngContactID), lngContactID, Nothing)
+                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(enumTransactionTypes.AssetToMaintenance), dtCompleted, 0, 0, lngAssetID, gUserID, lngReasonID, strNotes, 0, 0, "", "", clsxContacts.GetTypeByID(lngContactID), lngContactID, Nothing)
                     clsDatabaseFunctions.MobileMaintenanceDelete(CLng(drMaintenance.Item("MobileMaintenanceID")))
                 Next
 
