@@ -15,13 +15,13 @@ internal class AssemblyRef
 
 {
 	#region AssemblyPrefix, DesignAssemblyPrefix
-	internal const string AssemblyPrefix = "Fensarix";
-	internal const string DesignAssemblyPrefix = "Fensarix";
+	internal const string AssemblyPrefix = "Infragistics";
+	internal const string DesignAssemblyPrefix = "Infragistics";
 	#endregion
 
 	#region AssemblyName, AssemblyProduct, AssemblyDescriptionBase
-	internal const string AssemblyName = "Fensarix.Win.UltraWinGrid.ExcelExport.v20.2";
-	internal const string AssemblyProduct = "Fensarix.Win.UltraWinGrid.ExcelExport";
+	internal const string AssemblyName = "Infragistics.Win.UltraWinGrid.ExcelExport.v20.2";
+	internal const string AssemblyProduct = "Infragistics.Win.UltraWinGrid.ExcelExport";
 	internal const string AssemblyDescriptionBase = "Infragistics UltraWinGrid Excel Export class library";
 	#endregion
 
@@ -39,7 +39,7 @@ internal class AssemblyRef
     /// A full strong-name identity, so version, culture and token must all match the design
     /// assembly exactly or it will not bind.
     /// </summary>
-    public const string Design = "Fensarix.Win.v20.2.Design, Version=20.2.20202.64, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb";
+    public const string Design = "Infragistics.Win.v20.2.Design, Version=20.2.20202.64, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb";
     #endregion
 
 	#region BaseResourceName

@@ -18,7 +18,7 @@ namespace Infragistics.UltraChart.Data.Series
 	/// Provides an association between the coordinates on the graph with a set of attributes.
 	/// </summary>
 	[
-        Editor("Infragistics.UltraChart.Resources.Editor.DataPointCollectionEditor, Fensarix.Win.UltraChart.v20.2.Design, Version=20.2.20202.64, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor)),
+        Editor("Infragistics.UltraChart.Resources.Editor.DataPointCollectionEditor, Infragistics.Win.UltraChart.v20.2.Design, Version=20.2.20202.64, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor)),
 		TypeConverter(typeof(Infragistics.UltraChart.Resources.Editor.ChartCollectionObjectConverter))
 	]
 	public abstract class SeriesBase : ISeries, ICloneable, IProvideChartComponent
@@ -143,7 +143,7 @@ namespace Infragistics.UltraChart.Data.Series
 		/// being used. A paint element refers to the fill used for a marker, background color for a cell in a dataset, 
 		/// or fill used for a pie chart slice or a chart portion.
 		/// </summary>
-		[Editor("Infragistics.UltraChart.Resources.Editor.PaintElementCollectionEditor, Fensarix.Win.UltraChart.v20.2.Design, Version=20.2.20202.64, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor)),
+		[Editor("Infragistics.UltraChart.Resources.Editor.PaintElementCollectionEditor, Infragistics.Win.UltraChart.v20.2.Design, Version=20.2.20202.64, Culture=neutral, PublicKeyToken=7dd5c3163f2cd0cb", typeof(System.Drawing.Design.UITypeEditor)),
 		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
 		PersistenceMode(PersistenceMode.InnerProperty),
 		LocalizedDescription("SR_20053_32")]
