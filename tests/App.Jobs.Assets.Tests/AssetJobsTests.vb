@@ -62,7 +62,7 @@ Public Class AssetJobsTests
         m_db.Execute("INSERT INTO eaReason (ReasonDescription) SELECT N'Damaged' WHERE NOT EXISTS (SELECT * FROM eaReason)")
         For Each strVersion As String In {"1", "2"}
             Dim strAssetNo As String = "E-" & strVersion
-            Dim strBook As String = Path.Combine(Path.GetTempPath(), "i27-history-" & Guid.NewGuid().ToString("N") & ".xlsx")
+            Dim strBook As String = Path.Combine(Path.GetTempPath(), "asset-history-" & Guid.NewGuid().ToString("N") & ".xlsx")
             m_db.AddAsset(strAssetNo, "Store")
             m_db.Execute("INSERT INTO eaDepreciation (DepreciationPurchaseOrder, DepreciationBeginDate, DepreciationPurchaseDate, DepreciationLastDepreciationDate, DepreciationPurchaseCost, " &
                          "DepreciationSalvageValue, AssetID, DepreciationPeriod, DepreciationCurrentValue) SELECT N'PO-1', @Bought, @Bought, @Bought, 500, 50, AssetID, 36, 500 FROM eaAsset WHERE AssetNo = @AssetNo",
