@@ -10,7 +10,7 @@ Friend Class SerialPacketNak
 #Region " Methods "
     Public Overrides Function Serialize() As Byte()
         ' The body is this single byte with nothing after it.
-        Return New Byte() {&H1}
+        Return New Byte() {PacketType.Nak}
     End Function
     Protected Overrides Sub InternalDeserialize(ByVal abytData() As Byte)
     End Sub

@@ -10,7 +10,7 @@ Friend Class SerialPacketRetransmit
 #Region " Methods "
     Public Overrides Function Serialize() As Byte()
         ' The body is this single byte with nothing after it.
-        Return New Byte() {&H7}
+        Return New Byte() {PacketType.Retransmit}
     End Function
     Protected Overrides Sub InternalDeserialize(ByVal abytData() As Byte)
     End Sub
