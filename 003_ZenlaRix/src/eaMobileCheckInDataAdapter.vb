@@ -88,9 +88,7 @@ Public Class eaMobileCheckInDataAdapter
 		Get
 			' A new empty collection is returned on every call, so mappings added to it are not
 			' kept.
-			Dim retVal As System.Data.Common.DataTableMappingCollection
-			retVal = New System.Data.Common.DataTableMappingCollection()
-			Return retVal
+			Return New System.Data.Common.DataTableMappingCollection()
 		End Get
 	End Property
 #End Region

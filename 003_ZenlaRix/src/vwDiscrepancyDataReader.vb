@@ -130,7 +130,6 @@ Public Class vwDiscrepancyDataReader
         Dim thiscriteria As OrderAttribute
         Dim criteriaSeparator As String
         Dim orderClause As System.Text.StringBuilder
-        Dim resultString As String
         orderClause = New System.Text.StringBuilder("")
         criteriaSeparator = ""
         If ListOrder.Count > 0 Then
@@ -149,8 +148,7 @@ Public Class vwDiscrepancyDataReader
             End If
             criteriaSeparator = ", "
         Next
-        resultString = orderClause.ToString
-        Return resultString
+        Return orderClause.ToString
     End Function
 
     Public Property Filter() As String

@@ -268,9 +268,7 @@ Public Class vwMissingStockByLocationDataAdapter
 
         vwMissingStockByLocationSet = CType(dataSet, vwMissingStockByLocationDataSet)
         If Not (vwMissingStockByLocationSet Is Nothing) Then
-            Dim Success As Integer
-            Success = Fill(vwMissingStockByLocationSet)
-            Return Success
+            Return Fill(vwMissingStockByLocationSet)
         Else
             vwMissingStockByLocationSet = New vwMissingStockByLocationDataSet()
             Fill(vwMissingStockByLocationSet)
@@ -283,9 +281,7 @@ Public Class vwMissingStockByLocationDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwMissingStockByLocationDataAdapter.FillPage
         vwMissingStockByLocationSet = CType(dataSet, vwMissingStockByLocationDataSet)
         If Not (vwMissingStockByLocationSet Is Nothing) Then
-            Dim Success As Integer
-            Success = FillPage(vwMissingStockByLocationSet, startRow, maxRows)
-            Return Success
+            Return FillPage(vwMissingStockByLocationSet, startRow, maxRows)
         Else
             vwMissingStockByLocationSet = New vwMissingStockByLocationDataSet()
             FillPage(vwMissingStockByLocationSet, startRow, maxRows)
