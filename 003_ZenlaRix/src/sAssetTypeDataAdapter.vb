@@ -473,11 +473,11 @@ Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
             ' The page query runs only after the count, because the count decides
             ' m_TopRowCount. This call also replaces connDefault with a connection for the
             ' same transaction.
-            Dim rockID As Integer = GetInternalRecordCount(AV8strSupp, AV9strCate, AV10strTyp)
+            Dim recordCount As Integer = GetInternalRecordCount(AV8strSupp, AV9strCate, AV10strTyp)
 
             ' Caps the page at the rows that exist after startRow. With 25 matching rows and
             ' maxRows 10: startRow 20 gives 5, startRow 10 gives 10, and startRow 30 gives 0.
-            m_TopRowCount = IIf(rockID >= (startRow + maxRows), maxRows, IIf(rockID >= startRow, rockID - startRow, 0))
+            m_TopRowCount = IIf(recordCount >= (startRow + maxRows), maxRows, IIf(recordCount >= startRow, recordCount - startRow, 0))
 
             ' Returns before any reader is opened when the page starts past the last row.
             ' Callers still run Cleanup in their Finally.
