@@ -520,14 +520,14 @@ Public Class eaTransferTempDataAdapter
 
     Private Sub LoadChildEatransfertemp(ByVal startRow As Integer, ByVal maxRows As Integer)
         Me.CreateNewRowEatransfertemp()
-        Dim CEIP As Boolean
-        CEIP = Me.eaTransferTempSet.EnforceConstraints
+        Dim oldEnforceConstraints As Boolean
+        oldEnforceConstraints = Me.eaTransferTempSet.EnforceConstraints
         ' Notifications, index upkeep and constraint checks are suspended while rows are added.
         ' EndLoadData re-applies them and can throw if the loaded rows violate a constraint.
         Me.eaTransferTempSet.eaTransferTemp.BeginLoadData()
         Me.ScanStartEatransfertemp(startRow, maxRows)
         Me.eaTransferTempSet.eaTransferTemp.EndLoadData()
-        Me.eaTransferTempSet.EnforceConstraints = CEIP
+        Me.eaTransferTempSet.EnforceConstraints = oldEnforceConstraints
     End Sub
 
     Private Sub LoadDataEatransfertemp(ByVal maxRows As Integer)
@@ -560,13 +560,13 @@ Public Class eaTransferTempDataAdapter
     End Sub
 
     Private Sub LoadByeaTranferTempID(ByVal startRow As Integer, ByVal maxRows As Integer)
-        Dim CEIP As Boolean
-        CEIP = Me.eaTransferTempSet.EnforceConstraints
+        Dim oldEnforceConstraints As Boolean
+        oldEnforceConstraints = Me.eaTransferTempSet.EnforceConstraints
         Me.eaTransferTempSet.eaTransferTemp.BeginLoadData()
         Me.ScanByeaTranferTempID(startRow, maxRows)
         Me.eaTransferTempSet.eaTransferTemp.EndLoadData()
 
-        Me.eaTransferTempSet.EnforceConstraints = CEIP
+        Me.eaTransferTempSet.EnforceConstraints = oldEnforceConstraints
         If Me.eaTransferTempSet.eaTransferTemp.Count > 0 Then
             Me.roweaTransferTemp = Me.eaTransferTempSet.eaTransferTemp.Item(Me.eaTransferTempSet.eaTransferTemp.Count - 1)
         End If

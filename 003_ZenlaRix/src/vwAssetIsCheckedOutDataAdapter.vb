@@ -65,15 +65,15 @@ Public Class vwAssetIsCheckedOutDataAdapter
 			strComma = " ORDER BY "
 		End If
 
-		Dim DAA As vwAssetIsCheckedOutDataAdapter.OrderAttribute	
-		For Each DAA In ListOrder
-			If DAA.OrderAttributeAscending = AscendingOrder Then
-				strOrder = strOrder & strComma + " " + DAA.OrderAttributeString
+		Dim orderAttr As vwAssetIsCheckedOutDataAdapter.OrderAttribute	
+		For Each orderAttr In ListOrder
+			If orderAttr.OrderAttributeAscending = AscendingOrder Then
+				strOrder = strOrder & strComma + " " + orderAttr.OrderAttributeString
 			Else
-				strOrder = strOrder & strComma + " " + DAA.OrderAttributeString + " DESC"
+				strOrder = strOrder & strComma + " " + orderAttr.OrderAttributeString + " DESC"
 			End If
 			strComma = ", "
-		Next DAA
+		Next orderAttr
 
 		Return strOrder
 	End Function

@@ -152,21 +152,21 @@ Public Class vwReportAuditByAssetDataReader: Implements IDisposable
 	''' and an empty list gives "".
 	''' </summary>
 	Public Shared Function GetOrderString(ByVal ListOrder As ArrayList, ByVal AscendingOrder As Boolean) As String
-		Dim SC as String = ""
-		Dim SR as String = ""
+		Dim strOrder as String = ""
+		Dim strSep as String = ""
 		If (ListOrder.Count > 0) Then
-			SR = " ORDER BY "
+			strSep = " ORDER BY "
 		End If
 		Dim orderAttribute as OrderAttribute
 		For Each orderAttribute in ListOrder
 			If orderAttribute.OrderAttributeAscending = AscendingOrder Then
-				SC = SC & SR & " " & orderAttribute.OrderAttributeString
+				strOrder = strOrder & strSep & " " & orderAttribute.OrderAttributeString
 			Else
-				SC = SC & SR & " " & orderAttribute.OrderAttributeString & " DESC"
+				strOrder = strOrder & strSep & " " & orderAttribute.OrderAttributeString & " DESC"
 			End If
-			SR = ", "
+			strSep = ", "
 		Next
-		GetOrderString = SC
+		GetOrderString = strOrder
 	End Function
        Public Property Filter() As String
            Get
