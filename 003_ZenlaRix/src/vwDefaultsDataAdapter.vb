@@ -20,7 +20,7 @@ Public Class vwDefaultsDataAdapter
    ''' Key condition for the COUNT query. It has no TM1 alias because that query names the table
    ''' without one.
    ''' </summary>
-   Const S_000 As String = " WHERE [DefaultKey] like '%' + @strKey + '%'"
+   Const KeyLikeWhereClause As String = " WHERE [DefaultKey] like '%' + @strKey + '%'"
 
    Private vwDefaultsSet As vwDefaultsDataSet = Nothing
    Private daCurrentTransaction As IDbTransaction = Nothing
@@ -247,7 +247,7 @@ End Sub
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 
-        scmdbuf = "SELECT COUNT(*) FROM [xDefaults]" + S_000 + "  "
+        scmdbuf = "SELECT COUNT(*) FROM [xDefaults]" + KeyLikeWhereClause + "  "
         
         cmxDefaultsSelect1 = connDefault.GetCommand(scmdbuf, False)
 
