@@ -322,7 +322,7 @@ Public Class eaMobileMoveDataAdapter
 			localCommand.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@eaMobileMoveID", System.Data.DbType.Int64))
 		End If
 
-		localCommand.SetParameter(0, CType(roweaMobileMove("eaMobileMoveID"), Object))
+		localCommand.SetParameter(0, roweaMobileMove("eaMobileMoveID"))
 		
 		datareader = localCommand.FetchData()
 		
@@ -356,7 +356,7 @@ Public Class eaMobileMoveDataAdapter
 				localCommand.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@eaMobileMoveID", System.Data.DbType.Int64))
 			End If
 
-			localCommand.SetParameter(0, CType(roweaMobileMove("eaMobileMoveID"), Object))			
+			localCommand.SetParameter(0, roweaMobileMove("eaMobileMoveID"))			
 			datareader = localCommand.FetchData()
 			
 			If localCommand.Locked Then
@@ -391,9 +391,9 @@ Public Class eaMobileMoveDataAdapter
 			localCommand.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@eaMobileMoveSiteCode", System.Data.DbType.String, 50))
 		End If
 		localCommand.ErrorMask = localCommand.ErrorMask Or CType(16, Deklarit.Data.ErrorMask)
-		localCommand.SetParameter(0, CType(roweaMobileMove("eaMobileMoveAssetNo"), Object))
-		localCommand.SetParameter(1, CType(roweaMobileMove("eaMobileMoveLocationCode"), Object))
-		localCommand.SetParameter(2, CType(roweaMobileMove("eaMobileMoveSiteCode"), Object))
+		localCommand.SetParameter(0, roweaMobileMove("eaMobileMoveAssetNo"))
+		localCommand.SetParameter(1, roweaMobileMove("eaMobileMoveLocationCode"))
+		localCommand.SetParameter(2, roweaMobileMove("eaMobileMoveSiteCode"))
 		datareader = localCommand.FetchData()
 		' SCOPE_IDENTITY() comes back as a decimal, so it is read as decimal and converted.
 		' The generated ID is written back into the row so the caller sees the new key after
@@ -418,10 +418,10 @@ Public Class eaMobileMoveDataAdapter
 			localCommand.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@eaMobileMoveSiteCode", System.Data.DbType.String, 50))
 			localCommand.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@eaMobileMoveID", System.Data.DbType.Int64))
 		End If
-		localCommand.SetParameter(0, CType(roweaMobileMove("eaMobileMoveAssetNo"), Object))
-		localCommand.SetParameter(1, CType(roweaMobileMove("eaMobileMoveLocationCode"), Object))
-		localCommand.SetParameter(2, CType(roweaMobileMove("eaMobileMoveSiteCode"), Object))
-		localCommand.SetParameter(3, CType(roweaMobileMove("eaMobileMoveID"), Object))
+		localCommand.SetParameter(0, roweaMobileMove("eaMobileMoveAssetNo"))
+		localCommand.SetParameter(1, roweaMobileMove("eaMobileMoveLocationCode"))
+		localCommand.SetParameter(2, roweaMobileMove("eaMobileMoveSiteCode"))
+		localCommand.SetParameter(3, roweaMobileMove("eaMobileMoveID"))
 		localCommand.ExecuteStmt()
 		OneaMobileMoveUpdated(New eaMobileMoveEventArgs(roweaMobileMove,StatementType.Update))
 		Me.EndLevelEamobilemove()
@@ -442,7 +442,7 @@ Public Class eaMobileMoveDataAdapter
 			localCommand.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@eaMobileMoveID", System.Data.DbType.Int64))
 		End If
 		localCommand.ErrorMask = localCommand.ErrorMask Or CType(2, Deklarit.Data.ErrorMask)
-		localCommand.SetParameter(0, CType(roweaMobileMove("eaMobileMoveID"), Object))
+		localCommand.SetParameter(0, roweaMobileMove("eaMobileMoveID"))
 		localCommand.ExecuteStmt()
 		OneaMobileMoveUpdated(New eaMobileMoveEventArgs(roweaMobileMove,StatementType.Delete))
 		roweaMobileMove.Delete()
@@ -481,7 +481,7 @@ Public Class eaMobileMoveDataAdapter
 			cmeaMobileMoveSelect4.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@eaMobileMoveID", System.Data.DbType.Int64))
 		End If
 
-		cmeaMobileMoveSelect4.SetParameter(0, CType(roweaMobileMove("eaMobileMoveID"), Object))
+		cmeaMobileMoveSelect4.SetParameter(0, roweaMobileMove("eaMobileMoveID"))
 		eaMobileMoveSelect4 = cmeaMobileMoveSelect4.FetchData()				
 		RcdFound58 = 0
 		ScanLoadeamobilemove()

@@ -614,17 +614,17 @@ Public Class sAssetViewDataAdapter
             ' Only columns 0 to 10 are copied into the row. A null flag from the reader becomes
             ' DBNull in the matching column.
             roweaAsset = sAssetViewSet.eaAsset.NeweaAssetRow
-            roweaAsset.Item("AssetID") = CType(IIf(m__AssetIDIsNull, System.Convert.DBNull, m_AssetID), Object)
-            roweaAsset.Item("AssetNo") = CType(IIf(m__AssetNoIsNull, System.Convert.DBNull, m_AssetNo), Object)
-            roweaAsset.Item("AssetSerialNo") = CType(IIf(m__AssetSerialNoIsNull, System.Convert.DBNull, m_AssetSerialNo), Object)
-            roweaAsset.Item("AssetTypeDescription") = CType(IIf(m__AssetTypeDescriptionIsNull, System.Convert.DBNull, m_AssetTypeDescription), Object)
-            roweaAsset.Item("SiteDescription") = CType(IIf(m__SiteDescriptionIsNull, System.Convert.DBNull, m_SiteDescription), Object)
-            roweaAsset.Item("LocationDescription") = CType(IIf(m__LocationDescriptionIsNull, System.Convert.DBNull, m_LocationDescription), Object)
-            roweaAsset.Item("ConditionDescription") = CType(IIf(m__ConditionDescriptionIsNull, System.Convert.DBNull, m_ConditionDescription), Object)
-            roweaAsset.Item("DepartmentName") = CType(IIf(m__DepartmentNameIsNull, System.Convert.DBNull, m_DepartmentName), Object)
-            roweaAsset.Item("AssetCategoryDescription") = CType(IIf(m__AssetCategoryDescriptionIsNull, System.Convert.DBNull, m_AssetCategoryDescription), Object)
-            roweaAsset.Item("AssetIsDisposed") = CType(IIf(m__AssetIsDisposedIsNull, System.Convert.DBNull, m_AssetIsDisposed), Object)
-            roweaAsset.Item("AssetIsCheckedOut") = CType(IIf(m__AssetIsCheckedOutIsNull, System.Convert.DBNull, m_AssetIsCheckedOut), Object)
+            roweaAsset.Item("AssetID") = IIf(m__AssetIDIsNull, System.Convert.DBNull, m_AssetID)
+            roweaAsset.Item("AssetNo") = IIf(m__AssetNoIsNull, System.Convert.DBNull, m_AssetNo)
+            roweaAsset.Item("AssetSerialNo") = IIf(m__AssetSerialNoIsNull, System.Convert.DBNull, m_AssetSerialNo)
+            roweaAsset.Item("AssetTypeDescription") = IIf(m__AssetTypeDescriptionIsNull, System.Convert.DBNull, m_AssetTypeDescription)
+            roweaAsset.Item("SiteDescription") = IIf(m__SiteDescriptionIsNull, System.Convert.DBNull, m_SiteDescription)
+            roweaAsset.Item("LocationDescription") = IIf(m__LocationDescriptionIsNull, System.Convert.DBNull, m_LocationDescription)
+            roweaAsset.Item("ConditionDescription") = IIf(m__ConditionDescriptionIsNull, System.Convert.DBNull, m_ConditionDescription)
+            roweaAsset.Item("DepartmentName") = IIf(m__DepartmentNameIsNull, System.Convert.DBNull, m_DepartmentName)
+            roweaAsset.Item("AssetCategoryDescription") = IIf(m__AssetCategoryDescriptionIsNull, System.Convert.DBNull, m_AssetCategoryDescription)
+            roweaAsset.Item("AssetIsDisposed") = IIf(m__AssetIsDisposedIsNull, System.Convert.DBNull, m_AssetIsDisposed)
+            roweaAsset.Item("AssetIsCheckedOut") = IIf(m__AssetIsCheckedOutIsNull, System.Convert.DBNull, m_AssetIsCheckedOut)
             ' AddRowEaasset also accepts the row, so it is not counted as a pending insert.
             AddRowEaasset()
             rowIndex += 1

@@ -411,9 +411,9 @@ Public Class vwContactAttachmentDataAdapter
             m_AttachmentFileName = dsDefault.Db.GetString(xAttachmentSelect2, 2, m__AttachmentFileNameIsNull)
             ' row allocation
             rowxAttachment = vwContactAttachmentSet.xAttachment.NewxAttachmentRow()
-            rowxAttachment.Item("AttachmentID") = CObj(IIf(m__AttachmentIDIsNull, System.Convert.DBNull, m_AttachmentID))
-            rowxAttachment.Item("AttachmentTypeID") = CObj(IIf(m__AttachmentTypeIDIsNull, System.Convert.DBNull, m_AttachmentTypeID))
-            rowxAttachment.Item("AttachmentFileName") = CObj(IIf(m__AttachmentFileNameIsNull, System.Convert.DBNull, m_AttachmentFileName))
+            rowxAttachment.Item("AttachmentID") = IIf(m__AttachmentIDIsNull, System.Convert.DBNull, m_AttachmentID)
+            rowxAttachment.Item("AttachmentTypeID") = IIf(m__AttachmentTypeIDIsNull, System.Convert.DBNull, m_AttachmentTypeID)
+            rowxAttachment.Item("AttachmentFileName") = IIf(m__AttachmentFileNameIsNull, System.Convert.DBNull, m_AttachmentFileName)
             AddRowXattachment()
             rowsFetched += 1
             cmxAttachmentSelect2.HasMoreRows = xAttachmentSelect2.Read()
