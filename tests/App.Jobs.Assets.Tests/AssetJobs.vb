@@ -523,7 +523,7 @@ Module AssetJobs
         Dim cbCombo As ComboBox = CType(FindControl(frmForm, strCombo), ComboBox)
         Dim intIndex As Integer = cbCombo.FindStringExact(strText)
         If intIndex < 0 Then intIndex = cbCombo.FindString(strText)
-        If intIndex < 0 Then intIndex = cbCombo.Items.Cast(Of Object)().ToList().FindIndex(Function(o) CStr(o.ToString()).Contains(strText))
+        If intIndex < 0 Then intIndex = cbCombo.Items.Cast(Of Object)().ToList().FindIndex(Function(o) o.ToString().Contains(strText))
         If intIndex < 0 Then Throw New InvalidOperationException(strText & " is not listed on " & cbCombo.Name & ": " & String.Join("|", cbCombo.Items.Cast(Of Object)()))
         cbCombo.SelectedIndex = intIndex
         Application.DoEvents()
