@@ -183,9 +183,7 @@ namespace Valtatia.BinarySerialization
             {
                 var f = lstFields[i];
 
-                object objValue = f.Prop.GetValue(objRecord, null);
-
-                result[i] = objValue;
+                result[i] = f.Prop.GetValue(objRecord, null);
             }
 
             return result;
