@@ -146,11 +146,11 @@ Public Class vwContactAttachmentDataAdapter
     ''' </summary>
     Public Overridable Function GetFillParameters() As Data.IDataParameter() Implements IDataAdapter.GetFillParameters
         If (fillDataParameters Is Nothing) Then
-            Dim intContactAttachmentID As DbParameter = DbProviderFactories.GetFactory("System.Data.SqlClient").CreateParameter()
-            intContactAttachmentID.ParameterName = "intContactAttachmentID"
-            intContactAttachmentID.DbType = DbType.Int32
+            Dim intContactAttachmentIDParam As DbParameter = DbProviderFactories.GetFactory("System.Data.SqlClient").CreateParameter()
+            intContactAttachmentIDParam.ParameterName = "intContactAttachmentID"
+            intContactAttachmentIDParam.DbType = DbType.Int32
 
-            fillDataParameters = New DbParameter() {intContactAttachmentID}
+            fillDataParameters = New DbParameter() {intContactAttachmentIDParam}
         End If
 
         GetFillParameters = fillDataParameters
