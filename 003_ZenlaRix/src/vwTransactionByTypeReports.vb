@@ -592,8 +592,8 @@ Public Class vwTransactionByTypeDataAdapter
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		' This count leaves out filterString, so it counts every row for the type and asset
 		' even when Filter is set.
-		Dim hasWhere As String = " WHERE (T1.[TransactionTypeID] = @intTransactionTypeID) AND (T1.[AssetID] = @intAssetID)"
-		scmdbuf = "SELECT COUNT(*) FROM ([eaTransaction] T1 INNER JOIN [xUsers] T2 ON T2.[UserID] = T1.[UserID])" & hasWhere & "  "
+		Dim countWhereString As String = " WHERE (T1.[TransactionTypeID] = @intTransactionTypeID) AND (T1.[AssetID] = @intAssetID)"
+		scmdbuf = "SELECT COUNT(*) FROM ([eaTransaction] T1 INNER JOIN [xUsers] T2 ON T2.[UserID] = T1.[UserID])" & countWhereString & "  "
 
 		cmeaTransactionSelect1 = connDefault.GetCommand(scmdbuf, False)
 
