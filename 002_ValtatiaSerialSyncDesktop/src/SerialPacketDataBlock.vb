@@ -42,9 +42,8 @@ Friend Class SerialPacketDataBlock
             Throw New IO.IOException("Invalid data block length; desync may have occurred")
         End If
         Dim intLength As Integer = BitConverter.ToUInt16(abytData, 1)
-        ' A payload longer than the declared length is rejected; a shorter one is zero-padded up
-        ' to it.
-        If abytData.Length - 3 > intLength Then
+        ' A payload longer or shorter than the declared length is rejected.
+        If abytData.Length - 3 <> intLength Then
             Throw New IO.IOException("Invalid data block length; desync may have occurred")
         End If
         Dim abytRet(intLength - 1) As Byte
