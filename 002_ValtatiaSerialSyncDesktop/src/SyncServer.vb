@@ -182,7 +182,7 @@ Public Class SyncServer
         Try
             Dim spPacket As SerialPacket
 
-            Do While Me.m_psPacketizer IsNot Nothing
+            Do While Me.m_psPacketizer IsNot Nothing AndAlso Not Me.m_mreReceiveThreadExiting.WaitOne(0)
                 Try
                     Do
                         UpdateState(ServerState.Idle, 0, 0, 0, 0)
@@ -196,13 +196,14 @@ Public Class SyncServer
                         Else
                             Me.m_psPacketizer.WritePacket(New SerialPacketNak)
                         End If
-                    Loop
+                    Loop Until Me.m_mreReceiveThreadExiting.WaitOne(0)
                 Catch ex As Threading.Tasks.TaskCanceledException
                     Exit Do
                 Catch ex As EndOfStreamException
-                    RaiseEvent RemoteDisconnected(Me, EventArgs.Empty)
+                    If Not Me.m_mreReceiveThreadExiting.WaitOne(0) Then RaiseEvent RemoteDisconnected(Me, EventArgs.Empty)
                     Exit Do
                 Catch ex As Exception
+                    If Me.m_mreReceiveThreadExiting.WaitOne(0) Then Exit Do
                     Thread.Sleep(1000)
                     If Me.m_psPacketizer IsNot Nothing Then
                         Me.m_psPacketizer = Nothing
@@ -210,6 +211,7 @@ Public Class SyncServer
                     Me.m_psPacketizer = New PacketizedStream(Me.m_sStream)
                 End Try
             Loop
+            Me.m_mreReceiveThreadExited.Set()
         Catch ex As Exception
         End Try
     End Sub
@@ -404,7 +406,9 @@ Public Class SyncServer
                 If Not Me.m_mreReceiveThreadExited.WaitOne(0) Then
                     'Thread is running or was running
                     Me.m_mreReceiveThreadExiting.Set()
-                    Me.m_mreReceiveThreadExited.WaitOne(2000)
+                    'Closing the stream ends the read the thread waits in.
+                    Me.m_sStream.Close()
+                    If Thread.CurrentThread IsNot Me.m_tReceiveThread Then Me.m_mreReceiveThreadExited.WaitOne(2000)
                     'Ignore the return value. If thread is lagging, try going forward anyway.
                 End If
 
