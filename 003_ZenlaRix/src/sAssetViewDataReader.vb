@@ -59,6 +59,7 @@ End Property
 
 Public Function Open(ByVal strLocationName As String, ByVal strSiteName As String, ByVal strConditionDescription As String, ByVal strSerialNo As String, ByVal strDepartmentName As String, ByVal strCategoryDescription As String, ByVal strAssetNo As String, ByVal boolIsDisposed As Boolean) As System.Data.IDataReader
 
+If Not m_Disposed AndAlso dsDefault IsNot Nothing Then Dispose()
 init_reader()
 m_Closed = false
 
@@ -120,12 +121,12 @@ Public Sub Dispose() Implements IDisposable.Dispose
 	If Not m_Disposed Then
 		m_Disposed = True
 		Try
-			eaAssetSelect3.Close()
+			If eaAssetSelect3 IsNot Nothing Then eaAssetSelect3.Close()
 		Finally
 			Try
-				connDefault.Close()
+				If connDefault IsNot Nothing Then connDefault.Close()
 			Finally
-				Cleanup()
+				If dsDefault IsNot Nothing Then Cleanup()
 			End Try
 		End Try
 	End If
