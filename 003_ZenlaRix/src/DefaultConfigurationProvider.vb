@@ -32,14 +32,15 @@ Public Class DefaultConfigurationProvider
                 sReader = New StreamReader(strConStrFile)
 
                 Dim vResult As String = "" 'Default
+                Dim sLine As String
                 While sReader.Peek <> -1
-                    vResult = sReader.ReadLine
+                    sLine = sReader.ReadLine
                     ' The first line containing the opening tag wins, and the value must sit on
                     ' that same line.
-                    If InStr(vResult, "<ConnectionString>") > 0 Then
+                    If InStr(sLine, "<ConnectionString>") > 0 Then
                         ' Only the tags are removed, not whitespace: "
                         ' <ConnectionString>Server=a</ConnectionString>" gives "  Server=a".
-                        vResult = Replace(vResult, "<ConnectionString>", "")
+                        vResult = Replace(sLine, "<ConnectionString>", "")
                         vResult = Replace(vResult, "</ConnectionString>", "")
                         Exit While
                     End If
