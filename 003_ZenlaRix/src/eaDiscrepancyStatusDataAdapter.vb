@@ -201,8 +201,8 @@ Public Class eaDiscrepancyStatusDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim retVal(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(retVal, dataSet.Tables.Count)
+		Dim retVal(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(retVal, 0)
 		Return retVal
 	End Function
 
