@@ -75,8 +75,8 @@ End Get
 End Property
 
 Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-	Dim oneTable(dataSet.Tables.Count) As DataTable
-	dataSet.Tables.CopyTo(oneTable,dataSet.Tables.Count)
+	Dim oneTable(dataSet.Tables.Count - 1) As DataTable
+	dataSet.Tables.CopyTo(oneTable,0)
 	Return oneTable
 End Function
 
@@ -198,6 +198,7 @@ End Function
 
 Public Overridable Function Update(dataSet As DataSet) as Integer Implements IDataAdapter.Update,IeaMaintenanceOccursDataAdapter.Update
 	InitializeMembers
+	Try
 	' Only Nothing reaches the ArgumentException below. A dataset of another type fails in this
 	' cast.
 	eaMaintenanceOccursSet = CType(dataSet, eaMaintenanceOccursDataSet)
@@ -231,12 +232,13 @@ Public Overridable Function Update(dataSet As DataSet) as Integer Implements IDa
 		Catch e As Exception
 			connDefault.Rollback
 			Throw e
-		Finally
-			Cleanup
 		End Try
 	Else
 		Throw new ArgumentException(resourceManager.GetString("nulldset"))
 	End If
+	Finally
+		Cleanup
+	End Try
 	Return 0
 End Function
 
@@ -616,7 +618,7 @@ End Sub
 
 ''' <summary>
 ''' This is the only place dsDefault is disposed. Every public method that builds one calls it in a
-''' Finally block, except Update when the dataset is Nothing.
+''' Finally block.
 ''' </summary>
 Protected Sub Cleanup()
 	dsDefault.Dispose()
