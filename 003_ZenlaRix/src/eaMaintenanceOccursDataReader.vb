@@ -30,6 +30,9 @@ Public Class eaMaintenanceOccursDataReader : Implements IDisposable
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing AndAlso Not m_Disposed Then
+            Dispose()
+        End If
         Initialize()
 
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -93,7 +96,9 @@ Public Class eaMaintenanceOccursDataReader : Implements IDisposable
                 ' The connection is closed even if closing the reader throws, and the data
                 ' store is disposed even if closing the connection throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then
+                        connDefault.Close()
+                    End If
                 Finally
                     Cleanup()
                 End Try
@@ -110,7 +115,9 @@ Public Class eaMaintenanceOccursDataReader : Implements IDisposable
     End Sub 'Close
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then
+            dsDefault.Dispose()
+        End If
     End Sub 'Cleanup
 
     Private Sub Initialize()
