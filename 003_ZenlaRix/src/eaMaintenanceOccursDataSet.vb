@@ -445,7 +445,7 @@ Public Class eaMaintenanceOccursDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As New System.Xml.Schema.XmlSchemaAttribute
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "eaMaintenanceOccursDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
