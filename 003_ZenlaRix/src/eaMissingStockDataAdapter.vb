@@ -107,8 +107,8 @@ Public Class eaMissingStockDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dataTables(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
 
     End Function
@@ -243,7 +243,7 @@ Public Class eaMissingStockDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IeaMissingStockDataAdapter.Fill
-        eaMissingStockSet = CType(dataSet, eaMissingStockDataSet)
+        eaMissingStockSet = TryCast(dataSet, eaMissingStockDataSet)
         If Not eaMissingStockSet Is Nothing Then
             Return Fill(eaMissingStockSet)
         Else
