@@ -39,6 +39,12 @@ Public Class eaMissingStockDataReader
     ''' Initialize runs first so the transaction is resolved before the DataStore is created.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then
+            Dispose()
+            eaMissingStockSelect6 = Nothing
+            connDefault = Nothing
+            dsDefault = Nothing
+        End If
         Initialize()
 
         dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -126,7 +132,7 @@ Public Class eaMissingStockDataReader
                 End If
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -139,7 +145,7 @@ Public Class eaMissingStockDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
