@@ -118,8 +118,8 @@ Public Class eaMobileAuditDataAdapter
   Public Overridable Function FillSchema(dataSet As System.Data.DataSet, schemaType As System.Data.SchemaType) As System.Data.DataTable() _
     Implements System.Data.IDataAdapter.FillSchema
 
-    Dim arr(dataSet.Tables.Count) As System.Data.DataTable
-    dataSet.Tables.CopyTo(arr, dataSet.Tables.Count)
+    Dim arr(dataSet.Tables.Count - 1) As System.Data.DataTable
+    dataSet.Tables.CopyTo(arr, 0)
     Return arr
   End Function
 
@@ -316,11 +316,11 @@ Public Class eaMobileAuditDataAdapter
           End If
         Next
     
-        ' AcceptChanges runs only after every row has been written, so on failure the dataset
+        ' AcceptChanges runs only after the transaction has committed, so on failure the dataset
         ' keeps its pending changes and can be saved again.
-        dataSet.AcceptChanges()
-
         connDefault.Commit()
+
+        dataSet.AcceptChanges()
       Catch e As Exception
         connDefault.Rollback()
         Throw e
