@@ -97,7 +97,7 @@ Public Class eaMobileAuditDataReader
 				End If
 			Finally
 				Try
-					connDefault.Close()
+					If Not connDefault Is Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -114,7 +114,7 @@ Public Class eaMobileAuditDataReader
 
 	'****************************** Protected Methods ******************************************
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If Not dsDefault Is Nothing Then dsDefault.Dispose()
 	End Sub
 
 	'****************************** Private Methods **********************************************
