@@ -98,7 +98,7 @@ Public Class eaMobileCheckInDataAdapter
 	''' Only copies the tables already in the data set. No schema is read from the database.
 	''' </summary>
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim returnTable() As DataTable = New DataTable(dataSet.Tables.Count) {}
+		Dim returnTable() As DataTable = New DataTable(dataSet.Tables.Count - 1) {}
 		dataSet.Tables.CopyTo(returnTable, 0)
 		Return returnTable
 	End Function
