@@ -24,6 +24,7 @@ Public Class eaMobileCheckInDataReader
 
 
     Private Sub init_reader()
+        If Not dsDefault Is Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -94,7 +95,11 @@ Public Class eaMobileCheckInDataReader
             Finally
                 ' The nested Finally disposes the data store even if closing the connection
                 ' throws.
-                Try : connDefault.Close() : Finally : Cleanup() : End Try
+                Try
+                    If Not connDefault Is Nothing Then connDefault.Close()
+                Finally
+                    Cleanup()
+                End Try
             End Try
         End If
     End Sub
@@ -104,7 +109,7 @@ Public Class eaMobileCheckInDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
     End Sub
 
 #End Region
