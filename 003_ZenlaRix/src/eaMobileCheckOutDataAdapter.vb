@@ -292,11 +292,11 @@ Public Class eaMobileCheckOutDataAdapter
         GetInternalRecordCountByContactID = recordCount
     End Function
     ''' <summary>
-    ''' A typed data set is filled directly. A DataSet passed through this interface is cast to
-    ''' eaMobileCheckOutDataSet on assignment.
+    ''' A typed data set is filled directly. Any other DataSet is filled through a new typed data
+    ''' set whose contents are then merged into it.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet as DataSet) as Integer Implements System.Data.IDataAdapter.Fill, IeaMobileCheckOutDataAdapter.Fill
-		eaMobileCheckOutSet = dataSet
+		eaMobileCheckOutSet = TryCast(dataSet, eaMobileCheckOutDataSet)
 		If Not eaMobileCheckOutSet is Nothing Then
 			Fill = Fill(eaMobileCheckOutSet)
 		Else
@@ -542,14 +542,16 @@ Public Class eaMobileCheckOutDataAdapter
     	cmd.SetParameterDateTimeObject(2, roweaMobileCheckOut("MobileCheckOutScannedDate"))
     	cmd.SetParameter(3, roweaMobileCheckOut("ContactID"))
 		dr = cmd.FetchData()	
-		' When the insert hits a foreign key or duplicate key error, no identity is read and the
-		' reader is left open here.
+		' When the insert hits a foreign key or duplicate key error, no identity is read.
 		If Not cmd.ForeignKeyError AndAlso Not cmd.DupKey Then
 			' SCOPE_IDENTITY returns a decimal, so it is read as decimal and narrowed to Int64.
 			' The new key is written back into the row so the caller sees the generated ID after
 			' the save.
 			roweaMobileCheckOut.MobileCheckOutID = Convert.ToInt64(dr.GetDecimal(0))
-			dr.Close()
+		End If
+		dr.Close()
+		If cmd.DupKey Then
+			Throw New System.Data.ConstraintException(String.Format(CultureInfo.InvariantCulture, "Duplicate key in {0}.", resourceManagerTables.GetString("eaMobileCheckOut")))
 		End If
 		If cmd.ForeignKeyError Then	
 		    CheckIntegrityErrorsEamobilecheckout()
