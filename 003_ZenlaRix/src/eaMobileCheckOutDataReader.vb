@@ -128,7 +128,9 @@ Public Class eaMobileCheckOutDataReader
 				End If
 			Finally
 				Try
-					connDefault.Close()
+					If Not connDefault Is Nothing Then
+						connDefault.Close()
+					End If
 				Finally
 					Cleanup()
 				End Try
@@ -144,7 +146,9 @@ Public Class eaMobileCheckOutDataReader
 	End Sub
 	
 	Protected Sub Cleanup()
-		dsDefault.Dispose
+		If Not dsDefault Is Nothing Then
+			dsDefault.Dispose
+		End If
 	End Sub
 	
 	
