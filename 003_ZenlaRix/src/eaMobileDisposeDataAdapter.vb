@@ -243,9 +243,9 @@ Public Class eaMobileDisposeDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IeaMobileDisposeDataAdapter.Fill
-        ' Same narrowing conversion as in Update. A plain DataSet of another type throws
-        ' InvalidCastException.
-        eaMobileDisposeSet = dataSet
+        ' A DataSet of another type gives Nothing here. It is filled through a typed set that
+        ' is then merged into it.
+        eaMobileDisposeSet = TryCast(dataSet, eaMobileDisposeDataSet)
         If (Not (eaMobileDisposeSet) Is Nothing) Then
             Return Me.Fill(eaMobileDisposeSet)
         End If
@@ -507,6 +507,10 @@ Public Class eaMobileDisposeDataAdapter
         If Not cmdInsert.ForeignKeyError AndAlso Not cmdInsert.DupKey Then
             Me.roweaMobileDispose.MobileDisposeID = Convert.ToInt64(dataInsert.GetDecimal(0))
             dataInsert.Close()
+        End If
+        If cmdInsert.DupKey Then
+            dataInsert.Close()
+            Throw New System.Data.ConstraintException(String.Format(CultureInfo.InvariantCulture, "Duplicate key in {0}.", Me.resourceManagerTables.GetString("eaMobileDispose")))
         End If
         If cmdInsert.ForeignKeyError Then
             CheckIntegrityErrorsEamobiledispose()
