@@ -37,6 +37,7 @@ Public Class eaMobileDisposeDataReader
         MyBase.New()
     End Sub
     Private Sub init_reader()
+        If Not dsDefault Is Nothing Then Dispose()
         Initialize()
         ' Each Open or Delete call builds a new DataStore. It uses the same transaction slot
         ' name that Initialize reads.
@@ -158,7 +159,7 @@ Public Class eaMobileDisposeDataReader
                 End If
             Finally
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -173,7 +174,7 @@ Public Class eaMobileDisposeDataReader
     End Sub
 
     Protected Shadows Sub Cleanup()
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
