@@ -669,6 +669,9 @@ Public Class eaMobileMaintenanceDataAdapter
 		If cmeaMobileMaintenanceInsert1.ForeignKeyError Then
 			Me.CheckIntegrityErrorsEamobilemaintenance()
 		End If
+		If cmeaMobileMaintenanceInsert1.DupKey Then
+			Throw New System.Data.ConstraintException(String.Format(System.Globalization.CultureInfo.InvariantCulture, "{0}: duplicate key", resourceManagerTables.GetString("eaMobileMaintenance")))
+		End If
 
 		Me.OneaMobileMaintenanceUpdated(New eaMobileMaintenanceEventArgs(Me.roweaMobileMaintenance, StatementType.Insert))
 		Me.EndLevelEamobilemaintenance()
