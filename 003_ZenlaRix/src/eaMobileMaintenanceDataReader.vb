@@ -28,6 +28,10 @@ Public Class eaMobileMaintenanceDataReader
 
 	' Initialization of Components of Data Access Reader
 	Private Sub init_reader()
+		If Not dsDefault Is Nothing Then
+			Dispose()
+			connDefault = Nothing
+		End If
 		Initialize()
 		dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		m_Disposed = False
@@ -48,7 +52,8 @@ Public Class eaMobileMaintenanceDataReader
 
 	Public Function Open() As IDataReader
         Dim scmd As String
-        ' Each call builds a new DataStore and takes the connection for the current transaction.
+        ' Each call first releases any earlier DataStore, reader and connection of this instance,
+        ' then builds a new DataStore and takes the connection for the current transaction.
         ' Dispose releases only the reader and connection from the latest call.
         init_reader()
         m_Closed = False
@@ -154,7 +159,9 @@ Public Class eaMobileMaintenanceDataReader
 				' The nested Finally blocks make sure the connection close and the DataStore
 				' disposal both run, even if closing the reader or the connection throws.
 				Try
-					connDefault.Close()
+					If Not connDefault Is Nothing Then
+						connDefault.Close()
+					End If
 				Finally
 					Cleanup()
 				End Try
@@ -171,7 +178,9 @@ Public Class eaMobileMaintenanceDataReader
 
 	' Clean up code that cleans up components on the Data Access Classes
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If Not dsDefault Is Nothing Then
+			dsDefault.Dispose()
+		End If
 	End Sub
 
 	' Initialization of Components on the Data Access Class
