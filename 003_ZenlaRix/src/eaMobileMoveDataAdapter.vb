@@ -78,8 +78,8 @@ Public Class eaMobileMoveDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim dTable(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(dTable,dataSet.Tables.Count)
+		Dim dTable(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(dTable,0)
 		Return dTable
 	End Function
 
@@ -216,8 +216,9 @@ Public Class eaMobileMoveDataAdapter
 	''' every row was written and before the commit.
 	''' </summary>
 	Public Overridable Overloads Function Update(dataSet As DataSet) As Integer Implements IDataAdapter.Update, IeaMobileMoveDataAdapter.Update
+		Dim typedSet As eaMobileMoveDataSet = CType(dataSet, eaMobileMoveDataSet)
 		Me.InitializeMembers()
-		eaMobileMoveSet =  CType(dataSet, eaMobileMoveDataSet)
+		eaMobileMoveSet =  typedSet
 
 		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -257,6 +258,7 @@ Public Class eaMobileMoveDataAdapter
            			Me.Cleanup()
 				End Try
 			Else
+				Me.Cleanup()
 				Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 		
