@@ -90,7 +90,7 @@ Public Class eaMobileMoveDataReader
             End If
          Finally
             Try
-               connDefault.Close()
+               If Not connDefault Is Nothing Then connDefault.Close()
             Finally
                Cleanup()
             End Try
@@ -105,7 +105,7 @@ Public Class eaMobileMoveDataReader
 
    '~ tbcGenerate::Write_Cleanup()
    Protected Sub Cleanup()
-      dsDefault.Dispose()
+      If Not dsDefault Is Nothing Then dsDefault.Dispose()
    End Sub
    '~ tbcGenerate::Write_Initialize()
    Private Sub Initialize()
