@@ -97,8 +97,8 @@ Public Class eaMobileNewAssetDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim dataTables As System.Data.DataTable() = New DataTable(dataSet.Tables.Count) {}
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		Dim dataTables As System.Data.DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+		dataSet.Tables.CopyTo(dataTables, 0)
 		Return dataTables
 	End Function
 
@@ -252,8 +252,8 @@ Public Class eaMobileNewAssetDataAdapter
                 Next
                 ' Clears the row states so the same data set is not written again on a later
                 ' Update.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
@@ -262,6 +262,7 @@ Public Class eaMobileNewAssetDataAdapter
             End Try
         Else
             ' Reached when dataSet is Nothing.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0
