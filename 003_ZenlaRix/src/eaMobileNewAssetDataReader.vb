@@ -22,6 +22,9 @@ Public Class eaMobileNewAssetDataReader
     Private eaMobileNewAssetSelect5 As System.Data.IDataReader
 
     Private Sub init_reader()
+        'Release what a previous Open left behind before binding new objects
+        If Not (dsDefault Is Nothing) Then Dispose()
+
         'Bind the current transaction and reset the state flags
         Initialize()
 
@@ -102,7 +105,7 @@ Public Class eaMobileNewAssetDataReader
                 ' connection, then data store.
                 Try
                     'Clean up the connection
-                    connDefault.Close()
+                    If Not (connDefault Is Nothing) Then connDefault.Close()
                 Finally
                     Call Cleanup()
                 End Try
@@ -117,7 +120,7 @@ Public Class eaMobileNewAssetDataReader
 
     Protected Sub Cleanup()
         'Releases the references to database objects
-        dsDefault.Dispose()
+        If Not (dsDefault Is Nothing) Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
