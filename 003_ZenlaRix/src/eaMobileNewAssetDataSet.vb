@@ -429,7 +429,7 @@ Public Class eaMobileNewAssetDataTable
             type.Attributes.Add(attribute1)
             Dim attribute2 As System.Xml.Schema.XmlSchemaAttribute = New System.Xml.Schema.XmlSchemaAttribute()
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "eaMobileNewAssetDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
