@@ -122,8 +122,8 @@ Public Class eaMobileNewAssetTypeDataAdapter
 
 	Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, _
 		ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim tableCollection(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(tableCollection, dataSet.Tables.Count)
+		Dim tableCollection(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(tableCollection, 0)
 		Return tableCollection
 	End Function
 #End Region
@@ -513,18 +513,21 @@ Public Class eaMobileNewAssetTypeDataAdapter
 		imc0.SetParameter(2, Me.roweaMobileNewAssetType.Item("NewCODuration"))
 		imc0.SetParameter(3, Me.roweaMobileNewAssetType.Item("AssetCategoryID"))
 		ins1 = imc0.FetchData
-		' The new ID is read only when neither flag is set. After a duplicate key the row keeps
-		' the ID it had.
+		' The new ID is read only when neither flag is set. A duplicate key throws, so the
+		' transaction in Update rolls back.
 		If Not imc0.ForeignKeyError Then
 			If Not imc0.DupKey Then
 				Me.roweaMobileNewAssetType.MobileNewAssetTypeID = Convert.ToInt64(ins1.GetDecimal(0))
-				ins1.Close()
 			End If
 		End If
+		If ins1 IsNot Nothing Then ins1.Close()
 		If imc0.ForeignKeyError Then
 			' Every path of this call throws. A missing category gives
 			' eaAssetCategoryForeignKeyNotFoundException, so the transaction in Update rolls back.
 			Me.CheckIntegrityErrorsEamobilenewassettype()
+		End If
+		If imc0.DupKey Then
+			Throw New System.Data.ConstraintException()
 		End If
 		' This is raised after the INSERT, so handlers see the row carrying its new identity
 		' value.
