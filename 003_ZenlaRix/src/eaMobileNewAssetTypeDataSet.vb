@@ -405,7 +405,7 @@ Public Class eaMobileNewAssetTypeDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As System.Xml.Schema.XmlSchemaAttribute = New System.Xml.Schema.XmlSchemaAttribute
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "eaMobileNewAssetTypeDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
