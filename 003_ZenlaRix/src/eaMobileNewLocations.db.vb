@@ -101,9 +101,9 @@ Public Class eaMobileNewLocationsDataReader : Implements IDisposable
         End If
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
-          Cleanup()
+          If dsDefault IsNot Nothing Then Cleanup()
         End Try
       End Try
     End If
