@@ -85,8 +85,8 @@ Public Class eaMobileNewLocationsDataAdapter
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, _
 		ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() _
 		Implements System.Data.IDataAdapter.FillSchema
-		Dim tables(-1 + (dataSet.Tables.Count + 1)) As DataTable
-		dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+		Dim tables(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(tables, 0)
 		Return tables
 	End Function
 
@@ -245,9 +245,9 @@ Public Class eaMobileNewLocationsDataAdapter
 
 	Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer _
 		Implements IeaMobileNewLocationsDataAdapter.Fill, IDataAdapter.Fill
-		' A DataSet of another type makes CType throw an InvalidCastException. Only the typed set
-		' passes through.
-		eaMobileNewLocationsSet = CType(dataSet, eaMobileNewLocationsDataSet)
+		' A DataSet of another type is filled through a new typed set that is then merged into
+		' it. The typed set passes through directly.
+		eaMobileNewLocationsSet = TryCast(dataSet, eaMobileNewLocationsDataSet)
 		If Not (eaMobileNewLocationsSet Is Nothing) Then
 			Return Fill(eaMobileNewLocationsSet)
 		Else
@@ -318,8 +318,9 @@ Public Class eaMobileNewLocationsDataAdapter
 	'*******************************************
 	Public Overridable Function Update(ByVal dataSet As DataSet) As Integer _
 		Implements IeaMobileNewLocationsDataAdapter.Update, IDataAdapter.Update
+		Dim typedSet As eaMobileNewLocationsDataSet = CType(dataSet, eaMobileNewLocationsDataSet)
 		InitializeMembers()
-		eaMobileNewLocationsSet = CType(dataSet, eaMobileNewLocationsDataSet)
+		eaMobileNewLocationsSet = typedSet
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		If Not (eaMobileNewLocationsSet Is Nothing) Then
 			Try
@@ -354,6 +355,7 @@ Public Class eaMobileNewLocationsDataAdapter
 			End Try
 			Return 0
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 	End Function
@@ -501,7 +503,11 @@ Public Class eaMobileNewLocationsDataAdapter
 			' SCOPE_IDENTITY() comes back as a decimal, so it is converted to the Int64 key. The
 			' key is written back into the row so the caller sees the generated ID.
 			roweaMobileNewLocations.MobileNewLocationID = System.Convert.ToInt64(tableReader.GetDecimal(0)) 'int64
-			tableReader.Close()
+		End If
+		tableReader.Close()
+
+		If cmeaMobileNewLocationsInsert.DupKey Then
+			Throw New ConstraintException(String.Format(CultureInfo.InvariantCulture, "Duplicate key in {0}.", resourceManagerTables.GetString("eaMobileNewLocations")))
 		End If
 
 		If cmeaMobileNewLocationsInsert.ForeignKeyError Then
@@ -560,6 +566,9 @@ Public Class eaMobileNewLocationsDataAdapter
 		cmeaMobileNewLocationsDelete.ErrorMask = cmeaMobileNewLocationsDelete.ErrorMask Or ErrorMask.FkError
 		cmeaMobileNewLocationsDelete.SetParameter(0, roweaMobileNewLocations("MobileNewLocationID"))
 		cmeaMobileNewLocationsDelete.ExecuteStmt()
+		If cmeaMobileNewLocationsDelete.ForeignKeyError Then
+			Throw New ForeignKeyNotFoundException(resourceManager.GetString("refinterror"))
+		End If
 		OneaMobileNewLocationsUpdated(New eaMobileNewLocationsEventArgs(roweaMobileNewLocations, StatementType.Delete))
 
 		roweaMobileNewLocations.Delete()
