@@ -399,7 +399,7 @@ Public Class eaMobileNewLocationsDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As System.Xml.Schema.XmlSchemaAttribute = New System.Xml.Schema.XmlSchemaAttribute()
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "eaMobileNewLocationsDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
