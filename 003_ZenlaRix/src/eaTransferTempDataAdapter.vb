@@ -69,8 +69,8 @@ Public Class eaTransferTempDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
-        Dim ret As DataTable() = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(ret, dataSet.Tables.Count)
+        Dim ret As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(ret, 0)
         Return ret
     End Function
 
@@ -137,8 +137,11 @@ Public Class eaTransferTempDataAdapter
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IeaTransferTempDataAdapter.Fill
 
-        ' CType throws InvalidCastException when the DataSet is not an eaTransferTempDataSet.
-        Me.eaTransferTempSet = CType(dataSet, eaTransferTempDataSet)
+        If dataSet Is Nothing Then
+            Throw New System.ArgumentNullException("dataSet")
+        End If
+        ' TryCast yields Nothing when the DataSet is not an eaTransferTempDataSet.
+        Me.eaTransferTempSet = TryCast(dataSet, eaTransferTempDataSet)
 
         If Not (Me.eaTransferTempSet Is Nothing) Then
             Return Me.Fill(Me.eaTransferTempSet)
