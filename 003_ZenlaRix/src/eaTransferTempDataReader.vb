@@ -21,6 +21,7 @@ Public Class eaTransferTempDataReader
 
     End Sub
     Private Sub init_reader()
+        If Not dsDefault Is Nothing AndAlso Not m_Disposed Then Dispose()
         ' Initialize runs first so the thread's transaction is known before the connection is
         ' requested.
         Initialize()
@@ -93,7 +94,7 @@ Public Class eaTransferTempDataReader
                 ' is still disposed if closing the connection throws.
                 Try
                     'close connections
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
 
 
                 Finally
@@ -109,7 +110,7 @@ Public Class eaTransferTempDataReader
 
     Protected Sub Cleanup()
         'release resources
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
 
     End Sub
 
