@@ -439,7 +439,7 @@ Public Class eaTransferTempDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As New Xml.Schema.XmlSchemaAttribute()
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "eaTransferTempDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
