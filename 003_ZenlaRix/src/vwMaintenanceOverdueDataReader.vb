@@ -44,6 +44,9 @@ Public Property Transaction() As IDbTransaction
 End Property
 
 Public Function Open() As IDataReader
+    If dsDefault IsNot Nothing AndAlso m_Disposed = False Then
+        Dispose()
+    End If
     init_reader()
     m_Closed = False
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -73,11 +76,15 @@ Public Sub Dispose() Implements IDisposable.Dispose
     If m_Disposed = False Then
         m_Disposed = True
         Try
-            eaAssetSelect3.Close()
+            If eaAssetSelect3 IsNot Nothing Then
+                eaAssetSelect3.Close()
+            End If
         Finally
 
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then
+                    connDefault.Close()
+                End If
             Finally
                 Cleanup()
             End Try
@@ -183,7 +190,9 @@ Public Shared Function GetAttributeName(ByVal [attribute] As Attribute) As Strin
 End Function
 
 Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then
+        dsDefault.Dispose()
+    End If
 End Sub
 
 Private Sub Initialize()
