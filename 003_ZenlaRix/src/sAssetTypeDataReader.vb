@@ -13,6 +13,8 @@ Public Class sAssetTypeDataReader
 
     Private daCurrentTransaction As System.Data.IDbTransaction
 
+    Private m_TransactionFromSlot As Boolean
+
 #Region "Regular method for Open method"
 
     'Regular method for Open method 
@@ -92,6 +94,7 @@ Public Class sAssetTypeDataReader
         End Get
         Set(ByVal transactionValue As System.Data.IDbTransaction)
             daCurrentTransaction = transactionValue
+            m_TransactionFromSlot = False
         End Set
 
     End Property
@@ -101,6 +104,7 @@ Public Class sAssetTypeDataReader
 
         ' Each Open resets the search state and creates a new DataStore. It also picks up the
         ' thread's transaction if none was set.
+        If Not dsDefault Is Nothing Then Dispose()
         init_Reader()
 
         m_Closed = False
@@ -168,15 +172,15 @@ Public Class sAssetTypeDataReader
             ' closing the reader throws.
             Try
                 'Close your reader
-                eaAssetTypeSelect3.Close()
+                If Not eaAssetTypeSelect3 Is Nothing Then eaAssetTypeSelect3.Close()
             Finally
                 'Make sure you close your conn
                 Try
                     'Don't forget to close your conn
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
                     'Cleanup your datastore
-                    Cleanup()
+                    If Not dsDefault Is Nothing Then Cleanup()
                 End Try
             End Try
 
@@ -358,9 +362,10 @@ Public Class sAssetTypeDataReader
         lV10strTyp = ""
 
         ' The thread's named data slot is used only when no transaction was assigned explicitly.
-        If Me.Transaction Is Nothing Then
+        If Me.Transaction Is Nothing OrElse m_TransactionFromSlot Then
             Me.Transaction = CType(Threading.Thread.GetData( _
             Threading.Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
+            m_TransactionFromSlot = True
         End If
 
     End Sub
