@@ -304,6 +304,7 @@ Public Class sAssetViewDataAdapter
          
          If fillDataParameters Is Nothing Then
                Call GetFillParameters()
+         End If
                fillDataParameters(0).Value = strLocationName
                fillDataParameters(1).Value = strSiteName
                fillDataParameters(2).Value = strConditionDescription
@@ -312,7 +313,6 @@ Public Class sAssetViewDataAdapter
                fillDataParameters(5).Value = strCategoryDescription
                fillDataParameters(6).Value = strAssetNo
                fillDataParameters(7).Value = boolIsDisposed
-         End If
     End Sub
    ''' <summary>
    ''' Loads every matching row. The return value is always 0, so read the row count from
