@@ -77,6 +77,7 @@ Public Class sAttachmentDataReader
 	Public Function Open() As IDataReader
 
 		'Initialize all variables
+		If Not m_Disposed AndAlso dsDefault IsNot Nothing Then Dispose()
 		init_reader()
 		m_Closed = False
 
@@ -113,10 +114,10 @@ Public Class sAttachmentDataReader
 		' make the connection close and Cleanup run even if closing the reader throws.
 		Try
 			' closes the reader and connection
-			xAttachmentSelect3.Close()
+			If xAttachmentSelect3 IsNot Nothing Then xAttachmentSelect3.Close()
 		Finally
 			Try
-				connDefault.Close()
+				If connDefault IsNot Nothing Then connDefault.Close()
 			Finally
 				Me.Cleanup()
 			End Try
@@ -245,7 +246,7 @@ Public Class sAttachmentDataReader
 	'  Private details for accessing database
 	'  ******************************************************************
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()
