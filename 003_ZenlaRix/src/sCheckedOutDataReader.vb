@@ -108,10 +108,10 @@ Public Class sCheckedOutDataReader
       ' The nested Finally blocks close the connection and dispose the store even if closing the
       ' reader throws. m_Disposed makes repeated calls do nothing.
       Try
-        eaAssetSelect3.Close()
+        If eaAssetSelect3 IsNot Nothing Then eaAssetSelect3.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -198,7 +198,7 @@ Public Class sCheckedOutDataReader
     Return attributeNames(attribute)
   End Function
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
   Private Sub Initialize()
     m_Disposed = False
