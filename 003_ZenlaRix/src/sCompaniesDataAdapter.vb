@@ -150,8 +150,8 @@ Public Class sCompaniesDataAdapter
 	End Property
 
 	Public Overridable Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim columnList(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(columnList, dataSet.Tables.Count)
+		Dim columnList(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(columnList, 0)
 		Return columnList
 	End Function
 
@@ -178,15 +178,15 @@ Public Class sCompaniesDataAdapter
 	End Function
 
 	''' <summary>
-	''' Values are stored only on the call that creates the array. After that, later calls keep the
-	''' values already stored. Fill and FillPage without code and name read these stored values.
+	''' Values are stored on every call, replacing any values stored before. Fill and FillPage
+	''' without code and name read these stored values.
 	''' </summary>
 	Private Sub SetFillParameters(ByVal strCode As String, ByVal strName As String)
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters(0).Value = strCode
-			fillDataParameters(1).Value = strName
 		End If
+		fillDataParameters(0).Value = strCode
+		fillDataParameters(1).Value = strName
 	End Sub
 
 	''' <summary>
