@@ -81,6 +81,12 @@ Public Class sCompaniesDataReader
 	''' Returns the reader before any rows are read. The connection stays open until Dispose.
 	''' </summary>
 	Public Function Open(ByVal strCode As String, ByVal strName As String) As IDataReader
+		If Not dsDefault Is Nothing Then
+			Dispose()
+			xCompaniesSelect3 = Nothing
+			connDefault = Nothing
+			dsDefault = Nothing
+		End If
 		init_reader()
 		m_Closed = False
 		' Getting connection and transaction
@@ -118,10 +124,10 @@ Public Class sCompaniesDataReader
 		If Not m_Disposed Then
 			m_Disposed = True
 			Try
-				xCompaniesSelect3.Close()
+				If Not xCompaniesSelect3 Is Nothing Then xCompaniesSelect3.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If Not connDefault Is Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -182,7 +188,7 @@ Public Class sCompaniesDataReader
 
 	Protected Sub Cleanup()
 		' Close datastore and release connections to pool
-		dsDefault.Dispose()
+		If Not dsDefault Is Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()
