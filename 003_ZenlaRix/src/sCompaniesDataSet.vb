@@ -385,7 +385,7 @@ Public Class sCompaniesDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As New System.Xml.Schema.XmlSchemaAttribute()
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "xCompaniesDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
