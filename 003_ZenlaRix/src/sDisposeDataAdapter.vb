@@ -239,9 +239,9 @@ Public Class sDisposeDataAdapter
    End Property
 
    Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-      Dim dataTables(dataSet.Tables.Count) As DataTable
+      Dim dataTables(dataSet.Tables.Count - 1) As DataTable
 
-      dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+      dataSet.Tables.CopyTo(dataTables, 0)
 
       Return dataTables
    End Function
@@ -315,7 +315,8 @@ Public Class sDisposeDataAdapter
       If fillDataParameters Is Nothing Then
          ' ** Force the parameters to be initialized
          GetFillParameters()
-         ' ** Initialize the parameters
+      End If
+      ' ** Initialize the parameters
          fillDataParameters(0).Value = strLocationName
          fillDataParameters(1).Value = strSiteName
          fillDataParameters(2).Value = strConditionDescription
@@ -324,7 +325,6 @@ Public Class sDisposeDataAdapter
          fillDataParameters(5).Value = strCategoryDescription
          fillDataParameters(6).Value = strAssetNo
          fillDataParameters(7).Value = boolIsDisposed
-      End If
    End Sub
 
    ''' <summary>
