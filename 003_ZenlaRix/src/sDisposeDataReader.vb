@@ -222,10 +222,10 @@ Public Class sDisposeDataReader
 
             m_Disposed = True
             Try
-                eaAssetSelect3.Close()
+                If Not eaAssetSelect3 Is Nothing Then eaAssetSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -294,7 +294,7 @@ Public Class sDisposeDataReader
 
     ' Close the DataStore when this object is disposed of.
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
     End Sub
 
     ' Initialization method
