@@ -149,8 +149,8 @@ Public Class sMaintenanceDataAdapter
     Private Sub SetFillParameters(ByVal intOccursID As Integer)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = intOccursID
         End If
+        fillDataParameters(0).Value = intOccursID
     End Sub
 
 
