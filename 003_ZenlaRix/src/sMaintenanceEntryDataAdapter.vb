@@ -282,15 +282,15 @@ Public Class sMaintenanceEntryDataAdapter
   Private Sub SetFillParameters(ByVal strLocationName As String, ByVal strSiteName As String, ByVal strSerialNo As String, ByVal strDepartmentName As String, ByVal strCategoryDescription As String, ByVal strAssetNo As String, ByVal strAssetTypeDescription As String, ByVal boolIsCheckedOut As Boolean)
     If (fillDataParameters Is Nothing) Then
       GetFillParameters()
-      fillDataParameters(0).Value = strLocationName
-      fillDataParameters(1).Value = strSiteName
-      fillDataParameters(2).Value = strSerialNo
-      fillDataParameters(3).Value = strDepartmentName
-      fillDataParameters(4).Value = strCategoryDescription
-      fillDataParameters(5).Value = strAssetNo
-      fillDataParameters(6).Value = strAssetTypeDescription
-      fillDataParameters(7).Value = boolIsCheckedOut
     End If
+    fillDataParameters(0).Value = strLocationName
+    fillDataParameters(1).Value = strSiteName
+    fillDataParameters(2).Value = strSerialNo
+    fillDataParameters(3).Value = strDepartmentName
+    fillDataParameters(4).Value = strCategoryDescription
+    fillDataParameters(5).Value = strAssetNo
+    fillDataParameters(6).Value = strAssetTypeDescription
+    fillDataParameters(7).Value = boolIsCheckedOut
   End Sub
 
   Public Overridable Overloads Function Fill(ByVal dataSet As sMaintenanceEntryDataSet, ByVal strLocationName As String, ByVal strSiteName As String, ByVal strSerialNo As String, ByVal strDepartmentName As String, ByVal strCategoryDescription As String, ByVal strAssetNo As String, ByVal strAssetTypeDescription As String, ByVal boolIsCheckedOut As Boolean) As Integer Implements IsMaintenanceEntryDataAdapter.Fill
