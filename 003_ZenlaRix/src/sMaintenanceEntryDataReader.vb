@@ -67,6 +67,7 @@ Public Class sMaintenanceEntryDataReader
     Public Function Open(strLocationName As String, strSiteName As String, strSerialNo As String, strDepartmentName As String, strCategoryDescription As String, strAssetNo As String, strAssetTypeDescription As String, boolIsCheckedOut As Boolean) As System.Data.IDataReader
         ' The order strings are rebuilt here, so changes to Order made after construction take
         ' effect on the next Open.
+        Dispose()
         init_reader()
         m_Closed = False
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -124,10 +125,10 @@ Public Class sMaintenanceEntryDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                eaAssetSelect3.Close()
+                If eaAssetSelect3 IsNot Nothing Then eaAssetSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -225,7 +226,7 @@ Public Class sMaintenanceEntryDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
