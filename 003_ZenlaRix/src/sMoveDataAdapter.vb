@@ -258,9 +258,9 @@ Public Class sMoveDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim schemaAdded(dataSet.Tables.Count) As DataTable
+        Dim schemaAdded(dataSet.Tables.Count - 1) As DataTable
 
-        dataSet.Tables.CopyTo(schemaAdded, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(schemaAdded, 0)
         Return schemaAdded
     End Function
 
@@ -344,6 +344,7 @@ Public Class sMoveDataAdapter
              ByVal boolIsDisposed As Boolean)
         If (fillDataParameters Is Nothing) Then
             GetFillParameters()
+        End If
             fillDataParameters(0).Value = strLocationName
             fillDataParameters(1).Value = strSiteName
             fillDataParameters(2).Value = strSerialNo
@@ -353,7 +354,6 @@ Public Class sMoveDataAdapter
             fillDataParameters(6).Value = strAssetTypeDescription
             fillDataParameters(7).Value = boolIsDisposed
 
-        End If
     End Sub
 
     '
@@ -546,7 +546,7 @@ Public Class sMoveDataAdapter
     ' This procedure fills the dataset given to the subroutine.
     '
     Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IsMoveDataAdapter.Fill, IDataAdapter.Fill
-        sMoveSet = CType(dataSet, sMoveDataSet)
+        sMoveSet = TryCast(dataSet, sMoveDataSet)
         If sMoveSet Is Nothing Then
             sMoveSet = New sMoveDataSet()
             Fill(CType(sMoveSet, sMoveDataSet))
@@ -559,7 +559,7 @@ Public Class sMoveDataAdapter
     End Function
 
     Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IsMoveDataAdapter.FillPage
-        sMoveSet = CType(dataSet, sMoveDataSet)
+        sMoveSet = TryCast(dataSet, sMoveDataSet)
         If sMoveSet Is Nothing Then
             sMoveSet = New sMoveDataSet()
             FillPage(CType(sMoveSet, sMoveDataSet), startRow, maxRows)
