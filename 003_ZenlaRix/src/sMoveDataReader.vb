@@ -13,6 +13,12 @@ Public Class sMoveDataReader
         reverseOrderString = GetOrderString(Order, False)
     End Sub
     Private Sub init_reader()
+        If Not (m_Disposed) Then
+            Dispose()
+        End If
+        eaAssetSelect3 = Nothing
+        connDefault = Nothing
+        dsDefault = Nothing
         Initialize()
 
         ' The order string is rebuilt on every Open, so changes to Order made after construction
@@ -129,7 +135,7 @@ Public Class sMoveDataReader
 
     End Function
     ''' <summary>
-    ''' Expects Open to have run first, since the reader, connection and store are created there.
+    ''' Closes only those of the reader, connection and store that Open has created.
     ''' The nested Finally blocks still close the connection and dispose the store if closing the
     ''' reader throws. A second call does nothing.
     ''' </summary>
@@ -137,10 +143,14 @@ Public Class sMoveDataReader
         If Not (m_Disposed) Then
             m_Disposed = True
             Try
-                eaAssetSelect3.Close()
+                If eaAssetSelect3 IsNot Nothing Then
+                    eaAssetSelect3.Close()
+                End If
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then
+                        connDefault.Close()
+                    End If
                 Finally
                     Cleanup()
                 End Try
@@ -208,7 +218,9 @@ Public Class sMoveDataReader
     ' Routines and Data structures used internally by the Data Access Layer
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then
+            dsDefault.Dispose()
+        End If
     End Sub
 
     Private Shadows Sub Initialize()
