@@ -262,9 +262,9 @@ Public Class vwAssetAttachmentDataAdapter
     ''' <param name="SchemaType">SchemaType.</param>
     ''' <returns>DataTable [] av Schematyp.</returns>
     Public Overridable Function FillSchema(ByVal DataSet As System.Data.DataSet, ByVal SchemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim retTables(DataSet.Tables.Count) As System.Data.DataTable
+		Dim retTables(DataSet.Tables.Count - 1) As System.Data.DataTable
 
-		DataSet.Tables.CopyTo(retTables, DataSet.Tables.Count)
+		DataSet.Tables.CopyTo(retTables, 0)
 		Return retTables
     End Function
 		
@@ -302,8 +302,8 @@ Public Class vwAssetAttachmentDataAdapter
     Private Sub SetFillParameters(ByVal intAssetID As Integer)
         If IsNothing(fillDataParameters) Then
             GetFillParameters()
-            fillDataParameters(0).Value = intAssetID
         End If
+        fillDataParameters(0).Value = intAssetID
     End Sub
 
     ''' <summary>
@@ -802,12 +802,12 @@ Public Class vwAssetAttachmentDataReader
         If m_Disposed = False Then
             m_Disposed = True
             Try
-                eaAssetAttachmentSelect3.Close()
+                If Not eaAssetAttachmentSelect3 Is Nothing Then eaAssetAttachmentSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
-                    Cleanup()
+                    If Not dsDefault Is Nothing Then Cleanup()
                 End Try
             End Try
         End If
