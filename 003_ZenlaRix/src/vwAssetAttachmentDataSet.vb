@@ -430,7 +430,7 @@ Public Class vwAssetAttachmentDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As Xml.Schema.XmlSchemaAttribute = New Xml.Schema.XmlSchemaAttribute
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "eaAssetAttachmentDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
