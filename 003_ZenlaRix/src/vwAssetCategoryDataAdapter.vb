@@ -240,9 +240,9 @@ Public Class vwAssetCategoryDataAdapter
     Private Sub SetFillParameters(ByVal strAssetCategoryDescription As String, ByVal boolIsActive As Boolean)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = strAssetCategoryDescription
-            fillDataParameters(1).Value = boolIsActive
         End If
+        fillDataParameters(0).Value = strAssetCategoryDescription
+        fillDataParameters(1).Value = boolIsActive
     End Sub
 
     ''' <summary>
@@ -339,7 +339,7 @@ Public Class vwAssetCategoryDataAdapter
 
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IvwAssetCategoryDataAdapter.Fill
 
-        vwAssetCategorySet = CType(dataSet, vwAssetCategoryDataSet)
+        vwAssetCategorySet = TryCast(dataSet, vwAssetCategoryDataSet)
 
         If Not (vwAssetCategorySet Is Nothing) Then
             Return Fill(vwAssetCategorySet)
@@ -359,7 +359,7 @@ Public Class vwAssetCategoryDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwAssetCategoryDataAdapter.FillPage
 
-        vwAssetCategorySet = CType(dataSet, vwAssetCategoryDataSet)
+        vwAssetCategorySet = TryCast(dataSet, vwAssetCategoryDataSet)
 
         If Not (vwAssetCategorySet Is Nothing) Then
             Return FillPage(vwAssetCategorySet, startRow, maxRows)
