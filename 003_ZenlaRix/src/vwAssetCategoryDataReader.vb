@@ -11,6 +11,7 @@ Public Class vwAssetCategoryDataReader
     Implements IDisposable
 
     Private daCurrentTransaction As IDbTransaction
+    Private daSlotTransaction As Boolean
 
     ' + For filter management
     Dim filterCondition As String
@@ -51,6 +52,7 @@ Public Class vwAssetCategoryDataReader
     End Sub
 
     Private Sub init_reader()
+        If (Not m_Disposed) Then Close()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -73,6 +75,7 @@ Public Class vwAssetCategoryDataReader
 
         Set(ByVal Value As IDbTransaction)
             daCurrentTransaction = Value
+            daSlotTransaction = False
         End Set
     End Property
 
@@ -126,10 +129,10 @@ Public Class vwAssetCategoryDataReader
             m_Disposed = True
 
             Try
-                eaAssetCategorySelect3.Close()
+                If eaAssetCategorySelect3 IsNot Nothing Then eaAssetCategorySelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -242,7 +245,7 @@ Public Class vwAssetCategoryDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
@@ -256,8 +259,9 @@ Public Class vwAssetCategoryDataReader
 
         ' A Transaction set explicitly takes precedence. Otherwise the one stored in the thread's
         ' named data slot is used.
-        If (Transaction Is Nothing) Then
-            Transaction = Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName))
+        If (Transaction Is Nothing OrElse daSlotTransaction) Then
+            daCurrentTransaction = Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName))
+            daSlotTransaction = True
         End If
 
     End Sub
