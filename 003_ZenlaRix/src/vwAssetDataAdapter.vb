@@ -155,8 +155,8 @@ Public Class vwAssetDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tbl(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tbl, dataSet.Tables.Count)
+        Dim tbl(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tbl, 0)
 
         Return tbl
     End Function
@@ -193,9 +193,9 @@ Public Class vwAssetDataAdapter
     Private Sub SetFillParameters(ByVal strAssetNo As String, ByVal boolIsDisposed As Boolean)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = strAssetNo
-            fillDataParameters(1).Value = boolIsDisposed
         End If
+        fillDataParameters(0).Value = strAssetNo
+        fillDataParameters(1).Value = boolIsDisposed
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As vwAssetDataSet, ByVal strAssetNo As String, ByVal boolIsDisposed As Boolean) As Integer Implements IvwAssetDataAdapter.Fill
