@@ -100,6 +100,9 @@ Public Class vwAssetDataReader
         , ByVal boolIsDisposed As Boolean _
                 ) As IDataReader
 
+        Dispose()
+        eaAssetSelect3 = Nothing
+        connDefault = Nothing
         init_reader()
         m_Closed = False
 
@@ -147,10 +150,10 @@ Public Class vwAssetDataReader
         If Not (m_Disposed) Then
             m_Disposed = True
             Try
-                eaAssetSelect3.Close()
+                If eaAssetSelect3 IsNot Nothing Then eaAssetSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -326,7 +329,7 @@ Public Class vwAssetDataReader
 
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
