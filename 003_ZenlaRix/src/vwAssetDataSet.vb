@@ -170,9 +170,8 @@ Public Class vwAssetDataSet
             Me.InitVars
         Else
             ' In this branch the XML carries no schema, so ReadXml maps data onto the tables
-            ' already in this instance. The DataSet-level keys written by InitClass are removed
-            ' before the read.
-            Me.ExtendedProperties.Clear
+            ' already in this instance. The DataSet-level keys written by InitClass are kept
+            ' across the read.
             Me.ReadXml(reader)
             Me.InitVars
         End If
@@ -556,7 +555,7 @@ Public Class vwAssetDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As System.Xml.Schema.XmlSchemaAttribute = New System.Xml.Schema.XmlSchemaAttribute
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "eaAssetDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
