@@ -102,8 +102,8 @@ Public Class vwAssetIsCheckedOutDataAdapter
 
 	''' <summary>Retrieve the DataSet metadata.</summary>
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim reply(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(reply, dataSet.Tables.Count)
+		Dim reply(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(reply, 0)
 		Return reply
 	End Function
 
@@ -167,23 +167,22 @@ Public Class vwAssetIsCheckedOutDataAdapter
 	End Function
 
 	''' <summary>
-	''' Values are stored only on the call that creates the array. Later calls leave the values from
-	''' that first call in place.
+	''' The array is created on the first call, and every call stores its values in it.
 	''' </summary>
 	Private Sub SetFillParameters(ByVal boolIsCheckedOut As Boolean, ByVal strAssetNo As String, ByVal strLocationName As String, ByVal strSiteName As String, ByVal strConditionDescription As String, ByVal strSerialNo As String, ByVal strDepartmentName As String, ByVal strCategoryDescription As String, ByVal boolIsDisposed As Boolean)
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-
-			fillDataParameters(0).Value = boolIsCheckedOut
-			fillDataParameters(1).Value = strAssetNo
-			fillDataParameters(2).Value = strLocationName
-			fillDataParameters(3).Value = strSiteName
-			fillDataParameters(4).Value = strConditionDescription
-			fillDataParameters(5).Value = strSerialNo
-			fillDataParameters(6).Value = strDepartmentName
-			fillDataParameters(7).Value = strCategoryDescription
-			fillDataParameters(8).Value = boolIsDisposed
 		End If
+
+		fillDataParameters(0).Value = boolIsCheckedOut
+		fillDataParameters(1).Value = strAssetNo
+		fillDataParameters(2).Value = strLocationName
+		fillDataParameters(3).Value = strSiteName
+		fillDataParameters(4).Value = strConditionDescription
+		fillDataParameters(5).Value = strSerialNo
+		fillDataParameters(6).Value = strDepartmentName
+		fillDataParameters(7).Value = strCategoryDescription
+		fillDataParameters(8).Value = boolIsDisposed
 	End Sub
 
 	''' <summary>Fill the DataSet by the results of the parameterized SELECT statement.</summary>
@@ -281,12 +280,12 @@ End Function 'Fill
 
 		connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
-		Dim m_WhereString As String = " WHERE (T1.[AssetNo] like '%' + @strAssetNo + '%') AND (T2.[LocationName] like '%' + @strLocationName + '%') AND (T3.[SiteName] like '%' + @strSiteName + '%') AND (T5.[ConditionDescription] like '%' + @strConditionDescription + '%') AND (T1.[AssetSerialNo] like '%' + @strSerialNo + '%') AND (T4.[DepartmentName] like '%' + @strDepartmentName + '%') AND (T7.[AssetCategoryDescription] like '%' + @strCategoryDescription + '%') AND (T1.[AssetIsDisposed] = @boolIsDisposed)"
+		Dim m_WhereString As String = " WHERE (T1.[AssetNo] like '%' + @strAssetNo + '%') AND (T2.[LocationName] like '%' + @strLocationName + '%') AND (T3.[SiteName] like '%' + @strSiteName + '%') AND (T5.[ConditionDescription] like '%' + @strConditionDescription + '%') AND (T1.[AssetSerialNo] like '%' + @strSerialNo + '%') AND (T4.[DepartmentName] like '%' + @strDepartmentName + '%') AND (T7.[AssetCategoryDescription] like '%' + @strCategoryDescription + '%') AND (T1.[AssetIsDisposed] = @boolIsDisposed) AND (T1.[AssetIsCheckedOut] = @boolIsCheckedOut)"
 
 		scmdbuf = "SELECT COUNT(*) FROM (((((([eaAsset] T1 INNER JOIN [eaLocation] T2 ON T2.[LocationID] = T1.[LocationID]) INNER JOIN [eaSite] T3 ON T3.[SiteID] = T2.[SiteID]) INNER JOIN [xDepartment] T4 ON T4.[DepartmentID] = T1.[DepartmentID]) INNER JOIN [eaCondition] T5 ON T5.[ConditionID] = T1.[ConditionID]) INNER JOIN [eaAssetType] T6 ON T6.[AssetTypeID] = T1.[AssetTypeID]) INNER JOIN [eaAssetCategory] T7 ON T7.[AssetCategoryID] = T6.[AssetCategoryID])" + m_WhereString + "  "
 		cmeaAssetSelect1 = connDefault.GetCommand(scmdbuf, False)
 
-		' Parameters are added only when the command has none. SetParameter indexes 0 to 7 follow
+		' Parameters are added only when the command has none. SetParameter indexes 0 to 8 follow
 		' this order of addition.
 		If (cmeaAssetSelect1.IDbCommand.Parameters.Count = 0) Then
 			cmeaAssetSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strAssetNo", DbType.String, 50))
@@ -297,6 +296,7 @@ End Function 'Fill
 			cmeaAssetSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strDepartmentName", DbType.String, 50))
 			cmeaAssetSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strCategoryDescription", DbType.String, 50))
 			cmeaAssetSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@boolIsDisposed", DbType.Boolean))
+			cmeaAssetSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@boolIsCheckedOut", DbType.Boolean))
 		End If
 
 		' Trailing spaces are trimmed and the value is padded with '%' to 50 characters. For
@@ -318,6 +318,7 @@ End Function 'Fill
 		cmeaAssetSelect1.SetParameter(5, lV14strDep)
 		cmeaAssetSelect1.SetParameter(6, lV15strCat)
 		cmeaAssetSelect1.SetParameter(7, boolIsDisposed)
+		cmeaAssetSelect1.SetParameter(8, boolIsCheckedOut)
 
 		 cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or ErrorMask.IgnoreMissingRows
 		 eaAssetSelect1 = cmeaAssetSelect1.FetchData()
@@ -336,9 +337,9 @@ End Function 'Fill
 
 	''' <summary>Fill the DataSet by the results of the stored query without parameters.</summary>
 	Public Overridable Function Fill(ByVal dataset As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwAssetIsCheckedOutDataAdapter.Fill
-		' Assigning to the typed field converts the argument, so a DataSet of another type fails
-		' here. A non-null value is passed on to the typed overload.
-		Me.vwAssetIsCheckedOutSet = dataset
+		' A typed argument is passed on to the typed overload. Any other DataSet receives the rows
+		' through a merge.
+		Me.vwAssetIsCheckedOutSet = TryCast(dataset, vwAssetIsCheckedOutDataSet)
 		If (vwAssetIsCheckedOutSet IsNot Nothing) Then
 			Return Fill(vwAssetIsCheckedOutSet)
 		Else
@@ -351,7 +352,7 @@ End Function 'Fill
 
 	''' <summary>Fill the DataSet by the results of the stored query without parameters.</summary>
 	Public Overridable Function FillPage(ByVal dataset As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwAssetIsCheckedOutDataAdapter.FillPage
-		Me.vwAssetIsCheckedOutSet = dataset
+		Me.vwAssetIsCheckedOutSet = TryCast(dataset, vwAssetIsCheckedOutDataSet)
 		If (vwAssetIsCheckedOutSet IsNot Nothing) Then
 			Return FillPage(vwAssetIsCheckedOutSet, startRow, maxRows)
 		Else
@@ -393,7 +394,7 @@ End Function 'Fill
 		' Text from the Filter property is placed straight after WHERE, ahead of the fixed
 		' conditions, and no separator is added here. Because of the inner joins, a row whose
 		' joined name or description is NULL never matches the LIKE tests.
-		m_WhereString = " WHERE " + filterString + "  (TM1.[AssetNo] like '%' + @strAssetNo + '%') AND (T2.[LocationName] like '%' + @strLocationName + '%') AND (T3.[SiteName] like '%' + @strSiteName + '%') AND (T5.[ConditionDescription] like '%' + @strConditionDescription + '%') AND (TM1.[AssetSerialNo] like '%' + @strSerialNo + '%') AND (T4.[DepartmentName] like '%' + @strDepartmentName + '%') AND (T7.[AssetCategoryDescription] like '%' + @strCategoryDescription + '%') AND (TM1.[AssetIsDisposed] = @boolIsDisposed)"
+		m_WhereString = " WHERE " + filterString + "  (TM1.[AssetNo] like '%' + @strAssetNo + '%') AND (T2.[LocationName] like '%' + @strLocationName + '%') AND (T3.[SiteName] like '%' + @strSiteName + '%') AND (T5.[ConditionDescription] like '%' + @strConditionDescription + '%') AND (TM1.[AssetSerialNo] like '%' + @strSerialNo + '%') AND (T4.[DepartmentName] like '%' + @strDepartmentName + '%') AND (T7.[AssetCategoryDescription] like '%' + @strCategoryDescription + '%') AND (TM1.[AssetIsDisposed] = @boolIsDisposed) AND (TM1.[AssetIsCheckedOut] = @boolIsCheckedOut)"
 
 		' A negative maxRows loads every matching row. maxRows 0 with startRow 0 issues TOP 0 and
 		' loads nothing.
@@ -440,6 +441,7 @@ End Function 'Fill
 			cmeaAssetSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strDepartmentName", DbType.String, 50))
 			cmeaAssetSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strCategoryDescription", DbType.String, 50))
 			cmeaAssetSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@boolIsDisposed", DbType.Boolean))
+			cmeaAssetSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@boolIsCheckedOut", DbType.Boolean))
 		End If
 
 		lV9strAsse = StringUtil.PadRight(StringUtil.RTrim(Me.AV9strAsse), 50, "%")
@@ -457,6 +459,7 @@ End Function 'Fill
 		cmeaAssetSelect2.SetParameter(5, lV14strDep)
 		cmeaAssetSelect2.SetParameter(6, lV15strCat)
 		cmeaAssetSelect2.SetParameter(7, Me.AV16boolIs)
+		cmeaAssetSelect2.SetParameter(8, Me.AV8boolIsC)
 
 		 cmeaAssetSelect2.ErrorMask = cmeaAssetSelect2.ErrorMask Or ErrorMask.IgnoreMissingRows
 		 eaAssetSelect2 = cmeaAssetSelect2.FetchData()
