@@ -75,6 +75,7 @@ Public Class vwAssetIsCheckedOutDataReader
 #Region "Open method"
 
     Public Function Open(ByVal boolIsCheckedOut As Boolean, ByVal strAssetNo As String, ByVal strLocationName As String, ByVal strSiteName As String, ByVal strConditionDescription As String, ByVal strSerialNo As String, ByVal strDepartmentName As String, ByVal strCategoryDescription As String, ByVal boolIsDisposed As Boolean) As IDataReader
+        Me.Dispose()
         init_reader()
 
         m_Closed = False
@@ -94,7 +95,8 @@ Public Class vwAssetIsCheckedOutDataReader
         " AND (TM1.[AssetSerialNo] like '%' + @strSerialNo + '%')" + _
         " AND (T4.[DepartmentName] like '%' + @strDepartmentName + '%')" + _
         " AND (T7.[AssetCategoryDescription] like '%' + @strCategoryDescription + '%')" + _
-        " AND (TM1.[AssetIsDisposed] = @boolIsDisposed)"
+        " AND (TM1.[AssetIsDisposed] = @boolIsDisposed)" + _
+        " AND (TM1.[AssetIsCheckedOut] = @boolIsCheckedOut)"
 
         ' The INNER JOINs drop any asset whose location, site, department, condition, type or
         ' category row is missing.
@@ -113,6 +115,7 @@ Public Class vwAssetIsCheckedOutDataReader
             cmeaAssetSelect3.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strDepartmentName", DbType.String, 50))
             cmeaAssetSelect3.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strCategoryDescription", DbType.String, 50))
             cmeaAssetSelect3.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@boolIsDisposed", DbType.Boolean))
+            cmeaAssetSelect3.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@boolIsCheckedOut", DbType.Boolean))
         End If
 
         '-- Locals
@@ -136,6 +139,7 @@ Public Class vwAssetIsCheckedOutDataReader
         cmeaAssetSelect3.SetParameter(5, lV14strDep)
         cmeaAssetSelect3.SetParameter(6, lV15strCat)
         cmeaAssetSelect3.SetParameter(7, boolIsDisposed)
+        cmeaAssetSelect3.SetParameter(8, boolIsCheckedOut)
         cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or Deklarit.Data.ErrorMask.Row_Not_Found
         ' The configured reader behavior is used only when there is no transaction. Inside a
         ' transaction the reader runs with the default behavior.
@@ -158,11 +162,13 @@ Public Class vwAssetIsCheckedOutDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                eaAssetSelect3.Close()
+                If Not eaAssetSelect3 Is Nothing Then eaAssetSelect3.Close()
             Finally
+                eaAssetSelect3 = Nothing
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
+                    connDefault = Nothing
                     Cleanup()
                 End Try
             End Try
@@ -303,7 +309,8 @@ Public Class vwAssetIsCheckedOutDataReader
 #Region "Clean up method"
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If Not dsDefault Is Nothing Then dsDefault.Dispose()
+        dsDefault = Nothing
     End Sub
 
 #End Region        'Clean up method
