@@ -229,9 +229,9 @@ Public Class vwAssetTypeDataAdapter
   Private Sub SetFillParameters(ByVal strAssetTypeName As String, ByVal strAssetTypeDescription As String)
     If fillDataParameters Is Nothing Then
       GetFillParameters()
-      fillDataParameters(0).Value = strAssetTypeName
-      fillDataParameters(1).Value = strAssetTypeDescription
     End If
+    fillDataParameters(0).Value = strAssetTypeName
+    fillDataParameters(1).Value = strAssetTypeDescription
   End Sub
 
   Overridable Function Fill(ByVal dataSet As vwAssetTypeDataSet, ByVal strAssetTypeName As String, ByVal strAssetTypeDescription As String) As Integer Implements ZenlaRix.IvwAssetTypeDataAdapter.Fill
@@ -366,7 +366,7 @@ Public Class vwAssetTypeDataAdapter
   ''' </summary>
   Overridable Function Fill(ByVal dataSet As vwAssetTypeDataSet) As Integer Implements ZenlaRix.IvwAssetTypeDataAdapter.Fill
     If Not fillDataParameters Is Nothing Then
-      Fill(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString())
+      Fill(dataSet, Convert.ToString(fillDataParameters(0).Value), Convert.ToString(fillDataParameters(1).Value))
     Else
       Throw New ArgumentException()
     End If
@@ -376,7 +376,7 @@ Public Class vwAssetTypeDataAdapter
 
   Overridable Function FillPage(ByVal dataSet As vwAssetTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ZenlaRix.IvwAssetTypeDataAdapter.FillPage
     If Not fillDataParameters Is Nothing Then
-      FillPage(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), startRow, maxRows)
+      FillPage(dataSet, Convert.ToString(fillDataParameters(0).Value), Convert.ToString(fillDataParameters(1).Value), startRow, maxRows)
     Else
       Throw New ArgumentException()
     End If
