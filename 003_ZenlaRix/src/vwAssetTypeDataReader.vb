@@ -83,6 +83,9 @@ Public Class vwAssetTypeDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing AndAlso Not m_Disposed Then
+            Dispose()
+        End If
         Initialize()
         ' Rebuilt on each Open so changes made to Order after construction take effect.
         orderString = GetOrderString(Order, True)
@@ -152,10 +155,14 @@ Public Class vwAssetTypeDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-				eaAssetTypeSelect3.Close()
+				If eaAssetTypeSelect3 IsNot Nothing Then
+					eaAssetTypeSelect3.Close()
+				End If
 			Finally
 				Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then
+                        connDefault.Close()
+                    End If
                 Finally
                     Cleanup()
                 End Try
@@ -233,7 +240,9 @@ Public Class vwAssetTypeDataReader
 
     Protected Sub Cleanup()
         'Supporting Read Committed SQLCLient
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then
+            dsDefault.Dispose()
+        End If
     End Sub
 
     Private Sub Initialize()
