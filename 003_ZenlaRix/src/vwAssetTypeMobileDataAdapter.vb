@@ -99,7 +99,7 @@ Public Class vwAssetTypeMobileDataAdapter
     End Enum
     ''' <summary>
     ''' Indexed by the Attribute enum, so both must keep the same order. The entries use the TM1 and
-    ''' T2 aliases of the fill queries; the count query uses T1 instead.
+    ''' T2 aliases of the fill and count queries.
     ''' </summary>
     Private Shared attributeNames() As String = {"TM1.[NewAssetTypeBarcode]", "TM1.[NewAssetTypeDescription]", "TM1.[NewCODuration]", "T2.[AssetCategoryDescription]", "TM1.[MobileNewAssetTypeID]"}
 
@@ -177,9 +177,9 @@ Public Class vwAssetTypeMobileDataAdapter
     Private Sub SetFillParameters(ByVal strAssetTypeName As String, ByVal strAssetTypeDescription As String)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = strAssetTypeName
-            fillDataParameters(1).Value = strAssetTypeDescription
         End If
+        fillDataParameters(0).Value = strAssetTypeName
+        fillDataParameters(1).Value = strAssetTypeDescription
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As vwAssetTypeMobileDataSet, ByVal strAssetTypeName As String, ByVal strAssetTypeDescription As String) As Integer Implements IvwAssetTypeMobileDataAdapter.Fill
@@ -231,9 +231,9 @@ Public Class vwAssetTypeMobileDataAdapter
     End Function
     Private Function GetInternalRecordCount(ByVal strAssetTypeName As String, ByVal strAssetTypeDescription As String) As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Dim sWhereString As String = " WHERE (T1.[NewAssetTypeBarcode] like '%' + @strAssetTypeName + '%') AND (T1.[NewAssetTypeDescription] like '%' + @strAssetTypeDescription + '%')"
+        Dim sWhereString As String = (" WHERE " + filterString) + "  (TM1.[NewAssetTypeBarcode] like '%' + @strAssetTypeName + '%') AND (TM1.[NewAssetTypeDescription] like '%' + @strAssetTypeDescription + '%')"
 
-        scmdbuf = "SELECT COUNT(*) FROM ([eaMobileNewAssetType] T1 INNER JOIN [eaAssetCategory] T2 ON T2.[AssetCategoryID] = T1.[AssetCategoryID])" + sWhereString + "  "
+        scmdbuf = "SELECT COUNT(*) FROM ([eaMobileNewAssetType] TM1 INNER JOIN [eaAssetCategory] T2 ON T2.[AssetCategoryID] = TM1.[AssetCategoryID])" + sWhereString + "  "
         cmeaMobileNewAssetTypeSelect1 = connDefault.GetCommand(scmdbuf, False)
 
 
@@ -272,10 +272,10 @@ Public Class vwAssetTypeMobileDataAdapter
     End Function
 
     ''' <summary>
-    ''' The argument is assigned to a vwAssetTypeMobileDataSet field, so it must be of that type.
+    ''' A DataSet that is not a vwAssetTypeMobileDataSet receives the rows through a merge.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwAssetTypeMobileDataAdapter.Fill
-        vwAssetTypeMobileSet = dataSet
+        vwAssetTypeMobileSet = TryCast(dataSet, vwAssetTypeMobileDataSet)
         If Not (vwAssetTypeMobileSet Is Nothing) Then
             Return (Fill(vwAssetTypeMobileSet))
         Else
@@ -287,7 +287,7 @@ Public Class vwAssetTypeMobileDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwAssetTypeMobileDataAdapter.FillPage
-        vwAssetTypeMobileSet = dataSet
+        vwAssetTypeMobileSet = TryCast(dataSet, vwAssetTypeMobileDataSet)
         If Not (vwAssetTypeMobileSet Is Nothing) Then
             Return (FillPage(vwAssetTypeMobileSet, startRow, maxRows))
         Else
