@@ -34,6 +34,7 @@ Public Class vwAssetTypeMobileDataReader
     End Sub
 
     Private Sub init_reader()
+        If m_Disposed = False AndAlso dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -90,10 +91,10 @@ Public Class vwAssetTypeMobileDataReader
             Try
                 ' The nested Finally blocks still close the connection and dispose the store
                 ' if closing the reader throws.
-                eaMobileNewAssetTypeSelect3.Close()
+                If eaMobileNewAssetTypeSelect3 IsNot Nothing Then eaMobileNewAssetTypeSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -180,7 +181,7 @@ Public Class vwAssetTypeMobileDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
