@@ -206,8 +206,8 @@ Public Class vwAuditReportDataAdapter
     ' FillSchema method.
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
         Dim dataTables As DataTable()
-        ReDim dataTables(dataSet.Tables.Count)
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        ReDim dataTables(dataSet.Tables.Count - 1)
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
 
@@ -233,7 +233,7 @@ Public Class vwAuditReportDataAdapter
     ' Fill method.
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwAuditReportDataAdapter.Fill
 
-        vwAuditReportSet = CType(dataSet, vwAuditReportDataSet)
+        vwAuditReportSet = TryCast(dataSet, vwAuditReportDataSet)
 
         ' checking whether the reference was successfully casted - the dataset passed 
         ' into the fill method is typed as vwAuditReportDataSet dataset
@@ -259,7 +259,7 @@ Public Class vwAuditReportDataAdapter
 
     ' FillPage method.
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwAuditReportDataAdapter.FillPage
-        vwAuditReportSet = CType(dataSet, vwAuditReportDataSet)
+        vwAuditReportSet = TryCast(dataSet, vwAuditReportDataSet)
 
         ' checking whether the reference was successfully casted - the dataset passed
         ' into the fill method is typed as vwAuditReportDataSet dataset
@@ -350,8 +350,8 @@ Public Class vwAuditReportDataAdapter
     End Function
 
     ''' <summary>
-    ''' The count query has no WHERE clause, so it counts every joined row no matter what Filter
-    ''' holds.
+    ''' The count query applies the current Filter, so it counts only the joined rows that
+    ''' match it.
     ''' </summary>
     Private Function GetInternalRecordCount() As Integer
 
@@ -361,7 +361,7 @@ Public Class vwAuditReportDataAdapter
         Dim userNameClause As String = ""
 
         ' RecordCount command text initialization.
-        scmdbuf = "SELECT COUNT(*) FROM (([eaTransaction] T1 INNER JOIN [eaAsset] T2 ON T2.[AssetID] = T1.[AssetID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = T2.[AssetTypeID])" & userNameClause & _
+        scmdbuf = "SELECT COUNT(*) FROM (([eaTransaction] TM1 INNER JOIN [eaAsset] T2 ON T2.[AssetID] = TM1.[AssetID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = T2.[AssetTypeID])" & userNameClause & filterString & _
                   "  "
         ' RecordCount command initialization.
         cmeaTransactionSelect1 = connDefault.GetCommand(scmdbuf, False)
