@@ -105,6 +105,9 @@ Public Class vwAuditReportDataReader
     ''' </summary>
     Public Function Open() As System.Data.IDataReader
 
+        ' Releases the reader, connection and data store of an earlier Open.
+        If dsDefault IsNot Nothing Then Dispose()
+
         ' Initializing variables.
         init_reader()
         m_Closed = False
@@ -136,10 +139,10 @@ Public Class vwAuditReportDataReader
         If m_Disposed = False Then
             m_Disposed = True
             Try
-                eaTransactionSelect3.Close()
+                If eaTransactionSelect3 IsNot Nothing Then eaTransactionSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     ' Releases the data store.
                     Cleanup()
@@ -233,7 +236,7 @@ Public Class vwAuditReportDataReader
 
     Protected Sub Cleanup()
         ' Releases the data store.
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
