@@ -212,8 +212,8 @@ Public Class vwCommsAssetDataAdapter
         End Get
     End Property
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dataTables(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
     ''' <summary>
@@ -248,13 +248,13 @@ Public Class vwCommsAssetDataAdapter
     Private Sub SetFillParameters(ByVal strSiteCode As String, ByVal strLocationCode As String, ByVal strDepartmentCode As String, ByVal strAssetTypeCode As String, ByVal boolIsDisposed As Boolean)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = strSiteCode
-            fillDataParameters(1).Value = strLocationCode
-            fillDataParameters(2).Value = strDepartmentCode
-            fillDataParameters(3).Value = strAssetTypeCode
-            fillDataParameters(4).Value = boolIsDisposed
-
         End If
+        fillDataParameters(0).Value = strSiteCode
+        fillDataParameters(1).Value = strLocationCode
+        fillDataParameters(2).Value = strDepartmentCode
+        fillDataParameters(3).Value = strAssetTypeCode
+        fillDataParameters(4).Value = boolIsDisposed
+
     End Sub
     ''' <summary>
     ''' Always returns 0, not the number of rows loaded. Read the dataset's eaAsset table for
@@ -394,8 +394,8 @@ Public Class vwCommsAssetDataAdapter
         Return m_RecordCount
     End Function
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwCommsAssetDataAdapter.Fill
-        ' A DataSet that is not a vwCommsAssetDataSet makes CType throw InvalidCastException.
-        vwCommsAssetSet = CType(dataSet, vwCommsAssetDataSet)
+        ' A DataSet that is not a vwCommsAssetDataSet receives the rows through a merge.
+        vwCommsAssetSet = TryCast(dataSet, vwCommsAssetDataSet)
 
         If Not vwCommsAssetSet Is Nothing Then
             Fill(vwCommsAssetSet)
@@ -410,7 +410,7 @@ Public Class vwCommsAssetDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwCommsAssetDataAdapter.FillPage
-        vwCommsAssetSet = CType(dataSet, vwCommsAssetDataSet)
+        vwCommsAssetSet = TryCast(dataSet, vwCommsAssetDataSet)
 
         If Not vwCommsAssetSet Is Nothing Then
             FillPage(vwCommsAssetSet, startRow, maxRows)
