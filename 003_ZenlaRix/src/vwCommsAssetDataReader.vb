@@ -73,10 +73,14 @@ Public Class vwCommsAssetDataReader
             ' The nested Finally blocks still close the connection and dispose the data store if
             ' closing the reader throws.
             Try
-                eaAssetSelect3.Close()
+                If eaAssetSelect3 IsNot Nothing Then
+                    eaAssetSelect3.Close()
+                End If
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then
+                        connDefault.Close()
+                    End If
                 Finally
                     Cleanup()
                 End Try
@@ -185,7 +189,9 @@ Public Class vwCommsAssetDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then
+            dsDefault.Dispose()
+        End If
     End Sub
     Private scmdbuf As String
     Private m_WhereString As String
@@ -218,6 +224,7 @@ Public Class vwCommsAssetDataReader
     Private eaAssetSelect3 As System.Data.IDataReader
 
     Private Sub init_reader()
+        Dispose()
         Initialize()
         ' The order strings are rebuilt here so that changes made to Order after construction
         ' apply to the next Open.
