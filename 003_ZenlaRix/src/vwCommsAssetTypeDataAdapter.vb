@@ -100,8 +100,8 @@ Public Class vwCommsAssetTypeDataAdapter
 
     ' Method used to support the .Net framework dataset wizard
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dt(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+        Dim dt(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(dt, 0)
         Return dt
     End Function
 
@@ -127,7 +127,7 @@ Public Class vwCommsAssetTypeDataAdapter
     ''' Always returns 0, not the number of rows loaded.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwCommsAssetTypeDataAdapter.Fill
-        vwCommsAssetTypeSet = CType(dataSet, vwCommsAssetTypeDataSet)
+        vwCommsAssetTypeSet = TryCast(dataSet, vwCommsAssetTypeDataSet)
 
         If Not (vwCommsAssetTypeSet Is Nothing) Then
             Return Fill(vwCommsAssetTypeSet)
@@ -140,7 +140,7 @@ Public Class vwCommsAssetTypeDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwCommsAssetTypeDataAdapter.FillPage
-        vwCommsAssetTypeSet = CType(dataSet, vwCommsAssetTypeDataSet)
+        vwCommsAssetTypeSet = TryCast(dataSet, vwCommsAssetTypeDataSet)
 
         If Not (vwCommsAssetTypeSet Is Nothing) Then
             Return FillPage(vwCommsAssetTypeSet, startRow, maxRows)
@@ -216,7 +216,7 @@ Public Class vwCommsAssetTypeDataAdapter
 
         Dim sJoin As String = ""
 
-        scmdbuf = "SELECT COUNT(*) FROM [eaAssetType]" & sJoin & "  "
+        scmdbuf = "SELECT COUNT(*) FROM [eaAssetType] TM1" & sJoin & filterString & "  "
 
         cmeaAssetTypeSelect1 = connDefault.GetCommand(scmdbuf, False)
         cmeaAssetTypeSelect1.ErrorMask = cmeaAssetTypeSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NoData
