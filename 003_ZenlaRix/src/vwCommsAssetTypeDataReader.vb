@@ -128,7 +128,7 @@ Implements IDisposable
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
@@ -192,10 +192,10 @@ Implements IDisposable
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                eaAssetTypeSelect3.Close()
+                If eaAssetTypeSelect3 IsNot Nothing Then eaAssetTypeSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
