@@ -241,8 +241,8 @@ Public Class vwCommsContactsDataAdapter
     ' <param optional="false" name="schemaType">The data binding mechanism being used to obtain values.</param>
     ' <return>Returns the data table object.</return>
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
 
@@ -271,7 +271,7 @@ Public Class vwCommsContactsDataAdapter
     ' <param name="dataSet">The vwCommsContactsDataSet object to put the data into.</param>
     ' <returns>The result of the strongly typed Fill method, or 0.</returns>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwCommsContactsDataAdapter.Fill
-        vwCommsContactsSet = CType(dataSet, vwCommsContactsDataSet)
+        vwCommsContactsSet = TryCast(dataSet, vwCommsContactsDataSet)
         If (Not vwCommsContactsSet Is Nothing) Then
             Return Me.Fill(vwCommsContactsSet)
         Else
@@ -290,7 +290,7 @@ Public Class vwCommsContactsDataAdapter
     ' <param optional="false" name="maxRows">The maximum number of rows to retrieve or -1 if no limit is to be applied.</param>
     ' <returns>The result of the strongly typed FillPage method, or 0.</returns>
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwCommsContactsDataAdapter.FillPage
-        vwCommsContactsSet = CType(dataSet, vwCommsContactsDataSet)
+        vwCommsContactsSet = TryCast(dataSet, vwCommsContactsDataSet)
         If (Not vwCommsContactsSet Is Nothing) Then
             Return Me.FillPage(vwCommsContactsSet, startRow, maxRows)
         Else
@@ -362,9 +362,9 @@ Public Class vwCommsContactsDataAdapter
 
         Dim lc_WhereString As String
 
-        lc_WhereString = " WHERE T1.[ContactIsActive] = 1"
+        lc_WhereString = " WHERE " & Me.filterString & "  TM1.[ContactIsActive] = 1"
 
-        scmdbuf = "SELECT COUNT(*) FROM ([xContacts] T1 INNER JOIN [xSalutation] T2 ON T2.[SalutationID] = T1.[SalutationID])" & lc_WhereString & "  "
+        scmdbuf = "SELECT COUNT(*) FROM ([xContacts] TM1 INNER JOIN [xSalutation] T2 ON T2.[SalutationID] = TM1.[SalutationID])" & lc_WhereString & "  "
         cmxContactsSelect1 = connDefault.GetCommand(scmdbuf, False)
         cmxContactsSelect1.ErrorMask = CType((cmxContactsSelect1.ErrorMask Or ErrorMask.NoData), ErrorMask)
         xContactsSelect1 = cmxContactsSelect1.FetchData
