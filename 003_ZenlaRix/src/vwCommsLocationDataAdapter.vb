@@ -203,9 +203,9 @@ Public Class vwCommsLocationDataAdapter
     ''' </summary>
     ''' <returns>Array of DataTables.</returns>
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim NewTab(dataSet.Tables.Count) As DataTable
+        Dim NewTab(dataSet.Tables.Count - 1) As DataTable
         
-        dataSet.Tables.CopyTo(NewTab, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(NewTab, 0)
         Return NewTab
     End Function
 
