@@ -160,16 +160,16 @@ Public Class vwCommsLocationDataReader
         ' attempt.
         m_Disposed = True
 
-        ' Open must have run first, because these fields are Nothing before it. The nested Finally
+        ' Fields that are still Nothing, as before Open, are skipped. The nested Finally
         ' blocks close the connection even if closing the reader throws, and run Cleanup even if
         ' closing the connection throws.
         Try
-            eaLocationSelect3.Close()
+            If eaLocationSelect3 IsNot Nothing Then eaLocationSelect3.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
-                Cleanup()
+                If dsDefault IsNot Nothing Then Cleanup()
             End Try
         End Try
     End Sub
