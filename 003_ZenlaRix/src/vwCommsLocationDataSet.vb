@@ -397,7 +397,7 @@ Public Class vwCommsLocationDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As System.Xml.Schema.XmlSchemaAttribute = New System.Xml.Schema.XmlSchemaAttribute
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "eaLocationDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
