@@ -111,8 +111,8 @@ Public Class vwCompanyTypesDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim dataTables(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(dataTables, 0)
 		Return dataTables
 	End Function
 
@@ -138,9 +138,9 @@ Public Class vwCompanyTypesDataAdapter
 	Private Sub SetFillParameters(ByVal strCompanyType As String, ByVal blnShow As Boolean)
 		If fillDataParameters Is Nothing Then
 			Me.GetFillParameters()
-			fillDataParameters(0).Value = strCompanyType
-			fillDataParameters(1).Value = blnShow
 		End If
+		fillDataParameters(0).Value = strCompanyType
+		fillDataParameters(1).Value = blnShow
 	End Sub
 
 	Public Overridable Function Fill(ByVal dataSet As vwCompanyTypesDataSet, ByVal strCompanyType As String, ByVal blnShow As Boolean) As Integer Implements IvwCompanyTypesDataAdapter.Fill
