@@ -84,12 +84,12 @@ Public Class vwCompanyTypesDataReader
 		If Not m_Disposed Then
 			m_Disposed = True
 			Try
-				xCompanyTypesSelect3.Close()
+				If Not xCompanyTypesSelect3 Is Nothing Then xCompanyTypesSelect3.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If Not connDefault Is Nothing Then connDefault.Close()
 				Finally
-					Cleanup()
+					If Not dsDefault Is Nothing Then Cleanup()
 				End Try
 			End Try
 		End If
