@@ -166,8 +166,8 @@ Public Class vwConditionDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal targetSet As DataSet, ByVal schemaKind As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim schema As DataTable() = New DataTable(targetSet.Tables.Count) {}
-        targetSet.Tables.CopyTo(schema, targetSet.Tables.Count)
+        Dim schema As DataTable() = New DataTable(targetSet.Tables.Count - 1) {}
+        targetSet.Tables.CopyTo(schema, 0)
         Return schema
     End Function
 
@@ -200,16 +200,16 @@ Public Class vwConditionDataAdapter
     End Function
 
     ''' <summary>
-    ''' Values are assigned only on the call that creates the array. Later calls leave the first
-    ''' call's values in place. The queries themselves use the arguments passed to Fill, not
+    ''' The array is created on first use, and values are assigned on every call, so they hold
+    ''' the latest arguments. The queries themselves use the arguments passed to Fill, not
     ''' this array.
     ''' </summary>
     Private Sub SetFillParameters(ByVal strDescription As String, ByVal boolIsActive As Boolean)
         If (fillDataParameters Is Nothing) Then
             Call GetFillParameters()
-            fillDataParameters(0).Value = strDescription
-            fillDataParameters(1).Value = boolIsActive
         End If
+        fillDataParameters(0).Value = strDescription
+        fillDataParameters(1).Value = boolIsActive
     End Sub
 
     ''' <summary>
