@@ -102,10 +102,10 @@ Public Class vwConditionDataReader
 		If (Not m_Disposed) Then
 			m_Disposed = True
 			Try
-				eaConditionSelect3.Close()
+				If Not eaConditionSelect3 Is Nothing Then eaConditionSelect3.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If Not connDefault Is Nothing Then connDefault.Close()
 				Finally
 					Call Cleanup()
 				End Try
@@ -199,7 +199,7 @@ Public Class vwConditionDataReader
 
 	Protected Sub Cleanup()
 		' Just clean up the datastore...
-		dsDefault.Dispose()
+		If Not dsDefault Is Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()
