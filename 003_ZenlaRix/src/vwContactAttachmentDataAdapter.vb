@@ -257,7 +257,7 @@ Public Class vwContactAttachmentDataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, IvwContactAttachmentDataAdapter.Fill
         Dim recordCount As Integer
-        vwContactAttachmentSet = CType(dataSet, vwContactAttachmentDataSet)
+        vwContactAttachmentSet = TryCast(dataSet, vwContactAttachmentDataSet)
         If Not (vwContactAttachmentSet Is Nothing) Then
             recordCount = Fill(vwContactAttachmentSet)
         Else
@@ -271,7 +271,7 @@ Public Class vwContactAttachmentDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwContactAttachmentDataAdapter.FillPage
         Dim recordCount As Integer
-        vwContactAttachmentSet = CType(dataSet, vwContactAttachmentDataSet)
+        vwContactAttachmentSet = TryCast(dataSet, vwContactAttachmentDataSet)
         If Not (vwContactAttachmentSet Is Nothing) Then
             recordCount = FillPage(vwContactAttachmentSet, startRow, maxRows)
         Else
@@ -568,6 +568,9 @@ Public Class vwContactAttachmentDataReader
     ''' strings are rebuilt and a new data store is created for this Open.
     ''' </summary>
     Private Sub init_reader()
+        If Not m_Disposed AndAlso dsDefault IsNot Nothing Then
+            Dispose()
+        End If
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -634,10 +637,10 @@ Public Class vwContactAttachmentDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                xAttachmentSelect3.Close()
+                If xAttachmentSelect3 IsNot Nothing Then xAttachmentSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
