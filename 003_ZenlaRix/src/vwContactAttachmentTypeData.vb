@@ -16,6 +16,7 @@ Public Class vwContactAttachmentTypeDataAdapter
     Private vwContactAttachmentTypeSet As vwContactAttachmentTypeDataSet
 
     Private daCurrentTransaction As IDbTransaction
+    Private daTransactionFromSlot As Boolean
 
     Private filterCondition As String
     Private filterString As String
@@ -63,6 +64,7 @@ Public Class vwContactAttachmentTypeDataAdapter
         End Get
         Set(Value As IDbTransaction)
             daCurrentTransaction = Value
+            daTransactionFromSlot = False
         End Set
     End Property
 
@@ -133,8 +135,8 @@ Public Class vwContactAttachmentTypeDataAdapter
     Public Overridable Function FillSchema(dataSet As DataSet, schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
         Dim table() As DataTable
 
-        ReDim table(dataSet.Tables.Count)
-        dataSet.Tables.CopyTo(table, dataSet.Tables.Count)
+        ReDim table(dataSet.Tables.Count - 1)
+        dataSet.Tables.CopyTo(table, 0)
 
         Return table
     End Function
@@ -167,8 +169,8 @@ Public Class vwContactAttachmentTypeDataAdapter
     Private Sub SetFillParameters(strAttachmentTypeDescription As String)
         If Me.fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = strAttachmentTypeDescription
         End If
+        fillDataParameters(0).Value = strAttachmentTypeDescription
     End Sub
 
     Public Overridable Function Fill(dataSet As vwContactAttachmentTypeDataSet, strAttachmentTypeDescription As String) As Integer Implements IvwContactAttachmentTypeDataAdapter.Fill
@@ -252,9 +254,7 @@ Public Class vwContactAttachmentTypeDataAdapter
     End Function
 
     Public Overridable Function Fill(dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IvwContactAttachmentTypeDataAdapter.Fill
-        ' The untyped set is cast to the typed set here, so a set of any other type fails on
-        ' this assignment.
-        Me.vwContactAttachmentTypeSet = dataSet
+        Me.vwContactAttachmentTypeSet = TryCast(dataSet, vwContactAttachmentTypeDataSet)
 
         If Not (Me.vwContactAttachmentTypeSet Is Nothing) Then
             Return Fill(Me.vwContactAttachmentTypeSet)
@@ -268,7 +268,7 @@ Public Class vwContactAttachmentTypeDataAdapter
     End Function
 
     Public Overridable Function FillPage(dataSet As DataSet, startRow As Integer, maxRows As Integer) As Integer Implements IvwContactAttachmentTypeDataAdapter.FillPage
-        Me.vwContactAttachmentTypeSet = dataSet
+        Me.vwContactAttachmentTypeSet = TryCast(dataSet, vwContactAttachmentTypeDataSet)
         If Not (Me.vwContactAttachmentTypeSet Is Nothing) Then
             Return FillPage(Me.vwContactAttachmentTypeSet, startRow, maxRows)
         Else
@@ -443,8 +443,10 @@ Public Class vwContactAttachmentTypeDataAdapter
 
         ' An explicit Transaction wins. Otherwise the transaction stored in the thread's named
         ' slot is used, which may be Nothing.
+        If daTransactionFromSlot Then daCurrentTransaction = Nothing
         If (Transaction Is Nothing) Then
-            Transaction = DirectCast(Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), IDbTransaction)
+            daCurrentTransaction = DirectCast(Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), IDbTransaction)
+            daTransactionFromSlot = True
         End If
     End Sub
 
@@ -568,12 +570,12 @@ Public Class vwContactAttachmentTypeDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                xAttachmentTypeSelect3.Close()
+                If Not xAttachmentTypeSelect3 Is Nothing Then xAttachmentTypeSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If Not connDefault Is Nothing Then connDefault.Close()
                 Finally
-                    Cleanup()
+                    If Not dsDefault Is Nothing Then Cleanup()
                 End Try
             End Try
         End If
