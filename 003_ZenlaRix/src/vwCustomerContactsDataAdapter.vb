@@ -213,8 +213,8 @@ Public Class vwCustomerContactsDataAdapter
     'Required by IDataAdapter
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
         Dim array As DataTable()
-        array = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(array, dataSet.Tables.Count)
+        array = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(array, 0)
 
         Return array
     End Function
@@ -264,12 +264,12 @@ Public Class vwCustomerContactsDataAdapter
         If fillDataParameters Is Nothing Then
 
             GetFillParameters() 'populate parameters
-
-            fillDataParameters(0).Value = strFirstName
-            fillDataParameters(1).Value = strLastName
-            fillDataParameters(2).Value = strCompanyName
-            fillDataParameters(3).Value = strCompanyType
         End If
+
+        fillDataParameters(0).Value = strFirstName
+        fillDataParameters(1).Value = strLastName
+        fillDataParameters(2).Value = strCompanyName
+        fillDataParameters(3).Value = strCompanyType
     End Sub
 
 
