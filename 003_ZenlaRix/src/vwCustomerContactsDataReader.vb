@@ -81,6 +81,7 @@ Public Class vwCustomerContactsDataReader
 	End Property
 
 	Public Function Open(ByVal strFirstName As String, ByVal strLastName As String, ByVal strCompanyName As String, ByVal strCompanyType As String) As IDataReader
+		Dispose()
 		init_reader()
 		m_Closed = False
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -117,7 +118,7 @@ Public Class vwCustomerContactsDataReader
 	End Function
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 
@@ -129,10 +130,10 @@ Public Class vwCustomerContactsDataReader
 		If Not m_Disposed Then
 			m_Disposed = True
 			Try
-				xContactsSelect3.Close()
+				If xContactsSelect3 IsNot Nothing Then xContactsSelect3.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
