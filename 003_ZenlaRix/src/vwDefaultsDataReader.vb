@@ -55,6 +55,9 @@ Public Class vwDefaultsDataReader
 
 
     Public Function Open(ByVal strKey As String) As IDataReader
+        If (Not (m_Disposed)) AndAlso (dsDefault IsNot Nothing) Then
+            Dispose()
+        End If
         init_reader()
         m_Closed = False
 
@@ -94,14 +97,18 @@ Public Class vwDefaultsDataReader
         If (Not (m_Disposed)) Then
             m_Disposed = True
             Try
-                xDefaultsSelect3.Close()
+                If (xDefaultsSelect3 IsNot Nothing) Then
+                    xDefaultsSelect3.Close()
+                End If
             Finally
 
                 ' The nested Finally blocks make sure the connection close and Cleanup still run
                 ' if an earlier close throws.
                 Try
                     'this might already been done in CommandReaderMode=false
-                    connDefault.Close()
+                    If (connDefault IsNot Nothing) Then
+                        connDefault.Close()
+                    End If
                 Finally
                     Cleanup()
                 End Try
@@ -207,7 +214,9 @@ Public Class vwDefaultsDataReader
 
    Protected Sub Cleanup()
       'Dispose the data store
-      dsDefault.Dispose()
+      If (dsDefault IsNot Nothing) Then
+         dsDefault.Dispose()
+      End If
    End Sub
 
    Private Sub Initialize()
@@ -220,9 +229,9 @@ Public Class vwDefaultsDataReader
       m_WhereString = ""
       lV8strKey = ""
 
-      If (Transaction Is Nothing) Then
-         ' When no transaction was assigned, the one in the thread's named slot is adopted and
-         ' kept for later opens.
+      If (Transaction Is Nothing) OrElse (Transaction.Connection Is Nothing) Then
+         ' When no active transaction is assigned, the one in the thread's named slot is adopted and
+         ' kept for later opens while it is still active.
          Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
       End If
    End Sub
