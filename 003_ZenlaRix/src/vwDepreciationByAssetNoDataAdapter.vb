@@ -143,8 +143,8 @@ Public Class vwDepreciationByAssetNoDataAdapter
    End Property
    
    		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
-				Dim dataTables(dataset.Tables.Count) As DataTable
-				dataSet.Tables.CopyTo(dataTables, dataset.Tables.Count)
+				Dim dataTables(dataset.Tables.Count - 1) As DataTable
+				dataSet.Tables.CopyTo(dataTables, 0)
 				Return dataTables
 
 		End Function
@@ -170,12 +170,11 @@ Public Class vwDepreciationByAssetNoDataAdapter
 		End Function
 		'Fill parameters that are identical in all fill methods
 		Private Sub SetFillParameters(ByVal intAssetID As Integer)
-			' The ID is stored only when the parameter array is first created. Later calls keep
-			' whatever value is already there.
+			' The parameter array is created on first use, and the ID is stored on every call.
 			If fillDataParameters Is Nothing Then
 				GetFillParameters
-				fillDataParameters(0).Value = intAssetID
 			End If 
+			fillDataParameters(0).Value = intAssetID
 		End Sub 
 		''' <summary>
 		''' Returns 0, not the number of rows loaded. Initialize runs first so that a transaction in
@@ -281,7 +280,10 @@ Public Class vwDepreciationByAssetNoDataAdapter
    		Public Overloads Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwDepreciationByAssetNoDataAdapter.Fill
    
 
-		  vwDepreciationByAssetNoSet = dataSet
+		  If dataSet Is Nothing Then
+			  Throw New ArgumentNullException("dataSet")
+		  End If
+		  vwDepreciationByAssetNoSet = TryCast(dataSet, vwDepreciationByAssetNoDataSet)
 	  If Not vwDepreciationByAssetNoSet Is Nothing Then
 
 		  ' The typed overload takes the asset ID from the cached fill parameter.
@@ -298,7 +300,7 @@ Public Class vwDepreciationByAssetNoDataAdapter
 
      
 
-	  vwDepreciationByAssetNoSet = dataSet
+	  vwDepreciationByAssetNoSet = TryCast(dataSet, vwDepreciationByAssetNoDataSet)
 	  If Not vwDepreciationByAssetNoSet Is Nothing Then
 		 Return FillPage(vwDepreciationByAssetNoSet, startRow, maxRows)
 	  Else  
