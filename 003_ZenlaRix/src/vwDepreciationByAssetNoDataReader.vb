@@ -59,9 +59,10 @@ Public Class vwDepreciationByAssetNoDataReader
 		End Property
    
 		''' <summary>
-		''' Returns the live reader. It stays open on this connection until this object is disposed.
+		''' Returns the live reader. It stays open on this connection until this object is disposed or opened again.
 		''' </summary>
 		Public Overloads Function Open(ByVal intAssetID As Integer) As IDataReader
+         Dispose()
          init_reader
          m_Closed = False
 
@@ -102,10 +103,10 @@ Public Class vwDepreciationByAssetNoDataReader
 			  If Not m_Disposed Then
 				  m_Disposed = True
 				  Try
-					  eaDepreciationSelect3.Close()
+					  If eaDepreciationSelect3 IsNot Nothing Then eaDepreciationSelect3.Close()
 				  Finally
 					  Try
-						  connDefault.Close( )
+						  If connDefault IsNot Nothing Then connDefault.Close( )
 					  Finally
 						  Cleanup()
 					  End Try
@@ -206,7 +207,7 @@ Public Shared Function GetAttributeName(ByVal attributeValue as vwDepreciationBy
 End Function
 
 		Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
    	    ''' <summary>
