@@ -127,8 +127,8 @@ Public Class vwDiscrepancyDataAdapter
 	End Property
 	
 	Public Overridable Function FillSchema(dataSet As System.Data.DataSet, schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim dataTables(dataSet.Tables.Count) As System.Data.DataTable
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		Dim dataTables(dataSet.Tables.Count - 1) As System.Data.DataTable
+		dataSet.Tables.CopyTo(dataTables, 0)
 		Return dataTables
 	End Function
 		
@@ -159,10 +159,10 @@ Public Class vwDiscrepancyDataAdapter
 	Private Sub SetFillParameters(intLocationID As Integer, strDiscrepancyAssetNo As String, strStatusDescription As String)
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters(0).Value = intLocationID
-			fillDataParameters(1).Value = strDiscrepancyAssetNo
-			fillDataParameters(2).Value = strStatusDescription
 		End If
+		fillDataParameters(0).Value = intLocationID
+		fillDataParameters(1).Value = strDiscrepancyAssetNo
+		fillDataParameters(2).Value = strStatusDescription
 	End Sub
 
 	Public Overridable Function Fill(dataSet As vwDiscrepancyDataSet, intLocationID As Integer, strDiscrepancyAssetNo As String, strStatusDescription As String) As Integer Implements IvwDiscrepancyDataAdapter.Fill
@@ -257,12 +257,8 @@ Public Class vwDiscrepancyDataAdapter
 				Return m_RecordCount
 	End Function
 		
-	''' <summary>
-	''' The DataSet argument is assigned to a vwDiscrepancyDataSet field, so another DataSet type
-	''' fails the conversion.
-	''' </summary>
 	Public Overridable Function Fill(dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwDiscrepancyDataAdapter.Fill
-			vwDiscrepancySet = dataSet
+			vwDiscrepancySet = TryCast(dataSet, vwDiscrepancyDataSet)
 			Dim rows As Integer = 0
 
 			If Not vwDiscrepancySet Is Nothing Then
@@ -279,7 +275,7 @@ Public Class vwDiscrepancyDataAdapter
 	End Function
 
 	Public Overridable Function FillPage(dataSet As System.Data.DataSet, startRow As Integer, maxRows As Integer) As Integer Implements IvwDiscrepancyDataAdapter.FillPage
-			vwDiscrepancySet = dataSet
+			vwDiscrepancySet = TryCast(dataSet, vwDiscrepancyDataSet)
 			Dim rows As Integer = 0
 
 			If Not vwDiscrepancySet Is Nothing Then
