@@ -37,6 +37,10 @@ Public Class vwDiscrepancyDataReader
     End Sub
 
     Private Sub init_reader()
+        Dispose()
+        eaDiscrepancySelect3 = Nothing
+        connDefault = Nothing
+        dsDefault = Nothing
         Initialize()
         ' The order clause is rebuilt on every Open, so changes to Order made after construction
         ' take effect.
@@ -96,10 +100,10 @@ Public Class vwDiscrepancyDataReader
         If m_Disposed Then Exit Sub
         m_Disposed = True
         Try
-            eaDiscrepancySelect3.Close()
+            If eaDiscrepancySelect3 IsNot Nothing Then eaDiscrepancySelect3.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -196,7 +200,7 @@ Public Class vwDiscrepancyDataReader
         "T3.[DiscrepancyStatusDescription]"}
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
