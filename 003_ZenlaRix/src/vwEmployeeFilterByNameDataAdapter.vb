@@ -17,6 +17,7 @@ Public Class vwEmployeeFilterByNameDataAdapter
 	Implements IDataAdapter, IvwEmployeeFilterByNameDataAdapter
 	Private vwEmployeeFilterByNameSet As vwEmployeeFilterByNameDataSet
 	Private daCurrentTransaction As IDbTransaction
+	Private fillTransaction As IDbTransaction
 	Private filterCondition As String
 	Private filterString As String
 	Private filterStringCond As String
@@ -175,9 +176,9 @@ Public Class vwEmployeeFilterByNameDataAdapter
 	Private Sub SetFillParameters(ByVal strFirstName As String, ByVal strLastName As String)
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters(0).Value = strFirstName
-			fillDataParameters(1).Value = strLastName
 		End If
+		fillDataParameters(0).Value = strFirstName
+		fillDataParameters(1).Value = strLastName
 	End Sub
 
 
@@ -187,7 +188,7 @@ Public Class vwEmployeeFilterByNameDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As vwEmployeeFilterByNameDataSet, ByVal strFirstName As String, ByVal strLastName As String) As Integer Implements IvwEmployeeFilterByNameDataAdapter.Fill
 		Initialize()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		connDefault = dsDefault.GetReadWriteConnection(fillTransaction)
 		vwEmployeeFilterByNameSet = dataSet
 		SetFillParameters(strFirstName, strLastName)
 		AV8strFirs = strFirstName ' Move parms to local vars
@@ -202,7 +203,7 @@ Public Class vwEmployeeFilterByNameDataAdapter
 		Finally
 			Cleanup()
 		End Try
-		Return 0
+		Return m_RecordCount
 	End Function
 
 
@@ -211,7 +212,7 @@ Public Class vwEmployeeFilterByNameDataAdapter
 	''' </summary>
 	Public Overridable Function FillPage(ByVal dataSet As vwEmployeeFilterByNameDataSet, ByVal strFirstName As String, ByVal strLastName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwEmployeeFilterByNameDataAdapter.FillPage
 		Initialize()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		connDefault = dsDefault.GetReadWriteConnection(fillTransaction)
 		vwEmployeeFilterByNameSet = dataSet
 		SetFillParameters(strFirstName, strLastName)
 		AV8strFirs = strFirstName ' Move parms to local vars
@@ -274,14 +275,17 @@ Public Class vwEmployeeFilterByNameDataAdapter
 	''' Fills using the names last stored in the fill parameters.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill
-		vwEmployeeFilterByNameSet = dataSet
+		vwEmployeeFilterByNameSet = TryCast(dataSet, vwEmployeeFilterByNameDataSet)
 		If Not vwEmployeeFilterByNameSet Is Nothing Then
 			Return Fill(vwEmployeeFilterByNameSet)
 		Else
+			If dataSet Is Nothing Then
+				Throw New ArgumentNullException("dataSet")
+			End If
 			vwEmployeeFilterByNameSet = New vwEmployeeFilterByNameDataSet
-			Fill(vwEmployeeFilterByNameSet)
+			Dim rowsFilled As Integer = Fill(vwEmployeeFilterByNameSet)
 			dataSet.Merge(vwEmployeeFilterByNameSet)
-			Return 0
+			Return rowsFilled
 		End If
 	End Function
 
@@ -290,10 +294,13 @@ Public Class vwEmployeeFilterByNameDataAdapter
 	End Function
 
 	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwEmployeeFilterByNameDataAdapter.FillPage
-		vwEmployeeFilterByNameSet = dataSet
+		vwEmployeeFilterByNameSet = TryCast(dataSet, vwEmployeeFilterByNameDataSet)
 		If Not vwEmployeeFilterByNameSet Is Nothing Then
 			Return FillPage(vwEmployeeFilterByNameSet, startRow, maxRows)
 		Else
+			If dataSet Is Nothing Then
+				Throw New ArgumentNullException("dataSet")
+			End If
 			vwEmployeeFilterByNameSet = New vwEmployeeFilterByNameDataSet
 			FillPage(vwEmployeeFilterByNameSet, startRow, maxRows)
 			dataSet.Merge(vwEmployeeFilterByNameSet)
@@ -306,7 +313,7 @@ Public Class vwEmployeeFilterByNameDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As vwEmployeeFilterByNameDataSet) As Integer Implements IvwEmployeeFilterByNameDataAdapter.Fill
 		If Not fillDataParameters Is Nothing Then
-			Fill(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString())
+			Return Fill(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString())
 		Else
 			Throw New ArgumentException
 		End If
@@ -382,6 +389,7 @@ Public Class vwEmployeeFilterByNameDataAdapter
 			counter += 1
 			cmxContactsSelect2.HasMoreRows = xContactsSelect2.Read()
 		Loop
+		m_RecordCount = counter
 		xContactsSelect2.Close()
 		Cleanup()
 	End Sub
@@ -489,9 +497,10 @@ Public Class vwEmployeeFilterByNameDataAdapter
 		m__CompanyIDIsNull = False
 		m_CompanyID = 0 ' Local Variable Initialization
 		' If no transaction was set, the one stored in the thread's DeklaritTransaction slot is
-		' joined. A transaction set explicitly takes precedence.
-		If Transaction Is Nothing Then
-			Transaction = Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName))
+		' joined for this call only. A transaction set explicitly takes precedence.
+		fillTransaction = Transaction
+		If fillTransaction Is Nothing Then
+			fillTransaction = Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName))
 		End If
 	End Sub
 End Class
