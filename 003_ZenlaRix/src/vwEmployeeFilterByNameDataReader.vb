@@ -94,12 +94,12 @@ Public Class vwEmployeeFilterByNameDataReader
 		If Not m_Disposed Then
 			m_Disposed = True
 			Try
-				xContactsSelect3.Close()
+				If xContactsSelect3 IsNot Nothing Then xContactsSelect3.Close()
 			Finally
 				' The nested Finally blocks still close the connection and dispose the store if
 				' closing the reader throws.
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -175,7 +175,7 @@ Public Class vwEmployeeFilterByNameDataReader
 	#End Region
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
 	End Sub
 
