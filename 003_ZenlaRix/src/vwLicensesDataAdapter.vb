@@ -107,8 +107,8 @@ Public Class vwLicensesDataAdapter
  
    Public Sub New()
 
-      ' The one DataStore this adapter uses for every call. Cleanup disposes it at the end of each
-      ' Fill, FillPage and GetRecordCount.
+      ' The DataStore this adapter uses for the next call. Cleanup disposes it at the end of each
+      ' Fill, FillPage and GetRecordCount and creates a fresh one.
       dsDefault          = New DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 
       ' if list-order is fixed, init list order for this data object
@@ -225,12 +225,12 @@ Public Class vwLicensesDataAdapter
 
       ' Create a DataTable array to pass the table parameter
       '
-      Dim clone As DataTable() = New DataTable(dataSet.Tables.Count) {}
+      Dim clone As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
 
       ' Copy the parameter for the upper layer
       '
 
-      dataSet.Tables.CopyTo(clone, dataSet.Tables.Count)
+      dataSet.Tables.CopyTo(clone, 0)
 
       '
       ' Return an array of tables as required 
@@ -283,13 +283,12 @@ Public Class vwLicensesDataAdapter
    End Function
 
    Private Sub SetFillParameters(strKey As String, strValue As String)
-      ' Values are stored only on the first call, while the array is still Nothing. Later calls
-      ' leave the earlier values in place.
+      ' The array is created on the first call; every call stores the given values in it.
       If fillDataParameters Is Nothing then
          GetFillParameters()
-         fillDataParameters(0).Value = strKey
-         fillDataParameters(1).Value = strValue
       End If
+      fillDataParameters(0).Value = strKey
+      fillDataParameters(1).Value = strValue
    End Sub
 
 	
@@ -451,7 +450,7 @@ Public Class vwLicensesDataAdapter
    '+---------------------------------------------------------------------------+
 
    Public Overridable Function Fill(dataSet As vwLicensesDataSet) As Integer Implements IvwLicensesDataAdapter.Fill
-      ' Reuses the values kept from the first parameterized fill. Throws ArgumentException if no
+      ' Reuses the values kept from the latest parameterized fill. Throws ArgumentException if no
       ' parameters exist yet.
       If Not (Me.fillDataParameters Is Nothing) Then
          Fill(dataSet, Me.fillDataParameters(0).Value.ToString(),Me.fillDataParameters(1).Value.ToString())
@@ -580,6 +579,7 @@ ENDPGEXECUTE:
 
    Protected Sub Cleanup()
       dsDefault.Dispose()
+      dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
    End Sub
 
 #End Region
