@@ -172,9 +172,9 @@ Public Class vwLocationAllDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim daTables(dataSet.Tables.Count) As DataTable
+        Dim daTables(dataSet.Tables.Count - 1) As DataTable
         ' no schema info is filled
-        dataSet.Tables.CopyTo(daTables, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(daTables, 0)
         Return daTables
     End Function
 
@@ -206,8 +206,8 @@ Public Class vwLocationAllDataAdapter
         ' ensure that data parameters are initialized
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = strLocationName
         End If
+        fillDataParameters(0).Value = strLocationName
     End Sub
 
     ' fill method with a given transaction
@@ -330,7 +330,7 @@ Public Class vwLocationAllDataAdapter
     ' fill method with a given transaction
     ' reading is doing using a forward-only cursor
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwLocationAllDataAdapter.Fill
-        vwLocationAllSet = CType(dataSet, vwLocationAllDataSet)
+        vwLocationAllSet = TryCast(dataSet, vwLocationAllDataSet)
         If (Not vwLocationAllSet Is Nothing) Then
             Return Fill(vwLocationAllSet)
         Else
@@ -344,7 +344,7 @@ Public Class vwLocationAllDataAdapter
     ' fill method with a given transaction
     ' reading is doing using a forward-only cursor
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwLocationAllDataAdapter.FillPage
-        vwLocationAllSet = CType(dataSet, vwLocationAllDataSet)
+        vwLocationAllSet = TryCast(dataSet, vwLocationAllDataSet)
         If (Not vwLocationAllSet Is Nothing) Then
             Return FillPage(vwLocationAllSet, startRow, maxRows)
         Else
