@@ -133,12 +133,12 @@ Public Class vwLocationAllDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                eaLocationSelect3.Close()
+                If eaLocationSelect3 IsNot Nothing Then eaLocationSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
-                    Cleanup()
+                    If dsDefault IsNot Nothing Then Cleanup()
                 End Try
             End Try
         End If
