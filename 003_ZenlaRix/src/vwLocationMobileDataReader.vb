@@ -161,10 +161,10 @@ Public Class vwLocationMobileDataReader
 		' The nested Finally blocks make the connection close and the store dispose run even if
 		' closing the reader throws.
 		Try
-			eaMobileNewLocationsSelect3.Close()
+			If eaMobileNewLocationsSelect3 IsNot Nothing Then eaMobileNewLocationsSelect3.Close()
 		Finally
 			Try
-				Me.connDefault.Close()
+				If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
 			Finally
 				Me.Cleanup()
 			End Try
@@ -179,7 +179,7 @@ Public Class vwLocationMobileDataReader
 	End Sub
 	
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 	
 	Private Sub Initialize()
