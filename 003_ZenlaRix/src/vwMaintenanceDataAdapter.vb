@@ -160,8 +160,8 @@ Public Class vwMaintenanceDataAdapter
     ''' <summary></summary>
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As DataTable() _
         Implements System.Data.IDataAdapter.FillSchema
-        Dim Schemas(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(Schemas, dataSet.Tables.Count)
+        Dim Schemas(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(Schemas, 0)
         Return Schemas
     End Function
 
@@ -194,13 +194,12 @@ Public Class vwMaintenanceDataAdapter
     ''' <summary></summary>
     Private Sub SetFillParameters( _
             ByVal intMaintenanceID As System.Int32)
-        ' The value is stored only by the call that creates the cached array. Later calls leave
-        ' the cached value as it was first set, and the overloads without an id read their id from
+        ' The value is stored on every call, and the overloads without an id read their id from
         ' it.
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = intMaintenanceID
         End If
+        fillDataParameters(0).Value = intMaintenanceID
     End Sub
 
     ''' <summary></summary>
@@ -320,7 +319,7 @@ Public Class vwMaintenanceDataAdapter
         ) As Integer _
         Implements System.Data.IDataAdapter.Fill, IvwMaintenanceDataAdapter.Fill
 
-        vwMaintenanceSet = CType(dataSet, vwMaintenanceDataSet)
+        vwMaintenanceSet = TryCast(dataSet, vwMaintenanceDataSet)
         If Not vwMaintenanceSet Is Nothing Then
             ' A typed dataset is filled in place, using the cached id.
             Return Fill( vwMaintenanceSet)
@@ -337,7 +336,7 @@ Public Class vwMaintenanceDataAdapter
             ByVal maxRows As Integer _
         ) As Int32 _
         Implements IvwMaintenanceDataAdapter.FillPage
-        vwMaintenanceSet = CType(dataSet, vwMaintenanceDataSet)
+        vwMaintenanceSet = TryCast(dataSet, vwMaintenanceDataSet)
         If Not vwMaintenanceSet Is Nothing Then
             Return FillPage( vwMaintenanceSet, startRow, maxRows)
         End If
