@@ -143,9 +143,9 @@ Public Class vwMaintenanceOccursDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-			Dim dataTables(dataSet.Tables.Count) As DataTable
+			Dim dataTables(dataSet.Tables.Count - 1) As DataTable
 
-			dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+			dataSet.Tables.CopyTo(dataTables, 0)
 			FillSchema = dataTables
 	End Function
 	
@@ -169,8 +169,8 @@ Public Class vwMaintenanceOccursDataAdapter
 
 		If (fillDataParameters Is Nothing) Then
 			Me.GetFillParameters()
-			fillDataParameters(0).Value = strDescription 
 		End If
+		fillDataParameters(0).Value = strDescription 
 	End Sub
 	''' <summary>
 	''' Loads every match; -1 means no row limit. Always returns 0, not the number of rows
@@ -261,7 +261,7 @@ Public Class vwMaintenanceOccursDataAdapter
 		GetInternalRecordCount = m_RecordCount
 	End Function
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwMaintenanceOccursDataAdapter.Fill 
-		vwMaintenanceOccursSet = CType (dataSet, vwMaintenanceOccursDataSet)
+		vwMaintenanceOccursSet = TryCast (dataSet, vwMaintenanceOccursDataSet)
 
 		If Not (vwMaintenanceOccursSet Is Nothing) Then
 			Fill = Me.Fill(vwMaintenanceOccursSet)
@@ -274,7 +274,7 @@ Public Class vwMaintenanceOccursDataAdapter
 		End If
 	End Function
 	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Integer Implements IvwMaintenanceOccursDataAdapter.FillPage
-		vwMaintenanceOccursSet = CType (dataSet, vwMaintenanceOccursDataSet)
+		vwMaintenanceOccursSet = TryCast (dataSet, vwMaintenanceOccursDataSet)
 
 		If Not (vwMaintenanceOccursSet Is Nothing) Then
 			FillPage = Me.FillPage(vwMaintenanceOccursSet, startRow, maxRows)
