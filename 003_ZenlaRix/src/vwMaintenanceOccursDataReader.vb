@@ -37,6 +37,7 @@ Public Class vwMaintenanceOccursDataReader
 	End Sub
 
 	Private Sub init_reader()
+		Dispose()
 		Initialize()
 		orderString = GetOrderString(Order, True)
 		reverseOrderString = GetOrderString(Order, False)
@@ -89,12 +90,12 @@ Public Class vwMaintenanceOccursDataReader
 		If Not (m_Disposed) Then
 			m_Disposed = True
 			Try
-				eaMaintenanceOccursSelect3.Close
+				If Not eaMaintenanceOccursSelect3 Is Nothing Then eaMaintenanceOccursSelect3.Close
 			Finally
 				Try
-					connDefault.Close
+					If Not connDefault Is Nothing Then connDefault.Close
 				Finally
-					Cleanup
+					If Not dsDefault Is Nothing Then Cleanup
 				End Try
 			End Try
 		End If
