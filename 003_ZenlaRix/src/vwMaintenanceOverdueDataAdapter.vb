@@ -147,7 +147,7 @@ Public Class vwMaintenanceOverdueDataAdapter
     Private Shared attributeNames() As String = {"TM1.[AssetID]", "TM1.[AssetNo]", "T6.[AssetTypeDescription]", "T3.[SiteDescription]", "T2.[LocationDescription]", "T5.[ConditionDescription]", "T4.[DepartmentName]", "T7.[AssetCategoryDescription]", "TM1.[AssetIsCheckedOut]", "TM1.[AssetDueBackDate]", "TM1.[AssetIsDisposed]"}
 
 	''' <summary>
-	''' The order starts empty, so until Order is filled the queries have no ORDER BY.
+	''' The order starts empty, so until Order is filled the unpaged Fill has no ORDER BY and FillPage sorts by AssetID.
 	''' </summary>
 	Public Sub New()
         MyBase.New()
@@ -241,8 +241,8 @@ Public Class vwMaintenanceOverdueDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim dataTables(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(dataTables, 0)
 		Return dataTables
 	End Function
 
@@ -414,6 +414,11 @@ Public Class vwMaintenanceOverdueDataAdapter
 
         'If we need to fetch a specific amount of rows,
         If maxRows >= 0 Then
+
+            ' With no Order set, AssetID gives every page one stable ordering.
+            If orderString = "" Then
+                orderString = " ORDER BY  TM1.[AssetID]"
+            End If
 
 
             ' The first page needs no skipping, so a plain TOP is enough.
