@@ -231,8 +231,8 @@ Public Class vwMaintenanceReportDataAdapter
 	Private Function GetInternalRecordCount() As Integer
 		connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Dim strWhere As String
-		strWhere = " WHERE (T1.[AssetIsMaintained] = 1) AND (T1.[AssetIsDisposed] = 0)"
-		Me.scmdbuf = "SELECT COUNT(*) FROM (([eaAsset] T1 INNER JOIN [eaCondition] T2 ON T2.[ConditionID] = T1.[ConditionID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = T1.[AssetTypeID])" + (strWhere + "  ")
+		strWhere = " WHERE " + (Me.filterString + "  (TM1.[AssetIsMaintained] = 1) AND (TM1.[AssetIsDisposed] = 0)")
+		Me.scmdbuf = "SELECT COUNT(*) FROM (([eaAsset] TM1 INNER JOIN [eaCondition] T2 ON T2.[ConditionID] = TM1.[ConditionID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = TM1.[AssetTypeID])" + (strWhere + "  ")
 		Me.cmeaAssetSelect1 = connDefault.GetCommand(Me.scmdbuf, False)
 		Me.cmeaAssetSelect1.ErrorMask = (Me.cmeaAssetSelect1.ErrorMask Or ErrorMask.SuppressKeyNotFound)
 		Me.eaAssetSelect1 = Me.cmeaAssetSelect1.FetchData
@@ -250,6 +250,9 @@ Public Class vwMaintenanceReportDataAdapter
 		Me.m_WhereString = " WHERE " + (Me.filterString + "  (TM1.[AssetIsMaintained] = 1) AND (TM1.[AssetIsDisposed] = 0)")
 		Dim iCpt As Integer
 		If (maxRows >= 0) Then
+			If (orderString = "") Then
+				orderString = " ORDER BY TM1.[AssetID]"
+			End If
 			If (startRow = 0) Then
 				' Get all rows from the first row
 				Me.scmdbuf = "SELECT TOP " + maxRows.ToString + "  TM1.[AssetID], TM1.[AssetNo], T3.[AssetTypeDescription], TM1.[AssetSerialNo], TM1.[AssetNextMaintenance], T2.[ConditionDescription], TM1.[AssetIsMaintained], TM1.[AssetIsDisposed], TM1.[ConditionID], TM1.[AssetTypeID] FROM (([eaAsset] TM1 INNER JOIN [eaCondition] T2 ON T2.[ConditionID] = TM1.[ConditionID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = TM1.[AssetTypeID])" + Me.m_WhereString & orderString & ""
