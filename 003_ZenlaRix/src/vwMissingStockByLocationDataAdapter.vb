@@ -154,7 +154,7 @@ Public Class vwMissingStockByLocationDataAdapter
 
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
         dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
@@ -181,8 +181,8 @@ Public Class vwMissingStockByLocationDataAdapter
     Private Sub SetFillParameters(ByVal intLocationID As Integer)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = intLocationID
         End If
+        fillDataParameters(0).Value = intLocationID
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As vwMissingStockByLocationDataSet, ByVal intLocationID As Integer) As Integer Implements IvwMissingStockByLocationDataAdapter.Fill
@@ -246,8 +246,8 @@ Public Class vwMissingStockByLocationDataAdapter
     Private Function GetInternalRecordCount(ByVal intLocationID As Integer) As Integer
         ' required code for using default connection
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Dim sWhereBand As String = " WHERE T1.[MissingStockLocationID] = @intLocationID"
-        scmdbuf = "SELECT COUNT(*) FROM ((((((([eaMissingStock] T1 INNER JOIN [eaAsset] T2 ON T2.[AssetID] = T1.[AssetID]) INNER JOIN [eaLocation] T3 ON T3.[LocationID] = T2.[LocationID]) INNER JOIN [eaSite] T4 ON T4.[SiteID] = T3.[SiteID]) INNER JOIN [xDepartment] T5 ON T5.[DepartmentID] = T2.[DepartmentID]) INNER JOIN [eaCondition] T6 ON T6.[ConditionID] = T2.[ConditionID]) INNER JOIN [eaAssetType] T7 ON T7.[AssetTypeID] = T2.[AssetTypeID]) INNER JOIN [eaAssetCategory] T8 ON T8.[AssetCategoryID] = T7.[AssetCategoryID])" & sWhereBand & "  "
+        Dim sWhereBand As String = " WHERE " & filterString & "  TM1.[MissingStockLocationID] = @intLocationID"
+        scmdbuf = "SELECT COUNT(*) FROM ((((((([eaMissingStock] TM1 INNER JOIN [eaAsset] T2 ON T2.[AssetID] = TM1.[AssetID]) INNER JOIN [eaLocation] T3 ON T3.[LocationID] = T2.[LocationID]) INNER JOIN [eaSite] T4 ON T4.[SiteID] = T3.[SiteID]) INNER JOIN [xDepartment] T5 ON T5.[DepartmentID] = T2.[DepartmentID]) INNER JOIN [eaCondition] T6 ON T6.[ConditionID] = T2.[ConditionID]) INNER JOIN [eaAssetType] T7 ON T7.[AssetTypeID] = T2.[AssetTypeID]) INNER JOIN [eaAssetCategory] T8 ON T8.[AssetCategoryID] = T7.[AssetCategoryID])" & sWhereBand & "  "
         cmeaMissingStockSelect1 = connDefault.GetCommand(scmdbuf, False)
         If cmeaMissingStockSelect1.IDbCommand.Parameters.Count = 0 Then
             cmeaMissingStockSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@intLocationID", DbType.Int32))
@@ -266,7 +266,7 @@ Public Class vwMissingStockByLocationDataAdapter
 
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IvwMissingStockByLocationDataAdapter.Fill
 
-        vwMissingStockByLocationSet = CType(dataSet, vwMissingStockByLocationDataSet)
+        vwMissingStockByLocationSet = TryCast(dataSet, vwMissingStockByLocationDataSet)
         If Not (vwMissingStockByLocationSet Is Nothing) Then
             Return Fill(vwMissingStockByLocationSet)
         Else
@@ -279,7 +279,7 @@ Public Class vwMissingStockByLocationDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwMissingStockByLocationDataAdapter.FillPage
-        vwMissingStockByLocationSet = CType(dataSet, vwMissingStockByLocationDataSet)
+        vwMissingStockByLocationSet = TryCast(dataSet, vwMissingStockByLocationDataSet)
         If Not (vwMissingStockByLocationSet Is Nothing) Then
             Return FillPage(vwMissingStockByLocationSet, startRow, maxRows)
         Else
