@@ -81,6 +81,7 @@ Public Class vwMissingStockByLocationDataReader
 			End Set
 		End Property
 		Public Function Open(ByVal intLocationID As Integer) As IDataReader
+			Dispose()
 			init_reader
 			m_Closed = False
 			' Initialize connection
@@ -124,12 +125,18 @@ Public Class vwMissingStockByLocationDataReader
 				' The nested Finally blocks close the connection and release the data store even
 				' if closing the reader throws.
 				Try
-					eaMissingStockSelect3.Close()
+					If eaMissingStockSelect3 IsNot Nothing Then
+						eaMissingStockSelect3.Close()
+					End If
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then
+							connDefault.Close()
+						End If
 					Finally
-						Cleanup()
+						If dsDefault IsNot Nothing Then
+							Cleanup()
+						End If
 					End Try
 				End Try
 			End If
