@@ -316,7 +316,7 @@ Public Class vwMobileAssetDataAdapter
     ' File->Open->Fill(DataSet)		' Where we already have a current dataset with other stuff in it
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer
         ' The parameterless overloads below need a value already in the strAssetNo parameter.
-        vwMobileAssetSet = CType(dataSet, vwMobileAssetDataSet)
+        vwMobileAssetSet = TryCast(dataSet, vwMobileAssetDataSet)
         If Not vwMobileAssetSet Is Nothing Then
             Return Fill(vwMobileAssetSet)
         End If
@@ -335,7 +335,7 @@ Public Class vwMobileAssetDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwMobileAssetDataAdapter.FillPage
-        vwMobileAssetSet = CType(dataSet, vwMobileAssetDataSet)
+        vwMobileAssetSet = TryCast(dataSet, vwMobileAssetDataSet)
         If Not vwMobileAssetSet Is Nothing Then
             Return Me.FillPage(vwMobileAssetSet, startRow, maxRows)
         End If
