@@ -109,6 +109,9 @@ Public Class vwMobileAssetDataReader
         ' Each Open builds a new data store and connection. Release the returned reader
         ' through Close or Dispose on this object, which also closes the connection and
         ' disposes the store.
+        If dsDefault IsNot Nothing AndAlso Not m_Disposed Then
+            Dispose()
+        End If
         init_reader()
         m_Closed = False
 
@@ -144,10 +147,14 @@ Public Class vwMobileAssetDataReader
         End If
         m_Disposed = True
         Try
-            eaMobileNewAssetSelect3.Close()
+            If eaMobileNewAssetSelect3 IsNot Nothing Then
+                eaMobileNewAssetSelect3.Close()
+            End If
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then
+                    connDefault.Close()
+                End If
             Finally
                 Cleanup()
             End Try
@@ -217,7 +224,9 @@ Public Class vwMobileAssetDataReader
         }
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then
+            dsDefault.Dispose()
+        End If
     End Sub
 
 
