@@ -141,8 +141,8 @@ Public Class vwMobileMoveDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
         Dim dt As DataTable()
-        ReDim dt(dataSet.Tables.Count)
-        dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+        ReDim dt(dataSet.Tables.Count - 1)
+        dataSet.Tables.CopyTo(dt, 0)
         Return dt
     End Function
 
@@ -278,7 +278,7 @@ Public Class vwMobileMoveDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwMobileMoveDataAdapter.Fill
-        vwMobileMoveSet = dataSet
+        vwMobileMoveSet = TryCast(dataSet, vwMobileMoveDataSet)
 
         If Not vwMobileMoveSet Is Nothing Then
             Return Fill(vwMobileMoveSet)
@@ -286,7 +286,7 @@ Public Class vwMobileMoveDataAdapter
             vwMobileMoveSet = New vwMobileMoveDataSet
             Fill(vwMobileMoveSet)
 
-            dataSet.Merge(vwMobileMoveSet)
+            If dataSet IsNot Nothing Then dataSet.Merge(vwMobileMoveSet)
 
             Return 0
         End If
@@ -294,7 +294,7 @@ Public Class vwMobileMoveDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwMobileMoveDataAdapter.FillPage
-        vwMobileMoveSet = dataSet
+        vwMobileMoveSet = TryCast(dataSet, vwMobileMoveDataSet)
 
         If Not vwMobileMoveSet Is Nothing Then
             Return FillPage(vwMobileMoveSet, startRow, maxRows)
@@ -302,7 +302,7 @@ Public Class vwMobileMoveDataAdapter
             vwMobileMoveSet = New vwMobileMoveDataSet
             FillPage(vwMobileMoveSet, startRow, maxRows)
 
-            dataSet.Merge(vwMobileMoveSet)
+            If dataSet IsNot Nothing Then dataSet.Merge(vwMobileMoveSet)
 
             Return 0
         End If
