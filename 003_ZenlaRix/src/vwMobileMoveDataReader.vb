@@ -27,6 +27,7 @@ Public Class vwMobileMoveDataReader
     Private connDefault As ReadWriteConnection
     Private cmeaMobileMoveSelect3 As ReadWriteCommand
     Private eaMobileMoveSelect3 As System.Data.IDataReader
+    Private m_TransactionFromSlot As Boolean
 #End Region
 
 #Region "Constructor"
@@ -38,6 +39,10 @@ Public Class vwMobileMoveDataReader
     End Sub
 
     Private Sub init_reader()
+
+        If dsDefault IsNot Nothing AndAlso Not m_Disposed Then
+            Dispose()
+        End If
 
         Initialize()
 
@@ -63,6 +68,7 @@ Public Class vwMobileMoveDataReader
         End Get
         Set(ByVal Value As Data.IDbTransaction)
             daCurrentTransaction = Value
+            m_TransactionFromSlot = False
         End Set
     End Property
 
@@ -120,10 +126,10 @@ Public Class vwMobileMoveDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                eaMobileMoveSelect3.Close()
+                If eaMobileMoveSelect3 IsNot Nothing Then eaMobileMoveSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -250,7 +256,7 @@ Public Class vwMobileMoveDataReader
 
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
@@ -262,8 +268,9 @@ Public Class vwMobileMoveDataReader
 
         ' When no Transaction was set explicitly, this uses the one held in the thread's named
         ' data slot.
-        If Transaction Is Nothing Then
+        If Transaction Is Nothing OrElse m_TransactionFromSlot Then
             Transaction = CType(Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), Data.IDbTransaction)
+            m_TransactionFromSlot = True
         End If
 
     End Sub
