@@ -162,8 +162,8 @@ Public Class vwNonEmployeeContactsDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dataTables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
 
@@ -183,8 +183,8 @@ Public Class vwNonEmployeeContactsDataAdapter
     Private Sub SetFillParameters(ByVal intCompanyID As Integer)
         If (fillDataParameters Is Nothing) Then
             GetFillParameters()
-            fillDataParameters(0).Value = intCompanyID
         End If
+        fillDataParameters(0).Value = intCompanyID
     End Sub
     Public Overridable Function Fill(ByVal dataSet As vwNonEmployeeContactsDataSet, ByVal intCompanyID As Integer) As Integer Implements IvwNonEmployeeContactsDataAdapter.Fill
         Initialize()
