@@ -204,12 +204,12 @@ Public Class vwPostcodesDataAdapter
     End Function
 
     Private Sub SetFillParameters(ByVal strPostcodeNumber As String)
-        ' The value is written only on the call that creates the parameter array. Once the array
-        ' exists, this method leaves the stored value as it is.
+        ' The parameter array is created on the first call, and every call stores the given
+        ' value in it.
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = strPostcodeNumber
         End If
+        fillDataParameters(0).Value = strPostcodeNumber
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As vwPostcodesDataSet, ByVal strPostcodeNumber As String) As Integer Implements IvwPostcodesDataAdapter.Fill
@@ -276,6 +276,7 @@ Public Class vwPostcodesDataAdapter
         End If
         ' Trailing spaces are trimmed and the value is padded with '%' up to the declared size of
         ' 50. For example, "AB  " becomes "AB" followed by 48 '%'.
+        Me.AV12Postco = strPostcodeNumber
         Me.lV12Postco = StringUtil.PadRight(StringUtil.RTrim(Me.AV12Postco), 50, "%")
 
         Me.cmxPostcodesSelect1.SetParameter(0, Me.lV12Postco)
@@ -294,11 +295,11 @@ Public Class vwPostcodesDataAdapter
     End Function
 
     ''' <summary>
-    ''' dataSet must be a vwPostcodesDataSet, because CType throws InvalidCastException for any
-    ''' other DataSet type.
+    ''' Any other DataSet type is filled through a new vwPostcodesDataSet whose rows are then
+    ''' merged into it.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwPostcodesDataAdapter.Fill
-        Me.vwPostcodesSet = CType(dataSet, vwPostcodesDataSet)
+        Me.vwPostcodesSet = TryCast(dataSet, vwPostcodesDataSet)
 
         If Me.vwPostcodesSet Is Nothing Then
             Me.vwPostcodesSet = New vwPostcodesDataSet
@@ -311,7 +312,7 @@ Public Class vwPostcodesDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwPostcodesDataAdapter.FillPage
-        Me.vwPostcodesSet = CType(dataSet, vwPostcodesDataSet)
+        Me.vwPostcodesSet = TryCast(dataSet, vwPostcodesDataSet)
         If Me.vwPostcodesSet Is Nothing Then
             Me.vwPostcodesSet = New vwPostcodesDataSet
             Me.FillPage(Me.vwPostcodesSet, startRow, maxRows)
@@ -371,7 +372,7 @@ Public Class vwPostcodesDataAdapter
                                  ", ROW_NUMBER() OVER " + _
                                  " ( " + Me.orderString + " ) AS DK_PAGENUM   " + _
                                 "FROM [xPostcodes] TM1 " + Me.m_WhereString + " ) AS DK_PAGE" + _
-                                " WHERE DK_PAGENUM BETWEEN " + (startRow + 1).ToString + " AND " + (startRow + maxRows).ToString
+                                " WHERE DK_PAGENUM BETWEEN " + (startRow + 1).ToString + " AND " + (startRow + maxRows).ToString + " ORDER BY DK_PAGENUM"
             End If
         Else
             Me.scmdbuf = "SELECT TM1.[PostcodeID], TM1.[PostcodeNumber]" & _
@@ -383,6 +384,7 @@ Public Class vwPostcodesDataAdapter
             Me.cmxPostcodesSelect2.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@PostcodeNumber", DbType.String, 50))
         End If
 
+        Me.AV12Postco = Me.AV8strPost
         Me.lV12Postco = StringUtil.PadRight(StringUtil.RTrim(Me.AV12Postco), 50, "%")
 
         Me.cmxPostcodesSelect2.SetParameter(0, Me.lV12Postco)
@@ -555,6 +557,7 @@ Public Class vwPostcodesDataReader
             Me.cmxPostcodesSelect3.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@PostcodeNumber", DbType.String, 50))
         End If
 
+        Me.AV12Postco = strPostcodeNumber
         Me.lV12Postco = StringUtil.PadRight(StringUtil.RTrim(Me.AV12Postco), 50, "%")
 
         Me.cmxPostcodesSelect3.SetParameter(0, Me.lV12Postco)
