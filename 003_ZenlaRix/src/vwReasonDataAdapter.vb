@@ -139,8 +139,8 @@ Public Class vwReasonDataAdapter
 
 
   Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-    Dim dt(dataSet.Tables.Count) As DataTable
-    dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+    Dim dt(dataSet.Tables.Count - 1) As DataTable
+    dataSet.Tables.CopyTo(dt, 0)
     Return dt
   End Function
 
@@ -166,8 +166,8 @@ Public Class vwReasonDataAdapter
   Private Sub SetFillParameters(ByVal strReasonDescription As String)
     If fillDataParameters Is Nothing Then
       GetFillParameters()
-      fillDataParameters(0).Value = strReasonDescription
     End If
+    fillDataParameters(0).Value = strReasonDescription
   End Sub
 
   ''' <summary>
