@@ -63,6 +63,10 @@ Public Class vwReasonDataReader
 
     Public Function Open(ByVal strReasonDescription As String) As IDataReader
 
+      If dsDefault IsNot Nothing AndAlso Not m_Disposed Then
+        Dispose()
+      End If
+
       'disposable
       init_reader()
 
@@ -95,12 +99,16 @@ Public Class vwReasonDataReader
         m_Disposed = True
         'non-disposable
         Try
-          eaReasonSelect3.Close()
+          If eaReasonSelect3 IsNot Nothing Then
+            eaReasonSelect3.Close()
+          End If
         Finally
           ' Nested Finally blocks make the connection close and Cleanup run even if closing the
           ' reader throws.
           Try
-            CType(connDefault, Deklarit.Data.Connection).Close()
+            If connDefault IsNot Nothing Then
+              CType(connDefault, Deklarit.Data.Connection).Close()
+            End If
           Finally
             'disposable 
             Cleanup()
@@ -201,7 +209,9 @@ Public Class vwReasonDataReader
     End Function
 
     Protected Sub Cleanup()
-      dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then
+        dsDefault.Dispose()
+      End If
     End Sub
 
     Private Sub Initialize()
