@@ -135,8 +135,8 @@ Public Class vwReportAssetTypesDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim dataTables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
 
@@ -167,8 +167,8 @@ Public Class vwReportAssetTypesDataAdapter
 
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = CType(strSupplierName, String)
         End If
+        fillDataParameters(0).Value = CType(strSupplierName, String)
     End Sub
 
     ''' <summary>
@@ -265,19 +265,19 @@ Public Class vwReportAssetTypesDataAdapter
     ''' parameter.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IvwReportAssetTypesDataAdapter.Fill
-        Me.vwReportAssetTypesSet = CType(dataSet, vwReportAssetTypesDataSet)
+        Me.vwReportAssetTypesSet = TryCast(dataSet, vwReportAssetTypesDataSet)
         If Not Me.vwReportAssetTypesSet Is Nothing Then
             Return Fill(Me.vwReportAssetTypesSet)
         Else
             Me.vwReportAssetTypesSet = New vwReportAssetTypesDataSet
             Fill(Me.vwReportAssetTypesSet)
-            dataSet.Merge(Me.vwReportAssetTypesSet)
+            If Not dataSet Is Nothing Then dataSet.Merge(Me.vwReportAssetTypesSet)
             Return 0
         End If
     End Function
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Integer Implements IvwReportAssetTypesDataAdapter.FillPage
-        Me.vwReportAssetTypesSet = CType(dataSet, vwReportAssetTypesDataSet)
+        Me.vwReportAssetTypesSet = TryCast(dataSet, vwReportAssetTypesDataSet)
         If Not Me.vwReportAssetTypesSet Is Nothing Then
             Return FillPage(Me.vwReportAssetTypesSet, startRow, maxRows)
         Else
