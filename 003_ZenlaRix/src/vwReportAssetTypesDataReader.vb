@@ -42,6 +42,9 @@ Public Class vwReportAssetTypesDataReader
     ''' </summary>
     Private Sub init_reader()
 
+        Dispose()
+        eaAssetTypeSelect3 = Nothing
+        connDefault = Nothing
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -98,10 +101,10 @@ Public Class vwReportAssetTypesDataReader
             ' indicamos que se libera la memoria (luego cleanup llamará a dispose)
             m_Disposed = True
             Try
-                eaAssetTypeSelect3.Close()
+                If eaAssetTypeSelect3 IsNot Nothing Then eaAssetTypeSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -196,7 +199,7 @@ Public Class vwReportAssetTypesDataReader
         Order = New ArrayList()
     End Sub
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     Private Sub Initialize()
 
