@@ -169,8 +169,8 @@ Public Class vwReportAuditByAssetDataAdapter
 
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim dataTables(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(dataTables, 0)
 		Return dataTables
 	End Function
 
