@@ -74,6 +74,7 @@ Public Class vwReportAuditByAssetDataReader: Implements IDisposable
        End Property
 
        Public Function Open(ByVal strAssetNo As String) As IDataReader
+           Dispose()
            init_reader()
            m_Closed = False
 		connDefault  = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -104,10 +105,10 @@ Public Class vwReportAuditByAssetDataReader: Implements IDisposable
                ' The nested Try blocks let the connection close and the DataStore be disposed
                ' even if closing the reader throws.
                Try
-                   eaTransactionSelect3.Close()
+                   If eaTransactionSelect3 IsNot Nothing Then eaTransactionSelect3.Close()
                Finally
                    Try
-                       connDefault.Close()
+                       If connDefault IsNot Nothing Then connDefault.Close()
                    Finally
                        cleanup()
                    End Try
@@ -190,7 +191,7 @@ Public Class vwReportAuditByAssetDataReader: Implements IDisposable
        End Function
 
        Protected Sub Cleanup()
-           dsDefault.Dispose()
+           If dsDefault IsNot Nothing Then dsDefault.Dispose()
        End Sub
 
        Private Sub Initialize()
