@@ -157,8 +157,8 @@ Public Class vwReportAuditBySiteAndLocationDataAdapter : Implements System.Data.
         End Get
     End Property
     Public Overridable Function [FillSchema](ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tlist(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(tlist, dataSet.Tables.Count)
+        Dim tlist(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(tlist, 0)
         Return tlist
     End Function
     Public Overridable Function [Update](ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update
@@ -203,13 +203,13 @@ Public Class vwReportAuditBySiteAndLocationDataAdapter : Implements System.Data.
         ByVal dateEnd As System.DateTime)
         If (Me.fillDataParameters Is Nothing) Then
             GetFillParameters()
-            Me.fillDataParameters(0).Value = strLocationName
-            Me.fillDataParameters(1).Value = strSiteName
-            Me.fillDataParameters(2).Value = strAssetNo
-            Me.fillDataParameters(3).Value = strTransactionTypeNo
-            Me.fillDataParameters(4).Value = dateStart
-            Me.fillDataParameters(5).Value = dateEnd
         End If
+        Me.fillDataParameters(0).Value = strLocationName
+        Me.fillDataParameters(1).Value = strSiteName
+        Me.fillDataParameters(2).Value = strAssetNo
+        Me.fillDataParameters(3).Value = strTransactionTypeNo
+        Me.fillDataParameters(4).Value = dateStart
+        Me.fillDataParameters(5).Value = dateEnd
     End Sub
     Public Overridable Function [Fill]( _
         ByVal dataSet As vwReportAuditBySiteAndLocationDataSet, _
@@ -357,7 +357,7 @@ Public Class vwReportAuditBySiteAndLocationDataAdapter : Implements System.Data.
         Return Me.m_RecordCount
     End Function
     Public Overridable Function [Fill](ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ZenlaRix.IvwReportAuditBySiteAndLocationDataAdapter.Fill
-        Me.vwReportAuditBySiteAndLocationSet = CType(dataSet, vwReportAuditBySiteAndLocationDataSet)
+        Me.vwReportAuditBySiteAndLocationSet = TryCast(dataSet, vwReportAuditBySiteAndLocationDataSet)
         If (Not (Me.vwReportAuditBySiteAndLocationSet) Is Nothing) Then
             Return Fill(Me.vwReportAuditBySiteAndLocationSet)
         Else
@@ -368,7 +368,7 @@ Public Class vwReportAuditBySiteAndLocationDataAdapter : Implements System.Data.
         End If
     End Function
     Public Overridable Function [FillPage](ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ZenlaRix.IvwReportAuditBySiteAndLocationDataAdapter.FillPage
-        Me.vwReportAuditBySiteAndLocationSet = CType(dataSet, vwReportAuditBySiteAndLocationDataSet)
+        Me.vwReportAuditBySiteAndLocationSet = TryCast(dataSet, vwReportAuditBySiteAndLocationDataSet)
         If (Not (Me.vwReportAuditBySiteAndLocationSet) Is Nothing) Then
             Return FillPage(Me.vwReportAuditBySiteAndLocationSet, startRow, maxRows)
         Else
