@@ -125,7 +125,13 @@ Public Class vwReportAuditBySiteAndLocationDataReader
 		ByVal dateStart As DateTime, _
 		ByVal dateEnd As DateTime _
 			) As IDataReader
-		' Each Open resets the state and creates a new data store before it connects.
+		' Each Open closes what an earlier Open left, resets the state and creates a new data store
+		' before it connects.
+		If dsDefault IsNot Nothing Then
+			Dispose()
+			eaTransactionSelect3 = Nothing
+			connDefault = Nothing
+		End If
 		init_reader()
 		m_Closed = False
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -224,7 +230,7 @@ Public Class vwReportAuditBySiteAndLocationDataReader
 	End Function
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()
@@ -254,10 +260,10 @@ Public Class vwReportAuditBySiteAndLocationDataReader
 			' The nested Finally blocks close the reader, then the connection, then the data
 			' store, and each later step still runs if an earlier one throws.
 			Try
-				eaTransactionSelect3.Close()
+				If eaTransactionSelect3 IsNot Nothing Then eaTransactionSelect3.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
