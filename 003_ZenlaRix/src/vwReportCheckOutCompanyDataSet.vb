@@ -157,7 +157,7 @@ Public Class vwReportCheckOutCompanyDataSet
 
             Dim attribute2 As XmlSchemaAttribute = New XmlSchemaAttribute()
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "eaTransactionDataTable"
             type.Attributes.Add(attribute2)
 
             type.Particle = sequence
