@@ -172,8 +172,8 @@ Public Class vwReportCheckOutEmployeeDataAdapter
     End Property
 
     Public Overloads Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
 
         Return tables
     End Function
@@ -233,12 +233,14 @@ Public Class vwReportCheckOutEmployeeDataAdapter
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
 
+        Dim rowsBefore As Integer = Me.vwReportCheckOutEmployeeSet.eaTransaction.Rows.Count
         Try
             ' startRow 0 and maxRows -1 mean all rows with no paging.
             Me.executePrivate(0, -1)
         Finally
             Cleanup()
         End Try
+        Return Me.vwReportCheckOutEmployeeSet.eaTransaction.Rows.Count - rowsBefore
     End Function
 
     Public Overloads Overridable Function FillPage(ByVal dataSet As vwReportCheckOutEmployeeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwReportCheckOutEmployeeDataAdapter.FillPage
@@ -249,11 +251,13 @@ Public Class vwReportCheckOutEmployeeDataAdapter
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
 
+        Dim rowsBefore As Integer = Me.vwReportCheckOutEmployeeSet.eaTransaction.Rows.Count
         Try
             Me.executePrivate(startRow, maxRows)
         Finally
             Cleanup()
         End Try
+        Return Me.vwReportCheckOutEmployeeSet.eaTransaction.Rows.Count - rowsBefore
     End Function
 
     Public Overloads Overridable Function GetRecordCount() As Integer Implements IvwReportCheckOutEmployeeDataAdapter.GetRecordCount
