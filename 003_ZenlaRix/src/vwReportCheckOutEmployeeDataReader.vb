@@ -25,6 +25,7 @@ Public Class vwReportCheckOutEmployeeDataReader
 
     Dim m_Disposed As Boolean
     Dim m_Closed As Boolean
+    Dim m_TransactionFromSlot As Boolean
 
     ' Connections
     Dim dsDefault As Deklarit.Data.DataStore
@@ -67,6 +68,7 @@ Public Class vwReportCheckOutEmployeeDataReader
         End Get
         Set(ByVal Value As System.Data.IDbTransaction)
             Me.daCurrentTransaction = Value
+            m_TransactionFromSlot = False
         End Set
     End Property
 
@@ -100,10 +102,10 @@ Public Class vwReportCheckOutEmployeeDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                Me.eaTransactionSelect3.Close()
+                If Me.eaTransactionSelect3 IsNot Nothing Then Me.eaTransactionSelect3.Close()
             Finally
                 Try
-                    Me.connDefault.Close()
+                    If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
                 Finally
                     Me.Cleanup()
                 End Try
@@ -175,7 +177,7 @@ Public Class vwReportCheckOutEmployeeDataReader
 
 
     Protected Sub Cleanup()
-        Me.dsDefault.Dispose()
+        If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
     End Sub
 
     '  Class containing order attributes.
@@ -216,8 +218,9 @@ Public Class vwReportCheckOutEmployeeDataReader
         scmdbuf = ""
         m_WhereString = ""
 
-        If Me.Transaction Is Nothing Then
+        If Me.Transaction Is Nothing OrElse m_TransactionFromSlot Then
             Me.Transaction = Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName))
+            m_TransactionFromSlot = True
         End If
     End Sub
 
