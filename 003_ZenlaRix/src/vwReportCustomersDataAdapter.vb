@@ -172,8 +172,8 @@ Public Class vwReportCustomersDataAdapter
     Private Sub SetFillParameters(ByVal strCompanyName As String)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = strCompanyName
         End If
+        fillDataParameters(0).Value = strCompanyName
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As vwReportCustomersDataSet, ByVal strCompanyName As String) As Integer Implements IvwReportCustomersDataAdapter.Fill
