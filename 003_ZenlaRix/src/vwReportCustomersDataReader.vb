@@ -90,6 +90,9 @@ Public Class vwReportCustomersDataReader
     End Sub
     Private Sub init_reader()
 
+        If dsDefault IsNot Nothing Then
+            Dispose()
+        End If
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -181,14 +184,20 @@ Public Class vwReportCustomersDataReader
             ' does nothing.
             m_Disposed = True
             Try
-                xAddressesSelect3.Close()
+                If xAddressesSelect3 IsNot Nothing Then
+                    xAddressesSelect3.Close()
+                End If
             Finally
                 ' The nested Finally blocks still close the connection and dispose the data store
                 ' when closing the reader throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then
+                        connDefault.Close()
+                    End If
                 Finally
-                    Cleanup()
+                    If dsDefault IsNot Nothing Then
+                        Cleanup()
+                    End If
                 End Try
             End Try
         End If
