@@ -163,10 +163,8 @@ Public Class vwReportCustomersDataSet
             ' ones bound at construction.
             Me.InitVars()
         Else
-            ' After this, the entries InitClass put here (DataAdapterName, ObjectName and the
-            ' rest) are gone unless the XML carries them again.
-            Me.ExtendedProperties.Clear()
-            ' This path keeps the existing typed table and reads data into its schema.
+            ' This path keeps the existing typed table and reads data into its schema. The
+            ' entries InitClass put here (DataAdapterName, ObjectName and the rest) are kept.
             Me.ReadXml(reader)
             Me.InitVars()
         End If
@@ -509,7 +507,7 @@ Public Class vwReportCustomersDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As System.Xml.Schema.XmlSchemaAttribute = New System.Xml.Schema.XmlSchemaAttribute()
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "xAddressesDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
