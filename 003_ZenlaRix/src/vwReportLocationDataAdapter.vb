@@ -214,8 +214,8 @@ Public Class vwReportLocationDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim myDataTable(CInt(dataSet.Tables.Count)) As DataTable
-        dataSet.Tables.CopyTo(myDataTable, dataSet.Tables.Count)
+        Dim myDataTable(CInt(dataSet.Tables.Count) - 1) As DataTable
+        dataSet.Tables.CopyTo(myDataTable, 0)
         Return myDataTable
     End Function
 
@@ -243,8 +243,8 @@ Public Class vwReportLocationDataAdapter
     Private Sub SetFillParameters(ByVal strSiteDescription As String)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = strSiteDescription
         End If
+        fillDataParameters(0).Value = strSiteDescription
     End Sub
 #End Region
 
@@ -352,7 +352,7 @@ Public Class vwReportLocationDataAdapter
     End Function
     
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwReportLocationDataAdapter.Fill
-        vwReportLocationSet = CType(dataSet, vwReportLocationDataSet)
+        vwReportLocationSet = TryCast(dataSet, vwReportLocationDataSet)
         If Not vwReportLocationSet Is Nothing Then
             Return Fill(vwReportLocationSet)
         Else
@@ -364,7 +364,7 @@ Public Class vwReportLocationDataAdapter
     End Function
     
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwReportLocationDataAdapter.FillPage
-        vwReportLocationSet = CType(dataSet, vwReportLocationDataSet)
+        vwReportLocationSet = TryCast(dataSet, vwReportLocationDataSet)
         If Not vwReportLocationSet Is Nothing Then
             Return FillPage(vwReportLocationSet,  startRow, maxRows)
         Else
