@@ -107,6 +107,9 @@ Public Class vwReportLocationDataReader
     ''' </summary>
     Public Function Open(ByVal strSiteDescription As String) As IDataReader
 
+        Dispose()
+        eaLocationSelect3 = Nothing
+        connDefault = Nothing
         init_reader()
     
         m_Closed = False
@@ -143,11 +146,11 @@ Public Class vwReportLocationDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                eaLocationSelect3.Close()
+                If eaLocationSelect3 IsNot Nothing Then eaLocationSelect3.Close()
 
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -236,7 +239,7 @@ Public Class vwReportLocationDataReader
 
     
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     
     Private Sub Initialize()
