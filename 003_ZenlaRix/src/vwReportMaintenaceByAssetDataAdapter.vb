@@ -137,8 +137,8 @@ implements IvwReportMaintenaceByAssetDataAdapter, System.Data.IDataAdapter
 
     ' It would be more proper to throw new NotSupportedException()
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim dta(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(dta, dataSet.Tables.Count)
+        Dim dta(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(dta, 0)
         Return dta
     End Function
 
@@ -162,8 +162,8 @@ implements IvwReportMaintenaceByAssetDataAdapter, System.Data.IDataAdapter
     Private Sub SetFillParameters(ByVal strAssetNo As String)
         If Me.fillDataParameters Is Nothing Then
             Me.GetFillParameters()
-            Me.fillDataParameters(0).Value = strAssetNo
         End If
+        Me.fillDataParameters(0).Value = strAssetNo
     End Sub
 
     Public Overloads Overridable Function Fill(ByVal dataSet As vwReportMaintenaceByAssetDataSet, ByVal strAssetNo As String) As Integer Implements IvwReportMaintenaceByAssetDataAdapter.Fill
@@ -214,8 +214,8 @@ implements IvwReportMaintenaceByAssetDataAdapter, System.Data.IDataAdapter
 
     Private Function GetInternalRecordCount(ByVal strAssetNo As String) As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
-        Dim whereString As String = " WHERE " & "(T1.[TransactionTypeID] = 1) AND (T2.[AssetNo] like '%' + @strAssetNo + '%') AND (T2.[AssetIsDisposed] = 0) AND (T2.[AssetIsMaintained] = 1)" 
-        Me.scmdbuf = "SELECT COUNT(*) FROM ((([eaTransaction] T1 INNER JOIN [eaAsset] T2 ON T2.[AssetID] = T1.[AssetID]) INNER JOIN [eaCondition] T3 ON T3.[ConditionID] = T2.[ConditionID]) INNER JOIN [xContacts] T4 ON T4.[ContactID] = T1.[ContactID])" & whereString & "  "
+        Dim whereString As String = " WHERE " & Me.filterString & " " & " " & "(TM1.[TransactionTypeID] = 1) AND (T2.[AssetNo] like '%' + @strAssetNo + '%') AND (T2.[AssetIsDisposed] = 0) AND (T2.[AssetIsMaintained] = 1)" 
+        Me.scmdbuf = "SELECT COUNT(*) FROM ((([eaTransaction] TM1 INNER JOIN [eaAsset] T2 ON T2.[AssetID] = TM1.[AssetID]) INNER JOIN [eaCondition] T3 ON T3.[ConditionID] = T2.[ConditionID]) INNER JOIN [xContacts] T4 ON T4.[ContactID] = TM1.[ContactID])" & whereString & "  "
         Me.cmeaTransactionSelect1 = connDefault.GetCommand(Me.scmdbuf, False) 
         If cmeaTransactionSelect1.IDbCommand.Parameters.Count = 0 Then 
             cmeaTransactionSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strAssetNo", DbType.String, 50))
