@@ -203,7 +203,11 @@ Public Class vwReportMaintenaceByAssetDataReader
         ''' </summary>
         ''' <param name="strAssetNo"></param>
         Function Open(ByVal strAssetNo As String) As System.Data.IDataReader
-           ' Each Open creates a new DataStore. Dispose releases it.
+           ' Each Open creates a new DataStore. Dispose releases it, and the previous one is
+           ' released here before a new one is created.
+           If dsDefault IsNot Nothing Then
+              Dispose()
+           End If
            init_reader()
            m_Closed = False
            ' The connection is obtained for the current transaction, so the reader sees that
@@ -253,10 +257,14 @@ Public Class vwReportMaintenaceByAssetDataReader
            ' The nested Finally blocks close the connection and dispose the DataStore even if
            ' closing the reader throws.
            Try
-              eaTransactionSelect3.Close()
+              If eaTransactionSelect3 IsNot Nothing Then
+                 eaTransactionSelect3.Close()
+              End If
            Finally
               Try
-                 connDefault.Close()
+                 If connDefault IsNot Nothing Then
+                    connDefault.Close()
+                 End If
               Finally
                  Cleanup()
               End Try
@@ -314,7 +322,9 @@ Public Class vwReportMaintenaceByAssetDataReader
         ''' Cleanup global objects.
         ''' </summary>
         Protected Sub Cleanup()
-           dsDefault.Dispose()
+           If dsDefault IsNot Nothing Then
+              dsDefault.Dispose()
+           End If
         End Sub
 
         ''' <summary>
