@@ -98,7 +98,8 @@ Public Class vwReportsEmployeeDataAdapter
 		'Create one extra result table for the xContactsSchema. 
 		Dim myTables As DataTable() = New DataTable(dataSet.Tables.Count) {}
 
-		dataSet.Tables.CopyTo(myTables, dataSet.Tables.Count)
+		dataSet.Tables.CopyTo(myTables, 0)
+		myTables(dataSet.Tables.Count) = New vwReportsEmployeeDataSet().xContacts
 
 		Return myTables
 	End Function
@@ -122,8 +123,8 @@ Public Class vwReportsEmployeeDataAdapter
 	Private Sub SetFillParameters(ByVal strDepartmentCode As String)
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters(0).Value = CType(strDepartmentCode, String)
 		End If
+		fillDataParameters(0).Value = CType(strDepartmentCode, String)
 	End Sub 'SetFillParameters
 
 	Public Overridable Function Fill(ByVal dataSet As vwReportsEmployeeDataSet, ByVal strDepartmentCode As String) As Integer Implements IvwReportsEmployeeDataAdapter.Fill
@@ -145,6 +146,7 @@ Public Class vwReportsEmployeeDataAdapter
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)
 
+		Dim rowsBefore As Integer = vwReportsEmployeeSet.xContacts.Rows.Count
 		Try
 			'Execute the fill SQL command.
 			Me.executePrivate(0, -1)
@@ -153,7 +155,7 @@ Public Class vwReportsEmployeeDataAdapter
 			Cleanup()
 		End Try
 
-		Return 0
+		Return vwReportsEmployeeSet.xContacts.Rows.Count - rowsBefore
 	End Function 'Fill
 
 	Public Overridable Function FillPage(ByVal dataSet As vwReportsEmployeeDataSet, ByVal strDepartmentCode As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwReportsEmployeeDataAdapter.FillPage
@@ -199,9 +201,9 @@ Public Class vwReportsEmployeeDataAdapter
         'Call GetReadWriteConnection with Transaction property to and create command and read-write connection.
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
-        Dim strWhereString As String = " WHERE " & "(T1.[CompanyID] = 1) AND (T1.[ContactIsActive] = 1) AND (T2.[DepartmentCode] like '%' + @strDepartmentCode + '%')"
+        Dim strWhereString As String = " WHERE " & filterString & "  (TM1.[CompanyID] = 1) AND (TM1.[ContactIsActive] = 1) AND (T2.[DepartmentCode] like '%' + @strDepartmentCode + '%')"
 
-        scmdbuf = "SELECT COUNT(*) FROM ([xContacts] T1 INNER JOIN [xDepartment] T2 ON T2.[DepartmentID] = T1.[DepartmentID])" & strWhereString & "  "
+        scmdbuf = "SELECT COUNT(*) FROM ([xContacts] TM1 INNER JOIN [xDepartment] T2 ON T2.[DepartmentID] = TM1.[DepartmentID])" & strWhereString & "  "
 
         ' Set up the SQL command object.
         cmxContactsSelect1 = connDefault.GetCommand(scmdbuf, False)
@@ -240,9 +242,9 @@ Public Class vwReportsEmployeeDataAdapter
 			Return Me.Fill(Me.vwReportsEmployeeSet)
 		Else
 			Me.vwReportsEmployeeSet = New vwReportsEmployeeDataSet
-			Me.Fill(Me.vwReportsEmployeeSet)
+			Dim rowsLoaded As Integer = Me.Fill(Me.vwReportsEmployeeSet)
 			dataSet.Merge(Me.vwReportsEmployeeSet)
-			Return 0
+			Return rowsLoaded
 		End If
 	End Function 'IDataAdapter.Fill
 
@@ -261,7 +263,7 @@ Public Class vwReportsEmployeeDataAdapter
 
 	Public Overridable Function Fill(ByVal dataSet As vwReportsEmployeeDataSet) As Integer Implements IvwReportsEmployeeDataAdapter.Fill
 		If Not fillDataParameters Is Nothing Then
-			Me.Fill(dataSet, CType(fillDataParameters(0).Value.ToString, String))
+			Return Me.Fill(dataSet, CType(fillDataParameters(0).Value.ToString, String))
 		Else
 			'Fill parameters not available.
 			'IDataAdapter.Fill must be used instead.
