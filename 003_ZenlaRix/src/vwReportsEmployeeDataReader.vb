@@ -26,6 +26,9 @@ Partial Public Class vwReportsEmployeeDataReader
 
     Public Function Open(ByVal strDepartmentCode As String) As IDataReader
 
+        If dsDefault IsNot Nothing AndAlso Not m_Disposed Then
+            Dispose()
+        End If
         init_reader()
         m_Closed = False
 
@@ -82,12 +85,18 @@ Partial Public Class vwReportsEmployeeDataReader
             ' The nested Finally blocks still close the connection and dispose the DataStore if
             ' closing the reader throws. Any call after the first does nothing.
             Try
-                xContactsSelect3.Close()
+                If xContactsSelect3 IsNot Nothing Then
+                    xContactsSelect3.Close()
+                End If
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then
+                        connDefault.Close()
+                    End If
                 Finally
-                    Cleanup()
+                    If dsDefault IsNot Nothing Then
+                        Cleanup()
+                    End If
                 End Try
             End Try
         End If
