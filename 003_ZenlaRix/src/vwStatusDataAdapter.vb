@@ -139,8 +139,8 @@ Public Class vwStatusDataAdapter
 
     ' Implements System.Data.IDataAdapter
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim ret(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(ret, dataSet.Tables.Count)
+        Dim ret(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(ret, 0)
         Return ret
     End Function
 
@@ -167,8 +167,8 @@ Public Class vwStatusDataAdapter
     Private Sub SetFillParameters(ByVal strStatus As String)
         If fillDataParameters Is Nothing Then
             Me.GetFillParameters()
-            fillDataParameters(0).Value = strStatus
         End If
+        fillDataParameters(0).Value = strStatus
     End Sub
 
 
@@ -335,7 +335,7 @@ Public Class vwStatusDataAdapter
         ' This throws ArgumentException until the parameter array exists, that is, until
         ' GetFillParameters or a strStatus overload has been called on this instance.
         If Not fillDataParameters Is Nothing Then
-            Fill(dataSet, fillDataParameters(0).Value.ToString)
+            Fill(dataSet, Convert.ToString(fillDataParameters(0).Value))
         Else
             Throw New ArgumentException()
         End If
@@ -346,7 +346,7 @@ Public Class vwStatusDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As vwStatusDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwStatusDataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
-            FillPage(dataSet, fillDataParameters(0).Value.ToString, startRow, maxRows)
+            FillPage(dataSet, Convert.ToString(fillDataParameters(0).Value), startRow, maxRows)
         Else
             Throw New ArgumentException()
         End If
