@@ -46,6 +46,8 @@ Public Class vwStatusDataReader
 
     Private Sub init_reader()
         Initialize()
+        connDefault = Nothing
+        xStatusSelect3 = Nothing
 
         ' The order strings are rebuilt on every Open, so changes made through Order apply to
         ' the next reader.
@@ -77,6 +79,7 @@ Public Class vwStatusDataReader
     ''' characters, the same as in vwStatusDataAdapter.
     ''' </summary>
     Public Function Open(ByVal strStatus As String) As System.Data.IDataReader
+        Dispose()
         init_reader()
         m_Closed = False
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -118,10 +121,10 @@ Public Class vwStatusDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                xStatusSelect3.Close()
+                If xStatusSelect3 IsNot Nothing Then xStatusSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -221,7 +224,7 @@ Public Class vwStatusDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()
