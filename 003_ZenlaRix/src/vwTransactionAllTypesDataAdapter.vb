@@ -220,8 +220,8 @@ Public Class vwTransactionAllTypesDataAdapter
       If fillDataParameters Is Nothing Then
           ' calling GetFillParameters initializes fillDataParameters
           GetFillParameters()
-          fillDataParameters(0).Value = intAssetID
       End If
+      fillDataParameters(0).Value = intAssetID
   End Sub
 
   ''' <summary>
@@ -295,11 +295,11 @@ Public Class vwTransactionAllTypesDataAdapter
  Private Function GetInternalRecordCount(ByVal intAssetID As Integer) As Integer
      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
      
-    ' Only the asset condition is applied here; Filter is not part of this count, and the tables
-    ' use the alias T1 instead of TM1.
-    Dim sSelectWhere as string =  " WHERE T1.[AssetID] = @intAssetID"
+    ' The asset condition and Filter are applied here as in the fill queries, and the tables
+    ' use the same alias TM1.
+    Dim sSelectWhere as string =  " WHERE " & filterString & "  TM1.[AssetID] = @intAssetID"
     
-  scmdbuf = "SELECT COUNT(*) FROM ((([eaTransaction] T1 INNER JOIN [xUsers] T2 ON T2.[UserID] = T1.[UserID]) INNER JOIN [eaReason] T3 ON T3.[ReasonID] = T1.[ReasonID]) INNER JOIN [eaTransactionTypes] T4 ON T4.[TransactionTypeID] = T1.[TransactionTypeID])" & sSelectWhere & "  "
+  scmdbuf = "SELECT COUNT(*) FROM ((([eaTransaction] TM1 INNER JOIN [xUsers] T2 ON T2.[UserID] = TM1.[UserID]) INNER JOIN [eaReason] T3 ON T3.[ReasonID] = TM1.[ReasonID]) INNER JOIN [eaTransactionTypes] T4 ON T4.[TransactionTypeID] = TM1.[TransactionTypeID])" & sSelectWhere & "  "
   
   cmeaTransactionSelect1 =connDefault.GetCommand( scmdbuf, False)
   If cmeaTransactionSelect1.IDbCommand.Parameters.Count = 0 Then
