@@ -87,6 +87,9 @@ Public Class vwTransactionAllTypesDataReader
   ''' </summary>
   Public Function Open(ByVal intAssetID As Integer) As IDataReader
 
+      If Not m_Disposed AndAlso eaTransactionSelect3 IsNot Nothing Then
+         Dispose()
+      End If
       init_reader()
       m_Closed = False
     
