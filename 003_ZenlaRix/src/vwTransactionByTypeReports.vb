@@ -140,16 +140,16 @@ Public Class vwTransactionByTypeDataReader
 		' The nested Finally blocks close the connection even if closing the reader throws,
 		' and dispose the store even if closing the connection throws.
 		Try
-			eaTransactionSelect3.Close()
+			If Not eaTransactionSelect3 Is Nothing Then eaTransactionSelect3.Close()
 
 		Finally
 			Try
-				connDefault.Close()
+				If Not connDefault Is Nothing Then connDefault.Close()
 
 			Finally
 
 
-				Cleanup()
+				If Not dsDefault Is Nothing Then Cleanup()
 
 
 			End Try
@@ -461,10 +461,10 @@ Public Class vwTransactionByTypeDataAdapter
 #Region " IDataAdapter interface "
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		' Create an array with one more element than the input dataset
-		Dim tables(dataSet.Tables.Count) As DataTable
+		' Create an array with one element per table in the input dataset
+		Dim tables(dataSet.Tables.Count - 1) As DataTable
 		' Copy the tables from the input dataset to the tables
-		dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+		dataSet.Tables.CopyTo(tables, 0)
 		' return the table array
 		Return tables
 	End Function
@@ -499,14 +499,13 @@ Public Class vwTransactionByTypeDataAdapter
 	End Function
 
 	Private Sub SetFillParameters(ByVal intTransactionTypeID As Integer, ByVal intAssetID As Integer)
-		' Values are written only when the array is first created. Once it exists, later calls
-		' keep the stored values, and the untyped Fill and FillPage overloads read those.
+		' The array is created when missing, and the values are written on every call. The
+		' untyped Fill and FillPage overloads read those stored values.
 		If (fillDataParameters Is Nothing) Then
 			GetFillParameters()
-			fillDataParameters(0).Value = intTransactionTypeID
-			fillDataParameters(1).Value = intAssetID
-
 		End If
+		fillDataParameters(0).Value = intTransactionTypeID
+		fillDataParameters(1).Value = intAssetID
 	End Sub
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As vwTransactionByTypeDataSet, ByVal intTransactionTypeID As Integer, ByVal intAssetID As Integer) As Integer Implements IvwTransactionByTypeDataAdapter.Fill
@@ -628,9 +627,9 @@ Public Class vwTransactionByTypeDataAdapter
 #Region " Overloaded Fill and FillPage "
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwTransactionByTypeDataAdapter.Fill
-		' The given DataSet is converted to vwTransactionByTypeDataSet here, so any other
-		' DataSet type throws InvalidCastException.
-		Me.vwTransactionByTypeSet = dataSet
+		' The given DataSet is used directly when it is a vwTransactionByTypeDataSet; any other
+		' DataSet is filled through a new typed dataset and merged.
+		Me.vwTransactionByTypeSet = TryCast(dataSet, vwTransactionByTypeDataSet)
 
 		If Not Me.vwTransactionByTypeSet Is Nothing Then
 			Return Fill(Me.vwTransactionByTypeSet)
@@ -650,7 +649,7 @@ Public Class vwTransactionByTypeDataAdapter
 
 
 	Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwTransactionByTypeDataAdapter.FillPage
-		Me.vwTransactionByTypeSet = dataSet
+		Me.vwTransactionByTypeSet = TryCast(dataSet, vwTransactionByTypeDataSet)
 
 		If Not Me.vwTransactionByTypeSet Is Nothing Then
 			Return FillPage(Me.vwTransactionByTypeSet, startRow, maxRows)
@@ -712,7 +711,7 @@ Public Class vwTransactionByTypeDataAdapter
 
 		' With startRow 0 a plain TOP query is enough. The ROW_NUMBER form is needed only to
 		' skip rows.
-		If maxRows >= 0 Then
+		If maxRows >= 0 OrElse startRow > 0 Then
 			If startRow = 0 Then
 				scmdbuf = "SELECT TOP " & maxRows.ToString() & "  TM1.[TransactionID], TM1.[TransactionTypeID], TM1.[TransactionDate], TM1.[TransactionLocationToID], TM1.[TransactionLocationFromID], TM1.[AssetID], T2.[UserName], TM1.[ReasonID], TM1.[TransactionComments], TM1.[UserID]  FROM ([eaTransaction] TM1 INNER JOIN [xUsers] T2 ON T2.[UserID] = TM1.[UserID])" & m_WhereString & orderString
 
@@ -726,7 +725,7 @@ Public Class vwTransactionByTypeDataAdapter
 				' 1-based while startRow is 0-based: startRow 20 and maxRows 10 give
 				' DK_PAGENUM BETWEEN 21 AND 30. ROW_NUMBER() needs an ORDER BY in SQL Server,
 				' so Order must not be empty when startRow is above zero.
-				scmdbuf = " SELECT * FROM ( SELECT  TM1.[TransactionID], TM1.[TransactionTypeID], TM1.[TransactionDate], TM1.[TransactionLocationToID], TM1.[TransactionLocationFromID], TM1.[AssetID], T2.[UserName], TM1.[ReasonID], TM1.[TransactionComments], TM1.[UserID], ROW_NUMBER() OVER  ( " & orderString & " ) AS DK_PAGENUM   FROM ([eaTransaction] TM1 INNER JOIN [xUsers] T2 ON T2.[UserID] = TM1.[UserID]) " & m_WhereString & " ) AS DK_PAGE WHERE DK_PAGENUM BETWEEN " & (startRow + 1).ToString() & " AND " & (startRow + maxRows).ToString()
+				scmdbuf = " SELECT * FROM ( SELECT  TM1.[TransactionID], TM1.[TransactionTypeID], TM1.[TransactionDate], TM1.[TransactionLocationToID], TM1.[TransactionLocationFromID], TM1.[AssetID], T2.[UserName], TM1.[ReasonID], TM1.[TransactionComments], TM1.[UserID], ROW_NUMBER() OVER  ( " & orderString & " ) AS DK_PAGENUM   FROM ([eaTransaction] TM1 INNER JOIN [xUsers] T2 ON T2.[UserID] = TM1.[UserID]) " & m_WhereString & " ) AS DK_PAGE WHERE DK_PAGENUM " & CStr(IIf(maxRows >= 0, "BETWEEN " & (startRow + 1).ToString() & " AND " & (startRow + maxRows).ToString(), ">= " & (startRow + 1).ToString()))
 
 			End If
 		Else
