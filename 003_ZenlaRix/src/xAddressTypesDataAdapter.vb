@@ -77,8 +77,8 @@ Public Class xAddressTypesDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim add(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(add, dataSet.Tables.Count)
+        Dim add(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(add, 0)
         Return (add)
     End Function
 
@@ -149,7 +149,7 @@ Public Class xAddressTypesDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IxAddressTypesDataAdapter.Fill
-        xAddressTypesSet = CType(dataSet, xAddressTypesDataSet)
+        xAddressTypesSet = TryCast(dataSet, xAddressTypesDataSet)
         If xAddressTypesSet Is Nothing = False Then
             Return (Fill(xAddressTypesSet))
         Else
@@ -213,7 +213,7 @@ Public Class xAddressTypesDataAdapter
 
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IxAddressTypesDataAdapter.Update
         InitializeMembers()
-        xAddressTypesSet = CType(dataSet, xAddressTypesDataSet)
+        xAddressTypesSet = TryCast(dataSet, xAddressTypesDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If xAddressTypesSet Is Nothing = False Then
             Try
@@ -247,6 +247,7 @@ Public Class xAddressTypesDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw (New System.ArgumentException(resourceManager.GetString("nulldset")))
         End If
         Return (0)
