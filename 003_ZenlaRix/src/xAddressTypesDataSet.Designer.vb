@@ -302,7 +302,7 @@ Public Class xAddressTypesDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As New System.Xml.Schema.XmlSchemaAttribute
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "xAddressTypesDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type
