@@ -148,7 +148,7 @@ Public Class xContactAttachmentTypeDataAdapter
         End If
     End Function
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IxContactAttachmentTypeDataAdapter.Fill, IDataAdapter.Fill
-        xContactAttachmentTypeSet = CType(dataSet, xContactAttachmentTypeDataSet)
+        xContactAttachmentTypeSet = TryCast(dataSet, xContactAttachmentTypeDataSet)
         If (xContactAttachmentTypeSet IsNot Nothing) Then
             Return Fill(xContactAttachmentTypeSet)
         Else
@@ -228,8 +228,8 @@ Public Class xContactAttachmentTypeDataAdapter
                 Next
                 ' Changes are accepted only after every row has been written. If any row fails,
                 ' all rows are rolled back and the DataSet keeps its pending changes.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
