@@ -196,6 +196,7 @@ Public Class DbInvCheckIn
         Me.m_gMobileInvCheckInGuid = CType(drReader(6), System.Guid)
         ' A NULL row version is read as 0 instead of being passed to GetRowVersion.
         Me.m_lngMobileInvCheckInRowVersion = If(drReader.IsDBNull(7), 0, GetRowVersion(CType(drReader(7), Byte())))
+        Me.m_blnIsNew = False
     End Sub
 
 #End Region
@@ -213,11 +214,11 @@ Public Class DbInvCheckIn
 
         ' Parameter indexes follow the order of Parameters.Add in CreateInsert, so the two lists
         ' must be changed together.
-        scCommand.Parameters(0).Value = Me.m_strMobileInvCheckInAssetNo
+        scCommand.Parameters(0).Value = If(CObj(Me.m_strMobileInvCheckInAssetNo), DBNull.Value)
         scCommand.Parameters(1).Value = Me.m_dMobileInvCheckInScannedDate
         scCommand.Parameters(2).Value = Me.m_decMobileInvCheckInQty
-        scCommand.Parameters(3).Value = Me.m_strMobileInvCheckInSite
-        scCommand.Parameters(4).Value = Me.m_strMobileInvCheckInLocation
+        scCommand.Parameters(3).Value = If(CObj(Me.m_strMobileInvCheckInSite), DBNull.Value)
+        scCommand.Parameters(4).Value = If(CObj(Me.m_strMobileInvCheckInLocation), DBNull.Value)
         scCommand.Parameters(5).Value = Me.m_gMobileInvCheckInGuid
 
     End Sub
@@ -230,11 +231,11 @@ Public Class DbInvCheckIn
         ' Index 0 is the ID because CreateUpdate adds @MobileInvCheckInID first; the other indexes
         ' follow its Add order.
         scCommand.Parameters(0).Value = Me.m_lngMobileInvCheckInID
-        scCommand.Parameters(1).Value = Me.m_strMobileInvCheckInAssetNo
+        scCommand.Parameters(1).Value = If(CObj(Me.m_strMobileInvCheckInAssetNo), DBNull.Value)
         scCommand.Parameters(2).Value = Me.m_dMobileInvCheckInScannedDate
         scCommand.Parameters(3).Value = Me.m_decMobileInvCheckInQty
-        scCommand.Parameters(4).Value = Me.m_strMobileInvCheckInSite
-        scCommand.Parameters(5).Value = Me.m_strMobileInvCheckInLocation
+        scCommand.Parameters(4).Value = If(CObj(Me.m_strMobileInvCheckInSite), DBNull.Value)
+        scCommand.Parameters(5).Value = If(CObj(Me.m_strMobileInvCheckInLocation), DBNull.Value)
         scCommand.Parameters(6).Value = Me.m_gMobileInvCheckInGuid
 
     End Sub
@@ -561,7 +562,7 @@ Public Class DbInvCheckIn
 
                     ' $action yields INSERT, UPDATE or DELETE in upper case; lowering it keeps the
                     ' match independent of that case.
-                    Select Case CType(drReader(2), String).ToLower
+                    Select Case CType(drReader(2), String).ToLowerInvariant
                         Case "insert"
                             intInserted += 1
                         Case "update"
@@ -1239,7 +1240,7 @@ Public Class DbInvCheckIn
                         End With
                     End If
 
-                    Select Case CType(drReader(2), String).ToLower
+                    Select Case CType(drReader(2), String).ToLowerInvariant
                         Case "insert"
                             intInserted += 1
                         Case "update"
