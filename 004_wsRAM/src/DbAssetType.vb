@@ -532,7 +532,7 @@ Public Class DbAssetType
 					If Not drItems.IsDBNull(2) Then atRecords(CType(drItems(2), Integer)).AssetTypeID = CType(drItems(0), Long)
 					' $action values are uppercase; lowering them makes the match
 					' case-independent.
-					Select Case CType(drItems(1), String).ToLower()
+					Select Case CType(drItems(1), String).ToLowerInvariant()
 						Case "insert"
 							intInserted += 1
 						Case "update"
@@ -1069,7 +1069,7 @@ Public Class DbAssetType
 					' Same write-back rule as ProcessMerge: delete rows carry a NULL index and are
 					' skipped.
 					If Not drItems.IsDBNull(2) Then atRecords(CType(drItems(2), Integer)).AssetTypeID = CType(drItems(0), Long)
-					Select Case CType(drItems(1), String).ToLower()
+					Select Case CType(drItems(1), String).ToLowerInvariant()
 						Case "insert"
 							intInserted += 1
 						Case "update"
