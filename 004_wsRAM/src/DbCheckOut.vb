@@ -173,7 +173,7 @@ Partial Public Class DbCheckOut
     ''' </summary>
     Protected Sub SetParamsInsert(ByVal scCommand As SqlCommand)
         scCommand.Parameters(0).Value = m_lngContactID
-        scCommand.Parameters(1).Value = m_strMobileCheckOutAssetNo
+        scCommand.Parameters(1).Value = If(CObj(m_strMobileCheckOutAssetNo), DBNull.Value)
         scCommand.Parameters(2).Value = m_dMobileCheckOutDueDate
         scCommand.Parameters(3).Value = m_dMobileCheckOutScannedDate
         scCommand.Parameters(4).Value = m_gMobileCheckOutGuid
@@ -185,7 +185,7 @@ Partial Public Class DbCheckOut
     Protected Sub SetParamsUpdate(ByVal scCommand As SqlCommand)
         scCommand.Parameters(0).Value = m_lngMobileCheckOutID
         scCommand.Parameters(1).Value = m_lngContactID
-        scCommand.Parameters(2).Value = m_strMobileCheckOutAssetNo
+        scCommand.Parameters(2).Value = If(CObj(m_strMobileCheckOutAssetNo), DBNull.Value)
         scCommand.Parameters(3).Value = m_dMobileCheckOutDueDate
         scCommand.Parameters(4).Value = m_dMobileCheckOutScannedDate
         scCommand.Parameters(5).Value = m_gMobileCheckOutGuid
@@ -440,7 +440,7 @@ Partial Public Class DbCheckOut
 
                     ' $action yields INSERT, UPDATE or DELETE, and lowercasing makes the
                     ' comparison case-independent.
-                    Select Case CType(drReader(2), String).ToLower
+                    Select Case CType(drReader(2), String).ToLowerInvariant
                         Case "insert"
                             lngInserted += 1
                         Case "update"
