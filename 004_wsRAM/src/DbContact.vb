@@ -43,7 +43,7 @@ Public Class DbContact
 	Private m_strContactRFID As String
 
 	''' <summary>
-	''' True until an insert or a bulk merge succeeds. While it is set, Save inserts instead of
+	''' True until the record is loaded from the database or an insert or a bulk merge succeeds. While it is set, Save inserts instead of
 	''' updating and the instance Delete does nothing.
 	''' </summary>
 	Private m_blnIsNew As Boolean = True
@@ -369,6 +369,7 @@ Public Class DbContact
 		m_gContactGUID = drReader(Ordinals.ContactGUID)
 		m_blnContactIsJob = If(drReader.IsDBNull(Ordinals.ContactIsJob), New Boolean?(), CBool(drReader(Ordinals.ContactIsJob)))
 		m_strContactRFID = If(drReader.IsDBNull(Ordinals.ContactRFID), Nothing, drReader(Ordinals.ContactRFID))
+		m_blnIsNew = False
 	End Sub
 
 	Protected Sub RaisePropertyChanged(strPropertyName As String)
