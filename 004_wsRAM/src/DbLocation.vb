@@ -185,6 +185,7 @@ Public Class DbLocation
         m_strLocationNotes = CStr(drReader(Ordinals.LocationNotes))
         m_blnLocationIsActive = CBool(drReader(Ordinals.LocationIsActive))
         m_gLocationGuid = CType(drReader(Ordinals.LocationGuid), System.Guid)
+        m_blnIsNew = False
 
     End Sub
 
