@@ -188,9 +188,9 @@ Public Class DbRegion : Implements INotifyPropertyChanged
     ''' </summary>
     Protected Sub SetParamsInsert(ByVal scCommand As SqlCommand)
 
-        scCommand.Parameters(0).Value = m_strRegionName
-        scCommand.Parameters(1).Value = m_strRegionDescription
-        scCommand.Parameters(2).Value = m_strRegionNote
+        scCommand.Parameters(0).Value = If(CObj(m_strRegionName), DBNull.Value)
+        scCommand.Parameters(1).Value = If(CObj(m_strRegionDescription), DBNull.Value)
+        scCommand.Parameters(2).Value = If(CObj(m_strRegionNote), DBNull.Value)
         scCommand.Parameters(3).Value = m_blnRegionIsActive
         scCommand.Parameters(4).Value = m_gRegionGuid
 
@@ -199,9 +199,9 @@ Public Class DbRegion : Implements INotifyPropertyChanged
     Protected Sub SetParamsUpdate(ByVal scCommand As SqlCommand)
 
         scCommand.Parameters(0).Value = m_lngRegionID
-        scCommand.Parameters(1).Value = m_strRegionName
-        scCommand.Parameters(2).Value = m_strRegionDescription
-        scCommand.Parameters(3).Value = m_strRegionNote
+        scCommand.Parameters(1).Value = If(CObj(m_strRegionName), DBNull.Value)
+        scCommand.Parameters(2).Value = If(CObj(m_strRegionDescription), DBNull.Value)
+        scCommand.Parameters(3).Value = If(CObj(m_strRegionNote), DBNull.Value)
         scCommand.Parameters(4).Value = m_blnRegionIsActive
         scCommand.Parameters(5).Value = m_gRegionGuid
 
