@@ -176,7 +176,7 @@ Public Class DbSite
 
     ''' <summary>
     ''' Instances built from a row are neither new nor dirty, so Save does nothing until a property
-    ''' changes. SiteConnectionString and SiteIsHQ map DBNull to Nothing.
+    ''' changes. ZoneID, SiteConnectionString and SiteIsHQ map DBNull to Nothing.
     ''' </summary>
     Protected Sub New(drReader As SqlDataReader)
         m_lngSiteID = CType(drReader(Ordinals.SiteID), Long)
@@ -184,7 +184,7 @@ Public Class DbSite
         m_strSiteDescription = CType(drReader(Ordinals.SiteDescription), String)
         m_strSiteNotes = CType(drReader(Ordinals.SiteNotes), String)
         m_blnSiteIsActive = CType(drReader(Ordinals.SiteIsActive), Boolean)
-        m_lngZoneID = CType(drReader(Ordinals.ZoneID), Long?)
+        m_lngZoneID = If(Not drReader.IsDBNull(Ordinals.ZoneID), New Long?(CType(drReader(Ordinals.ZoneID), Long)), Nothing)
         m_strSiteConnectionString = CType(If(drReader.IsDBNull(Ordinals.SiteConnectionString), Nothing, drReader(Ordinals.SiteConnectionString)), String)
         m_gSiteGUID = CType(drReader(Ordinals.SiteGUID), Guid)
         m_blnSiteIsHQ = If(Not drReader.IsDBNull(Ordinals.SiteIsHQ), New Boolean?(CType(drReader(Ordinals.SiteIsHQ), Boolean)), Nothing)
@@ -212,7 +212,7 @@ Public Class DbSite
         scCommand.Parameters(1).Value = m_strSiteDescription
         scCommand.Parameters(2).Value = m_strSiteNotes
         scCommand.Parameters(3).Value = m_blnSiteIsActive
-        scCommand.Parameters(4).Value = m_lngZoneID
+        scCommand.Parameters(4).Value = If(m_lngZoneID.HasValue, CType(m_lngZoneID.Value, Object), DBNull.Value)
         ' A null string is sent as DBNull.Value so the column is stored as NULL.
         scCommand.Parameters(5).Value = If(m_strSiteConnectionString Is Nothing, DBNull.Value, CType(m_strSiteConnectionString, Object))
         scCommand.Parameters(6).Value = m_gSiteGUID
@@ -227,7 +227,7 @@ Public Class DbSite
         scCommand.Parameters(2).Value = m_strSiteDescription
         scCommand.Parameters(3).Value = m_strSiteNotes
         scCommand.Parameters(4).Value = m_blnSiteIsActive
-        scCommand.Parameters(5).Value = m_lngZoneID
+        scCommand.Parameters(5).Value = If(m_lngZoneID.HasValue, CType(m_lngZoneID.Value, Object), DBNull.Value)
         scCommand.Parameters(6).Value = If(m_strSiteConnectionString Is Nothing, DBNull.Value, CType(m_strSiteConnectionString, Object))
         scCommand.Parameters(7).Value = m_gSiteGUID
         scCommand.Parameters(8).Value = If(m_blnSiteIsHQ.HasValue, CType(m_blnSiteIsHQ.Value, Object), DBNull.Value)
@@ -245,7 +245,7 @@ Public Class DbSite
         drRow(Ordinals.SiteDescription) = m_strSiteDescription
         drRow(Ordinals.SiteNotes) = m_strSiteNotes
         drRow(Ordinals.SiteIsActive) = m_blnSiteIsActive
-        drRow(Ordinals.ZoneID) = m_lngZoneID
+        drRow(Ordinals.ZoneID) = If(m_lngZoneID.HasValue, CType(m_lngZoneID.Value, Object), DBNull.Value)
         drRow(Ordinals.SiteConnectionString) = If(m_strSiteConnectionString Is Nothing, DBNull.Value, CType(m_strSiteConnectionString, Object))
         drRow(Ordinals.SiteGUID) = m_gSiteGUID
         drRow(Ordinals.SiteIsHQ) = If(m_blnSiteIsHQ.HasValue, CType(m_blnSiteIsHQ.Value, Object), DBNull.Value)
