@@ -118,16 +118,16 @@ Public Class DbTransactionType
     Protected Sub SetParamsInsert(ByVal scCommand As SqlCommand)
         ' Parameters are set by position, so this order must match the Parameters.Add calls in
         ' CreateInsert.
-        scCommand.Parameters(0).Value = m_strTransactionTypeDescription
-        scCommand.Parameters(1).Value = m_strTransactionTypeNo
+        scCommand.Parameters(0).Value = If(CObj(m_strTransactionTypeDescription), DBNull.Value)
+        scCommand.Parameters(1).Value = If(CObj(m_strTransactionTypeNo), DBNull.Value)
         scCommand.Parameters(2).Value = m_gTransactionTypeGuid
     End Sub
     ''' <summary> Take care of adding the parameter values to the SQL command </summary>
     Protected Sub SetParamsUpdate(ByVal scCommand As SqlCommand)
         ' Parameters are set by position, and CreateUpdate adds the ID first.
         scCommand.Parameters(0).Value = m_lngTransactionTypeID
-        scCommand.Parameters(1).Value = m_strTransactionTypeDescription
-        scCommand.Parameters(2).Value = m_strTransactionTypeNo
+        scCommand.Parameters(1).Value = If(CObj(m_strTransactionTypeDescription), DBNull.Value)
+        scCommand.Parameters(2).Value = If(CObj(m_strTransactionTypeNo), DBNull.Value)
         scCommand.Parameters(3).Value = m_gTransactionTypeGuid
     End Sub
     ''' <summary> Take care of adding the parameter values to the delete SQL command </summary>
