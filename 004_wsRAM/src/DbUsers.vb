@@ -33,6 +33,7 @@ Public Class DbUsers
 		Me.m_blnUserIsActive = CType(drReader.Item(Ordinals.UserIsActive), Boolean)
 		Me.m_lngPrivilegeID = CType(drReader.Item(Ordinals.PrivilegeID), Long)
 		Me.m_gUserGuid = CType(drReader.Item(Ordinals.UserGuid), Guid)
+		Me.m_blnIsNew = False
 	End Sub
 
 #Region "  Event Triggers  "
@@ -166,7 +167,7 @@ Public Class DbUsers
 #Region "  Properties  "
 
 	''' <summary>
-	''' Records start as new; Save and the bulk merge clear this after writing.
+	''' Records start as new; loading from the database, Save and the bulk merge clear this.
 	''' </summary>
 	Private m_blnIsNew As Boolean = True
 	Private m_blnIsDirty As Boolean
@@ -899,8 +900,9 @@ Public Class DbUsers
 			' to NULL. Unchanged rows produce no OUTPUT row and are not counted as updates.
 			' COLLATE DATABASE_DEFAULT avoids a collation conflict between the tempdb columns and
 			' the xUsers columns. Under a case-insensitive default collation, a change in letter
-			' case alone is not seen as a difference.
-			strSql &= "WHEN MATCHED AND ((NOT ((d.[UserName] IS NOT NULL AND s.[UserName] IS NOT NULL AND d.[UserName] COLLATE DATABASE_DEFAULT = s.[UserName] COLLATE DATABASE_DEFAULT) OR (d.[UserName] IS NULL AND s.[UserName] IS NULL))) OR (NOT ((d.[UserPassword] IS NOT NULL AND s.[UserPassword] IS NOT NULL AND d.[UserPassword] COLLATE DATABASE_DEFAULT = s.[UserPassword] COLLATE DATABASE_DEFAULT) OR (d.[UserPassword] IS NULL AND s.[UserPassword] IS NULL))) OR (NOT ((d.[UserIsActive] IS NOT NULL AND s.[UserIsActive] IS NOT NULL AND d.[UserIsActive] = s.[UserIsActive]) OR (d.[UserIsActive] IS NULL AND s.[UserIsActive] IS NULL))) OR (NOT ((d.[PrivilegeID] IS NOT NULL AND s.[PrivilegeID] IS NOT NULL AND d.[PrivilegeID] = s.[PrivilegeID]) OR (d.[PrivilegeID] IS NULL AND s.[PrivilegeID] IS NULL))) OR (NOT ((d.[UserGuid] IS NOT NULL AND s.[UserGuid] IS NOT NULL AND d.[UserGuid] = s.[UserGuid]) OR (d.[UserGuid] IS NULL AND s.[UserGuid] IS NULL))))" & vbNewLine & _
+			' case alone in UserName is not seen as a difference; UserPassword is compared under
+			' a binary collation, so any change in it is seen.
+			strSql &= "WHEN MATCHED AND ((NOT ((d.[UserName] IS NOT NULL AND s.[UserName] IS NOT NULL AND d.[UserName] COLLATE DATABASE_DEFAULT = s.[UserName] COLLATE DATABASE_DEFAULT) OR (d.[UserName] IS NULL AND s.[UserName] IS NULL))) OR (NOT ((d.[UserPassword] IS NOT NULL AND s.[UserPassword] IS NOT NULL AND d.[UserPassword] COLLATE Latin1_General_BIN2 = s.[UserPassword] COLLATE Latin1_General_BIN2) OR (d.[UserPassword] IS NULL AND s.[UserPassword] IS NULL))) OR (NOT ((d.[UserIsActive] IS NOT NULL AND s.[UserIsActive] IS NOT NULL AND d.[UserIsActive] = s.[UserIsActive]) OR (d.[UserIsActive] IS NULL AND s.[UserIsActive] IS NULL))) OR (NOT ((d.[PrivilegeID] IS NOT NULL AND s.[PrivilegeID] IS NOT NULL AND d.[PrivilegeID] = s.[PrivilegeID]) OR (d.[PrivilegeID] IS NULL AND s.[PrivilegeID] IS NULL))) OR (NOT ((d.[UserGuid] IS NOT NULL AND s.[UserGuid] IS NOT NULL AND d.[UserGuid] = s.[UserGuid]) OR (d.[UserGuid] IS NULL AND s.[UserGuid] IS NULL))))" & vbNewLine & _
 				"    THEN UPDATE SET d.[UserName] = s.[UserName], d.[UserPassword] = s.[UserPassword], d.[UserIsActive] = s.[UserIsActive], d.[PrivilegeID] = s.[PrivilegeID], d.[UserGuid] = s.[UserGuid]" & vbNewLine
 		End If
 
