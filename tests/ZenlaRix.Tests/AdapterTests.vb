@@ -102,28 +102,28 @@ Public Class AdapterTests
 
     End Sub
 
-    ' Mobile sync of new locations: a location code that already exists is a duplicate key the
-    ' adapter passes over; the other new locations are still saved.
+    ' New locations: a location code that already exists is a duplicate key, so the save stops with
+    ' an error and the rows written before it in the same call are rolled back.
     <Fact>
-    Public Sub Update_SkipsDuplicateLocationCode_AndSavesTheRest()
+    Public Sub Update_RefusesDuplicateLocationCode_AndSavesNothing()
         m_fxDatabase.Execute("INSERT INTO [eaMobileNewLocations] ([MobileNewLocationCode], [SiteID]) VALUES (N'L-01', 1)")
         Dim dsLocations As New eaMobileNewLocationsDataSet
-        Dim rowDuplicate = dsLocations.eaMobileNewLocations.NeweaMobileNewLocationsRow()
-        rowDuplicate.MobileNewLocationCode = "L-01"
-        rowDuplicate.SiteID = 1
-        dsLocations.eaMobileNewLocations.AddeaMobileNewLocationsRow(rowDuplicate)
         Dim rowNew = dsLocations.eaMobileNewLocations.NeweaMobileNewLocationsRow()
         rowNew.MobileNewLocationCode = "L-02"
         rowNew.SiteID = 1
         dsLocations.eaMobileNewLocations.AddeaMobileNewLocationsRow(rowNew)
+        Dim rowDuplicate = dsLocations.eaMobileNewLocations.NeweaMobileNewLocationsRow()
+        rowDuplicate.MobileNewLocationCode = "L-01"
+        rowDuplicate.SiteID = 1
+        dsLocations.eaMobileNewLocations.AddeaMobileNewLocationsRow(rowDuplicate)
 
         Dim daLocations As New eaMobileNewLocationsDataAdapter
-        daLocations.Update(dsLocations)
+        Assert.Throws(Of ConstraintException)(Sub() daLocations.Update(dsLocations))
 
-        Assert.True(rowNew.MobileNewLocationID > 0)
+        Assert.Equal(DataRowState.Added, rowDuplicate.RowState)
         Dim dsAll As New eaMobileNewLocationsDataSet
         daLocations.Fill(dsAll)
-        Assert.Equal({"L-01", "L-02"}, dsAll.eaMobileNewLocations.Cast(Of eaMobileNewLocationsDataSet.eaMobileNewLocationsRow).Select(Function(r) r.MobileNewLocationCode).OrderBy(Function(s) s))
+        Assert.Equal({"L-01"}, dsAll.eaMobileNewLocations.Cast(Of eaMobileNewLocationsDataSet.eaMobileNewLocationsRow).Select(Function(r) r.MobileNewLocationCode))
     End Sub
 
     ' clsDatabaseFunctions' pattern: adapters used while a DeklaritTransaction is open run in it,
