@@ -126,6 +126,26 @@ Public Class AdapterTests
         Assert.Equal({"L-01"}, dsAll.eaMobileNewLocations.Cast(Of eaMobileNewLocationsDataSet.eaMobileNewLocationsRow).Select(Function(r) r.MobileNewLocationCode))
     End Sub
 
+    ' Company look-up: the Fill without code and name repeats the last code and name given, not the
+    ' first ones.
+    <Fact>
+    Public Sub CompaniesFill_WithoutCodeAndName_UsesTheLastOnesGiven()
+        m_fxDatabase.Execute("DELETE FROM [xCompanies]",
+                             "INSERT INTO [xCompanies] ([CompanyCode], [CompanyName]) VALUES (N'AC', N'Acme')",
+                             "INSERT INTO [xCompanies] ([CompanyCode], [CompanyName]) VALUES (N'BO', N'Bolt')")
+        Dim daCompanies As New sCompaniesDataAdapter
+        Dim dsAcme As New sCompaniesDataSet
+        daCompanies.Fill(dsAcme, "AC", "Acme")
+        Dim dsBolt As New sCompaniesDataSet
+        daCompanies.Fill(dsBolt, "BO", "Bolt")
+
+        Dim dsAgain As New sCompaniesDataSet
+        daCompanies.Fill(dsAgain)
+
+        Assert.NotEqual(dsAcme.xCompanies(0).CompanyID, dsBolt.xCompanies(0).CompanyID)
+        Assert.Equal(dsBolt.xCompanies(0).CompanyID, dsAgain.xCompanies.Cast(Of sCompaniesDataSet.xCompaniesRow).Single().CompanyID)
+    End Sub
+
     ' clsDatabaseFunctions' pattern: adapters used while a DeklaritTransaction is open run in it,
     ' so their work is kept by Commit and undone by Dispose without Commit.
     <Fact>

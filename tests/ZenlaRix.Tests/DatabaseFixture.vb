@@ -13,7 +13,8 @@ Public Class DatabaseFixture
     Private Shared ReadOnly s_Tables As String() = {
         "CREATE TABLE [xAttachmentType] ([AttachmentTypeID] BIGINT IDENTITY(1,1) NOT NULL PRIMARY KEY, [AttachmentTypeDescription] NVARCHAR(50) NOT NULL)",
         "CREATE TABLE [eaMobileNewLocations] ([MobileNewLocationID] BIGINT IDENTITY(1,1) NOT NULL PRIMARY KEY, [MobileNewLocationCode] NVARCHAR(50) NOT NULL, [SiteID] BIGINT NOT NULL)",
-        "CREATE UNIQUE INDEX [IX_eaMobileNewLocations_Code] ON [eaMobileNewLocations] ([MobileNewLocationCode])"}
+        "CREATE UNIQUE INDEX [IX_eaMobileNewLocations_Code] ON [eaMobileNewLocations] ([MobileNewLocationCode])",
+        "CREATE TABLE [xCompanies] ([CompanyID] BIGINT IDENTITY(1,1) NOT NULL PRIMARY KEY, [CompanyCode] NVARCHAR(50) NULL, [CompanyName] NVARCHAR(50) NULL)"}
 
     Public Sub New()
         m_sqlServer = New SqlServerStandIn("zenlarix-tests-")
