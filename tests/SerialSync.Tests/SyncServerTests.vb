@@ -118,6 +118,41 @@ Public Class SyncServerTests
         Assert.Equal(7UL, BinarySerializer.Deserialize(Of RowVersionRecord)(Decompress(abytAnswer)).Single().Version)
     End Sub
 
+    <Fact>
+    Public Sub DisposeOfIdleServerReturnsAtOnceAndStopsServing()
+        Dim slLine As New SerialLine
+        Dim ssServer As New SyncServer(slLine.DesktopEnd)
+        Threading.Thread.Sleep(200)
+
+        Dim swDispose = Stopwatch.StartNew()
+        ssServer.Dispose()
+        Assert.True(swDispose.ElapsedMilliseconds < 1000, "Dispose took " & swDispose.ElapsedMilliseconds & " ms")
+
+        Using hdDevice As New HandheldDevice(slLine.DeviceEnd) With {.Timeout = 1000}
+            Assert.ThrowsAny(Of Exception)(Function() hdDevice.Download("Condition", New Byte() {}))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DisposeWhenDeviceHangsUpDoesNotWait()
+        ' As MobileSync's Bluetooth connection does: its RemoteDisconnected handler disposes the server.
+        Dim slLine As New SerialLine
+        Dim ssServer As New SyncServer(slLine.DesktopEnd)
+        Dim lngDisposeMillis As Long = -1
+        Dim mreDisposed As New Threading.ManualResetEvent(False)
+        AddHandler ssServer.RemoteDisconnected,
+            Sub(sender, e)
+                Dim swDispose = Stopwatch.StartNew()
+                ssServer.Dispose()
+                lngDisposeMillis = swDispose.ElapsedMilliseconds
+                mreDisposed.Set()
+            End Sub
+
+        slLine.DeviceEnd.Dispose()
+        Assert.True(mreDisposed.WaitOne(5000), "RemoteDisconnected was not raised")
+        Assert.True(lngDisposeMillis < 1000, "Dispose took " & lngDisposeMillis & " ms")
+    End Sub
+
 #Region "Helpers"
     Private Class UploadResult
         Public Sent As List(Of JobRecord)
