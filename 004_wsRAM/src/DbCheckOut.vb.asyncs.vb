@@ -203,7 +203,7 @@ Partial Public Class DbCheckOut
 
                     ' $action is compared in lowercase, so the case the server uses does not
                     ' matter.
-                    Select Case CType(drReader(2), String).ToLower
+                    Select Case CType(drReader(2), String).ToLowerInvariant
                         Case "insert"
                             lngInserted += 1
                         Case "update"
