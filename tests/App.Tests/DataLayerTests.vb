@@ -53,6 +53,109 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    ' Load, change, Save and Delete one record: the loaded record is updated in place and then
+    ' deleted, with no second row.
+    <Fact>
+    Public Sub LoadedRecord_SaveUpdatesItAndDeleteRemovesIt()
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Dim dbNewLocation As New DbLocation With {.SiteID = 1, .LocationName = "Store", .LocationDescription = "", .LocationNotes = "", .LocationIsActive = True, .LocationGuid = Guid.NewGuid()}
+            dbNewLocation.Save(scConnection)
+            Dim dbLocation As DbLocation = DbLocation.LoadByID(dbNewLocation.LocationID, scConnection)
+            dbLocation.LocationName = "Back store"
+            dbLocation.Save(scConnection)
+            Assert.Equal(dbNewLocation.LocationID, dbLocation.LocationID)
+            Assert.Equal("Back store", DbLocation.LoadByID(dbNewLocation.LocationID, scConnection).LocationName)
+            Assert.Equal(1, CountRows(scConnection, "SELECT COUNT(*) FROM [eaLocation] WHERE [LocationGuid] = @Guid", dbNewLocation.LocationGuid))
+            dbLocation.Delete(scConnection)
+            Assert.Equal(0, CountRows(scConnection, "SELECT COUNT(*) FROM [eaLocation] WHERE [LocationGuid] = @Guid", dbNewLocation.LocationGuid))
+
+            Dim dbNewCheckIn As New DbInvCheckIn With {.MobileInvCheckInAssetNo = "C-1", .MobileInvCheckInScannedDate = New Date(2024, 5, 1), .MobileInvCheckInQty = 2D,
+                .MobileInvCheckInSite = "Main", .MobileInvCheckInLocation = "Store", .MobileInvCheckInGuid = Guid.NewGuid()}
+            dbNewCheckIn.Save(scConnection)
+            Dim dbCheckIn As DbInvCheckIn = DbInvCheckIn.LoadByID(dbNewCheckIn.MobileInvCheckInID, scConnection)
+            dbCheckIn.MobileInvCheckInQty = 5D
+            dbCheckIn.Save(scConnection)
+            Assert.Equal(dbNewCheckIn.MobileInvCheckInID, dbCheckIn.MobileInvCheckInID)
+            Assert.Equal(1, CountRows(scConnection, "SELECT COUNT(*) FROM [eaMobileInvCheckIn] WHERE [MobileInvCheckInGuid] = @Guid", dbNewCheckIn.MobileInvCheckInGuid))
+            dbCheckIn.Delete(scConnection)
+            Assert.Equal(0, CountRows(scConnection, "SELECT COUNT(*) FROM [eaMobileInvCheckIn] WHERE [MobileInvCheckInGuid] = @Guid", dbNewCheckIn.MobileInvCheckInGuid))
+
+            Dim dbNewUser As New DbUsers With {.UserName = "clerk", .UserPassword = "pw", .UserIsActive = True, .PrivilegeID = 1, .UserGuid = Guid.NewGuid()}
+            dbNewUser.Save(scConnection)
+            Dim dbUser As DbUsers = DbUsers.LoadByID(dbNewUser.UserID, scConnection)
+            dbUser.UserIsActive = False
+            dbUser.Save(scConnection)
+            Assert.Equal(dbNewUser.UserID, dbUser.UserID)
+            Assert.Equal(1, CountRows(scConnection, "SELECT COUNT(*) FROM [xUsers] WHERE [UserGuid] = @Guid", dbNewUser.UserGuid))
+            dbUser.Delete(scConnection)
+            Assert.Equal(0, CountRows(scConnection, "SELECT COUNT(*) FROM [xUsers] WHERE [UserGuid] = @Guid", dbNewUser.UserGuid))
+        End Using
+    End Sub
+
+    ' A site without a zone (ZoneID NULL) loads, saves one at a time and saves in bulk.
+    <Fact>
+    Public Sub SiteWithoutZone_LoadsAndSaves()
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Dim dbSite As New DbSite With {.SiteName = "Depot", .SiteDescription = "", .SiteNotes = "", .SiteIsActive = True, .SiteGUID = Guid.NewGuid()}
+            dbSite.Save(scConnection)
+            Dim dbLoaded As DbSite = DbSite.LoadByID(dbSite.SiteID, scConnection)
+            Assert.Null(dbLoaded.ZoneID)
+
+            Dim lstSites As New List(Of DbSite) From {New DbSite With {.SiteName = "Yard", .SiteDescription = "", .SiteNotes = "", .SiteIsActive = True, .SiteGUID = Guid.NewGuid()}}
+            Assert.Equal(1, DbSite.Save(lstSites, scConnection).Inserted)
+            Assert.Equal(1, CountRows(scConnection, "SELECT COUNT(*) FROM [eaSite] WHERE [SiteGUID] = @Guid AND [ZoneID] IS NULL", lstSites(0).SiteGUID))
+        End Using
+    End Sub
+
+    ' A password changed only in letter case is stored by the bulk save.
+    <Fact>
+    Public Sub DbUsersSave_StoresPasswordChangedOnlyInCase()
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Dim lstUsers As New List(Of DbUsers) From {New DbUsers With {.UserName = "storeman", .UserPassword = "secret", .UserIsActive = True, .PrivilegeID = 1, .UserGuid = Guid.NewGuid()}}
+            DbUsers.Save(lstUsers, scConnection)
+            lstUsers(0).UserPassword = "Secret"
+            Assert.Equal(1, DbUsers.Save(lstUsers, scConnection).Updated)
+            Assert.Equal("Secret", DbUsers.LoadByID(lstUsers(0).UserID, scConnection).UserPassword)
+        End Using
+    End Sub
+
+    ' Bulk save on a machine whose culture lowers the capital I to a dotless i (Turkish) still
+    ' counts the inserted rows.
+    <Fact>
+    Public Sub BulkSave_UnderTurkishCulture_CountsInserts()
+        Dim ciBefore As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("tr-TR")
+        Try
+            Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+                scConnection.Open()
+                Dim lstCheckOuts As New List(Of DbCheckOut) From {New DbCheckOut With {.ContactID = 1, .MobileCheckOutAssetNo = "T-1",
+                    .MobileCheckOutDueDate = New Date(2024, 6, 1), .MobileCheckOutScannedDate = New Date(2024, 5, 1), .MobileCheckOutGuid = Guid.NewGuid()}}
+                Assert.Equal(1, DbCheckOut.Save(lstCheckOuts, scConnection).Inserted)
+                Dim lstAsyncCheckOuts As New List(Of DbCheckOut) From {New DbCheckOut With {.ContactID = 1, .MobileCheckOutAssetNo = "T-2",
+                    .MobileCheckOutDueDate = New Date(2024, 6, 1), .MobileCheckOutScannedDate = New Date(2024, 5, 1), .MobileCheckOutGuid = Guid.NewGuid()}}
+                Assert.Equal(1, DbCheckOut.SaveAsync(lstAsyncCheckOuts, scConnection).Result.Inserted)
+                Dim lstCheckIns As New List(Of DbInvCheckIn) From {New DbInvCheckIn With {.MobileInvCheckInAssetNo = "T-3", .MobileInvCheckInScannedDate = New Date(2024, 5, 1),
+                    .MobileInvCheckInQty = 1D, .MobileInvCheckInSite = "Main", .MobileInvCheckInLocation = "Store", .MobileInvCheckInGuid = Guid.NewGuid()}}
+                Assert.Equal(1, DbInvCheckIn.Save(lstCheckIns, scConnection).Inserted)
+                Dim lstTypes As New List(Of DbAssetType) From {New DbAssetType With {.AssetTypeName = "Drill", .AssetTypeDescription = "", .AssetTypeModel = "",
+                    .AssetCategoryID = 1, .CompanyID = 1, .AssetTypeIsActive = True, .AssetTypeGuid = Guid.NewGuid()}}
+                Assert.Equal(1, DbAssetType.Save(lstTypes, scConnection).Inserted)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ciBefore
+        End Try
+    End Sub
+
+    Private Shared Function CountRows(ByVal scConnection As SqlConnection, ByVal strSql As String, ByVal gGuid As Guid) As Integer
+        Using scCommand As New SqlCommand(strSql, scConnection)
+            scCommand.Parameters.AddWithValue("@Guid", gGuid)
+            Return CInt(scCommand.ExecuteScalar())
+        End Using
+    End Function
+
     ' Main window start (SetSettings): a missing configuration value is stored with its default;
     ' a stored value wins over the default.
     <Fact>
