@@ -722,7 +722,7 @@ sealed partial class Session
                 }
                 else if (k.Is("PRIMARY")) { colPk = true; j++; }
                 else if (k.Is("UNIQUE")) attrs.Add("UNIQUE");
-                else if (k.Is("COLLATE")) { if (d[j + 1].S.Contains("_CS", StringComparison.OrdinalIgnoreCase)) nocase = false; j++; }
+                else if (k.Is("COLLATE")) { if (d[j + 1].S.Contains("_CS", StringComparison.OrdinalIgnoreCase) || d[j + 1].S.Contains("_BIN", StringComparison.OrdinalIgnoreCase)) nocase = false; j++; }
                 else if (k.Is("REFERENCES")) { j++; if (j + 1 < d.Count && d[j + 1].IsOp("(")) j = Match(d, j + 1); }
                 else if (k.Is("CHECK")) { if (j + 1 < d.Count && d[j + 1].IsOp("(")) j = Match(d, j + 1); }
                 else if (k.Is("ON")) { j++; while (j + 1 < d.Count && (d[j + 1].Is("NO") || d[j + 1].Is("ACTION") || d[j + 1].Is("CASCADE") || d[j + 1].Is("SET") || d[j + 1].Is("NULL") || d[j + 1].Is("DEFAULT"))) j++; }

@@ -203,7 +203,7 @@ static class Translator
             if (k.Is("COLLATE"))
             {
                 int j = NextSig(src, i);
-                if (j > 0) { var name = src[j].S; i = j; if (!name.Equals("DATABASE_DEFAULT", StringComparison.OrdinalIgnoreCase)) { t.Add(new Tok(TT.Word, "COLLATE")); t.Add(new Tok(TT.Ws, " ")); t.Add(new Tok(TT.Word, name.Contains("_CS", StringComparison.OrdinalIgnoreCase) || name.Equals("BINARY", StringComparison.OrdinalIgnoreCase) ? "BINARY" : "NOCASE")); } continue; }
+                if (j > 0) { var name = src[j].S; i = j; if (!name.Equals("DATABASE_DEFAULT", StringComparison.OrdinalIgnoreCase)) { t.Add(new Tok(TT.Word, "COLLATE")); t.Add(new Tok(TT.Ws, " ")); t.Add(new Tok(TT.Word, name.Contains("_CS", StringComparison.OrdinalIgnoreCase) || name.Contains("_BIN", StringComparison.OrdinalIgnoreCase) || name.Equals("BINARY", StringComparison.OrdinalIgnoreCase) ? "BINARY" : "NOCASE")); } continue; }
             }
             if (k.T == TT.Var)
             {
