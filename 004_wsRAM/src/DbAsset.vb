@@ -959,7 +959,7 @@ Public Class DbAsset
                     End If
                     ' $action text is upper case. Lowering it makes the match independent of that
                     ' case.
-                    Select Case CType(drResults(2), String).ToLower
+                    Select Case CType(drResults(2), String).ToLowerInvariant
                         Case "insert"
                             intInsertCount += 1
                         Case "update"
@@ -1598,7 +1598,7 @@ Public Class DbAsset
                             .AssetRowVersion = GetRowVersion(drResults(1))
                         End With
                     End If
-                    Select Case CType(drResults(2), String).ToLower
+                    Select Case CType(drResults(2), String).ToLowerInvariant
                         Case "insert"
                             intInsertCount += 1
                         Case "update"

@@ -434,9 +434,9 @@ Public Class DbAssetCategory
                         dbRecord.AssetCategoryID = CLng(sdrChanges(0))
                     End If
 
-                    ' $action yields INSERT, UPDATE or DELETE in upper case, hence the ToLower
+                    ' $action yields INSERT, UPDATE or DELETE in upper case, hence the ToLowerInvariant
                     ' before matching. Any other value is ignored and not counted.
-                    Select Case CStr(sdrChanges(1)).ToLower()
+                    Select Case CStr(sdrChanges(1)).ToLowerInvariant()
                         Case "insert"
                             intInserted += 1
                         Case "update"
@@ -1083,7 +1083,7 @@ Public Class DbAssetCategory
                         dbRecord.AssetCategoryID = CLng(sdrChanges(0))
                     End If
 
-                    Select Case CStr(sdrChanges(1)).ToLower()
+                    Select Case CStr(sdrChanges(1)).ToLowerInvariant()
                         Case "insert"
                             intInserted += 1
                         Case "update"

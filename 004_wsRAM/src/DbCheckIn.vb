@@ -462,7 +462,7 @@ Public Class DbCheckIn
 
                     ' $action comes back as INSERT, UPDATE or DELETE; lowering it matches the
                     ' cases below.
-                    Select Case CType(drReader(2), String).ToLower
+                    Select Case CType(drReader(2), String).ToLowerInvariant
                         Case "insert"
                             intInserted += 1
                         Case "update"
@@ -1123,7 +1123,7 @@ Public Class DbCheckIn
 
                     End If
 
-                    Select Case CType(drReader(2), String).ToLower
+                    Select Case CType(drReader(2), String).ToLowerInvariant
                         Case "insert"
                             intInserted += 1
                         Case "update"

@@ -308,7 +308,7 @@ Public Class DbCondition
                         atRecords(CInt(drReader(2))).ConditionID = CLng(drReader(0))
                     End If
 
-                    Select Case CStr(drReader(1)).ToLower
+                    Select Case CStr(drReader(1)).ToLowerInvariant
                         Case "insert" : intInserted += 1
                         Case "update" : intUpdated += 1
                         Case "delete" : intDeleted += 1
@@ -757,7 +757,7 @@ Public Class DbCondition
                         atRecords(CInt(drReader(2))).ConditionID = CLng(drReader(0))
                     End If
 
-                    Select Case CStr(drReader(1)).ToLower
+                    Select Case CStr(drReader(1)).ToLowerInvariant
                         Case "insert" : intInserted += 1
                         Case "update" : intUpdated += 1
                         Case "delete" : intDeleted += 1

@@ -448,7 +448,7 @@ Public Class DbConsume
 
                     ' $action yields INSERT, UPDATE or DELETE in upper case, and lower-casing
                     ' makes the match independent of that.
-                    Select Case CType(SDRReader(2), String).ToLower()
+                    Select Case CType(SDRReader(2), String).ToLowerInvariant()
                         Case "insert"
                             intInserted = intInserted + 1
                         Case "update"
@@ -972,7 +972,7 @@ Public Class DbConsume
                         End With
                     End If
 
-                    Select Case CType(SDRReader(2), String).ToLower()
+                    Select Case CType(SDRReader(2), String).ToLowerInvariant()
                         Case "insert"
                             intInserted = intInserted + 1
                         Case "update"

@@ -637,7 +637,7 @@ Public Class DbContact
 
 					' MERGE reports $action in upper case as INSERT, UPDATE or DELETE; lowering it
 					' keeps the comparisons below independent of that.
-					strAction = CStr(drMerge(1)).ToLower
+					strAction = CStr(drMerge(1)).ToLowerInvariant
 					If strAction = "insert" Then
 						intInserted += 1
 					ElseIf strAction = "update" Then
@@ -1179,7 +1179,7 @@ Public Class DbContact
 				While Await drMerge.ReadAsync()
 					If Not drMerge.IsDBNull(2) Then atRecords(drMerge(2)).ContactID = drMerge(0)
 
-					strAction = CStr(drMerge(1)).ToLower
+					strAction = CStr(drMerge(1)).ToLowerInvariant
 					If strAction = "insert" Then
 						intInserted += 1
 					ElseIf strAction = "update" Then

@@ -414,7 +414,7 @@ Public Class DbDepartment
 					End If
 					' $action yields upper-case INSERT, UPDATE or DELETE, so the value is lowered
 					' before the match.
-					Select Case CType(drReader(1), String).ToLower
+					Select Case CType(drReader(1), String).ToLowerInvariant
 						Case "insert" : intInsCount += 1
 						Case "update" : intUpdCount += 1
 						Case "delete" : intDelCount += 1
@@ -438,7 +438,7 @@ Public Class DbDepartment
 					If Not drReader.IsDBNull(2) Then
 						atRecords(CInt(drReader(2))).DepartmentID = CType(drReader(0), Long)
 					End If
-					Select Case CType(drReader(1), String).ToLower
+					Select Case CType(drReader(1), String).ToLowerInvariant
 						Case "insert" : intInsCount += 1
 						Case "update" : intUpdCount += 1
 						Case "delete" : intDelCount += 1

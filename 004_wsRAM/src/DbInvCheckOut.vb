@@ -525,7 +525,7 @@ Public Class DbInvCheckOut
 
                     ' $action yields INSERT, UPDATE or DELETE in upper case, and lowering it keeps
                     ' the Case labels matching. Any other text is counted nowhere.
-                    Select Case CStr(drReader(2)).ToLower
+                    Select Case CStr(drReader(2)).ToLowerInvariant
                         Case "insert"
                             intInserted += 1
                         Case "update"
@@ -1034,7 +1034,7 @@ Public Class DbInvCheckOut
                         End With
                     End If
 
-                    Select Case CStr(drReader(2)).ToLower
+                    Select Case CStr(drReader(2)).ToLowerInvariant
                         Case "insert"
                             intInserted += 1
                         Case "update"

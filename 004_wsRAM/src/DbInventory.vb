@@ -723,8 +723,8 @@ Public Class DbInventory
                     End If
 
                     ' Determine change action.
-                    Select Case CStr(drReader.Item(2)).ToLower
-                        ' $action yields INSERT, UPDATE or DELETE in upper case, and ToLower
+                    Select Case CStr(drReader.Item(2)).ToLowerInvariant
+                        ' $action yields INSERT, UPDATE or DELETE in upper case, and ToLowerInvariant
                         ' normalises it before the comparison.
                         Case "insert" : intInserted += 1
                         Case "update" : intUpdated += 1
@@ -1513,7 +1513,7 @@ Public Class DbInventory
                     End If
 
                     ' Determine change action.
-                    Select Case CStr(drReader.Item(2)).ToLower
+                    Select Case CStr(drReader.Item(2)).ToLowerInvariant
                         Case "insert" : intInserted += 1
                         Case "update" : intUpdated += 1
                         Case "delete" : intDeleted += 1

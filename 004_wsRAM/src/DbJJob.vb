@@ -421,7 +421,7 @@ Public Class DbJJob
 
                     ' $action yields upper-case INSERT, UPDATE or DELETE; lower-casing makes the
                     ' match independent of case.
-                    Select Case CType(drChanges.Item(2), String).ToLower
+                    Select Case CType(drChanges.Item(2), String).ToLowerInvariant
                         Case "insert"
                             intInserted += 1
                         Case "update"
@@ -962,7 +962,7 @@ Public Class DbJJob
                         End With
                     End If
 
-                    Select Case CType(drChanges.Item(2), String).ToLower
+                    Select Case CType(drChanges.Item(2), String).ToLowerInvariant
                         Case "insert"
                             intInserted += 1
                         Case "update"

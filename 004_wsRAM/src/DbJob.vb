@@ -430,7 +430,7 @@ Public Class DbJob
                         End With
                     End If
 
-                    Select Case CStr(drReader(2)).ToLower
+                    Select Case CStr(drReader(2)).ToLowerInvariant
                         Case "insert" : intInserted += 1
                         Case "update" : intUpdated += 1
                         Case "delete" : intDeleted += 1
@@ -913,7 +913,7 @@ Public Class DbJob
                         End With
                     End If
 
-                    Select Case CStr(drReader(2)).ToLower
+                    Select Case CStr(drReader(2)).ToLowerInvariant
                         Case "insert" : intInserted += 1
                         Case "update" : intUpdated += 1
                         Case "delete" : intDeleted += 1

@@ -433,9 +433,9 @@ Public Class DbLocation
                         atRecords(CInt(drReader(2))).LocationID = CLng(drReader(0))
                     End If
 
-                    ' $action comes back in upper case, and ToLower makes the match independent of
+                    ' $action comes back in upper case, and ToLowerInvariant makes the match independent of
                     ' case. Any other value is counted nowhere.
-                    Select Case CStr(drReader(1)).ToLower()
+                    Select Case CStr(drReader(1)).ToLowerInvariant()
 
                         Case "insert"
                             intInserted += 1
@@ -1055,7 +1055,7 @@ Public Class DbLocation
                         atRecords(CInt(drReader(2))).LocationID = CLng(drReader(0))
                     End If
 
-                    Select Case CStr(drReader(1)).ToLower()
+                    Select Case CStr(drReader(1)).ToLowerInvariant()
 
                         Case "insert"
                             intInserted += 1

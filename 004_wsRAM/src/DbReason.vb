@@ -317,7 +317,7 @@ Public Class DbReason
                     End If
                     ' $action yields 'INSERT', 'UPDATE' or 'DELETE'. Lowering it makes the match
                     ' independent of case.
-                    Select Case CStr(drReader(1)).ToLower()
+                    Select Case CStr(drReader(1)).ToLowerInvariant()
                         Case "insert"
                             intInserted += 1
                         Case "update"
@@ -745,7 +745,7 @@ Public Class DbReason
                     If drReader.IsDBNull(2) = False Then
                         atRecords(drReader(2)).ReasonID = drReader(0)
                     End If
-                    Select Case CStr(drReader(1)).ToLower()
+                    Select Case CStr(drReader(1)).ToLowerInvariant()
                         Case "insert"
                             intInserted += 1
                         Case "update"

@@ -502,7 +502,7 @@ Public Class DbRegion : Implements INotifyPropertyChanged
                     ' $action comes back as INSERT, UPDATE or DELETE; lowering it makes the match
                     ' case-free. Unchanged matched rows produce no output row, so they are counted
                     ' nowhere.
-                    Select Case CStr(drReader(1)).ToLower
+                    Select Case CStr(drReader(1)).ToLowerInvariant
 
                         Case "insert"
                             intInserted += 1
@@ -1217,7 +1217,7 @@ Public Class DbRegion : Implements INotifyPropertyChanged
 
                     End If
 
-                    Select Case CStr(drReader(1)).ToLower
+                    Select Case CStr(drReader(1)).ToLowerInvariant
 
                         Case "insert"
                             intInserted += 1

@@ -656,7 +656,7 @@ Public Class DbSite
 
                     ' $action yields upper-case INSERT, UPDATE or DELETE, and lowering it lets the
                     ' lower-case cases match. Any other text is not counted.
-                    Select Case CType(drResults(1), String).ToLower()
+                    Select Case CType(drResults(1), String).ToLowerInvariant()
                         Case "insert"
                             intInserted += 1
 
@@ -687,7 +687,7 @@ Public Class DbSite
                 Do While Await drResults.ReadAsync()
                     If Not drResults.IsDBNull(2) Then atRecords(CType(drResults(2), Integer)).SiteID = CType(drResults(0), Long)
 
-                    Select Case CType(drResults(1), String).ToLower()
+                    Select Case CType(drResults(1), String).ToLowerInvariant()
                         Case "insert"
                             intInserted += 1
 

@@ -723,7 +723,7 @@ Public Class DbTransaction
                     ' $action yields INSERT, UPDATE or DELETE, and lowering it makes the match
                     ' case-insensitive. Matched rows left unchanged give no output row and are not
                     ' counted.
-                    Select Case CStr(drReader(2)).ToLower
+                    Select Case CStr(drReader(2)).ToLowerInvariant
                         Case "insert" : inserted += 1
                         Case "update" : updated += 1
                         Case "delete" : deleted += 1
@@ -1204,7 +1204,7 @@ Public Class DbTransaction
                         rec.TransactionID = drReader(0)
                         rec.TransactionRowVersion = GetRowVersion(drReader(1))
                     End If
-                    Select Case CType(drReader(2), String).ToLower
+                    Select Case CType(drReader(2), String).ToLowerInvariant
                         Case "insert" : inserted += 1
                         Case "update" : updated += 1
                         Case "delete" : deleted += 1

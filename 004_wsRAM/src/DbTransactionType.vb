@@ -305,8 +305,8 @@ Public Class DbTransactionType
                     ' here. Setting the ID raises PropertyChanged but does not mark the record
                     ' dirty.
                     If (Not srReader.IsDBNull(2)) Then atRecords(CType(srReader(2), Integer)).TransactionTypeID = CType(srReader(0), Long)
-                    ' $action yields INSERT, UPDATE or DELETE in upper case, hence ToLower.
-                    Select Case CType(srReader(1), String).ToLower
+                    ' $action yields INSERT, UPDATE or DELETE in upper case, hence ToLowerInvariant.
+                    Select Case CType(srReader(1), String).ToLowerInvariant
                         Case "insert" : intInserted += 1
                         Case "update" : intUpdated += 1
                         Case "delete" : intDeleted += 1
@@ -680,7 +680,7 @@ Public Class DbTransactionType
                     ' Same mapping as ProcessMerge: a NULL index marks a deleted row, and any
                     ' other index points into atRecords.
                     If (Not srReader.IsDBNull(2)) Then atRecords(CType(srReader(2), Integer)).TransactionTypeID = CType(srReader(0), Long)
-                    Select Case CType(srReader(1), String).ToLower
+                    Select Case CType(srReader(1), String).ToLowerInvariant
                         Case "insert" : intInserted += 1
                         Case "update" : intUpdated += 1
                         Case "delete" : intDeleted += 1

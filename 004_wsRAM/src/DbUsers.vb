@@ -414,7 +414,7 @@ Public Class DbUsers
 
 					' $action yields INSERT, UPDATE or DELETE in upper case; lowering it lets the
 					' lower-case Case labels match.
-					Select Case CType(sdrMerge.Item(1), String).ToLower
+					Select Case CType(sdrMerge.Item(1), String).ToLowerInvariant
 						Case "insert"
 							intInserted += 1
 						Case "update"
@@ -651,7 +651,7 @@ Public Class DbUsers
 						atRecords(CType(sdrMerge.Item(2), Integer)).UserID = CType(sdrMerge.Item(0), Long)
 					End If
 
-					Select Case CType(sdrMerge.Item(1), String).ToLower
+					Select Case CType(sdrMerge.Item(1), String).ToLowerInvariant
 						Case "insert"
 							intInserted += 1
 						Case "update"

@@ -504,7 +504,7 @@ Public Class DbZone
                     If Not drReader.IsDBNull(2) Then atRecords(CType(drReader.Item(2), Integer)).ZoneID = CType(drReader.Item(0), Long)
 
                     'Update summary information...
-                    Select Case CType(drReader.Item(1), String).ToLower
+                    Select Case CType(drReader.Item(1), String).ToLowerInvariant
                         Case "insert"
                             intInserted += 1
                         Case "update"
@@ -1116,7 +1116,7 @@ Public Class DbZone
                     If Not drReader.IsDBNull(2) Then atRecords(CType(drReader.Item(2), Integer)).ZoneID = CType(drReader.Item(0), Long)
 
                     'Update summary information...
-                    Select Case CType(drReader.Item(1), String).ToLower
+                    Select Case CType(drReader.Item(1), String).ToLowerInvariant
                         Case "insert"
                             intInserted += 1
                         Case "update"
