@@ -1,8 +1,10 @@
 Imports Xunit
 
 ''' <summary>
-''' Starts the SQL Server stand-in (Shared/StandIns.vb), creates a database with the tables the
-''' adapters under test read and write, and points ZenlaRix's configuration provider at it.
+''' Starts the SQL Server stand-in (Shared/StandIns.vb), creates the program's database from its own
+''' scripts (FensaFen_CreateDatabase.sql on master, FensaFen_CreateTables.sql on the new catalog, with
+''' their seeded rows, e.g. condition Good, reason No Reason, user admin, the transaction types) and
+''' points ZenlaRix's configuration provider at it.
 ''' </summary>
 Public Class DatabaseFixture
     Implements IDisposable
@@ -10,16 +12,9 @@ Public Class DatabaseFixture
     Private ReadOnly m_sqlServer As SqlServerStandIn
     Public ReadOnly Property ConnectionString As String
 
-    Private Shared ReadOnly s_Tables As String() = {
-        "CREATE TABLE [xAttachmentType] ([AttachmentTypeID] BIGINT IDENTITY(1,1) NOT NULL PRIMARY KEY, [AttachmentTypeDescription] NVARCHAR(50) NOT NULL)",
-        "CREATE TABLE [eaMobileNewLocations] ([MobileNewLocationID] BIGINT IDENTITY(1,1) NOT NULL PRIMARY KEY, [MobileNewLocationCode] NVARCHAR(50) NOT NULL, [SiteID] BIGINT NOT NULL)",
-        "CREATE UNIQUE INDEX [IX_eaMobileNewLocations_Code] ON [eaMobileNewLocations] ([MobileNewLocationCode])",
-        "CREATE TABLE [xCompanies] ([CompanyID] BIGINT IDENTITY(1,1) NOT NULL PRIMARY KEY, [CompanyCode] NVARCHAR(50) NULL, [CompanyName] NVARCHAR(50) NULL)"}
-
     Public Sub New()
         m_sqlServer = New SqlServerStandIn("zenlarix-tests-")
-        ConnectionString = m_sqlServer.CreateCatalog("ZenlaRixTests")
-        Execute(s_Tables)
+        ConnectionString = m_sqlServer.CreateProgramCatalog()
 
         DirectCast(ZenlaRix.Configuration.ConfigurationProvider, ZenlaRix.DefaultConfigurationProvider).SetConnectionString(ConnectionString)
     End Sub
