@@ -345,14 +345,14 @@ Public Class sMoveDataAdapter
         If (fillDataParameters Is Nothing) Then
             GetFillParameters()
         End If
-            fillDataParameters(0).Value = strLocationName
-            fillDataParameters(1).Value = strSiteName
-            fillDataParameters(2).Value = strSerialNo
-            fillDataParameters(3).Value = strDepartmentName
-            fillDataParameters(4).Value = strCategoryDescription
-            fillDataParameters(5).Value = strAssetNo
-            fillDataParameters(6).Value = strAssetTypeDescription
-            fillDataParameters(7).Value = boolIsDisposed
+        fillDataParameters(0).Value = strLocationName
+        fillDataParameters(1).Value = strSiteName
+        fillDataParameters(2).Value = strSerialNo
+        fillDataParameters(3).Value = strDepartmentName
+        fillDataParameters(4).Value = strCategoryDescription
+        fillDataParameters(5).Value = strAssetNo
+        fillDataParameters(6).Value = strAssetTypeDescription
+        fillDataParameters(7).Value = boolIsDisposed
 
     End Sub
 
