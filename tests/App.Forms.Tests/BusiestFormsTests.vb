@@ -40,17 +40,11 @@ Public Class BusiestFormsTests
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
             .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
         psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
-        Dim astrLines() As String
-        Using prcJob As Process = Process.Start(psiJob)
-            Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
-            Dim tskErr = prcJob.StandardError.ReadToEndAsync()
-            If Not prcJob.WaitForExit(120000) Then
-                prcJob.Kill()
-                Assert.Fail("the screens did not close")
-            End If
-            astrLines = tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2).TrimEnd(ChrW(13))).ToArray()
-            Assert.True(prcJob.ExitCode = 0, tskOut.Result & tskErr.Result)
-        End Using
+        Dim strOut As String = Nothing, strErr As String = Nothing
+        Dim intExitCode As Integer? = RunScreensProcess(psiJob, 120000, strOut, strErr)
+        If intExitCode Is Nothing Then Assert.Fail("the screens did not close")
+        Dim astrLines() As String = strOut.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2).TrimEnd(ChrW(13))).ToArray()
+        Assert.True(intExitCode = 0, strOut & strErr)
 
         ' Message boxes the screens raise on the way ("DIALOG" lines) are not the events' effects.
         Assert.Equal({"VIEW before A-100=False|A-200=False",

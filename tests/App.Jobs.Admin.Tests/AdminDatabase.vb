@@ -80,18 +80,13 @@ Public Class AdminDatabase
         ' the jobs keep theirs in the work folder
         psiJob.EnvironmentVariables("HOME") = WorkFolder
         IO.Directory.CreateDirectory(Path.Combine(WorkFolder, "Desktop"))
-        Using prcJob As Process = Process.Start(psiJob)
-            Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
-            Dim tskErr = prcJob.StandardError.ReadToEndAsync()
-            If Not prcJob.WaitForExit(120000) Then
-                prcJob.Kill()
-                Assert.Fail("the job's screens did not close: " & tskOut.Result)
-            End If
-            Dim astrLines() As String = tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.TrimEnd(ChrW(13))).ToArray()
-            If blnMayFail Then Return astrLines.Select(Function(s) If(s.StartsWith("> "), s.Substring(2), s)).ToArray()
-            Assert.True(prcJob.ExitCode = 0, tskOut.Result & tskErr.Result)
-            Return astrLines.Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2)).ToArray()
-        End Using
+        Dim strOut As String = Nothing, strErr As String = Nothing
+        Dim intExitCode As Integer? = RunScreensProcess(psiJob, 120000, strOut, strErr)
+        If intExitCode Is Nothing Then Assert.Fail("the job's screens did not close: " & strOut)
+        Dim astrLines() As String = strOut.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.TrimEnd(ChrW(13))).ToArray()
+        If blnMayFail Then Return astrLines.Select(Function(s) If(s.StartsWith("> "), s.Substring(2), s)).ToArray()
+        Assert.True(intExitCode = 0, strOut & strErr)
+        Return astrLines.Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2)).ToArray()
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -99,16 +99,11 @@ Public Class AssetsDatabase
         psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
         ' A home of its own: Mono's file dialogs start in the working folder, not in a shared config's last folder.
         psiJob.EnvironmentVariables("HOME") = m_sqlServer.Folder
-        Using prcJob As Process = Process.Start(psiJob)
-            Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
-            Dim tskErr = prcJob.StandardError.ReadToEndAsync()
-            If Not prcJob.WaitForExit(90000) Then
-                prcJob.Kill()
-                Assert.Fail("the job's screens did not close: " & String.Join(" ", astrJob))
-            End If
-            Assert.True(prcJob.ExitCode = 0, tskOut.Result & tskErr.Result)
-            Return tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2).TrimEnd(ChrW(13))).ToArray()
-        End Using
+        Dim strOut As String = Nothing, strErr As String = Nothing
+        Dim intExitCode As Integer? = RunScreensProcess(psiJob, 90000, strOut, strErr)
+        If intExitCode Is Nothing Then Assert.Fail("the job's screens did not close: " & String.Join(" ", astrJob))
+        Assert.True(intExitCode = 0, strOut & strErr)
+        Return strOut.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2).TrimEnd(ChrW(13))).ToArray()
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -152,24 +152,19 @@ Public Class ReportItemsRun
         psiJob.EnvironmentVariables("REPORT_SAVE_AS") = ExcelFile
         ' The program's dates are written day first (dd/MM/yyyy) and read back through the culture.
         psiJob.EnvironmentVariables("LANG") = "en_AU.UTF-8"
-        Using prcJob As Process = Process.Start(psiJob)
-            Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
-            Dim tskErr = prcJob.StandardError.ReadToEndAsync()
-            If Not prcJob.WaitForExit(120000) Then
-                prcJob.Kill()
-                Throw New TimeoutException("the report screens did not close")
+        Dim strOut As String = Nothing, strErr As String = Nothing
+        Dim intExitCode As Integer? = RunScreensProcess(psiJob, 120000, strOut, strErr)
+        If intExitCode Is Nothing Then Throw New TimeoutException("the report screens did not close")
+        If intExitCode <> 0 Then Throw New InvalidOperationException(strOut & strErr)
+        Dim lstItem As List(Of String) = Nothing
+        For Each strLine As String In strOut.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.TrimEnd(ChrW(13)))
+            If strLine.StartsWith("ITEM ") Then
+                lstItem = New List(Of String)
+                m_dicLines(strLine.Substring(5)) = lstItem
+            ElseIf lstItem IsNot Nothing Then
+                lstItem.Add(strLine)
             End If
-            If prcJob.ExitCode <> 0 Then Throw New InvalidOperationException(tskOut.Result & tskErr.Result)
-            Dim lstItem As List(Of String) = Nothing
-            For Each strLine As String In tskOut.Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.TrimEnd(ChrW(13)))
-                If strLine.StartsWith("ITEM ") Then
-                    lstItem = New List(Of String)
-                    m_dicLines(strLine.Substring(5)) = lstItem
-                ElseIf lstItem IsNot Nothing Then
-                    lstItem.Add(strLine)
-                End If
-            Next
-        End Using
+        Next
     End Sub
 
     ''' <summary>

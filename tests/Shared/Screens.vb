@@ -127,4 +127,30 @@ Public Module Screens
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' Runs a screens process to its end, within intMilliseconds (else it is killed and Nothing is
+    ''' returned), and returns its exit code, standard output and error. A run that Mono's own X11 driver
+    ''' ended in a native crash ("Native Crash Reporting", not the screens' doing) is run once more.
+    ''' </summary>
+    Public Function RunScreensProcess(ByVal psiJob As Diagnostics.ProcessStartInfo, ByVal intMilliseconds As Integer, ByRef strOut As String, ByRef strErr As String) As Integer?
+        Dim intExitCode As Integer? = Nothing
+        For intRun As Integer = 1 To 2
+            Using prcJob As Diagnostics.Process = Diagnostics.Process.Start(psiJob)
+                Dim tskOut = prcJob.StandardOutput.ReadToEndAsync()
+                Dim tskErr = prcJob.StandardError.ReadToEndAsync()
+                If Not prcJob.WaitForExit(intMilliseconds) Then
+                    prcJob.Kill()
+                    strOut = tskOut.Result
+                    strErr = tskErr.Result
+                    Return Nothing
+                End If
+                strOut = tskOut.Result
+                strErr = tskErr.Result
+                intExitCode = prcJob.ExitCode
+            End Using
+            If Not (strOut & strErr).Contains("Native Crash Reporting") Then Exit For
+        Next
+        Return intExitCode
+    End Function
+
 End Module
