@@ -379,8 +379,8 @@ Public Class eaDiscrepancyStatusDataAdapter
 						End If
 					End If
 				Next
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch e AS Exception
 				connDefault.Rollback()
 				Throw e

@@ -334,8 +334,8 @@ Public Class eaMissingStockDataAdapter
                         End If
                     End If
                 Next
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex

@@ -251,10 +251,10 @@ Public Class eaMobileCheckInDataAdapter
 						End If
 					End If
 				Next
-				' Changes are accepted before the commit. After a rollback the data set still
+				' Changes are accepted after the commit. After a rollback the data set still
 				' holds its pending changes.
-				dataSet.AcceptChanges()
 				Me.connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch ex As System.Exception
 				Me.connDefault.Rollback()
 				Throw ex

@@ -386,8 +386,8 @@ Public Class eaMobileCheckOutDataAdapter
     			Next
 				' Reached only after every changed row was written without an exception. Row
 				' states stay as they were if the loop fails partway.
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch e as Exception
 				connDefault.Rollback()
 				Throw e

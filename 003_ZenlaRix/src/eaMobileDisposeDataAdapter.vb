@@ -347,8 +347,8 @@ Public Class eaMobileDisposeDataAdapter
                 Next
                 ' Every changed row is written before any change is accepted. Any exception on
                 ' any row rolls back the whole batch.
-                dataSet.AcceptChanges()
                 Me.connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As System.Exception
                 Me.connDefault.Rollback()
                 Throw ex

@@ -462,10 +462,10 @@ Public Class eaMobileMaintenanceDataAdapter
 						End If
 					End If
 				Next
-				' Changes are accepted before the commit. If the commit throws, the rollback
-				' runs, but the DataSet no longer shows the rows as pending.
-				dataSet.AcceptChanges()
+				' Changes are accepted after the commit. If the commit throws, the rollback
+				' runs and the DataSet still shows the rows as pending.
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch ex As Exception
 				connDefault.Rollback()
 				Throw

@@ -363,8 +363,8 @@ Public Class eaMobileNewAssetTypeDataAdapter
 
 				Next roweaMobileNewAssetType
 
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch e As Exception
 				connDefault.Rollback()
 				Throw e

@@ -343,8 +343,8 @@ Public Class eaMobileNewLocationsDataAdapter
 					End If
 
 				Next
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch ex As Exception
 				' Any failure, including exceptions thrown by Updating or Updated handlers, rolls
 				' back every row written so far in this call.

@@ -243,8 +243,8 @@ Public Class eaTransferTempDataAdapter
                         Me.UpdateEatransfertemp()
                     End If
                 Next
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch e As Exception
                 connDefault.Rollback()
                 Throw e

@@ -238,8 +238,8 @@ Public Class xAddressTypesDataAdapter
                         End If
                     End If
                 Next xAddressTypesDataSetRowVersion
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch e As System.Exception
                 connDefault.Rollback()
                 Throw (e)
