@@ -379,10 +379,10 @@ Public Class vwMaintenanceOverdueDataAdapter
     Private Function GetInternalRecordCount() As Integer
 
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ' This count applies only the fixed checked-out and not-disposed conditions, not the
-        ' Filter. It also uses the alias T1 where the fill queries use TM1.
-        Dim m_WhereString As String = " WHERE " + "(T1.[AssetIsCheckedOut] = 1) AND (T1.[AssetIsDisposed] = 0)"
-        scmdbuf = "SELECT COUNT(*) FROM (((((([eaAsset] T1 INNER JOIN [eaLocation] T2 ON T2.[LocationID] = T1.[LocationID]) INNER JOIN [eaSite] T3 ON T3.[SiteID] = T2.[SiteID]) INNER JOIN [xDepartment] T4 ON T4.[DepartmentID] = T1.[DepartmentID]) INNER JOIN [eaCondition] T5 ON T5.[ConditionID] = T1.[ConditionID]) INNER JOIN [eaAssetType] T6 ON T6.[AssetTypeID] = T1.[AssetTypeID]) INNER JOIN [eaAssetCategory] T7 ON T7.[AssetCategoryID] = T6.[AssetCategoryID])" + m_WhereString + "  "
+        ' This count applies the Filter and the fixed checked-out and not-disposed conditions,
+        ' with the alias TM1 of the fill queries.
+        Dim m_WhereString As String = " WHERE " + filterString + "  (TM1.[AssetIsCheckedOut] = 1) AND (TM1.[AssetIsDisposed] = 0)"
+        scmdbuf = "SELECT COUNT(*) FROM (((((([eaAsset] TM1 INNER JOIN [eaLocation] T2 ON T2.[LocationID] = TM1.[LocationID]) INNER JOIN [eaSite] T3 ON T3.[SiteID] = T2.[SiteID]) INNER JOIN [xDepartment] T4 ON T4.[DepartmentID] = TM1.[DepartmentID]) INNER JOIN [eaCondition] T5 ON T5.[ConditionID] = TM1.[ConditionID]) INNER JOIN [eaAssetType] T6 ON T6.[AssetTypeID] = TM1.[AssetTypeID]) INNER JOIN [eaAssetCategory] T7 ON T7.[AssetCategoryID] = T6.[AssetCategoryID])" + m_WhereString + "  "
         cmeaAssetSelect1 = connDefault.GetCommand(scmdbuf, False)
         cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or Deklarit.Data.ErrorMask.SQL_MAXROW_2_AFFECTED
 

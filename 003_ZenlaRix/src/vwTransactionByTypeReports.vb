@@ -589,10 +589,10 @@ Public Class vwTransactionByTypeDataAdapter
 
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		' This count leaves out filterString, so it counts every row for the type and asset
-		' even when Filter is set.
-		Dim countWhereString As String = " WHERE (T1.[TransactionTypeID] = @intTransactionTypeID) AND (T1.[AssetID] = @intAssetID)"
-		scmdbuf = "SELECT COUNT(*) FROM ([eaTransaction] T1 INNER JOIN [xUsers] T2 ON T2.[UserID] = T1.[UserID])" & countWhereString & "  "
+		' This count applies filterString as the fill does, so it counts only the rows for the
+		' type and asset that match Filter.
+		Dim countWhereString As String = " WHERE " & filterString & "  (TM1.[TransactionTypeID] = @intTransactionTypeID) AND (TM1.[AssetID] = @intAssetID)"
+		scmdbuf = "SELECT COUNT(*) FROM ([eaTransaction] TM1 INNER JOIN [xUsers] T2 ON T2.[UserID] = TM1.[UserID])" & countWhereString & "  "
 
 		cmeaTransactionSelect1 = connDefault.GetCommand(scmdbuf, False)
 
