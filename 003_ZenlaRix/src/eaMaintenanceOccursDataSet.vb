@@ -142,9 +142,8 @@ Public Class eaMaintenanceOccursDataSet
             ' must be rebound.
             Me.InitVars()
         Else
-            ' The extended properties set by InitClass are cleared before reading into the
-            ' existing schema.
-            Me.ExtendedProperties.Clear()
+            ' The extended properties set by InitClass are kept when reading into the existing
+            ' schema.
             Me.ReadXml(reader)
             Me.InitVars()
         End If

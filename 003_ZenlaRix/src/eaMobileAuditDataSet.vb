@@ -137,9 +137,8 @@ Public Class eaMobileAuditDataSet
             Me.Merge(ds, False, System.Data.MissingSchemaAction.Add)
             Me.InitVars()
         Else
-            ' Without an inline schema, the schema built in the constructor is kept and only its
-            ' extended properties are cleared before the read.
-            Me.ExtendedProperties.Clear()
+            ' Without an inline schema, the schema built in the constructor and its extended
+            ' properties are kept for the read.
             Me.ReadXml(reader)
             Me.InitVars()
         End If

@@ -134,7 +134,6 @@ Public Class eaMobileDisposeDataSet
             ' exist.
             Me.InitVars()
         Else
-            Me.ExtendedProperties.Clear()
             Me.ReadXml(reader)
             Me.InitVars()
         End If

@@ -132,7 +132,6 @@ Public Class eaMobileNewAssetDataSet
             ' earlier would leave them as Nothing.
             Me.InitVars()
         Else
-            Me.ExtendedProperties.Clear()
             ' Without a schema in the stream, the data goes into the table the constructor already
             ' built. The element names must then match the columns defined in InitClass.
             Me.ReadXml(reader)

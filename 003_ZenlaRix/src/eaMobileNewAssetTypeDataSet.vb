@@ -136,8 +136,7 @@ Public Class eaMobileNewAssetTypeDataSet
             ' properties return Nothing and every row accessor fails.
             Me.InitVars()
         Else
-            ' The extended properties added by InitClass do not survive this path.
-            Me.ExtendedProperties.Clear()
+            ' The extended properties added by InitClass are kept on this path.
             Me.ReadXml(reader)
             Me.InitVars()
         End If

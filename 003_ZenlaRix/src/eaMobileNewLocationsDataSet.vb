@@ -128,7 +128,6 @@ Public Class eaMobileNewLocationsDataSet
         Else
             ' With schema excluded, the existing typed schema is kept and only the data is read
             ' into it.
-            Me.ExtendedProperties.Clear()
             Me.ReadXml(reader)
             Me.InitVars()
         End If

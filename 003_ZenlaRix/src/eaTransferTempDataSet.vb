@@ -156,9 +156,7 @@ Public Class eaTransferTempDataSet
             ' fields are Nothing.
             Me.InitVars()
         Else
-            ' The extended properties added by InitClass are dropped before reading, so none of
-            ' them survive this path.
-            Me.ExtendedProperties.Clear()
+            ' The extended properties added by InitClass are kept on this path.
             Me.ReadXml(reader)
             Me.InitVars()
         End If

@@ -124,9 +124,8 @@ Public Class sCompaniesDataSet
             Me.Merge(ds, False, System.Data.MissingSchemaAction.Add)
             Me.InitVars()
         Else
-            ' Drops the extended properties that InitClass added before reading into this instance
-            ' directly.
-            Me.ExtendedProperties.Clear()
+            ' Reads into this instance directly, keeping the extended properties that InitClass
+            ' added.
             Me.ReadXml(reader)
             Me.InitVars()
         End If

@@ -148,9 +148,8 @@ Public Class vwAssetAttachmentDataSet
             Me.Merge(ds, False, System.Data.MissingSchemaAction.Add)
             Me.InitVars()
         Else
-            ' Only extended properties are cleared; the typed table and its columns stay for
-            ' ReadXml to fill.
-            Me.ExtendedProperties.Clear()
+            ' The typed table, its columns and the extended properties stay for ReadXml to
+            ' fill.
             Me.ReadXml(reader)
             Me.InitVars()
         End If

@@ -142,7 +142,6 @@ Public Class vwAssetIsCheckedOutDataSet
             ' columns. A column absent from the input leaves its field Nothing.
             Me.InitVars()
         Else
-            Me.ExtendedProperties.Clear()
             ' The schema is not rebuilt here. The XML is read into the tables and columns that
             ' already exist.
             Me.ReadXml(reader)

@@ -150,9 +150,7 @@ Public Class vwCommsAssetDataSet
             ' nothing.
             Me.InitVars()
         Else
-            ' This drops the extended properties that InitClass added, so only those the XML
-            ' carries remain once it has been read.
-            Me.ExtendedProperties.Clear()
+            ' The extended properties that InitClass added are kept when the XML has been read.
             Me.ReadXml(reader)
             Me.InitVars()
         End If

@@ -125,7 +125,6 @@ Public Class vwCommsLocationDataSet
         Else
             ' Without an embedded schema, the existing schema is kept and only the data is read
             ' into it.
-            Me.ExtendedProperties.Clear
             Me.ReadXml(reader)
             Me.InitVars
         End If

@@ -110,7 +110,6 @@ Public Class vwMobileAssetDataSet
             Me.Merge(ds, false, System.Data.MissingSchemaAction.Add)
             Me.InitVars
         Else
-            Me.ExtendedProperties.Clear
             Me.ReadXml(reader)
             Me.InitVars
         End If

@@ -561,7 +561,6 @@ Public Class vwReportCheckOutCompanyDataSet
             Me.Merge(ds, False, System.Data.MissingSchemaAction.Add)
             Me.InitVars()
         Else
-            Me.ExtendedProperties.Clear()
             Me.ReadXml(reader)
             Me.InitVars()
         End If

@@ -99,7 +99,6 @@ Public Class xAddressTypesDataSet
             Merge(ds, False, System.Data.MissingSchemaAction.Add)
             InitVars()
         Else
-            ExtendedProperties.Clear()
             ReadXml(reader)
             InitVars()
         End If
