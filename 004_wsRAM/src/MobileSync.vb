@@ -122,7 +122,13 @@ Public Class MobileSync
                 m_spPort.DtrEnable = False
                 m_spPort.RtsEnable = False
                 m_spPort.Handshake = Handshake.None
-                m_spPort.Open()
+                Try
+                    m_spPort.Open()
+                Catch
+                    m_spPort.Dispose()
+                    m_spPort = Nothing
+                    Throw
+                End Try
                 m_sStream = m_spPort.BaseStream
 
                 m_ssServer = New SyncServer(m_sStream)
@@ -1458,8 +1464,8 @@ Public Class MobileSync
                                         If dicJobIdsbyGuid.ContainsKey(objNewConsumeData.JobGuidRef) AndAlso dicJobIdsbyAssetGuid.ContainsKey(objNewConsumeData.AssetGuidRef) Then
 
                                             objNewConsume.ConsumedDate = objNewConsumeData.ConsumedDate
-                                            objNewConsume.JobID = objNewConsumeData.JobID
-                                            objNewConsume.AssetID = objNewConsumeData.AssetID
+                                            objNewConsume.JobID = dicJobIdsbyGuid(objNewConsumeData.JobGuidRef)
+                                            objNewConsume.AssetID = dicJobIdsbyAssetGuid(objNewConsumeData.AssetGuidRef)
                                             objNewConsume.AssetIsConsumable = objNewConsumeData.AssetIsConsumable
                                             objNewConsume.Quantity = objNewConsumeData.Quantity
                                             objNewConsume.ConsumeGuid = objNewConsumeData.ConsumeGuid
@@ -1489,7 +1495,7 @@ Public Class MobileSync
                         LogError(ex.Message)
                     End Try
             End Select
-            RecordLog("Device uploaded """ & e.ResourceName & """ (" & e.Request.Length & " bytes)")
+            RecordLog("Device uploaded """ & e.ResourceName & """ (" & If(e.Request Is Nothing, 0, e.Request.Length) & " bytes)")
         End Sub
 
         ''' <summary>
