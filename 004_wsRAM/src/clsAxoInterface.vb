@@ -66,13 +66,15 @@ Public Class clsAxoInterface
 
         dtrDataReader = cmdSelectQty.ExecuteReader()
 
-        While dtrDataReader.Read()
-            dblMinQty = dtrDataReader.Item("MINSTOCK")
-            dblMaxQty = dtrDataReader.Item("MAXSTOCK")
-            dblStockQty = dtrDataReader.Item("QTY")
-        End While
-
-        dtrDataReader.Close()
+        Try
+            While dtrDataReader.Read()
+                dblMinQty = dtrDataReader.Item("MINSTOCK")
+                dblMaxQty = dtrDataReader.Item("MAXSTOCK")
+                dblStockQty = dtrDataReader.Item("QTY")
+            End While
+        Finally
+            dtrDataReader.Close()
+        End Try
 
         Return dblStockQty
     End Function
