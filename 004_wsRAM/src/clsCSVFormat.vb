@@ -15,7 +15,7 @@ Public Class clsCSVFormat
         ' must already have its folder.
         Dim strDirectoryPath As String = System.IO.Path.GetDirectoryName(strFilePath)
 
-        If Not System.IO.Directory.Exists(strDirectoryPath) Then
+        If strDirectoryPath <> "" AndAlso Not System.IO.Directory.Exists(strDirectoryPath) Then
             System.IO.Directory.CreateDirectory(strDirectoryPath)
         End If
 
@@ -28,6 +28,9 @@ Public Class clsCSVFormat
     Public Function writeData() As Boolean
 
         Dim WriteCsvRet As Boolean = True
+
+        ''Declare File Writer
+        Dim sw As System.IO.StreamWriter = Nothing
 
         Try
 
@@ -45,9 +48,6 @@ Public Class clsCSVFormat
                 System.Threading.Thread.Sleep(100)
                 System.Windows.Forms.Application.DoEvents()
             End If
-
-            ''Declare File Writer
-            Dim sw As System.IO.StreamWriter
 
 
             '' Create CSV File
@@ -101,8 +101,8 @@ Public Class clsCSVFormat
                         Case "Double_Time_And_Half"     '' Convert Minutes to hours
                             sw.Write(Format(Math.Round(dr(iColumnCounter) / 60, 2), "0.00"))
                         Case Else
-                            ' Other values are written in their default string form.
-                            sw.Write(dr(iColumnCounter))
+                            ' Other values are written in their default string form, with any double quote doubled.
+                            sw.Write(Convert.ToString(dr(iColumnCounter)).Replace("""", """"""))
 
                     End Select
 
@@ -121,9 +121,11 @@ Public Class clsCSVFormat
 
 
         Catch ex As Exception
-            ' Failures are only shown to the user and are not rethrown. The return value stays
-            ' True either way, so callers cannot detect a failed export from it.
+            ' Failures are shown to the user and are not rethrown; they return False.
             MsgBox("writeData() : " & ex.ToString)
+            WriteCsvRet = False
+        Finally
+            If sw IsNot Nothing Then sw.Close()
         End Try
 
         Return WriteCsvRet
@@ -139,6 +141,9 @@ Public Class clsCSVFormat
     Public Function writeData(ByVal blnAppend As Boolean) As Boolean
 
         Dim WriteCsvRet As Boolean = True
+
+        ''Declare File Writer
+        Dim sw As System.IO.StreamWriter = Nothing
 
         Try
 
@@ -158,9 +163,6 @@ Public Class clsCSVFormat
                     System.Windows.Forms.Application.DoEvents()
                 End If
             End If
-
-            ''Declare File Writer
-            Dim sw As System.IO.StreamWriter
 
 
             '' Create CSV File
@@ -209,7 +211,7 @@ Public Class clsCSVFormat
                         Case "Double_Time_And_Half"     '' Convert Minutes to hours
                             sw.Write(Format(Math.Round(dr(iColumnCounter) / 60, 2), "0.00"))
                         Case Else
-                            sw.Write(dr(iColumnCounter))
+                            sw.Write(Convert.ToString(dr(iColumnCounter)).Replace("""", """"""))
 
                     End Select
 
@@ -229,6 +231,9 @@ Public Class clsCSVFormat
 
         Catch ex As Exception
             MsgBox("writeData() : " & ex.ToString)
+            WriteCsvRet = False
+        Finally
+            If sw IsNot Nothing Then sw.Close()
         End Try
 
         Return WriteCsvRet
