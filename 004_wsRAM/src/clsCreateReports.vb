@@ -483,7 +483,7 @@ Public Class clsCreateReports
                 ' DepreciationValueByMonth holds the charge for the whole window, and every row is
                 ' dated gdtTo.
                 row("DepreciationValueByMonth") = DeprAmount
-                row("DepreciationCurrentValue") = DeprCurrentValue
+                row("DepreciationCurrentValue") = ds.Tables(0).Rows(i).Item("DepreciationCurrentValue")
                 row("DepreciationDateByMonth") = gdtTo
 
 
@@ -498,6 +498,7 @@ Public Class clsCreateReports
         ' Replaces the query result with the computed table, so the returned set holds only
         ' "table". This runs after the Catch, so a failure part-way through the loop still returns
         ' the rows added so far.
+        If ds Is Nothing Then ds = New DataSet
         ds.Tables.Clear()
         ds.Tables.Add(dt)
 
@@ -799,6 +800,7 @@ Public Class clsCreateReports
 
         ' Same replacement as in rptDepreciation: the returned set holds only the computed table,
         ' including the rows built before any failure.
+        If ds Is Nothing Then ds = New DataSet
         ds.Tables.Clear()
         ds.Tables.Add(dt)
 
