@@ -29,7 +29,7 @@ Public Class clsDBBox
         Dim sql As String
         sql = "INSERT INTO box (id_lc, id_good, number_goods) VALUES (" & _
             id_lc & ", " & id_good & ", " & _
-            number_goods & ") returning id_box"
+            number_goods.ToString(System.Globalization.CultureInfo.InvariantCulture) & ") returning id_box"
         result = clsDBHelpers.ExecuteScarlar(sql)
         Return result
     End Function
@@ -41,7 +41,7 @@ Public Class clsDBBox
         Dim sql As String
         sql = "Update box "
         sql += " SET id_good = " & id_good
-        sql += " , number_goods = " & number_goods
+        sql += " , number_goods = " & number_goods.ToString(System.Globalization.CultureInfo.InvariantCulture)
         sql += " WHERE id_box=" & id_box
         result = clsDBHelpers.ExecuteNonQuery(sql)
         Return result
