@@ -59,7 +59,7 @@ Public Class clsDBLc
     Dim ret_data As Integer = 0
     ' The scalar subquery must return at most one stock position. Only a sub position that still
     ' holds this carrier is cleared.
-    Dim q As String = "UPDATE stock_sub_pos set id_lc=NULL WHERE id_stock_pos=(select id_stock_pos from stock_pos where xko=0 and id_stock=1) and id_lc=" & id_lc
+    Dim q As String = "UPDATE stock_sub_pos set id_lc=NULL WHERE id_stock_pos=(select id_stock_pos from stock_pos where xko=0 and areanr=" & areanr & ") and id_lc=" & id_lc
     ret_data = clsDBHelpers.ExecuteNonQuery(q, CommandType.Text)
     Return ret_data
   End Function
