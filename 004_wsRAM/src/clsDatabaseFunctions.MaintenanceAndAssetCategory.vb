@@ -283,7 +283,7 @@ Partial Public Class clsDatabaseFunctions
                         Dim intPosition As Integer
                         strTransactionComments = CStr(dtsMileageDataset.Tables(0).Rows(0)("TransactionComments"))
                         intPosition = strTransactionComments.IndexOf("Mileage")
-                        If intPosition > 0 Then
+                        If intPosition >= 0 Then
                             ' Reads the number starting 8 characters after the start of "Mileage",
                             ' which skips the word and one separator. For "Odo Mileage:45000" this
                             ' gives "45000". Text after the number makes CInt throw, and the whole
@@ -413,6 +413,7 @@ Partial Public Class clsDatabaseFunctions
                     clseaMaintenanceOccurs.Update(intMaintenanceOccursID, params2)
                 End If
             End If
+            MaintenanceUpdateStartDate = True
         Catch ex As Exception
         End Try
     End Function
@@ -479,6 +480,7 @@ Partial Public Class clsDatabaseFunctions
             End Using
             conn.Close()
         End Using
+        AssetCategoryUpdate = True
         Exit Function
     End Function
     Public Shared Function AssetCategoryGetID(ByVal strCategoryDescription As String) As Long
