@@ -82,7 +82,7 @@ Partial Public Class clsDatabaseFunctions
                 .Parameters.Add("@Val10", SqlDbType.Int).Value = intManufacturerID
                 ' intSupplierID is what fills CompanyID, through @Val11.
                 .Parameters.Add("@Val11", SqlDbType.Int).Value = intSupplierID
-                .Parameters.Add("@Val12", SqlDbType.Bit).Value = True
+                .Parameters.Add("@Val12", SqlDbType.Bit).Value = boolIsActive
                 ' Each call creates a new Guid, so every inserted type gets its own AssetTypeGuid.
                 .Parameters.Add("@Val13", SqlDbType.UniqueIdentifier).Value = Guid.NewGuid
 
@@ -95,9 +95,9 @@ Partial Public Class clsDatabaseFunctions
             ' The exception is rethrown, so the False set above never reaches a caller. A normal
             ' return is always True.
             Throw
+        Finally
+            dbConn.Close()
         End Try
-
-        dbConn.Close()
 
         Return blnSuccessful
 
@@ -335,11 +335,13 @@ Partial Public Class clsDatabaseFunctions
                     "eaRegion ON eaZone.RegionID = eaRegion.RegionID " & strSQLWhere & "ORDER BY Department, Region, Zone, Site, Location, Category, Type"
             End If
 
-            ' If building or running the query throws, the empty Catch lets the function end
-            ' without a Return, so the caller receives Nothing and nothing is logged.
+            ' If building or running the query throws, the error is logged and the caller
+            ' receives Nothing.
             Return GetParameterisedDataset(strSQL,
                                            New SqlParameter("@DepartmentName", SqlDbType.NVarChar) With {.Value = If(strDepartment, "")})
         Catch ex As Exception
+            LogError("Error " & ex.Message)
+            Return Nothing
         End Try
     End Function
     ''' <summary>
@@ -369,7 +371,7 @@ Partial Public Class clsDatabaseFunctions
 
                 ' The result is 0 when the asset has no row or any link in the location, site,
                 ' zone chain is missing. It is also 0 on any error, including a NULL RegionID
-                ' failing the conversion to Long, because the Catch is empty.
+                ' failing the conversion to Long, because the Catch only logs the error.
                 oReader = command.ExecuteReader()
                 While oReader.Read
                     lngReturn = oReader(0)
@@ -377,6 +379,7 @@ Partial Public Class clsDatabaseFunctions
                 oReader.Close()
             End Using
         Catch ex As Exception
+            LogError("Error " & ex.Message)
         End Try
 
         Return lngReturn
@@ -415,6 +418,7 @@ Partial Public Class clsDatabaseFunctions
                 oReader.Close()
             End Using
         Catch ex As Exception
+            LogError("Error " & ex.Message)
         End Try
 
         Return lngReturn
@@ -488,14 +492,14 @@ Partial Public Class clsDatabaseFunctions
     Public Shared Function AssetGetDataset(ByVal strAssetNo As String, ByVal boolIsDisposed As Boolean) As Data.DataSet
         Try
             Dim dstAsset As New ZenlaRix.vwAssetDataSet
-            ' As in AssetTypeMobileGetDataset, the dataset is returned even when Fill throws. A
-            ' caller cannot tell an empty result from a failed one.
+            ' If Fill throws, the error is logged and Nothing is returned.
             AssetGetDataset = dstAsset
             Dim dtaAsset As New ZenlaRix.vwAssetDataAdapter
 
             dtaAsset.Fill(dstAsset, strAssetNo, boolIsDisposed)
         Catch ex As Exception
             LogError("Error " & ex.Message)
+            Return Nothing
         End Try
     End Function
 
@@ -559,11 +563,9 @@ Partial Public Class clsDatabaseFunctions
         Try
             If boolIsMaintained Then intMaintained = 1
 
-            ' Values pair with columns by position, so keep both lists in step. As written,
-            ' @UserDefined2 lands in AssetUserDefined3 and @UserDefined3 in AssetUserDefined2,
-            ' because the column list names 3 before 2.
+            ' Values pair with columns by position, so keep both lists in step.
             strSQL = "INSERT INTO eaAsset (LocationID, DepartmentID, AssetSerialNo, ConditionID, AssetAdditionalInfo, " &
-                     "AssetUserDefined1, AssetUserDefined3, AssetUserDefined2, " &
+                     "AssetUserDefined1, AssetUserDefined2, AssetUserDefined3, " &
                      "AssetUserDefined4, AssetUserDefined5, AssetUserDefined6, " &
                      "AssetUserDefined7, AssetUserDefined8, AssetUserDefined9, " &
                      "AssetUserDefined10, AssetUserDefined11, AssetUserDefined12, AssetUserDefined13, AssetUserDefined14, " &
@@ -572,11 +574,11 @@ Partial Public Class clsDatabaseFunctions
                      intConditionID & ", @AdditionalInfo, " &
                      "@UserDefined1, @UserDefined2, @UserDefined3, @UserDefined4, @UserDefined5, " &
                      "'" & intUserDefined6 & "', " & intUserDefined7 & ", " & intUserDefined8 & ", " & intUserDefined9 & ", " & intUserDefined10 & ", " &
-                     "CONVERT(DATETIME, '" & Format(dateUserDefined11.Value, "yyyy-MM-dd") & " 00:00:00', 102), " &
-                     "CONVERT(DATETIME, '" & Format(dateUserDefined12.Value, "yyyy-MM-dd") & " 00:00:00', 102), " &
-                     "CONVERT(DATETIME, '" & Format(dateUserDefined13.Value, "yyyy-MM-dd") & " 00:00:00', 102), " &
-                     "CONVERT(DATETIME, '" & Format(dateUserDefined14.Value, "yyyy-MM-dd") & " 00:00:00', 102), " &
-                     "CONVERT(DATETIME, '" & Format(dateUserDefined15.Value, "yyyy-MM-dd") & " 00:00:00', 102), " &
+                     If(dateUserDefined11.HasValue, "CONVERT(DATETIME, '" & Format(dateUserDefined11.Value, "yyyy-MM-dd") & " 00:00:00', 102)", "NULL") & ", " &
+                     If(dateUserDefined12.HasValue, "CONVERT(DATETIME, '" & Format(dateUserDefined12.Value, "yyyy-MM-dd") & " 00:00:00', 102)", "NULL") & ", " &
+                     If(dateUserDefined13.HasValue, "CONVERT(DATETIME, '" & Format(dateUserDefined13.Value, "yyyy-MM-dd") & " 00:00:00', 102)", "NULL") & ", " &
+                     If(dateUserDefined14.HasValue, "CONVERT(DATETIME, '" & Format(dateUserDefined14.Value, "yyyy-MM-dd") & " 00:00:00', 102)", "NULL") & ", " &
+                     If(dateUserDefined15.HasValue, "CONVERT(DATETIME, '" & Format(dateUserDefined15.Value, "yyyy-MM-dd") & " 00:00:00', 102)", "NULL") & ", " &
                      "" & intTypeID & ", @AssetNo, 0, " & intMaintained & ", CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', 102), 0, CONVERT(DATETIME, '" & Format(dateNextMaintenance, "yyyy-MM-dd") & " 00:00:00', 102), " & String.Format("{0})", strIsConsumable)
 
             Using DBConnection As New SqlClient.SqlConnection(gConnectionString)
@@ -587,6 +589,7 @@ Partial Public Class clsDatabaseFunctions
                     command.ExecuteNonQuery()
                 End Using
             End Using
+            Return True
 
         Catch ex As Exception
             LogError("Error " & ex.Message)
@@ -637,7 +640,7 @@ Partial Public Class clsDatabaseFunctions
             If boolIsMaintained Then intMaintained = 1
 
             SQLInsert = "INSERT INTO eaAsset (LocationID, DepartmentID, AssetSerialNo, ConditionID, AssetAdditionalInfo, " &
-                     "AssetUserDefined1, AssetUserDefined3, AssetUserDefined2, " &
+                     "AssetUserDefined1, AssetUserDefined2, AssetUserDefined3, " &
                      "AssetUserDefined4, AssetUserDefined5, AssetUserDefined6, " &
                      "AssetUserDefined7, AssetUserDefined8, AssetUserDefined9, " &
                      "AssetUserDefined10, AssetUserDefined11, AssetUserDefined12, AssetUserDefined13, AssetUserDefined14, " &
@@ -646,11 +649,11 @@ Partial Public Class clsDatabaseFunctions
                      intConditionID & ", @AdditionalInfo, " &
                      "@UserDefined1, @UserDefined2, @UserDefined3, @UserDefined4, @UserDefined5, " &
                      "'" & intUserDefined6 & "', " & intUserDefined7 & ", " & intUserDefined8 & ", " & intUserDefined9 & ", " & intUserDefined10 & ", " &
-                     "CONVERT(DATETIME, '" & Format(dateUserDefined11.Value, "yyyy-MM-dd") & " 00:00:00', 102), " &
-                     "CONVERT(DATETIME, '" & Format(dateUserDefined12.Value, "yyyy-MM-dd") & " 00:00:00', 102), " &
-                     "CONVERT(DATETIME, '" & Format(dateUserDefined13.Value, "yyyy-MM-dd") & " 00:00:00', 102), " &
-                     "CONVERT(DATETIME, '" & Format(dateUserDefined14.Value, "yyyy-MM-dd") & " 00:00:00', 102), " &
-                     "CONVERT(DATETIME, '" & Format(dateUserDefined15.Value, "yyyy-MM-dd") & " 00:00:00', 102), " &
+                     If(dateUserDefined11.HasValue, "CONVERT(DATETIME, '" & Format(dateUserDefined11.Value, "yyyy-MM-dd") & " 00:00:00', 102)", "NULL") & ", " &
+                     If(dateUserDefined12.HasValue, "CONVERT(DATETIME, '" & Format(dateUserDefined12.Value, "yyyy-MM-dd") & " 00:00:00', 102)", "NULL") & ", " &
+                     If(dateUserDefined13.HasValue, "CONVERT(DATETIME, '" & Format(dateUserDefined13.Value, "yyyy-MM-dd") & " 00:00:00', 102)", "NULL") & ", " &
+                     If(dateUserDefined14.HasValue, "CONVERT(DATETIME, '" & Format(dateUserDefined14.Value, "yyyy-MM-dd") & " 00:00:00', 102)", "NULL") & ", " &
+                     If(dateUserDefined15.HasValue, "CONVERT(DATETIME, '" & Format(dateUserDefined15.Value, "yyyy-MM-dd") & " 00:00:00', 102)", "NULL") & ", " &
                      "" & intTypeID & ", @AssetNo, 0, " & intMaintained & ", CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', 102), 0, CONVERT(DATETIME, '" & Format(dateNextMaintenance, "yyyy-MM-dd") & " 00:00:00', 102), 0)"
 
             ' This overload works on the caller's connection, which must already be open; it
@@ -675,6 +678,7 @@ Partial Public Class clsDatabaseFunctions
             Using SqlCmd As New SqlCommand(SQLInsert, SQLConnection)
                 SqlCmd.ExecuteNonQuery()
             End Using
+            Return True
 
         Catch ex As Exception
             LogError("Error " & ex.Message)
