@@ -43,6 +43,7 @@ Partial Public Class clsDatabaseFunctions
             blnOk = True
         Catch ex As Exception
             blnOk = False
+            cnn.Close()
             Throw
         End Try
 
@@ -82,6 +83,8 @@ Partial Public Class clsDatabaseFunctions
             cnn.Close()
             cnn.Dispose()
         Catch oExcept As SqlException
+            If resultsReader IsNot Nothing Then resultsReader.Close()
+            If cnn IsNot Nothing Then cnn.Dispose()
             MessageBox.Show("Error CheckInventoryQty :" & oExcept.Message)
         End Try
 
@@ -645,13 +648,13 @@ Partial Public Class clsDatabaseFunctions
                 ' transaction. If the insert then fails, the asset is left with no current
                 ' transaction.
                 Call nonquerySQL("UPDATE eaTransaction SET TransactionIsCurrent = 0 WHERE (TransactionIsCurrent = 1) AND (AssetID = " & intAssetID & ")")
-                lngTransactionID = clseaTransaction.Insert(Now, intLocationToID, intLocationFromID, intAssetID,
+                lngTransactionID = clseaTransaction.Insert(dateTransactionDate, intLocationToID, intLocationFromID, intAssetID,
                                                            intUserID, intReasonID, strComments, intTypeID, strPO, strInvoice,
-                                                           intAssignedTo, 0, strAssignedType, intContactID, True, Nothing, Nothing)
+                                                           intAssignedTo, intCost, strAssignedType, intContactID, True, Nothing, Nothing)
             Else
-                lngTransactionID = clseaTransaction.Insert(Now, intLocationToID, intLocationFromID, intAssetID,
+                lngTransactionID = clseaTransaction.Insert(dateTransactionDate, intLocationToID, intLocationFromID, intAssetID,
                                                            intUserID, intReasonID, strComments, intTypeID, strPO, strInvoice,
-                                                           intAssignedTo, 0, strAssignedType, intContactID, False, Nothing, Nothing)
+                                                           intAssignedTo, intCost, strAssignedType, intContactID, False, Nothing, Nothing)
             End If
 
 
@@ -660,14 +663,14 @@ Partial Public Class clsDatabaseFunctions
             ' flag is still cleared through nonquerySQL.
             If intTypeID = FindTransactionTypeID(3) Then
                 Call nonquerySQL("UPDATE eaTransaction SET TransactionIsCurrent = 0 WHERE (TransactionIsCurrent = 1) AND (AssetID = " & intAssetID & ")")
-                lngTransactionID = clseaTransaction.Insert(SqlConnection, Now, intLocationToID, intLocationFromID, intAssetID,
+                lngTransactionID = clseaTransaction.Insert(SqlConnection, dateTransactionDate, intLocationToID, intLocationFromID, intAssetID,
                                                            intUserID, intReasonID, strComments, intTypeID, strPO, strInvoice,
-                                                           intAssignedTo, 0, strAssignedType, intContactID, True, Nothing, Nothing)
+                                                           intAssignedTo, intCost, strAssignedType, intContactID, True, Nothing, Nothing)
 
             Else
-                lngTransactionID = clseaTransaction.Insert(SqlConnection, Now, intLocationToID, intLocationFromID, intAssetID,
+                lngTransactionID = clseaTransaction.Insert(SqlConnection, dateTransactionDate, intLocationToID, intLocationFromID, intAssetID,
                                                            intUserID, intReasonID, strComments, intTypeID, strPO, strInvoice,
-                                                           intAssignedTo, 0, strAssignedType, intContactID, False, Nothing, Nothing)
+                                                           intAssignedTo, intCost, strAssignedType, intContactID, False, Nothing, Nothing)
             End If
 
         End If
@@ -707,6 +710,7 @@ Partial Public Class clsDatabaseFunctions
                                     New SqlClient.SqlParameter("@TransactionAssignedType", strAssignedType),
                                     New SqlClient.SqlParameter("@TransactionComments", strComments)
                                     })
+        Return True
     End Function
 
     Public Shared Function CheckedOutCheckOverDue() As Long
