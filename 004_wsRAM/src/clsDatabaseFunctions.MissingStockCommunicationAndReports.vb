@@ -551,6 +551,7 @@ Partial Public Class clsDatabaseFunctions
 
         Catch ex As Exception
             ' Failure returns Nothing.
+            LogError("ReportAuditBySiteAndLocation " & ex.Message)
             Return Nothing
 
         End Try
