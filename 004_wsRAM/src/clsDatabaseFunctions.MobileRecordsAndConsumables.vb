@@ -104,6 +104,7 @@ Partial Public Class clsDatabaseFunctions
                     Command.Parameters.AddWithValue("@Site", If(strSite, String.Empty))
                     Command.Parameters.AddWithValue("@Location", If(strLocation, String.Empty))
                     Command.ExecuteNonQuery()
+                    blnInsertSuccess = True
                 End Using
             End Using
         Catch ex As Exception
@@ -493,8 +494,9 @@ Partial Public Class clsDatabaseFunctions
             End If
 
         Catch ex As Exception
-            ' If any lookup throws, the error is logged and the result stays True.
+            ' If any lookup throws, the error is logged and writing is not allowed.
             LogError("MobileCheckOkayToWrite " & ex.Message)
+            blnOkayToWrite = False
         End Try
         Return blnOkayToWrite
 
@@ -812,8 +814,8 @@ Partial Public Class clsDatabaseFunctions
         ' without any date arithmetic.
         If intNumberOfDays > -1 Then
             'Calculate assets overdue date
-            dtCheckoutDueDate = Format(dtDate.AddDays(intNumberOfDays), "dd/MM/yyyy 02:00:00")
-            dtObjDayCount = CDate(Format(Now, "dd/MM/yyyy 02:00:00")) - dtCheckoutDueDate
+            dtCheckoutDueDate = dtDate.AddDays(intNumberOfDays).Date.AddHours(2)
+            dtObjDayCount = Now.Date.AddHours(2) - dtCheckoutDueDate
 
             'Check if assets overdue
             If dtObjDayCount.Days <= 0 Then
