@@ -46,8 +46,8 @@ Partial Public Class clsDatabaseFunctions
             ' counts whole calendar days whatever the times were. For example, a check-out on 10
             ' March with a length of 7 gives a limit of 17 March 02:00. Run on 15 March, Days is
             ' -2 and the function returns True; run on 18 March, Days is 1 and it returns False.
-            dtCheckOutLimit = CDate(Format(dtDate.AddDays(intDays), "dd/MM/yyyy 02:00:00"))
-            objTimespan = CDate(Format(Now, "dd/MM/yyyy 02:00:00")) - dtCheckOutLimit
+            dtCheckOutLimit = dtDate.AddDays(intDays).Date.AddHours(2)
+            objTimespan = Now.Date.AddHours(2) - dtCheckOutLimit
             If objTimespan.Days <= 0 Then
                 blnOverLimit = True
             End If
@@ -307,7 +307,7 @@ Partial Public Class clsDatabaseFunctions
             LogError("InventoryInsert " & ex.Message)
             Return False
         End Try
-        Return lngInventoryID
+        Return True
     End Function
 
     ''' <summary>
@@ -325,7 +325,7 @@ Partial Public Class clsDatabaseFunctions
             LogError("InventoryInsert " & ex.Message)
             Return False
         End Try
-        Return lngInventoryID
+        Return True
     End Function
 
     Public Shared Function InventoryDelete(ByVal intInventoryID As Integer) As Boolean
@@ -337,7 +337,7 @@ Partial Public Class clsDatabaseFunctions
             LogError("InventoryDelete " & ex.Message)
             Return False
         End Try
-        Return lngInventoryID
+        Return True
     End Function
 
     Public Shared Function InventoryUpdate(ByVal lngInventoryID As Long, ByVal intMinStockQty As Integer, ByVal intMaxStockQty As Integer, ByVal intReorderStockQty As Integer, ByVal intPackedQty As Integer, ByVal intInStockQty As Integer, ByVal strUnit As String, ByVal dblCost As Double) As Boolean
@@ -351,7 +351,7 @@ Partial Public Class clsDatabaseFunctions
             LogError("InventoryUpdate " & ex.Message)
             Return False
         End Try
-        Return intRowsAffected
+        Return True
     End Function
 
     Public Shared Function InventoryUpdateQuantity(ByVal lngInventoryID As Long, ByVal intQty As Integer, Optional ByVal blnIsIncrement As Boolean = True) As Boolean
@@ -362,28 +362,19 @@ Partial Public Class clsDatabaseFunctions
             ' When blnIsIncrement is False, intQty is the new absolute stock figure rather than a
             ' change. A negative intQty with increment on lowers the stock.
             If blnIsIncrement = True Then
-                strSQL = "SELECT InventoryInStockQty FROM iInventory WHERE(InventoryID = " & lngInventoryID & ")"
-                Dim dsSearch As DataSet = SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, strSQL, Nothing)
-                If dsSearch.Tables(0).Rows.Count > 0 Then
-                    intTotalQty = dsSearch.Tables(0).Rows(0).Item("InventoryInStockQty") + intQty
-                Else
-                    ' No matching row means the UPDATE below touches nothing either, so this value
-                    ' is never stored.
-                    intTotalQty = intQty
-                End If
+                ' The increment is applied in the database to the stored figure, so a change
+                ' written by another user in the meantime is kept.
+                strSQL = "UPDATE iInventory SET InventoryInStockQty = InventoryInStockQty + @Qty WHERE (InventoryID = @InventoryID)"
             Else
                 intTotalQty = intQty
+                strSQL = "UPDATE iInventory SET InventoryInStockQty = " & intTotalQty & " WHERE (InventoryID = " & lngInventoryID & ")"
             End If
-
-            ' This write sets an absolute value computed above, so the stored figure is the value
-            ' read earlier plus intQty.
-            strSQL = "UPDATE iInventory SET InventoryInStockQty = " & intTotalQty & " WHERE (InventoryID = " & lngInventoryID & ")"
-            SQLHelper.ExecuteNonQuery(gConnectionString, CommandType.Text, strSQL)
+            SQLHelper.ExecuteNonQuery(gConnectionString, CommandType.Text, strSQL, {New SqlParameter("@Qty", intQty), New SqlParameter("@InventoryID", lngInventoryID)})
         Catch ex As Exception
             LogError("InventoryUpdate " & ex.Message)
             Return False
         End Try
-        Return intRowsAffected
+        Return True
     End Function
 
 
@@ -392,38 +383,20 @@ Partial Public Class clsDatabaseFunctions
     ''' </summary>
     Public Shared Function InventoryUpdateQuantity(ByVal SQLConnection As SqlConnection, ByVal lngInventoryID As Long, ByVal intQty As Integer, Optional ByVal blnIsIncrement As Boolean = True) As Boolean
         Dim intRowsAffected As Long
-        ' Starts as intQty, so an increment on a missing row, or a plain set, writes intQty
-        ' unchanged. For example, a stock of 12 with intQty 5 writes 17 when incrementing and 5
-        ' when not.
+        ' For example, a stock of 12 with intQty 5 becomes 17 when incrementing and 5 when not.
         Dim intTotalQty As Integer = intQty
         Dim strSQL As String
         Try
             If blnIsIncrement = True Then
-                strSQL = "SELECT InventoryInStockQty FROM iInventory WHERE(InventoryID = @InventoryID)"
-
-                Dim sqlcmd As New SqlCommand(strSQL, SQLConnection)
-
-                sqlcmd.Parameters.AddWithValue("@InventoryID", lngInventoryID)
-
-                Dim sqldatareader As SqlDataReader = sqlcmd.ExecuteReader
-
-                While sqldatareader.Read
-                    intTotalQty = sqldatareader.Item(0) + intQty
-                End While
-
-
-                ' The reader is closed before the UPDATE runs on the same connection, because a
-                ' connection carries only one open reader unless multiple active result sets are
-                ' enabled.
-                sqldatareader.Close()
-
+                strSQL = "UPDATE iInventory SET InventoryInStockQty = InventoryInStockQty + @Qty WHERE (InventoryID = @InventoryID)"
+            Else
+                strSQL = "UPDATE iInventory SET InventoryInStockQty = " & intTotalQty & " WHERE (InventoryID = @InventoryID)"
             End If
-
-            strSQL = "UPDATE iInventory SET InventoryInStockQty = " & intTotalQty & " WHERE (InventoryID = @InventoryID)"
 
             Using sqlcmd As New SqlCommand(strSQL, SQLConnection)
                 sqlcmd.Parameters.AddWithValue("@InventoryID", lngInventoryID)
-                sqlcmd.ExecuteNonQuery()
+                sqlcmd.Parameters.AddWithValue("@Qty", intQty)
+                intRowsAffected = sqlcmd.ExecuteNonQuery()
             End Using
 
         Catch ex As Exception
