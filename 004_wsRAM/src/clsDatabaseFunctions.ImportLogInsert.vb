@@ -36,9 +36,10 @@ Partial Public Class clsDatabaseFunctions
         Catch ex As Exception
             lngReturnCode = False
             Throw
+        Finally
+            'Remember to close the connection
+            sqlConn.Close()
         End Try
-        'Remember to close the connection
-        sqlConn.Close()
 
         ' CInt(True) is -1 in Visual Basic, so success returns -1.
         Return CInt(lngReturnCode)
