@@ -3884,7 +3884,7 @@ Friend NotInheritable Class clsDiscrepancyStatus
                     ' expression parser converts that back when the column is Boolean.
                     strQuery.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then
-                    strQuery.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    strQuery.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' The invariant number format keeps '.' as the decimal separator whatever the
                     ' user's culture, so 2.5 is written "X = 2.5", never "X = 2,5". Numeric
@@ -3948,7 +3948,7 @@ Friend NotInheritable Class clsDiscrepancyStatus
                 ElseIf TypeOf spParam.Value Is Boolean Then
                     strQuery.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then
-                    strQuery.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    strQuery.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     strQuery.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                 Else
@@ -3963,7 +3963,7 @@ Friend NotInheritable Class clsDiscrepancyStatus
 
             ' A new table is built on every call, so when nothing matches the caller gets an empty
             ' table, never Nothing.
-            dtFilter = New DataTable()
+            dtFilter = dtTable.Clone()
             drFilter = dtTable.Select(String.Join(" AND ", strQuery.ToArray))
 
             If Not drFilter Is Nothing Then
