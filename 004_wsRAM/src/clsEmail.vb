@@ -140,8 +140,8 @@ Public Class clsEmail
     Private m_strEmailBody As String
 
     ''' <summary>
-    ''' Send disposes the content streams of these attachments after a successful send, so they
-    ''' cannot be sent again.
+    ''' Send disposes these attachments after each send, successful or not, so they cannot be
+    ''' sent again.
     ''' </summary>
     Private m_lstAttachments As New List(Of Attachment)
 
@@ -315,11 +315,14 @@ Public Class clsEmail
     ''' <returns>Bool - Send Successful</returns>
     Public Function Send() As Boolean
 
+        Dim msgMessage As MailMessage = Nothing
+        Dim smtpServer As SmtpClient = Nothing
+
         Try
 
             'Create a new Email Message Object
-            Dim msgMessage As New MailMessage
-            Dim smtpServer As New SmtpClient(m_strEmailServer, m_intEmailServerPort)
+            msgMessage = New MailMessage
+            smtpServer = New SmtpClient(m_strEmailServer, m_intEmailServerPort)
 
             'Set Message properties
             msgMessage.From = New MailAddress(m_strEmailFrom)
@@ -348,18 +351,20 @@ Public Class clsEmail
             System.Net.ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf CertCallback)
 
             smtpServer.Send(msgMessage)
-            ' Disposing the streams releases the file handles so the attached files can be moved
-            ' or deleted. This is only reached when the send succeeds.
-            For Each objAttachment In msgMessage.Attachments
-                objAttachment.ContentStream.Dispose()
-            Next
-            msgMessage.Attachments.Dispose()
 
         Catch ex As Exception
             ' Every failure is reported here and returned as False, including a missing From
             ' address or an unreachable server. Nothing is thrown to the caller.
             MessageBox.Show("Sending Email - " & ex.Message)
             Return False
+        Finally
+            ' Disposing the attachments releases the file handles so the attached files can be
+            ' moved or deleted, whether or not the send succeeded.
+            For Each objAttachment In m_lstAttachments
+                objAttachment.Dispose()
+            Next
+            If msgMessage IsNot Nothing Then msgMessage.Dispose()
+            If smtpServer IsNot Nothing Then smtpServer.Dispose()
         End Try
 
         Return True
