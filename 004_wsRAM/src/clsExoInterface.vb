@@ -49,12 +49,12 @@ Public Class clsExoInterface
                 If strDirection = "IN" Then
                     strSourceLocCode = "WIP"
                     strTargetLocCode = ApplicationVariables.g_strDefaultSite
-                    intJobNumber = GetJobNumberFromCode(FusionCon, strJobNumber)
 
                     If String.IsNullOrEmpty(strJobNumber) Then
                         strJobNumber = "??"
                         clsxConfigurations.Insert("ExoDefaultRestockingJobNumber", strJobNumber, "Exo default restocking Job Number")
                     End If
+                    intJobNumber = GetJobNumberFromCode(FusionCon, strJobNumber)
 
                     ' The quantity is negated for this direction. With decQty = 5, MoveStock
                     ' receives -5, so JOB_TRANSACTIONS records -5 and STOCK_TRANS records +5 from
@@ -73,6 +73,7 @@ Public Class clsExoInterface
 
 
             Catch ex As Exception
+                Throw
             Finally
                 FusionCon.Close()
                 FusionCon.Dispose()
@@ -364,10 +365,11 @@ Public Class clsExoInterface
                 objCommand.ExecuteNonQuery()
             End Using
 
-            strSQL = "UPDATE [STOCKTAKE_TOTALS] SET [COUNTQTY] = [COUNTQTY] + @Quantity WHERE [STOCKCODE] = @StockCode;"
+            strSQL = "UPDATE [STOCKTAKE_TOTALS] SET [COUNTQTY] = [COUNTQTY] + @Quantity WHERE [STOCKCODE] = @StockCode AND [LOCATION] = @LocationID;"
             Using Command As New SqlCommand(strSQL, scConnection, Transaction)
                 Command.Parameters.Add("@StockCode", SqlDbType.VarChar)
                 Command.Parameters.Add("@Quantity", SqlDbType.Int)
+                Command.Parameters.Add("@LocationID", SqlDbType.Int).Value = intLocationID
                 For Each dtrRow As DataRow In dtItems.Rows
                     Command.Parameters("@StockCode").Value = dtrRow("StockCode")
                     Command.Parameters("@Quantity").Value = dtrRow("Quantity")
@@ -389,13 +391,13 @@ Public Class clsExoInterface
             Dim strSQL As String
 
             ' Get stock information
-            strSQL = "SELECT [DESCRIPTION], [AVECOST] FROM [STOCK_ITEMS] WHERE [STOCKCODE] LIKE @StockCode"
+            strSQL = "SELECT [DESCRIPTION], [AVECOST] FROM [STOCK_ITEMS] WHERE [STOCKCODE] = @StockCode"
             Dim strStockDescription As String
             Dim decStockAveCost As Decimal
             Using Command As New SqlCommand(strSQL, scConnection, Transaction)
-                ' Matching is a contains match on the stock code. The first row returned supplies
+                ' Matching is an exact match on the stock code. The first row returned supplies
                 ' both the description and the average cost.
-                Command.Parameters.Add("@StockCode", SqlDbType.NVarChar).Value = "%" & strStockCode & "%"
+                Command.Parameters.Add("@StockCode", SqlDbType.NVarChar).Value = strStockCode
                 Using Table As New DataTable
                     Using Adapter As New SqlDataAdapter(Command)
                         Adapter.Fill(Table)
