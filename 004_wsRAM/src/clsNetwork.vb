@@ -57,7 +57,9 @@ Public Class clsNetwork
         strColName.ColumnName = "IP Address"
         xTable.Columns.Add(strColName)
 
-        strCurrentHost = System.Net.Dns.GetHostAddresses(strServerName)(0).ToString
+        Dim ipHost As IPAddress = Array.Find(System.Net.Dns.GetHostAddresses(strServerName), Function(a As IPAddress) a.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork)
+        If ipHost Is Nothing Then Return Nothing
+        strCurrentHost = ipHost.ToString
         aHosts = Split(strCurrentHost, ".")
 
 
