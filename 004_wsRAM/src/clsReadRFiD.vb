@@ -18,6 +18,7 @@ Public Class clsReadRFiD
     Dim strParity As String = Settings.RFiDParity
     Dim blnRead As Boolean
     Dim strData As String
+    Private ReadOnly objDataLock As New Object
     Public strRFiDData As String
 
     Public Sub New()
@@ -78,10 +79,14 @@ Public Class clsReadRFiD
             For t As Integer = 0 To commPort.BytesToRead - 1
                 'read a byte from the port
                 b = commPort.ReadChar
-                strData &= Chr(b)
+                SyncLock objDataLock
+                    strData &= Chr(b)
+                End SyncLock
             Next
         End If
-        Return strData
+        SyncLock objDataLock
+            Return strData
+        End SyncLock
     End Function
 
     Public Function MonitorSerialPort() As String
@@ -97,11 +102,14 @@ Public Class clsReadRFiD
 
     Public Function MonitorSerialPortRFiD() As String
         Dim iDelay As Integer = 500
+        strRFiDData = ""
         Try
             If ConnectSerialPort() Then
                 blnRead = True '- used to make sure that we only send one key-press command
                 Do
-                    strData = ""
+                    SyncLock objDataLock
+                        strData = ""
+                    End SyncLock
                     If blnRead Then
                         Application.DoEvents()
                         commPort.Write("@ru" & vbCr)
@@ -110,17 +118,19 @@ Public Class clsReadRFiD
 
                     System.Threading.Thread.Sleep(iDelay)
                     Application.DoEvents()
-                    If Not (String.IsNullOrEmpty(strData)) Then
-                        strData = Trim(strData)
-                        If strData.Length < 7 Then
-                            blnRead = True
+                    SyncLock objDataLock
+                        If Not (String.IsNullOrEmpty(strData)) Then
+                            strData = Trim(strData)
+                            If strData.Length < 7 Then
+                                blnRead = True
+                            Else
+                                strRFiDData = Mid(strData, 3)
+                                Exit Do
+                            End If
                         Else
-                            strRFiDData = Mid(strData, 3)
-                            Exit Do
+                            blnRead = True
                         End If
-                    Else
-                        blnRead = True
-                    End If
+                    End SyncLock
                 Loop
             End If
         Catch ex As Exception
