@@ -12,6 +12,7 @@ Public Class clsReadRFiDbck
     Private strParity As String
     Private blnRead As Boolean
     Private strData As String
+    Private ReadOnly objDataLock As New Object
     Public strRFiDData As String
 
     Public Event DataReceived(strData As String)
@@ -72,6 +73,7 @@ Public Class clsReadRFiDbck
                 Return True
             End If
         Catch ex As Exception
+            MessageBox.Show("ConnectSerialPort- " + ex.Message)
             Return False
         End Try
     End Function
@@ -80,12 +82,14 @@ Public Class clsReadRFiDbck
 
         Dim bytData As Integer
 
-        If commPort.BytesToRead > 0 Then
-            For i = 0 To commPort.BytesToRead - 1
-                bytData = commPort.ReadChar
-                strData &= Chr(bytData)
-            Next
-        End If
+        SyncLock objDataLock
+            If commPort.BytesToRead > 0 Then
+                For i = 0 To commPort.BytesToRead - 1
+                    bytData = commPort.ReadChar
+                    strData &= Chr(bytData)
+                Next
+            End If
+        End SyncLock
     End Sub
 
     Public Function MonitorSerialPort() As String
@@ -97,7 +101,9 @@ Public Class clsReadRFiDbck
                 blnRead = True
 
                 Do While True
-                    strData = ""
+                    SyncLock objDataLock
+                        strData = ""
+                    End SyncLock
 
                     If blnRead = True Then
                         Application.DoEvents()
@@ -108,19 +114,23 @@ Public Class clsReadRFiDbck
                     Thread.Sleep(intDelayTime)
                     Application.DoEvents()
 
-                    If String.IsNullOrEmpty(strData) = False Then
-                        strData = Trim(strData)
+                    SyncLock objDataLock
+                        If String.IsNullOrEmpty(strData) = False Then
+                            strData = Trim(strData)
 
-                        If strData.Length < 7 Then
-                            blnRead = True
+                            If strData.Length < 7 Then
+                                blnRead = True
+                            Else
+                                strRFiDData = Mid(strData, 3)
+                                Exit Do
+                            End If
                         Else
-                            strRFiDData = Mid(strData, 3)
-                            Exit Do
+                            blnRead = True
                         End If
-                    Else
-                        blnRead = True
-                    End If
+                    End SyncLock
                 Loop
+            Else
+                strRFiDData = ""
             End If
         Catch ex As Exception
             MessageBox.Show("MonitorSerialPort- " + ex.Message)
