@@ -74,9 +74,9 @@ Public Class clsScannerSerialPort
                 End Select
 
                 commPort.Open()
-
-                Return True
             End If
+
+            Return True
         Catch ex As Exception
             Return False
         End Try
@@ -84,7 +84,11 @@ Public Class clsScannerSerialPort
 
     Private Sub commPort_DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles commPort.DataReceived
         If commPort.BytesToRead > 0 Then
-            strReceivedData = commPort.ReadLine()
+            Try
+                strReceivedData = commPort.ReadLine()
+            Catch ex As TimeoutException
+                Return
+            End Try
             strReceivedData = System.Text.RegularExpressions.Regex.Replace(Trim(strReceivedData), "[\x01-\x1F]", "")
 
             MonitorSerialPort()
