@@ -99,12 +99,13 @@ Public Class clsSecurity
             encryptedData = RSA.Encrypt(dataToEncrypt, False)
 
             Dim strEncrypted As String
-            strEncrypted = ByteConverter.GetString(encryptedData)
+            strEncrypted = Convert.ToBase64String(encryptedData)
+            Return strEncrypted
         Catch ex As Exception
             LogError("clsSecurity:RSAEncrypt" & vbCrLf & "Exception Number: " & Err.Number.ToString & vbCrLf & "Exception Information :" & ex.ToString)
         End Try
 
-        Return strData
+        Return ""
     End Function
 
     Public Function RSADecrypt(ByVal strData As String) As String
