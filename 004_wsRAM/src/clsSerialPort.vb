@@ -12,6 +12,7 @@ Public Class clsSerialPort
     Private strParity As String
     Private blnRead As Boolean
     Private strData As String
+    Private ReadOnly objDataLock As New Object
 
     Public Event DataRecieved(ByRef strData As String)
 
@@ -30,12 +31,18 @@ Public Class clsSerialPort
         commPort.ReadTimeout = 500
         commPort.WriteTimeout = 500
 
-        ConnectSerialPort()
+        tPollPort.IsBackground = True
 
-        tPollPort.Start()
+        If ConnectSerialPort() Then
+            tPollPort.Start()
+        End If
     End Sub
 
     Public Sub StartPoll()
+        If tPollPort.IsAlive AndAlso (tPollPort.ThreadState And ThreadState.AbortRequested) = 0 Then Return
+        If Not commPort.IsOpen AndAlso Not ConnectSerialPort() Then Return
+        tPollPort = New Thread(AddressOf MonitorSerialPort)
+        tPollPort.IsBackground = True
         tPollPort.Start()
     End Sub
 
@@ -48,7 +55,9 @@ Public Class clsSerialPort
         blnRead = True
 
         Do While True
-            strData = ""
+            SyncLock objDataLock
+                strData = ""
+            End SyncLock
 
             If blnRead = True Then
                 Application.DoEvents()
@@ -59,7 +68,9 @@ Public Class clsSerialPort
             Thread.Sleep(500)
 
             If String.IsNullOrEmpty(strData) = False Then
-                strData = Trim(strData)
+                SyncLock objDataLock
+                    strData = Trim(strData)
+                End SyncLock
 
                 If strData.Length < 4 Then
                     blnRead = True
@@ -81,12 +92,15 @@ Public Class clsSerialPort
         If commPort.BytesToRead > 0 Then
             For i = 0 To commPort.BytesToRead - 1
                 bytData = commPort.ReadChar
-                strData &= Chr(bytData)
+                SyncLock objDataLock
+                    strData &= Chr(bytData)
+                End SyncLock
             Next
         End If
     End Sub
 
     Public Sub Dispose()
+        tPollPort.Abort()
         commPort.Close()
         commPort.Dispose()
     End Sub
