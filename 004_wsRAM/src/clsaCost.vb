@@ -3248,7 +3248,7 @@ Friend NotInheritable Class clsaCost
                 ElseIf TypeOf spParam.Value Is Date Then
                     ' Invariant culture keeps the text independent of the user's regional
                     ' settings.
-                    lstWhereFields.Add(String.Format(Global.System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    lstWhereFields.Add(String.Format(Global.System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Numbers are written with the invariant culture, so 12.5 stays "12.5" and
                     ' never becomes "12,5" under a comma-decimal culture.
@@ -3283,11 +3283,11 @@ Friend NotInheritable Class clsaCost
     ''' <param name="aspParams">Array of SqlParameter values containing the information to be used to filter records from the table.</param>
     Friend Shared Function LookupDataTableFromTable(ByVal dtTable As DataTable, ByVal ParamArray aspParams As SqlParameter()) As DataTable
         ' Same filter rules as LookupDataRowFromTable. Every matching row is passed to ImportRow
-        ' on a new DataTable.
+        ' on an empty copy of dtTable.
         Dim lstWhereFields As New List(Of String)
 
         Try
-            LookupDataTableFromTable = New DataTable
+            LookupDataTableFromTable = dtTable.Clone()
 
             ' Construct the criteria to filter the records from the table
             For Each spParam As SqlParameter In aspParams
@@ -3300,7 +3300,7 @@ Friend NotInheritable Class clsaCost
                 ElseIf TypeOf spParam.Value Is Boolean Then
                     lstWhereFields.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
                 ElseIf TypeOf spParam.Value Is Date Then
-                    lstWhereFields.Add(String.Format(Global.System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    lstWhereFields.Add(String.Format(Global.System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     lstWhereFields.Add(String.Format(Global.System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                 Else
@@ -3488,19 +3488,22 @@ Friend NotInheritable Class clsaCost
         cmd.Parameters.AddWithValue("@CostID", guidCostID).Value = guidCostID
 
         dr = cmd.ExecuteReader
-        ' If several rows came back, the values from the last one read win. If none came back, all
-        ' three stay 0, so the comparison below finds them equal and nothing changes.
-        Do While dr.Read
-            ' A NULL location or asset ID cannot be converted to Long, and the call fails at that
-            ' point.
-            lngLocationID = dr.Item("LocationID")
-            lngCurrentLocationID = dr.Item("CurrentLocationID")
-            lngAssetID = dr.Item("AssetID")
-        Loop
-        ' The reader has to be closed before the same connection runs another command. SqlClient
-        ' allows only one open reader per connection unless multiple active result sets are
-        ' enabled in the connection string.
-        dr.Close()
+        Try
+            ' If several rows came back, the values from the last one read win. If none came back, all
+            ' three stay 0, so the comparison below finds them equal and nothing changes.
+            Do While dr.Read
+                ' A NULL location or asset ID cannot be converted to Long, and the call fails at that
+                ' point.
+                lngLocationID = dr.Item("LocationID")
+                lngCurrentLocationID = dr.Item("CurrentLocationID")
+                lngAssetID = dr.Item("AssetID")
+            Loop
+        Finally
+            ' The reader has to be closed before the same connection runs another command. SqlClient
+            ' allows only one open reader per connection unless multiple active result sets are
+            ' enabled in the connection string.
+            dr.Close()
+        End Try
 
         ' A change of location is the only trigger. If the asset is still where the cost record
         ' says, the hire stays open.
@@ -3526,6 +3529,7 @@ Friend NotInheritable Class clsaCost
                     cmdUpdate.Parameters.AddWithValue("@AssetID", lngAssetID)
                     cmdUpdate.ExecuteNonQuery()
                 End Using
+                UpdateLocation = True
             End If
         End If
     End Function
