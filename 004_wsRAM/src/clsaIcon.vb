@@ -5915,7 +5915,7 @@ Friend NotInheritable Class clsaIcon
                     ' so a Boolean always takes this branch.
                     aWhere.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spParam.Value)) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then
-                    aWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    aWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Numbers are formatted with the invariant culture, so the decimal separator
                     ' is always a period. On a machine whose culture uses a comma, 2.5 is still
@@ -5975,7 +5975,7 @@ Friend NotInheritable Class clsaIcon
         Dim drSelect() As DataRow
         Dim dtData As DataTable
         Try
-            dtData = New DataTable
+            dtData = dtTable.Clone()
 
             ' Terms are built by the same rules as in LookupDataRowFromTable. Strings are quoted
             ' with doubled single quotes, Booleans are written as quoted 'True' or 'False', and
@@ -5998,7 +5998,7 @@ Friend NotInheritable Class clsaIcon
                 ElseIf TypeOf spParam.Value Is Boolean Then
                     aWhere.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spParam.Value)) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then
-                    aWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    aWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Numbers go through invariant formatting, so the filter text is the same
                     ' whatever culture the program runs under; 0.5 is always written "0.5".
