@@ -3531,7 +3531,7 @@ Friend NotInheritable Class clsaImportLinkField
 				ElseIf TypeOf (spParam.Value) Is Boolean Then
 					astrWhereStatements.Add(spParam.ParameterName.Substring(1) & " = '" & CType(CType(spParam.Value, Boolean), String) & "'")
 				ElseIf TypeOf (spParam.Value) Is DateTime Then
-					astrWhereStatements.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+					astrWhereStatements.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
 				ElseIf IsNumeric(spParam.Value) Then
 					astrWhereStatements.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
 				Else
@@ -3583,7 +3583,7 @@ Friend NotInheritable Class clsaImportLinkField
 			' The result table is created before any filtering. On every path that does not throw,
 			' the Return after the Try therefore has a table, and when nothing matches that table
 			' has no rows.
-			dtResults = New DataTable()
+			dtResults = dtTable.Clone()
 
 			' The filter is built by the same rules as LookupDataRowFromTable: quoted strings with
 			' doubled quotes, 'True' or 'False' for booleans, invariant culture for dates and
@@ -3598,7 +3598,7 @@ Friend NotInheritable Class clsaImportLinkField
 				ElseIf TypeOf (spParam.Value) Is Boolean Then
 					astrWhereStatements.Add(spParam.ParameterName.Substring(1) & " = '" & CType(CType(spParam.Value, Boolean), String) & "'")
 				ElseIf TypeOf (spParam.Value) Is DateTime Then
-					astrWhereStatements.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+					astrWhereStatements.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
 				ElseIf IsNumeric(spParam.Value) Then
 					astrWhereStatements.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
 				Else
