@@ -7,11 +7,11 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     ''' <summary>
     ''' Rejects any ORDER BY text that is not a comma-separated list of known columns, each
     ''' optionally followed by ASC or DESC, because callers append the text verbatim to the SQL. A
-    ''' Nothing value returns without a check. An empty string or a trailing comma yields a term
+    ''' Nothing value throws. An empty string or a trailing comma yields a term
     ''' with no tokens and throws.
     ''' </summary>
     Private Shared Sub ValidateOrderBy(ByVal strOrderBy As String)
-        If strOrderBy Is Nothing Then Return
+        If strOrderBy Is Nothing Then Throw New ApplicationException("Invalid sort expression.")
         For Each strTerm As String In strOrderBy.Split(","c)
             ' Any whitespace, including tabs and line breaks, separates tokens. For example,
             ' "MaintenanceAdditionalFleetNo DESC" split across a line break is still two tokens.
