@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmSQLCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -459,7 +459,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
                 ElseIf TypeOf spParam.Value Is DateTime Then
                     ' The invariant culture keeps the filter text independent of the machine's
                     ' regional settings.
-                    strFilterConditions.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    strFilterConditions.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Formatting with the invariant culture always writes a period as the decimal
                     ' separator. For example, 1.5 stays "1.5" and never becomes "1,5" under a
@@ -523,7 +523,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
                 ElseIf TypeOf spParam.Value Is Boolean Then
                     strFilterConditions.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then
-                    strFilterConditions.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    strFilterConditions.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     strFilterConditions.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                 Else
