@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
 
 Partial Friend NotInheritable Class clsaTemporyAsset
 
@@ -19,6 +20,11 @@ Partial Friend NotInheritable Class clsaTemporyAsset
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
         Next
+        ' Each comma-separated item must be a column name, optionally qualified with periods,
+        ' followed by nothing but an optional ASC or DESC.
+        If Not Regex.IsMatch(strOrderBy, "^\s*(\[[^\[\]]+\]|\w+)(\.(\[[^\[\]]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[^\[\]]+\]|\w+)(\.(\[[^\[\]]+\]|\w+))*(\s+(ASC|DESC))?)*\s*\z", RegexOptions.IgnoreCase) Then
+            Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+        End If
     End Sub
 
     ''' <summary>
