@@ -386,7 +386,7 @@ Partial Friend NotInheritable Class clsaTemporyAsset
         Dim drRow As DataRow
 
         Try
-            dtResult = New DataTable()
+            dtResult = dtTable.Clone()
 
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then
