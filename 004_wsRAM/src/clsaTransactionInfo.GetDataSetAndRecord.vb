@@ -443,6 +443,17 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         Return dsData
     End Function
 
+    '// Columns of aTransactionInfo that a sort expression may name.
+    Private Shared ReadOnly astrSortColumns() As String = {"TransactionInfoID", "TransactionID", _
+        "CustomerID", "TransactionInfoNumber", "TransactionInfoMachine", _
+        "TransactionInfoAirHumidity", "TransactionInfoFilterType", _
+        "TransactionInfoDirtyWetWgt", "TransactionInfoDirtyDriedWgt", _
+        "TransactionInfoDirtyDriedBackPressure", _
+        "TransactionInfoDirtyDriedHumidity", "TransactionInfoCleanDriedWgt", _
+        "TransactionInfoCleanDriedBackPressure", _
+        "TransactionInfoCleanDriedHumidity", "TransactionInfoStartHours", _
+        "TransactionInfoEndHours", "TransactionInfoModel"}
+
     '// Rejects sort expressions that could carry additional SQL.
     Private Shared Function GetSafeOrderBy(ByVal strOrderBy As String) As String
         ' Nothing skips every check and is returned unchanged.
@@ -453,6 +464,18 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                 ' caller as the InnerException of the ApplicationException raised there.
                 Throw New ApplicationException("Invalid sort expression.")
             End If
+            ' Each comma-separated item must be a column of the table, optionally bracketed,
+            ' followed optionally by ASC or DESC.
+            For Each strPart As String In strOrderBy.Split(","c)
+                Dim astrWords() As String = strPart.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+                Dim strColumn As String = If(astrWords.Length > 0, astrWords(0).TrimStart("["c).TrimEnd("]"c), "")
+                If astrWords.Length < 1 OrElse astrWords.Length > 2 OrElse _
+                   Not Array.Exists(astrSortColumns, Function(strName As String) String.Equals(strName, strColumn, StringComparison.OrdinalIgnoreCase)) OrElse _
+                   (astrWords.Length = 2 AndAlso Not astrWords(1).Equals("ASC", StringComparison.OrdinalIgnoreCase) AndAlso _
+                    Not astrWords(1).Equals("DESC", StringComparison.OrdinalIgnoreCase)) Then
+                    Throw New ApplicationException("Invalid sort expression.")
+                End If
+            Next
         End If
         Return strOrderBy
     End Function
