@@ -258,7 +258,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                     ' A Boolean is written as the quoted text 'True' or 'False'.
                     aslstFields.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then
-                    aslstFields.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    aslstFields.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Invariant formatting keeps "." as the decimal separator, so 1.5 is written
                     ' as 1.5 and not as 1,5 under a comma culture.
@@ -308,7 +308,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         Try
             Dim dtResults As DataTable
 
-            dtResults = New DataTable
+            dtResults = dtTable.Clone()
 
             For Each spParam As SqlParameter In aspParams
 
@@ -319,7 +319,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                 ElseIf TypeOf spParam.Value Is Boolean Then
                     aslstFields.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then
-                    aslstFields.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    aslstFields.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     aslstFields.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                 Else
@@ -405,6 +405,8 @@ Partial Friend NotInheritable Class clsaTransactionInfo
             End Using
 
         Catch ex As Exception
+
+            Throw New ApplicationException("clsaTransactionInfo.GetIDbyTransactionID: Error retrieving data from table ""aTransactionInfo"": " & ex.Message, ex)
 
         End Try
 
