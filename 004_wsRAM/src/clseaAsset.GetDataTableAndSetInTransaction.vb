@@ -75,7 +75,7 @@ Partial Friend NotInheritable Class clseaAsset
 			' a bad sort.
 			CheckOrderBy(strOrderBy)
 			' The checked text is appended unchanged, with its brackets, spacing and case.
-			lstrSelect &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then lstrSelect &= " ORDER BY " & strOrderBy
 
 			Using lscCommand As New SqlCommand(lstrSelect, scConnection, stTransaction)
 				' The caller's own SqlParameter objects are added with their types and values, so
@@ -270,7 +270,7 @@ Partial Friend NotInheritable Class clseaAsset
 
 			' Checked after the WHERE clause is built, so filter errors are reported first.
 			CheckOrderBy(strOrderBy)
-			lstrSelect &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then lstrSelect &= " ORDER BY " & strOrderBy
 
 			Using lscCommand As New SqlCommand(lstrSelect, scConnection, stTransaction)
 				lscCommand.Parameters.AddRange(aspParams)
@@ -392,7 +392,8 @@ Partial Friend NotInheritable Class clseaAsset
 			' Checked before the statement is built, because the sort text is appended directly
 			' after the fixed WHERE clause.
 			CheckOrderBy(strOrderBy)
-			lstrSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID], [AssetAdditionalInfo], [MaintenanceID], [AssetUserDefined1], [AssetUserDefined3], [AssetUserDefined2], [AssetUserDefined4], [AssetUserDefined5], [AssetUserDefined6], [AssetUserDefined7], [AssetUserDefined8], [AssetUserDefined9], [AssetUserDefined10], [AssetUserDefined11], [AssetUserDefined12], [AssetUserDefined13], [AssetUserDefined14], [AssetUserDefined15], [AssetTypeID], [AssetNo], [AssetIsDisposed], [AssetPicture], [AssetIsMaintained], [AssetDueBackDate], [AssetIsCheckedOut], [AssetNextMaintenance], [AssetIsConsumable], [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode] FROM [eaAsset] WHERE [AssetID] = @AssetID ORDER BY " & strOrderBy
+			lstrSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID], [AssetAdditionalInfo], [MaintenanceID], [AssetUserDefined1], [AssetUserDefined3], [AssetUserDefined2], [AssetUserDefined4], [AssetUserDefined5], [AssetUserDefined6], [AssetUserDefined7], [AssetUserDefined8], [AssetUserDefined9], [AssetUserDefined10], [AssetUserDefined11], [AssetUserDefined12], [AssetUserDefined13], [AssetUserDefined14], [AssetUserDefined15], [AssetTypeID], [AssetNo], [AssetIsDisposed], [AssetPicture], [AssetIsMaintained], [AssetDueBackDate], [AssetIsCheckedOut], [AssetNextMaintenance], [AssetIsConsumable], [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode] FROM [eaAsset] WHERE [AssetID] = @AssetID"
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then lstrSelect &= " ORDER BY " & strOrderBy
 
 			Using lscCommand As New SqlCommand(lstrSelect, scConnection, stTransaction)
 				lscCommand.Parameters.AddWithValue("@AssetID", lngAssetID)
@@ -502,7 +503,8 @@ Partial Friend NotInheritable Class clseaAsset
 			' Checked before the text is built, since the sort text is appended directly to the
 			' fixed statement.
 			CheckOrderBy(strOrderBy)
-			lstrSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID], [AssetAdditionalInfo], [MaintenanceID], [AssetUserDefined1], [AssetUserDefined3], [AssetUserDefined2], [AssetUserDefined4], [AssetUserDefined5], [AssetUserDefined6], [AssetUserDefined7], [AssetUserDefined8], [AssetUserDefined9], [AssetUserDefined10], [AssetUserDefined11], [AssetUserDefined12], [AssetUserDefined13], [AssetUserDefined14], [AssetUserDefined15], [AssetTypeID], [AssetNo], [AssetIsDisposed], [AssetPicture], [AssetIsMaintained], [AssetDueBackDate], [AssetIsCheckedOut], [AssetNextMaintenance], [AssetIsConsumable], [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode] FROM [eaAsset] ORDER BY " & strOrderBy
+			lstrSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID], [AssetAdditionalInfo], [MaintenanceID], [AssetUserDefined1], [AssetUserDefined3], [AssetUserDefined2], [AssetUserDefined4], [AssetUserDefined5], [AssetUserDefined6], [AssetUserDefined7], [AssetUserDefined8], [AssetUserDefined9], [AssetUserDefined10], [AssetUserDefined11], [AssetUserDefined12], [AssetUserDefined13], [AssetUserDefined14], [AssetUserDefined15], [AssetTypeID], [AssetNo], [AssetIsDisposed], [AssetPicture], [AssetIsMaintained], [AssetDueBackDate], [AssetIsCheckedOut], [AssetNextMaintenance], [AssetIsConsumable], [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode] FROM [eaAsset]"
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then lstrSelect &= " ORDER BY " & strOrderBy
 
 			Using lscCommand As New SqlCommand(lstrSelect, scConnection, stTransaction)
 
@@ -669,7 +671,7 @@ Partial Friend NotInheritable Class clseaAsset
 
 			' Checked after the filters, so a bad filter name is reported before a bad sort.
 			CheckOrderBy(strOrderBy)
-			lstrSelect &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then lstrSelect &= " ORDER BY " & strOrderBy
 
 			Using lscCommand As New SqlCommand(lstrSelect, scConnection, stTransaction)
 				lscCommand.Parameters.AddRange(aspParams)
@@ -854,7 +856,7 @@ Partial Friend NotInheritable Class clseaAsset
 
 			' The sort is checked after the filters, and the text is appended unchanged.
 			CheckOrderBy(strOrderBy)
-			lstrSelect &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then lstrSelect &= " ORDER BY " & strOrderBy
 
 			Using lscCommand As New SqlCommand(lstrSelect, scConnection, stTransaction)
 				lscCommand.Parameters.AddRange(aspParams)
