@@ -328,7 +328,7 @@ Partial Friend NotInheritable Class clseaAsset
 				ElseIf TypeOf spParam.Value Is DateTime Then
 					' Dates and numbers are formatted with the invariant culture, so the filter
 					' text does not depend on the user's regional settings.
-					strWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) + " = {0}", spParam.Value))
+					strWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) + " = #{0}#", spParam.Value))
 				ElseIf IsNumeric(spParam.Value) Then
 					'* 3/7/2011
 					strWhere.Add(String.Format(CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) + " = {0}", spParam.Value))
@@ -387,7 +387,7 @@ Partial Friend NotInheritable Class clseaAsset
 				ElseIf TypeOf spParam.Value Is Boolean Then
 					strWhere.Add(spParam.ParameterName.Substring(1) + " = " & "'" & CBool(spParam.Value) & "'")
 				ElseIf TypeOf spParam.Value Is DateTime Then
-					strWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) + " = {0}", spParam.Value))
+					strWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) + " = #{0}#", spParam.Value))
 				ElseIf IsNumeric(spParam.Value) Then
 					strWhere.Add(String.Format(CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) + " = {0}", spParam.Value))
 				Else
@@ -471,12 +471,13 @@ Partial Friend NotInheritable Class clseaAsset
 
 		Using SQLCommand As New SqlCommand(SQL, SqlConnection)
 			SQLCommand.Parameters.AddWithValue("@AssetNo", strAssetNo)
-			Dim SQLDataReader As SqlDataReader = SQLCommand.ExecuteReader()
-			While SQLDataReader.Read()
-				strValue = SQLDataReader(0)
-				Exit While
-			End While
-			SQLDataReader.Close()
+			Using SQLDataReader As SqlDataReader = SQLCommand.ExecuteReader()
+				While SQLDataReader.Read()
+					strValue = SQLDataReader(0)
+					Exit While
+				End While
+				SQLDataReader.Close()
+			End Using
 		End Using
 
 		Return strValue
@@ -503,14 +504,16 @@ Partial Friend NotInheritable Class clseaAsset
 		' row read wins. 0 means no match.
 		Dim SQL As String = "SELECT LocationID FROM eaAsset WHERE (AssetNo Like @AssetNo)"
 
-		Dim SqlCommand As New SqlCommand(SQL, SqlConnection)
-		SqlCommand.Parameters.AddWithValue("@AssetNo", strAssetNo)
-		Dim SqlDataReader As SqlDataReader = SqlCommand.ExecuteReader()
-		While SqlDataReader.Read()
-			lngValue = SqlDataReader(0)
-			Exit While
-		End While
-		SqlDataReader.Close()
+		Using SqlCommand As New SqlCommand(SQL, SqlConnection)
+			SqlCommand.Parameters.AddWithValue("@AssetNo", strAssetNo)
+			Using SqlDataReader As SqlDataReader = SqlCommand.ExecuteReader()
+				While SqlDataReader.Read()
+					lngValue = SqlDataReader(0)
+					Exit While
+				End While
+				SqlDataReader.Close()
+			End Using
+		End Using
 		Return lngValue
 
 	End Function
@@ -770,13 +773,11 @@ Partial Friend NotInheritable Class clseaAsset
 		'* 2/27/2012
 		Dim strSQL As String
 
-		' Errors are never raised to the caller. A failure before the loop returns Nothing. A
-		' later failure, such as a digit string too large for Integer, returns newno as it stood.
+		' Errors are raised to the caller wrapped in an ApplicationException.
 		Try
 			' The ten patterns match only numbers where the character after the prefix is a digit.
-			' Any % or _ in the prefix acts as a LIKE wildcard. ORDER BY sorts by text, so the
-			' first row is the text-highest number; it is also the numerically highest only while
-			' all the numbers have the same length.
+			' Any % or _ in the prefix acts as a LIKE wildcard. The loop below compares the numbers
+			' themselves, so the text order of ORDER BY does not decide the result.
 			strSQL = "SELECT AssetNo FROM eaAsset WHERE (AssetNo Like @AssetNo0) Or (AssetNo Like @AssetNo1) Or (AssetNo Like @AssetNo2) Or (AssetNo Like @AssetNo3) Or (AssetNo Like @AssetNo4) Or (AssetNo Like @AssetNo5) Or (AssetNo Like @AssetNo6) Or (AssetNo Like @AssetNo7) Or (AssetNo Like @AssetNo8) Or (AssetNo Like @AssetNo9) ORDER BY AssetNo DESC"
 
 			Using dbconn1 As New SqlConnection(gConnectionString)
@@ -798,24 +799,20 @@ Partial Friend NotInheritable Class clseaAsset
 				sdpAdapter.Fill(dsData, "eaAsset")
 				dbconn1.Close()
 			End Using
-			maxno = "1"
 			newno = "0"
-			' Only the first row is ever used. It swaps maxno to "0" and loads that row's digits
-			' into newno, and after that maxno can never exceed newno again. With no rows newno
-			' stays "0" and the result is "001".
+			' Every row is read and newno keeps the highest number found. With no rows newno stays
+			' "0" and the result is "001".
 			For Each dtRow In dsData.Tables(0).Rows
-				If CInt(maxno) > CInt(newno) Then
-					maxno = newno
-					newno = ""
-					' Every digit in the asset number is kept, including digits in the prefix.
-					' Prefix "PC" with top number "PC012" gives 12 + 1 = "013". Prefix "A1" with
-					' "A1005" gives 1005 + 1 = "1006".
-					For Each i In dtRow("AssetNo").ToCharArray()
-						If IsNumeric(i) Then
-							newno = newno & i
-						End If
-					Next
-				End If
+				maxno = ""
+				' Only the digits after the prefix are kept.
+				' Prefix "PC" with top number "PC012" gives 12 + 1 = "013". Prefix "A1" with
+				' "A1005" gives 5 + 1 = "006".
+				For Each i In Mid(CStr(dtRow("AssetNo")), strPrefix.Length + 1).ToCharArray()
+					If IsNumeric(i) Then
+						maxno = maxno & i
+					End If
+				Next
+				If CInt(maxno) > CInt(newno) Then newno = maxno
 			Next
 			newno = CType(CInt(newno) + 1, String)
 			' Results under three digits are left-padded with zeros, so 7 becomes "007". Longer
@@ -824,6 +821,8 @@ Partial Friend NotInheritable Class clseaAsset
 				newno = Right("000" & newno, 3)
 			End If
 		Catch ex As Exception
+			Throw New ApplicationException(
+				"clseaAsset.GetNextAssetNumberByPrefix: Error computing the next asset number: " & ex.Message, ex)
 		End Try
 		Return newno
 
