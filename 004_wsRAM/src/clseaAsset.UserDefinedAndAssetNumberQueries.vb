@@ -620,14 +620,14 @@ Partial Friend NotInheritable Class clseaAsset
                 cmd.Parameters.AddWithValue("@AssetID", lngAssetID)
                 cmd.Parameters.AddWithValue("@BarCode", strBarcode)
 
-                cmd.ExecuteNonQuery()
+                lngReturn = cmd.ExecuteNonQuery()
             End Using
 
             '   Close Connection
             cnn.Close()
         End Using
 
-
+        Return lngReturn
     End Function
 
     ''' <summary>
