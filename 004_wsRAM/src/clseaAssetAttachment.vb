@@ -2888,7 +2888,7 @@ Friend NotInheritable Class clseaAssetAttachment
                     ' the expression reads, for example, Column = 'True'.
                     lstWhereClauses.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then 'format DateTime to string to prevent locale conflicts
-                    lstWhereClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    lstWhereClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Numbers are formatted with the invariant culture, so 2.5 is always written
                     ' "2.5" whatever the user's regional settings. Example: @AssetID = 42 becomes
@@ -2926,7 +2926,7 @@ Friend NotInheritable Class clseaAssetAttachment
         Try
             ' The result table is created before filtering, so an empty result is a table with no
             ' rows rather than Nothing.
-            LookupDataTableFromTable = New DataTable
+            LookupDataTableFromTable = dtTable.Clone()
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then 'add quotes for text values
@@ -2936,7 +2936,7 @@ Friend NotInheritable Class clseaAssetAttachment
                 ElseIf TypeOf spParam.Value Is Boolean Then 'quotes and "CStr" for Boolean values
                     lstWhereClauses.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then 'format DateTime to string to prevent locale conflicts
-                    lstWhereClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    lstWhereClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Invariant formatting keeps "." as the decimal separator whatever the current
                     ' culture.
