@@ -4540,7 +4540,7 @@ Friend NotInheritable Class clseaAssetCategory
 					ElseIf TypeOf prmParam.Value Is DateTime Then
 						' Formatting with the invariant culture keeps the filter text the same
 						' whatever the user's regional settings are.
-						lstFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, prmParam.ParameterName.Substring(1) & " = {0}", prmParam.Value))
+						lstFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, prmParam.ParameterName.Substring(1) & " = #{0}#", prmParam.Value))
 
 					ElseIf IsNumeric(prmParam.Value) Then
 						' The invariant number format keeps '.' as the decimal separator, so 12.5
@@ -4604,7 +4604,7 @@ Friend NotInheritable Class clseaAssetCategory
 						lstFilters.Add(prmParam.ParameterName.Substring(1) & " = '" & CBool(prmParam.Value) & "'")
 
 					ElseIf TypeOf prmParam.Value Is DateTime Then
-						lstFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, prmParam.ParameterName.Substring(1) & " = {0}", prmParam.Value))
+						lstFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, prmParam.ParameterName.Substring(1) & " = #{0}#", prmParam.Value))
 
 					ElseIf IsNumeric(prmParam.Value) Then
 						lstFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, prmParam.ParameterName.Substring(1) & " = {0}", prmParam.Value))
@@ -4724,7 +4724,7 @@ Friend NotInheritable Class clseaAssetCategory
             cmd.Parameters.AddWithValue("@InventoryID", lngInventoryID).Value = lngInventoryID
 
             '** Create reader
-            Dim drData As SqlClient.SqlDataReader = cmd.ExecuteReader
+            Using drData As SqlClient.SqlDataReader = cmd.ExecuteReader
 
             '** Read response
             Do While drData.Read()
@@ -4734,6 +4734,7 @@ Friend NotInheritable Class clseaAssetCategory
 
             '** Close the reader
             drData.Close()
+            End Using
 
             '** Return the value
             Return strReturn
