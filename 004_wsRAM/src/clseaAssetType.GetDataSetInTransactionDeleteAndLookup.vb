@@ -424,7 +424,7 @@ Partial Friend NotInheritable Class clseaAssetType
                 ElseIf TypeOf sPar.Value Is DateTime Then
                     ' The invariant culture keeps the filter text the same whatever the user's
                     ' regional settings are.
-                    asSelect.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sPar.ParameterName.Substring(1) & " = {0}", sPar.Value))
+                    asSelect.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sPar.ParameterName.Substring(1) & " = #{0}#", sPar.Value))
                 ElseIf IsNumeric(sPar.Value) Then
                     ' Invariant formatting keeps "." as the decimal separator, so 2.5 is written
                     ' as 2.5, not 2,5. String is tested first, so a numeric string is quoted as
@@ -459,7 +459,7 @@ Partial Friend NotInheritable Class clseaAssetType
         Try
             ' The result is created before the loop, so a table with no rows comes back when
             ' nothing matches.
-            LookupDataTableFromTable = New DataTable
+            LookupDataTableFromTable = dtTable.Clone()
             For Each sPar As SqlClient.SqlParameter In aspParams
                 If Not sPar.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & sPar.ParameterName)
                 If TypeOf sPar.Value Is String Then
@@ -467,7 +467,7 @@ Partial Friend NotInheritable Class clseaAssetType
                 ElseIf TypeOf sPar.Value Is Boolean Then
                     asSelect.Add(sPar.ParameterName.Substring(1) & " = '" & CStr(CBool(sPar.Value)) & "'")
                 ElseIf TypeOf sPar.Value Is DateTime Then
-                    asSelect.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sPar.ParameterName.Substring(1) & " = {0}", sPar.Value))
+                    asSelect.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sPar.ParameterName.Substring(1) & " = #{0}#", sPar.Value))
                 ElseIf IsNumeric(sPar.Value) Then
                     asSelect.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, sPar.ParameterName.Substring(1) & " = {0}", sPar.Value))
                 Else
