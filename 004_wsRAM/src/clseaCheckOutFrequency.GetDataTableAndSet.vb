@@ -592,8 +592,8 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
     'Accepts only column names with an optional ASC or DESC, separated by commas
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Null or empty input skips the pattern check and is returned unchanged.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
+        ' Null or empty input skips the pattern check and sorts by the id column.
+        If String.IsNullOrEmpty(strOrderBy) Then Return "[CheckOutFrequencyID]"
         ' The pattern accepts one or more sort keys separated by commas. Each key is a name made
         ' of letters, digits or underscores, optionally in brackets and optionally followed by ASC
         ' or DESC in any case. For example "ContactID desc, [CheckOutFrequencyDateTime]" passes,
