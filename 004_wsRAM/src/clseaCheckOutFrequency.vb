@@ -770,11 +770,12 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         Dim dtTemp As System.Data.DataTable
 
         Try
-            ' Only word characters, brackets, whitespace, commas and dots pass, so
+            ' Only a comma-separated list of names, each plain or bracketed, optionally dotted and
+            ' optionally followed by ASC or DESC, passes, so
             ' "[CheckOutFrequencyDateTime] DESC, ContactID" is accepted while quotes, parentheses,
             ' semicolons and hyphens are rejected. Nothing and an empty string are rejected too.
             ' Column names are not checked here; an unknown name fails at the server.
-            If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^\s*(\w+|\[[\w\s]+\])(\.(\w+|\[[\w\s]+\]))*(\s+(ASC|DESC))?(\s*,\s*(\w+|\[[\w\s]+\])(\.(\w+|\[[\w\s]+\]))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
             Dim strSQL As String = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning] " & _
                                     "FROM [eaCheckOutFrequency] " & _
