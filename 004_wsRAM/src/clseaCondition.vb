@@ -4430,7 +4430,7 @@ Friend NotInheritable Class clseaCondition
 
                 ElseIf TypeOf (objParam.Value) Is DateTime Then
 
-                    strFilterSQL.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, objParam.ParameterName.Substring(1) & " = {0}", objParam.Value))
+                    strFilterSQL.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, objParam.ParameterName.Substring(1) & " = #{0}#", objParam.Value))
 
                 ElseIf IsNumeric(objParam.Value) Then
 
@@ -4485,7 +4485,7 @@ Friend NotInheritable Class clseaCondition
 
         Try
 
-            Dim dtResult As DataTable = New DataTable()
+            Dim dtResult As DataTable = dtTable.Clone()
 
             For Each objParam As SqlParameter In aspParams
 
@@ -4503,7 +4503,7 @@ Friend NotInheritable Class clseaCondition
 
                 ElseIf TypeOf (objParam.Value) Is DateTime Then
 
-                    strFilterSQL.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, objParam.ParameterName.Substring(1) & " = {0}", objParam.Value))
+                    strFilterSQL.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, objParam.ParameterName.Substring(1) & " = #{0}#", objParam.Value))
 
                 ElseIf IsNumeric(objParam.Value) Then
 
