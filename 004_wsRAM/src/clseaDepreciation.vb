@@ -4212,7 +4212,7 @@ Friend NotInheritable Class clseaDepreciation
                     ' 'True'".
                     slstCriteria.Add(spParam.ParameterName.Substring(1) + " = '" + CStr(CBool(spParam.Value)) + "'")
                 ElseIf TypeOf spParam.Value Is Date Then
-                    slstCriteria.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) + " = {0}", spParam.Value))
+                    slstCriteria.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) + " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' InvariantCulture keeps the decimal point as "." whatever the regional
                     ' settings, so 1234.5 is written "DepreciationPurchaseCost = 1234.5" and not
@@ -4272,8 +4272,8 @@ Friend NotInheritable Class clseaDepreciation
 
         Try
 
-            ' The result table is created empty, without dtTable's columns or its name.
-            LookupDataTableFromTable = New DataTable()
+            ' The result table is created with dtTable's columns and name, but no rows.
+            LookupDataTableFromTable = dtTable.Clone()
 
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then
@@ -4285,7 +4285,7 @@ Friend NotInheritable Class clseaDepreciation
                 ElseIf TypeOf spParam.Value Is Boolean Then
                     slstCriteria.Add(spParam.ParameterName.Substring(1) + " = '" + CStr(CBool(spParam.Value)) + "'")
                 ElseIf TypeOf spParam.Value Is Date Then
-                    slstCriteria.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) + " = {0}", spParam.Value))
+                    slstCriteria.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) + " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     slstCriteria.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) + " = {0}", spParam.Value))
                 Else
@@ -4344,9 +4344,9 @@ Friend NotInheritable Class clseaDepreciation
         strSQL = "SELECT DepreciationPurchaseCost FROM eaDepreciation WHERE (AssetID = @AssetID)"
 
         ' The caller's connection must already be open, because ExecuteReader does not open it.
-        Dim scCommand As New SqlCommand(strSQL, scConnection)
+        Using scCommand As New SqlCommand(strSQL, scConnection)
         scCommand.Parameters.AddWithValue("@AssetID", lngAssetID).Value = lngAssetID
-        Dim dr As SqlDataReader = scCommand.ExecuteReader
+        Using dr As SqlDataReader = scCommand.ExecuteReader
 
         ' Every row is read and each one overwrites decCost. With several rows for one asset, the
         ' last row the server sends wins, and without ORDER BY that order is not defined.
@@ -4359,6 +4359,8 @@ Friend NotInheritable Class clseaDepreciation
         ' The reader has to be closed before any other command runs on this connection. A
         ' connection without MARS allows only one open reader.
         dr.Close()
+        End Using
+        End Using
         Return decCost
 
     End Function
