@@ -3544,7 +3544,7 @@ Friend NotInheritable Class clseaDepreciationClass
 				ElseIf TypeOf param.Value Is Boolean Then
 					alParams.Add(param.ParameterName.Substring(1) & " = '" & CStr(CBool(param.Value)) & "'")
 				ElseIf TypeOf param.Value Is Date Then
-					alParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, param.ParameterName.Substring(1) & " = {0}", param.Value))
+					alParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, param.ParameterName.Substring(1) & " = #{0}#", param.Value))
 				ElseIf IsNumeric(param.Value) Then 
 					' Numbers are formatted with the invariant culture, so the decimal separator
 					' is always '.' whatever the regional settings. For example, 12.5 gives
@@ -3597,7 +3597,7 @@ Friend NotInheritable Class clseaDepreciationClass
 				ElseIf TypeOf param.Value Is Boolean Then
 					alParams.Add(param.ParameterName.Substring(1) & " = '" & CStr(CBool(param.Value)) & "'")
 				ElseIf TypeOf param.Value Is Date Then
-					alParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, param.ParameterName.Substring(1) & " = {0}", param.Value))
+					alParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, param.ParameterName.Substring(1) & " = #{0}#", param.Value))
 				ElseIf IsNumeric(param.Value) Then 
 					alParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, param.ParameterName.Substring(1) & " = {0}", param.Value))
 				Else
