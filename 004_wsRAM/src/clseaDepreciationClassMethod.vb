@@ -3842,7 +3842,7 @@ Imports System.Data.SqlClient
                         ' the column is Boolean.
                         strFields.Add(p.ParameterName.Substring(1) & " = '" & CType(p.Value, Boolean) & "'")
                     ElseIf TypeOf (p.Value) Is Date Then
-                        strFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = {0}", p.Value))
+                        strFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = #{0}#", p.Value))
                     ElseIf IsNumeric(p.Value) Then
                         ' IsNumeric is tested only after the String branch, so numeric text such
                         ' as "12" still takes the quoted form. The invariant number format always
@@ -3890,7 +3890,7 @@ Imports System.Data.SqlClient
             Try
                 ' A new table is built instead of returning the Select array, so the caller gets
                 ' one table it can keep or bind separately from dtTable.
-                dtDataTable = New DataTable()
+                dtDataTable = dtTable.Clone()
 
                 For Each p As SqlParameter In aspParams
                     If Not p.ParameterName.StartsWith("@") Then
@@ -3901,7 +3901,7 @@ Imports System.Data.SqlClient
                     ElseIf TypeOf (p.Value) Is Boolean Then
                         strFields.Add(p.ParameterName.Substring(1) & " = '" & CType(p.Value, Boolean) & "'")
                     ElseIf TypeOf (p.Value) Is Date Then
-                        strFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = {0}", p.Value))
+                        strFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = #{0}#", p.Value))
                     ElseIf IsNumeric(p.Value) Then
                         strFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, p.ParameterName.Substring(1) & " = {0}", p.Value))
                     Else
