@@ -3279,7 +3279,7 @@ Friend NotInheritable Class clseaDiscrepancy
                     ' CStr gives "True" or "False", which is written quoted into the filter.
                     lstSQLParts.Add(prmParam.ParameterName.Substring(1) & " = '" & CStr(CBool(prmParam.Value)) & "'")
                 ElseIf TypeOf (prmParam.Value) Is Date Then
-                    lstSQLParts.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, prmParam.ParameterName.Substring(1) & " = {0}", prmParam.Value))
+                    lstSQLParts.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, prmParam.ParameterName.Substring(1) & " = #{0}#", prmParam.Value))
                 ElseIf IsNumeric(prmParam.Value) Then
                     ' The invariant number format keeps a dot as the decimal separator whatever
                     ' the user's culture. A value of 1234.5 always becomes "= 1234.5", never "=
@@ -3335,7 +3335,7 @@ Friend NotInheritable Class clseaDiscrepancy
                 ElseIf TypeOf (prmParam.Value) Is Boolean Then
                     lstSQLParts.Add(prmParam.ParameterName.Substring(1) & " = '" & CStr(CBool(prmParam.Value)) & "'")
                 ElseIf TypeOf (prmParam.Value) Is Date Then
-                    lstSQLParts.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, prmParam.ParameterName.Substring(1) & " = {0}", prmParam.Value))
+                    lstSQLParts.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, prmParam.ParameterName.Substring(1) & " = #{0}#", prmParam.Value))
                 ElseIf IsNumeric(prmParam.Value) Then
                     lstSQLParts.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, prmParam.ParameterName.Substring(1) & " = {0}", prmParam.Value))
                 Else
