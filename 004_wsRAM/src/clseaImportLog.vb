@@ -2729,7 +2729,7 @@ Friend NotInheritable Class clseaImportLog
 					' Concatenating a Boolean writes 'True' or 'False' inside the quotes.
 					strWhereSQL.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
 				ElseIf (TypeOf (spParam.Value) Is Date) Then
-					strWhereSQL.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+					strWhereSQL.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0:yyyy-MM-dd'T'HH:mm:ss.fffffff}#", spParam.Value))
 				ElseIf (IsNumeric(spParam.Value)) Then
 					' The invariant number format always writes "." as the decimal separator and
 					' no group separators. 1234.5 gives "= 1234.5", never "1234,5", whatever the
@@ -2770,7 +2770,7 @@ Friend NotInheritable Class clseaImportLog
 		Try
 			' The result table is created before any criterion is read. Any failure throws out of
 			' the method, so the Return below is reached only on success.
-			dtResult = New DataTable
+			dtResult = dtTable.Clone()
 			For Each spParam In aspParams
 				If (Not spParam.ParameterName.StartsWith("@")) Then
 					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
@@ -2782,7 +2782,7 @@ Friend NotInheritable Class clseaImportLog
 				ElseIf (TypeOf (spParam.Value) Is Boolean) Then
 					strWhereSQL.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
 				ElseIf (TypeOf (spParam.Value) Is Date) Then
-					strWhereSQL.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+					strWhereSQL.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0:yyyy-MM-dd'T'HH:mm:ss.fffffff}#", spParam.Value))
 				ElseIf (IsNumeric(spParam.Value)) Then
 					strWhereSQL.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
 				Else
