@@ -3414,7 +3414,7 @@ Friend NotInheritable Class clseaJob
                                     "'")
                 ElseIf TypeOf scParam.Value Is Date Then
                     alCriteria.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                                                scParam.ParameterName.Substring(1) & " = {0}", _
+                                                scParam.ParameterName.Substring(1) & " = #{0}#", _
                                                 scParam.Value _
                                                 ))
                 ElseIf IsNumeric(scParam.Value) Then
@@ -3465,7 +3465,7 @@ Friend NotInheritable Class clseaJob
         ' The criteria rules are the same as in LookupDataRowFromTable. All matches are gathered
         ' into a new table, and dtTable itself is not changed.
         Try
-            drReturn = New DataTable()
+            drReturn = dtTable.Clone()
             For Each scParam In aspParams
                 If Not scParam.ParameterName.StartsWith("@") Then
                     Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
@@ -3482,7 +3482,7 @@ Friend NotInheritable Class clseaJob
                                     "'")
                 ElseIf TypeOf scParam.Value Is Date Then
                     alCriteria.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                                                scParam.ParameterName.Substring(1) & " = {0}", _
+                                                scParam.ParameterName.Substring(1) & " = #{0}#", _
                                                 scParam.Value _
                                                 ))
                 ElseIf IsNumeric(scParam.Value) Then
@@ -3535,7 +3535,7 @@ Friend NotInheritable Class clseaJob
             dr = cmd.ExecuteReader()
             ' The loop keeps the value from the last row read.
             Do While dr.Read
-                strReturn = CStr(dr(0))
+                strReturn = If(dr.IsDBNull(0), Nothing, CStr(dr(0)))
             Loop
             ' The reader is closed before the connection. The End Using would close cnn in any
             ' case.
@@ -3600,8 +3600,9 @@ Friend NotInheritable Class clseaJob
         If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
             Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
         End If
-        ' Nothing or an empty string passes the check and comes back unchanged. Every caller
-        ' appends the result straight after "ORDER BY ".
+        ' Nothing or an empty string passes the check and comes back as a constant sort
+        ' expression, because every caller appends the result straight after "ORDER BY ".
+        If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
         Return strOrderBy
     End Function ' CheckOrderBy
 #End Region ' Helpers
