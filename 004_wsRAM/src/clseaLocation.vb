@@ -3624,7 +3624,7 @@ Friend NotInheritable Class clseaLocation
                 ElseIf TypeOf p.Value Is DateTime Then
                     ' The value is formatted with invariant date settings, so the filter text is
                     ' the same on every machine.
-                    lstFilter.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = {0}", p.Value))
+                    lstFilter.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = #{0}#", p.Value))
                 ElseIf IsNumeric(p.Value) Then
                     ' The invariant culture keeps '.' as the decimal separator whatever the user's
                     ' regional settings, so 12.5 gives "SiteID = 12.5", not "12,5".
@@ -3667,7 +3667,7 @@ Friend NotInheritable Class clseaLocation
         Dim dtReturn As DataTable
 
         Try
-            dtReturn = New DataTable()
+            dtReturn = dtTable.Clone()
 
             ' parameter collection
             For Each p As SqlParameter In aspParams
@@ -3680,7 +3680,7 @@ Friend NotInheritable Class clseaLocation
                 ElseIf TypeOf p.Value Is Boolean Then
                     lstFilter.Add(p.ParameterName.Substring(1) & " = '" & CType(p.Value, Boolean) & "'")
                 ElseIf TypeOf p.Value Is DateTime Then
-                    lstFilter.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = {0}", p.Value))
+                    lstFilter.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = #{0}#", p.Value))
                 ElseIf IsNumeric(p.Value) Then
                     ' Invariant number formatting keeps the filter text independent of the user's
                     ' culture.
