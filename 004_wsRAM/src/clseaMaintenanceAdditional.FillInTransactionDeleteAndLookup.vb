@@ -489,7 +489,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
 					' or 'False'.
 					strFilter.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
 				ElseIf TypeOf spParam.Value Is DateTime Then
-					strFilter.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", (spParam.Value)))
+					strFilter.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", (spParam.Value)))
 				ElseIf IsNumeric(spParam.Value) Then
 					' Invariant culture keeps the decimal point, so 2.5 is written as "2.5", not
 					' "2,5".
@@ -539,7 +539,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
 				ElseIf TypeOf spParam.Value Is Boolean Then
 					strFilter.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
 				ElseIf TypeOf spParam.Value Is DateTime Then
-					strFilter.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", (spParam.Value)))
+					strFilter.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", (spParam.Value)))
 				ElseIf IsNumeric(spParam.Value) Then
 					strFilter.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", (spParam.Value)))
 				Else
