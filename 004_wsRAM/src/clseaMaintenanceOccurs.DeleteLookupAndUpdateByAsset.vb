@@ -222,7 +222,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
                     ' engine converts to the column's type.
                     lstCriteria.Add(spCurrentParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spCurrentParam.Value)) & "'")
                 ElseIf TypeOf spCurrentParam.Value Is DateTime Then
-                    lstCriteria.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spCurrentParam.ParameterName.Substring(1) & " = {0}", spCurrentParam.Value))
+                    lstCriteria.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spCurrentParam.ParameterName.Substring(1) & " = #{0}#", spCurrentParam.Value))
                 ElseIf IsNumeric(spCurrentParam.Value) Then
                     ' Invariant culture keeps "." as the decimal point, e.g. 2.5 is written as 2.5
                     ' and never as 2,5.
@@ -285,7 +285,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
                 ElseIf TypeOf spCurrentParam.Value Is Boolean Then
                     lstCriteria.Add(spCurrentParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spCurrentParam.Value)) & "'")
                 ElseIf TypeOf spCurrentParam.Value Is DateTime Then
-                    lstCriteria.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spCurrentParam.ParameterName.Substring(1) & " = {0}", spCurrentParam.Value))
+                    lstCriteria.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spCurrentParam.ParameterName.Substring(1) & " = #{0}#", spCurrentParam.Value))
                 ElseIf IsNumeric(spCurrentParam.Value) Then
                     lstCriteria.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spCurrentParam.ParameterName.Substring(1) & " = {0}", spCurrentParam.Value))
                 Else
