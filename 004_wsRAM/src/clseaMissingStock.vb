@@ -3165,7 +3165,7 @@ Friend NotInheritable Class clseaMissingStock
         Try
             ' dtFiltered is a new table, so the result never shares row objects with dtTable. When
             ' nothing matches, it is returned with no rows, never Nothing.
-            Dim dtFiltered As New DataTable
+            Dim dtFiltered As DataTable = dtTable.Clone()
 
             For Each spParam As SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then _
