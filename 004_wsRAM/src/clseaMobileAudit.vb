@@ -139,7 +139,7 @@ Friend NotInheritable Class clseaMobileAudit
     ' ID.
     Try
 
-      Const cSQL As String = "INSERT INTO [eaMobileAudit] ([MobileAuditID], [MobileAuditAssetNo], [MobileAuditTypeID], [MobileAuditSiteCode], [MobileAuditLocationCode], [MobileAuditQty]) VALUES (@MobileAuditID, @MobileAuditAssetNo, @MobileAuditTypeID, @MobileAuditSiteCode, @MobileAuditLocationCode, @MobileAuditQty)"
+      Const cSQL As String = "SET IDENTITY_INSERT [eaMobileAudit] ON; INSERT INTO [eaMobileAudit] ([MobileAuditID], [MobileAuditAssetNo], [MobileAuditTypeID], [MobileAuditSiteCode], [MobileAuditLocationCode], [MobileAuditQty]) VALUES (@MobileAuditID, @MobileAuditAssetNo, @MobileAuditTypeID, @MobileAuditSiteCode, @MobileAuditLocationCode, @MobileAuditQty); SET IDENTITY_INSERT [eaMobileAudit] OFF"
 
       Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -4944,7 +4944,7 @@ Friend NotInheritable Class clseaMobileAudit
           ' Boolean column.
           lstrSQL.Add(sqlparamParam.ParameterName.Substring(1) & " = '" & CStr(CBool(sqlparamParam.Value)) & "'")
         ElseIf TypeOf sqlparamParam.Value Is Date Then
-          lstrSQL.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sqlparamParam.ParameterName.Substring(1) & " = {0}", sqlparamParam.Value))
+          lstrSQL.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sqlparamParam.ParameterName.Substring(1) & " = #{0}#", sqlparamParam.Value))
         ElseIf IsNumeric(sqlparamParam.Value) Then
           ' The invariant number format keeps '.' as the decimal separator, so 2.5 is written
           ' "2.5" whatever the current culture. Strings never reach this branch.
@@ -5012,7 +5012,7 @@ Friend NotInheritable Class clseaMobileAudit
         ElseIf TypeOf sqlparamParam.Value Is Boolean Then
           lstrSQL.Add(sqlparamParam.ParameterName.Substring(1) & " = '" & CStr(CBool(sqlparamParam.Value)) & "'")
         ElseIf TypeOf sqlparamParam.Value Is Date Then
-          lstrSQL.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sqlparamParam.ParameterName.Substring(1) & " = {0}", sqlparamParam.Value))
+          lstrSQL.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sqlparamParam.ParameterName.Substring(1) & " = #{0}#", sqlparamParam.Value))
         ElseIf IsNumeric(sqlparamParam.Value) Then
           ' Invariant formatting keeps '.' as the decimal separator regardless of culture.
           lstrSQL.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, sqlparamParam.ParameterName.Substring(1) & " = {0}", sqlparamParam.Value))
