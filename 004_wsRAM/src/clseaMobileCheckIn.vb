@@ -4687,13 +4687,15 @@ Friend NotInheritable Class clseaMobileCheckIn
        (ByVal strOrderBy As String) _
         As String
 
-        ' Only word characters, whitespace, square brackets, commas and periods are allowed.
+        ' Only a comma-separated list of column names, each optionally bracketed or qualified
+        ' with periods and optionally followed by ASC or DESC, is allowed.
         ' "MobileCheckInScannedDate DESC, [MobileCheckInID] ASC" passes. Any semicolon, quote,
         ' hyphen or parenthesis fails the whole text. In .NET, \w covers Unicode letters, digits
         ' and underscore, and \s includes line breaks, so those pass too. Nothing and the empty
         ' string skip the check and come back unchanged. The Sort callers place the result
         ' straight after ORDER BY, so they need a non-empty text.
-        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        Dim strItem As String = "\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?\s*"
+        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^" & strItem & "(," & strItem & ")*$", RegexOptions.IgnoreCase) Then
             Throw New System.ApplicationException("Invalid Order By text: " & strOrderBy)
         End If
 
