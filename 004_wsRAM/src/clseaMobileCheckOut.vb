@@ -3514,7 +3514,7 @@ Friend NotInheritable Class clseaMobileCheckOut
       ' Get a list of the parameters as "Field stuff"
       Dim strCriteria As New List(Of String)
       Try
-          Dim dtNewTable As New DataTable
+          Dim dtNewTable As DataTable = dtTable.Clone()
           For Each prmParameter As SqlClient.SqlParameter In aspParams
               If Not prmParameter.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & prmParameter.ParameterName)
               If TypeOf prmParameter.Value Is String Then
