@@ -3386,7 +3386,7 @@ Friend NotInheritable Class clseaMobileDispose
 					lstFields.Add(sp.ParameterName.Substring(1) & " = '" & CStr(CBool(sp.Value)) & "'")
 				ElseIf TypeOf sp.Value Is Date Then
 					ci = System.Globalization.CultureInfo.InvariantCulture
-					lstFields.Add(String.Format(ci.DateTimeFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
+					lstFields.Add(String.Format(ci.DateTimeFormat, sp.ParameterName.Substring(1) & " = #{0}#", sp.Value))
 				ElseIf IsNumeric(sp.Value) Then
 					ci = System.Globalization.CultureInfo.InvariantCulture
 					' Numbers are formatted with the invariant culture so the decimal separator is
@@ -3441,7 +3441,7 @@ Friend NotInheritable Class clseaMobileDispose
 					lstFields.Add(sp.ParameterName.Substring(1) & " = '" & CStr(CBool(sp.Value)) & "'")
 				ElseIf TypeOf sp.Value Is Date Then
 					ci = System.Globalization.CultureInfo.InvariantCulture
-					lstFields.Add(String.Format(ci.DateTimeFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
+					lstFields.Add(String.Format(ci.DateTimeFormat, sp.ParameterName.Substring(1) & " = #{0}#", sp.Value))
 				ElseIf IsNumeric(sp.Value) Then
 					ci = System.Globalization.CultureInfo.InvariantCulture
 					lstFields.Add(String.Format(ci.NumberFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
