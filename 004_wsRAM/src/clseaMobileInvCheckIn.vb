@@ -4506,7 +4506,7 @@ Friend NotInheritable Class clseaMobileInvCheckIn
                         ' filter converts that text when it compares against a Boolean column.
                         lstWhere.Add(spCurrent.ParameterName.Substring(1) & " = '" & CBool(spCurrent.Value) & "'")
                     ElseIf TypeOf spCurrent.Value Is Date Then
-                        lstWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spCurrent.ParameterName.Substring(1) & " = {0}", spCurrent.Value))
+                        lstWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spCurrent.ParameterName.Substring(1) & " = #{0}#", spCurrent.Value))
                     ElseIf IsNumeric(spCurrent.Value) Then
                         ' String values are handled above, so IsNumeric here only sees non-string
                         ' values. The invariant format keeps a point as the decimal separator:
@@ -4559,7 +4559,7 @@ Friend NotInheritable Class clseaMobileInvCheckIn
         Dim dtTableReturn As DataTable
 
         Try
-            dtTableReturn = New DataTable
+            dtTableReturn = dtTable.Clone()
 
             For Each spCurrent In aspParams
                 If Not spCurrent.ParameterName.StartsWith("@") Then
@@ -4570,7 +4570,7 @@ Friend NotInheritable Class clseaMobileInvCheckIn
                     ElseIf TypeOf spCurrent.Value Is Boolean Then
                         lstWhere.Add(spCurrent.ParameterName.Substring(1) & " = '" & CBool(spCurrent.Value) & "'")
                     ElseIf TypeOf spCurrent.Value Is Date Then
-                        lstWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spCurrent.ParameterName.Substring(1) & " = {0}", spCurrent.Value))
+                        lstWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spCurrent.ParameterName.Substring(1) & " = #{0}#", spCurrent.Value))
                     ElseIf IsNumeric(spCurrent.Value) Then
                         lstWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spCurrent.ParameterName.Substring(1) & " = {0}", spCurrent.Value))
                     Else
