@@ -4976,7 +4976,7 @@ Friend NotInheritable Class clseaMobileInvCheckOut
 
 		Try
 			' A new table is created on each call. dtTable itself is only read.
-			Dim dtResults As New DataTable
+			Dim dtResults As DataTable = dtTable.Clone()
 			For Each p As SqlParameter In aspParams
 				If Not p.ParameterName.StartsWith("@") Then
 					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & p.ParameterName)
