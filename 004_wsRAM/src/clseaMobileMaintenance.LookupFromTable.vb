@@ -36,7 +36,7 @@ Partial Friend Class clseaMobileMaintenance
                     ' Invariant culture keeps the date text the same whatever the user's regional
                     ' settings are.
                     lstAndConditions.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat,
-                                                       spParam.ParameterName.Substring(startIndex:=1) & " = {0}", spParam.Value))
+                                                       spParam.ParameterName.Substring(startIndex:=1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Invariant culture always gives "." as the decimal separator. For example,
                     ' 2.5 is written as 2.5 and never as 2,5.
@@ -97,7 +97,7 @@ Partial Friend Class clseaMobileMaintenance
                     lstAndConditions.Add(spParam.ParameterName.Substring(startIndex:=1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is Date Then
                     lstAndConditions.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat,
-                                                       spParam.ParameterName.Substring(startIndex:=1) & " = {0}", spParam.Value))
+                                                       spParam.ParameterName.Substring(startIndex:=1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     lstAndConditions.Add(String.Format(CultureInfo.InvariantCulture.NumberFormat,
                                                        spParam.ParameterName.Substring(startIndex:=1) & " = {0}", spParam.Value))
