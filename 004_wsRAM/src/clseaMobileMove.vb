@@ -3841,7 +3841,7 @@ Friend NotInheritable Class clseaMobileMove
                     ' Boolean values are written as the quoted text 'True' or 'False'.
                     alSelect.Add(spParam.ParameterName.Substring(1) & " = '" & CType(CBool(spParam.Value), String) & "'")
                 ElseIf TypeOf spParam.Value Is System.DateTime Then
-                    alSelect.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    alSelect.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Numbers are formatted with the invariant culture, so 2.5 becomes
                     ' "eaMobileMoveQuantity = 2.5" even where the current culture uses a decimal
@@ -3886,7 +3886,7 @@ Friend NotInheritable Class clseaMobileMove
         Try
             ' Created before the filter is built, so this table is what the method returns
             ' whenever no exception is thrown.
-            dtSelectTable = New System.Data.DataTable
+            dtSelectTable = dtTable.Clone()
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then
                     Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
@@ -3896,7 +3896,7 @@ Friend NotInheritable Class clseaMobileMove
                 ElseIf TypeOf spParam.Value Is Boolean Then
                     alSelect.Add(spParam.ParameterName.Substring(1) & " = '" & CType(CBool(spParam.Value), String) & "'")
                 ElseIf TypeOf spParam.Value Is System.DateTime Then
-                    alSelect.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    alSelect.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     alSelect.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                 Else
