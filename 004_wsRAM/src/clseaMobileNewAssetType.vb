@@ -4504,7 +4504,7 @@ Friend NotInheritable Class clseaMobileNewAssetType
 				ElseIf TypeOf spParam.Value Is DateTime Then
 					' The invariant culture fixes how the date is written, so the same value gives
 					' the same filter text whatever culture the user runs under.
-					lstFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+					lstFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
 				ElseIf IsNumeric(spParam.Value) Then
 					' Strings never reach this branch because the first one took them. Other
 					' numeric values are written with the invariant culture, so 2.5 appears as 2.5
@@ -4559,8 +4559,8 @@ Friend NotInheritable Class clseaMobileNewAssetType
 		Try
 
 			' The result is created before the loop, so when nothing matches the caller gets an
-			' empty DataTable, not Nothing. It starts with no columns of its own.
-			LookupDataTableFromTable = New DataTable()
+			' empty DataTable, not Nothing. It starts with the columns of dtTable.
+			LookupDataTableFromTable = dtTable.Clone()
 
 			For Each spParam As SqlClient.SqlParameter In aspParams
 				If spParam.ParameterName.StartsWith("@") = False Then
@@ -4576,7 +4576,7 @@ Friend NotInheritable Class clseaMobileNewAssetType
 				ElseIf TypeOf spParam.Value Is Boolean Then
 					lstFilters.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spParam.Value)) & "'")
 				ElseIf TypeOf spParam.Value Is DateTime Then
-					lstFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+					lstFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
 				ElseIf IsNumeric(spParam.Value) Then
 					lstFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
 				Else
