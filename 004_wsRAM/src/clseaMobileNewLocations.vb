@@ -2480,7 +2480,7 @@ Friend NotInheritable Class clseaMobileNewLocations
                 ElseIf TypeOf (spParam.Value) Is DateTime Then
                     ' The date is formatted with the invariant culture so the expression text does
                     ' not change with the thread's culture.
-                    aList.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    aList.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' The invariant number format keeps '.' as the decimal separator. For example,
                     ' 2.5 is written as "= 2.5" even where the current culture would write "2,5".
@@ -2518,7 +2518,7 @@ Friend NotInheritable Class clseaMobileNewLocations
         Try
             ' A new table is always returned, so callers get an empty table rather than Nothing
             ' when nothing matches.
-            dtResults = New DataTable
+            dtResults = dtTable.Clone()
             For Each spParam As SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
@@ -2528,7 +2528,7 @@ Friend NotInheritable Class clseaMobileNewLocations
                 ElseIf TypeOf (spParam.Value) Is Boolean Then
                     aList.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf (spParam.Value) Is DateTime Then
-                    aList.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    aList.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     aList.Add(String.Format(CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                 Else
