@@ -5520,7 +5520,7 @@ Friend NotInheritable Class clseaReason
                 ElseIf TypeOf spParam.Value Is DateTime Then
                     lstParams.Add( _
                        String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                                    spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                                    spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' The invariant NumberFormat always writes a period as the decimal separator,
                     ' whatever the user's culture. 2.5 becomes "ReasonNo = 2.5" and never "2,5".
@@ -5609,7 +5609,7 @@ Friend NotInheritable Class clseaReason
                 ElseIf TypeOf spParam.Value Is DateTime Then
                     strParams.Add( _
                         String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                                spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                                spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     strParams.Add( _
                         String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, _
