@@ -3966,7 +3966,7 @@ Friend NotInheritable Class clseaRegion
                 ElseIf TypeOf spValue.Value Is DateTime Then
                     ' Invariant culture keeps the date text independent of the user's regional
                     ' settings.
-                    lstPairs.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spValue.ParameterName.Substring(1) & " = {0}", spValue.Value))
+                    lstPairs.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spValue.ParameterName.Substring(1) & " = #{0}#", spValue.Value))
                 ElseIf IsNumeric(spValue.Value) Then
                     ' Invariant culture fixes the decimal separator as '.'. The value 1234.5 is
                     ' written "1234.5" even where the local format would give "1234,5", which the
@@ -4011,7 +4011,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim dtResults As New DataTable()
+            Dim dtResults As DataTable = dtTable.Clone()
 
             For Each spValue As SqlParameter In aspParams
                 If Not spValue.ParameterName.StartsWith("@") Then
@@ -4024,7 +4024,7 @@ Friend NotInheritable Class clseaRegion
                 ElseIf TypeOf spValue.Value Is Boolean Then
                     lstPairs.Add(spValue.ParameterName.Substring(1) & " = '" & CStr(CBool(spValue.Value)) & "'")
                 ElseIf TypeOf spValue.Value Is DateTime Then
-                    lstPairs.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spValue.ParameterName.Substring(1) & " = {0}", spValue.Value))
+                    lstPairs.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spValue.ParameterName.Substring(1) & " = #{0}#", spValue.Value))
                 ElseIf IsNumeric(spValue.Value) Then
                     lstPairs.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spValue.ParameterName.Substring(1) & " = {0}", spValue.Value))
                 Else
@@ -4118,11 +4118,13 @@ Friend NotInheritable Class clseaRegion
 
             ' Zero means no name matched. The new region takes strName as both name and
             ' description, with an empty note and the active flag set, and Insert returns its
-            ' identity. Errors from the lookup or the insert are caught below and not rethrown, so
-            ' the caller then receives 0 or the ID read so far.
+            ' identity. Errors from the lookup or the insert are passed to the caller as an
+            ' ApplicationException.
             If GetID = 0 Then GetID = Insert(cnn, strName, strName, "", True)
 
         Catch ex As Exception
+
+            Throw New ApplicationException("clseaRegion.GetID: Error retrieving data from table ""eaRegion"": " & ex.Message, ex)
 
         End Try
 
@@ -4150,6 +4152,8 @@ Friend NotInheritable Class clseaRegion
             rdr.Close()
 
         Catch ex As Exception
+
+            Throw New ApplicationException("clseaRegion.CheckID: Error retrieving data from table ""eaRegion"": " & ex.Message, ex)
 
         End Try
 
@@ -4181,6 +4185,8 @@ Friend NotInheritable Class clseaRegion
             If blnAutoInsert AndAlso GetID = 0 Then GetID = Insert(cnn, strName, strName, "", True)
 
         Catch ex As Exception
+
+            Throw New ApplicationException("clseaRegion.GetID: Error retrieving data from table ""eaRegion"": " & ex.Message, ex)
 
         End Try
 
@@ -4245,6 +4251,8 @@ Friend NotInheritable Class clseaRegion
             End Using
 
         Catch ex As Exception
+
+            Throw New ApplicationException("clseaRegion.CheckName: Error retrieving data from table ""eaRegion"": " & ex.Message, ex)
 
         End Try
 
