@@ -2922,7 +2922,7 @@ Friend NotInheritable Class clseaScanned
     Friend Shared Function LookupDataTableFromTable(dtTable As DataTable, ParamArray aspParams() As SqlParameter) As DataTable
         Dim lstFields As New List(Of String)
         Try
-            Dim dtNewDataTable As New DataTable
+            Dim dtNewDataTable As DataTable = dtTable.Clone
             For Each spParam As SqlParameter In aspParams
                 If spParam.ParameterName.StartsWith("@") = False Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
