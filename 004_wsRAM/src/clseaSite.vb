@@ -4221,7 +4221,7 @@ Friend NotInheritable Class clseaSite
                     ' compares that against a Boolean column.
                     alFields.Add(spParameter.ParameterName.Substring(1) & " = '" & CType(spParameter.Value, Boolean) & "'")
                 ElseIf TypeOf (spParameter.Value) Is DateTime Then
-                    alFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParameter.ParameterName.Substring(1) & " = {0}", spParameter.Value))
+                    alFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParameter.ParameterName.Substring(1) & " = #{0}#", spParameter.Value))
                 ElseIf IsNumeric(spParameter.Value) Then
                     ' The invariant culture writes decimals with a dot whatever the user's locale.
                     ' Example: "@ZoneID" = 7 gives "ZoneID = 7".
@@ -4261,7 +4261,7 @@ Friend NotInheritable Class clseaSite
         Dim alFields As New List(Of String)
 
         Try
-            Dim dtReturn As New DataTable
+            Dim dtReturn As DataTable = dtTable.Clone()
             ' Same filter rules as LookupDataRowFromTable: quoted strings, 'True'/'False' and
             ' invariant numbers.
             For Each spParameter As SqlClient.SqlParameter In aspParams
@@ -4273,7 +4273,7 @@ Friend NotInheritable Class clseaSite
                 ElseIf TypeOf (spParameter.Value) Is Boolean Then
                     alFields.Add(spParameter.ParameterName.Substring(1) & " = '" & CType(spParameter.Value, Boolean) & "'")
                 ElseIf TypeOf (spParameter.Value) Is DateTime Then
-                    alFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParameter.ParameterName.Substring(1) & " = {0}", spParameter.Value))
+                    alFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParameter.ParameterName.Substring(1) & " = #{0}#", spParameter.Value))
                 ElseIf IsNumeric(spParameter.Value) Then
                     alFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParameter.ParameterName.Substring(1) & " = {0}", spParameter.Value))
                 Else
