@@ -7,6 +7,9 @@ Imports ucGridNavigation
 
 Partial Friend NotInheritable Class clseaTransaction
 
+    ' A comma-separated list of column names, each optionally followed by ASC or DESC.
+    Private Const strSortPattern As String = "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?\s*(,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?\s*)*)?$"
+
 #Region " GetDataRow Functions "
 
     ''' <summary>
@@ -126,10 +129,10 @@ Partial Friend NotInheritable Class clseaTransaction
 
             Const strSql As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction] ORDER BY "
 
-            ' The pattern admits only letters, digits, underscores, whitespace, square brackets,
-            ' commas and dots. A plain list such as "[TransactionDate] DESC, [AssetID]" passes.
+            ' The pattern admits only a comma-separated list of column names, each optionally
+            ' followed by ASC or DESC. A plain list such as "[TransactionDate] DESC, [AssetID]" passes.
             ' Parentheses, quotes, semicolons, dashes and operators are refused.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy, strSortPattern, RegexOptions.IgnoreCase) Then
                 ' This is thrown inside the Try, so the caller never sees an ArgumentException
                 ' directly. It arrives as the InnerException of the ApplicationException raised by
                 ' the general Catch.
@@ -263,7 +266,7 @@ Partial Friend NotInheritable Class clseaTransaction
 
             ' Same sort-list rule as in the other Sort functions. It is checked after the WHERE
             ' text is built but before any command exists.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy, strSortPattern, RegexOptions.IgnoreCase) Then
                 Throw New System.ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
@@ -402,7 +405,7 @@ Partial Friend NotInheritable Class clseaTransaction
 
             ' Same sort-list rule as in the other Sort functions. A rejected list reaches the
             ' caller wrapped in ApplicationException.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy, strSortPattern, RegexOptions.IgnoreCase) Then
                 Throw New System.ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
@@ -497,7 +500,7 @@ Partial Friend NotInheritable Class clseaTransaction
 
             ' Same sort-list rule as in the other Sort functions. Because the check comes before
             ' the command, no query runs when it fails.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy, strSortPattern, RegexOptions.IgnoreCase) Then
                 Throw New System.ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
@@ -591,7 +594,7 @@ Partial Friend NotInheritable Class clseaTransaction
             Const strSql As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction] ORDER BY "
 
             ' Same sort-list rule as in the other Sort functions.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy, strSortPattern, RegexOptions.IgnoreCase) Then
                 Throw New System.ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
@@ -709,7 +712,7 @@ Partial Friend NotInheritable Class clseaTransaction
             End If
 
             ' Same sort-list rule as in the other Sort functions.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy, strSortPattern, RegexOptions.IgnoreCase) Then
                 Throw New System.ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
@@ -843,7 +846,7 @@ Partial Friend NotInheritable Class clseaTransaction
             End If
 
             ' Same sort-list rule as in the other Sort functions.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy, strSortPattern, RegexOptions.IgnoreCase) Then
                 Throw New System.ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
