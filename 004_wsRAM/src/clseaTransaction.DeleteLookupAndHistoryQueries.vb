@@ -295,7 +295,7 @@ Partial Friend NotInheritable Class clseaTransaction
           lstWhere.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
 
         ElseIf TypeOf spParam.Value Is Date Then
-          lstWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+          lstWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
 
         ElseIf IsNumeric(spParam.Value) Then
           ' Invariant culture keeps '.' as the decimal separator, so 1.5 is written as 1.5 and not
@@ -327,7 +327,7 @@ Partial Friend NotInheritable Class clseaTransaction
     Dim lstWhere As New List(Of String)
 
     Try
-      Dim dtNew = New DataTable
+      Dim dtNew = dtTable.Clone()
 
       For Each spParam As SqlClient.SqlParameter In aspParams
         If Not spParam.ParameterName.StartsWith("@") Then Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
@@ -339,7 +339,7 @@ Partial Friend NotInheritable Class clseaTransaction
           lstWhere.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
 
         ElseIf TypeOf spParam.Value Is Date Then
-          lstWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+          lstWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
 
         ElseIf IsNumeric(spParam.Value) Then
           lstWhere.Add(String.Format(CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
@@ -414,7 +414,7 @@ Partial Friend NotInheritable Class clseaTransaction
     SqlDataAdapter2.Fill(dsDataSet1, "eaTransaction")
 
     For Each drRow As DataRow In dsDataSet1.Tables(0).Rows
-      Dim dsRowValue As DataSet = CType(drRow("TransactionDate"), DataSet)
+      Dim dsRowValue As Date = CType(drRow("TransactionDate"), Date)
     Next
 
   End Function
