@@ -3556,7 +3556,7 @@ Friend NotInheritable Class clseaTransactionTypes
                     lstFields.Add(sp.ParameterName.Substring(1) & " = '" & CType(sp.Value, Boolean) & "'")
 
                 ElseIf TypeOf sp.Value Is Date Then
-                    lstFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
+                    lstFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = #{0}#", sp.Value))
 
                 ElseIf IsNumeric(sp.Value) Then
                     ' The invariant format keeps a period as the decimal separator whatever the
@@ -3624,7 +3624,7 @@ Friend NotInheritable Class clseaTransactionTypes
                     lstFields.Add(sp.ParameterName.Substring(1) & " = '" & CType(sp.Value, Boolean) & "'")
 
                 ElseIf TypeOf sp.Value Is Date Then
-                    lstFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
+                    lstFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = #{0}#", sp.Value))
 
                 ElseIf IsNumeric(sp.Value) Then
                     lstFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
