@@ -619,7 +619,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
                     ' expression engine converts that text to the column's Boolean type.
                     aList.Add(paramsql.ParameterName.Substring(1) & " = '" & CStr(CBool(paramsql.Value)) & "'")
                 ElseIf TypeOf paramsql.Value Is DateTime Then
-                    aList.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, paramsql.ParameterName.Substring(1) & " = {0}", paramsql.Value))
+                    aList.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, paramsql.ParameterName.Substring(1) & " = #{0}#", paramsql.Value))
                 ElseIf IsNumeric(paramsql.Value) Then
                     ' The invariant culture keeps the decimal separator as '.', so 1.5 never
                     ' becomes "1,5" under a regional setting that uses commas.
@@ -676,7 +676,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
                 ElseIf TypeOf paramsql.Value Is Boolean Then
                     aList.Add(paramsql.ParameterName.Substring(1) & " = '" & CStr(CBool(paramsql.Value)) & "'")
                 ElseIf TypeOf paramsql.Value Is DateTime Then
-                    aList.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, paramsql.ParameterName.Substring(1) & " = {0}", paramsql.Value))
+                    aList.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, paramsql.ParameterName.Substring(1) & " = #{0}#", paramsql.Value))
                 ElseIf IsNumeric(paramsql.Value) Then
                     aList.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, paramsql.ParameterName.Substring(1) & " = {0}", paramsql.Value))
                 Else
