@@ -4065,7 +4065,7 @@ Friend NotInheritable Class clsiBookingSchedule
                     aListFilter.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is Date Then
                     aListFilter.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                            spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                            spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Numbers are formatted with the invariant culture, so the decimal separator
                     ' is a point whatever the user's regional settings: 12.5 becomes ContactID =
@@ -4122,7 +4122,7 @@ Friend NotInheritable Class clsiBookingSchedule
         ' Applies the same filter rules as LookupDataRowFromTable, but keeps every match instead
         ' of only the first. dtTable itself is not modified.
         Try
-            dtL = New DataTable
+            dtL = dtTable.Clone()
 
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If spParam.ParameterName.StartsWith("@") = False Then
@@ -4134,7 +4134,7 @@ Friend NotInheritable Class clsiBookingSchedule
                     aListFilter.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is Date Then
                     aListFilter.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                            spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                            spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     aListFilter.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, _
                             spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
