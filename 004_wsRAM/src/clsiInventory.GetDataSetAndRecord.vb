@@ -826,8 +826,8 @@ Partial Friend NotInheritable Class clsiInventory
     'Allow only column names with an optional sort direction in the Order By
     Private Shared Function CheckOrderByClause(ByVal strOrderBy As String) As String
 
-        ' A null or empty sort string skips the check and is returned as is.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
+        ' A null or empty sort string skips the check and sorts by the key column.
+        If String.IsNullOrEmpty(strOrderBy) Then Return "[InventoryID]"
 
         ' Each item is one column reference, plain or in square brackets, optionally dotted, then
         ' an optional ASC or DESC in any case. For example "InventoryCost desc,
