@@ -891,7 +891,9 @@ Partial Friend NotInheritable Class clsiInventory
         Dim dtrReader As SqlClient.SqlDataReader = cmd.ExecuteReader()
 
         While dtrReader.Read
-            strUnit = CType(dtrReader(0), String)
+            If dtrReader(0) IsNot DBNull.Value Then
+                strUnit = CType(dtrReader(0), String)
+            End If
         End While
         'Close the reader
         dtrReader.Close()
