@@ -3305,7 +3305,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
                   ' engine converts that quoted text when it compares it with a Boolean column.
                   listFilterClauses.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                ElseIf TypeOf spParam.Value Is Date Then
-                  listFilterClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                  listFilterClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0:MM/dd/yyyy HH:mm:ss.fff}#", spParam.Value))
                ElseIf IsNumeric(spParam.Value) Then
                   ' Numbers are formatted with the invariant culture, so a decimal prints as 12.5
                   ' whatever the user's regional settings are. A comma separator would break the
@@ -3373,7 +3373,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
                ElseIf TypeOf spParam.Value Is Boolean Then
                   listFilterClauses.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                ElseIf TypeOf spParam.Value Is Date Then
-                  listFilterClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                  listFilterClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0:MM/dd/yyyy HH:mm:ss.fff}#", spParam.Value))
                ElseIf IsNumeric(spParam.Value) Then
                   listFilterClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                Else
