@@ -2633,7 +2633,7 @@ Friend NotInheritable Class clsiTax
         Dim lstSQLComponents As New List(Of String)
         ' Filters in memory only, with no database call.
         Try
-            Dim dtSelected As New DataTable
+            Dim dtSelected As DataTable = dtTable.Clone()
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
