@@ -246,7 +246,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
                 ElseIf TypeOf sp.Value Is Date Then
                     ' use string format for dates as we know that sql returns YYYY-MM-DD
                     ' string representations are easier to get correct
-                    aryFilter.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = {0}", (sp.Value)))
+                    aryFilter.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = #{0}#", (sp.Value)))
                 ElseIf IsNumeric(sp.Value) Then
                     ' for numbers use a number format so the comparison will work
                     ' irrespective of locale
@@ -319,7 +319,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
                 ElseIf TypeOf sp.Value Is Date Then
                     ' use string format for dates as we know that sql returns YYYY-MM-DD
                     ' string representations are easier to get correct
-                    aryFilter.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = {0}", (sp.Value)))
+                    aryFilter.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = #{0}#", (sp.Value)))
                 ElseIf IsNumeric(sp.Value) Then
                     ' for numbers use a number format so the comparison will work
                     ' irrespective of locale
