@@ -146,7 +146,9 @@ Partial Friend NotInheritable Class clsrptSAPExport
 
             ' ORDER BY has to come after the WHERE clause, so it is appended only once the filters
             ' are in place.
-            strSelect &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrEmpty(strOrderBy) Then
+                strSelect &= " ORDER BY " & strOrderBy
+            End If
 
             Using scCommand As New SqlCommand(strSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -214,7 +216,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            Dim strSelect As String = "SELECT [SAPExportID], [SAPExportCtreated], [SAPExportCode], [SAPExportDescription], [SAPExportQuantity] FROM [rptSAPExport] WHERE [SAPExportID] = @SAPExportID" & " ORDER BY " & strOrderBy
+            Dim strSelect As String = "SELECT [SAPExportID], [SAPExportCtreated], [SAPExportCode], [SAPExportDescription], [SAPExportQuantity] FROM [rptSAPExport] WHERE [SAPExportID] = @SAPExportID" & If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strSelect, scConnection)
                 scCommand.Parameters.AddWithValue("@SAPExportID", guidSAPExportID)
@@ -595,7 +597,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            Dim strSelect As String = "SELECT [SAPExportID], [SAPExportCtreated], [SAPExportCode], [SAPExportDescription], [SAPExportQuantity] FROM [rptSAPExport]" & " ORDER BY " & strOrderBy
+            Dim strSelect As String = "SELECT [SAPExportID], [SAPExportCtreated], [SAPExportCode], [SAPExportDescription], [SAPExportQuantity] FROM [rptSAPExport]" & If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strSelect, scConnection, stTransaction)
                 Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -688,7 +690,9 @@ Partial Friend NotInheritable Class clsrptSAPExport
             End If
 
             ' Appended last so the clause sits after any WHERE.
-            strSelect &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrEmpty(strOrderBy) Then
+                strSelect &= " ORDER BY " & strOrderBy
+            End If
 
             Using scCommand As New SqlCommand(strSelect, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
