@@ -41,7 +41,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
             If strOrderBy IsNot Nothing AndAlso (strOrderBy.Contains(";") OrElse strOrderBy.Contains("--") OrElse strOrderBy.Contains("/*")) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
-            ssqlCommand &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrEmpty(strOrderBy) Then ssqlCommand &= " ORDER BY " & strOrderBy
 
             Using sqlCommand As New SqlCommand(ssqlCommand, scConnection, stTransaction)
                 ' An SqlParameter can belong to only one command's collection at a time. Reusing
@@ -304,7 +304,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
                     ' when it compares against the column.
                     aFilters.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
                 ElseIf TypeOf (spParam.Value) Is DateTime Then
-                    aFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    aFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Invariant culture keeps '.' as the decimal separator whatever the user's
                     ' locale, so 2.5 is written as 2.5 and not 2,5.
@@ -339,7 +339,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
         Dim dtSelected As DataTable
 
         Try
-            dtSelected = New DataTable
+            dtSelected = dtTable.Clone()
 
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then
@@ -352,7 +352,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
                 ElseIf TypeOf (spParam.Value) Is Boolean Then
                     aFilters.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
                 ElseIf TypeOf (spParam.Value) Is DateTime Then
-                    aFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    aFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Invariant culture keeps '.' as the decimal separator, so 2.5 stays 2.5 in
                     ' the expression.
