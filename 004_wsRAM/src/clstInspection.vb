@@ -5145,7 +5145,7 @@ Imports System.Data.SqlClient
                         alParams.Add(scParam.ParameterName.Substring(1) & " = '" & CBool(scParam.Value) & "'")
                     ElseIf TypeOf scParam.Value Is DateTime Then
                         alParams.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                            scParam.ParameterName.Substring(1) & " = {0}", scParam.Value))
+                            scParam.ParameterName.Substring(1) & " = #{0}#", scParam.Value))
                     ElseIf IsNumeric(scParam.Value) Then
                         ' IsNumeric is reached only for non-string values here. Invariant
                         ' formatting keeps a decimal point: 2.5 is written 2.5, not 2,5 under a
@@ -5199,7 +5199,7 @@ Imports System.Data.SqlClient
             Dim dtTable2 As DataTable
 
             Try
-                dtTable2 = New DataTable()
+                dtTable2 = dtTable.Clone()
 
                 ' The rules for filter text are the same as in LookupDataRowFromTable: bare column
                 ' names, quoted strings, Booleans as 'True'/'False', invariant numbers, and Guid,
@@ -5213,7 +5213,7 @@ Imports System.Data.SqlClient
                         alParams.Add(scParam.ParameterName.Substring(1) & " = '" & CBool(scParam.Value) & "'")
                     ElseIf TypeOf scParam.Value Is DateTime Then
                         alParams.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                            scParam.ParameterName.Substring(1) & " = {0}", scParam.Value))
+                            scParam.ParameterName.Substring(1) & " = #{0}#", scParam.Value))
                     ElseIf IsNumeric(scParam.Value) Then
                         alParams.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, _
                             scParam.ParameterName.Substring(1) & " = {0}", scParam.Value))
