@@ -4169,7 +4169,7 @@ Friend NotInheritable Class clstInspectionKey
                 ElseIf TypeOf spField.Value Is Boolean Then
                     lstFilterList.Add(spField.ParameterName.Substring(1) & " = '" & CType(spField.Value, Boolean) & "'")
                 ElseIf TypeOf spField.Value Is Date Then
-                    lstFilterList.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spField.ParameterName.Substring(1) & " = {0}", spField.Value))
+                    lstFilterList.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spField.ParameterName.Substring(1) & " = #{0}#", spField.Value))
                 ElseIf IsNumeric(spField.Value) Then
                     lstFilterList.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spField.ParameterName.Substring(1) & " = {0}", spField.Value))
                 Else
@@ -4218,7 +4218,7 @@ Friend NotInheritable Class clstInspectionKey
         Try
             ' Created before the filter is built. A bad parameter throws before anything is
             ' returned, so a partly built result never reaches the caller.
-            dtData = New DataTable
+            dtData = dtTable.Clone()
             For Each spField As SqlParameter In aspParams
                 If Not (spField.ParameterName.StartsWith("@")) Then
                     Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & spField.ParameterName)
@@ -4230,7 +4230,7 @@ Friend NotInheritable Class clstInspectionKey
                 ElseIf TypeOf spField.Value Is Boolean Then
                     lstFilterList.Add(spField.ParameterName.Substring(1) & " = '" & CType(spField.Value, Boolean) & "'")
                 ElseIf TypeOf spField.Value Is Date Then
-                    lstFilterList.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spField.ParameterName.Substring(1) & " = {0}", spField.Value))
+                    lstFilterList.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spField.ParameterName.Substring(1) & " = #{0}#", spField.Value))
                 ElseIf IsNumeric(spField.Value) Then
                     ' Numbers are formatted invariantly, so the filter text does not depend on
                     ' regional settings.
