@@ -4431,7 +4431,7 @@ Friend NotInheritable Class clstInspectionTemplate
                     ' InspectionTemplateIsActive = 'True'.
                     asLookupFields.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is Date Then
-                    asLookupFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    asLookupFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Invariant formatting keeps "." as the decimal separator whatever the user's
                     ' culture. An order value of 2.5 is written as 2.5, never as 2,5.
@@ -4484,7 +4484,7 @@ Friend NotInheritable Class clstInspectionTemplate
 
         Try
 
-            dtResult = New DataTable()
+            dtResult = dtTable.Clone()
 
             ' Builds the same Select expression as LookupDataRowFromTable. The filter runs on
             ' dtTable in memory and never touches the database.
@@ -4501,7 +4501,7 @@ Friend NotInheritable Class clstInspectionTemplate
                     ' parser compares against the Boolean column.
                     asLookupFields.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is Date Then
-                    asLookupFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    asLookupFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Numbers use invariant formatting so the expression always has "." as the
                     ' decimal separator, whatever the user's locale.
