@@ -3491,7 +3491,7 @@ Friend NotInheritable Class clsxAddressTypes
                     ' = 'True'. Select converts that string for a Boolean column.
                     strWhere.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is Date Then
-                    strWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    strWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Invariant formatting writes the decimal point as "." whatever the user's
                     ' culture, so a Decimal 1.5 appears as 1.5, not 1,5, and the expression
@@ -3545,7 +3545,7 @@ Friend NotInheritable Class clsxAddressTypes
         Try
 
             '=== Create output table.
-            dtResult = New DataTable
+            dtResult = dtTable.Clone()
 
             '=== Add filter critera.
             For Each spParam As SqlParameter In aspParams
@@ -3559,7 +3559,7 @@ Friend NotInheritable Class clsxAddressTypes
                 ElseIf TypeOf spParam.Value Is Boolean Then
                     strWhere.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is Date Then
-                    strWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    strWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     strWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                 Else
