@@ -3781,7 +3781,7 @@ Friend NotInheritable Class clsxAddresses
 				ElseIf TypeOf spThisParam.Value Is Date Then
 					' Dates are formatted with the invariant culture, so the filter text does not
 					' change with the user's regional settings.
-					alSelectClauseItems.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spThisParam.ParameterName.Substring(1) & " = {0}", spThisParam.Value))
+					alSelectClauseItems.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spThisParam.ParameterName.Substring(1) & " = #{0}#", spThisParam.Value))
 				ElseIf IsNumeric(spThisParam.Value) Then
 					' IsNumeric also returns True for a Boolean, so the Boolean branch above must
 					' stay ahead of this one or True would be written as a number. Only numbers
@@ -3842,7 +3842,7 @@ Friend NotInheritable Class clsxAddresses
 				ElseIf TypeOf spThisParam.Value Is Boolean Then
 					alSelectClauseItems.Add(spThisParam.ParameterName.Substring(1) & " = '" & CBool(spThisParam.Value) & "'")
 				ElseIf TypeOf spThisParam.Value Is Date Then
-					alSelectClauseItems.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spThisParam.ParameterName.Substring(1) & " = {0}", spThisParam.Value))
+					alSelectClauseItems.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spThisParam.ParameterName.Substring(1) & " = #{0}#", spThisParam.Value))
 				ElseIf IsNumeric(spThisParam.Value) Then
 					alSelectClauseItems.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spThisParam.ParameterName.Substring(1) & " = {0}", spThisParam.Value))
 				Else
