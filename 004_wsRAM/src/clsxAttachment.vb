@@ -4217,7 +4217,7 @@ Friend NotInheritable Class clsxAttachment
                     aslParams.Add(spParameter.ParameterName.Substring(1) & " = '" & CBool(spParameter.Value) & "'")
                 ElseIf TypeOf spParameter.Value Is Date Then
                     aslParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                     spParameter.ParameterName.Substring(1) & " = {0}", spParameter.Value))
+                     spParameter.ParameterName.Substring(1) & " = #{0}#", spParameter.Value))
                 ElseIf IsNumeric(spParameter.Value) Then
                     ' The invariant number format always writes a period as the decimal separator,
                     ' whatever the user's culture. Example: 2.5 is written as 2.5, not 2,5 under a
@@ -4286,7 +4286,7 @@ Friend NotInheritable Class clsxAttachment
                     aslParams.Add(spParameter.ParameterName.Substring(1) & " = '" & CBool(spParameter.Value) & "'")
                 ElseIf TypeOf spParameter.Value Is Date Then
                     aslParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                     spParameter.ParameterName.Substring(1) & " = {0}", spParameter.Value))
+                     spParameter.ParameterName.Substring(1) & " = #{0}#", spParameter.Value))
                 ElseIf IsNumeric(spParameter.Value) Then
                     aslParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, _
                      spParameter.ParameterName.Substring(1) & " = {0}", spParameter.Value))
