@@ -503,7 +503,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         ElseIf TypeOf spParam.Value Is Boolean Then
           lstrColumnFilters.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spParam.Value)) & "'")
         ElseIf TypeOf spParam.Value Is Date Then
-          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
         ElseIf IsNumeric(spParam.Value) Then
           ' The invariant culture keeps '.' as the decimal point, so 1.5 is written "1.5" even
           ' where the current culture would give "1,5". The expression parser would not read "1,5"
@@ -570,7 +570,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         ElseIf TypeOf spParam.Value Is Boolean Then
           lstrColumnFilters.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spParam.Value)) & "'")
         ElseIf TypeOf spParam.Value Is Date Then
-          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+          lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
         ElseIf IsNumeric(spParam.Value) Then
           lstrColumnFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
         Else

@@ -3869,7 +3869,7 @@ Friend NotInheritable Class clsxAttachmentType
                     ElseIf TypeOf spParam.Value Is Boolean Then
                         strFilterExpression.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
                     ElseIf TypeOf spParam.Value Is DateTime Then
-                        strFilterExpression.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                        strFilterExpression.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                     ElseIf IsNumeric(spParam.Value) Then
                         strFilterExpression.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                     Else
@@ -3929,7 +3929,7 @@ Friend NotInheritable Class clsxAttachmentType
                     ElseIf TypeOf spParam.Value Is Boolean Then
                         strFilterExpression.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
                     ElseIf TypeOf spParam.Value Is DateTime Then
-                        strFilterExpression.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                        strFilterExpression.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                     ElseIf IsNumeric(spParam.Value) Then
                         strFilterExpression.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                     Else

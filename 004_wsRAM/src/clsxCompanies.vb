@@ -2576,7 +2576,7 @@ Friend NotInheritable Class clsxCompanies
 					' A Boolean value is written as the quoted text True or False.
 					parts.Add(param.ParameterName.Substring(1) & " = '" & CBool(param.Value) & "'")
 				ElseIf (TypeOf (param.Value) Is Date) Then
-					parts.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, param.ParameterName.Substring(1) & " = {0}", param.Value))
+					parts.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, param.ParameterName.Substring(1) & " = #{0}#", param.Value))
 				ElseIf (IsNumeric(param.Value)) Then
 					parts.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, param.ParameterName.Substring(1) & " = {0}", param.Value))
 				Else
@@ -2615,7 +2615,7 @@ Friend NotInheritable Class clsxCompanies
 				ElseIf (TypeOf (param.Value) Is Boolean) Then
 					parts.Add(param.ParameterName.Substring(1) & " = '" & CBool(param.Value) & "'")
 				ElseIf (TypeOf (param.Value) Is Date) Then
-					parts.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, param.ParameterName.Substring(1) & " = {0}", param.Value))
+					parts.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, param.ParameterName.Substring(1) & " = #{0}#", param.Value))
 				ElseIf (IsNumeric(param.Value)) Then
 					parts.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, param.ParameterName.Substring(1) & " = {0}", param.Value))
 				Else

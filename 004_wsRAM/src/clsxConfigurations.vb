@@ -2910,7 +2910,7 @@ Friend NotInheritable Class clsxConfigurations
                     ' example @Active set to True gives Active = 'True'.
                     astrFields.Add(sp.ParameterName.Substring(1) & " = '" & CBool(sp.Value) & "'")
                 ElseIf TypeOf sp.Value Is Date Then
-                    astrFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
+                    astrFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = #{0}#", sp.Value))
                 ElseIf IsNumeric(sp.Value) Then
                     ' Invariant culture keeps a dot as the decimal separator whatever the
                     ' machine's locale. For example 2.5 gives Amount = 2.5 rather than Amount =
@@ -2965,7 +2965,7 @@ Friend NotInheritable Class clsxConfigurations
                 ElseIf TypeOf sp.Value Is Boolean Then
                     astrFields.Add(sp.ParameterName.Substring(1) & " = '" & CBool(sp.Value) & "'")
                 ElseIf TypeOf sp.Value Is Date Then
-                    astrFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
+                    astrFields.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = #{0}#", sp.Value))
                 ElseIf IsNumeric(sp.Value) Then
                     ' Numbers are formatted with the invariant culture so the filter parses the
                     ' same way on every locale.

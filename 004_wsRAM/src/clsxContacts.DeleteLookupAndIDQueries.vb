@@ -238,7 +238,7 @@ Partial Friend NotInheritable Class clsxContacts
 				ElseIf TypeOf spParam.Value Is System.DateTime Then
 					' Invariant culture keeps the formatted value the same whatever the user's
 					' regional settings are.
-					lstWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+					lstWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
 				ElseIf IsNumeric(spParam.Value) Then
 					' IsNumeric also returns True for Boolean values, so the Boolean test above
 					' has to stay ahead of this one. Otherwise a flag would be written unquoted as
@@ -290,7 +290,7 @@ Partial Friend NotInheritable Class clsxContacts
 				ElseIf TypeOf spParam.Value Is Boolean Then
 					lstWhere.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spParam.Value)) & "'")
 				ElseIf TypeOf spParam.Value Is System.DateTime Then
-					lstWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+					lstWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
 				ElseIf IsNumeric(spParam.Value) Then
 					lstWhere.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
 				Else

@@ -4230,7 +4230,7 @@ Friend NotInheritable Class clsxCountries
 				ElseIf TypeOf spParam.Value Is Date Then
 					lstWhere.Add(String.Format(
 							System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat,
-							spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+							spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
 
 				ElseIf IsNumeric(spParam.Value) Then
 					lstWhere.Add(String.Format(
@@ -4296,7 +4296,7 @@ Friend NotInheritable Class clsxCountries
 				ElseIf TypeOf spParam.Value Is Date Then
 					lstWhere.Add(String.Format(
 							System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat,
-							spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+							spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
 
 				ElseIf IsNumeric(spParam.Value) Then
 					lstWhere.Add(String.Format(

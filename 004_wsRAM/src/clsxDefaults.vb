@@ -3446,7 +3446,7 @@ Friend NotInheritable Class clsxDefaults
                     ' A Boolean is written as the quoted text 'True' or 'False'.
                     colSel.Add(par.ParameterName.Substring(1) & " = '" & CStr(CBool(par.Value)) & "'")
                 ElseIf TypeOf (par.Value) Is Date Then
-                    colSel.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, par.ParameterName.Substring(1) & " = {0}", par.Value))
+                    colSel.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, par.ParameterName.Substring(1) & " = #{0}#", par.Value))
                 ElseIf IsNumeric(par.Value) Then
                     ' Numbers are formatted with the invariant culture, so the decimal separator
                     ' is '.' whatever the user's regional settings. For example, 2.5 is written
@@ -3507,7 +3507,7 @@ Friend NotInheritable Class clsxDefaults
                 ElseIf TypeOf (par.Value) Is Boolean Then
                     colSel.Add(par.ParameterName.Substring(1) & " = '" & CStr(CBool(par.Value)) & "'")
                 ElseIf TypeOf (par.Value) Is Date Then
-                    colSel.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, par.ParameterName.Substring(1) & " = {0}", par.Value))
+                    colSel.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, par.ParameterName.Substring(1) & " = #{0}#", par.Value))
                 ElseIf IsNumeric(par.Value) Then
                     ' Invariant formatting keeps '.' as the decimal separator in the filter text,
                     ' independent of the user's culture.

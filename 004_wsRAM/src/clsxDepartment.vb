@@ -3259,7 +3259,7 @@ Friend NotInheritable Class clsxDepartment
                 ElseIf TypeOf aspParam.Value Is DateTime Then
                     ' The value is formatted with the invariant culture, so the filter text does
                     ' not change with the user's regional settings.
-                    lstParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, aspParam.ParameterName.Substring(1) & " = {0}", aspParam.Value))
+                    lstParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, aspParam.ParameterName.Substring(1) & " = #{0}#", aspParam.Value))
                 ElseIf IsNumeric(aspParam.Value) Then
                     ' Numbers use the invariant culture, so the decimal separator is always a
                     ' period: 12.5 is written as 12.5 even where the user's locale writes 12,5.
@@ -3314,7 +3314,7 @@ Friend NotInheritable Class clsxDepartment
                 ElseIf TypeOf aspParam.Value Is Boolean Then
                     lstParams.Add(aspParam.ParameterName.Substring(1) & " = '" & CBool(aspParam.Value) & "'")
                 ElseIf TypeOf aspParam.Value Is DateTime Then
-                    lstParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, aspParam.ParameterName.Substring(1) & " = {0}", aspParam.Value))
+                    lstParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, aspParam.ParameterName.Substring(1) & " = #{0}#", aspParam.Value))
                 ElseIf IsNumeric(aspParam.Value) Then
                     lstParams.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, aspParam.ParameterName.Substring(1) & " = {0}", aspParam.Value))
                 Else

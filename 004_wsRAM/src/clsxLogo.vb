@@ -2748,7 +2748,7 @@ Friend NotInheritable Class clsxLogo
                 ElseIf TypeOf spParam.Value Is Date Then
                     lst.Add(String.Format( _
                             Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                            spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                            spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' For example, @LinkID = 42 gives "LinkID = 42". The invariant culture keeps
                     ' '.' as the decimal separator, so 1.5 is written "1.5" whatever the machine's
@@ -2803,7 +2803,7 @@ Friend NotInheritable Class clsxLogo
                 ElseIf TypeOf spParam.Value Is Date Then
                     lst.Add(String.Format( _
                             Globalization.CultureInfo.InvariantCulture.DateTimeFormat, _
-                            spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                            spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     lst.Add(String.Format( _
                             Globalization.CultureInfo.InvariantCulture.NumberFormat, _

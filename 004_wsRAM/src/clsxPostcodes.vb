@@ -3593,7 +3593,7 @@ Friend NotInheritable Class clsxPostcodes
 				'Add the SqlParameter name/value based on datatype.
 				'String datatype delimeted by single quotes (')
 				'Boolean datatype as converted below
-				'DateTime datatype delimeted by single quotes (')
+				'DateTime datatype delimeted by hashes (#)
 				'Numeric datatypes
 				'All other datatypes, so far an unsupported type of filter.
 				If TypeOf p.Value Is String Then
@@ -3607,7 +3607,7 @@ Friend NotInheritable Class clsxPostcodes
 				ElseIf TypeOf p.Value Is Date Then
 					' Invariant culture keeps the date text the same whatever the user's regional
 					' settings are.
-					listFilterClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = '{0}'", p.Value))
+					listFilterClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = #{0}#", p.Value))
 				ElseIf IsNumeric(p.Value) Then
 					' String values are caught by the first branch, so a numeric string such as
 					' "123" is compared as text. Invariant culture writes 1.5 as 1.5, never 1,5,
@@ -3672,7 +3672,7 @@ Friend NotInheritable Class clsxPostcodes
 				'Add the SqlParameter name/value based on datatype.
 				'String datatype delimeted by single quotes (')
 				'Boolean datatype as converted below
-				'DateTime datatype delimeted by single quotes (')
+				'DateTime datatype delimeted by hashes (#)
 				'Numeric datatypes
 				'All other datatypes, so far an unsupported type of filter.
 				If TypeOf p.Value Is String Then
@@ -3680,7 +3680,7 @@ Friend NotInheritable Class clsxPostcodes
 				ElseIf TypeOf p.Value Is Boolean Then
 					listFilterClauses.Add(p.ParameterName.Substring(1) & " = '" & CBool(p.Value) & "'")
 				ElseIf TypeOf p.Value Is Date Then
-					listFilterClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = '{0}'", p.Value))
+					listFilterClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, p.ParameterName.Substring(1) & " = #{0}#", p.Value))
 				ElseIf IsNumeric(p.Value) Then
 					listFilterClauses.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, p.ParameterName.Substring(1) & " = {0}", p.Value))
 				Else

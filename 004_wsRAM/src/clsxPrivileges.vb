@@ -3203,7 +3203,7 @@ Friend NotInheritable Class clsxPrivileges
                     ' text True or False.
                     lstCriteria.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then
-                    lstCriteria.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    lstCriteria.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Numbers are formatted with the invariant culture, so the decimal separator
                     ' is always '.'. For example, 1.5 stays "1.5" on a machine whose culture
@@ -3251,7 +3251,7 @@ Friend NotInheritable Class clsxPrivileges
                 ElseIf TypeOf spParam.Value Is Boolean Then
                     lstCriteria.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
                 ElseIf TypeOf spParam.Value Is DateTime Then
-                    lstCriteria.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    lstCriteria.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     lstCriteria.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
                 Else

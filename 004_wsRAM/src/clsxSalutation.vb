@@ -2563,7 +2563,7 @@ Friend NotInheritable Class clsxSalutation
           ' that text back when it compares with a Boolean column.
           lstSQL.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spParam.Value)) & "'")
         ElseIf TypeOf spParam.Value Is Date Then
-          lstSQL.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+          lstSQL.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
         ElseIf IsNumeric(spParam.Value) Then
           ' Invariant culture fixes the decimal separator as '.', so 1.5 is written as "1.5" even
           ' under a culture that writes "1,5". A comma would split the filter expression.
@@ -2605,7 +2605,7 @@ Friend NotInheritable Class clsxSalutation
         ElseIf TypeOf spParam.Value Is Boolean Then
           lstSQL.Add(spParam.ParameterName.Substring(1) & " = '" & CStr(CBool(spParam.Value)) & "'")
         ElseIf TypeOf spParam.Value Is Date Then
-          lstSQL.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+          lstSQL.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
         ElseIf IsNumeric(spParam.Value) Then
           lstSQL.Add(String.Format(Globalization.CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
         Else

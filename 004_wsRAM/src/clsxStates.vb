@@ -4023,7 +4023,7 @@ Friend NotInheritable Class clsxStates
                     ' against the quoted text 'True' or 'False'.
                     lstWhere.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is Date Then
-                    lstWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    lstWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' InvariantCulture keeps '.' as the decimal separator whatever the machine
                     ' locale, so a Decimal 12.5 is written as "= 12.5" and never "= 12,5". Strings
@@ -4091,7 +4091,7 @@ Friend NotInheritable Class clsxStates
                 ElseIf TypeOf spParam.Value Is Boolean Then
                     lstWhere.Add(spParam.ParameterName.Substring(1) & " = '" & CBool(spParam.Value) & "'")
                 ElseIf TypeOf spParam.Value Is Date Then
-                    lstWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))
+                    lstWhere.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spParam.ParameterName.Substring(1) & " = #{0}#", spParam.Value))
                 ElseIf IsNumeric(spParam.Value) Then
                     ' Invariant formatting keeps '.' as the decimal separator on every locale.
                     lstWhere.Add(String.Format(CultureInfo.InvariantCulture.NumberFormat, spParam.ParameterName.Substring(1) & " = {0}", spParam.Value))

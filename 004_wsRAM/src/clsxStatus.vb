@@ -4360,7 +4360,7 @@ Friend NotInheritable Class clsxStatus
 
                 ElseIf TypeOf oParam.Value Is Date Then
 
-                    sMatch.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, oParam.ParameterName.Substring(1) & " = {0}", oParam.Value))
+                    sMatch.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, oParam.ParameterName.Substring(1) & " = #{0}#", oParam.Value))
 
                 ElseIf IsNumeric(oParam.Value) Then
 
@@ -4432,7 +4432,7 @@ Friend NotInheritable Class clsxStatus
 
                 ElseIf TypeOf oParam.Value Is Date Then
 
-                    sMatch.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, oParam.ParameterName.Substring(1) & " = {0}", oParam.Value))
+                    sMatch.Add(String.Format(Globalization.CultureInfo.InvariantCulture.DateTimeFormat, oParam.ParameterName.Substring(1) & " = #{0}#", oParam.Value))
 
                 ElseIf IsNumeric(oParam.Value) Then
 

@@ -4339,7 +4339,7 @@ Friend NotInheritable Class clsxUsers
                 ElseIf TypeOf spCurrent.Value Is Boolean Then
                     saWhereParams.Add(spCurrent.ParameterName.Substring(1) & " = '" & CBool(spCurrent.Value) & "'")
                 ElseIf TypeOf spCurrent.Value Is Date Then
-                    saWhereParams.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spCurrent.ParameterName.Substring(1) & " = {0}", spCurrent.Value))
+                    saWhereParams.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spCurrent.ParameterName.Substring(1) & " = #{0}#", spCurrent.Value))
                 ElseIf IsNumeric(spCurrent.Value) Then
                     saWhereParams.Add(String.Format(CultureInfo.InvariantCulture.NumberFormat, spCurrent.ParameterName.Substring(1) & " = {0}", spCurrent.Value))
                 Else
@@ -4387,7 +4387,7 @@ Friend NotInheritable Class clsxUsers
                 ElseIf TypeOf spCurrent.Value Is Boolean Then
                     saWhereParams.Add(spCurrent.ParameterName.Substring(1) & " = '" & CBool(spCurrent.Value) & "'")
                 ElseIf TypeOf spCurrent.Value Is Date Then
-                    saWhereParams.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spCurrent.ParameterName.Substring(1) & " = {0}", spCurrent.Value))
+                    saWhereParams.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, spCurrent.ParameterName.Substring(1) & " = #{0}#", spCurrent.Value))
                 ElseIf IsNumeric(spCurrent.Value) Then
                     saWhereParams.Add(String.Format(CultureInfo.InvariantCulture.NumberFormat, spCurrent.ParameterName.Substring(1) & " = {0}", spCurrent.Value))
                 Else
