@@ -3917,7 +3917,7 @@ Friend NotInheritable Class clsxAttachmentType
 
         Try
             ' Initialize the table that will contain the results.
-            dtResults = New DataTable
+            dtResults = dtTable.Clone()
 
             ' Build the FilterExpression
             For Each spParam As SqlClient.SqlParameter In aspParams

@@ -2606,7 +2606,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim parts As New List(Of String)
 		Dim dtRows As DataTable
 		Try
-			dtRows = New DataTable()
+			dtRows = dtTable.Clone()
 			For Each param As SqlParameter In aspParams
 				If (param.ParameterName.StartsWith("@") = False) Then
 					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & param.ParameterName)

@@ -6037,7 +6037,7 @@ Friend NotInheritable Class clsxCompanyTypes
         Dim dtFilter As DataTable
 
         Try
-            dtFilter = New DataTable
+            dtFilter = dtTable.Clone()
 
             ' Add each of the parameters to the filter
             For Each pParam In aspParams

@@ -2955,7 +2955,7 @@ Friend NotInheritable Class clsxConfigurations
         Try
             ' Created before filtering, so when nothing matches the caller gets this table with no
             ' rows.
-            dtNew = New DataTable
+            dtNew = dtTable.Clone()
             For Each sp As SqlClient.SqlParameter In aspParams
                 If Not sp.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & sp.ParameterName)
                 If TypeOf sp.Value Is String Then

@@ -4279,7 +4279,7 @@ Friend NotInheritable Class clsxCountries
 		Dim drImport As DataRow
 
 		Try
-			dtTableReturn = New DataTable
+			dtTableReturn = dtTable.Clone()
 
 			' build the filter
 			For Each spParam In aspParams

@@ -3298,7 +3298,7 @@ Friend NotInheritable Class clsxDepartment
     ''' </summary>
     Friend Shared Function LookupDataTableFromTable(dtTable As DataTable, ByVal ParamArray aspParams() As SqlParameter) As DataTable
         ' The result table is created before the Try, so the method never returns Nothing.
-        Dim ldtTable As New DataTable
+        Dim ldtTable As DataTable = dtTable.Clone()
         Dim aspParam As SqlParameter
         Dim lstParams As New List(Of String)
         Dim drows As DataRow()

@@ -2790,7 +2790,7 @@ Friend NotInheritable Class clsxLogo
         Try
             ' The result table is created before any filtering, so the empty-result case still
             ' returns an object.
-            dtReturnTable = New DataTable
+            dtReturnTable = dtTable.Clone()
             For Each spParam As SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)

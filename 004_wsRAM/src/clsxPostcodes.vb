@@ -3662,7 +3662,7 @@ Friend NotInheritable Class clsxPostcodes
 		Dim dtFoundTable As DataTable
 		Dim drFoundRow As DataRow
 		Try
-			dtFoundTable = New DataTable
+			dtFoundTable = dtTable.Clone()
 
 			For Each p In aspParams
 

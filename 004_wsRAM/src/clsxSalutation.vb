@@ -2597,7 +2597,7 @@ Friend NotInheritable Class clsxSalutation
     Dim lstSQL As New List(Of String)
 
     Try
-      Dim dtNewTable As New DataTable
+      Dim dtNewTable As DataTable = dtTable.Clone()
       For Each spParam As SqlParameter In aspParams
         If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
         If TypeOf spParam.Value Is String Then

@@ -4077,7 +4077,7 @@ Friend NotInheritable Class clsxStates
         ' The result table is created before filtering, so the function never returns Nothing.
         Try
             ' Init
-            LookupDataTableFromTable = New DataTable()
+            LookupDataTableFromTable = dtTable.Clone()
             ' Create WHERE clause
             For Each spParam As SqlParameter In aspParams
                 ' Checked before the filter is used.

@@ -4415,7 +4415,7 @@ Friend NotInheritable Class clsxStatus
         Dim dtReaults As DataTable
 
         Try
-            dtReaults = New DataTable()
+            dtReaults = dtTable.Clone()
 
             For Each oParam In aspParams
 

@@ -4375,7 +4375,7 @@ Friend NotInheritable Class clsxUsers
         Dim saWhereParams As New List(Of String)
         Try
 
-            Dim dtResult As New DataTable()
+            Dim dtResult As DataTable = dtTable.Clone()
 
             For Each spCurrent As SqlParameter In aspParams
                 If Not spCurrent.ParameterName.StartsWith("@") Then
