@@ -69,6 +69,47 @@ Public Class HandheldSyncTests
         Assert.Equal(CLng(m_servers.Scalar(m_servers.ConnectionString, "SELECT JobID FROM jJobs WHERE JobNumber = 'J-100'")), objSaved.JobID)
     End Sub
 
+    ' Consumed parts name their job and asset by GUID; the device's own IDs are not the server's.
+    <Fact>
+    Public Sub Handheld_UploadsConsumedPartsUnderTheServersJobAndAssetIDs()
+        Dim gidJob As Guid = Guid.NewGuid(), gidAsset As Guid = Guid.NewGuid()
+        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO jJobs (JobNumber, JobIsActive, JobGuid) VALUES (N'J-200', 1, @Guid)", New SqlClient.SqlParameter("@Guid", gidJob))
+        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO eaAsset (AssetNo, AssetIsConsumable, AssetGuid) VALUES (N'C-200', 1, @Guid)", New SqlClient.SqlParameter("@Guid", gidAsset))
+        Dim lngJobID As Long = CLng(m_servers.Scalar(m_servers.ConnectionString, "SELECT JobID FROM jJobs WHERE JobNumber = N'J-200'"))
+        Dim lngAssetID As Long = CLng(m_servers.Scalar(m_servers.ConnectionString, "SELECT AssetID FROM eaAsset WHERE AssetNo = N'C-200'"))
+        Dim objConsume As New DbConsume With {.JobID = lngJobID + 900, .AssetID = lngAssetID + 900, .JobGuidRef = gidJob, .AssetGuidRef = gidAsset,
+                                              .Quantity = 2, .ConsumedDate = New Date(2024, 5, 2), .ConsumeGuid = Guid.NewGuid()}
+        Dim mbUpload As New MultiBlock
+        mbUpload.EnqueueBlock(BinarySerializer.Serialize(New List(Of DbConsume) From {objConsume}))
+        mbUpload.EnqueueBlock(BinarySerializer.Serialize(New List(Of RowVersionRecord)))
+
+        Dim intPort As Integer = StandIns.FreePort()
+        Environment.SetEnvironmentVariable("BLUETOOTH_LOOPBACK_PORT", intPort.ToString())
+        ApplicationVariables.gSyncMethod = ""
+        Dim abytConsumes() As Byte = Nothing
+        Using frmMain As frmMainParent = MainWindow.Open()
+            Dim tskDevice = Task.Run(
+                Sub()
+                    Using tcDevice As New TcpClient()
+                        tcDevice.Connect(IPAddress.Loopback, intPort)
+                        Threading.Thread.Sleep(500)
+                        Using hdDevice As New HandheldDevice(tcDevice.GetStream()) With {.Timeout = 10000}
+                            abytConsumes = hdDevice.Upload("Consume", Compress(mbUpload.Serialize()))
+                        End Using
+                    End Using
+                End Sub)
+            Assert.True(WaitFor(Function() tskDevice.IsCompleted, 60), "the handheld's sync did not finish")
+            tskDevice.Wait()
+            frmMain.Close()
+        End Using
+        ' The other job upload expects only its own job back
+        m_servers.Execute(m_servers.ConnectionString, "DELETE FROM jJobs WHERE JobNumber = N'J-200'")
+
+        Dim objSaved As DbConsume = BinarySerializer.Deserialize(Of DbConsume)(Decompress(abytConsumes)).Single(Function(c) c.ConsumeGuid = objConsume.ConsumeGuid)
+        Assert.Equal({lngJobID, lngAssetID}, {objSaved.JobID, objSaved.AssetID})
+        Assert.Equal(CObj(lngJobID), m_servers.Scalar(m_servers.ConnectionString, "SELECT JobID FROM eaConsume WHERE AssetID = " & lngAssetID))
+    End Sub
+
     <Fact>
     Public Sub Handheld_DownloadsAContactSavedOnTheContactScreen()
         m_servers.Execute(m_servers.ConnectionString, "INSERT INTO xCompanies (CompanyCode, CompanyName, CompanyIsActive, CompanyTypeID) SELECT N'K1', N'Kestrel', 1, CompanyTypeID FROM xCompanyTypes WHERE CompanyTypeName = N'Customer'")
