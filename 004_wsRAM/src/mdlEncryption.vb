@@ -124,17 +124,12 @@ Friend Module mdlEncryption
 
             Dim encryptedBytes As Byte() = RSA.Encrypt(byteText, False)
 
-            ' -------------------------------------
-            ' this retrieves an ASCII string format 
-            ' so best to store as binary values in 
-            ' a database (i.e. binary field type)
-            ' -------------------------------------
-            Dim strEncryptedValue As String = ByteConverter.GetString(encryptedBytes)
+            Return Convert.ToBase64String(encryptedBytes)
 
         Catch ex As Exception
         End Try
 
-        Return strData
+        Return ""
 
     End Function
 
