@@ -185,4 +185,44 @@ Public Class DataLayerTests
         Assert.Equal(CLng(clseaCondition.GetID("Good")), FindConditionID("Good"))
     End Sub
 
+    ' Asset editor, Auto Number with a typed prefix: the next number follows the numerically highest
+    ' one (PC1001 after PC999 and PC1000), and digits of the prefix stay out of the counter.
+    <Fact>
+    Public Sub NextAssetNumberByPrefix_FollowsTheHighestNumberAfterThePrefix()
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            For Each strAssetNo As String In {"PC999", "PC1000", "A1005"}
+                NewAsset(scConnection, strAssetNo, 1)
+            Next
+        End Using
+        Assert.Equal("1001", clseaAsset.GetNextAssetNumberByPrefix("PC"))
+        Assert.Equal("006", clseaAsset.GetNextAssetNumberByPrefix("A1"))
+    End Sub
+
+    ' Cost worker, on one connection for all hires: a hire without a location fails alone, and the
+    ' next hire, whose asset has moved on and has a return date, is closed and reported True.
+    <Fact>
+    Public Sub CostUpdateLocation_ClosesMovedHire_AfterAFailedOneOnTheSameConnection()
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Dim guidNoLocation As Guid = clsaCost.Insert(scConnection, New Date(2024, 5, 1), Nothing, Nothing, NewAsset(scConnection, "CO-1", 9101), 10D, True, Nothing)
+            Dim guidMoved As Guid = clsaCost.Insert(scConnection, New Date(2024, 5, 1), Nothing, 9102D, NewAsset(scConnection, "CO-2", 9103), 10D, True, Nothing)
+            Using scCommand As New SqlCommand("INSERT INTO [eaTransaction] ([TransactionDate], [TransactionLocationFromID], [TransactionComments]) VALUES (@Date, 9102, N'Move To Yard')", scConnection)
+                scCommand.Parameters.AddWithValue("@Date", New Date(2024, 5, 10))
+                scCommand.ExecuteNonQuery()
+            End Using
+
+            Assert.ThrowsAny(Of Exception)(Function() clsaCost.UpdateLocation(scConnection, guidNoLocation))
+            Assert.True(clsaCost.UpdateLocation(scConnection, guidMoved))
+        End Using
+    End Sub
+
+    Private Shared Function NewAsset(ByVal scConnection As SqlConnection, ByVal strAssetNo As String, ByVal lngLocationID As Long) As Long
+        Using scCommand As New SqlCommand("INSERT INTO [eaAsset] ([AssetNo], [LocationID]) VALUES (@AssetNo, @LocationID); SELECT SCOPE_IDENTITY()", scConnection)
+            scCommand.Parameters.AddWithValue("@AssetNo", strAssetNo)
+            scCommand.Parameters.AddWithValue("@LocationID", lngLocationID)
+            Return CLng(scCommand.ExecuteScalar())
+        End Using
+    End Function
+
 End Class
