@@ -4329,7 +4329,7 @@ Friend NotInheritable Class clseaSite
     End Function
 
     ''' <summary>
-    ''' Opens its own connection. Returns 0 when no site has this name or when the query fails.
+    ''' Opens its own connection. Returns 0 when no site has this name. Errors reach the caller.
     ''' </summary>
     Friend Shared Function GetID(ByVal strSiteName As String) As Long
 
@@ -4356,6 +4356,7 @@ Friend NotInheritable Class clseaSite
                 myReader.Close()
             End Using
         Catch ex As Exception
+            Throw New ApplicationException("clseaSite.GetID: Error retrieving data from table ""eaSite"": " & ex.Message, ex)
         End Try
 
         Return sID
@@ -4383,7 +4384,7 @@ Friend NotInheritable Class clseaSite
                 myCommand.Parameters.AddWithValue("@SiteID", lngSiteID)
 
                 ' ExecuteReader needs the caller's connection open. A closed connection throws,
-                ' and that is swallowed into a result of 0.
+                ' and the error reaches the caller.
                 Dim myReader As SqlClient.SqlDataReader = myCommand.ExecuteReader()
                 While myReader.Read()
                     sID = CType(myReader(0), Long)
@@ -4391,6 +4392,7 @@ Friend NotInheritable Class clseaSite
                 myReader.Close()
             End Using
         Catch ex As Exception
+            Throw New ApplicationException("clseaSite.CheckID: Error retrieving data from table ""eaSite"": " & ex.Message, ex)
         End Try
 
         Return sID
@@ -4463,7 +4465,7 @@ Friend NotInheritable Class clseaSite
     End Function
 
     ''' <summary>
-    ''' Both the zone and the name must match. Returns 0 when none does or on any error. cnn must be
+    ''' Both the zone and the name must match. Returns 0 when none does. Errors reach the caller. cnn must be
     ''' open and is not closed here.
     ''' </summary>
     Friend Shared Function GetIDInZone(ByVal cnn As SqlClient.SqlConnection, ByVal lngZoneID As Long, ByVal strSiteName As String) As Long
@@ -4485,6 +4487,7 @@ Friend NotInheritable Class clseaSite
             myReader.Close()
 
         Catch ex As Exception
+            Throw New ApplicationException("clseaSite.GetIDInZone: Error retrieving data from table ""eaSite"": " & ex.Message, ex)
         End Try
 
         Return sID

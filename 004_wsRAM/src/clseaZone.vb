@@ -165,6 +165,7 @@ Friend NotInheritable Class clseaZone
                 If objID IsNot Nothing AndAlso Not IsDBNull(objID) Then sID = CLng(objID)
             End Using
         Catch ex As Exception
+            Throw New ApplicationException("clseaZone.CheckID: Error retrieving data from table ""eaZone"": " & ex.Message, ex)
         End Try
         Return sID
     End Function
@@ -180,13 +181,14 @@ Friend NotInheritable Class clseaZone
                 CheckName = CLng(dr(0))
             Next
         Catch ex As Exception
+            Throw New ApplicationException("clseaZone.CheckName: Error retrieving data from table ""eaZone"": " & ex.Message, ex)
         End Try
     End Function
 
     ''' <summary>
     ''' The ZoneID with this name in this region; when none matches and blnAutoInsert is True, a new
     ''' zone (the name as name and description, active) is created there, as clseaRegion.GetID
-    ''' does. 0 on any error. cnn must be open and is not closed here.
+    ''' does. Errors reach the caller. cnn must be open and is not closed here.
     ''' </summary>
     Friend Shared Function GetIDInRegion(ByVal cnn As SqlClient.SqlConnection, ByVal lngRegionID As Long, ByVal strZoneName As String, Optional ByVal blnAutoInsert As Boolean = True) As Long
         Dim sID As Long = 0
@@ -202,6 +204,7 @@ Friend NotInheritable Class clseaZone
             End Using
             If blnAutoInsert AndAlso sID = 0 Then sID = Insert(cnn, lngRegionID, strZoneName, strZoneName, "", True)
         Catch ex As Exception
+            Throw New ApplicationException("clseaZone.GetIDInRegion: Error retrieving data from table ""eaZone"": " & ex.Message, ex)
         End Try
         Return sID
     End Function

@@ -2652,6 +2652,7 @@ Friend NotInheritable Class clsxSalutation
       End While
       SqlReader.Close()
     Catch ex As Exception
+      Throw New ApplicationException("clsxSalutation.CheckID: Error retrieving data from table ""xSalutation"": " & ex.Message, ex)
     End Try
 
     ' 0 is the "not found" value. It is returned whenever no row was read.
@@ -2705,6 +2706,7 @@ Friend NotInheritable Class clsxSalutation
       End While
       SqlReader.Close()
     Catch ex As Exception
+      Throw New ApplicationException("clsxSalutation.GetID: Error retrieving data from table ""xSalutation"": " & ex.Message, ex)
     End Try
 
     Return lngRecord

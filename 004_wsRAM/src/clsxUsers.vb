@@ -4556,6 +4556,7 @@ Friend NotInheritable Class clsxUsers
             End Using
 
         Catch ex As Exception
+            Throw New ApplicationException("clsxUsers.GetID: Error retrieving data from table ""xUsers"": " & ex.Message, ex)
 
         End Try
 
@@ -4583,6 +4584,7 @@ Friend NotInheritable Class clsxUsers
             End Using
 
         Catch ex As Exception
+            Throw New ApplicationException("clsxUsers.GetID: Error retrieving data from table ""xUsers"": " & ex.Message, ex)
 
         End Try
 
@@ -4609,6 +4611,7 @@ Friend NotInheritable Class clsxUsers
             End Using
 
         Catch ex As Exception
+            Throw New ApplicationException("clsxUsers.CheckID: Error retrieving data from table ""xUsers"": " & ex.Message, ex)
 
         End Try
 
