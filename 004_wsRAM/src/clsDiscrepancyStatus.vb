@@ -71,7 +71,7 @@ Friend NotInheritable Class clsDiscrepancyStatus
         Try
 
             Dim strSQL As String
-            strSQL = "INSERT INTO [DiscrepancyStatus] ([DiscrepancyStatusID], [DiscrepancyStatusDescription]) VALUES (@DiscrepancyStatusID, @DiscrepancyStatusDescription)"
+            strSQL = "SET IDENTITY_INSERT [DiscrepancyStatus] ON; INSERT INTO [DiscrepancyStatus] ([DiscrepancyStatusID], [DiscrepancyStatusDescription]) VALUES (@DiscrepancyStatusID, @DiscrepancyStatusDescription); SET IDENTITY_INSERT [DiscrepancyStatus] OFF"
 
             Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()

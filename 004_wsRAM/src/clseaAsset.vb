@@ -447,7 +447,7 @@ Partial Friend NotInheritable Class clseaAsset
       ' As above, both lists pair by position, with AssetID first. A change to the columns has to
       ' be made in this statement and in the function above alike, or the two paths write
       ' different columns.
-      strSQL = "INSERT INTO [eaAsset] " & _
+      strSQL = "SET IDENTITY_INSERT [eaAsset] ON; INSERT INTO [eaAsset] " & _
       "([AssetID], " & _
        "[LocationID], " & _
        "[DepartmentID], " & _
@@ -516,7 +516,7 @@ Partial Friend NotInheritable Class clseaAsset
        "@AssetIsConsumable, " & _
        "@AssetCategoryCode, " & _
        "@AssetItemCode, " & _
-       "@AssetItemBarCode)"
+       "@AssetItemBarCode); SET IDENTITY_INSERT [eaAsset] OFF"
 
       ' Opened for the single insert; no identity read follows, so the session does not matter
       ' here.

@@ -83,7 +83,7 @@ Friend NotInheritable Class clseaAssetAttachment
 
             ' AssetAttachmentID is written explicitly here, so the caller is responsible for
             ' choosing a key that is not already in use.
-            strSQL = "INSERT INTO [eaAssetAttachment] ([AssetAttachmentID], [AssetID], [AssetAttachmentFileName], [AttachmentTypeID]) VALUES (@AssetAttachmentID, @AssetID, @AssetAttachmentFileName, @AttachmentTypeID)"
+            strSQL = "SET IDENTITY_INSERT [eaAssetAttachment] ON; INSERT INTO [eaAssetAttachment] ([AssetAttachmentID], [AssetID], [AssetAttachmentFileName], [AttachmentTypeID]) VALUES (@AssetAttachmentID, @AssetID, @AssetAttachmentFileName, @AttachmentTypeID); SET IDENTITY_INSERT [eaAssetAttachment] OFF"
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using cmdQuery As New SqlCommand(strSQL, scConnection)

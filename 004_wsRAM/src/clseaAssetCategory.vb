@@ -77,18 +77,16 @@ Friend NotInheritable Class clseaAssetCategory
 		End Function
 
 		''' <summary>
-		''' Inserts with a caller-chosen AssetCategoryID. If that column is an identity column, the
-		''' server accepts an explicit value only while IDENTITY_INSERT is ON for the table in the
-		''' same session. This overload opens a fresh connection, so a setting made on any other
-		''' connection has no effect here.
+		''' Inserts with a caller-chosen AssetCategoryID. The statement itself turns IDENTITY_INSERT
+		''' ON for the table around the insert, on the fresh connection this overload opens.
 		''' </summary>
 		Friend Shared Sub Insert(ByVal lngAssetCategoryID As Long, ByVal strAssetCategoryDescription As String, ByVal blnAssetCategoryIsActive As Boolean, ByVal strAssetCategoryCode As String)
 
 			Try
 
-				Const strSQL As String = "INSERT INTO [eaAssetCategory] " & _
+				Const strSQL As String = "SET IDENTITY_INSERT [eaAssetCategory] ON; INSERT INTO [eaAssetCategory] " & _
 					"([AssetCategoryID], [AssetCategoryDescription], [AssetCategoryIsActive], [AssetCategoryCode]) " & _
-					"VALUES (@AssetCategoryID, @AssetCategoryDescription, @AssetCategoryIsActive, @AssetCategoryCode)"
+					"VALUES (@AssetCategoryID, @AssetCategoryDescription, @AssetCategoryIsActive, @AssetCategoryCode); SET IDENTITY_INSERT [eaAssetCategory] OFF"
 
 				Using scConnection As New SqlClient.SqlConnection(gConnectionString)
 

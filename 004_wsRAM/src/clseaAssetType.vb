@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class clseaAssetType
 
       ' Define the SQL INSERT statement.
       Dim strSQL As String = _
-        "INSERT INTO [eaAssetType] " & _
+        "SET IDENTITY_INSERT [eaAssetType] ON; INSERT INTO [eaAssetType] " & _
         "([AssetTypeID], [AssetTypeName], [AssetTypeDescription], [AssetTypeModel], " & _
         "[AssetTypeLength], [AssetTypeWidth], [AssetTypeHeight], [AssetTypeWeight], " & _
         "[AssetTypeCheckoutLength], [AssetCategoryID], [AssetManufacturerID], [CompanyID], " & _
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class clseaAssetType
         "(@AssetTypeID, @AssetTypeName, @AssetTypeDescription, @AssetTypeModel, " & _
         "@AssetTypeLength, @AssetTypeWidth, @AssetTypeHeight, @AssetTypeWeight, " & _
         "@AssetTypeCheckoutLength, @AssetCategoryID, @AssetManufacturerID, @CompanyID, " & _
-        "@AssetTypeIsActive)"
+        "@AssetTypeIsActive); SET IDENTITY_INSERT [eaAssetType] OFF"
 
       Using scConnection As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
         ' Open the connection.

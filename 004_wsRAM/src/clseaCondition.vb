@@ -77,16 +77,15 @@ Friend NotInheritable Class clseaCondition
 
             ' The caller chooses ConditionID here, so no identity is read back and nothing is
             ' returned.
-            Dim strInsertSQL As String = "INSERT INTO [eaCondition] ([ConditionID], [ConditionDescription], [ConditionIsActive]) " & _
-                "VALUES (@ConditionID, @ConditionDescription, @ConditionIsActive)"
+            Dim strInsertSQL As String = "SET IDENTITY_INSERT [eaCondition] ON; INSERT INTO [eaCondition] ([ConditionID], [ConditionDescription], [ConditionIsActive]) " & _
+                "VALUES (@ConditionID, @ConditionDescription, @ConditionIsActive); SET IDENTITY_INSERT [eaCondition] OFF"
 
             Using cnnDB As New SqlConnection(ApplicationVariables.gConnectionString)
 
                 cnnDB.Open()
                 Using cmdInsert As New SqlCommand(strInsertSQL, cnnDB)
 
-                    ' If ConditionID is an identity column, the server refuses an explicit value
-                    ' unless IDENTITY_INSERT is ON for eaCondition in the same session.
+                    ' The statement turns IDENTITY_INSERT ON for eaCondition around the insert.
                     cmdInsert.Parameters.Add("@ConditionID", SqlDbType.BigInt).Value = lngConditionID
                     cmdInsert.Parameters.Add("@ConditionDescription", SqlDbType.NVarChar).Value = strConditionDescription
                     cmdInsert.Parameters.Add("@ConditionIsActive", SqlDbType.Bit).Value = blnConditionIsActive

@@ -142,10 +142,10 @@ Friend NotInheritable Class clseaDepreciation
     ''' </exception>
     Friend Shared Sub Insert(ByVal lngDepreciationID As Long, ByVal strDepreciationPurchaseOrder As String, ByVal dtDepreciationBeginDate As Date?, ByVal dtDepreciationPurchaseDate As Date, ByVal dtDepreciationLastDepreciationDate As Date?, ByVal decDepreciationPurchaseCost As Decimal, ByVal decDepreciationSalvageValue As Decimal, ByVal lngAssetID As Long, ByVal intDepreciationPeriod As Integer, ByVal decDepreciationCurrentValue As Decimal)
         ' Inserts one row with a DepreciationID chosen by the caller. Nothing is read back. The
-        ' table must accept an explicit value in that column for the insert to succeed.
+        ' statement turns IDENTITY_INSERT ON for the table around the insert.
         Try
             ' DepreciationID is listed first here, unlike the form that lets the table assign it.
-            Dim strSQL As String = "INSERT INTO [eaDepreciation] " &
+            Dim strSQL As String = "SET IDENTITY_INSERT [eaDepreciation] ON; INSERT INTO [eaDepreciation] " &
                                         "([DepreciationID], " & _
                                         "[DepreciationPurchaseOrder], " & _
                                         "[DepreciationBeginDate], " & _
@@ -167,7 +167,7 @@ Friend NotInheritable Class clseaDepreciation
                                         "@AssetID, " & _
                                         "@DepreciationPeriod, " & _
                                         "@DepreciationCurrentValue" & _
-                                        ")"
+                                        "); SET IDENTITY_INSERT [eaDepreciation] OFF"
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)

@@ -94,7 +94,7 @@ Friend NotInheritable Class clseaDepreciationClass
 		' The caller supplies DepreciationClassID and so already knows it. Unlike the overload
 		' above, nothing is read back.
 		Try
-			Dim sSQL As String = "INSERT INTO [eaDepreciationClass] ([DepreciationClassID], [DepreciationClassName], [DepreciationClassMethodID], [DepreciationClassPercentage], [DepreciationClassYears], [DepreciationClassMonths]) VALUES (@DepreciationClassID, @DepreciationClassName, @DepreciationClassMethodID, @DepreciationClassPercentage, @DepreciationClassYears, @DepreciationClassMonths)"
+			Dim sSQL As String = "SET IDENTITY_INSERT [eaDepreciationClass] ON; INSERT INTO [eaDepreciationClass] ([DepreciationClassID], [DepreciationClassName], [DepreciationClassMethodID], [DepreciationClassPercentage], [DepreciationClassYears], [DepreciationClassMonths]) VALUES (@DepreciationClassID, @DepreciationClassName, @DepreciationClassMethodID, @DepreciationClassPercentage, @DepreciationClassYears, @DepreciationClassMonths); SET IDENTITY_INSERT [eaDepreciationClass] OFF"
 			
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()

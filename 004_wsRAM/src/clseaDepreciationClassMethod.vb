@@ -91,10 +91,10 @@ Imports System.Data.SqlClient
 			' This overload returns nothing because the caller already chose the key.
 			Try
 
-                ' The ID comes from the caller. The statement depends on the server accepting an
-                ' explicit value in DepreciationClassMethodID, and a duplicate fails if a key or
-                ' unique constraint covers the column.
-                Dim strSQL As String = "INSERT INTO [eaDepreciationClassMethod] ([DepreciationClassMethodID], [DepreciationClassMethodDescription]) VALUES (@DepreciationClassMethodID, @DepreciationClassMethodDescription)"
+                ' The ID comes from the caller. The statement turns IDENTITY_INSERT ON for the
+                ' table around the insert, and a duplicate fails if a key or unique constraint
+                ' covers the column.
+                Dim strSQL As String = "SET IDENTITY_INSERT [eaDepreciationClassMethod] ON; INSERT INTO [eaDepreciationClassMethod] ([DepreciationClassMethodID], [DepreciationClassMethodDescription]) VALUES (@DepreciationClassMethodID, @DepreciationClassMethodDescription); SET IDENTITY_INSERT [eaDepreciationClassMethod] OFF"
                 
 				' A connection of its own means this insert commits at once and cannot be rolled
 				' back together with other work.

@@ -77,9 +77,9 @@ Friend NotInheritable Class clseaDiscrepancy
         Try
             ' Unlike the Function overloads, DiscrepancyID is in the column list, so the caller's
             ' value is stored as given.
-            strSQL = "INSERT INTO [eaDiscrepancy] " & _
+            strSQL = "SET IDENTITY_INSERT [eaDiscrepancy] ON; INSERT INTO [eaDiscrepancy] " & _
                 "([DiscrepancyID], [LocationID], [DiscrepancyStatusID], [DiscrepancyAssetNo]) " & _
-                "VALUES (@DiscrepancyID, @LocationID, @DiscrepancyStatusID, @DiscrepancyAssetNo)"
+                "VALUES (@DiscrepancyID, @LocationID, @DiscrepancyStatusID, @DiscrepancyAssetNo); SET IDENTITY_INSERT [eaDiscrepancy] OFF"
 
             Using cnExist As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnExist.Open()

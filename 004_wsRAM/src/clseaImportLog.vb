@@ -57,7 +57,7 @@ Friend NotInheritable Class clseaImportLog
 	Friend Shared Sub Insert(ByVal lngImportLogID As Long, ByVal strImportLogAssetNo As String, ByVal strImportLogDescription As String, ByVal dtImportLogDate As Date)
 		' The caller chooses the key here, so no identity is read back.
 		Try
-			Dim strInsertSQL As String = "INSERT INTO [eaImportLog] ([ImportLogID], [ImportLogAssetNo], [ImportLogDescription], [ImportLogDate]) VALUES (@ImportLogID, @ImportLogAssetNo, @ImportLogDescription, @ImportLogDate)"
+			Dim strInsertSQL As String = "SET IDENTITY_INSERT [eaImportLog] ON; INSERT INTO [eaImportLog] ([ImportLogID], [ImportLogAssetNo], [ImportLogDescription], [ImportLogDate]) VALUES (@ImportLogID, @ImportLogAssetNo, @ImportLogDescription, @ImportLogDate); SET IDENTITY_INSERT [eaImportLog] OFF"
 
 			Using scConnection As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
 				scConnection.Open()

@@ -82,7 +82,7 @@ Friend NotInheritable Class clseaLocation
 
             ' LocationID is written explicitly here; the overloads without lngLocationID leave it
             ' to the database and read it back.
-            strSQL = "INSERT INTO [eaLocation] ([LocationID], [SiteID], [LocationName], [LocationDescription], [LocationNotes], [LocationIsActive]) VALUES (@LocationID, @SiteID, @LocationName, @LocationDescription, @LocationNotes, @LocationIsActive)"
+            strSQL = "SET IDENTITY_INSERT [eaLocation] ON; INSERT INTO [eaLocation] ([LocationID], [SiteID], [LocationName], [LocationDescription], [LocationNotes], [LocationIsActive]) VALUES (@LocationID, @SiteID, @LocationName, @LocationDescription, @LocationNotes, @LocationIsActive); SET IDENTITY_INSERT [eaLocation] OFF"
 
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnn.Open()

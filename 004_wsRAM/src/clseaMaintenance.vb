@@ -91,8 +91,8 @@ Friend NotInheritable Class clseaMaintenance
         Try
             Dim strSQL As String
 
-            strSQL = "INSERT INTO [eaMaintenance] ([MaintenanceID], [MaintenanceInstructions], [MaintenanceOccursID], [MaintenanceStartDate], [MaintenanceAssignedToID], [MaintenanceWarrantyEnds], [MaintenanceWarrantyBegins], [MaintenanceWarrantyProvider], [MaintenanceIsActive]) " _
-                & "VALUES (@MaintenanceID, @MaintenanceInstructions, @MaintenanceOccursID, @MaintenanceStartDate, @MaintenanceAssignedToID, @MaintenanceWarrantyEnds, @MaintenanceWarrantyBegins, @MaintenanceWarrantyProvider, @MaintenanceIsActive)"
+            strSQL = "SET IDENTITY_INSERT [eaMaintenance] ON; INSERT INTO [eaMaintenance] ([MaintenanceID], [MaintenanceInstructions], [MaintenanceOccursID], [MaintenanceStartDate], [MaintenanceAssignedToID], [MaintenanceWarrantyEnds], [MaintenanceWarrantyBegins], [MaintenanceWarrantyProvider], [MaintenanceIsActive]) " _
+                & "VALUES (@MaintenanceID, @MaintenanceInstructions, @MaintenanceOccursID, @MaintenanceStartDate, @MaintenanceAssignedToID, @MaintenanceWarrantyEnds, @MaintenanceWarrantyBegins, @MaintenanceWarrantyProvider, @MaintenanceIsActive); SET IDENTITY_INSERT [eaMaintenance] OFF"
             Using SQLConnection As New SqlConnection(gConnectionString)
                 SQLConnection.Open()
                 Using SQLCommand As New SqlCommand(strSQL, SQLConnection)

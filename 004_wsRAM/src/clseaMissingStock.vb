@@ -59,7 +59,7 @@ Friend NotInheritable Class clseaMissingStock
                       ByVal intMissingStockLocationID As Integer)
         Try
 
-            Dim strSQL As String = "INSERT INTO [eaMissingStock] ([MissingStockID], [AssetID], [MissingStockLocationID]) VALUES (@MissingStockID, @AssetID, @MissingStockLocationID)"
+            Dim strSQL As String = "SET IDENTITY_INSERT [eaMissingStock] ON; INSERT INTO [eaMissingStock] ([MissingStockID], [AssetID], [MissingStockLocationID]) VALUES (@MissingStockID, @AssetID, @MissingStockLocationID); SET IDENTITY_INSERT [eaMissingStock] OFF"
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)

@@ -99,8 +99,8 @@ Friend NotInheritable Class clseaMobileCheckIn
         Try
 
             Dim strSql As String = _
-               "INSERT INTO [eaMobileCheckIn] ([MobileCheckInID], [MobileCheckInAssetNo], [MobileCheckInScannedDate]) " & _
-               "VALUES (@MobileCheckInID, @MobileCheckInAssetNo, @MobileCheckInScannedDate)"
+               "SET IDENTITY_INSERT [eaMobileCheckIn] ON; INSERT INTO [eaMobileCheckIn] ([MobileCheckInID], [MobileCheckInAssetNo], [MobileCheckInScannedDate]) " & _
+               "VALUES (@MobileCheckInID, @MobileCheckInAssetNo, @MobileCheckInScannedDate); SET IDENTITY_INSERT [eaMobileCheckIn] OFF"
 
             Using scConnection As New SqlClient.SqlConnection(gConnectionString)
                 scConnection.Open()

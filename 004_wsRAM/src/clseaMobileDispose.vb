@@ -61,15 +61,14 @@ Friend NotInheritable Class clseaMobileDispose
 	End Function
 
 	''' <summary>
-	''' Inserts a row with a caller-chosen MobileDisposeID, so nothing is read back. If
-	''' MobileDisposeID is an identity column, the server accepts an explicit value only while
-	''' IDENTITY_INSERT is on for the table in the session that runs the insert.
+	''' Inserts a row with a caller-chosen MobileDisposeID, so nothing is read back. The statement
+	''' turns IDENTITY_INSERT on for the table around the insert.
 	''' </summary>
 	Friend Shared Sub Insert(ByVal lngMobileDisposeID As Long, ByVal strMobileDisposeAssetNo As String, ByVal lngReasonID As Long)
 
 		Try
 			' Create an CommandText and SqlCommand
-			Dim strSQLQuery As String = "INSERT INTO [eaMobileDispose] ([MobileDisposeID], [MobileDisposeAssetNo], [ReasonID]) VALUES (@MobileDisposeID, @MobileDisposeAssetNo, @ReasonID)"
+			Dim strSQLQuery As String = "SET IDENTITY_INSERT [eaMobileDispose] ON; INSERT INTO [eaMobileDispose] ([MobileDisposeID], [MobileDisposeAssetNo], [ReasonID]) VALUES (@MobileDisposeID, @MobileDisposeAssetNo, @ReasonID); SET IDENTITY_INSERT [eaMobileDispose] OFF"
 
 			' Create a Connection
 			Using scConnection As New SqlConnection(gConnectionString)

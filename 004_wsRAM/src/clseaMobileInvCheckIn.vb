@@ -135,7 +135,7 @@ Friend NotInheritable Class clseaMobileInvCheckIn
             '
             ' Do the insert
             '
-            strSQL = "INSERT INTO [eaMobileInvCheckIn] (" & _
+            strSQL = "SET IDENTITY_INSERT [eaMobileInvCheckIn] ON; INSERT INTO [eaMobileInvCheckIn] (" & _
                 "[MobileInvCheckInID], " & _
                 "[MobileInvCheckInAssetNo], " & _
                 "[MobileInvCheckInScannedDate], " & _
@@ -149,7 +149,7 @@ Friend NotInheritable Class clseaMobileInvCheckIn
                 "@MobileInvCheckInQty, " & _
                 "@MobileInvCheckInSite, " & _
                 "@MobileInvCheckInLocation" & _
-            ")"
+            "); SET IDENTITY_INSERT [eaMobileInvCheckIn] OFF"
 
             ' This private connection has no transaction, so the row is committed as soon as the
             ' statement succeeds. It cannot be rolled back together with the caller's other work.

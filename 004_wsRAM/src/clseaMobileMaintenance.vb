@@ -242,9 +242,9 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
 
         Try
 
-            Dim strStatement As String = "INSERT INTO [eaMobileMaintenance] " & _
+            Dim strStatement As String = "SET IDENTITY_INSERT [eaMobileMaintenance] ON; INSERT INTO [eaMobileMaintenance] " & _
                 "([MobileMaintenanceID], [MobileMaintenanceAssetNo], [MobileMaintenanceNotes], [MobileMaintenanceCompletionDate], [ConditionID], [ContactID], [CustomerID], [MaintenanceNumber], [MaintenanceMachine], [MaintenanceFilterType], [MaintenanceAirHumidity], [MaintenanceDirtyWetWgt], [MaintenanceDirtyDriedWgt], [MaintenanceDirtyDriedBackPressure], [MaintenanceDirtyDriedHumidity], [MaintenanceCleanDriedWgt], [MaintenanceCleanDriedBackPressure], [MaintenanceCleanDriedHumidity], [MaintenanceStartHours], [MaintenanceEndHours]) " & _
-                "VALUES (@MobileMaintenanceID, @MobileMaintenanceAssetNo, @MobileMaintenanceNotes, @MobileMaintenanceCompletionDate, @ConditionID, @ContactID, @CustomerID, @MaintenanceNumber, @MaintenanceMachine, @MaintenanceFilterType, @MaintenanceAirHumidity, @MaintenanceDirtyWetWgt, @MaintenanceDirtyDriedWgt, @MaintenanceDirtyDriedBackPressure, @MaintenanceDirtyDriedHumidity, @MaintenanceCleanDriedWgt, @MaintenanceCleanDriedBackPressure, @MaintenanceCleanDriedHumidity, @MaintenanceStartHours, @MaintenanceEndHours)"
+                "VALUES (@MobileMaintenanceID, @MobileMaintenanceAssetNo, @MobileMaintenanceNotes, @MobileMaintenanceCompletionDate, @ConditionID, @ContactID, @CustomerID, @MaintenanceNumber, @MaintenanceMachine, @MaintenanceFilterType, @MaintenanceAirHumidity, @MaintenanceDirtyWetWgt, @MaintenanceDirtyDriedWgt, @MaintenanceDirtyDriedBackPressure, @MaintenanceDirtyDriedHumidity, @MaintenanceCleanDriedWgt, @MaintenanceCleanDriedBackPressure, @MaintenanceCleanDriedHumidity, @MaintenanceStartHours, @MaintenanceEndHours); SET IDENTITY_INSERT [eaMobileMaintenance] OFF"
             Using scConnection As SqlConnection = New SqlConnection(ApplicationVariables.gConnectionString)
 
                 scConnection.Open()

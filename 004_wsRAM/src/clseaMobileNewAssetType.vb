@@ -96,7 +96,7 @@ Friend NotInheritable Class clseaMobileNewAssetType
 		Try
 
 			Dim strSQL As String
-			strSQL = "INSERT INTO [eaMobileNewAssetType] ([MobileNewAssetTypeID], [NewAssetTypeBarcode], [NewAssetTypeDescription], [NewCODuration], [AssetCategoryID]) VALUES (@MobileNewAssetTypeID, @NewAssetTypeBarcode, @NewAssetTypeDescription, @NewCODuration, @AssetCategoryID)"
+			strSQL = "SET IDENTITY_INSERT [eaMobileNewAssetType] ON; INSERT INTO [eaMobileNewAssetType] ([MobileNewAssetTypeID], [NewAssetTypeBarcode], [NewAssetTypeDescription], [NewCODuration], [AssetCategoryID]) VALUES (@MobileNewAssetTypeID, @NewAssetTypeBarcode, @NewAssetTypeDescription, @NewCODuration, @AssetCategoryID); SET IDENTITY_INSERT [eaMobileNewAssetType] OFF"
 
 			Using dbCon As SqlConnection = New SqlConnection(gConnectionString)
 

@@ -58,7 +58,7 @@ Friend NotInheritable Class clseaMobileNewLocations
     ''' </summary>
     Friend Shared Sub Insert(ByVal lngMobileNewLocationID As Long, ByVal strMobileNewLocationCode As String, ByVal lngSiteID As Long)
         Try
-            Const strSQL As String = "INSERT INTO [eaMobileNewLocations] ([MobileNewLocationID], [MobileNewLocationCode], [SiteID]) VALUES (@MobileNewLocationID, @MobileNewLocationCode, @SiteID)"
+            Const strSQL As String = "SET IDENTITY_INSERT [eaMobileNewLocations] ON; INSERT INTO [eaMobileNewLocations] ([MobileNewLocationID], [MobileNewLocationCode], [SiteID]) VALUES (@MobileNewLocationID, @MobileNewLocationCode, @SiteID); SET IDENTITY_INSERT [eaMobileNewLocations] OFF"
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
                 'Insert record

@@ -116,7 +116,7 @@ Friend NotInheritable Class clseaReason
         Try
 
             Dim strSQL As String = _
-                "INSERT INTO [eaReason] (" & _
+                "SET IDENTITY_INSERT [eaReason] ON; INSERT INTO [eaReason] (" & _
                     "[ReasonID], " & _
                     "[ReasonDescription], " & _
                     "[ReasonNo]" & _
@@ -124,7 +124,7 @@ Friend NotInheritable Class clseaReason
                     "@ReasonID, " & _
                     "@ReasonDescription, " & _
                     "@ReasonNo" & _
-                ")"
+                "); SET IDENTITY_INSERT [eaReason] OFF"
 
             Using cn As New SqlConnection(ApplicationVariables.gConnectionString)
 

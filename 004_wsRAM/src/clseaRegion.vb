@@ -86,7 +86,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "INSERT INTO [eaRegion] ([RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive]) VALUES (@RegionID, @RegionName, @RegionDescription, @RegionNote, @RegionIsActive)"
+            Dim strSQL As String = "SET IDENTITY_INSERT [eaRegion] ON; INSERT INTO [eaRegion] ([RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive]) VALUES (@RegionID, @RegionName, @RegionDescription, @RegionNote, @RegionIsActive); SET IDENTITY_INSERT [eaRegion] OFF"
 
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
 

@@ -123,9 +123,9 @@ Friend NotInheritable Class clseaSite
 
         ' The caller supplies SiteID and nothing is read back after the INSERT.
         Try
-            Dim strSQL As String = "INSERT INTO [eaSite] ([SiteID], [SiteName], [SiteDescription], [SiteNotes], " & _
+            Dim strSQL As String = "SET IDENTITY_INSERT [eaSite] ON; INSERT INTO [eaSite] ([SiteID], [SiteName], [SiteDescription], [SiteNotes], " & _
                                     "[SiteIsActive], [ZoneID], [SiteConnectionString], [SiteGUID], [SiteIsHQ]) VALUES (@SiteID, @SiteName, @SiteDescription, @SiteNotes, " & _
-                                    "@SiteIsActive, @ZoneID, @SiteConnectionString, @SiteGUID, @SiteIsHQ)"
+                                    "@SiteIsActive, @ZoneID, @SiteConnectionString, @SiteGUID, @SiteIsHQ); SET IDENTITY_INSERT [eaSite] OFF"
 
             Using conn As New SqlClient.SqlConnection(gConnectionString)
 

@@ -212,9 +212,9 @@ Partial Friend NotInheritable Class clseaTransaction
 
         Try
 
-            sqlQuery = "INSERT INTO [eaTransaction] " & _
+            sqlQuery = "SET IDENTITY_INSERT [eaTransaction] ON; INSERT INTO [eaTransaction] " & _
                        "([TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated]) " & _
-                       "VALUES (@TransactionID, @TransactionDate, @TransactionLocationToID, @TransactionLocationFromID, @AssetID, @UserID, @ReasonID, @TransactionComments, @TransactionTypeID, @TransactionPO, @TransactionInvoice, @TransactionAssignedTo, @TransactionCost, @TransactionAssignedType, @ContactID, @TransactionIsCurrent, @TransactionIsCost, @TransactionIsUpdated)"
+                       "VALUES (@TransactionID, @TransactionDate, @TransactionLocationToID, @TransactionLocationFromID, @AssetID, @UserID, @ReasonID, @TransactionComments, @TransactionTypeID, @TransactionPO, @TransactionInvoice, @TransactionAssignedTo, @TransactionCost, @TransactionAssignedType, @ContactID, @TransactionIsCurrent, @TransactionIsCost, @TransactionIsUpdated); SET IDENTITY_INSERT [eaTransaction] OFF"
 
             Using cnInsert As New SqlConnection(ApplicationVariables.gConnectionString)
 

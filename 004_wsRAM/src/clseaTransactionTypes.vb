@@ -86,7 +86,7 @@ Friend NotInheritable Class clseaTransactionTypes
     Friend Shared Sub Insert(ByVal lngTransactionTypeID As Long, ByVal strTransactionTypeDescription As String, ByVal strTransactionTypeNo As String)
 
         Try
-            Dim strSQL As String = "INSERT INTO [eaTransactionTypes] ([TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo]) VALUES (@TransactionTypeID, @TransactionTypeDescription, @TransactionTypeNo)"
+            Dim strSQL As String = "SET IDENTITY_INSERT [eaTransactionTypes] ON; INSERT INTO [eaTransactionTypes] ([TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo]) VALUES (@TransactionTypeID, @TransactionTypeDescription, @TransactionTypeNo); SET IDENTITY_INSERT [eaTransactionTypes] OFF"
 
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnn.Open()

@@ -92,11 +92,10 @@ Friend NotInheritable Class clseaTransferTemp
 		ByVal dteaTranferTempDate As Date, _
 		ByVal inteaTranferTempContactID As Integer?, _
 		ByVal dteaTranferTempDueDate As Date?)
-		' This overload writes the caller's key value. If eaTranferTempID is an identity column,
-		' the server accepts the value only while IDENTITY_INSERT is ON for the table in the same
-		' session, and this method opens a fresh session.
+		' This overload writes the caller's key value. The statement turns IDENTITY_INSERT ON for
+		' the table around the insert, in the fresh session this method opens.
 		Try
-			Dim strSQL As String = "INSERT INTO [eaTransferTemp] ([eaTranferTempID], [eaTranferTempType], [eaTranferTempAssetNo], [eaTranferTempDate], [eaTranferTempContactID], [eaTranferTempDueDate]) VALUES (@eaTranferTempID, @eaTranferTempType, @eaTranferTempAssetNo, @eaTranferTempDate, @eaTranferTempContactID, @eaTranferTempDueDate)"
+			Dim strSQL As String = "SET IDENTITY_INSERT [eaTransferTemp] ON; INSERT INTO [eaTransferTemp] ([eaTranferTempID], [eaTranferTempType], [eaTranferTempAssetNo], [eaTranferTempDate], [eaTranferTempContactID], [eaTranferTempDueDate]) VALUES (@eaTranferTempID, @eaTranferTempType, @eaTranferTempAssetNo, @eaTranferTempDate, @eaTranferTempContactID, @eaTranferTempDueDate); SET IDENTITY_INSERT [eaTransferTemp] OFF"
 			Using sqlConnection As New SqlConnection(ApplicationVariables.gConnectionString)
 				sqlConnection.Open()
 				Using sqlCommand As New SqlCommand(strSQL, sqlConnection)

@@ -118,12 +118,11 @@ Friend NotInheritable Class clsiBookingSchedule
                              ByVal decJobID As System.Nullable(Of Decimal), _
                              ByVal blnBookingIsComplete As Boolean)
 
-        ' Inserts a booking with a BookingID chosen by the caller and returns nothing. If
-        ' BookingID is the table's identity column, the insert is accepted only while
-        ' IDENTITY_INSERT is ON for iBookingSchedule in the session. This method opens a fresh
-        ' connection, and nothing on it sets that option.
+        ' Inserts a booking with a BookingID chosen by the caller and returns nothing. The
+        ' statement turns IDENTITY_INSERT ON for iBookingSchedule around the insert, in the fresh
+        ' connection this method opens.
         Try
-            Dim strSQL As String = "INSERT INTO [iBookingSchedule] " & _
+            Dim strSQL As String = "SET IDENTITY_INSERT [iBookingSchedule] ON; INSERT INTO [iBookingSchedule] " & _
                 "([BookingID], [BookingDateTime], [ContactID], " & _
                 "[BookingReturnDate], [BookingIsReturn], " & _
                 "[BookingEnteredBy], [BookingIsCancelled], " & _
@@ -132,7 +131,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "(@BookingID, @BookingDateTime, @ContactID, " & _
                 "@BookingReturnDate, @BookingIsReturn, " & _
                 "@BookingEnteredBy, @BookingIsCancelled, " & _
-                "@JobID, @BookingIsComplete)"
+                "@JobID, @BookingIsComplete); SET IDENTITY_INSERT [iBookingSchedule] OFF"
 
             ' create database connection and insert record
             Using cnL As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)

@@ -119,9 +119,9 @@ Partial Friend NotInheritable Class clsiInventory
 
             Dim strSQL As String
 
-            strSQL = "INSERT INTO [iInventory] (" & _
+            strSQL = "SET IDENTITY_INSERT [iInventory] ON; INSERT INTO [iInventory] (" & _
             "[InventoryID], [InventoryMinStockQty], [InventoryMaxStockQty], [InventoryReorderStockQty], [InventoryPackedQty], [InventoryInStockQty], [AssetID], [InventoryUnit], [InventoryCost], [LocationID], [DepartmentID], [InventorySync]" & _
-            ") VALUES (@InventoryID, @InventoryMinStockQty, @InventoryMaxStockQty, @InventoryReorderStockQty, @InventoryPackedQty, @InventoryInStockQty, @AssetID, @InventoryUnit, @InventoryCost, @LocationID, @DepartmentID, @InventorySync)"
+            ") VALUES (@InventoryID, @InventoryMinStockQty, @InventoryMaxStockQty, @InventoryReorderStockQty, @InventoryPackedQty, @InventoryInStockQty, @AssetID, @InventoryUnit, @InventoryCost, @LocationID, @DepartmentID, @InventorySync); SET IDENTITY_INSERT [iInventory] OFF"
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -246,9 +246,9 @@ Partial Friend NotInheritable Class clsiInventory
 
             Dim strSQL As String
 
-            strSQL = "INSERT INTO [iInventory] (" & _
+            strSQL = "SET IDENTITY_INSERT [iInventory] ON; INSERT INTO [iInventory] (" & _
             "[InventoryID], [InventoryMinStockQty], [InventoryMaxStockQty], [InventoryReorderStockQty], [InventoryPackedQty], [InventoryInStockQty], [AssetID], [InventoryUnit], [InventoryCost], [LocationID], [DepartmentID], [InventorySync]" & _
-            ") VALUES (@InventoryID, @InventoryMinStockQty, @InventoryMaxStockQty, @InventoryReorderStockQty, @InventoryPackedQty, @InventoryInStockQty, @AssetID, @InventoryUnit, @InventoryCost, @LocationID, @DepartmentID, @InventorySync)"
+            ") VALUES (@InventoryID, @InventoryMinStockQty, @InventoryMaxStockQty, @InventoryReorderStockQty, @InventoryPackedQty, @InventoryInStockQty, @AssetID, @InventoryUnit, @InventoryCost, @LocationID, @DepartmentID, @InventorySync); SET IDENTITY_INSERT [iInventory] OFF"
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
 

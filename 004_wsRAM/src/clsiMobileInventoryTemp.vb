@@ -119,7 +119,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
       ' This variant takes TempID from the caller and returns nothing, because the caller already
       ' knows the key. It opens and closes its own connection.
       Try
-         Dim strInsertSQL As String = "INSERT INTO [iMobileInventoryTemp] ([TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn]) VALUES (@TempID, @ContactID, @TempAssetNo, @TempScannedDate, @TempQty, @TempSite, @TempLocation, @TempIsCheckIn)"
+         Dim strInsertSQL As String = "SET IDENTITY_INSERT [iMobileInventoryTemp] ON; INSERT INTO [iMobileInventoryTemp] ([TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn]) VALUES (@TempID, @ContactID, @TempAssetNo, @TempScannedDate, @TempQty, @TempSite, @TempLocation, @TempIsCheckIn); SET IDENTITY_INSERT [iMobileInventoryTemp] OFF"
          Using cnDB As New SqlConnection(gConnectionString)
             cnDB.Open()
             Using cmdDB As New SqlCommand(strInsertSQL, cnDB)

@@ -66,8 +66,8 @@ Friend NotInheritable Class clsiTax
     Friend Shared Sub Insert(ByVal lngTaxID As Long, ByVal decTaxAmount As Decimal)
         ' The caller supplies TaxID, so nothing is read back and no id is returned.
         Try
-            Dim strSQL As String = "INSERT INTO [iTax] ([TaxID], [TaxAmount]) VALUES (" & _
-                    "@TaxID, @TaxAmount)"
+            Dim strSQL As String = "SET IDENTITY_INSERT [iTax] ON; INSERT INTO [iTax] ([TaxID], [TaxAmount]) VALUES (" & _
+                    "@TaxID, @TaxAmount); SET IDENTITY_INSERT [iTax] OFF"
             Using scConnection As New SqlClient.SqlConnection(gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)

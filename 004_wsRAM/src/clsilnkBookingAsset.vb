@@ -146,12 +146,12 @@ ByVal decAssetID As System.Nullable(Of Decimal))
 
             ' lnkBookingAssetID is in the column list here, so no identity is read back after the
             ' insert.
-            Dim strSQLStatement As String = "INSERT INTO [ilnkBookingAsset] ([lnkBookingAssetID], [AssetInventoryID], " & _
+            Dim strSQLStatement As String = "SET IDENTITY_INSERT [ilnkBookingAsset] ON; INSERT INTO [ilnkBookingAsset] ([lnkBookingAssetID], [AssetInventoryID], " & _
         "[LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], " & _
         "[lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], " & _
         "[InventoryID], [AssetID]) VALUES (@lnkBookingAssetID, @AssetInventoryID, @LocationID, @BookingID, " & _
         "@lnkBookingAssetIsActive, @lnkBookingAssetQty, @lnkBookingAssetEnteredBy, @lnkBookingAssetIsConsumable, " & _
-        "@lnkBookingReturnQty, @lnkBookingIsCheckedOut, @lnkBookingCheckedOutQty, @InventoryID, @AssetID)"
+        "@lnkBookingReturnQty, @lnkBookingIsCheckedOut, @lnkBookingCheckedOutQty, @InventoryID, @AssetID); SET IDENTITY_INSERT [ilnkBookingAsset] OFF"
 
             ' The connection belongs to this call alone, so this insert commits on its own and
             ' cannot be rolled back together with other work.

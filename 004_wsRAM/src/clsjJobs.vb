@@ -119,13 +119,13 @@ Friend NotInheritable Class clsjJobs
         Try
 
             ' Build insert statement
-            Dim strSQL As String = "INSERT INTO [jJobs] ([JobID], [JobNumber], [JobDate], [JobIsActive], [JobDescription], [CompanyID]) VALUES (" & _
+            Dim strSQL As String = "SET IDENTITY_INSERT [jJobs] ON; INSERT INTO [jJobs] ([JobID], [JobNumber], [JobDate], [JobIsActive], [JobDescription], [CompanyID]) VALUES (" & _
                 "@JobID, " & _
                 "@JobNumber, " & _
                 "@JobDate, " & _
                 "@JobIsActive, " & _
                 "@JobDescription, " & _
-                "@CompanyID)"
+                "@CompanyID); SET IDENTITY_INSERT [jJobs] OFF"
 
             Using cnData As New SqlClient.SqlConnection(gConnectionString)
                 cnData.Open()

@@ -70,8 +70,8 @@ Friend NotInheritable Class clsxAddressTypes
         Try
 
             '=== Build SQL INSERT statement.
-            Const strInsert As String = "INSERT INTO [xAddressTypes] ([AddressTypeID], [AddressTypeName], [AddressTypeShow]) " & _
-                                        "VALUES (@AddressTypeID, @AddressTypeName, @AddressTypeShow)"
+            Const strInsert As String = "SET IDENTITY_INSERT [xAddressTypes] ON; INSERT INTO [xAddressTypes] ([AddressTypeID], [AddressTypeName], [AddressTypeShow]) " & _
+                                        "VALUES (@AddressTypeID, @AddressTypeName, @AddressTypeShow); SET IDENTITY_INSERT [xAddressTypes] OFF"
             '=== Open connection to database.
             Using cnDatabase As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnDatabase.Open()

@@ -96,8 +96,8 @@ Friend NotInheritable Class clsxAddresses
 		' both lists and the parameter set in step when columns change.
 		Try
 			' Set the command text (standard insert)
-			Dim strSQL As String = "INSERT INTO [xAddresses] ([AddressID], [AddressLine1], [AddressLine2], [SuburbID], [StateID], [AddressTypeID], [PostcodeID], [CountryID], [CompanyID])" &
-				 " VALUES (@AddressID, @AddressLine1, @AddressLine2, @SuburbID, @StateID, @AddressTypeID, @PostcodeID, @CountryID, @CompanyID)"
+			Dim strSQL As String = "SET IDENTITY_INSERT [xAddresses] ON; INSERT INTO [xAddresses] ([AddressID], [AddressLine1], [AddressLine2], [SuburbID], [StateID], [AddressTypeID], [PostcodeID], [CountryID], [CompanyID])" &
+				 " VALUES (@AddressID, @AddressLine1, @AddressLine2, @SuburbID, @StateID, @AddressTypeID, @PostcodeID, @CountryID, @CompanyID); SET IDENTITY_INSERT [xAddresses] OFF"
 
 			' Create the database objects
 			Using scConnection As New SqlClient.SqlConnection(gConnectionString)

@@ -84,10 +84,10 @@ Friend NotInheritable Class clsxAttachment
         Try
 
             Const strSQL As String = _
-             "INSERT INTO [xAttachment] " & _
+             "SET IDENTITY_INSERT [xAttachment] ON; INSERT INTO [xAttachment] " & _
              "([AttachmentID], [AttachmentFileName], [AttachmentTypeID], [ContactID]) " & _
              "VALUES " & _
-             "(@AttachmentID, @AttachmentFileName, @AttachmentTypeID, @ContactID)"
+             "(@AttachmentID, @AttachmentFileName, @AttachmentTypeID, @ContactID); SET IDENTITY_INSERT [xAttachment] OFF"
 
             Using scConnection As New SqlClient.SqlConnection(gConnectionString)
                 scConnection.Open()

@@ -43,7 +43,7 @@ Friend NotInheritable Class clsxAttachmentType
                              ByVal strAttachmentTypeDescription As String)
 
         Try
-            Dim strSQLCommand As String = "INSERT INTO [xAttachmentType] ([AttachmentTypeID], [AttachmentTypeDescription]) VALUES (@AttachmentTypeID, @AttachmentTypeDescription)"
+            Dim strSQLCommand As String = "SET IDENTITY_INSERT [xAttachmentType] ON; INSERT INTO [xAttachmentType] ([AttachmentTypeID], [AttachmentTypeDescription]) VALUES (@AttachmentTypeID, @AttachmentTypeDescription); SET IDENTITY_INSERT [xAttachmentType] OFF"
             Using sdcConnection As New SqlClient.SqlConnection(gConnectionString)
                 sdcConnection.Open()
                 Using sccCommand As New SqlClient.SqlCommand(strSQLCommand, sdcConnection)

@@ -58,14 +58,13 @@ Friend NotInheritable Class clsxCompanies
 	End Function
 
 	''' <summary>
-	''' Writes CompanyID explicitly. If CompanyID is an identity column, SQL Server rejects this
-	''' unless IDENTITY_INSERT is ON for xCompanies in the same session. Because this overload opens
-	''' its own connection, a SET IDENTITY_INSERT issued on another connection does not apply here.
+	''' Writes CompanyID explicitly. The statement turns IDENTITY_INSERT ON for xCompanies around
+	''' the insert, on the connection this overload opens.
 	''' </summary>
 	Friend Shared Sub Insert(ByVal lngCompanyID As Long, ByVal strCompanyCode As String, ByVal strCompanyName As String, ByVal strCompanyABN As String, ByVal dtCompanyDate As Date, ByVal blnCompanyIsActive As Boolean, ByVal strCompanyNote As String, ByVal lngCompanyTypeID As Long, ByVal strCompanyWebsite As String, ByVal guidCompanyGUID As Guid?)
 		Dim strSQL As String
 		Try
-			strSQL = "INSERT INTO [xCompanies] ([CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID]) VALUES (@CompanyID, @CompanyCode, @CompanyName, @CompanyABN, @CompanyDate, @CompanyIsActive, @CompanyNote, @CompanyTypeID, @CompanyWebsite, @CompanyGUID)"
+			strSQL = "SET IDENTITY_INSERT [xCompanies] ON; INSERT INTO [xCompanies] ([CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID]) VALUES (@CompanyID, @CompanyCode, @CompanyName, @CompanyABN, @CompanyDate, @CompanyIsActive, @CompanyNote, @CompanyTypeID, @CompanyWebsite, @CompanyGUID); SET IDENTITY_INSERT [xCompanies] OFF"
 			Using sqlConnection As New SqlConnection(gConnectionString)
 				sqlConnection.Open()
 				Using sqlCommand As New SqlCommand(strSQL, sqlConnection)

@@ -102,10 +102,9 @@ Friend NotInheritable Class clsxCompanyTypes
     End Function
 
     ''' <summary>
-    ''' Inserts a row with a caller-chosen CompanyTypeID on its own connection. If CompanyTypeID is
-    ''' an identity column, the server accepts an explicit value only while IDENTITY_INSERT is ON
-    ''' for xCompanyTypes in the same session. If the column is a key, a duplicate ID fails, and
-    ''' that failure arrives wrapped in ApplicationException.
+    ''' Inserts a row with a caller-chosen CompanyTypeID on its own connection. The statement turns
+    ''' IDENTITY_INSERT ON for xCompanyTypes around the insert. If the column is a key, a duplicate
+    ''' ID fails, and that failure arrives wrapped in ApplicationException.
     ''' </summary>
     Friend Shared Sub Insert( _
                         ByVal lngCompanyTypeID As Long, _
@@ -130,7 +129,7 @@ Friend NotInheritable Class clsxCompanyTypes
             Dim strSQL As String
             ' Placeholders are bound by name, so the order of the Add calls below does not matter.
             ' Only the column list and the VALUES list have to line up.
-            strSQL = "INSERT INTO [xCompanyTypes] (" & _
+            strSQL = "SET IDENTITY_INSERT [xCompanyTypes] ON; INSERT INTO [xCompanyTypes] (" & _
                         "[CompanyTypeID], " & _
                         "[CompanyTypeName], " & _
                         "[CompanyTypeShow]" & _
@@ -139,7 +138,7 @@ Friend NotInheritable Class clsxCompanyTypes
                         "@CompanyTypeID, " & _
                         "@CompanyTypeName, " & _
                         "@CompanyTypeShow" & _
-                        ")"
+                        "); SET IDENTITY_INSERT [xCompanyTypes] OFF"
 
             ' Create Connection and Command
             Using cn As New SqlConnection(ApplicationVariables.gConnectionString)

@@ -142,14 +142,12 @@ Partial Friend NotInheritable Class clsxContacts
         ' Same as the overload above, but the caller supplies ContactID and nothing is read back.
         Try
             ' Unlike the identity-returning overloads, ContactID is part of the column list here.
-            Dim strSQL As String = "INSERT INTO [xContacts] ([ContactID], [ContactCode], [ContactPosition], [ContactFirstName], [ContactLastName], [ContactInitials], [ContactPhone1], [ContactPhone2], [ContactMobile], [ContactFax], [ContactEmail], [ContactNote], [ContactIsActive], [SalutationID], [CompanyID], [DepartmentID], [ContactPicture], [ContactIsEmployee], [ContactGUID], [ContactIsJob]) VALUES (@ContactID, @ContactCode, @ContactPosition, @ContactFirstName, @ContactLastName, @ContactInitials, @ContactPhone1, @ContactPhone2, @ContactMobile, @ContactFax, @ContactEmail, @ContactNote, @ContactIsActive, @SalutationID, @CompanyID, @DepartmentID, @ContactPicture, @ContactIsEmployee, @ContactGUID, @ContactIsJob)"
+            Dim strSQL As String = "SET IDENTITY_INSERT [xContacts] ON; INSERT INTO [xContacts] ([ContactID], [ContactCode], [ContactPosition], [ContactFirstName], [ContactLastName], [ContactInitials], [ContactPhone1], [ContactPhone2], [ContactMobile], [ContactFax], [ContactEmail], [ContactNote], [ContactIsActive], [SalutationID], [CompanyID], [DepartmentID], [ContactPicture], [ContactIsEmployee], [ContactGUID], [ContactIsJob]) VALUES (@ContactID, @ContactCode, @ContactPosition, @ContactFirstName, @ContactLastName, @ContactInitials, @ContactPhone1, @ContactPhone2, @ContactMobile, @ContactFax, @ContactEmail, @ContactNote, @ContactIsActive, @SalutationID, @CompanyID, @DepartmentID, @ContactPicture, @ContactIsEmployee, @ContactGUID, @ContactIsJob); SET IDENTITY_INSERT [xContacts] OFF"
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
-                    ' ContactID is sent explicitly. If the column is an identity column, SQL
-                    ' Server rejects an explicit value unless IDENTITY_INSERT is on for xContacts
-                    ' in this session. The connection opened here starts with it off, so this
-                    ' overload succeeds only when ContactID accepts explicit values.
+                    ' ContactID is sent explicitly. The statement turns IDENTITY_INSERT on for
+                    ' xContacts around the insert, on the connection opened here.
                     scCommand.Parameters.Add("@ContactID", SqlDbType.BigInt).Value = lngContactID
                     scCommand.Parameters.Add("@ContactCode", SqlDbType.NVarChar).Value = strContactCode
                     scCommand.Parameters.Add("@ContactPosition", SqlDbType.NVarChar).Value = strContactPosition

@@ -75,7 +75,7 @@ Friend NotInheritable Class clsxDefaults
         ' Inserts a row with a DefaultID chosen by the caller. Unlike the overload without
         ' lngDefaultID, it reads no identity value back and returns nothing.
         Try
-            Const cmdText As String = "INSERT INTO [xDefaults] ([DefaultID], [DefaultKey], [DefaultValue]) VALUES (@DefaultID, @DefaultKey, @DefaultValue)"
+            Const cmdText As String = "SET IDENTITY_INSERT [xDefaults] ON; INSERT INTO [xDefaults] ([DefaultID], [DefaultKey], [DefaultValue]) VALUES (@DefaultID, @DefaultKey, @DefaultValue); SET IDENTITY_INSERT [xDefaults] OFF"
             Using objConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 objConnection.Open()
                 Using objCmd As New SqlCommand(cmdText, objConnection)

@@ -139,12 +139,12 @@ Friend NotInheritable Class clsxDepartment
 
     ''' <summary>
     ''' Adds a department with a DepartmentID chosen by the caller instead of one the server
-    ''' generates, and returns nothing. The server decides whether it accepts an explicit value for
-    ''' that column. Any refusal arrives as SqlException and leaves as ApplicationException.
+    ''' generates, and returns nothing. The statement turns IDENTITY_INSERT ON for the table around
+    ''' the insert. Any refusal arrives as SqlException and leaves as ApplicationException.
     ''' </summary>
     Friend Shared Sub Insert(lngDepartmentID As Long, strDepartmentCode As String, strDepartmentName As String)
         Try
-            Dim strSQL As String = "INSERT INTO [xDepartment] ([DepartmentID], [DepartmentCode], [DepartmentName]) VALUES (@DepartmentID, @DepartmentCode, @DepartmentName)"
+            Dim strSQL As String = "SET IDENTITY_INSERT [xDepartment] ON; INSERT INTO [xDepartment] ([DepartmentID], [DepartmentCode], [DepartmentName]) VALUES (@DepartmentID, @DepartmentCode, @DepartmentName); SET IDENTITY_INSERT [xDepartment] OFF"
 
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()

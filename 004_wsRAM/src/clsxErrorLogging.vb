@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 	Friend Shared Sub Insert(ByVal lngLogId As Long, ByVal strLogDescription As String, ByVal dtLogDate As Date, ByVal lngUserID As Long)
 		' LogId comes from the caller and no identity is read back. A value already in use fails
 		' the insert when LogId is unique.
-		Dim strQuery As String = "INSERT INTO [xErrorLogging] ([LogId], [LogDescription], [LogDate], [UserID]) VALUES (@LogId, @LogDescription, @LogDate, @UserID)"
+		Dim strQuery As String = "SET IDENTITY_INSERT [xErrorLogging] ON; INSERT INTO [xErrorLogging] ([LogId], [LogDescription], [LogDate], [UserID]) VALUES (@LogId, @LogDescription, @LogDate, @UserID); SET IDENTITY_INSERT [xErrorLogging] OFF"
 
 		Try
 			Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -143,7 +143,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 	Friend Shared Sub InsertManualKeys(ByVal drRow As DataRow)
 		' Same as the explicit-key overload, but every value, LogId included, comes from drRow; a
 		' DBNull LogId is sent as NULL.
-		Dim strQuery As String = "INSERT INTO [xErrorLogging] ([LogId], [LogDescription], [LogDate], [UserID]) VALUES (@LogId, @LogDescription, @LogDate, @UserID)"
+		Dim strQuery As String = "SET IDENTITY_INSERT [xErrorLogging] ON; INSERT INTO [xErrorLogging] ([LogId], [LogDescription], [LogDate], [UserID]) VALUES (@LogId, @LogDescription, @LogDate, @UserID); SET IDENTITY_INSERT [xErrorLogging] OFF"
 
 		Try
 			Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)

@@ -75,7 +75,7 @@ Friend NotInheritable Class clsxPostcodes
 		'**************************************************************************************************************
 
 		Try
-			Dim strSQL As String = "INSERT INTO [xPostcodes] ([PostcodeID], [PostcodeNumber]) VALUES (@PostcodeID, @PostcodeNumber)"
+			Dim strSQL As String = "SET IDENTITY_INSERT [xPostcodes] ON; INSERT INTO [xPostcodes] ([PostcodeID], [PostcodeNumber]) VALUES (@PostcodeID, @PostcodeNumber); SET IDENTITY_INSERT [xPostcodes] OFF"
 			Using cnConnection As New SqlConnection(gConnectionString)
 				cnConnection.Open()
 				Using cmCommand As New SqlCommand(strSQL, cnConnection)

@@ -67,13 +67,13 @@ Friend NotInheritable Class clsxPrivileges
 
     ''' <summary>
     ''' Inserts a row with a PrivilegeID chosen by the caller, on a connection opened here. Nothing
-    ''' is returned because the caller already has the key. If PrivilegeID is an identity column,
-    ''' the server accepts an explicit value only while IDENTITY_INSERT is on for the table.
+    ''' is returned because the caller already has the key. The statement turns IDENTITY_INSERT on
+    ''' for the table around the insert.
     ''' </summary>
     Friend Shared Sub Insert(ByVal lngPrivilegeID As Long, ByVal intPrivilegeLevel As Integer, ByVal strPrivilegeDescription As String)
 
         Try
-            Dim strSQL As String = "INSERT INTO [xPrivileges] ([PrivilegeID], [PrivilegeLevel], [PrivilegeDescription]) VALUES (@PrivilegeID, @PrivilegeLevel, @PrivilegeDescription)"
+            Dim strSQL As String = "SET IDENTITY_INSERT [xPrivileges] ON; INSERT INTO [xPrivileges] ([PrivilegeID], [PrivilegeLevel], [PrivilegeDescription]) VALUES (@PrivilegeID, @PrivilegeLevel, @PrivilegeDescription); SET IDENTITY_INSERT [xPrivileges] OFF"
 
             Using scConnection As New SqlClient.SqlConnection(gConnectionString)
                 scConnection.Open()

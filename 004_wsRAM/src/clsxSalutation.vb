@@ -49,15 +49,14 @@ Friend NotInheritable Class clsxSalutation
   End Function
 
   ''' <summary>
-  ''' Inserts a row with a caller-chosen SalutationID and returns nothing. If SalutationID is the
-  ''' identity column read back by the other overloads, SQL Server refuses an explicit value unless
-  ''' IDENTITY_INSERT is on for the table in this session.
+  ''' Inserts a row with a caller-chosen SalutationID and returns nothing. The statement turns
+  ''' IDENTITY_INSERT on for the table around the insert.
   ''' </summary>
   Friend Shared Sub Insert(ByVal lngSalutationID As Long, ByVal strSalutationName As String)
     Try
-      Const strSQL As String = "INSERT INTO [xSalutation] " & _
+      Const strSQL As String = "SET IDENTITY_INSERT [xSalutation] ON; INSERT INTO [xSalutation] " & _
        "([SalutationID], [SalutationName]) " & _
-       "VALUES (@SalutationID, @SalutationName)"
+       "VALUES (@SalutationID, @SalutationName); SET IDENTITY_INSERT [xSalutation] OFF"
 
       Using SQLConnection As New SqlConnection(gConnectionString)
         SQLConnection.Open()

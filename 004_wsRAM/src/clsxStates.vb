@@ -88,7 +88,7 @@ Friend NotInheritable Class clsxStates
         Try
 
             ' INSERT
-            Const cSQL As String = "INSERT INTO [xStates] ([StateID], [StateName]) VALUES (@StateID, @StateName)"
+            Const cSQL As String = "SET IDENTITY_INSERT [xStates] ON; INSERT INTO [xStates] ([StateID], [StateName]) VALUES (@StateID, @StateName); SET IDENTITY_INSERT [xStates] OFF"
             ' Insert new record based on DBMS
             Using scConnection As New SqlConnection(gConnectionString)
                 ' Opened here and closed by the Using block, so the caller never sees this

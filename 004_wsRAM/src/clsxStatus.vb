@@ -72,10 +72,9 @@ Friend NotInheritable Class clsxStatus
 
             Dim strSQL As String
 
-            ' If StatusID is an identity column, the server accepts an explicit value only while
-            ' IDENTITY_INSERT is on for xStatus in the same session. This overload opens its own
-            ' connection, so a setting made on another connection does not reach it.
-            strSQL = "INSERT INTO [xStatus] ([StatusID], [StatusName]) VALUES (@StatusID, @StatusName)"
+            ' The statement turns IDENTITY_INSERT on for xStatus around the insert, on the
+            ' connection this overload opens.
+            strSQL = "SET IDENTITY_INSERT [xStatus] ON; INSERT INTO [xStatus] ([StatusID], [StatusName]) VALUES (@StatusID, @StatusName); SET IDENTITY_INSERT [xStatus] OFF"
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
 

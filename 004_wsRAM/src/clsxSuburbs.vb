@@ -160,7 +160,7 @@ Friend NotInheritable Class clsxSuburbs
 		Try
 
 			' Build SQL
-			Const strSQL As String = "INSERT INTO [xSuburbs] ([SuburbID], [SuburbName]) VALUES (@SuburbID, @SuburbName)"
+			Const strSQL As String = "SET IDENTITY_INSERT [xSuburbs] ON; INSERT INTO [xSuburbs] ([SuburbID], [SuburbName]) VALUES (@SuburbID, @SuburbName); SET IDENTITY_INSERT [xSuburbs] OFF"
 
 			' Open connection 
 			Using scConnection As New SqlConnection(gConnectionString)

@@ -75,8 +75,8 @@ Friend NotInheritable Class clsxUsers
 
             Dim strInsert As String
 
-            strInsert = "INSERT INTO [xUsers] ([UserID], [UserName], [UserPassword], [UserIsActive], [PrivilegeID]) VALUES " & _
-                "(@UserID, @UserName, @UserPassword, @UserIsActive, @PrivilegeID)"
+            strInsert = "SET IDENTITY_INSERT [xUsers] ON; INSERT INTO [xUsers] ([UserID], [UserName], [UserPassword], [UserIsActive], [PrivilegeID]) VALUES " & _
+                "(@UserID, @UserName, @UserPassword, @UserIsActive, @PrivilegeID); SET IDENTITY_INSERT [xUsers] OFF"
 
             Using scConnection As SqlConnection = New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
