@@ -33,12 +33,13 @@ Partial Public Class clsDatabaseFunctions
         Dim sqlcmd As New SqlCommand(strsql, cnn)
         sqlcmd.Parameters.AddWithValue("@ContactID", intContactID).Value = intContactID
         sqlcmd.Parameters.AddWithValue("@AssetNo", strAssetNumber).Value = strAssetNumber
-        Dim sqldatareader As SqlDataReader = sqlcmd.ExecuteReader
+        Using sqldatareader As SqlDataReader = sqlcmd.ExecuteReader
         While sqldatareader.Read
             dtDate = CDate(sqldatareader("TransactionDate"))
             intDays = CInt(sqldatareader("AssetTypeCheckoutLength"))
         End While
         sqldatareader.Close()
+        End Using
         ' intDays stays at -1 only when no check-out row was found. In that case dtDate is left as
         ' the caller passed it and the result is False.
         If intDays > -1 Then
@@ -140,11 +141,12 @@ Partial Public Class clsDatabaseFunctions
             strSQL = "SELECT AssetID FROM iInventory WHERE(InventoryID = @InventoryID)"
             Dim sqlcmd As New SqlCommand(strSQL, SQLConnection)
             sqlcmd.Parameters.AddWithValue("@InventoryID", lngInventoryID)
-            Dim sqldatareader As SqlDataReader = sqlcmd.ExecuteReader
+            Using sqldatareader As SqlDataReader = sqlcmd.ExecuteReader
             While sqldatareader.Read
                 lngAssetID = sqldatareader.Item(0)
             End While
             sqldatareader.Close()
+            End Using
         Catch ex As Exception
             lngAssetID = 0
         End Try
@@ -195,7 +197,7 @@ Partial Public Class clsDatabaseFunctions
 
             sqlcmd.Parameters.AddWithValue("@InventoryID", lngInventoryID)
 
-            Dim sqldatareader As SqlDataReader = sqlcmd.ExecuteReader
+            Using sqldatareader As SqlDataReader = sqlcmd.ExecuteReader
 
             While sqldatareader.Read
                 lngLocationID = sqldatareader.Item(0)
@@ -203,6 +205,7 @@ Partial Public Class clsDatabaseFunctions
 
 
             sqldatareader.Close()
+            End Using
         Catch ex As Exception
         End Try
 

@@ -688,7 +688,6 @@ Partial Friend NotInheritable Class clseaAsset
 	End Function
 
 	Friend Shared Function GetCategory(cnn As SqlConnection, strAssetNo As String) As String
-		Dim sdrReader As SqlDataReader
 		Dim sqlCmd As SqlCommand
 		Dim SQL As String
 
@@ -698,19 +697,19 @@ Partial Friend NotInheritable Class clseaAsset
 		SQL = "SELECT eaAssetCategory.AssetCategoryDescription FROM eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID INNER JOIN eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID WHERE (eaAsset.AssetNo Like @AssetNo)"
 		sqlCmd = New SqlCommand(SQL, cnn)
 		sqlCmd.Parameters.AddWithValue("@AssetNo", strAssetNo).Value = strAssetNo
-		sdrReader = sqlCmd.ExecuteReader()
+		Using sdrReader As SqlDataReader = sqlCmd.ExecuteReader()
 		While sdrReader.Read()
 			returnValue = sdrReader.Item(0)
 		End While
 
 		sdrReader.Close()
+		End Using
 
 		Return returnValue
 
 	End Function
 
 	Friend Shared Function IsConsumable(cnn As SqlConnection, lngAssetID As Long) As Boolean
-		Dim sdrReader As SqlDataReader
 		Dim sqlCmd As SqlCommand
 		Dim SQL As String
 
@@ -718,20 +717,20 @@ Partial Friend NotInheritable Class clseaAsset
 		SQL = "SELECT AssetIsConsumable FROM eaAsset WHERE (AssetID = @AssetID)"
 		sqlCmd = New SqlCommand(SQL, cnn)
 		sqlCmd.Parameters.AddWithValue("@AssetID", lngAssetID).Value = lngAssetID
-		sdrReader = sqlCmd.ExecuteReader()
+		Using sdrReader As SqlDataReader = sqlCmd.ExecuteReader()
 		While sdrReader.Read()
 			' No row returns False.
 			returnValue = sdrReader.Item(0)
 		End While
 
 		sdrReader.Close()
+		End Using
 
 		Return returnValue
 
 	End Function
 
 	Friend Shared Function IsConsumableByAssetNumber(cnn As SqlConnection, strAssetNo As String) As Boolean
-		Dim sdrReader As SqlDataReader
 		Dim sqlCmd As SqlCommand
 		Dim SQL As String
 
@@ -739,7 +738,7 @@ Partial Friend NotInheritable Class clseaAsset
 		SQL = "SELECT AssetIsConsumable FROM eaAsset WHERE (AssetNo = @AssetNo)"
 		sqlCmd = New SqlCommand(SQL, cnn)
 		sqlCmd.Parameters.AddWithValue("@AssetNo", strAssetNo).Value = strAssetNo
-		sdrReader = sqlCmd.ExecuteReader()
+		Using sdrReader As SqlDataReader = sqlCmd.ExecuteReader()
 		While sdrReader.Read()
 			' AssetNo is matched exactly here, unlike the LIKE match in GetCategory. No row
 			' returns False.
@@ -747,6 +746,7 @@ Partial Friend NotInheritable Class clseaAsset
 		End While
 
 		sdrReader.Close()
+		End Using
 
 		Return returnValue
 

@@ -3870,7 +3870,6 @@ Friend NotInheritable Class clseaLocation
     ''' </summary>
     Friend Shared Function GetStatus(ByVal cnn As SqlConnection, ByVal lngLocationID As Long) As Boolean
         Dim strSQL As String
-        Dim dr As SqlDataReader
         Dim GetStatusCmd As SqlCommand
         Dim blnStatus As Boolean = False
 
@@ -3878,11 +3877,12 @@ Friend NotInheritable Class clseaLocation
         strSQL = "SELECT LocationIsActive FROM eaLocation WHERE (LocationID = @LocationID)"
         GetStatusCmd = New SqlCommand(strSQL, cnn)
         GetStatusCmd.Parameters.AddWithValue("@LocationID", lngLocationID)
-        dr = GetStatusCmd.ExecuteReader
+        Using dr As SqlDataReader = GetStatusCmd.ExecuteReader
         Do While dr.Read()
             blnStatus = CType(dr.Item(0), Boolean)
         Loop
         dr.Close()
+        End Using
 
         Return blnStatus
 

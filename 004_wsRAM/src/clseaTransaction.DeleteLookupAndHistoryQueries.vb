@@ -431,13 +431,14 @@ Partial Friend NotInheritable Class clseaTransaction
 
     SqlCommand.Parameters.AddWithValue("@AssetID", lngAssetID).Value = lngAssetID
 
-    Dim SqlReader As SqlDataReader = SqlCommand.ExecuteReader()
+    Using SqlReader As SqlDataReader = SqlCommand.ExecuteReader()
 
     Do While SqlReader.Read
       GetLastCheckDate = SqlReader("TransactionDate")
     Loop
 
     SqlReader.Close()
+    End Using
     Return GetLastCheckDate
 
   End Function

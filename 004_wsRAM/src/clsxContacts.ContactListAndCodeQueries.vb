@@ -386,11 +386,12 @@ Partial Friend NotInheritable Class clsxContacts
             .Parameters.AddWithValue("@ContactID", lngContactID).Value = lngContactID
         End With
 
-        Dim reader As SqlDataReader = objCommand.ExecuteReader
+        Using reader As SqlDataReader = objCommand.ExecuteReader
         While reader.Read
             strCode = reader("ContactCode")
         End While
         reader.Close()
+        End Using
 
         Return strCode
     End Function

@@ -452,12 +452,13 @@ Partial Friend NotInheritable Class clsxContacts
             "WHERE (xContacts.ContactID = @ContactID)"
         Using cmdSQLService As New SqlClient.SqlCommand(strSQL, cnn)
             cmdSQLService.Parameters.AddWithValue("@ContactID", lngContactID)
-            Dim drSQLService As SqlClient.SqlDataReader = cmdSQLService.ExecuteReader
+            Using drSQLService As SqlClient.SqlDataReader = cmdSQLService.ExecuteReader
 
             While drSQLService.Read
                 Value = drSQLService(0)
             End While
             drSQLService.Close()
+            End Using
         End Using
         Return Value
     End Function
