@@ -5677,10 +5677,9 @@ Friend NotInheritable Class clseaReason
 
             '' retrieve the reason description
             Dim drReader As SqlDataReader = cmCommand.ExecuteReader
-            ' If several rows come back, the last one read wins. A NULL description arrives as
-            ' DBNull, and CType to String throws InvalidCastException for it.
+            ' If several rows come back, the last one read wins. A NULL description gives Nothing.
             While drReader.Read
-                GetDescription = CType(drReader.Item(0), String)
+                GetDescription = If(drReader.IsDBNull(0), Nothing, CType(drReader.Item(0), String))
             End While
             drReader.Close()
 
