@@ -248,11 +248,9 @@ Partial Public Class frmMaintenanceEntry
                         dsPurchaseStart = clsGeneralMethods.returnSQLDataset(strQRY, "TableMileageMaintenanceOverDue")
                         If dsPurchaseStart IsNot Nothing AndAlso dsPurchaseStart.Tables(0) IsNot Nothing AndAlso dsPurchaseStart.Tables(0).Rows.Count > 0 Then
                             Dim strS As String = CStr(dsPurchaseStart.Tables(0).Rows(0)("TransactionComments"))
-                            ' IndexOf returns 0 when the comment starts with "Mileage", and that
-                            ' fails the > 0 test, so such an asset stays listed. Only the latest
-                            ' type 1 transaction per asset is checked.
+                            ' Only the latest type 1 transaction per asset is checked.
                             Dim intMileageIndex As Integer = strS.IndexOf("Mileage")
-                            If intMileageIndex > 0 Then
+                            If intMileageIndex >= 0 Then
                                 ' Skips the 7 letters of "Mileage" plus one separator, so
                                 ' "Purchased Mileage:45000" gives "45000". Text that is not a
                                 ' whole number throws, the outer Catch shows a message, and the

@@ -316,9 +316,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
 
                                     j = lastTransactionMileAge.IndexOf("Mileage")
 
-                                    ' j = 0 is skipped as well as -1. Save always puts the date
-                                    ' first, so its text never starts with "Mileage".
-                                    If j > 0 Then
+                                    If j >= 0 Then
 
                                         ' "Mileage" is 7 characters plus one space, so the reading
                                         ' starts 8 past j. In "... Mileage 54321" the tail is

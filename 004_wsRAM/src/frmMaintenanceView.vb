@@ -219,9 +219,7 @@ Public Class frmMaintenanceView
                             ' "12000".
                             intItemIndex = strComment.IndexOf("Mileage")
 
-                            ' An index of 0, meaning a comment that starts with the word, is
-                            ' treated the same as no reading, and the asset stays listed.
-                            If intItemIndex > 0 Then
+                            If intItemIndex >= 0 Then
                                 ' Everything after the separator must convert with CInt. Trailing
                                 ' text, a null odometer or a non-numeric interval throws and ends
                                 ' the whole load in the catch, leaving the grid as it was.
