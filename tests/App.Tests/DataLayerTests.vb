@@ -149,6 +149,49 @@ Public Class DataLayerTests
         End Try
     End Sub
 
+    ' New asset screen: AssetInsert reports success, stores user-defined fields 2 and 3 in their own
+    ' columns and an empty user-defined date as NULL.
+    <Fact>
+    Public Sub AssetInsert_ReturnsTrue_StoresUserDefinedFieldsInTheirColumns()
+        Assert.True(clsDatabaseFunctions.AssetInsert(1, 1, "SN-1", 1, "", 0, "one", "two", "three", "four", "five", 0, 0, 0, 0, 0,
+                                                     New Date(2024, 5, 1), Nothing, Nothing, Nothing, Nothing, "UD-1", 1, False, Nothing, False, New Date(2024, 6, 1), False, False))
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Using scCommand As New SqlCommand("SELECT AssetUserDefined2, AssetUserDefined3, AssetUserDefined12 FROM eaAsset WHERE AssetNo = N'UD-1'", scConnection)
+                Using sdrAsset As SqlDataReader = scCommand.ExecuteReader()
+                    Assert.True(sdrAsset.Read())
+                    Assert.Equal("two", sdrAsset("AssetUserDefined2"))
+                    Assert.Equal("three", sdrAsset("AssetUserDefined3"))
+                    Assert.True(IsDBNull(sdrAsset("AssetUserDefined12")))
+                End Using
+            End Using
+        End Using
+    End Sub
+
+    ' Maintenance entry: the transaction keeps the completion date and the cost it was given.
+    <Fact>
+    Public Sub TransactionInsert_StoresTheGivenDateAndCost()
+        Global.My.MyApplication.LoadLookups()
+        Dim lngTransactionID As Long = clsDatabaseFunctions.TransactionInsert(1, New Date(2024, 3, 10, 9, 30, 0), 0, 0, 7, 1, 1, "Service", 120, 0, "", "", "", 1, Nothing)
+        Dim drTransaction As DataRow = clseaTransaction.GetDataSet(lngTransactionID).Tables(0).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(New Date(2024, 3, 10, 9, 30, 0), CDate(drTransaction("TransactionDate")))
+        Assert.Equal(120, CInt(drTransaction("TransactionCost")))
+    End Sub
+
+    ' Consumable stock: insert, quantity change, update and delete report success; a check-in adds
+    ' to the stored stock.
+    <Fact>
+    Public Sub InventoryFunctions_ReturnTrue_AndCheckInAddsToStock()
+        Assert.True(clsDatabaseFunctions.InventoryInsert(1, 50, 5, 1, 10, 901, "box", 2.5, 1, 1))
+        Dim lngInventoryID As Long = CLng(clsDatabaseFunctions.InventoryGetDataset(901, 1, 0).Tables(0).Rows(0)("InventoryID"))
+        Assert.True(clsDatabaseFunctions.InventoryUpdateQuantity(lngInventoryID, 5, True))
+        Assert.Equal(15, clsDatabaseFunctions.InventoryGetCurrentQty(lngInventoryID))
+        Assert.True(clsDatabaseFunctions.InventoryUpdateQuantity(lngInventoryID, 8, False))
+        Assert.Equal(8, clsDatabaseFunctions.InventoryGetCurrentQty(lngInventoryID))
+        Assert.True(clsDatabaseFunctions.InventoryUpdate(lngInventoryID, 1, 50, 5, 1, 12, "box", 2.5))
+        Assert.True(clsDatabaseFunctions.InventoryDelete(CInt(lngInventoryID)))
+    End Sub
+
     Private Shared Function CountRows(ByVal scConnection As SqlConnection, ByVal strSql As String, ByVal gGuid As Guid) As Integer
         Using scCommand As New SqlCommand(strSql, scConnection)
             scCommand.Parameters.AddWithValue("@Guid", gGuid)
