@@ -1165,7 +1165,7 @@ Friend NotInheritable Class clsaCost
             Next spParam
             If lstWhereFields.Count > 0 Then strSQL += " WHERE " & Global.Microsoft.VisualBasic.Strings.Join(lstWhereFields.ToArray, " AND ")
             ' ORDER BY is appended after the WHERE clause, as SQL requires. The sort text is
-            ' validated and must not be empty.
+            ' validated first.
             strSQL += " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -1251,8 +1251,7 @@ Friend NotInheritable Class clsaCost
                 End If
             Next spParam
             If lstWhereFields.Count > 0 Then strSQL += " WHERE " & Global.Microsoft.VisualBasic.Strings.Join(lstWhereFields.ToArray, " AND ")
-            ' Sorting comes after the mixed LIKE and equals filter. An empty sort clause makes the
-            ' query fail.
+            ' Sorting comes after the mixed LIKE and equals filter.
             strSQL += " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -1869,7 +1868,7 @@ Friend NotInheritable Class clsaCost
     ''' <param name="strOrderBy">The name of the column to sort the datatable by.</param>
     ''' <param name="scConnection">SQL connection.</param>
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
-        ' Whole table, sorted by a validated, non-empty sort clause, on the caller's connection.
+        ' Whole table, sorted by a validated sort clause, on the caller's connection.
         Try
             ' Open the database connection
             Dim strSQL As String = "SELECT [CostID], [CostStartDate], [CostEndDate], [LocationID], [AssetID], [CostRate], [CostIsActive], [CostTotal] FROM [aCost] ORDER BY " & ValidateOrderBy(strOrderBy)
@@ -3566,9 +3565,9 @@ Friend NotInheritable Class clsaCost
     ''' </summary>
     ''' <param name="strOrderBy">The sort clause to check.</param>
     Private Shared Function ValidateOrderBy(ByVal strOrderBy As String) As String
-        ' A Nothing or empty value is returned unchecked. The Sort methods then end their SQL with
-        ' "ORDER BY " and the server rejects it, so they need a non-empty sort clause.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
+        ' A Nothing or empty value is returned as a constant sort, so the Sort methods' SQL does not
+        ' end in a bare "ORDER BY " and the rows come back in no particular order.
+        If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
         ' Only names made of word characters, square brackets and dots are accepted, each
         ' optionally followed by ASC or DESC (any case), with commas between them. For example,
         ' "CostStartDate DESC, [AssetID] asc" and "aCost.CostRate" pass. "CostRate + 1" and

@@ -1851,7 +1851,7 @@ Friend NotInheritable Class clsaIcon
         Dim dtTable As DataTable
 
         ' The sort applies only among rows that share this IconID. A Nothing or empty strOrderBy
-        ' still leaves a bare ORDER BY that the server rejects.
+        ' leaves those rows in no particular order.
         Try
             ' Define the SELECT SQL Statement.
             Dim strSQL As String =
@@ -2321,8 +2321,8 @@ Friend NotInheritable Class clsaIcon
             If aWhere.Count > 0 Then
                 strSQL &= " WHERE " & Join(aWhere.ToArray, " AND ")
             End If
-            ' A Nothing or empty sort order passes SafeOrderBy and leaves a bare ORDER BY, which
-            ' fails on the server.
+            ' A Nothing or empty sort order comes back from SafeOrderBy as a constant sort, so the rows
+            ' come back in no particular order.
             strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
             ' Create a new connection.
@@ -3605,8 +3605,8 @@ Friend NotInheritable Class clsaIcon
         ' Initialize the return value.
         Dim dsData As DataSet
 
-        ' Sorted DataSet on the caller's connection. An empty or Nothing strOrderBy leaves a bare
-        ' ORDER BY that fails.
+        ' Sorted DataSet on the caller's connection. An empty or Nothing strOrderBy leaves the rows
+        ' in no particular order.
         Try
             ' Define the SELECT SQL Statement.
             Dim strSQL As String =
@@ -5136,8 +5136,8 @@ Friend NotInheritable Class clsaIcon
         ' Initialize the return value.
         Dim dsData As DataSet
 
-        ' Sorted DataSet read inside the transaction. An empty or Nothing strOrderBy leaves a bare
-        ' ORDER BY that fails.
+        ' Sorted DataSet read inside the transaction. An empty or Nothing strOrderBy leaves the rows
+        ' in no particular order.
         Try
             ' Define the SELECT SQL Statement.
             Dim strSQL As String =
@@ -6042,16 +6042,16 @@ Friend NotInheritable Class clsaIcon
     ''' Ensures a sort expression holds only column names, brackets, commas, periods, whitespace and sort keywords.
     ''' </summary>
     ''' <param name="strOrderBy">The sort order for the resulting table.</param>
-    ''' <returns>The sort order, unchanged.</returns>
+    ''' <returns>The sort order, unchanged, or a constant sort when it is Nothing or blank.</returns>
     ''' <exception cref="System.ApplicationException">Thrown when the sort order holds other characters.</exception>
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
 
         ' Only these characters pass: word characters (letters, digits and underscore, where \w in
         ' .NET also covers non-ASCII letters), whitespace, square brackets, commas and periods.
         ' "[IconForm] DESC, IconItem" passes, while "LEN(IconText)" fails on its parentheses. A
-        ' Nothing sort order skips the test, and an empty string matches because the pattern
-        ' allows zero characters. In both cases the caller's statement ends in a bare "ORDER BY",
-        ' which the server rejects.
+        ' Nothing or blank sort order is returned as a constant sort, so the caller's statement does
+        ' not end in a bare "ORDER BY" and its rows come back in no particular order.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
             ' Every caller calls this inside its own Try, so this exception never reaches the
             ' caller as it is. The caller's Catch wraps it in a second ApplicationException whose

@@ -105,13 +105,12 @@ Partial Friend NotInheritable Class clsaMaintenance
         ' The pattern admits only letters, digits, underscore, square brackets, whitespace, commas
         ' and dots. "[MaintenanceNextDate] DESC, AssetID" passes, but quotes, semicolons, hyphens
         ' and parentheses are rejected. An empty string passes, and Nothing skips the check;
-        ' either one leaves a bare ORDER BY that the server rejects, so strOrderBy must name at
-        ' least one column.
+        ' either one leaves out the ORDER BY, so the rows come back in no particular order.
         Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
       End If
 
       'Add the ORDER BY statement.
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       'Create a command string for retrieving data from the database.
       Using scmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -246,7 +245,7 @@ Partial Friend NotInheritable Class clsaMaintenance
       End If
 
       'Add the ORDER BY statement.
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       'Create a command string for retrieving data from the database.
       Using scmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -328,7 +327,7 @@ Partial Friend NotInheritable Class clsaMaintenance
     Dim strSQL As String
 
     ' The same pattern rule applies as in the other sorted overloads, and Nothing or an empty
-    ' string still leaves a bare ORDER BY.
+    ' string leaves out the ORDER BY.
     Try
       'Check that the ORDER BY clause holds only column names and sort keywords.
       If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then
@@ -341,7 +340,7 @@ Partial Friend NotInheritable Class clsaMaintenance
                "[MaintenanceNoOfMonths], [MaintenanceStartDate], [MaintenanceNextDate], [MaintenanceIsActive], " & _
                "[MaintenanceAssignedTo], [MaintenanceInstructions] " & _
                "FROM [aMaintenance] WHERE [MaintenanceID] = @MaintenanceID" & _
-               " ORDER BY " & strOrderBy
+               If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       'Create a command string for retrieving data from the database.
       Using scmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -434,7 +433,7 @@ Partial Friend NotInheritable Class clsaMaintenance
                "[MaintenanceDate], [MaintenanceNoOfDays], [MaintenanceNoOfWeeks], [MaintenanceDayOfTheWeek], " & _
                "[MaintenanceNoOfMonths], [MaintenanceStartDate], [MaintenanceNextDate], [MaintenanceIsActive], " & _
                "[MaintenanceAssignedTo], [MaintenanceInstructions] " & _
-               "FROM [aMaintenance] ORDER BY " & strOrderBy
+               "FROM [aMaintenance]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       'Create a command string for retrieving data from the database.
       Using scmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -447,8 +446,7 @@ Partial Friend NotInheritable Class clsaMaintenance
         End Using
       End Using
     Catch tae As Threading.ThreadAbortException
-      ' The abort passes through unchanged. A rejected ORDER BY or a bare ORDER BY failing on the
-      ' server is wrapped below.
+      ' The abort passes through unchanged. A rejected ORDER BY is wrapped below.
       Throw
     Catch ex As Exception
       'Throw an error.
@@ -554,7 +552,7 @@ Partial Friend NotInheritable Class clsaMaintenance
       End If
 
       'Add the ORDER BY statement
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       'Create a command string for retrieving data from the database.
       Using scmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -688,7 +686,7 @@ Partial Friend NotInheritable Class clsaMaintenance
       End If
 
       'Add the ORDER BY statement
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       'Create a command string for retrieving data from the database.
       Using scmCommand As New SqlCommand(strSQL, scConnection, stTransaction)

@@ -12,8 +12,9 @@ Partial Friend NotInheritable Class clsaMaintenance
   '  </summary>
   Private Shared Function CheckedOrderBy(ByVal strOrderBy As String) As String
 
-    ' A null or empty order-by is returned unchanged, with no check.
-    If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
+    ' A null or empty order-by is returned as a constant sort, with no check, so the SQL does
+    ' not end in a bare ORDER BY and the rows come back in no particular order.
+    If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
 
     ' Each comma-separated piece is checked on its own. A trailing comma, as in "AssetID,", leaves
     ' an empty piece that fails the pattern and rejects the whole clause.

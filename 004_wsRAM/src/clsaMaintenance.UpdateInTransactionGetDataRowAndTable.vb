@@ -510,7 +510,7 @@ Partial Friend NotInheritable Class clsaMaintenance
                                    "[MaintenanceSchedule], [MaintenanceDate], [MaintenanceNoOfDays], [MaintenanceNoOfWeeks], " & _
                                    "[MaintenanceDayOfTheWeek], [MaintenanceNoOfMonths], [MaintenanceStartDate], [MaintenanceNextDate], " & _
                                    "[MaintenanceIsActive], [MaintenanceAssignedTo], [MaintenanceInstructions] " & _
-                                   "FROM [aMaintenance] ORDER BY " & strOrderBy
+                                   "FROM [aMaintenance]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 Call scConnection.Open()
@@ -613,7 +613,7 @@ Partial Friend NotInheritable Class clsaMaintenance
             End If
             ' ORDER BY has to follow the WHERE clause, so it is appended only after all filter
             ' conditions are in place. The same rule as above applies to the text of strOrderBy.
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 Call scConnection.Open()

@@ -602,8 +602,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
                 ' This throw is inside the Try, so the caller gets it wrapped by the catch below,
                 ' with this message as the inner exception. An empty string matches the pattern
-                ' and Nothing skips the test. Either way the statement ends in " ORDER BY " with
-                ' no column, which SQL Server rejects, and that also reaches the caller wrapped.
+                ' and Nothing skips the test. Either way the ORDER BY is left out.
                 Throw New ApplicationException("Invalid sort clause: " & strOrderBy)
             End If
 
@@ -642,7 +641,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
                                    "[MaintenanceAdditionalServiceRequired], " & _
                                    "[MaintenanceAdditionalComment] " & _
                                    "FROM [aMaintenanceAdditional]" & _
-                                   " ORDER BY " & strOrderBy
+                                   If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             ' Use a using statement to handle the disposing of the command
             Using scCommand = New SqlCommand(strSQL, scConnection)
 
@@ -837,13 +836,12 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
                 ' This is the same pattern rule as the unfiltered GetDataTableSort. It runs after
                 ' the WHERE clause is built but before anything is sent, so a rejected clause
-                ' never reaches the database. An empty string or Nothing still gives an ORDER BY
-                ' with no column, which SQL Server rejects.
+                ' never reaches the database. An empty string or Nothing leaves out the ORDER BY.
                 Throw New ApplicationException("Invalid sort clause: " & strOrderBy)
             End If
 
             ' Add the ORDER BY Clause
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
 
             ' Use a using statement to handle the disposing of the command
             Using scCommand = New SqlCommand(strSQL, scConnection)

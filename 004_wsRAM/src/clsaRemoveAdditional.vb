@@ -933,8 +933,8 @@ Friend NotInheritable Class clsaRemoveAdditional
                     ByVal strOrderBy As String) As DataTable
 
         ' strOrderBy is appended verbatim after ORDER BY, so it must be a valid sort list for
-        ' these columns, such as "[RemoveAdditionalJobNumber] DESC". An empty string leaves ORDER
-        ' BY with nothing after it, and the query fails.
+        ' these columns, such as "[RemoveAdditionalJobNumber] DESC". An empty string leaves out the
+        ' ORDER BY.
         GetDataTableSort = Nothing
         Try
             Dim strSelectCmd As String
@@ -946,7 +946,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalJobNumber], " & _
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cnnXLerate As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1053,7 +1053,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
             ' ORDER BY follows the optional WHERE clause, which is the order SQL requires.
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cnnXLerate As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1170,7 +1170,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             End If
             ' The sort is appended after the WHERE clause, or directly after FROM when there are
             ' no parameters.
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cnnXLerate As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1255,7 +1255,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
                            "WHERE [RemoveAdditionlID] = @RemoveAdditionlID " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cnnXLerate As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1337,7 +1337,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalJobNumber], " & _
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cnnXLerate As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1418,8 +1418,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                     ByVal strOrderBy As String, _
                     ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
-        ' Equality filter followed by the verbatim ORDER BY. An empty strOrderBy makes the query
-        ' fail.
+        ' Equality filter followed by the verbatim ORDER BY, left out when strOrderBy is empty.
         GetDataSetSort = Nothing
         Try
             Dim strSelectCmd As String
@@ -1442,7 +1441,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             If lstFields.Count > 0 Then
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cnnXLerate As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1555,7 +1554,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             If lstFields.Count > 0 Then
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cnnXLerate As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1640,7 +1639,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
                            "WHERE [RemoveAdditionlID] = @RemoveAdditionlID " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cnnXLerate As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -2055,7 +2054,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalJobNumber], " & _
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection)
 
@@ -2150,7 +2149,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             If lstFields.Count > 0 Then
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection)
 
@@ -2255,7 +2254,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             If lstFields.Count > 0 Then
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection)
 
@@ -2331,7 +2330,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
                            "WHERE [RemoveAdditionlID] = @RemoveAdditionlID " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection)
 
@@ -2402,7 +2401,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalJobNumber], " & _
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection)
 
@@ -2498,7 +2497,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             If lstFields.Count > 0 Then
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection)
 
@@ -2602,7 +2601,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             If lstFields.Count > 0 Then
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection)
 
@@ -2678,7 +2677,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
                            "WHERE [RemoveAdditionlID] = @RemoveAdditionlID " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection)
 
@@ -3080,7 +3079,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalJobNumber], " & _
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection, stTransaction)
 
@@ -3177,7 +3176,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             If lstFields.Count > 0 Then
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection, stTransaction)
 
@@ -3283,7 +3282,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             If lstFields.Count > 0 Then
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection, stTransaction)
 
@@ -3361,7 +3360,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
                            "WHERE [RemoveAdditionlID] = @RemoveAdditionlID " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection, stTransaction)
 
@@ -3432,7 +3431,7 @@ Friend NotInheritable Class clsaRemoveAdditional
                               "[RemoveAdditionalJobNumber], " & _
                               "[RemoveAdditionalWelderNumber] " & _
                            "FROM [aRemoveAdditional] " & _
-                           "ORDER BY " & strOrderBy
+                           If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection, stTransaction)
 
@@ -3527,7 +3526,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             If lstFields.Count > 0 Then
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection, stTransaction)
 
@@ -3631,7 +3630,7 @@ Friend NotInheritable Class clsaRemoveAdditional
             If lstFields.Count > 0 Then
                 strSelectCmd &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
-            strSelectCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCmd &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSelectCmd, scConnection, stTransaction)
 

@@ -826,8 +826,9 @@ Partial Friend NotInheritable Class clsaTemporyAsset
         ' The pattern allows letters, digits, underscore, whitespace, square brackets, commas and
         ' dots. "[TemporyAssetCode] DESC, TemporyAssetPO" passes, while quotes, semicolons,
         ' parentheses and dashes are rejected. In .NET, \w also matches non-Latin letters and
-        ' digits. Nothing and "" pass this check but leave "ORDER BY" with no list. The server
-        ' rejects that query, and the failure comes back as the wrapped ApplicationException.
+        ' digits. Nothing and blank text come back as a constant sort, so "ORDER BY" is not left
+        ' without a list and the rows come back in no particular order.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
             Throw New ApplicationException("Invalid ORDER BY list: " & strOrderBy)
         End If

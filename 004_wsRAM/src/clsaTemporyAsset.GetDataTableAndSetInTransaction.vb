@@ -774,8 +774,8 @@ Partial Friend NotInheritable Class clsaTemporyAsset
     ''' rows then an empty DataSet is returned.
     ''' </summary>
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataSet
-        ' Whole table in the checked sort order. A Nothing or empty strOrderBy produces a bare
-        ' ORDER BY, which the server rejects.
+        ' Whole table in the checked sort order. A Nothing or empty strOrderBy leaves the rows in no
+        ' particular order.
         Dim dsReturn As DataSet
 
         Try
@@ -1056,8 +1056,9 @@ Partial Friend NotInheritable Class clsaTemporyAsset
 
     ' Allows only column names, brackets, dots, commas and spaces in a sort expression.
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Nothing and empty text pass unchanged, leaving ORDER BY with no expression. The server
-        ' rejects that, and the error is wrapped like any other.
+        ' Nothing and blank text come back as a constant sort, so ORDER BY is not left without an
+        ' expression and the rows come back in no particular order.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         If strOrderBy IsNot Nothing Then
             For Each chOrder As Char In strOrderBy
                 ' IsLetterOrDigit accepts any Unicode letter or digit, not only ASCII. Quotes,

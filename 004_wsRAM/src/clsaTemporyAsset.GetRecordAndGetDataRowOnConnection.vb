@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class clsaTemporyAsset
                 strSQL &= " WHERE " & Join(strWhere.ToArray, " AND ")
             End If
             ' The sort clause must follow the WHERE clause, as SQL Server requires.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             ' Each call opens and disposes its own connection, and the Using block closes it even
             ' when Return leaves early or Fill throws.
@@ -152,7 +152,7 @@ Partial Friend NotInheritable Class clsaTemporyAsset
             CheckOrderByClause(strOrderBy)
             ' Filtering on one ID means the sort only matters when more than one row shares that
             ' ID.
-            Dim strSQL As String = "SELECT [TemporyAssetID], [TemporyAssetPO], [TemporyAssetCode], [TemporyAssetDescription], [TemporyAssetReceivedDate], [TemporyAssetReceivedBy], [TemporyAssetFor], [TemporyAssetPickupDate], [TemporyAssetPickupBy], [TemporyAssetIsActive] FROM [aTemporyAsset] WHERE [TemporyAssetID] = @TemporyAssetID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TemporyAssetID], [TemporyAssetPO], [TemporyAssetCode], [TemporyAssetDescription], [TemporyAssetReceivedDate], [TemporyAssetReceivedBy], [TemporyAssetFor], [TemporyAssetPickupDate], [TemporyAssetPickupBy], [TemporyAssetIsActive] FROM [aTemporyAsset] WHERE [TemporyAssetID] = @TemporyAssetID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -530,7 +530,7 @@ Partial Friend NotInheritable Class clsaTemporyAsset
         Try
             CheckOrderByClause(strOrderBy)
             ' The whole table is returned, sorted by the checked clause.
-            Dim strSQL As String = "SELECT [TemporyAssetID], [TemporyAssetPO], [TemporyAssetCode], [TemporyAssetDescription], [TemporyAssetReceivedDate], [TemporyAssetReceivedBy], [TemporyAssetFor], [TemporyAssetPickupDate], [TemporyAssetPickupBy], [TemporyAssetIsActive] FROM [aTemporyAsset] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TemporyAssetID], [TemporyAssetPO], [TemporyAssetCode], [TemporyAssetDescription], [TemporyAssetReceivedDate], [TemporyAssetReceivedBy], [TemporyAssetFor], [TemporyAssetPickupDate], [TemporyAssetPickupBy], [TemporyAssetIsActive] FROM [aTemporyAsset]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 Using sdaAdapter As New SqlDataAdapter(scCommand)
                     Dim dtTemporyAsset As New DataTable("aTemporyAsset")
@@ -620,7 +620,7 @@ Partial Friend NotInheritable Class clsaTemporyAsset
             End If
             ' The ORDER BY is appended after any WHERE clause, and it is appended even when no
             ' parameters were passed.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)

@@ -51,9 +51,9 @@ Partial Friend NotInheritable Class clsaTemporyAsset
             End If
 
             ' strOrderBy is appended as given, so it must be a valid ORDER BY expression. An empty
-            ' string produces invalid SQL, and that error comes back wrapped in the
+            ' string leaves out the ORDER BY; an invalid one comes back wrapped in the
             ' ApplicationException below.
-            strSelect += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect += " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSelect, scConnection, stTransaction)
                 ' A SqlParameter can belong to only one command's collection at a time, so these

@@ -165,8 +165,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         Try
             ' The pattern admits only word characters (letters, digits, underscore), whitespace,
             ' square brackets, commas and periods, e.g. "[TransactionInfoNumber] DESC,
-            ' [CustomerID]". A null or empty expression passes this check but leaves "ORDER BY"
-            ' with nothing after it, which SQL Server rejects.
+            ' [CustomerID]". A null or empty expression passes this check and leaves out the ORDER BY.
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
                 ' This ArgumentException is caught by the Catch below and rethrown as an
                 ' ApplicationException. Callers must look at InnerException to tell a bad sort
@@ -176,7 +175,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 
             Dim strQuery As String = "SELECT [TransactionInfoID], [TransactionID], [CustomerID], [TransactionInfoNumber], [TransactionInfoMachine], [TransactionInfoAirHumidity], [TransactionInfoFilterType], [TransactionInfoDirtyWetWgt], [TransactionInfoDirtyDriedWgt], [TransactionInfoDirtyDriedBackPressure], [TransactionInfoDirtyDriedHumidity], [TransactionInfoCleanDriedWgt], [TransactionInfoCleanDriedBackPressure], [TransactionInfoCleanDriedHumidity], [TransactionInfoStartHours], [TransactionInfoEndHours], [TransactionInfoModel] " & _
                 "FROM [aTransactionInfo] " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
             Using cmdSelect As New SqlCommand(strQuery, scConnection)
                 Using daSelect As New SqlDataAdapter(cmdSelect)
                     dtData = New DataTable("aTransactionInfo")
@@ -281,7 +280,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
                 Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
-            strQuery = strQuery & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strQuery = strQuery & " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strQuery, scConnection)
                 'Add paremters
@@ -394,7 +393,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
                 Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
-            strQuery = strQuery & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strQuery = strQuery & " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strQuery, scConnection)
                 'Add paremters
@@ -453,7 +452,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                 Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
-            Dim strQuery As String = "SELECT [TransactionInfoID], [TransactionID], [CustomerID], [TransactionInfoNumber], [TransactionInfoMachine], [TransactionInfoAirHumidity], [TransactionInfoFilterType], [TransactionInfoDirtyWetWgt], [TransactionInfoDirtyDriedWgt], [TransactionInfoDirtyDriedBackPressure], [TransactionInfoDirtyDriedHumidity], [TransactionInfoCleanDriedWgt], [TransactionInfoCleanDriedBackPressure], [TransactionInfoCleanDriedHumidity], [TransactionInfoStartHours], [TransactionInfoEndHours], [TransactionInfoModel] FROM [aTransactionInfo] WHERE [TransactionInfoID] = @TransactionInfoID ORDER BY " & strOrderBy
+            Dim strQuery As String = "SELECT [TransactionInfoID], [TransactionID], [CustomerID], [TransactionInfoNumber], [TransactionInfoMachine], [TransactionInfoAirHumidity], [TransactionInfoFilterType], [TransactionInfoDirtyWetWgt], [TransactionInfoDirtyDriedWgt], [TransactionInfoDirtyDriedBackPressure], [TransactionInfoDirtyDriedHumidity], [TransactionInfoCleanDriedWgt], [TransactionInfoCleanDriedBackPressure], [TransactionInfoCleanDriedHumidity], [TransactionInfoStartHours], [TransactionInfoEndHours], [TransactionInfoModel] FROM [aTransactionInfo] WHERE [TransactionInfoID] = @TransactionInfoID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using cmdSelect As New SqlCommand(strQuery, scConnection)
                 cmdSelect.Parameters.AddWithValue("@TransactionInfoID", guidTransactionInfoID)
 
@@ -511,7 +510,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                 Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
-            Dim strQuery As String = "SELECT [TransactionInfoID], [TransactionID], [CustomerID], [TransactionInfoNumber], [TransactionInfoMachine], [TransactionInfoAirHumidity], [TransactionInfoFilterType], [TransactionInfoDirtyWetWgt], [TransactionInfoDirtyDriedWgt], [TransactionInfoDirtyDriedBackPressure], [TransactionInfoDirtyDriedHumidity], [TransactionInfoCleanDriedWgt], [TransactionInfoCleanDriedBackPressure], [TransactionInfoCleanDriedHumidity], [TransactionInfoStartHours], [TransactionInfoEndHours], [TransactionInfoModel] FROM [aTransactionInfo] ORDER BY " & strOrderBy
+            Dim strQuery As String = "SELECT [TransactionInfoID], [TransactionID], [CustomerID], [TransactionInfoNumber], [TransactionInfoMachine], [TransactionInfoAirHumidity], [TransactionInfoFilterType], [TransactionInfoDirtyWetWgt], [TransactionInfoDirtyDriedWgt], [TransactionInfoDirtyDriedBackPressure], [TransactionInfoDirtyDriedHumidity], [TransactionInfoCleanDriedWgt], [TransactionInfoCleanDriedBackPressure], [TransactionInfoCleanDriedHumidity], [TransactionInfoStartHours], [TransactionInfoEndHours], [TransactionInfoModel] FROM [aTransactionInfo]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using cmdSelect As New SqlCommand(strQuery, scConnection)
                 Using daSelect As New SqlDataAdapter(cmdSelect)
                     dsData = New DataSet()
@@ -612,7 +611,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
                 Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
-            strQuery = strQuery & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strQuery = strQuery & " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strQuery, scConnection)
                 'Add paremters

@@ -456,7 +456,9 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 
     '// Rejects sort expressions that could carry additional SQL.
     Private Shared Function GetSafeOrderBy(ByVal strOrderBy As String) As String
-        ' Nothing skips every check and is returned unchanged.
+        ' Nothing and blank text skip every check and come back as a constant sort, so the
+        ' callers' ORDER BY always has an expression.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         If strOrderBy IsNot Nothing Then
             If strOrderBy.IndexOfAny(New Char() {";"c, "'"c, """"c}) >= 0 OrElse _
                strOrderBy.Contains("--") OrElse strOrderBy.Contains("/*") Then

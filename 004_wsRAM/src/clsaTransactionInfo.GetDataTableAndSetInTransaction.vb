@@ -101,10 +101,10 @@ Partial Friend NotInheritable Class clsaTransactionInfo
       End If
 
       ' strOrderBy is added as SQL text after any WHERE clause, for example
-      ' "[TransactionInfoNumber] DESC, [TransactionInfoMachine]". An empty or invalid list makes
-      ' the statement fail, and the caller receives that error wrapped in the ApplicationException
-      ' below.
-      strSQL &= " ORDER BY " & strOrderBy
+      ' "[TransactionInfoNumber] DESC, [TransactionInfoMachine]". An empty list leaves out the
+      ' ORDER BY. An invalid list makes the statement fail, and the caller receives that error
+      ' wrapped in the ApplicationException below.
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
         scCommand.Parameters.AddRange(aspParams)
@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
         scCommand.Parameters.AddRange(aspParams)
@@ -274,7 +274,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 
       Dim strSQL As String
 
-      strSQL = "SELECT [TransactionInfoID], [TransactionID], [CustomerID], [TransactionInfoNumber], [TransactionInfoMachine], [TransactionInfoAirHumidity], [TransactionInfoFilterType], [TransactionInfoDirtyWetWgt], [TransactionInfoDirtyDriedWgt], [TransactionInfoDirtyDriedBackPressure], [TransactionInfoDirtyDriedHumidity], [TransactionInfoCleanDriedWgt], [TransactionInfoCleanDriedBackPressure], [TransactionInfoCleanDriedHumidity], [TransactionInfoStartHours], [TransactionInfoEndHours], [TransactionInfoModel] FROM [aTransactionInfo] WHERE [TransactionInfoID] = @TransactionInfoID ORDER BY " & strOrderBy
+      strSQL = "SELECT [TransactionInfoID], [TransactionID], [CustomerID], [TransactionInfoNumber], [TransactionInfoMachine], [TransactionInfoAirHumidity], [TransactionInfoFilterType], [TransactionInfoDirtyWetWgt], [TransactionInfoDirtyDriedWgt], [TransactionInfoDirtyDriedBackPressure], [TransactionInfoDirtyDriedHumidity], [TransactionInfoCleanDriedWgt], [TransactionInfoCleanDriedBackPressure], [TransactionInfoCleanDriedHumidity], [TransactionInfoStartHours], [TransactionInfoEndHours], [TransactionInfoModel] FROM [aTransactionInfo] WHERE [TransactionInfoID] = @TransactionInfoID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
         scCommand.Parameters.AddWithValue("@TransactionInfoID", guidTransactionInfoID)
@@ -335,7 +335,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 
       Dim strSQL As String
 
-      strSQL = "SELECT [TransactionInfoID], [TransactionID], [CustomerID], [TransactionInfoNumber], [TransactionInfoMachine], [TransactionInfoAirHumidity], [TransactionInfoFilterType], [TransactionInfoDirtyWetWgt], [TransactionInfoDirtyDriedWgt], [TransactionInfoDirtyDriedBackPressure], [TransactionInfoDirtyDriedHumidity], [TransactionInfoCleanDriedWgt], [TransactionInfoCleanDriedBackPressure], [TransactionInfoCleanDriedHumidity], [TransactionInfoStartHours], [TransactionInfoEndHours], [TransactionInfoModel] FROM [aTransactionInfo] ORDER BY " & strOrderBy
+      strSQL = "SELECT [TransactionInfoID], [TransactionID], [CustomerID], [TransactionInfoNumber], [TransactionInfoMachine], [TransactionInfoAirHumidity], [TransactionInfoFilterType], [TransactionInfoDirtyWetWgt], [TransactionInfoDirtyDriedWgt], [TransactionInfoDirtyDriedBackPressure], [TransactionInfoDirtyDriedHumidity], [TransactionInfoCleanDriedWgt], [TransactionInfoCleanDriedBackPressure], [TransactionInfoCleanDriedHumidity], [TransactionInfoStartHours], [TransactionInfoEndHours], [TransactionInfoModel] FROM [aTransactionInfo]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
         Using scAdapter As New SqlClient.SqlDataAdapter(scCommand)
@@ -427,7 +427,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
         scCommand.Parameters.AddRange(aspParams)
@@ -528,7 +528,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
         scCommand.Parameters.AddRange(aspParams)

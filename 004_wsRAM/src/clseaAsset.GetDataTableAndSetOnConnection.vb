@@ -119,7 +119,7 @@ Partial Friend NotInheritable Class clseaAsset
             End If
 
             ' ORDER BY is appended after the WHERE clause because SQL requires it to come last.
-            strSelect &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -240,7 +240,7 @@ Partial Friend NotInheritable Class clseaAsset
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSelect &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -317,7 +317,7 @@ Partial Friend NotInheritable Class clseaAsset
                                       " [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode]" & _
                                       " FROM [eaAsset]" & _
                                       " WHERE [AssetID] = @AssetID" & _
-                                      " ORDER BY " & strOrderBy
+                                      If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strSelect, scConnection)
                 scCommand.Parameters.AddWithValue("@AssetID", lngAssetID)
@@ -391,7 +391,7 @@ Partial Friend NotInheritable Class clseaAsset
                                       " [AssetIsMaintained], [AssetDueBackDate], [AssetIsCheckedOut], [AssetNextMaintenance], [AssetIsConsumable]," & _
                                       " [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode]" & _
                                       " FROM [eaAsset]" & _
-                                      " ORDER BY " & strOrderBy
+                                      If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strSelect, scConnection)
                 Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -497,7 +497,7 @@ Partial Friend NotInheritable Class clseaAsset
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSelect &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -615,7 +615,7 @@ Partial Friend NotInheritable Class clseaAsset
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSelect &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)

@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class clseaAssetType
             ' whitespace, square brackets, commas and dots, e.g. "[AssetTypeName] DESC,
             ' [AssetTypeID]". Anything else throws before a query is sent.
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            Dim strSQL As String = "SELECT [AssetTypeID], [AssetTypeName], [AssetTypeDescription], [AssetTypeModel], [AssetTypeLength], [AssetTypeWidth], [AssetTypeHeight], [AssetTypeWeight], [AssetTypeCheckoutLength], [AssetCategoryID], [AssetManufacturerID], [CompanyID], [AssetTypeIsActive] FROM [eaAssetType] WHERE [AssetTypeID] = @AssetTypeID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [AssetTypeID], [AssetTypeName], [AssetTypeDescription], [AssetTypeModel], [AssetTypeLength], [AssetTypeWidth], [AssetTypeHeight], [AssetTypeWeight], [AssetTypeCheckoutLength], [AssetCategoryID], [AssetManufacturerID], [CompanyID], [AssetTypeIsActive] FROM [eaAssetType] WHERE [AssetTypeID] = @AssetTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using sqlcmdGetTable As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 ' AddWithValue with a Long sends the ID as bigint.
                 sqlcmdGetTable.Parameters.AddWithValue("@AssetTypeID", lngAssetTypeID)
@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class clseaAssetType
                                           ByVal stTransaction As SqlClient.SqlTransaction) As DataSet
         Try
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            Dim strSQL As String = "SELECT [AssetTypeID], [AssetTypeName], [AssetTypeDescription], [AssetTypeModel], [AssetTypeLength], [AssetTypeWidth], [AssetTypeHeight], [AssetTypeWeight], [AssetTypeCheckoutLength], [AssetCategoryID], [AssetManufacturerID], [CompanyID], [AssetTypeIsActive] FROM [eaAssetType] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [AssetTypeID], [AssetTypeName], [AssetTypeDescription], [AssetTypeModel], [AssetTypeLength], [AssetTypeWidth], [AssetTypeHeight], [AssetTypeWeight], [AssetTypeCheckoutLength], [AssetCategoryID], [AssetManufacturerID], [CompanyID], [AssetTypeIsActive] FROM [eaAssetType]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using sqlcmdGetSet As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 Using sqldaGetSet As New SqlClient.SqlDataAdapter(sqlcmdGetSet)
                     GetDataSetSort = New DataSet
@@ -143,7 +143,7 @@ Partial Friend NotInheritable Class clseaAssetType
             ' The sort text is checked before any command is built, so a rejected order never
             ' reaches the server.
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using sqlcmdGetSet As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 sqlcmdGetSet.Parameters.AddRange(aspParams)
                 Using sqldaGetSet As New SqlClient.SqlDataAdapter(sqlcmdGetSet)
@@ -218,7 +218,7 @@ Partial Friend NotInheritable Class clseaAssetType
                 strSQL &= " WHERE " & Join(asWhere.ToArray(), " AND ")
             End If
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using sqlcmdGetSet As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 sqlcmdGetSet.Parameters.AddRange(aspParams)
                 Using sqldaGetSet As New SqlClient.SqlDataAdapter(sqlcmdGetSet)

@@ -38,7 +38,7 @@ Partial Friend NotInheritable Class clseaAssetType
                              "[CompanyID], " & _
                              "[AssetTypeIsActive] " & _
                              "FROM [eaAssetType] WHERE [AssetTypeID] = @AssetTypeID" & _
-                             " ORDER BY " & strOrderBy
+                             If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       Using scCommand As New SqlCommand(strSQL, scConnection)
         ' AddWithValue infers the SQL type from the Long argument, so the key is sent as bigint.
@@ -497,7 +497,7 @@ Partial Friend NotInheritable Class clseaAssetType
                              "[CompanyID], " & _
                              "[AssetTypeIsActive] " & _
                              "FROM [eaAssetType]" & _
-                             " ORDER BY " & strOrderBy
+                             If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
         Using sdAdapter As New SqlDataAdapter(scCommand)
@@ -601,7 +601,7 @@ Partial Friend NotInheritable Class clseaAssetType
       ' The sort text is checked after the WHERE text is built but still before any query runs.
       ' ORDER BY must follow WHERE, so it is appended last.
       If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
 
       Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -723,7 +723,7 @@ Partial Friend NotInheritable Class clseaAssetType
       ' Same character check as the other sort methods, applied after the WHERE text so that ORDER
       ' BY comes last.
       If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
         scCommand.Parameters.AddRange(aspParams)

@@ -366,8 +366,7 @@ Partial Friend NotInheritable Class clseaAssetType
   End Function
 
   ''' <summary>
-  ''' strOrderBy must name at least one column. Nothing skips the check and "" passes it, but both
-  ''' leave ORDER BY with nothing after it, and execution fails.
+  ''' strOrderBy names the sort columns. Nothing and "" leave the rows in no particular order.
   ''' </summary>
   Friend Shared Function GetDataTableSort(strOrderBy As String) As DataTable
     Dim dtMy As DataTable
@@ -651,8 +650,9 @@ Partial Friend NotInheritable Class clseaAssetType
   ' Allows only column names, brackets, dots, commas and whitespace in an ORDER BY clause
   Private Shared Function CheckedOrderBy(strOrderBy As String) As String
     ' \w also matches keywords such as ASC and DESC, so "AssetTypeName DESC, [AssetTypeID]"
-    ' passes. Quotes, semicolons, hyphens and parentheses fail. An empty string passes because of
-    ' the *, and Nothing is returned unchecked.
+    ' passes. Quotes, semicolons, hyphens and parentheses fail. Nothing and blank text come back
+    ' as a constant sort, so ORDER BY always has an expression.
+    If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
     If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
     Return strOrderBy
   End Function

@@ -44,9 +44,8 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
       If lstrColumnFilters.Count > 0 Then strSQL &= " WHERE " & Join(lstrColumnFilters.ToArray, " AND ")
 
       ' strOrderBy is appended as given, so it must be a valid ORDER BY list over the selected
-      ' columns. An empty value leaves "ORDER BY" with nothing after it, which fails and is
-      ' rethrown as ApplicationException.
-      strSQL &= " ORDER BY " & strOrderBy
+      ' columns. An empty value leaves out the ORDER BY.
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       ' Fill data set.
       Using scmSelect As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -172,9 +171,8 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
       ' Append column filters to Where clause if necessary.
       If lstrColumnFilters.Count > 0 Then strSQL &= " WHERE " & Join(lstrColumnFilters.ToArray, " AND ")
 
-      ' strOrderBy is appended as given. An empty value leaves "ORDER BY" with nothing after it,
-      ' which fails and is rethrown as ApplicationException.
-      strSQL &= " ORDER BY " & strOrderBy
+      ' strOrderBy is appended as given. An empty value leaves out the ORDER BY.
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       ' Fill data set.
       Using scmSelect As New SqlCommand(strSQL, scConnection, stTransaction)

@@ -114,9 +114,9 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
             End If
 
             ' strOrderBy is appended verbatim, so it must already be valid SQL Server sort text,
-            ' for example a bracketed column name followed by DESC. An empty string leaves a bare
-            ' ORDER BY, which fails as a SqlException and is wrapped below.
-            strSQL += " ORDER BY " & strOrderBy
+            ' for example a bracketed column name followed by DESC. An empty string leaves out the
+            ' ORDER BY.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -174,7 +174,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
             strSQL = "SELECT [" & M_CHECKOUTFREQUENCYID & "], [" & M_CONTACTID & "], [" & M_CHECKOUTFREQUENCYDATETIME & "], [" & M_CHECKOUTFREQUENCYISMORNING & "]" &
          " FROM [" & TABLE_NAME & "]" &
          " WHERE [" & M_CHECKOUTFREQUENCYID & "] = @CheckOutFrequencyID" &
-         " ORDER BY " & strOrderBy
+         If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddWithValue("@CheckOutFrequencyID", guidCheckOutFrequencyID)
@@ -238,7 +238,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
             'Ambil data
             strSQL = "SELECT [" & M_CHECKOUTFREQUENCYID & "], [" & M_CONTACTID & "], [" & M_CHECKOUTFREQUENCYDATETIME & "], [" & M_CHECKOUTFREQUENCYISMORNING & "]" &
         " FROM [" & TABLE_NAME & "]" &
-       " ORDER BY " & strOrderBy
+       If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -327,7 +327,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
                 strSQL += " WHERE " & Join(aliFields.ToArray, " AND ")
             End If
 
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -427,7 +427,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
                 strSQL += " WHERE " & Join(aliFields.ToArray, " AND ")
             End If
 
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
 
@@ -640,7 +640,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
             'Ambil data
             strSQL = "SELECT [" & M_CHECKOUTFREQUENCYID & "], [" & M_CONTACTID & "], [" & M_CHECKOUTFREQUENCYDATETIME & "], [" & M_CHECKOUTFREQUENCYISMORNING & "]" &
        " FROM [" & TABLE_NAME & "]" &
-      " ORDER BY " & strOrderBy
+      If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()

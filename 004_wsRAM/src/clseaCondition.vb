@@ -561,8 +561,9 @@ Friend NotInheritable Class clseaCondition
         ' Only word characters, whitespace, square brackets, commas and dots are accepted.
         ' "[ConditionDescription] DESC, ConditionID" passes. Any text with a quote, semicolon,
         ' parenthesis or hyphen is rejected, which keeps those characters out of the ORDER BY text
-        ' that is concatenated into the statement. Null or empty skips the check and is returned
-        ' as is.
+        ' that is concatenated into the statement. Null or empty skips the check and comes back as
+        ' a constant sort, so ORDER BY always has an expression.
+        If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
         If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]+$") Then
 
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)

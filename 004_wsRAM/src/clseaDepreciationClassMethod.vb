@@ -1029,7 +1029,7 @@ Imports System.Data.SqlClient
                 End If
 
                 ' ORDER BY is appended after the optional WHERE clause, which is the order SQL
-                ' requires. The clause must pass SafeOrderBy and must not be blank.
+                ' requires. The clause must pass SafeOrderBy.
                 strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
                 Using cnData As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -1219,7 +1219,7 @@ Imports System.Data.SqlClient
         
         ''' <summary>
         ''' Sorting applies only to the rows with this ID. The clause is still checked by
-        ''' SafeOrderBy, and a blank one still fails on the server.
+        ''' SafeOrderBy.
         ''' </summary>
         Friend Shared Function GetDataTableSort(strOrderBy As String, lngDepreciationClassMethodID As Long) As DataTable
             Dim dt As DataTable
@@ -1412,8 +1412,7 @@ Imports System.Data.SqlClient
                     strSQL &= " WHERE " & Join(strFields.ToArray(), " AND ")
                 End If
 
-                ' A blank or invalid strOrderBy fails here or on the server, even when the filter
-                ' is empty.
+                ' An invalid strOrderBy fails here or on the server, even when the filter is empty.
                 strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
                 Using cnData As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -2596,7 +2595,7 @@ Imports System.Data.SqlClient
         End Function
         
         ''' <summary>
-        ''' Orders the rows of a single ID; blank clauses fail on the server.
+        ''' Orders the rows of a single ID.
         ''' </summary>
         Friend Shared Function GetDataSetSort(strOrderBy As String, scConnection As SqlConnection, lngDepreciationClassMethodID As Long) As DataSet
             Dim ds As DataSet
@@ -3939,11 +3938,11 @@ Imports System.Data.SqlClient
         ''' <param name="strOrderBy">An Order By clause (excluding "ORDER BY")</param>
         ''' <returns>The unchanged clause.</returns>
         Private Shared Function SafeOrderBy(strOrderBy As String) As String
-            ' A null, empty or blank clause is returned untouched. Every caller appends it after
-            ' "ORDER BY ", so the query text ends there and the server rejects it; that error
-            ' reaches the caller wrapped in the caller's ApplicationException.
+            ' A null, empty or blank clause comes back as a constant sort. Every caller appends it
+            ' after "ORDER BY ", so the query keeps an expression there and the rows come back in no
+            ' particular order.
             If String.IsNullOrWhiteSpace(strOrderBy) Then
-                Return strOrderBy
+                Return "(SELECT NULL)"
             End If
 
             ' Each comma-separated item is checked on its own. A bracketed name that itself

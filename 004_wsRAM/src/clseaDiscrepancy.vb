@@ -3366,8 +3366,9 @@ Friend NotInheritable Class clseaDiscrepancy
     ''' sent as a parameter, so this character check is the only gate on that text.
     ''' </summary>
     Private Shared Function ValidatedOrderBy(ByVal strOrderBy As String) As String
-        ' A null or empty sort expression is returned as it stands, without the pattern check.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
+        ' A null or empty sort expression comes back as a constant sort, without the pattern check,
+        ' so ORDER BY always has an expression.
+        If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
 
         ' The pattern allows only word characters, whitespace, square brackets, dots and commas.
         ' "LocationID DESC, [DiscrepancyAssetNo]" passes. "LocationID-1" or anything with a quote,

@@ -9,11 +9,12 @@ Friend NotInheritable Class clseaLocation
     ''' <summary>
     ''' Allows only letters, digits, underscore, square brackets, dots, commas and whitespace.
     ''' "[LocationName] DESC, SiteID" passes, but any quote, semicolon, parenthesis or dash raises
-    ''' ApplicationException before the text reaches the SQL. An empty string matches the pattern,
-    ''' and Nothing skips the check.
+    ''' ApplicationException before the text reaches the SQL. Nothing and blank text come back as a
+    ''' constant sort, so ORDER BY always has an expression.
     ''' </summary>
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
         ' only column names, brackets, commas and sort directions are allowed
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]*$") Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If

@@ -13,9 +13,9 @@ Friend NotInheritable Class clseaMaintenance
 
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
 
-        ' Nothing skips every check and is returned as is, and so is an empty string. The
-        ' statement then ends in a bare "ORDER BY ". The server rejects it, and the caller gets
-        ' the wrapped ApplicationException from the calling method.
+        ' Nothing and blank text come back as a constant sort, so the statement does not end in a
+        ' bare "ORDER BY " and the rows come back in no particular order.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         If strOrderBy IsNot Nothing AndAlso (strOrderBy.Contains(";") OrElse strOrderBy.Contains("--") OrElse strOrderBy.Contains("/*") OrElse strOrderBy.Contains("'")) Then
             Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If

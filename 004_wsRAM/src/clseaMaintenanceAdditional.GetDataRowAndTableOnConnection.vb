@@ -254,16 +254,13 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String,
         ByVal scConnection As SqlConnection) As DataTable
 
-        'orderby must not be blank/empty
-
         Dim dtReturn As DataTable
         Try
-            ' strOrderBy follows FROM directly as raw SQL text; a blank value leaves a bare ORDER
-            ' BY that fails at the server.
+            ' strOrderBy follows FROM directly as raw SQL text; a blank value leaves out the ORDER BY.
             Dim sbSQL As String = "SELECT [MaintenanceAdditionalID], [AdditionalDateTime], [MaintenanceDateTime], " &
                 "[AssetID], [AdditionalNote], [AdditionalGroupID], " &
                 "[AdditionalAction], [AdditionalAssignTo] " &
-                "FROM [eaMaintenanceAdditional] ORDER BY " & strOrderBy
+                "FROM [eaMaintenanceAdditional]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(sbSQL, scConnection)
                 Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -336,8 +333,6 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
         ByVal scConnection As SqlConnection,
         ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
-        'orderby must not be blank/empty
-
         Dim dtReturn As DataTable
         Try
             Dim pa As SqlParameter
@@ -362,9 +357,9 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
             If lstStatements.Count > 0 Then sbSQL &= " WHERE " & Join(lstStatements.ToArray, " AND ")
             ' strOrderBy is appended as raw SQL text after the WHERE clause, e.g.
             ' "[AdditionalDateTime] DESC". It must be valid ORDER BY text over these columns, and
-            ' a blank value leaves a bare ORDER BY that fails at the server. Only the WHERE values
+            ' a blank value leaves out the ORDER BY. Only the WHERE values
             ' travel as parameters.
-            sbSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then sbSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(sbSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -443,8 +438,6 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
         ByVal scConnection As SqlConnection,
         ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
-        'orderby must not be blank/empty
-
         Dim dtReturn As DataTable
         Try
             Dim pa As SqlParameter
@@ -469,8 +462,8 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
             Next
 
             If lstStatements.Count > 0 Then sbSQL &= " WHERE " & Join(lstStatements.ToArray, " AND ")
-            ' ORDER BY goes after the WHERE clause; strOrderBy is raw SQL and must not be blank.
-            sbSQL &= " ORDER BY " & strOrderBy
+            ' ORDER BY goes after the WHERE clause; strOrderBy is raw SQL and is left out when blank.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then sbSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(sbSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -534,19 +527,16 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
         ByVal scConnection As SqlConnection,
         ByVal guidMaintenanceAdditionalID As Guid) As DataTable
 
-        'orderby must not be blank/empty
-
         Dim dtReturn As DataTable
         Try
 
-            ' The key filter comes before ORDER BY; strOrderBy is raw SQL and a blank value fails
-            ' at the server.
+            ' The key filter comes before ORDER BY; strOrderBy is raw SQL and is left out when blank.
             Dim sbSQL As String = "SELECT [MaintenanceAdditionalID], [AdditionalDateTime], [MaintenanceDateTime], " &
                 "[AssetID], [AdditionalNote], [AdditionalGroupID], " &
                 "[AdditionalAction], [AdditionalAssignTo] " &
                 "FROM [eaMaintenanceAdditional] " &
                 "WHERE [MaintenanceAdditionalID] = @MaintenanceAdditionalID " &
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(sbSQL, scConnection)
                 scCommand.Parameters.AddWithValue("@MaintenanceAdditionalID", guidMaintenanceAdditionalID)
@@ -608,15 +598,13 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String,
         ByVal scConnection As SqlConnection) As DataSet
 
-        'orderby must not be blank/empty
-
         Dim dsReturn As DataSet
         Try
-            ' strOrderBy follows FROM directly as raw SQL text and must not be blank.
+            ' strOrderBy follows FROM directly as raw SQL text and is left out when blank.
             Dim sbSQL As String = "SELECT [MaintenanceAdditionalID], [AdditionalDateTime], [MaintenanceDateTime], " &
                 "[AssetID], [AdditionalNote], [AdditionalGroupID], " &
                 "[AdditionalAction], [AdditionalAssignTo] " &
-                "FROM [eaMaintenanceAdditional] ORDER BY " & strOrderBy
+                "FROM [eaMaintenanceAdditional]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(sbSQL, scConnection)
                 Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -689,8 +677,6 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
         ByVal scConnection As SqlConnection,
         ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
-        'orderby must not be blank/empty
-
         Dim dsReturn As DataSet
         Try
             Dim pa As SqlParameter
@@ -711,8 +697,8 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
             Next
 
             If lstStatements.Count > 0 Then sbSQL &= " WHERE " & Join(lstStatements.ToArray, " AND ")
-            ' ORDER BY goes after the WHERE clause; strOrderBy is raw SQL and must not be blank.
-            sbSQL &= " ORDER BY " & strOrderBy
+            ' ORDER BY goes after the WHERE clause; strOrderBy is raw SQL and is left out when blank.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then sbSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(sbSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)

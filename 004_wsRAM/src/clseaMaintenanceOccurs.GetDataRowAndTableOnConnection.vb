@@ -506,8 +506,9 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 	Private Shared Function CheckOrderBy(strOrderBy As String) As String
 		' The pattern accepts letters, digits, underscores, whitespace, square brackets, commas
 		' and periods. So "[MaintenanceOccursDescription] DESC, MaintenanceOccursID" passes, but
-		' anything with quotes, semicolons, dashes or parentheses is rejected. Nothing and the
-		' empty string both pass unchanged, leaving a bare "ORDER BY" that the server rejects.
+		' anything with quotes, semicolons, dashes or parentheses is rejected. Nothing and blank
+		' text come back as a constant sort, so "ORDER BY" is never left bare.
+		If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
 		If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
 			' This is thrown inside the callers' Try blocks, so it reaches the caller wrapped
 			' again in their ApplicationException.

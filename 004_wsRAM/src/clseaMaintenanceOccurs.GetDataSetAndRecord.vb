@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     "[MaintenanceOccursDayOfTheWeek], [MaintenanceOccursUseMonthMethod1], [MaintenanceOccursTabSelected] " & _
     "FROM [eaMaintenanceOccurs] " & _
     "WHERE [MaintenanceOccursID] = @MaintenanceOccursID " & _
-    "ORDER BY " & strOrderBy
+    If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
 
             Using cscDB As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -170,7 +170,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
             Dim cSQL As String = "SELECT [MaintenanceOccursID], [MaintenanceOccursDescription], [MaintenanceOccursNoOfDays], [MaintenanceOccursNoOfMonths], [MaintenanceOccursIsActive], [MaintenanceOccursNoOfWeeks], " & _
     "[MaintenanceOccursDayOfTheWeek], [MaintenanceOccursUseMonthMethod1], [MaintenanceOccursTabSelected] " & _
-    "FROM [eaMaintenanceOccurs] ORDER BY " & strOrderBy
+    "FROM [eaMaintenanceOccurs]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 
             Using cscDB As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -317,7 +317,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
             CheckOrderBy(strOrderBy)
             ' This concatenation relies on the CheckOrderBy call just above. Keep the check ahead
             ' of any change that builds the ORDER BY text.
-            cSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then cSQL += " ORDER BY " & strOrderBy
 
 
             Using cscDB As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -479,7 +479,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
             ' add order by
             CheckOrderBy(strOrderBy)
-            cSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then cSQL += " ORDER BY " & strOrderBy
 
 
             Using cscDB As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -575,7 +575,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     "[MaintenanceOccursDayOfTheWeek], [MaintenanceOccursUseMonthMethod1], [MaintenanceOccursTabSelected] " & _
     "FROM [eaMaintenanceOccurs] " & _
     "WHERE [MaintenanceOccursID] = @MaintenanceOccursID " & _
-    "ORDER BY " & strOrderBy
+    If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
 
             Using cscDB As New SqlConnection(ApplicationVariables.gConnectionString)

@@ -33,9 +33,8 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
                 strSql &= " WHERE " & Join(lstWheres.ToArray, " AND ")
             End If
             ' strOrderBy is appended exactly as given, so it must be a complete sort list such as
-            ' "[MaintenanceOccursDescription] DESC". An empty string leaves a bare ORDER BY and
-            ' the query fails.
-            strSql &= " ORDER BY " & strOrderBy
+            ' "[MaintenanceOccursDescription] DESC". An empty string leaves out the ORDER BY.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
             ' stTransaction must be the transaction pending on scConnection, or Nothing when there
             ' is none. SqlClient rejects a command that leaves out a pending local transaction.
             Using scmCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
@@ -131,7 +130,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
                 strSql &= " WHERE " & Join(lstWheres.ToArray, " AND ")
             End If
             ' ORDER BY has to follow WHERE, so it is appended only after every filter is in place.
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
             Using scmCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
                 scmCommand.Parameters.AddRange(aspParams)
                 Using sdaDataAdapter As New SqlClient.SqlDataAdapter(scmCommand)
@@ -189,7 +188,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
             strSql = "SELECT [MaintenanceOccursID], [MaintenanceOccursDescription], [MaintenanceOccursNoOfDays], [MaintenanceOccursNoOfMonths], [MaintenanceOccursIsActive], [MaintenanceOccursNoOfWeeks], [MaintenanceOccursDayOfTheWeek], [MaintenanceOccursUseMonthMethod1], [MaintenanceOccursTabSelected] FROM [eaMaintenanceOccurs]"
             strSql &= " WHERE [MaintenanceOccursID] = @MaintenanceOccursID"
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
             Using scmCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
                 scmCommand.Parameters.AddWithValue("@MaintenanceOccursID", lngMaintenanceOccursID)
                 Using sdaDataAdapter As New SqlClient.SqlDataAdapter(scmCommand)
@@ -247,7 +246,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
             Dim strSql As String
 
             strSql = "SELECT [MaintenanceOccursID], [MaintenanceOccursDescription], [MaintenanceOccursNoOfDays], [MaintenanceOccursNoOfMonths], [MaintenanceOccursIsActive], [MaintenanceOccursNoOfWeeks], [MaintenanceOccursDayOfTheWeek], [MaintenanceOccursUseMonthMethod1], [MaintenanceOccursTabSelected] FROM [eaMaintenanceOccurs]"
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
             Using scmCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
                 Using sdaDataAdapter As New SqlClient.SqlDataAdapter(scmCommand)
                     dsData = New DataSet
@@ -318,7 +317,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
             If lstWheres.Count > 0 Then
                 strSql &= " WHERE " & Join(lstWheres.ToArray, " AND ")
             End If
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
             Using scmCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
                 scmCommand.Parameters.AddRange(aspParams)
                 Using sdaDataAdapter As New SqlClient.SqlDataAdapter(scmCommand)
@@ -399,7 +398,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
             If lstWheres.Count > 0 Then
                 strSql &= " WHERE " & Join(lstWheres.ToArray, " AND ")
             End If
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
             Using scmCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
                 scmCommand.Parameters.AddRange(aspParams)
                 Using sdaDataAdapter As New SqlClient.SqlDataAdapter(scmCommand)

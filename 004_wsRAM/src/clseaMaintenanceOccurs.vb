@@ -508,15 +508,14 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     Try
       'Only column names, brackets, commas and sort directions are allowed in the sort list
       If Not Regex.IsMatch(If(strOrderBy, String.Empty), "^[\w\[\]\s.,]*$") Then
-        ' An empty or Nothing sort list passes the check but leaves a bare ORDER BY, which the
-        ' server rejects and which is then reported as ApplicationException.
+        ' An empty or Nothing sort list passes the check and leaves out the ORDER BY.
         Throw New ApplicationException("Invalid sort list: " & strOrderBy)
       End If
 
       'Build the SELECT command
       strSQL = "SELECT [MaintenanceOccursID], [MaintenanceOccursDescription], [MaintenanceOccursNoOfDays], [MaintenanceOccursNoOfMonths], [MaintenanceOccursIsActive], [MaintenanceOccursNoOfWeeks], [MaintenanceOccursDayOfTheWeek], [MaintenanceOccursUseMonthMethod1], [MaintenanceOccursTabSelected]" & _
              " FROM [eaMaintenanceOccurs]" & _
-             " ORDER BY " & strOrderBy
+             If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       'Open a connection
       Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -644,7 +643,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
       End If
 
       ' ORDER BY has to follow WHERE in the statement, so the sort list is appended last.
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       'Open a connection
       Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -785,9 +784,8 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
         Throw New ApplicationException("Invalid sort list: " & strOrderBy)
       End If
 
-      ' ORDER BY goes after the WHERE clause. An empty sort list leaves a bare ORDER BY that the
-      ' server rejects.
-      strSQL &= " ORDER BY " & strOrderBy
+      ' ORDER BY goes after the WHERE clause, and is left out for an empty sort list.
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       'Open a connection
       Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)

@@ -638,9 +638,9 @@ Friend NotInheritable Class clseaMissingStock
 
         Try
             ' strOrderBy is appended as raw SQL text, not bound as a parameter. It must be a valid
-            ' ORDER BY list such as "[AssetID] DESC, [MissingStockID]". An empty string leaves a
-            ' bare ORDER BY and the query fails.
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] ORDER BY " & strOrderBy
+            ' ORDER BY list such as "[AssetID] DESC, [MissingStockID]". An empty string leaves out the
+            ' ORDER BY.
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -707,8 +707,7 @@ Friend NotInheritable Class clseaMissingStock
         Return dtData
     End Function
     ''' <summary>
-    ''' Equality filter plus caller-supplied ordering. strOrderBy is required; an empty value breaks
-    ''' the query.
+    ''' Equality filter plus caller-supplied ordering.
     ''' </summary>
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim dtData As DataTable ' this is the datatable that will be returned to the calling procedure.
@@ -729,7 +728,7 @@ Friend NotInheritable Class clseaMissingStock
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
             ' ORDER BY is appended only after the optional WHERE clause, because SQL requires that
             ' order. strOrderBy goes in verbatim, so it must be column names and directions only.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -826,7 +825,7 @@ Friend NotInheritable Class clseaMissingStock
                 End If
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -891,7 +890,7 @@ Friend NotInheritable Class clseaMissingStock
 
         Try
 
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] WHERE [MissingStockID] = @MissingStockID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] WHERE [MissingStockID] = @MissingStockID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -956,7 +955,7 @@ Friend NotInheritable Class clseaMissingStock
         Dim dsData As DataSet     ' this is the dataset that will be returned to the calling procedure.
 
         Try
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1047,7 +1046,7 @@ Friend NotInheritable Class clseaMissingStock
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
             ' strOrderBy is appended after the optional WHERE, verbatim.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1145,7 +1144,7 @@ Friend NotInheritable Class clseaMissingStock
                 End If
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -1212,7 +1211,7 @@ Friend NotInheritable Class clseaMissingStock
 
         Try
 
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] WHERE [MissingStockID] = @MissingStockID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] WHERE [MissingStockID] = @MissingStockID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1554,7 +1553,7 @@ Friend NotInheritable Class clseaMissingStock
         Dim dtData As DataTable ' this is the datatable that will be returned to the calling procedure.
 
         Try
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
                     ' create a datatable in memory
@@ -1635,7 +1634,7 @@ Friend NotInheritable Class clseaMissingStock
                 alstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
@@ -1725,7 +1724,7 @@ Friend NotInheritable Class clseaMissingStock
                 End If
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
@@ -1780,7 +1779,7 @@ Friend NotInheritable Class clseaMissingStock
 
         Try
 
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] WHERE [MissingStockID] = @MissingStockID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] WHERE [MissingStockID] = @MissingStockID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddWithValue("@MissingStockID", lngMissingStockID)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
@@ -1838,7 +1837,7 @@ Friend NotInheritable Class clseaMissingStock
         Dim dsData As DataSet     ' this is the dataset that will be returned to the calling procedure.
 
         Try
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
                     ' create a dataset in memory
@@ -1920,7 +1919,7 @@ Friend NotInheritable Class clseaMissingStock
                 alstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
@@ -2012,7 +2011,7 @@ Friend NotInheritable Class clseaMissingStock
                 End If
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
@@ -2069,7 +2068,7 @@ Friend NotInheritable Class clseaMissingStock
 
         Try
 
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] WHERE [MissingStockID] = @MissingStockID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] WHERE [MissingStockID] = @MissingStockID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddWithValue("@MissingStockID", lngMissingStockID)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
@@ -2386,7 +2385,7 @@ Friend NotInheritable Class clseaMissingStock
         Dim dtData As DataTable ' this is the datatable that will be returned to the calling procedure.
 
         Try
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
                     ' create a datatable in memory
@@ -2467,7 +2466,7 @@ Friend NotInheritable Class clseaMissingStock
                 alstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
@@ -2557,7 +2556,7 @@ Friend NotInheritable Class clseaMissingStock
                 End If
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
@@ -2612,7 +2611,7 @@ Friend NotInheritable Class clseaMissingStock
 
         Try
 
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] WHERE [MissingStockID] = @MissingStockID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] WHERE [MissingStockID] = @MissingStockID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddWithValue("@MissingStockID", lngMissingStockID)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
@@ -2670,7 +2669,7 @@ Friend NotInheritable Class clseaMissingStock
         Dim dsData As DataSet     ' this is the dataset that will be returned to the calling procedure.
 
         Try
-            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [MissingStockID], [AssetID], [MissingStockLocationID] FROM [eaMissingStock]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
                     ' create a dataset in memory
@@ -2752,7 +2751,7 @@ Friend NotInheritable Class clseaMissingStock
                 alstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
                 Using daAdaptor As New SqlDataAdapter(scCommand)
@@ -2844,7 +2843,7 @@ Friend NotInheritable Class clseaMissingStock
                 End If
             Next
             If alstParams.Count > 0 Then strSQL &= " WHERE " & Join(alstParams.ToArray, " AND ")
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
                 Using daAdaptor As New SqlDataAdapter(scCommand)

@@ -1159,8 +1159,8 @@ Friend NotInheritable Class clseaMobileAudit
   Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
 
     ' strOrderBy is appended verbatim after "ORDER BY ", so it must be a complete sort list such
-    ' as "[MobileAuditAssetNo], [MobileAuditID] DESC". An empty string leaves a bare ORDER BY, and
-    ' the server rejects the query.
+    ' as "[MobileAuditAssetNo], [MobileAuditID] DESC". An empty string sorts by a constant, so the
+    ' rows come back in no particular order.
     Try
 
       Const cSQL As String = "SELECT [MobileAuditID], [MobileAuditAssetNo], [MobileAuditTypeID], [MobileAuditSiteCode], [MobileAuditLocationCode], [MobileAuditQty] FROM [eaMobileAudit] ORDER BY "
@@ -1171,7 +1171,7 @@ Friend NotInheritable Class clseaMobileAudit
 
         ' Create the COMMAND and DATA ADAPTER objects.
 
-        Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection)
+        Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
 
           Using daAdapter As New SqlDataAdapter(scCommand)
 
@@ -1291,7 +1291,7 @@ Friend NotInheritable Class clseaMobileAudit
       End If
 
       ' The sort text must come after the WHERE clause, which is why it is appended last.
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1411,7 +1411,7 @@ Friend NotInheritable Class clseaMobileAudit
   ''' </code></remarks>
   Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
 
-    ' LIKE filters plus a verbatim sort list. An empty strOrderBy makes the query fail.
+    ' LIKE filters plus a verbatim sort list.
     Try
 
       Dim strSQL As String
@@ -1434,7 +1434,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1531,7 +1531,7 @@ Friend NotInheritable Class clseaMobileAudit
       ByVal lngMobileAuditID As Long _
   ) As DataTable
 
-    ' Filters by ID, then sorts by the verbatim strOrderBy, which must not be empty.
+    ' Filters by ID, then sorts by the verbatim strOrderBy.
     Try
 
       Const cSQL As String = "SELECT [MobileAuditID], [MobileAuditAssetNo], [MobileAuditTypeID], [MobileAuditSiteCode], [MobileAuditLocationCode], [MobileAuditQty] FROM [eaMobileAudit] WHERE [MobileAuditID] = @MobileAuditID ORDER BY "
@@ -1542,7 +1542,7 @@ Friend NotInheritable Class clseaMobileAudit
 
         ' Create the COMMAND and DATA ADAPTER objects.
 
-        Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection)
+        Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
 
           scCommand.Parameters.AddWithValue("@MobileAuditID", lngMobileAuditID)
 
@@ -1623,7 +1623,7 @@ Friend NotInheritable Class clseaMobileAudit
   ''' <param name="strOrderBy">ORDER By clause.</param>
   Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As DataSet
 
-    ' Whole table sorted by strOrderBy, which is appended verbatim and must not be empty.
+    ' Whole table sorted by strOrderBy, which is appended verbatim.
     Try
 
       Const cSQL As String = "SELECT [MobileAuditID], [MobileAuditAssetNo], [MobileAuditTypeID], [MobileAuditSiteCode], [MobileAuditLocationCode], [MobileAuditQty] FROM [eaMobileAudit] ORDER BY "
@@ -1634,7 +1634,7 @@ Friend NotInheritable Class clseaMobileAudit
 
         ' Create the COMMAND and DATA ADAPTER objects.
 
-        Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection)
+        Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
 
           Using daAdapter As New SqlDataAdapter(scCommand)
 
@@ -1752,7 +1752,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1873,7 +1873,7 @@ Friend NotInheritable Class clseaMobileAudit
   ''' </code></remarks>
   Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
-    ' LIKE filters plus a verbatim sort list. An empty strOrderBy makes the query fail.
+    ' LIKE filters plus a verbatim sort list.
     Try
 
       Dim strSQL As String
@@ -1896,7 +1896,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -1991,7 +1991,7 @@ Friend NotInheritable Class clseaMobileAudit
       ByVal lngMobileAuditID As Long _
   ) As DataSet
 
-    ' Filters by ID and sorts by strOrderBy, which must not be empty.
+    ' Filters by ID and sorts by strOrderBy.
     Try
 
       Const cSQL As String = "SELECT [MobileAuditID], [MobileAuditAssetNo], [MobileAuditTypeID], [MobileAuditSiteCode], [MobileAuditLocationCode], [MobileAuditQty] FROM [eaMobileAudit] WHERE [MobileAuditID] = @MobileAuditID ORDER BY "
@@ -2002,7 +2002,7 @@ Friend NotInheritable Class clseaMobileAudit
 
         ' Create the COMMAND and DATA ADAPTER objects.
 
-        Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection)
+        Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
 
           scCommand.Parameters.AddWithValue("@MobileAuditID", lngMobileAuditID)
 
@@ -2515,14 +2515,14 @@ Friend NotInheritable Class clseaMobileAudit
       ByVal scConnection As SqlConnection _
   ) As DataTable
 
-    ' Sorted whole table on the caller's connection. strOrderBy must not be empty.
+    ' Sorted whole table on the caller's connection.
     Try
 
       Const cSQL As String = "SELECT [MobileAuditID], [MobileAuditAssetNo], [MobileAuditTypeID], [MobileAuditSiteCode], [MobileAuditLocationCode], [MobileAuditQty] FROM [eaMobileAudit] ORDER BY "
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
-      Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection)
+      Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
 
         Using daAdapter As New SqlDataAdapter(scCommand)
 
@@ -2637,7 +2637,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
@@ -2773,7 +2773,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
@@ -2869,7 +2869,7 @@ Friend NotInheritable Class clseaMobileAudit
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
-      Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection)
+      Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
 
         scCommand.Parameters.AddWithValue("@MobileAuditID", lngMobileAuditID)
 
@@ -2949,14 +2949,14 @@ Friend NotInheritable Class clseaMobileAudit
       ByVal scConnection As SqlConnection _
   ) As DataSet
 
-    ' Sorted whole table in a DataSet. strOrderBy must not be empty.
+    ' Sorted whole table in a DataSet.
     Try
 
       Const cSQL As String = "SELECT [MobileAuditID], [MobileAuditAssetNo], [MobileAuditTypeID], [MobileAuditSiteCode], [MobileAuditLocationCode], [MobileAuditQty] FROM [eaMobileAudit] ORDER BY "
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
-      Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection)
+      Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
 
         Using daAdapter As New SqlDataAdapter(scCommand)
 
@@ -3070,7 +3070,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
@@ -3206,7 +3206,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
@@ -3302,7 +3302,7 @@ Friend NotInheritable Class clseaMobileAudit
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
-      Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection)
+      Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
 
         scCommand.Parameters.AddWithValue("@MobileAuditID", lngMobileAuditID)
 
@@ -3811,14 +3811,14 @@ Friend NotInheritable Class clseaMobileAudit
       ByVal stTransaction As SqlTransaction _
   ) As DataTable
 
-    ' Sorted whole table inside stTransaction. strOrderBy must not be empty.
+    ' Sorted whole table inside stTransaction.
     Try
 
       Const cSQL As String = "SELECT [MobileAuditID], [MobileAuditAssetNo], [MobileAuditTypeID], [MobileAuditSiteCode], [MobileAuditLocationCode], [MobileAuditQty] FROM [eaMobileAudit] ORDER BY "
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
-      Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection, stTransaction)
+      Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection, stTransaction)
 
         Using daAdapter As New SqlDataAdapter(scCommand)
 
@@ -3936,7 +3936,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
@@ -4076,7 +4076,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
@@ -4176,7 +4176,7 @@ Friend NotInheritable Class clseaMobileAudit
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
-      Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection, stTransaction)
+      Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection, stTransaction)
 
         scCommand.Parameters.AddWithValue("@MobileAuditID", lngMobileAuditID)
 
@@ -4266,7 +4266,7 @@ Friend NotInheritable Class clseaMobileAudit
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
-      Using scCommand As New SqlCommand(cSQL & strOrderBy, scConnection, stTransaction)
+      Using scCommand As New SqlCommand(cSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection, stTransaction)
 
         Using daAdapter As New SqlDataAdapter(scCommand)
 
@@ -4384,7 +4384,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       ' Create the COMMAND and DATA ADAPTER objects.
 
@@ -4524,7 +4524,7 @@ Friend NotInheritable Class clseaMobileAudit
         strSQL &= " WHERE " & Join(lsParams.ToArray(), " AND ")
       End If
 
-      strSQL &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       ' Create the COMMAND and DATA ADAPTER objects.
 

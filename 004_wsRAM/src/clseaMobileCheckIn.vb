@@ -976,8 +976,7 @@ Friend NotInheritable Class clseaMobileCheckIn
         ' throws before any connection is opened.
         Try
 
-            ' The order text is checked by ValidateOrderBy and appended unchanged; it must not be
-            ' empty, or ORDER BY has nothing after it.
+            ' The order text is checked by ValidateOrderBy and appended unchanged.
             Dim strSql As String = _
                "SELECT [MobileCheckInID], [MobileCheckInAssetNo], [MobileCheckInScannedDate] " & _
                "FROM [eaMobileCheckIn] " & _
@@ -1123,7 +1122,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             End If
 
             ' The order text goes after the WHERE clause, checked by ValidateOrderBy and otherwise
-            ' unchanged. An empty text leaves a bare ORDER BY.
+            ' unchanged.
             strSql = strSql & " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(gConnectionString)
@@ -1276,8 +1275,7 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             End If
 
-            ' ORDER BY follows the WHERE clause; ValidateOrderBy throws on disallowed characters,
-            ' and an empty text leaves ORDER BY with nothing after it.
+            ' ORDER BY follows the WHERE clause; ValidateOrderBy throws on disallowed characters.
             strSql = strSql & " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(gConnectionString)
@@ -1436,7 +1434,6 @@ Friend NotInheritable Class clseaMobileCheckIn
        As DataSet
 
         ' Whole table sorted by the caller's text, inside a DataSet table named eaMobileCheckIn.
-        ' The text must not be empty.
         Try
 
             Dim strSql As String = _
@@ -1583,8 +1580,7 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             End If
 
-            ' ORDER BY is added after the filter; an empty text leaves it bare and the server
-            ' rejects the query.
+            ' ORDER BY is added after the filter.
             strSql = strSql & " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(gConnectionString)
@@ -1737,7 +1733,7 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             End If
 
-            ' An empty order text leaves a bare ORDER BY, which the server rejects.
+            ' An empty order text sorts by a constant, so the rows come in no particular order.
             strSql = strSql & " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(gConnectionString)
@@ -2323,7 +2319,7 @@ Friend NotInheritable Class clseaMobileCheckIn
        As DataTable
 
         ' Whole table sorted by the caller's text on the caller's connection; the text is
-        ' validated and must not be empty.
+        ' validated.
         Try
 
             Dim strSql As String = _
@@ -2463,8 +2459,7 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             End If
 
-            ' An empty order text leaves ORDER BY with nothing after it, and the server rejects
-            ' the query.
+            ' An empty order text sorts by a constant, so the rows come in no particular order.
             strSql = strSql & " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
@@ -2608,7 +2603,7 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             End If
 
-            ' ORDER BY follows the WHERE clause and must have a non-empty text.
+            ' ORDER BY follows the WHERE clause.
             strSql = strSql & " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
@@ -2754,8 +2749,7 @@ Friend NotInheritable Class clseaMobileCheckIn
         ByVal scConnection As SqlClient.SqlConnection) _
        As DataSet
 
-        ' Whole table sorted by the caller's text into the DataSet table eaMobileCheckIn; the text
-        ' must not be empty.
+        ' Whole table sorted by the caller's text into the DataSet table eaMobileCheckIn.
         Try
 
             Dim strSql As String = _
@@ -2893,7 +2887,7 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             End If
 
-            ' An empty order text leaves a bare ORDER BY, which the server rejects.
+            ' An empty order text sorts by a constant, so the rows come in no particular order.
             strSql = strSql & " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
@@ -3035,7 +3029,7 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             End If
 
-            ' ORDER BY needs a non-empty text.
+            ' ORDER BY follows the WHERE clause.
             strSql = strSql & " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
@@ -3107,7 +3101,7 @@ Friend NotInheritable Class clseaMobileCheckIn
         ByVal lngMobileCheckInID As Long) _
        As DataSet
 
-        ' Rows with this ID sorted by the caller's text, which is validated and must not be empty.
+        ' Rows with this ID sorted by the caller's text, which is validated.
         Try
 
             Dim strSql As String = _
@@ -3609,8 +3603,7 @@ Friend NotInheritable Class clseaMobileCheckIn
         ByVal stTransaction As SqlClient.SqlTransaction) _
        As DataTable
 
-        ' Whole table inside the caller's transaction, sorted by the validated, non-empty order
-        ' text.
+        ' Whole table inside the caller's transaction, sorted by the validated order text.
         Try
 
             Dim strSql As String = _
@@ -3752,7 +3745,7 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             End If
 
-            ' ORDER BY needs a non-empty text, or the server rejects the query.
+            ' ORDER BY follows the WHERE clause.
             strSql = strSql & " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
@@ -3896,7 +3889,7 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             End If
 
-            ' An empty order text leaves a bare ORDER BY.
+            ' An empty order text sorts by a constant, so the rows come in no particular order.
             strSql = strSql & " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
@@ -3972,8 +3965,7 @@ Friend NotInheritable Class clseaMobileCheckIn
         ByVal lngMobileCheckInID As Long) _
        As DataTable
 
-        ' Rows with this ID inside the caller's transaction, sorted by the validated, non-empty
-        ' order text.
+        ' Rows with this ID inside the caller's transaction, sorted by the validated order text.
         Try
 
             Dim strSql As String = _
@@ -4691,9 +4683,10 @@ Friend NotInheritable Class clseaMobileCheckIn
         ' with periods and optionally followed by ASC or DESC, is allowed.
         ' "MobileCheckInScannedDate DESC, [MobileCheckInID] ASC" passes. Any semicolon, quote,
         ' hyphen or parenthesis fails the whole text. In .NET, \w covers Unicode letters, digits
-        ' and underscore, and \s includes line breaks, so those pass too. Nothing and the empty
-        ' string skip the check and come back unchanged. The Sort callers place the result
-        ' straight after ORDER BY, so they need a non-empty text.
+        ' and underscore, and \s includes line breaks, so those pass too. Nothing and blank text
+        ' come back as a constant sort, because the Sort callers place the result straight after
+        ' ORDER BY.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         Dim strItem As String = "\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?\s*"
         If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^" & strItem & "(," & strItem & ")*$", RegexOptions.IgnoreCase) Then
             Throw New System.ApplicationException("Invalid Order By text: " & strOrderBy)

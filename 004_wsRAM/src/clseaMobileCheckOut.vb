@@ -766,8 +766,8 @@ Friend NotInheritable Class clseaMobileCheckOut
       Try
           ' strOrderBy is placed in the SQL text as it stands and is not sent as a parameter, so
           ' it must be valid ORDER BY content, such as [MobileCheckOutDueDate] DESC, [ContactID].
-          ' Empty text leaves ORDER BY with nothing after it, and the query fails.
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] ORDER BY " & strOrderBy
+          ' Empty text leaves out the ORDER BY.
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create and open a connection
           Using cnSqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -868,7 +868,7 @@ Friend NotInheritable Class clseaMobileCheckOut
 
           ' ORDER BY is appended after the optional WHERE clause, because T-SQL requires it to
           ' follow the WHERE clause.
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
           ' Create and open a connection
           Using cnSqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
               cnSqlConnection.Open()
@@ -975,7 +975,7 @@ Friend NotInheritable Class clseaMobileCheckOut
               strCommand += " WHERE " & Join(AcolWhere.ToArray, " AND ")
           End If
 
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
           ' Create and open a connection
           Using cnSqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
               cnSqlConnection.Open()
@@ -1046,7 +1046,7 @@ Friend NotInheritable Class clseaMobileCheckOut
       Try
           ' The key filter limits the result to rows with this ID, so strOrderBy only affects the
           ' order among rows that share it. It is still inserted into the SQL text as it stands.
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] WHERE [MobileCheckOutID] = @MobileCheckOutID ORDER BY " & strOrderBy
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] WHERE [MobileCheckOutID] = @MobileCheckOutID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create and open a connection
           Using cnSqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -1117,7 +1117,7 @@ Friend NotInheritable Class clseaMobileCheckOut
   Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String) As System.Data.DataSet
 
       Try
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] ORDER BY " & strOrderBy
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create and open a connection
           Using cnSqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -1218,7 +1218,7 @@ Friend NotInheritable Class clseaMobileCheckOut
               strCommand += " WHERE " & Join(AcolWhere.ToArray, " AND ")
           End If
 
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
 
           ' Create and open a connection
           Using cnSqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -1329,7 +1329,7 @@ Friend NotInheritable Class clseaMobileCheckOut
           End If
 
           ' strOrderBy goes into the SQL text as it stands, after the optional WHERE clause.
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
 
           ' Create and open a connection
           Using cnSqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -1399,7 +1399,7 @@ Friend NotInheritable Class clseaMobileCheckOut
   Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngMobileCheckOutID As Long) As System.Data.DataSet
 
       Try
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] WHERE [MobileCheckOutID] = @MobileCheckOutID ORDER BY " & strOrderBy
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] WHERE [MobileCheckOutID] = @MobileCheckOutID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create and open a connection
           Using cnSqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -1788,7 +1788,7 @@ Friend NotInheritable Class clseaMobileCheckOut
   Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As System.Data.DataTable
       Try
           ' strOrderBy comes first in this signature and is inserted into the SQL as it stands.
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] ORDER BY " & strOrderBy
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection)
@@ -1875,7 +1875,7 @@ Friend NotInheritable Class clseaMobileCheckOut
               strCommand += " WHERE " & Join(AcolWhere.ToArray, " AND ")
           End If
 
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection)
@@ -1971,7 +1971,7 @@ Friend NotInheritable Class clseaMobileCheckOut
               strCommand += " WHERE " & Join(AcolWhere.ToArray, " AND ")
           End If
 
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection)
@@ -2029,7 +2029,7 @@ Friend NotInheritable Class clseaMobileCheckOut
   Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal lngMobileCheckOutID As Long) As System.Data.DataTable
 
       Try
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] WHERE [MobileCheckOutID] = @MobileCheckOutID ORDER BY " & strOrderBy
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] WHERE [MobileCheckOutID] = @MobileCheckOutID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection)
@@ -2086,7 +2086,7 @@ Friend NotInheritable Class clseaMobileCheckOut
   ''' </summary>
   Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As System.Data.DataSet
       Try
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] ORDER BY " & strOrderBy
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection)
@@ -2173,7 +2173,7 @@ Friend NotInheritable Class clseaMobileCheckOut
               strCommand += " WHERE " & Join(AcolWhere.ToArray, " AND ")
           End If
 
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection)
@@ -2269,7 +2269,7 @@ Friend NotInheritable Class clseaMobileCheckOut
               strCommand += " WHERE " & Join(AcolWhere.ToArray, " AND ")
           End If
 
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection)
@@ -2327,7 +2327,7 @@ Friend NotInheritable Class clseaMobileCheckOut
   Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal lngMobileCheckOutID As Long) As System.Data.DataSet
 
       Try
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] WHERE [MobileCheckOutID] = @MobileCheckOutID ORDER BY " & strOrderBy
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] WHERE [MobileCheckOutID] = @MobileCheckOutID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection)
@@ -2692,7 +2692,7 @@ Friend NotInheritable Class clseaMobileCheckOut
       Try
           ' strOrderBy is inserted into the SQL as it stands. The command still has to carry
           ' stTransaction.
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] ORDER BY " & strOrderBy
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection, stTransaction)
@@ -2779,7 +2779,7 @@ Friend NotInheritable Class clseaMobileCheckOut
               strCommand += " WHERE " & Join(AcolWhere.ToArray, " AND ")
           End If
 
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection, stTransaction)
@@ -2875,7 +2875,7 @@ Friend NotInheritable Class clseaMobileCheckOut
               strCommand += " WHERE " & Join(AcolWhere.ToArray, " AND ")
           End If
 
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection, stTransaction)
@@ -2933,7 +2933,7 @@ Friend NotInheritable Class clseaMobileCheckOut
   Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal lngMobileCheckOutID As Long) As System.Data.DataTable
 
       Try
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] WHERE [MobileCheckOutID] = @MobileCheckOutID ORDER BY " & strOrderBy
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] WHERE [MobileCheckOutID] = @MobileCheckOutID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection, stTransaction)
@@ -2990,7 +2990,7 @@ Friend NotInheritable Class clseaMobileCheckOut
   ''' </summary>
   Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As System.Data.DataSet
       Try
-          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut] ORDER BY " & strOrderBy
+          Dim strCommand As String = "SELECT [MobileCheckOutID], [ContactID], [MobileCheckOutAssetNo], [MobileCheckOutDueDate], [MobileCheckOutScannedDate] FROM [eaMobileCheckOut]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection, stTransaction)
@@ -3077,7 +3077,7 @@ Friend NotInheritable Class clseaMobileCheckOut
               strCommand += " WHERE " & Join(AcolWhere.ToArray, " AND ")
           End If
 
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection, stTransaction)
@@ -3176,7 +3176,7 @@ Friend NotInheritable Class clseaMobileCheckOut
           End If
 
           ' ORDER BY follows the optional WHERE clause, and strOrderBy is inserted as it stands.
-          strCommand += " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCommand += " ORDER BY " & strOrderBy
 
           ' Create a command that uses the passed SqlClient.SqlConnection
           Using scCommand As New System.Data.SqlClient.SqlCommand(strCommand, scConnection, stTransaction)

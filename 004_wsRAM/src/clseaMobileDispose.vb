@@ -703,7 +703,7 @@ Friend NotInheritable Class clseaMobileDispose
 		Try
 			' strOrderBy is appended as SQL text, not as a parameter. It must be a valid ORDER BY
 			' list for this table, e.g. "[ReasonID] DESC, [MobileDisposeID]".
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()
@@ -803,7 +803,7 @@ Friend NotInheritable Class clseaMobileDispose
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
 			' Appended only after the WHERE clause, because SQL requires ORDER BY to follow it.
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()
@@ -910,7 +910,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()
@@ -984,7 +984,7 @@ Friend NotInheritable Class clseaMobileDispose
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngMobileDisposeID As Long) As DataTable
 
 		Try
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] WHERE [MobileDisposeID] = @MobileDisposeID ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] WHERE [MobileDisposeID] = @MobileDisposeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()
@@ -1062,7 +1062,7 @@ Friend NotInheritable Class clseaMobileDispose
 	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As DataSet
 
 		Try
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()
@@ -1158,7 +1158,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()
@@ -1264,7 +1264,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()
@@ -1338,7 +1338,7 @@ Friend NotInheritable Class clseaMobileDispose
 	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal lngMobileDisposeID As Long) As DataSet
 
 		Try
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] WHERE [MobileDisposeID] = @MobileDisposeID ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] WHERE [MobileDisposeID] = @MobileDisposeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()
@@ -1717,7 +1717,7 @@ Friend NotInheritable Class clseaMobileDispose
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
 
 		Try
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection)
@@ -1802,7 +1802,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection)
@@ -1896,7 +1896,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection)
@@ -1957,7 +1957,7 @@ Friend NotInheritable Class clseaMobileDispose
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngMobileDisposeID As Long) As DataTable
 
 		Try
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] WHERE [MobileDisposeID] = @MobileDisposeID ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] WHERE [MobileDisposeID] = @MobileDisposeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection)
@@ -2020,7 +2020,7 @@ Friend NotInheritable Class clseaMobileDispose
 	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
 
 		Try
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection)
@@ -2104,7 +2104,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection)
@@ -2198,7 +2198,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection)
@@ -2260,7 +2260,7 @@ Friend NotInheritable Class clseaMobileDispose
 	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal lngMobileDisposeID As Long) As DataSet
 
 		Try
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] WHERE [MobileDisposeID] = @MobileDisposeID ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] WHERE [MobileDisposeID] = @MobileDisposeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection)
@@ -2617,7 +2617,7 @@ Friend NotInheritable Class clseaMobileDispose
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataTable
 
 		Try
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection, stTransaction)
@@ -2702,7 +2702,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection, stTransaction)
@@ -2796,7 +2796,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection, stTransaction)
@@ -2858,7 +2858,7 @@ Friend NotInheritable Class clseaMobileDispose
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal lngMobileDisposeID As Long) As DataTable
 
 		Try
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] WHERE [MobileDisposeID] = @MobileDisposeID ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] WHERE [MobileDisposeID] = @MobileDisposeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection, stTransaction)
@@ -2921,7 +2921,7 @@ Friend NotInheritable Class clseaMobileDispose
 	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As DataSet
 
 		Try
-			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose] ORDER BY " & strOrderBy
+			Dim strSQLQuery As String = "SELECT [MobileDisposeID], [MobileDisposeAssetNo], [ReasonID] FROM [eaMobileDispose]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection, stTransaction)
@@ -3005,7 +3005,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection, stTransaction)
@@ -3099,7 +3099,7 @@ Friend NotInheritable Class clseaMobileDispose
 			Next
 			If lstFields.Count > 0 Then strSQLQuery &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-			strSQLQuery &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLQuery &= " ORDER BY " & strOrderBy
 
 			' Create a Command object.
 			Using cmdSelect As New SqlCommand(strSQLQuery, scConnection, stTransaction)

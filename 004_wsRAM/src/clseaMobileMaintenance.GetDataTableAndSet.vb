@@ -138,10 +138,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
             ' underscores, brackets, whitespace, commas and dots.
             ' "[MobileMaintenanceCompletionDate] DESC, MobileMaintenanceID" passes, while any text
             ' with a quote, semicolon, dash or parenthesis is refused. An empty string also passes
-            ' and leaves a bare ORDER BY, which the server rejects. The ArgumentException thrown
+            ' and leaves out the ORDER BY. The ArgumentException thrown
             ' here is wrapped by the catch below like any other error.
             If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()
                 Using cmd As New SqlCommand(strSQL, cnn)
@@ -247,7 +247,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                    ", [MaintenanceEndHours]" & _
                    " FROM [eaMobileMaintenance]" & _
                    " WHERE [MobileMaintenanceID] = @MobileMaintenanceID" & _
-                   " ORDER BY " & strOrderBy
+                   If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()
                 Using cmd As New SqlCommand(strSQL, cnn)
@@ -351,7 +351,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                    ", [MaintenanceCleanDriedHumidity]" & _
                    ", [MaintenanceStartHours]" & _
                    ", [MaintenanceEndHours]" & _
-                   " FROM [eaMobileMaintenance] ORDER BY " & strOrderBy
+                   " FROM [eaMobileMaintenance]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()
                 Using cmd As New SqlCommand(strSQL, cnn)
@@ -478,7 +478,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
             ' The sort text is checked only after the WHERE clause is built, but still before the
             ' connection opens, so a refused sort never reaches the database.
             If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()
                 Using cmd As New SqlCommand(strSQL, cnn)
@@ -609,10 +609,9 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                 End If
             Next
             If aParams.Count > 0 Then strSQL &= " WHERE " & Join(aParams.ToArray(), " AND ")
-            ' An empty strOrderBy passes this check and leaves a bare ORDER BY, which the server
-            ' rejects. The caller then gets an ApplicationException.
+            ' An empty strOrderBy passes this check and leaves out the ORDER BY.
             If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()
                 Using cmd As New SqlCommand(strSQL, cnn)
@@ -716,7 +715,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                    ", [MaintenanceEndHours]" & _
                    " FROM [eaMobileMaintenance]" & _
                    " WHERE [MobileMaintenanceID] = @MobileMaintenanceID" & _
-                   " ORDER BY " & strOrderBy
+                   If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()
                 Using cmd As New SqlCommand(strSQL, cnn)

@@ -297,10 +297,9 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
     Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
         Try
             ' strOrderBy is copied as-is after ORDER BY, so it must be a complete sort list such
-            ' as "[MaintenanceNumber] DESC". An empty string leaves a syntax error that surfaces
-            ' as the ApplicationException below.
+            ' as "[MaintenanceNumber] DESC". An empty string leaves out the ORDER BY.
             Dim strSQLGetRecord As String = _
-            "SELECT [MobileMaintenanceID], [MobileMaintenanceAssetNo], [MobileMaintenanceNotes], [MobileMaintenanceCompletionDate], [ConditionID], [ContactID], [CustomerID], [MaintenanceNumber], [MaintenanceMachine], [MaintenanceFilterType], [MaintenanceAirHumidity], [MaintenanceDirtyWetWgt], [MaintenanceDirtyDriedWgt], [MaintenanceDirtyDriedBackPressure], [MaintenanceDirtyDriedHumidity], [MaintenanceCleanDriedWgt], [MaintenanceCleanDriedBackPressure], [MaintenanceCleanDriedHumidity], [MaintenanceStartHours], [MaintenanceEndHours] FROM [eaMobileMaintenance] ORDER BY " & strOrderBy
+            "SELECT [MobileMaintenanceID], [MobileMaintenanceAssetNo], [MobileMaintenanceNotes], [MobileMaintenanceCompletionDate], [ConditionID], [ContactID], [CustomerID], [MaintenanceNumber], [MaintenanceMachine], [MaintenanceFilterType], [MaintenanceAirHumidity], [MaintenanceDirtyWetWgt], [MaintenanceDirtyDriedWgt], [MaintenanceDirtyDriedBackPressure], [MaintenanceDirtyDriedHumidity], [MaintenanceCleanDriedWgt], [MaintenanceCleanDriedBackPressure], [MaintenanceCleanDriedHumidity], [MaintenanceStartHours], [MaintenanceEndHours] FROM [eaMobileMaintenance]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using dbcm As New SqlCommand(strSQLGetRecord, scConnection)
                 Using da As New SqlDataAdapter(dbcm)
                     GetDataTableSort = New DataTable("eaMobileMaintenance")
@@ -365,7 +364,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
             End If
             ' ORDER BY has to follow the WHERE clause, so it is appended only after the filters
             ' are joined. strOrderBy goes in as-is, as in the overload without filters.
-            strSQLGetRecord &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLGetRecord &= " ORDER BY " & strOrderBy
             Using dbcm As New SqlCommand(strSQLGetRecord, scConnection)
                 dbcm.Parameters.AddRange(aspParams)
                 Using da As New SqlDataAdapter(dbcm)

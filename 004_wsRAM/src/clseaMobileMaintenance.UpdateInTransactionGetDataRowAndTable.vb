@@ -448,8 +448,8 @@ Partial Friend Class clseaMobileMaintenance
 
 		Try
 			' Appending "" turns Nothing into an empty string, which Regex.IsMatch would otherwise
-			' reject with an exception. An empty expression passes this test but leaves "ORDER BY"
-			' with nothing after it, which the server rejects. The exception thrown here is caught
+			' reject with an exception. An empty expression passes this test and leaves out the
+			' ORDER BY. The exception thrown here is caught
 			' below and wrapped again, so the message reaches the caller with the GetDataTable
 			' prefix.
 			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\[\]\.,\s]*$") Then
@@ -459,7 +459,7 @@ Partial Friend Class clseaMobileMaintenance
 			Dim strSQL As String = _
 				"SELECT [MobileMaintenanceID], [MobileMaintenanceAssetNo], [MobileMaintenanceNotes], [MobileMaintenanceCompletionDate], [ConditionID], [ContactID], [CustomerID], [MaintenanceNumber], [MaintenanceMachine], [MaintenanceFilterType], [MaintenanceAirHumidity], [MaintenanceDirtyWetWgt], [MaintenanceDirtyDriedWgt], [MaintenanceDirtyDriedBackPressure], [MaintenanceDirtyDriedHumidity], [MaintenanceCleanDriedWgt], [MaintenanceCleanDriedBackPressure], [MaintenanceCleanDriedHumidity], [MaintenanceStartHours], [MaintenanceEndHours] " & _
 				"FROM [eaMobileMaintenance] " & _
-				"ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()
@@ -565,12 +565,12 @@ Partial Friend Class clseaMobileMaintenance
 			End If
 
 			' Appending "" lets a Nothing sort expression reach the regex as an empty string. That
-			' string passes the test but leaves an empty ORDER BY that the server rejects.
+			' string passes the test and leaves out the ORDER BY.
 			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\[\]\.,\s]*$") Then
 				Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 			End If
 
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()

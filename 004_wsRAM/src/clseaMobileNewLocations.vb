@@ -534,9 +534,8 @@ Friend NotInheritable Class clseaMobileNewLocations
     End Function
     ''' <summary>
     ''' strOrderBy is appended to the SQL text verbatim, not passed as a parameter, so it must be a
-    ''' valid ORDER BY list such as "[MobileNewLocationCode] DESC, [SiteID]". An empty string leaves
-    ''' "ORDER BY " with nothing after it. The query then fails with a syntax error, which comes
-    ''' back wrapped in an ApplicationException.
+    ''' valid ORDER BY list such as "[MobileNewLocationCode] DESC, [SiteID]". An empty string sorts
+    ''' by a constant, so the rows come back in no particular order.
     ''' </summary>
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
         Dim dtResults As DataTable
@@ -544,7 +543,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] ORDER BY "
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
-                Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection)
+                Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
                     Using sdaAdapter As New SqlDataAdapter(scQuery)
                         dtResults = New DataTable("eaMobileNewLocations")
                         sdaAdapter.Fill(dtResults)
@@ -614,7 +613,7 @@ Friend NotInheritable Class clseaMobileNewLocations
 
             ' ORDER BY has to follow the WHERE clause, so it is added only after the filter text
             ' is complete.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
                 Using scQuery As New SqlCommand(strSQL, scConnection)
@@ -673,7 +672,7 @@ Friend NotInheritable Class clseaMobileNewLocations
         Return dtResults
     End Function
     ''' <summary>
-    ''' LIKE filter plus raw ORDER BY text. An empty strOrderBy makes the query fail.
+    ''' LIKE filter plus raw ORDER BY text.
     ''' </summary>
     Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Dim dtResults As DataTable
@@ -693,7 +692,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
             ' Appended after WHERE, as SQL clause order requires.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
                 Using scQuery As New SqlCommand(strSQL, scConnection)
@@ -747,7 +746,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] WHERE [MobileNewLocationID] = @MobileNewLocationID ORDER BY "
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
-                Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection)
+                Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
                     scQuery.Parameters.AddWithValue("@MobileNewLocationID", lngMobileNewLocationID)
                     Using sdaAdapter As New SqlDataAdapter(scQuery)
                         dtResults = New DataTable("eaMobileNewLocations")
@@ -801,7 +800,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] ORDER BY "
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
-                Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection)
+                Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
                     Using sdaAdapter As New SqlDataAdapter(scQuery)
                         dtsResults = New DataSet()
                         sdaAdapter.Fill(dtsResults, "eaMobileNewLocations")
@@ -868,7 +867,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
             ' Comes after the WHERE text, as SQL clause order requires.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
                 Using scQuery As New SqlCommand(strSQL, scConnection)
@@ -946,7 +945,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Next
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
                 Using scQuery As New SqlCommand(strSQL, scConnection)
@@ -999,7 +998,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] WHERE [MobileNewLocationID] = @MobileNewLocationID ORDER BY "
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
-                Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection)
+                Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
                     scQuery.Parameters.AddWithValue("@MobileNewLocationID", lngMobileNewLocationID)
                     Using sdaAdapter As New SqlDataAdapter(scQuery)
                         dtsResults = New DataSet()
@@ -1275,7 +1274,7 @@ Friend NotInheritable Class clseaMobileNewLocations
         Dim dtResults As DataTable
         Try
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] ORDER BY "
-            Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection)
+            Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
                     dtResults = New DataTable("eaMobileNewLocations")
                     sdaAdapter.Fill(dtResults)
@@ -1335,7 +1334,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
             ' Added after the WHERE text, as SQL clause order requires.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scQuery As New SqlCommand(strSQL, scConnection)
                 scQuery.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
@@ -1405,7 +1404,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Next
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scQuery As New SqlCommand(strSQL, scConnection)
                 scQuery.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
@@ -1448,7 +1447,7 @@ Friend NotInheritable Class clseaMobileNewLocations
         Dim dtResults As DataTable
         Try
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] WHERE [MobileNewLocationID] = @MobileNewLocationID ORDER BY "
-            Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection)
+            Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
                 scQuery.Parameters.AddWithValue("@MobileNewLocationID", lngMobileNewLocationID)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
                     dtResults = New DataTable("eaMobileNewLocations")
@@ -1490,7 +1489,7 @@ Friend NotInheritable Class clseaMobileNewLocations
         Dim dtsResults As DataSet
         Try
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] ORDER BY "
-            Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection)
+            Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
                     dtsResults = New DataSet()
                     sdaAdapter.Fill(dtsResults, "eaMobileNewLocations")
@@ -1550,7 +1549,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Next
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scQuery As New SqlCommand(strSQL, scConnection)
                 scQuery.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
@@ -1620,7 +1619,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Next
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scQuery As New SqlCommand(strSQL, scConnection)
                 scQuery.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
@@ -1663,7 +1662,7 @@ Friend NotInheritable Class clseaMobileNewLocations
         Dim dtsResults As DataSet
         Try
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] WHERE [MobileNewLocationID] = @MobileNewLocationID ORDER BY "
-            Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection)
+            Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection)
                 scQuery.Parameters.AddWithValue("@MobileNewLocationID", lngMobileNewLocationID)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
                     dtsResults = New DataSet()
@@ -1921,7 +1920,7 @@ Friend NotInheritable Class clseaMobileNewLocations
         Dim dtResults As DataTable
         Try
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] ORDER BY "
-            Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection, stTransaction)
+            Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection, stTransaction)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
                     dtResults = New DataTable("eaMobileNewLocations")
                     sdaAdapter.Fill(dtResults)
@@ -1980,7 +1979,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Next
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scQuery As New SqlCommand(strSQL, scConnection, stTransaction)
                 scQuery.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
@@ -2050,7 +2049,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Next
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scQuery As New SqlCommand(strSQL, scConnection, stTransaction)
                 scQuery.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
@@ -2094,7 +2093,7 @@ Friend NotInheritable Class clseaMobileNewLocations
         Dim dtResults As DataTable
         Try
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] WHERE [MobileNewLocationID] = @MobileNewLocationID ORDER BY "
-            Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection, stTransaction)
+            Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection, stTransaction)
                 scQuery.Parameters.AddWithValue("@MobileNewLocationID", lngMobileNewLocationID)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
                     dtResults = New DataTable("eaMobileNewLocations")
@@ -2137,7 +2136,7 @@ Friend NotInheritable Class clseaMobileNewLocations
         Dim dtsResults As DataSet
         Try
             Const strSQL As String = "SELECT [MobileNewLocationID], [MobileNewLocationCode], [SiteID] FROM [eaMobileNewLocations] ORDER BY "
-            Using scQuery As New SqlCommand(strSQL & strOrderBy, scConnection, stTransaction)
+            Using scQuery As New SqlCommand(strSQL & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), scConnection, stTransaction)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
                     dtsResults = New DataSet()
                     sdaAdapter.Fill(dtsResults, "eaMobileNewLocations")
@@ -2197,7 +2196,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Next
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scQuery As New SqlCommand(strSQL, scConnection, stTransaction)
                 scQuery.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)
@@ -2267,7 +2266,7 @@ Friend NotInheritable Class clseaMobileNewLocations
             Next
             If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scQuery As New SqlCommand(strSQL, scConnection, stTransaction)
                 scQuery.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scQuery)

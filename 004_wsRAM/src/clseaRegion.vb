@@ -845,9 +845,8 @@ Friend NotInheritable Class clseaRegion
         Try
 
             ' strOrderBy is inserted as SQL text, not as a parameter, so it must be a valid ORDER
-            ' BY list such as "[RegionName] DESC". An empty string leaves "ORDER BY" with nothing
-            ' after it, and the server rejects the query.
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] ORDER BY " & strOrderBy
+            ' BY list such as "[RegionName] DESC". An empty string leaves out the ORDER BY.
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
 
@@ -964,7 +963,7 @@ Friend NotInheritable Class clseaRegion
             ' ORDER BY goes after the WHERE clause, as SQL requires. For "@RegionIsActive" and
             ' "[RegionName]", the tail reads " WHERE [RegionIsActive] = @RegionIsActive ORDER BY
             ' [RegionName]".
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
 
@@ -1088,7 +1087,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
 
@@ -1178,7 +1177,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] WHERE [RegionID] = @RegionID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] WHERE [RegionID] = @RegionID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
 
@@ -1272,7 +1271,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
 
@@ -1385,7 +1384,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
 
@@ -1508,7 +1507,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
 
@@ -1598,7 +1597,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] WHERE [RegionID] = @RegionID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] WHERE [RegionID] = @RegionID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
 
@@ -2035,7 +2034,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection)
 
@@ -2132,7 +2131,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection)
 
@@ -2239,7 +2238,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection)
 
@@ -2313,7 +2312,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] WHERE [RegionID] = @RegionID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] WHERE [RegionID] = @RegionID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection)
 
@@ -2385,7 +2384,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection)
 
@@ -2482,7 +2481,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection)
 
@@ -2589,7 +2588,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection)
 
@@ -2663,7 +2662,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] WHERE [RegionID] = @RegionID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] WHERE [RegionID] = @RegionID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection)
 
@@ -3069,7 +3068,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -3166,7 +3165,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -3273,7 +3272,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -3348,7 +3347,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] WHERE [RegionID] = @RegionID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] WHERE [RegionID] = @RegionID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -3420,7 +3419,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [RegionID], [RegionName], [RegionDescription], [RegionNote], [RegionIsActive] FROM [eaRegion]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -3517,7 +3516,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -3624,7 +3623,7 @@ Friend NotInheritable Class clseaRegion
             If lstPairs.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstPairs.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmd As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
 

@@ -23,9 +23,8 @@ Partial Friend NotInheritable Class clseaTransaction
     Try
 
       ' strOrderBy is inserted as SQL text exactly as given, for example "[TransactionDate] DESC".
-      ' An empty value leaves a bare ORDER BY, which fails and is reported as
-      ' ApplicationException.
-      Dim strSelect As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction] ORDER BY " & strOrderBy
+      ' An empty value leaves out the ORDER BY.
+      Dim strSelect As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       Using cnn As New SqlConnection(gConnectionString)
 
@@ -176,9 +175,9 @@ Partial Friend NotInheritable Class clseaTransaction
       If lstFields.Count > 0 Then strSelect &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
       ' ORDER BY must follow the WHERE clause. strOrderBy is inserted as SQL text exactly as
-      ' given, for example "[TransactionDate] DESC, [TransactionID]". Empty or invalid text makes
-      ' the statement fail, and the failure is reported as ApplicationException.
-      strSelect &= " ORDER BY " & strOrderBy
+      ' given, for example "[TransactionDate] DESC, [TransactionID]". Empty text leaves it out;
+      ' invalid text makes the statement fail, and the failure is reported as ApplicationException.
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
       Using cnn As New SqlConnection(gConnectionString)
 
@@ -324,9 +323,9 @@ Partial Friend NotInheritable Class clseaTransaction
 
       If lstFields.Count > 0 Then strSelect &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
-      ' The sort text comes after the WHERE clause and is inserted as given. Empty or invalid text
-      ' fails and is reported as ApplicationException.
-      strSelect &= " ORDER BY " & strOrderBy
+      ' The sort text comes after the WHERE clause and is inserted as given. Empty text leaves it
+      ' out; invalid text fails and is reported as ApplicationException.
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
       Using cnn As New SqlConnection(gConnectionString)
 
@@ -437,7 +436,7 @@ Partial Friend NotInheritable Class clseaTransaction
 
       ' The sort applies only to the rows that share the requested TransactionID, so it changes
       ' the result only when more than one row has that number.
-      Dim strSelect As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction] WHERE [TransactionID] = @TransactionID ORDER BY " & strOrderBy
+      Dim strSelect As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction] WHERE [TransactionID] = @TransactionID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       Using cnn As New SqlConnection(gConnectionString)
 
@@ -542,9 +541,9 @@ Partial Friend NotInheritable Class clseaTransaction
 
     Try
 
-      ' strOrderBy is inserted as SQL text exactly as given. An empty value leaves a bare ORDER
-      ' BY, which fails and is reported as ApplicationException.
-      Dim strSelect As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction] ORDER BY " & strOrderBy
+      ' strOrderBy is inserted as SQL text exactly as given. An empty value leaves out the ORDER
+      ' BY.
+      Dim strSelect As String = "SELECT [TransactionID], [TransactionDate], [TransactionLocationToID], [TransactionLocationFromID], [AssetID], [UserID], [ReasonID], [TransactionComments], [TransactionTypeID], [TransactionPO], [TransactionInvoice], [TransactionAssignedTo], [TransactionCost], [TransactionAssignedType], [ContactID], [TransactionIsCurrent], [TransactionIsCost], [TransactionIsUpdated] FROM [eaTransaction]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       Using cnn As New SqlConnection(gConnectionString)
 
@@ -676,7 +675,7 @@ Partial Friend NotInheritable Class clseaTransaction
       If lstFields.Count > 0 Then strSelect &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
       ' The sort text comes after the WHERE clause and is inserted as given.
-      strSelect &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
       Using cnn As New SqlConnection(gConnectionString)
 
@@ -820,7 +819,7 @@ Partial Friend NotInheritable Class clseaTransaction
       If lstFields.Count > 0 Then strSelect &= " WHERE " & Join(lstFields.ToArray, " AND ")
 
       ' The sort text comes after the WHERE clause and is inserted as given.
-      strSelect &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
       Using cnn As New SqlConnection(gConnectionString)
 

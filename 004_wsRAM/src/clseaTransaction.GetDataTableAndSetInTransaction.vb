@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class clseaTransaction
             ' The validated sort list is concatenated after "ORDER BY " in the constant. The
             ' constant ends with a space so the two do not run together.
             Using scCommand As New SqlCommand( _
-                strSql & strOrderBy, _
+                strSql & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), _
                 scConnection, _
                 stTransaction)
 
@@ -272,7 +272,7 @@ Partial Friend NotInheritable Class clseaTransaction
 
             ' ORDER BY must come after WHERE, so the sort list is appended only once the filter is
             ' complete.
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand( _
                 strSql, _
@@ -409,7 +409,7 @@ Partial Friend NotInheritable Class clseaTransaction
                 Throw New System.ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand( _
                 strSql, _
@@ -505,7 +505,7 @@ Partial Friend NotInheritable Class clseaTransaction
             End If
 
             Using scCommand As New SqlCommand( _
-                strSql & strOrderBy, _
+                strSql & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), _
                 scConnection, _
                 stTransaction)
 
@@ -599,7 +599,7 @@ Partial Friend NotInheritable Class clseaTransaction
             End If
 
             Using scCommand As New SqlCommand( _
-                strSql & strOrderBy, _
+                strSql & If(String.IsNullOrWhiteSpace(strOrderBy), "(SELECT NULL)", strOrderBy), _
                 scConnection, _
                 stTransaction)
 
@@ -717,7 +717,7 @@ Partial Friend NotInheritable Class clseaTransaction
             End If
 
             ' Appended last, so the text reads SELECT, then the optional WHERE, then ORDER BY.
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand( _
                 strSql, _
@@ -850,7 +850,7 @@ Partial Friend NotInheritable Class clseaTransaction
                 Throw New System.ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand( _
                 strSql, _

@@ -782,15 +782,14 @@ Friend NotInheritable Class clseaTransactionTypes
 
     ''' <summary>
     ''' strOrderBy is appended as written and must be valid ORDER BY text, for example
-    ''' "[TransactionTypeDescription] DESC". An empty string leaves ORDER BY with nothing after it,
-    ''' and the query fails with a wrapped exception.
+    ''' "[TransactionTypeDescription] DESC". An empty string leaves out the ORDER BY.
     ''' </summary>
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
 
         Dim dtData As DataTable
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnn.Open()
@@ -896,7 +895,7 @@ Friend NotInheritable Class clseaTransactionTypes
 
             ' ORDER BY has to come after the WHERE clause, so it is appended only once the filter
             ' is built.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnn.Open()
 
@@ -1005,7 +1004,7 @@ Friend NotInheritable Class clseaTransactionTypes
             End If
 
             ' Appended after the WHERE clause, which SQL requires.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnn.Open()
 
@@ -1079,7 +1078,7 @@ Friend NotInheritable Class clseaTransactionTypes
         Dim dtData As DataTable
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] WHERE [TransactionTypeID] = @TransactionTypeID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] WHERE [TransactionTypeID] = @TransactionTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnn.Open()
@@ -1157,7 +1156,7 @@ Friend NotInheritable Class clseaTransactionTypes
         Dim dsData As DataSet
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnn.Open()
@@ -1261,7 +1260,7 @@ Friend NotInheritable Class clseaTransactionTypes
                 strSQL &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnn.Open()
 
@@ -1369,7 +1368,7 @@ Friend NotInheritable Class clseaTransactionTypes
                 strSQL &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnn.Open()
 
@@ -1443,7 +1442,7 @@ Friend NotInheritable Class clseaTransactionTypes
         Dim dsData As DataSet
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] WHERE [TransactionTypeID] = @TransactionTypeID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] WHERE [TransactionTypeID] = @TransactionTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
                 cnn.Open()
@@ -1847,7 +1846,7 @@ Friend NotInheritable Class clseaTransactionTypes
         Dim dtData As DataTable
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlCommand(strSQL, scConnection)
 
@@ -1938,7 +1937,7 @@ Friend NotInheritable Class clseaTransactionTypes
                 strSQL &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cmd As New SqlCommand(strSQL, scConnection)
                 cmd.Parameters.AddRange(aspParams)
 
@@ -2033,7 +2032,7 @@ Friend NotInheritable Class clseaTransactionTypes
                 strSQL &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cmd As New SqlCommand(strSQL, scConnection)
                 cmd.Parameters.AddRange(aspParams)
 
@@ -2095,7 +2094,7 @@ Friend NotInheritable Class clseaTransactionTypes
         Dim dtData As DataTable
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] WHERE [TransactionTypeID] = @TransactionTypeID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] WHERE [TransactionTypeID] = @TransactionTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlCommand(strSQL, scConnection)
 
@@ -2158,7 +2157,7 @@ Friend NotInheritable Class clseaTransactionTypes
         Dim dsData As DataSet
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlCommand(strSQL, scConnection)
 
@@ -2246,7 +2245,7 @@ Friend NotInheritable Class clseaTransactionTypes
                 strSQL &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cmd As New SqlCommand(strSQL, scConnection)
                 cmd.Parameters.AddRange(aspParams)
 
@@ -2338,7 +2337,7 @@ Friend NotInheritable Class clseaTransactionTypes
                 strSQL &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cmd As New SqlCommand(strSQL, scConnection)
                 cmd.Parameters.AddRange(aspParams)
 
@@ -2397,7 +2396,7 @@ Friend NotInheritable Class clseaTransactionTypes
         Dim dsData As DataSet
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] WHERE [TransactionTypeID] = @TransactionTypeID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] WHERE [TransactionTypeID] = @TransactionTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlCommand(strSQL, scConnection)
 
@@ -2772,7 +2771,7 @@ Friend NotInheritable Class clseaTransactionTypes
         Dim dtData As DataTable
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -2860,7 +2859,7 @@ Friend NotInheritable Class clseaTransactionTypes
                 strSQL &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmd.Parameters.AddRange(aspParams)
 
@@ -2952,7 +2951,7 @@ Friend NotInheritable Class clseaTransactionTypes
                 strSQL &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmd.Parameters.AddRange(aspParams)
 
@@ -3011,7 +3010,7 @@ Friend NotInheritable Class clseaTransactionTypes
         Dim dtData As DataTable
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] WHERE [TransactionTypeID] = @TransactionTypeID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] WHERE [TransactionTypeID] = @TransactionTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -3074,7 +3073,7 @@ Friend NotInheritable Class clseaTransactionTypes
         Dim dsData As DataSet
 
         Try
-            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [TransactionTypeID], [TransactionTypeDescription], [TransactionTypeNo] FROM [eaTransactionTypes]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -3162,7 +3161,7 @@ Friend NotInheritable Class clseaTransactionTypes
                 strSQL &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmd.Parameters.AddRange(aspParams)
 
@@ -3254,7 +3253,7 @@ Friend NotInheritable Class clseaTransactionTypes
                 strSQL &= " WHERE " & Join(lstFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmd.Parameters.AddRange(aspParams)
 

@@ -833,8 +833,7 @@ Friend NotInheritable Class clseaTransferTemp
 	''' Get sorted data table records from table "eaTransferTemp" given a filter
 	''' </summary>
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As DataTable
-		' These are equality filters plus a validated sort. An empty strOrderBy leaves a bare
-		' ORDER BY and the query fails.
+		' These are equality filters plus a validated sort.
 		Try
 			Dim parameter As SqlParameter
 			Dim strSQL As String
@@ -989,8 +988,8 @@ Friend NotInheritable Class clseaTransferTemp
 	''' Get sorted record from table "eaTransferTemp" Given: "eaTranferTempID"
 	''' </summary>
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal lngeaTranferTempID As Long) As DataTable
-		' The sort text is still validated and still spliced in, so an invalid or empty expression
-		' makes this call fail even though the key filter already limits the rows.
+		' The sort text is still validated and still spliced in, so an invalid expression makes
+		' this call fail even though the key filter already limits the rows.
 		Try
 			Dim strSQL As String = "SELECT [eaTranferTempID], [eaTranferTempType], [eaTranferTempAssetNo], [eaTranferTempDate], [eaTranferTempContactID], [eaTranferTempDueDate] FROM [eaTransferTemp] WHERE [eaTranferTempID] = @eaTranferTempID ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using sqlConnection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -1563,8 +1562,7 @@ Friend NotInheritable Class clseaTransferTemp
 	''' </summary>
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
 		Try
-			' The validated sort text is appended after the column list, and a null or empty value
-			' leaves a bare ORDER BY.
+			' The validated sort text is appended after the column list.
 			Dim strSQL As String = "SELECT [eaTranferTempID], [eaTranferTempType], [eaTranferTempAssetNo], [eaTranferTempDate], [eaTranferTempContactID], [eaTranferTempDueDate] FROM [eaTransferTemp] ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using sqlCommand As New SqlCommand(strSQL, scConnection)
 				Using sqlAdapter As New SqlDataAdapter(sqlCommand)
@@ -1800,8 +1798,7 @@ Friend NotInheritable Class clseaTransferTemp
 	''' </summary>
 	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
 		Try
-			' This is sorted by the validated strOrderBy, and null or empty sort text fails at the
-			' server.
+			' This is sorted by the validated strOrderBy.
 			Dim strSQL As String = "SELECT [eaTranferTempID], [eaTranferTempType], [eaTranferTempAssetNo], [eaTranferTempDate], [eaTranferTempContactID], [eaTranferTempDueDate] FROM [eaTransferTemp] ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using sqlCommand As New SqlCommand(strSQL, scConnection)
 				Using sqlAdapter As New SqlDataAdapter(sqlCommand)
@@ -2965,9 +2962,10 @@ Friend NotInheritable Class clseaTransferTemp
 		' ASC or DESC. For example, "eaTranferTempDate DESC, [eaTranferTempID]" passes. Outside
 		' brackets, semicolons, quotes, parentheses and operators all fail the match.
 		Dim strItem As String = "(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?"
-		' Null or empty input skips the check and comes back unchanged, so the caller gets a bare
-		' ORDER BY, which the server rejects. Matching ignores case, so "desc" counts. Because \w
+		' Null or empty input skips the check and comes back as a constant sort, so the caller's
+		' ORDER BY is not left bare. Matching ignores case, so "desc" counts. Because \w
 		' also covers digits, "2" passes, and SQL Server reads it as the second selected column.
+		If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
 		If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*" & strItem & "(\s*,\s*" & strItem & ")*\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
 			' This is thrown before any SQL runs, and the calling method then wraps it in its own
 			' ApplicationException.

@@ -131,7 +131,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
             ' strOrderBy is inserted verbatim and must be a valid ORDER BY list of columns from
             ' this table.
             Dim strSQL As String = "SELECT [WarningTempID], [WarningTempAssetNumber], [WarningTempInventoryID], [WarningTempLocationID], [WarningTempDate], [WarningTempMachine] FROM [eaWarningTemp]" _
-                       & " ORDER BY " & strOrderBy
+                       & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -199,9 +199,9 @@ Partial Friend NotInheritable Class clseaWarningTemp
             Next
             If listWhere.Count > 0 Then strSQL += " WHERE " & Join(listWhere.ToArray, " AND ")
             ' ORDER BY must follow the WHERE clause, so it is appended last. strOrderBy goes into
-            ' the SQL text unchanged, for example "[WarningTempDate] DESC". An empty string leaves
-            ' a bare ORDER BY and fails.
-            strSQL += " ORDER BY " & strOrderBy
+            ' the SQL text unchanged, for example "[WarningTempDate] DESC". An empty string leaves it
+            ' out.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -276,7 +276,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
                 End If
             Next
             If listWhere.Count > 0 Then strSQL += " WHERE " & Join(listWhere.ToArray, " AND ")
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -334,7 +334,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
 
         Try
             Dim strSQL As String = "SELECT [WarningTempID], [WarningTempAssetNumber], [WarningTempInventoryID], [WarningTempLocationID], [WarningTempDate], [WarningTempMachine] FROM [eaWarningTemp] WHERE [WarningTempID] = @WarningTempID" _
-                       & " ORDER BY " & strOrderBy
+                       & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -386,7 +386,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
 
         Try
             Dim strSQL As String = "SELECT [WarningTempID], [WarningTempAssetNumber], [WarningTempInventoryID], [WarningTempLocationID], [WarningTempDate], [WarningTempMachine] FROM [eaWarningTemp]" _
-                       & " ORDER BY " & strOrderBy
+                       & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -445,7 +445,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
                 listWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
             If listWhere.Count > 0 Then strSQL += " WHERE " & Join(listWhere.ToArray, " AND ")
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -512,7 +512,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
                 End If
             Next
             If listWhere.Count > 0 Then strSQL += " WHERE " & Join(listWhere.ToArray, " AND ")
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)

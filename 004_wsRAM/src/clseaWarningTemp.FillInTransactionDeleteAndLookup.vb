@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
         'Select the records from the database into the DataSet.
         Try
             'SQL Statement to select data from the database
-            Dim strSelectCommand As String = "SELECT [WarningTempID], [WarningTempAssetNumber], [WarningTempInventoryID], [WarningTempLocationID], [WarningTempDate], [WarningTempMachine] FROM [eaWarningTemp] WHERE [WarningTempID] = @WarningTempID ORDER BY " & strOrderBy
+            Dim strSelectCommand As String = "SELECT [WarningTempID], [WarningTempAssetNumber], [WarningTempInventoryID], [WarningTempLocationID], [WarningTempDate], [WarningTempMachine] FROM [eaWarningTemp] WHERE [WarningTempID] = @WarningTempID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             'Create the Sql command.
             Using scCommand As New SqlClient.SqlCommand(strSelectCommand, scConnection)
@@ -73,12 +73,11 @@ Partial Friend NotInheritable Class clseaWarningTemp
     'Fill a DataTable with a records from the database.
     Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction)
         ' strOrderBy is appended to the SQL text exactly as given, so it must be a valid column
-        ' list such as "[WarningTempDate] DESC". An empty string leaves a bare ORDER BY, which
-        ' fails on the server and reaches the caller as an ApplicationException.
+        ' list such as "[WarningTempDate] DESC". An empty string leaves out the ORDER BY.
         Try
 
             'SQL Statement to select data from the database
-            Dim strSelectCommand As String = "SELECT [WarningTempID], [WarningTempAssetNumber], [WarningTempInventoryID], [WarningTempLocationID], [WarningTempDate], [WarningTempMachine] FROM [eaWarningTemp] ORDER BY " & strOrderBy
+            Dim strSelectCommand As String = "SELECT [WarningTempID], [WarningTempAssetNumber], [WarningTempInventoryID], [WarningTempLocationID], [WarningTempDate], [WarningTempMachine] FROM [eaWarningTemp]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             'Create the Sql command.
             Using scCommand As New SqlClient.SqlCommand(strSelectCommand, scConnection, stTransaction)
@@ -181,7 +180,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
             End If
 
             ' Add Order By clause.
-            strSelectCommand &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCommand &= " ORDER BY " & strOrderBy
 
             'Create the Sql command.
             Using scCommand As New SqlClient.SqlCommand(strSelectCommand, scConnection, stTransaction)
@@ -289,7 +288,7 @@ Partial Friend NotInheritable Class clseaWarningTemp
             End If
 
             ' Add Order By clause.
-            strSelectCommand &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCommand &= " ORDER BY " & strOrderBy
 
             'Create the Sql command. 
             Using scCommand As New SqlClient.SqlCommand(strSelectCommand, scConnection, stTransaction)

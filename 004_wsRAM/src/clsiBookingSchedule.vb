@@ -994,13 +994,13 @@ Friend NotInheritable Class clsiBookingSchedule
         Try
             ' strOrderBy is appended to the statement text exactly as given; it is not a
             ' parameter. It must be a complete T-SQL ORDER BY list, for example "[BookingDateTime]
-            ' DESC, [BookingID]". An empty string leaves a bare ORDER BY, and the query fails.
+            ' DESC, [BookingID]". An empty string leaves out the ORDER BY.
             Dim strSQL As String = "SELECT [BookingID], [BookingDateTime], [ContactID], " & _
                 "[BookingReturnDate], [BookingIsReturn], " & _
                 "[BookingEnteredBy], [BookingIsCancelled], " & _
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
             Using cnL As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnL.Open()
                 Using cmL As New SqlClient.SqlCommand(strSQL, cnL)
@@ -1108,7 +1108,7 @@ Friend NotInheritable Class clsiBookingSchedule
 
             ' ORDER BY must follow WHERE in T-SQL, so it is appended only after the filter has
             ' been built.
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cnL As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnL.Open()
@@ -1225,7 +1225,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cnL As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnL.Open()
@@ -1300,7 +1300,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
                 "WHERE [BookingID] = @BookingID " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cnL As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnL.Open()
@@ -1375,7 +1375,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "[BookingEnteredBy], [BookingIsCancelled], " & _
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
             Using cnL As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnL.Open()
                 Using cmL As New SqlClient.SqlCommand(strSQL, cnL)
@@ -1481,7 +1481,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cnL As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnL.Open()
@@ -1596,7 +1596,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cnL As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnL.Open()
@@ -1668,7 +1668,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
                 "WHERE [BookingID] = @BookingID " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cnL As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnL.Open()
@@ -2095,7 +2095,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "[BookingEnteredBy], [BookingIsCancelled], " & _
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection)
                 Using daL As New SqlClient.SqlDataAdapter(cmL)
@@ -2197,7 +2197,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection)
                 cmL.Parameters.AddRange(aspParams)
@@ -2308,7 +2308,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection)
                 cmL.Parameters.AddRange(aspParams)
@@ -2379,7 +2379,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
                 "WHERE [BookingID] = @BookingID " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection)
                 cmL.Parameters.AddWithValue("@BookingID", decBookingID)
@@ -2449,7 +2449,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "[BookingEnteredBy], [BookingIsCancelled], " & _
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection)
                 Using daL As New SqlClient.SqlDataAdapter(cmL)
                     Dim dsL As New DataSet
@@ -2550,7 +2550,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection)
                 cmL.Parameters.AddRange(aspParams)
@@ -2661,7 +2661,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection)
                 cmL.Parameters.AddRange(aspParams)
@@ -2731,7 +2731,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
                 "WHERE [BookingID] = @BookingID " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection)
                 cmL.Parameters.AddWithValue("@BookingID", decBookingID)
@@ -3158,7 +3158,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "[BookingEnteredBy], [BookingIsCancelled], " & _
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 Using daL As New SqlClient.SqlDataAdapter(cmL)
@@ -3263,7 +3263,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 cmL.Parameters.AddRange(aspParams)
@@ -3378,7 +3378,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 cmL.Parameters.AddRange(aspParams)
@@ -3451,7 +3451,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
                 "WHERE [BookingID] = @BookingID " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 cmL.Parameters.AddWithValue("@BookingID", decBookingID)
@@ -3523,7 +3523,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 "[BookingEnteredBy], [BookingIsCancelled], " & _
                 "[JobID], [BookingIsComplete] " & _
                 "FROM [iBookingSchedule] " & _
-                "ORDER BY " & strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 Using daL As New SqlClient.SqlDataAdapter(cmL)
                     Dim dsL As New DataSet
@@ -3627,7 +3627,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 cmL.Parameters.AddRange(aspParams)
@@ -3742,7 +3742,7 @@ Friend NotInheritable Class clsiBookingSchedule
                 strSQL = strSQL & " WHERE " & Join(aListParameters.ToArray, " AND ")
             End If
 
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using cmL As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 cmL.Parameters.AddRange(aspParams)

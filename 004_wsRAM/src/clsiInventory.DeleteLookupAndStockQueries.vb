@@ -50,9 +50,8 @@ Partial Friend NotInheritable Class clsiInventory
             End If
 
             ' strOrderBy is appended as written and must be a valid ORDER BY list, e.g.
-            ' "[InventoryID] DESC". An empty string leaves a bare ORDER BY, which SQL Server
-            ' rejects.
-            strQuery &= " ORDER BY " & strOrderBy
+            ' "[InventoryID] DESC". An empty string leaves out the ORDER BY.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strQuery &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strQuery, _
                                               scConnection, stTransaction)
@@ -141,7 +140,7 @@ Partial Friend NotInheritable Class clsiInventory
 
     ''' <summary>
     ''' Combines FillLike matching with the ORDER BY of FillSort. strOrderBy follows the same rule:
-    ''' a non-empty column list.
+    ''' a column list, or empty for no ORDER BY.
     ''' </summary>
     Friend Shared Sub FillLikeSort( _
         ByVal dsDataSet As DataSet, _
@@ -182,7 +181,7 @@ Partial Friend NotInheritable Class clsiInventory
                 strQuery &= " WHERE " & Join(lstFields.ToArray(), " AND ")
             End If
 
-            strQuery &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strQuery &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strQuery, _
                                               scConnection, stTransaction)

@@ -49,9 +49,9 @@ Partial Friend NotInheritable Class clsiInventory
                 strSQL &= " WHERE " & Join(lstrColumns.ToArray, " AND ")
             End If
             ' strOrderBy is appended as SQL text, not bound as a parameter, so it must be a
-            ' complete ORDER BY expression such as "[InventoryID] DESC". An empty string leaves a
-            ' bare ORDER BY, and the query fails with the ApplicationException below.
-            strSQL &= " ORDER BY " & strOrderBy
+            ' complete ORDER BY expression such as "[InventoryID] DESC". An empty string leaves out the
+            ' ORDER BY.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             ' stTransaction must be the transaction open on scConnection, if there is one.
             ' SqlCommand refuses to run on a connection with a pending transaction when none is
             ' assigned. Nothing is accepted when no transaction is open.
@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class clsiInventory
 
             strSQL = "SELECT [InventoryID], [InventoryMinStockQty], [InventoryMaxStockQty], [InventoryReorderStockQty], [InventoryPackedQty], [InventoryInStockQty], [AssetID], [InventoryUnit], [InventoryCost], [LocationID], [DepartmentID], [InventorySync] FROM [iInventory]" _
                 & " WHERE [InventoryID] = @InventoryID" _
-                & " ORDER BY " & strOrderBy
+                & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scmdCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scmdCommand.Parameters.AddWithValue("@InventoryID", lngInventoryID)
@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class clsiInventory
             Dim strSQL As String
 
             strSQL = "SELECT [InventoryID], [InventoryMinStockQty], [InventoryMaxStockQty], [InventoryReorderStockQty], [InventoryPackedQty], [InventoryInStockQty], [AssetID], [InventoryUnit], [InventoryCost], [LocationID], [DepartmentID], [InventorySync] FROM [iInventory]" _
-                & " ORDER BY " & strOrderBy
+                & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scmdCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using sdaDataAdapter As New SqlDataAdapter(scmdCommand)
@@ -305,7 +305,7 @@ Partial Friend NotInheritable Class clsiInventory
             If lstrColumns.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstrColumns.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scmdCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scmdCommand.Parameters.AddRange(aspParams)
                 Using sdaDataAdapter As New SqlDataAdapter(scmdCommand)
@@ -407,7 +407,7 @@ Partial Friend NotInheritable Class clsiInventory
             If lstrColumns.Count > 0 Then
                 strSQL &= " WHERE " & Join(lstrColumns.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using scmdCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scmdCommand.Parameters.AddRange(aspParams)
                 Using sdaDataAdapter As New SqlDataAdapter(scmdCommand)
@@ -652,7 +652,7 @@ Partial Friend NotInheritable Class clsiInventory
             Dim strSQL As String
 
             strSQL = "SELECT [InventoryID], [InventoryMinStockQty], [InventoryMaxStockQty], [InventoryReorderStockQty], [InventoryPackedQty], [InventoryInStockQty], [AssetID], [InventoryUnit], [InventoryCost], [LocationID], [DepartmentID], [InventorySync] FROM [iInventory]" _
-                & " ORDER BY " & strOrderBy
+                & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using sconScheduleConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 sconScheduleConnection.Open()

@@ -903,8 +903,8 @@ Friend NotInheritable Class clsiMobileInventoryTemp
       Try
          ' strOrderBy is placed into the statement as given, so it must be a valid ORDER BY list
          ' over this table's columns, such as "[TempScannedDate] DESC, [TempID]". An empty string
-         ' leaves a bare ORDER BY, and the server rejects it.
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] ORDER BY " & strOrderBy
+         ' leaves out the ORDER BY.
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cnDB As New SqlConnection(gConnectionString)
             cnDB.Open()
             Using cmdDB As New SqlCommand(strSelectSQL, cnDB)
@@ -995,7 +995,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          ' ORDER BY has to follow the WHERE clause, so it is appended only after the filter is
          ' built. strOrderBy must name columns of this table, for example "[TempAssetNo],
          ' [TempScannedDate] DESC".
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cnDB As New SqlConnection(gConnectionString)
             cnDB.Open()
             Using cmdDB As New SqlCommand(strSelectSQL, cnDB)
@@ -1092,7 +1092,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          End If
          ' The sort is appended after the WHERE clause, and strOrderBy must be a valid ORDER BY
          ' list.
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cnDB As New SqlConnection(gConnectionString)
             cnDB.Open()
             Using cmdDB As New SqlCommand(strSelectSQL, cnDB)
@@ -1152,7 +1152,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
                     ) As System.Data.DataTable
       ' The filter is on TempID, so strOrderBy only orders rows that share that TempID.
       Try
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] WHERE [TempID] = @TempID ORDER BY " & strOrderBy
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] WHERE [TempID] = @TempID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cnDB As New SqlConnection(gConnectionString)
             cnDB.Open()
             Using cmdDB As New SqlCommand(strSelectSQL, cnDB)
@@ -1211,9 +1211,8 @@ Friend NotInheritable Class clsiMobileInventoryTemp
                As System.Data.DataSet
       ' This overload returns all rows sorted by strOrderBy, inside a DataSet.
       Try
-         ' strOrderBy must be a valid ORDER BY list; an empty value leaves the statement
-         ' incomplete.
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] ORDER BY " & strOrderBy
+         ' strOrderBy must be a valid ORDER BY list; an empty value leaves out the ORDER BY.
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cnDB As New SqlConnection(gConnectionString)
             cnDB.Open()
             Using cmdDB As New SqlCommand(strSelectSQL, cnDB)
@@ -1300,7 +1299,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
             strSelectSQL &= " WHERE " & Join(listWhereClauses.ToArray, " AND ")
          End If
          ' ORDER BY is appended after the WHERE clause has been added.
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cnDB As New SqlConnection(gConnectionString)
             cnDB.Open()
             Using cmdDB As New SqlCommand(strSelectSQL, cnDB)
@@ -1395,7 +1394,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          If listWhereClauses.Count > 0 Then
             strSelectSQL &= " WHERE " & Join(listWhereClauses.ToArray, " AND ")
          End If
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cnDB As New SqlConnection(gConnectionString)
             cnDB.Open()
             Using cmdDB As New SqlCommand(strSelectSQL, cnDB)
@@ -1455,7 +1454,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
                     ) As System.Data.DataSet
       ' This overload returns the rows for TempID, sorted by strOrderBy.
       Try
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] WHERE [TempID] = @TempID ORDER BY " & strOrderBy
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] WHERE [TempID] = @TempID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cnDB As New SqlConnection(gConnectionString)
             cnDB.Open()
             Using cmdDB As New SqlCommand(strSelectSQL, cnDB)
@@ -1629,7 +1628,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
       ' This overload returns all rows sorted by strOrderBy, read on the caller's connection,
       ' which Fill opens if it is closed.
       Try
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] ORDER BY " & strOrderBy
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection)
             Using adDB As New SqlDataAdapter(cmdDB)
                GetDataSetSort = New System.Data.DataSet
@@ -1709,7 +1708,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          If listWhereClauses.Count > 0 Then
             strSelectSQL &= " WHERE " & Join(listWhereClauses.ToArray, " AND ")
          End If
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection)
             cmdDB.Parameters.AddRange(aspParams)
             Using adDB As New SqlDataAdapter(cmdDB)
@@ -1795,7 +1794,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          If listWhereClauses.Count > 0 Then
             strSelectSQL &= " WHERE " & Join(listWhereClauses.ToArray, " AND ")
          End If
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection)
             cmdDB.Parameters.AddRange(aspParams)
             Using adDB As New SqlDataAdapter(cmdDB)
@@ -1849,7 +1848,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
                     ) As System.Data.DataSet
       ' This overload returns the rows for TempID, sorted, on the caller's connection.
       Try
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] WHERE [TempID] = @TempID ORDER BY " & strOrderBy
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] WHERE [TempID] = @TempID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection)
             cmdDB.Parameters.AddWithValue("@TempID", decTempID)
             Using adDB As New SqlDataAdapter(cmdDB)
@@ -2161,7 +2160,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
       ' This overload returns all rows sorted by strOrderBy on the caller's connection. strOrderBy
       ' must be a valid ORDER BY list.
       Try
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] ORDER BY " & strOrderBy
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection)
             Using adDB As New SqlDataAdapter(cmdDB)
                GetDataTableSort = New System.Data.DataTable("iMobileInventoryTemp")
@@ -2240,7 +2239,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          If listWhereClauses.Count > 0 Then
             strSelectSQL &= " WHERE " & Join(listWhereClauses.ToArray, " AND ")
          End If
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection)
             cmdDB.Parameters.AddRange(aspParams)
             Using adDB As New SqlDataAdapter(cmdDB)
@@ -2327,7 +2326,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          If listWhereClauses.Count > 0 Then
             strSelectSQL &= " WHERE " & Join(listWhereClauses.ToArray, " AND ")
          End If
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection)
             cmdDB.Parameters.AddRange(aspParams)
             Using adDB As New SqlDataAdapter(cmdDB)
@@ -2381,7 +2380,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
                     ) As System.Data.DataTable
       ' This overload returns the rows for TempID, sorted, on the caller's connection.
       Try
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] WHERE [TempID] = @TempID ORDER BY " & strOrderBy
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] WHERE [TempID] = @TempID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection)
             cmdDB.Parameters.AddWithValue("@TempID", decTempID)
             Using adDB As New SqlDataAdapter(cmdDB)
@@ -2433,7 +2432,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
                As System.Data.DataSet
       ' This overload returns all rows sorted by strOrderBy, inside stTransaction.
       Try
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] ORDER BY " & strOrderBy
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection, stTransaction)
             Using adDB As New SqlDataAdapter(cmdDB)
                GetDataSetSort = New System.Data.DataSet
@@ -2514,7 +2513,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          If listWhereClauses.Count > 0 Then
             strSelectSQL &= " WHERE " & Join(listWhereClauses.ToArray, " AND ")
          End If
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection, stTransaction)
             cmdDB.Parameters.AddRange(aspParams)
             Using adDB As New SqlDataAdapter(cmdDB)
@@ -2602,7 +2601,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          If listWhereClauses.Count > 0 Then
             strSelectSQL &= " WHERE " & Join(listWhereClauses.ToArray, " AND ")
          End If
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection, stTransaction)
             cmdDB.Parameters.AddRange(aspParams)
             Using adDB As New SqlDataAdapter(cmdDB)
@@ -2950,7 +2949,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
                              ) As System.Data.DataTable
       ' This overload returns all rows sorted by strOrderBy inside stTransaction.
       Try
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] ORDER BY " & strOrderBy
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection, stTransaction)
             Using adDB As New SqlDataAdapter(cmdDB)
                GetDataTableSort = New System.Data.DataTable("iMobileInventoryTemp")
@@ -3029,7 +3028,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          If listWhereClauses.Count > 0 Then
             strSelectSQL &= " WHERE " & Join(listWhereClauses.ToArray, " AND ")
          End If
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection, stTransaction)
             cmdDB.Parameters.AddRange(aspParams)
             Using adDB As New SqlDataAdapter(cmdDB)
@@ -3117,7 +3116,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
          If listWhereClauses.Count > 0 Then
             strSelectSQL &= " WHERE " & Join(listWhereClauses.ToArray, " AND ")
          End If
-         strSelectSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectSQL &= " ORDER BY " & strOrderBy
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection, stTransaction)
             cmdDB.Parameters.AddRange(aspParams)
             Using adDB As New SqlDataAdapter(cmdDB)
@@ -3173,7 +3172,7 @@ Friend NotInheritable Class clsiMobileInventoryTemp
                     ) As System.Data.DataTable
       ' This overload returns the rows for TempID, sorted, inside stTransaction.
       Try
-         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] WHERE [TempID] = @TempID ORDER BY " & strOrderBy
+         Dim strSelectSQL As String = "SELECT [TempID], [ContactID], [TempAssetNo], [TempScannedDate], [TempQty], [TempSite], [TempLocation], [TempIsCheckIn] FROM [iMobileInventoryTemp] WHERE [TempID] = @TempID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
          Using cmdDB As New SqlCommand(strSelectSQL, scConnection, stTransaction)
             cmdDB.Parameters.AddWithValue("@TempID", decTempID)
             Using adDB As New SqlDataAdapter(cmdDB)

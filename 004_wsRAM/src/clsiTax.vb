@@ -626,8 +626,7 @@ Friend NotInheritable Class clsiTax
 
     ''' Returns data table with data searched by parameters with custom sorting
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As DataTable
-        ' Equality filter plus a checked sort clause. An empty sort clause makes the server reject
-        ' the statement.
+        ' Equality filter plus a checked sort clause.
         Dim dtTable As DataTable
         Try
             ' create SELECT command
@@ -1330,8 +1329,7 @@ Friend NotInheritable Class clsiTax
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As DataTable
         Dim dtTable As DataTable
         Try
-            ' The sort clause is checked before it is pasted in. An empty clause fails at the
-            ' server.
+            ' The sort clause is checked before it is pasted in.
             Dim strSQL As String = "SELECT [TaxID], [TaxAmount] FROM [iTax] ORDER BY " & CheckOrderBy(strOrderBy)
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(scCommand)
@@ -2668,12 +2666,12 @@ Friend NotInheritable Class clsiTax
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
         ' Allows only letters, digits, underscore, whitespace, square brackets, commas and dots.
         ' "TaxAmount DESC, [TaxID]" passes, while "TaxAmount;" is rejected at the semicolon. An
-        ' empty string or Nothing is not rejected here.
+        ' empty string or Nothing comes back as a constant sort.
+        If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
         If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
-        ' The clause comes back unchanged and callers paste it into the SQL text as it is. An
-        ' empty clause gives "ORDER BY " with nothing after it, which the server refuses.
+        ' The clause comes back unchanged and callers paste it into the SQL text as it is.
         Return strOrderBy
     End Function
 

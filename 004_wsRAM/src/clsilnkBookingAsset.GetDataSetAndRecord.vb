@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
                 cnnOpen.Open()
 
                 ' Append the order by statement.
-                Dim strSql As String = strQuery & " ORDER BY " & strOrderBy
+                Dim strSql As String = strQuery & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
                 Using cmdGet As New SqlClient.SqlCommand(strSql, cnnOpen)
                     Using adpGet As New SqlClient.SqlDataAdapter(cmdGet)
@@ -158,9 +158,8 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
                 strWhere += " WHERE " & Join(lstWhere.ToArray(), " AND ")
             End If
             ' The sort text is appended after the WHERE clause exactly as passed, so it must be
-            ' valid ORDER BY SQL such as "[BookingID] DESC". An empty string leaves a bare "ORDER
-            ' BY" and fails as a syntax error.
-            strWhere += " ORDER BY " & strOrderBy
+            ' valid ORDER BY SQL such as "[BookingID] DESC". An empty string leaves out the ORDER BY.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strWhere += " ORDER BY " & strOrderBy
             Using cnnOpen As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnnOpen.Open()
                 Using cmdGet As New SqlClient.SqlCommand(strWhere, cnnOpen)
@@ -223,7 +222,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
                 cnnOpen.Open()
 
                 ' Append the order by statement.
-                Dim strSql As String = strQuery & " ORDER BY " & strOrderBy
+                Dim strSql As String = strQuery & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
                 Using cmdGet As New SqlClient.SqlCommand(strSql, cnnOpen)
                     cmdGet.Parameters.AddWithValue("@lnkBookingAssetID", declnkBookingAssetID)
@@ -281,7 +280,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
                 cnnOpen.Open()
 
                 ' Append the order by statement.
-                Dim strSql As String = strQuery & " ORDER BY " & strOrderBy
+                Dim strSql As String = strQuery & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
                 Using cmdGet As New SqlClient.SqlCommand(strSql, cnnOpen)
                     cmdGet.Parameters.AddWithValue("@lnkBookingAssetID", declnkBookingAssetID)
@@ -368,7 +367,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
             If (lstWhere.Count > 0) Then
                 strWhere += " WHERE " & Join(lstWhere.ToArray(), " AND ")
             End If
-            strWhere += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strWhere += " ORDER BY " & strOrderBy
             Using cnnOpen As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnnOpen.Open()
                 Using cmdGet As New SqlClient.SqlCommand(strWhere, cnnOpen)
@@ -457,7 +456,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
             If (lstWhere.Count > 0) Then
                 strWhere += " WHERE " & Join(lstWhere.ToArray(), " AND ")
             End If
-            strWhere += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strWhere += " ORDER BY " & strOrderBy
             Using cnnOpen As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 cnnOpen.Open()
                 Using cmdGet As New SqlClient.SqlCommand(strWhere, cnnOpen)

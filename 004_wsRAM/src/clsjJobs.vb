@@ -13,13 +13,12 @@ Friend NotInheritable Class clsjJobs
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
         ' The pattern allows only word characters, whitespace, square brackets, commas and dots.
         ' "[JobDate] DESC, JobNumber" passes. Anything with ';', quotes, '-', '(' or '=' throws
-        ' before any SQL is built. Nothing skips the check and comes back unchanged.
+        ' before any SQL is built. Nothing and blank text come back as a constant sort.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
-        ' Callers concatenate this right after "ORDER BY ". An empty or Nothing clause therefore
-        ' leaves a bare "ORDER BY", which the server rejects; the error reaches the caller wrapped
-        ' in ApplicationException.
+        ' Callers concatenate this right after "ORDER BY ".
         Return strOrderBy
     End Function
 

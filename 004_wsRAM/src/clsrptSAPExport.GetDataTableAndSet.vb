@@ -95,9 +95,8 @@ Partial Friend NotInheritable Class clsrptSAPExport
           Next
           If lstWheres.Count > 0 Then strSQL &= " WHERE " & Join(lstWheres.ToArray, " AND ")
           ' strOrderBy is appended as raw SQL text, for example "[SAPExportCode],
-          ' [SAPExportCtreated] DESC". An empty string or Nothing leaves a bare ORDER BY, and the
-          ' query fails.
-          strSQL &= " ORDER BY " & strOrderBy
+          ' [SAPExportCtreated] DESC". An empty string or Nothing leaves out the ORDER BY.
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
           Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
               cnn.Open()
@@ -202,7 +201,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
           If lstWheres.Count > 0 Then strSQL &= " WHERE " & Join(lstWheres.ToArray, " AND ")
           ' strOrderBy must be a complete, valid ORDER BY list, because nothing here checks or
           ' quotes it.
-          strSQL &= " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
           Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
               cnn.Open()
@@ -279,7 +278,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
               "[SAPExportQuantity]" & _
               " FROM [rptSAPExport]" & _
               " WHERE [SAPExportID] = @SAPExportID" & _
-              " ORDER BY " & strOrderBy
+              If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
               cnn.Open()
@@ -351,7 +350,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
               "[SAPExportDescription], " & _
               "[SAPExportQuantity]" & _
               " FROM [rptSAPExport]" & _
-              " ORDER BY " & strOrderBy
+              If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
               cnn.Open()
@@ -441,7 +440,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
           Next
           If lstWheres.Count > 0 Then strSQL &= " WHERE " & Join(lstWheres.ToArray, " AND ")
           ' The sort is appended after the WHERE clause, and also when there are no parameters.
-          strSQL &= " ORDER BY " & strOrderBy
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
           Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
               cnn.Open()
@@ -538,8 +537,8 @@ Partial Friend NotInheritable Class clsrptSAPExport
               End If
           Next
           If lstWheres.Count > 0 Then strSQL &= " WHERE " & Join(lstWheres.ToArray, " AND ")
-          ' An empty strOrderBy leaves a bare ORDER BY and the query fails.
-          strSQL &= " ORDER BY " & strOrderBy
+          ' An empty strOrderBy leaves out the ORDER BY.
+          If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
           Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
               cnn.Open()
@@ -612,7 +611,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
               "[SAPExportQuantity]" & _
               " FROM [rptSAPExport]" & _
               " WHERE [SAPExportID] = @SAPExportID" & _
-              " ORDER BY " & strOrderBy
+              If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
           Using cnn As New SqlConnection(ApplicationVariables.gConnectionString)
               cnn.Open()

@@ -949,7 +949,7 @@ Friend NotInheritable Class clstInspectionKey
 
         ' strOrderBy is placed in the statement verbatim after ORDER BY. It must be valid ORDER BY
         ' text over the selected columns, such as "[InspectionKey] DESC, [InspectionKeyID]".
-        ' Nothing or an empty string leaves a bare ORDER BY, and the server rejects it.
+        ' Nothing or an empty string leaves out the ORDER BY.
         Dim strProcName As String
         Dim dtData As DataTable
 
@@ -957,7 +957,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
@@ -1081,7 +1081,7 @@ Friend NotInheritable Class clstInspectionKey
 
             ' ORDER BY is appended after the WHERE because T-SQL requires that order. Appending it
             ' earlier would put the WHERE after ORDER BY and break the statement.
-            strProcName &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
@@ -1211,7 +1211,7 @@ Friend NotInheritable Class clstInspectionKey
 
             ' The sort text is appended last, after any WHERE, and is not checked before the
             ' server parses it.
-            strProcName &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
@@ -1300,7 +1300,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] WHERE [InspectionKeyID] = @InspectionKeyID ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey] WHERE [InspectionKeyID] = @InspectionKeyID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
@@ -1387,7 +1387,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
@@ -1478,7 +1478,7 @@ Friend NotInheritable Class clstInspectionKey
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
         ' Exact-match filter and caller sort in one DataSet. Both the WHERE and the ORDER BY are
-        ' optional in effect, but strOrderBy must not be empty.
+        ' optional.
         Dim strProcName As String
         Dim lstrWhereList As New List(Of String)
         Dim dsData As DataSet
@@ -1501,7 +1501,7 @@ Friend NotInheritable Class clstInspectionKey
             End If
 
             ' Must follow the WHERE, as T-SQL requires.
-            strProcName &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
@@ -1628,7 +1628,7 @@ Friend NotInheritable Class clstInspectionKey
             End If
 
             ' ORDER BY text is appended unchanged after the filter.
-            strProcName &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
@@ -1706,8 +1706,7 @@ Friend NotInheritable Class clstInspectionKey
     '**-------------------------------------------------------------------------------------------------------------------
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidInspectionKeyID As Guid) As DataSet
 
-        ' ID lookup with an ORDER BY appended. An empty strOrderBy makes the statement invalid
-        ' even though the result has at most one row per unique ID.
+        ' ID lookup with an ORDER BY appended, left out when strOrderBy is empty.
         Dim strProcName As String
         Dim dsData As DataSet
 
@@ -1715,7 +1714,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] WHERE [InspectionKeyID] = @InspectionKeyID ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey] WHERE [InspectionKeyID] = @InspectionKeyID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(gConnectionString)
                 scConnection.Open()
@@ -2165,7 +2164,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strProcName, scConnection)
                 Using adData As New SqlDataAdapter(scCommand)
@@ -2266,8 +2265,8 @@ Friend NotInheritable Class clstInspectionKey
                 strProcName &= " WHERE " & Join(lstrWhereList.ToArray, " AND ")
             End If
 
-            ' Appended after the WHERE; strOrderBy must be non-empty valid ORDER BY text.
-            strProcName &= " ORDER BY " & strOrderBy
+            ' Appended after the WHERE; strOrderBy must be valid ORDER BY text.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strProcName, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2380,7 +2379,7 @@ Friend NotInheritable Class clstInspectionKey
             End If
 
             ' The sort text goes after the WHERE and is not validated before the server parses it.
-            strProcName &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strProcName, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2454,7 +2453,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] WHERE [InspectionKeyID] = @InspectionKeyID ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey] WHERE [InspectionKeyID] = @InspectionKeyID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strProcName, scConnection)
                 scCommand.Parameters.AddWithValue("@InspectionKeyID", guidInspectionKeyID)
@@ -2526,7 +2525,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strProcName, scConnection)
                 Using adData As New SqlDataAdapter(scCommand)
@@ -2626,8 +2625,8 @@ Friend NotInheritable Class clstInspectionKey
                 strProcName &= " WHERE " & Join(lstrWhereList.ToArray, " AND ")
             End If
 
-            ' ORDER BY must come after the WHERE; an empty strOrderBy breaks the statement.
-            strProcName &= " ORDER BY " & strOrderBy
+            ' ORDER BY must come after the WHERE; an empty strOrderBy leaves it out.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strProcName, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2739,7 +2738,7 @@ Friend NotInheritable Class clstInspectionKey
                 strProcName &= " WHERE " & Join(lstrWhereList.ToArray, " AND ")
             End If
 
-            strProcName &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strProcName, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2815,7 +2814,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] WHERE [InspectionKeyID] = @InspectionKeyID ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey] WHERE [InspectionKeyID] = @InspectionKeyID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strProcName, scConnection)
                 scCommand.Parameters.AddWithValue("@InspectionKeyID", guidInspectionKeyID)
@@ -3241,7 +3240,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strProcName, scConnection, stTransaction)
                 Using adData As New SqlDataAdapter(scCommand)
@@ -3341,8 +3340,8 @@ Friend NotInheritable Class clstInspectionKey
                 strProcName &= " WHERE " & Join(lstrWhereList.ToArray, " AND ")
             End If
 
-            ' The ORDER BY follows the WHERE and must be non-empty valid text.
-            strProcName &= " ORDER BY " & strOrderBy
+            ' The ORDER BY follows the WHERE and must be valid text.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strProcName, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -3455,7 +3454,7 @@ Friend NotInheritable Class clstInspectionKey
             End If
 
             ' Appended unchanged after the WHERE.
-            strProcName &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strProcName, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -3537,7 +3536,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] WHERE [InspectionKeyID] = @InspectionKeyID ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey] WHERE [InspectionKeyID] = @InspectionKeyID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strProcName, scConnection, stTransaction)
                 scCommand.Parameters.AddWithValue("@InspectionKeyID", guidInspectionKeyID)
@@ -3613,7 +3612,7 @@ Friend NotInheritable Class clstInspectionKey
             strProcName = "SELECT " & _
                 "[InspectionKeyID], " & _
                 "[InspectionKey], " & _
-                "[InspectionKeyIsActive] FROM [tInspectionKey] ORDER BY " & strOrderBy
+                "[InspectionKeyIsActive] FROM [tInspectionKey]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlCommand(strProcName, scConnection, stTransaction)
                 Using adData As New SqlDataAdapter(scCommand)
@@ -3715,7 +3714,7 @@ Friend NotInheritable Class clstInspectionKey
             End If
 
             ' The ORDER BY goes last, after any WHERE.
-            strProcName &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strProcName, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -3826,9 +3825,8 @@ Friend NotInheritable Class clstInspectionKey
                 strProcName &= " WHERE " & Join(lstrWhereList.ToArray, " AND ")
             End If
 
-            ' The sort text is appended verbatim; an empty value leaves a bare ORDER BY that the
-            ' server rejects.
-            strProcName &= " ORDER BY " & strOrderBy
+            ' The sort text is appended verbatim; an empty value leaves out the ORDER BY.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strProcName &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strProcName, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)

@@ -1267,8 +1267,8 @@ Friend NotInheritable Class clstInspectionTemplate
             ' strOrderBy is pasted into the SQL text as is, not sent as a parameter.
             ' "[InspectionTemplateOrder], [InspectionTemplateKey]" yields "... ORDER BY
             ' [InspectionTemplateOrder], [InspectionTemplateKey]". It must be a valid ORDER BY
-            ' list built in code; an empty string leaves "ORDER BY " and the query fails.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] ORDER BY " & strOrderBy
+            ' list built in code; an empty string leaves out the ORDER BY.
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -1382,8 +1382,8 @@ Friend NotInheritable Class clstInspectionTemplate
             End If
 
             ' ORDER BY is appended after the WHERE built above, the order T-SQL requires.
-            ' strOrderBy is raw SQL text and must not be empty.
-            strSQL &= " ORDER BY " & strOrderBy
+            ' strOrderBy is raw SQL text.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -1509,7 +1509,7 @@ Friend NotInheritable Class clstInspectionTemplate
 
             ' The sort text follows the LIKE and "=" filters and is inserted verbatim, so it must
             ' name valid columns or expressions.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -1590,9 +1590,8 @@ Friend NotInheritable Class clstInspectionTemplate
 
             Dim strSQL As String
 
-            ' strOrderBy is appended verbatim after the ID filter and must be a valid, non-empty
-            ' ORDER BY list.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] WHERE [InspectionTemplateID] = @InspectionTemplateID ORDER BY " & strOrderBy
+            ' strOrderBy is appended verbatim after the ID filter and must be a valid ORDER BY list.
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] WHERE [InspectionTemplateID] = @InspectionTemplateID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -1671,9 +1670,8 @@ Friend NotInheritable Class clstInspectionTemplate
 
             Dim strSQL As String
 
-            ' The ORDER BY text is concatenated into the query unchanged; an empty value makes the
-            ' statement invalid.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] ORDER BY " & strOrderBy
+            ' The ORDER BY text is concatenated into the query unchanged; an empty value leaves it out.
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -1783,7 +1781,7 @@ Friend NotInheritable Class clstInspectionTemplate
             End If
 
             ' Sorting is applied after filtering; strOrderBy goes in as raw SQL text.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -1906,8 +1904,8 @@ Friend NotInheritable Class clstInspectionTemplate
                 strSQL &= " WHERE " & Join(asFilterFields.ToArray, " AND ")
             End If
 
-            ' The ORDER BY clause is added last, after the WHERE clause, and must not be empty.
-            strSQL &= " ORDER BY " & strOrderBy
+            ' The ORDER BY clause is added last, after the WHERE clause.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -1990,7 +1988,7 @@ Friend NotInheritable Class clstInspectionTemplate
 
             ' Sorted by the caller's text after filtering by ID; the text must be a valid ORDER BY
             ' list.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] WHERE [InspectionTemplateID] = @InspectionTemplateID ORDER BY " & strOrderBy
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] WHERE [InspectionTemplateID] = @InspectionTemplateID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -2434,9 +2432,8 @@ Friend NotInheritable Class clstInspectionTemplate
 
             Dim strSQL As String
 
-            ' strOrderBy is raw SQL appended to the query and must be a non-empty, valid ORDER BY
-            ' list.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] ORDER BY " & strOrderBy
+            ' strOrderBy is raw SQL appended to the query and must be a valid ORDER BY list.
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection)
                 Using daAdapter As New SqlDataAdapter(sqlCommand)
@@ -2538,7 +2535,7 @@ Friend NotInheritable Class clstInspectionTemplate
             End If
 
             ' The ORDER BY text comes after the WHERE clause and is inserted verbatim.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection)
                 ' Add the parameter
@@ -2653,8 +2650,8 @@ Friend NotInheritable Class clstInspectionTemplate
                 strSQL &= " WHERE " & Join(asFilterFields.ToArray, " AND ")
             End If
 
-            ' Sorting text is appended last and must not be empty.
-            strSQL &= " ORDER BY " & strOrderBy
+            ' Sorting text is appended last.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection)
                 ' Add the parameter
@@ -2728,7 +2725,7 @@ Friend NotInheritable Class clstInspectionTemplate
             Dim strSQL As String
 
             ' The ID filter comes first, then the caller's ORDER BY text, inserted unchanged.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] WHERE [InspectionTemplateID] = @InspectionTemplateID ORDER BY " & strOrderBy
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] WHERE [InspectionTemplateID] = @InspectionTemplateID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection)
                 sqlCommand.Parameters.AddWithValue("@InspectionTemplateID", guidInspectionTemplateID)
@@ -2797,9 +2794,8 @@ Friend NotInheritable Class clstInspectionTemplate
 
             Dim strSQL As String
 
-            ' The ORDER BY text is appended as is; an empty string leaves a dangling "ORDER BY"
-            ' and the query fails.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] ORDER BY " & strOrderBy
+            ' The ORDER BY text is appended as is; an empty string leaves it out.
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection)
                 Using daAdapter As New SqlDataAdapter(sqlCommand)
@@ -2900,7 +2896,7 @@ Friend NotInheritable Class clstInspectionTemplate
             End If
 
             ' Sort text is added after the filters and must be a valid column list.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection)
                 ' Add the parameter
@@ -3016,7 +3012,7 @@ Friend NotInheritable Class clstInspectionTemplate
             End If
 
             ' ORDER BY follows the mixed LIKE and "=" filters.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection)
                 ' Add the parameter
@@ -3090,7 +3086,7 @@ Friend NotInheritable Class clstInspectionTemplate
             Dim strSQL As String
 
             ' The caller's ORDER BY text follows the ID filter verbatim.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] WHERE [InspectionTemplateID] = @InspectionTemplateID ORDER BY " & strOrderBy
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] WHERE [InspectionTemplateID] = @InspectionTemplateID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection)
                 sqlCommand.Parameters.AddWithValue("@InspectionTemplateID", guidInspectionTemplateID)
@@ -3516,9 +3512,9 @@ Friend NotInheritable Class clstInspectionTemplate
 
             Dim strSQL As String
 
-            ' strOrderBy is raw SQL text; it must be valid and non-empty or the command fails
-            ' inside the transaction.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] ORDER BY " & strOrderBy
+            ' strOrderBy is raw SQL text; it must be valid or the command fails inside the
+            ' transaction.
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using daAdapter As New SqlDataAdapter(sqlCommand)
@@ -3620,7 +3616,7 @@ Friend NotInheritable Class clstInspectionTemplate
             End If
 
             ' ORDER BY is appended after the WHERE clause and inserted verbatim.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 ' Add the parameter
@@ -3735,8 +3731,8 @@ Friend NotInheritable Class clstInspectionTemplate
                 strSQL &= " WHERE " & Join(asFilterFields.ToArray, " AND ")
             End If
 
-            ' The sort text goes last and must not be empty.
-            strSQL &= " ORDER BY " & strOrderBy
+            ' The sort text goes last.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 ' Add the parameter
@@ -3809,7 +3805,7 @@ Friend NotInheritable Class clstInspectionTemplate
             Dim strSQL As String
 
             ' Filter by ID, then the caller's ORDER BY text, all inside stTransaction.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] WHERE [InspectionTemplateID] = @InspectionTemplateID ORDER BY " & strOrderBy
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] WHERE [InspectionTemplateID] = @InspectionTemplateID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 sqlCommand.Parameters.AddWithValue("@InspectionTemplateID", guidInspectionTemplateID)
@@ -3880,7 +3876,7 @@ Friend NotInheritable Class clstInspectionTemplate
 
             ' The ORDER BY text is concatenated unchanged into the query that runs inside the
             ' transaction.
-            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate] ORDER BY " & strOrderBy
+            strSQL = "SELECT [InspectionTemplateID], [InspectionTemplateHeader], [InspectionTemplateOrder], [InspectionTemplateKey], [InspectionTemplateValue], [InspectionTemplateDefault], [InspectionTemplateIsActive] FROM [tInspectionTemplate]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using daAdapter As New SqlDataAdapter(sqlCommand)
@@ -3980,7 +3976,7 @@ Friend NotInheritable Class clstInspectionTemplate
             End If
 
             ' ORDER BY comes after the filters and must be a valid column list.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 ' Add the parameter
@@ -4096,7 +4092,7 @@ Friend NotInheritable Class clstInspectionTemplate
             End If
 
             ' Sort text is added last, verbatim.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 ' Add the parameter

@@ -3920,7 +3920,8 @@ Friend NotInheritable Class clsxAddresses
 		' The pattern accepts only word characters (letters of any script, digits, underscore),
 		' square brackets, dots, whitespace and commas. A quote, semicolon, parenthesis, dash or
 		' slash makes it throw. ASC and DESC pass as ordinary words. A value that is Nothing or
-		' empty skips the check and is returned as it is.
+		' empty skips the check and comes back as a constant sort, so ORDER BY is not left bare.
+		If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
 		If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]+$") Then
 			Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
 		End If

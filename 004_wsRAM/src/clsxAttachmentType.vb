@@ -667,7 +667,7 @@ Friend NotInheritable Class clsxAttachmentType
             Dim strSQLStatement As String
 
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlConnection object using a `using block`...
             Using sccCommand As New SqlClient.SqlConnection(gConnectionString)
@@ -797,7 +797,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlConnection object using a `using block`...
             Using sccCommand As New SqlClient.SqlConnection(gConnectionString)
@@ -911,7 +911,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlConnection object using a `using block`...
             Using sccCommand As New SqlClient.SqlConnection(gConnectionString)
@@ -1004,7 +1004,7 @@ Friend NotInheritable Class clsxAttachmentType
         Try
             Dim strSQLStatement As String
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] WHERE [AttachmentTypeID] = @AttachmentTypeID ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] WHERE [AttachmentTypeID] = @AttachmentTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlConnection object using a `using block`...
             Using sccCommand As New SqlClient.SqlConnection(gConnectionString)
@@ -1094,7 +1094,7 @@ Friend NotInheritable Class clsxAttachmentType
         Try
             Dim strSQLStatement As String
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlConnection object using a `using block`...
             Using sccCommand As New SqlClient.SqlConnection(gConnectionString)
@@ -1224,7 +1224,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlConnection object using a `using block`...
             Using sccCommand As New SqlClient.SqlConnection(gConnectionString)
@@ -1338,7 +1338,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlConnection object using a `using block`...
             Using sccCommand As New SqlClient.SqlConnection(gConnectionString)
@@ -1433,7 +1433,7 @@ Friend NotInheritable Class clsxAttachmentType
         Try
             Dim strSQLStatement As String
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] WHERE [AttachmentTypeID] = @AttachmentTypeID ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] WHERE [AttachmentTypeID] = @AttachmentTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlConnection object using a `using block`...
             Using sccCommand As New SqlClient.SqlConnection(gConnectionString)
@@ -1889,7 +1889,7 @@ Friend NotInheritable Class clsxAttachmentType
             Dim strSQLStatement As String
 
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As New SqlClient.SqlCommand(strSQLStatement, scConnection)
@@ -2003,7 +2003,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
@@ -2101,7 +2101,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
@@ -2178,7 +2178,7 @@ Friend NotInheritable Class clsxAttachmentType
         Try
             Dim strSQLStatement As String
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] WHERE [AttachmentTypeID] = @AttachmentTypeID ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] WHERE [AttachmentTypeID] = @AttachmentTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As New SqlClient.SqlCommand(strSQLStatement, scConnection)
@@ -2252,7 +2252,7 @@ Friend NotInheritable Class clsxAttachmentType
         Try
             Dim strSQLStatement As String
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As New SqlClient.SqlCommand(strSQLStatement, scConnection)
@@ -2366,7 +2366,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
@@ -2464,7 +2464,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
@@ -2543,7 +2543,7 @@ Friend NotInheritable Class clsxAttachmentType
         Try
             Dim strSQLStatement As String
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] WHERE [AttachmentTypeID] = @AttachmentTypeID ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] WHERE [AttachmentTypeID] = @AttachmentTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As New SqlClient.SqlCommand(strSQLStatement, scConnection)
@@ -2973,7 +2973,7 @@ Friend NotInheritable Class clsxAttachmentType
             Dim strSQLStatement As String
 
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
@@ -3089,7 +3089,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
@@ -3187,7 +3187,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
@@ -3266,7 +3266,7 @@ Friend NotInheritable Class clsxAttachmentType
         Try
             Dim strSQLStatement As String
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] WHERE [AttachmentTypeID] = @AttachmentTypeID ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] WHERE [AttachmentTypeID] = @AttachmentTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
@@ -3342,7 +3342,7 @@ Friend NotInheritable Class clsxAttachmentType
         Try
             Dim strSQLStatement As String
             ' Build the sql statement.
-            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType] ORDER BY " & strOrderBy
+            strSQLStatement = "SELECT [AttachmentTypeID], [AttachmentTypeDescription] FROM [xAttachmentType]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
@@ -3458,7 +3458,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
@@ -3556,7 +3556,7 @@ Friend NotInheritable Class clsxAttachmentType
             If strWhere.Count > 0 Then strSQLStatement &= " WHERE " & Join(strWhere.ToArray, " AND ")
 
             ' Add the order by to strSQLStatement
-            strSQLStatement &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQLStatement &= " ORDER BY " & strOrderBy
 
             ' Initialize SqlCommand object using a `using block`...
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)

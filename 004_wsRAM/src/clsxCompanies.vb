@@ -603,7 +603,7 @@ Friend NotInheritable Class clsxCompanies
 			' strOrderBy is appended to the SQL text as is, not passed as a parameter. It must be
 			' a complete ORDER BY list such as "[CompanyName], [CompanyCode] DESC"; no brackets or
 			' quoting are added here.
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlConnection As New SqlConnection(gConnectionString)
 				sqlConnection.Open()
 				Using sqlCommand As New SqlCommand(strSQL, sqlConnection)
@@ -683,7 +683,7 @@ Friend NotInheritable Class clsxCompanies
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
 			' ORDER BY is appended after the WHERE. strOrderBy is raw SQL text, as in
 			' GetDataTableSort.
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlConnection As New SqlConnection(gConnectionString)
 				sqlConnection.Open()
 				Using sqlCommand As New SqlCommand(strSQL, sqlConnection)
@@ -765,7 +765,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlConnection As New SqlConnection(gConnectionString)
 				sqlConnection.Open()
 				Using sqlCommand As New SqlCommand(strSQL, sqlConnection)
@@ -820,7 +820,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim dtbReturn As DataTable
 		Dim strSQL As String
 		Try
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies] WHERE [CompanyID] = @CompanyID" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies] WHERE [CompanyID] = @CompanyID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlConnection As New SqlConnection(gConnectionString)
 				sqlConnection.Open()
 				Using sqlCommand As New SqlCommand(strSQL, sqlConnection)
@@ -875,7 +875,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim dsReturn As DataSet
 		Dim strSQL As String
 		Try
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlConnection As New SqlConnection(gConnectionString)
 				sqlConnection.Open()
 				Using sqlCommand As New SqlCommand(strSQL, sqlConnection)
@@ -948,7 +948,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlConnection As New SqlConnection(gConnectionString)
 				sqlConnection.Open()
 				Using sqlCommand As New SqlCommand(strSQL, sqlConnection)
@@ -1030,7 +1030,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlConnection As New SqlConnection(gConnectionString)
 				sqlConnection.Open()
 				Using sqlCommand As New SqlCommand(strSQL, sqlConnection)
@@ -1081,7 +1081,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim dsReturn As DataSet
 		Dim strSQL As String
 		Try
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies] WHERE [CompanyID] = @CompanyID" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies] WHERE [CompanyID] = @CompanyID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlConnection As New SqlConnection(gConnectionString)
 				sqlConnection.Open()
 				Using sqlCommand As New SqlCommand(strSQL, sqlConnection)
@@ -1372,7 +1372,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim dtbReturn As DataTable
 		Dim strSQL As String
 		Try
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlCommand As New SqlCommand(strSQL, scConnection)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
 					dtbReturn = New DataTable("xCompanies")
@@ -1434,7 +1434,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlCommand As New SqlCommand(strSQL, scConnection)
 				sqlCommand.Parameters.AddRange(aspParams)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
@@ -1505,7 +1505,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlCommand As New SqlCommand(strSQL, scConnection)
 				sqlCommand.Parameters.AddRange(aspParams)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
@@ -1545,7 +1545,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim dtbReturn As DataTable
 		Dim strSQL As String
 		Try
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies] WHERE [CompanyID] = @CompanyID" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies] WHERE [CompanyID] = @CompanyID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlCommand As New SqlCommand(strSQL, scConnection)
 				sqlCommand.Parameters.AddWithValue("@CompanyID", lngCompanyID)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
@@ -1584,7 +1584,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim dsReturn As DataSet
 		Dim strSQL As String
 		Try
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlCommand As New SqlCommand(strSQL, scConnection)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
 					dsReturn = New DataSet()
@@ -1646,7 +1646,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlCommand As New SqlCommand(strSQL, scConnection)
 				sqlCommand.Parameters.AddRange(aspParams)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
@@ -1717,7 +1717,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlCommand As New SqlCommand(strSQL, scConnection)
 				sqlCommand.Parameters.AddRange(aspParams)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
@@ -1757,7 +1757,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim dsReturn As DataSet
 		Dim strSQL As String
 		Try
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies] WHERE [CompanyID] = @CompanyID" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies] WHERE [CompanyID] = @CompanyID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlCommand As New SqlCommand(strSQL, scConnection)
 				sqlCommand.Parameters.AddWithValue("@CompanyID", lngCompanyID)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
@@ -2020,7 +2020,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim dtbReturn As DataTable
 		Dim strSQL As String
 		Try
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
 					dtbReturn = New DataTable("xCompanies")
@@ -2082,7 +2082,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				sqlCommand.Parameters.AddRange(aspParams)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
@@ -2153,7 +2153,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				sqlCommand.Parameters.AddRange(aspParams)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
@@ -2193,7 +2193,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim dtbReturn As DataTable
 		Dim strSQL As String
 		Try
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies] WHERE [CompanyID] = @CompanyID" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies] WHERE [CompanyID] = @CompanyID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				sqlCommand.Parameters.AddWithValue("@CompanyID", lngCompanyID)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
@@ -2235,7 +2235,7 @@ Friend NotInheritable Class clsxCompanies
 		Dim dsReturn As DataSet
 		Dim strSQL As String
 		Try
-			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & " ORDER BY " & strOrderBy
+			strSQL = "SELECT [CompanyID], [CompanyCode], [CompanyName], [CompanyABN], [CompanyDate], [CompanyIsActive], [CompanyNote], [CompanyTypeID], [CompanyWebsite], [CompanyGUID] FROM [xCompanies]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 			Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
 					dsReturn = New DataSet()
@@ -2297,7 +2297,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				sqlCommand.Parameters.AddRange(aspParams)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)
@@ -2368,7 +2368,7 @@ Friend NotInheritable Class clsxCompanies
 			Next param
 			' Assemble the final SQL command:
 			If (strWhere.Count > 0) Then strSQL &= " WHERE " & Join(strWhere.ToArray(), " AND ")
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 			Using sqlCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				sqlCommand.Parameters.AddRange(aspParams)
 				Using sqlDataAdapter As New SqlDataAdapter(sqlCommand)

@@ -6288,14 +6288,15 @@ Friend NotInheritable Class clsxCompanyTypes
     ''' </summary>
     Private Shared Function ValidateOrderBy(ByVal strOrderBy As String) As String
         ' Allow only column names, brackets, commas, dots and sort keywords in an ORDER BY clause
+        ' Nothing and blank text come back as a constant sort, so ORDER BY always has a term.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         If strOrderBy IsNot Nothing AndAlso _
                 Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
             ' Thrown inside the caller's Try, so callers receive it wrapped in their own
             ' ApplicationException.
             Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
         End If
-        ' Nothing and "" pass unchanged. Callers append the result after " ORDER BY ", so at least
-        ' one column is required.
+        ' Callers append the result after " ORDER BY ".
         Return strOrderBy
     End Function
 #End Region

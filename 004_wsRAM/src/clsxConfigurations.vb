@@ -584,9 +584,8 @@ Friend NotInheritable Class clsxConfigurations
         Dim dtblTable As DataTable
         Try
             ' strOrderBy is appended as written, so it must be valid T-SQL such as
-            ' "[ConfigurationKey] DESC". An empty string leaves a bare ORDER BY and the query
-            ' fails.
-            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] ORDER BY " & strOrderBy
+            ' "[ConfigurationKey] DESC". An empty string leaves out the ORDER BY.
+            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using SQLConnection As New SqlClient.SqlConnection(gConnectionString)
                 SQLConnection.Open()
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, SQLConnection)
@@ -668,7 +667,7 @@ Friend NotInheritable Class clsxConfigurations
                 strSQL += " WHERE " & Join(astrParams.ToArray, " AND ")
             End If
             ' ORDER BY must come after the WHERE clause, which is why it is appended last.
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
             Using SQLConnection As New SqlClient.SqlConnection(gConnectionString)
                 SQLConnection.Open()
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, SQLConnection)
@@ -759,7 +758,7 @@ Friend NotInheritable Class clsxConfigurations
             End If
             ' Appended after the optional WHERE. strOrderBy is used verbatim and must not start
             ' with ORDER BY.
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
             Using SQLConnection As New SqlClient.SqlConnection(gConnectionString)
                 SQLConnection.Open()
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, SQLConnection)
@@ -821,7 +820,7 @@ Friend NotInheritable Class clsxConfigurations
         Dim dtblTable As DataTable
         Try
             Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] " _
-                & "WHERE [ConfigurationKey] = @ConfigurationKey ORDER BY " & strOrderBy
+                & "WHERE [ConfigurationKey] = @ConfigurationKey" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using SQLConnection As New SqlClient.SqlConnection(gConnectionString)
                 SQLConnection.Open()
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, SQLConnection)
@@ -886,9 +885,9 @@ Friend NotInheritable Class clsxConfigurations
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As DataSet
         Dim dtsSet As DataSet
         Try
-            ' strOrderBy must be a valid ORDER BY list without the keywords; an empty string makes
-            ' the statement invalid.
-            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] ORDER BY " & strOrderBy
+            ' strOrderBy must be a valid ORDER BY list without the keywords; an empty string leaves out
+            ' the ORDER BY.
+            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using SQLConnection As New SqlClient.SqlConnection(gConnectionString)
                 SQLConnection.Open()
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, SQLConnection)
@@ -969,7 +968,7 @@ Friend NotInheritable Class clsxConfigurations
             End If
             ' Added after the WHERE clause so that the statement stays valid when filters are
             ' present.
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
             Using SQLConnection As New SqlClient.SqlConnection(gConnectionString)
                 SQLConnection.Open()
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, SQLConnection)
@@ -1059,7 +1058,7 @@ Friend NotInheritable Class clsxConfigurations
                 strSQL += " WHERE " & Join(astrParams.ToArray, " AND ")
             End If
             ' The caller's sort text follows the built WHERE clause verbatim.
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
             Using SQLConnection As New SqlClient.SqlConnection(gConnectionString)
                 SQLConnection.Open()
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, SQLConnection)
@@ -1124,7 +1123,7 @@ Friend NotInheritable Class clsxConfigurations
         Dim dtsSet As DataSet
         Try
             Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] " _
-                & "WHERE [ConfigurationKey] = @ConfigurationKey ORDER BY " & strOrderBy
+                & "WHERE [ConfigurationKey] = @ConfigurationKey" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using SQLConnection As New SqlClient.SqlConnection(gConnectionString)
                 SQLConnection.Open()
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, SQLConnection)
@@ -1448,7 +1447,7 @@ Friend NotInheritable Class clsxConfigurations
         Dim dtblTable As DataTable
         Try
             ' The sort text is used verbatim and must not include the ORDER BY keywords.
-            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
                         dtblTable = New DataTable("xConfigurations")
@@ -1519,7 +1518,7 @@ Friend NotInheritable Class clsxConfigurations
                 strSQL += " WHERE " & Join(astrParams.ToArray, " AND ")
             End If
             ' Placed after the WHERE clause built above.
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                     SQLCommand.Parameters.AddRange(aspParams)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
@@ -1600,7 +1599,7 @@ Friend NotInheritable Class clsxConfigurations
             If astrParams.Count > 0 Then
                 strSQL += " WHERE " & Join(astrParams.ToArray, " AND ")
             End If
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                     SQLCommand.Parameters.AddRange(aspParams)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
@@ -1656,7 +1655,7 @@ Friend NotInheritable Class clsxConfigurations
         Dim dtblTable As DataTable
         Try
             Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] " _
-                & "WHERE [ConfigurationKey] = @ConfigurationKey ORDER BY " & strOrderBy
+                & "WHERE [ConfigurationKey] = @ConfigurationKey" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                     SQLCommand.Parameters.AddWithValue("@ConfigurationKey", strConfigurationKey)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
@@ -1707,8 +1706,8 @@ Friend NotInheritable Class clsxConfigurations
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As DataSet
         Dim dtsSet As DataSet
         Try
-            ' An empty strOrderBy leaves a bare ORDER BY, and the query fails on the server.
-            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] ORDER BY " & strOrderBy
+            ' An empty strOrderBy leaves out the ORDER BY.
+            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
                         dtsSet = New DataSet
@@ -1779,7 +1778,7 @@ Friend NotInheritable Class clsxConfigurations
                 strSQL += " WHERE " & Join(astrParams.ToArray, " AND ")
             End If
             ' Sort text goes after the filters.
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                     SQLCommand.Parameters.AddRange(aspParams)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
@@ -1860,7 +1859,7 @@ Friend NotInheritable Class clsxConfigurations
             If astrParams.Count > 0 Then
                 strSQL += " WHERE " & Join(astrParams.ToArray, " AND ")
             End If
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                     SQLCommand.Parameters.AddRange(aspParams)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
@@ -1916,7 +1915,7 @@ Friend NotInheritable Class clsxConfigurations
         Dim dtsSet As DataSet
         Try
             Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] " _
-                & "WHERE [ConfigurationKey] = @ConfigurationKey ORDER BY " & strOrderBy
+                & "WHERE [ConfigurationKey] = @ConfigurationKey" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                     SQLCommand.Parameters.AddWithValue("@ConfigurationKey", strConfigurationKey)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
@@ -2226,7 +2225,7 @@ Friend NotInheritable Class clsxConfigurations
         Dim dtblTable As DataTable
         Try
             ' The sort text is appended verbatim after the table name.
-            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
                         dtblTable = New DataTable("xConfigurations")
@@ -2299,7 +2298,7 @@ Friend NotInheritable Class clsxConfigurations
                 strSQL += " WHERE " & Join(astrParams.ToArray, " AND ")
             End If
             ' Appended after the WHERE clause built above.
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                     SQLCommand.Parameters.AddRange(aspParams)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
@@ -2383,7 +2382,7 @@ Friend NotInheritable Class clsxConfigurations
                 strSQL += " WHERE " & Join(astrParams.ToArray, " AND ")
             End If
             ' The sort text goes last, after any WHERE clause.
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                     SQLCommand.Parameters.AddRange(aspParams)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
@@ -2442,7 +2441,7 @@ Friend NotInheritable Class clsxConfigurations
         Dim dtblTable As DataTable
         Try
             Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] " _
-                & "WHERE [ConfigurationKey] = @ConfigurationKey ORDER BY " & strOrderBy
+                & "WHERE [ConfigurationKey] = @ConfigurationKey" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                     ' At most one row is returned because ConfigurationKey is the key.
                     SQLCommand.Parameters.AddWithValue("@ConfigurationKey", strConfigurationKey)
@@ -2496,8 +2495,8 @@ Friend NotInheritable Class clsxConfigurations
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As DataSet
         Dim dtsSet As DataSet
         Try
-            ' An empty strOrderBy makes the statement invalid.
-            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations] ORDER BY " & strOrderBy
+            ' An empty strOrderBy leaves out the ORDER BY.
+            Dim strSQL As String = "SELECT [ConfigurationKey], [ConfigurationValue], [ConfigurationPC] FROM [xConfigurations]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
                         dtsSet = New DataSet
@@ -2570,7 +2569,7 @@ Friend NotInheritable Class clsxConfigurations
                 strSQL += " WHERE " & Join(astrParams.ToArray, " AND ")
             End If
             ' Sort text follows the filters.
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                     SQLCommand.Parameters.AddRange(aspParams)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)
@@ -2654,7 +2653,7 @@ Friend NotInheritable Class clsxConfigurations
                 strSQL += " WHERE " & Join(astrParams.ToArray, " AND ")
             End If
             ' Appended after the WHERE clause built above.
-            strSQL += " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL += " ORDER BY " & strOrderBy
                 Using SQLCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                     SQLCommand.Parameters.AddRange(aspParams)
                     Using SQLAdaptor As New SqlClient.SqlDataAdapter(SQLCommand)

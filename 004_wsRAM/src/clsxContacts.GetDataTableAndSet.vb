@@ -11,12 +11,12 @@ Partial Friend NotInheritable Class clsxContacts
     ''' <summary>
     ''' Rebuilds the caller's ORDER BY text from the whitelist, so only known column names and ASC
     ''' or DESC reach the SQL. For example, "contactlastname desc,[CompanyID]" becomes
-    ''' "[ContactLastName] DESC, [CompanyID]". Blank or whitespace-only input is returned unchanged
-    ''' without any check.
+    ''' "[ContactLastName] DESC, [CompanyID]". Blank or whitespace-only input comes back as a
+    ''' constant sort without any check, so ORDER BY always has a term.
     ''' </summary>
     Private Shared Function CheckedOrderBy(ByVal strOrderBy As String) As String
         If String.IsNullOrWhiteSpace(strOrderBy) Then
-            Return strOrderBy
+            Return "(SELECT NULL)"
         End If
         Dim lstTerms As New List(Of String)
         For Each strTerm As String In strOrderBy.Split(","c)

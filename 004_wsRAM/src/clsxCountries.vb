@@ -752,7 +752,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryName], " & _
 				"[CountryCode] " & _
 				"FROM [xCountries] " & _
-				"ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
 		Try
 			Using sqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -880,7 +880,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' connect to the database
 			Using sqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -1017,7 +1017,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' connect to the database
 			Using sqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -1105,7 +1105,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryCode] " & _
 				"FROM [xCountries] " & _
 				"WHERE [CountryID] = @CountryID" & _
-				" ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 		Try
 			' connect to the database
@@ -1189,7 +1189,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryName], " & _
 				"[CountryCode] " & _
 				"FROM [xCountries]" & _
-				" ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 		Try
 			Using sqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -1318,7 +1318,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' connect to the database
 			Using sqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -1458,7 +1458,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' connect to the database
 			Using sqlConnection As New System.Data.SqlClient.SqlConnection(gConnectionString)
@@ -1546,7 +1546,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryCode] " & _
 				"FROM [xCountries] " & _
 				"WHERE [CountryID] = @CountryID" & _
-				" ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 		Try
 			' connect to the database
@@ -2010,7 +2010,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryName], " & _
 				"[CountryCode] " & _
 				"FROM [xCountries] " & _
-				"ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
 		Try
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection)
@@ -2131,7 +2131,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' open a DataReader to retrieve the record
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection)
@@ -2259,7 +2259,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' open a DataReader to retrieve the record
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection)
@@ -2339,7 +2339,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryCode] " & _
 				"FROM [xCountries] " & _
 				"WHERE [CountryID] = @CountryID" & _
-				" ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 		Try
 			' open a DataReader to retrieve the record
@@ -2418,7 +2418,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryName], " & _
 				"[CountryCode] " & _
 				"FROM [xCountries]" & _
-				" ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 		Try
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection)
@@ -2541,7 +2541,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' open a DataReader to retrieve the record
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection)
@@ -2673,7 +2673,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' open a DataReader to retrieve the record
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection)
@@ -2753,7 +2753,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryCode] " & _
 				"FROM [xCountries] " & _
 				"WHERE [CountryID] = @CountryID" & _
-				" ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 		Try
 			' open a DataReader to retrieve the record
@@ -3209,7 +3209,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryName], " & _
 				"[CountryCode] " & _
 				"FROM [xCountries] " & _
-				"ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
 		Try
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection, stTransaction)
@@ -3334,7 +3334,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' open a DataReader to retrieve the record
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection, stTransaction)
@@ -3466,7 +3466,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' open a DataReader to retrieve the record
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection, stTransaction)
@@ -3550,7 +3550,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryCode] " & _
 				"FROM [xCountries] " & _
 				"WHERE [CountryID] = @CountryID" & _
-				" ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 		Try
 			' open a DataReader to retrieve the record
@@ -3633,7 +3633,7 @@ Friend NotInheritable Class clsxCountries
 				"[CountryName], " & _
 				"[CountryCode] " & _
 				"FROM [xCountries]" & _
-				" ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
 		Try
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection, stTransaction)
@@ -3760,7 +3760,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' open a DataReader to retrieve the record
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection, stTransaction)
@@ -3895,7 +3895,7 @@ Friend NotInheritable Class clsxCountries
 				_SQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
-			_SQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then _SQL &= " ORDER BY " & strOrderBy
 
 			' open a DataReader to retrieve the record
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection, stTransaction)

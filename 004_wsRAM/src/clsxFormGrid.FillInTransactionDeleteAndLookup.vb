@@ -101,7 +101,7 @@ Partial Friend NotInheritable Class clsxFormGrid
                                 scConnection As SqlConnection, stTransaction As SqlTransaction,
                                 ParamArray aspParams() As SqlParameter)
         ' Same filter rules as Fill. strOrderBy is added after the WHERE as written, so it must be
-        ' a non-empty ORDER BY list of [xFormGrid] columns, such as "[FormGridColumOrder] ASC".
+        ' an ORDER BY list of [xFormGrid] columns, such as "[FormGridColumOrder] ASC", or empty.
         Dim strSql As String
         Dim spParameter As SqlParameter
         Dim lstWhere As New List(Of String)
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsxFormGrid
             End If
 
             ' add ORDER BY phrase
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             ' use a SqlCommand to execute the SqlString
             Using cmdToExecute As New SqlCommand(strSql, scConnection, stTransaction)
@@ -142,8 +142,7 @@ Partial Friend NotInheritable Class clsxFormGrid
                 ' fill dataset
                 Using adpDataAdapter As New SqlDataAdapter(cmdToExecute)
                     ' The ORDER BY text is part of the statement itself, not a parameter, so an
-                    ' empty or unknown column in strOrderBy makes SQL Server reject the whole
-                    ' command.
+                    ' unknown column in strOrderBy makes SQL Server reject the whole command.
                     adpDataAdapter.Fill(dsDataSet, "xFormGrid")
                 End Using
             End Using
@@ -251,8 +250,7 @@ Partial Friend NotInheritable Class clsxFormGrid
     Friend Shared Sub FillLikeSort(dsDataSet As DataSet, strOrderBy As String,
                                     scConnection As SqlConnection, stTransaction As SqlTransaction,
                                     ParamArray aspParams() As SqlParameter)
-        ' Combines FillLike's LIKE-for-strings filter with FillSort's ORDER BY. strOrderBy must be
-        ' a non-empty column list.
+        ' Combines FillLike's LIKE-for-strings filter with FillSort's ORDER BY.
         Dim strSql As String
         Dim spParameter As SqlParameter
         Dim lstWhere As New List(Of String)
@@ -287,7 +285,7 @@ Partial Friend NotInheritable Class clsxFormGrid
             End If
 
             ' add ORDER BY phrase
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             ' use a SqlCommand to execute the SqlString
             Using cmdToExecute As New SqlCommand(strSql, scConnection, stTransaction)

@@ -7,9 +7,9 @@ Partial Friend NotInheritable Class clsxFormGrid
     ''' Accepts only column names, each with an optional ASC or DESC, as sort order.
     ''' </summary>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Null or empty input comes back unchanged and unchecked, so whatever the caller appends
-        ' it to gets nothing after it.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
+        ' Null or empty input comes back unchecked as a constant sort, so whatever the caller
+        ' appends it to keeps an expression after ORDER BY.
+        If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
         ' Split keeps empty pieces, so a trailing comma or ",," gives an empty item. The pattern
         ' rejects it and the call throws.
         For Each strItem In strOrderBy.Split(","c)

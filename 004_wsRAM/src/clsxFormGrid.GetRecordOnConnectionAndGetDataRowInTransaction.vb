@@ -683,9 +683,10 @@ Partial Friend NotInheritable Class clsxFormGrid
     ' Accepts only a comma separated list of the table's columns, each optionally followed by ASC or DESC.
     Private Shared Function ValidatedOrderBy(ByVal strOrderBy As String) As String
 
-        ' Null or empty input is returned as given, without going through the pattern check.
+        ' Null or empty input comes back as a constant sort, without going through the pattern
+        ' check, so ORDER BY always has an expression.
         If String.IsNullOrEmpty(strOrderBy) Then
-            Return strOrderBy
+            Return "(SELECT NULL)"
         End If
 
         ' Every comma starts a new term that is checked on its own. An empty term, such as the one

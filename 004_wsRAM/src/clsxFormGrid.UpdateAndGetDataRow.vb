@@ -683,14 +683,13 @@ Partial Friend NotInheritable Class clsxFormGrid
 			' Allows only word characters, square brackets, whitespace, commas and dots. For
 			' example, "[FormGridColumOrder] DESC, FormName" passes, while quotes, semicolons,
 			' dashes and parentheses are refused. Nothing skips this check, and an empty string
-			' passes it. Either way ORDER BY is left with no expression, the server rejects it,
-			' and the error comes back wrapped.
+			' passes it. Either way the ORDER BY is left out.
 			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
 				Throw New ApplicationException("Invalid sort expression.")
 			End If
 
 			strSQL = "SELECT [FormGridID], [FormName], [FormGridName], [FormGridColumName], [FormGridColumVisible], [FormGridColumSort], [FormGridColumOrder], [FormGridIsActive], [FormGridMachineName], [FormGridColumWidth] FROM [xFormGrid] " & _
-			 "ORDER BY " & strOrderBy
+			 If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 
 			Using scConnection As New SqlConnection(gConnectionString)
 				scConnection.Open()

@@ -59,13 +59,13 @@ Partial Friend NotInheritable Class clsxForms
             If lststrWhere.Count > 0 Then
                 ' The conditions are joined with AND, so a row must satisfy every parameter. With
                 ' no parameters there is no WHERE and every row comes back. The ORDER BY added
-                ' next takes strOrderBy as-is, without the keyword. An empty string leaves a bare
-                ' "ORDER BY", which the server rejects.
+                ' next takes strOrderBy as-is, without the keyword, and is left out for an empty
+                ' string.
                 strSelectCommand &= " WHERE " & Join(lststrWhere.ToArray, " AND ")
             End If
 
             ' Add the ORDER BY clause
-            strSelectCommand &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCommand &= " ORDER BY " & strOrderBy
 
             Using sconConnection As New SqlConnection(ApplicationVariables.gConnectionString)
 
@@ -179,13 +179,13 @@ Partial Friend NotInheritable Class clsxForms
             Dim strSelectCommand As String
 
             ' Assign the SELECT command.
-            strSelectCommand = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms]" & " WHERE [FormsID] = @FormsID ORDER BY " & strOrderBy
+            strSelectCommand = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms]" & " WHERE [FormsID] = @FormsID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Create the connection.
             Using sconConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 ' strOrderBy was appended after the WHERE exactly as given. It must be a valid
-                ' column list without the ORDER BY keyword, and an empty value makes the statement
-                ' fail. A key that is not present yields an empty table.
+                ' column list without the ORDER BY keyword, or empty for no ORDER BY. A key that is
+                ' not present yields an empty table.
                 sconConnection.Open()
                 ' Create the command.
                 Using scomCommand As New SqlCommand(strSelectCommand, sconConnection)
@@ -280,12 +280,12 @@ Partial Friend NotInheritable Class clsxForms
             Dim strSelectCommand As String
 
             ' Assign the SELECT command.
-            strSelectCommand = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms]" & " ORDER BY " & strOrderBy
+            strSelectCommand = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Create the connection.
             Using sconConnection As New SqlConnection(ApplicationVariables.gConnectionString)
-                ' All rows are loaded, sorted by strOrderBy appended verbatim. An empty value
-                ' leaves a bare "ORDER BY" and the fill fails. srcTable must name the typed table
+                ' All rows are loaded, sorted by strOrderBy appended verbatim, or unsorted when it is
+                ' empty. srcTable must name the typed table
                 ' inside clsDsxForms for the rows to land there.
                 sconConnection.Open()
                 ' Create the command.
@@ -439,12 +439,12 @@ Partial Friend NotInheritable Class clsxForms
 
             ' Check if we have to append a WHERE statement.
             If lststrWhere.Count > 0 Then
-                ' Conditions are ANDed. strOrderBy is appended next as-is and must not be empty.
+                ' Conditions are ANDed. strOrderBy is appended next as-is.
                 strSelectCommand &= " WHERE " & Join(lststrWhere.ToArray, " AND ")
             End If
 
             ' Add the ORDER BY clause
-            strSelectCommand &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCommand &= " ORDER BY " & strOrderBy
 
             ' Create the connection.
             Using sconConnection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -622,13 +622,13 @@ Partial Friend NotInheritable Class clsxForms
 
             ' Check if we have to append a WHERE statement.
             If lststrWhere.Count > 0 Then
-                ' Conditions are ANDed. The ORDER BY appended next takes strOrderBy verbatim, and
-                ' an empty value makes the statement fail.
+                ' Conditions are ANDed. The ORDER BY appended next takes strOrderBy verbatim, and is
+                ' left out for an empty value.
                 strSelectCommand &= " WHERE " & Join(lststrWhere.ToArray, " AND ")
             End If
 
             ' Add the ORDER BY statement.
-            strSelectCommand &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelectCommand &= " ORDER BY " & strOrderBy
 
             ' Create the connection.
             Using sconConnection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -744,12 +744,12 @@ Partial Friend NotInheritable Class clsxForms
             Dim strSelectCommand As String
 
             ' Assign the SELECT command.
-            strSelectCommand = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms]" & " WHERE [FormsID] = @FormsID ORDER BY " & strOrderBy
+            strSelectCommand = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms]" & " WHERE [FormsID] = @FormsID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
 
             ' Create the connection.
             Using sconConnection As New SqlConnection(ApplicationVariables.gConnectionString)
-                ' strOrderBy was appended after the WHERE verbatim and must be a non-empty column
-                ' list without the keyword. A key that is not present leaves the table empty.
+                ' strOrderBy was appended after the WHERE verbatim and must be a column list without the
+                ' keyword, or empty. A key that is not present leaves the table empty.
                 sconConnection.Open()
                 ' Create the command.
                 Using scomCommand As New SqlCommand(strSelectCommand, sconConnection)

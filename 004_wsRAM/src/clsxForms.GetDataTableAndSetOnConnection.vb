@@ -145,10 +145,9 @@ Partial Friend NotInheritable Class clsxForms
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, scConnection As SqlConnection) As clsDtxForms
         Dim dtData As clsDtxForms
         ' strOrderBy is placed into the SQL text as given and must be a valid SQL Server ORDER BY
-        ' list, e.g. "[FormsName], [FormsObjectName] DESC". An empty string leaves "ORDER BY "
-        ' with nothing after it, so the query fails and comes back as the wrapped
-        ' ApplicationException.
-        Dim strSql As String = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms] ORDER BY " + strOrderBy
+        ' list, e.g. "[FormsName], [FormsObjectName] DESC". An empty string leaves out the
+        ' ORDER BY.
+        Dim strSql As String = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms]" + If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " + strOrderBy)
         Try
             Using sqlDac As New SqlCommand(strSql, scConnection)
                 Using sqlDaa As New SqlDataAdapter(sqlDac)
@@ -237,7 +236,7 @@ Partial Friend NotInheritable Class clsxForms
             End If
             ' ORDER BY has to follow the WHERE clause, so this append must stay after the filter
             ' is added.
-            strCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCmd &= " ORDER BY " & strOrderBy
 
             Using sqlDac As New SqlCommand(strCmd, scConnection)
                 sqlDac.Parameters.AddRange(aspParams)
@@ -340,7 +339,7 @@ Partial Friend NotInheritable Class clsxForms
 
             ' The sort is appended after the WHERE clause and follows the same rules for
             ' strOrderBy as the unfiltered sort.
-            strCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCmd &= " ORDER BY " & strOrderBy
 
             Using sqlDac As New SqlCommand(strCmd, scConnection)
                 sqlDac.Parameters.AddRange(aspParams)
@@ -397,7 +396,7 @@ Partial Friend NotInheritable Class clsxForms
         Dim dtData As clsDtxForms
         ' The filter comes before ORDER BY in the fixed text. strOrderBy follows the same rules as
         ' in the unfiltered sort.
-        Dim strSql As String = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms] WHERE [FormsID] = @FormsID ORDER BY " + strOrderBy
+        Dim strSql As String = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms] WHERE [FormsID] = @FormsID" + If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " + strOrderBy)
         Try
             Using sqlDac As New SqlCommand(strSql, scConnection)
                 sqlDac.Parameters.AddWithValue("@FormsID", guidFormsID)
@@ -449,7 +448,7 @@ Partial Friend NotInheritable Class clsxForms
     ''' <returns>clsDsxForms</returns>
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, scConnection As SqlConnection) As clsDsxForms
         Dim dsData As clsDsxForms
-        Dim strSql As String = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms] ORDER BY " + strOrderBy
+        Dim strSql As String = "SELECT [FormsID], [FormsName], [FormsObjectName], [FormsObjectProperty], [FormsObjectValue], [FormsMachineName], [AccessID], [FormsDisplayName], [FormsObjectDisplayName] FROM [xForms]" + If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " + strOrderBy)
         Try
             Using sqlDac As New SqlCommand(strSql, scConnection)
                 Using sqlDaa As New SqlDataAdapter(sqlDac)
@@ -536,7 +535,7 @@ Partial Friend NotInheritable Class clsxForms
                 strCmd &= " WHERE " & Join(alClauses.ToArray(), " AND ")
             End If
             ' The sort is appended after the WHERE clause, which SQL requires.
-            strCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCmd &= " ORDER BY " & strOrderBy
 
             Using sqlDac As New SqlCommand(strCmd, scConnection)
                 sqlDac.Parameters.AddRange(aspParams)
@@ -637,7 +636,7 @@ Partial Friend NotInheritable Class clsxForms
                 strCmd &= " WHERE " & Join(alClauses.ToArray(), " AND ")
             End If
 
-            strCmd &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strCmd &= " ORDER BY " & strOrderBy
 
             Using sqlDac As New SqlCommand(strCmd, scConnection)
                 sqlDac.Parameters.AddRange(aspParams)

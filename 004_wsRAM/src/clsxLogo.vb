@@ -514,7 +514,7 @@ Friend NotInheritable Class clsxLogo
 
     ''' <summary>
     ''' strOrderBy is appended to the SQL text as given and is not a parameter. It must be a
-    ''' complete ORDER BY list of real column names, such as "[LinkID] DESC", and must not be empty.
+    ''' complete ORDER BY list of real column names, such as "[LinkID] DESC", or empty.
     ''' </summary>
     Friend Shared Function GetDataTableSort( _
                 ByVal strOrderBy As String) As DataTable
@@ -522,7 +522,7 @@ Friend NotInheritable Class clsxLogo
         Dim dtTable As DataTable
 
         Try
-            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using cmdCommand As New SqlCommand(strSQL, scConnection)
@@ -621,7 +621,7 @@ Friend NotInheritable Class clsxLogo
             End If
             ' ORDER BY has to follow the WHERE clause in the statement, so it is appended only
             ' after the filter is complete.
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using cmdCommand As New SqlCommand(strSQL, scConnection)
@@ -728,7 +728,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using cmdCommand As New SqlCommand(strSQL, scConnection)
@@ -793,7 +793,7 @@ Friend NotInheritable Class clsxLogo
         Dim dtsDataSet As DataSet
 
         Try
-            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using cmdCommand As New SqlCommand(strSQL, scConnection)
@@ -886,7 +886,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using cmdCommand As New SqlCommand(strSQL, scConnection)
@@ -993,7 +993,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using cmdCommand As New SqlCommand(strSQL, scConnection)
@@ -1321,7 +1321,7 @@ Friend NotInheritable Class clsxLogo
         Dim dtTable As DataTable
 
         Try
-            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using cmdCommand As New SqlCommand(strSQL, scConnection)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
 
@@ -1408,7 +1408,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using cmdCommand As New SqlCommand(strSQL, scConnection)
                 cmdCommand.Parameters.AddRange(aspParams)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
@@ -1508,7 +1508,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using cmdCommand As New SqlCommand(strSQL, scConnection)
                 cmdCommand.Parameters.AddRange(aspParams)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
@@ -1566,7 +1566,7 @@ Friend NotInheritable Class clsxLogo
         Dim dtsDataSet As DataSet
 
         Try
-            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using cmdCommand As New SqlCommand(strSQL, scConnection)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
 
@@ -1653,7 +1653,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using cmdCommand As New SqlCommand(strSQL, scConnection)
                 cmdCommand.Parameters.AddRange(aspParams)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
@@ -1753,7 +1753,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using cmdCommand As New SqlCommand(strSQL, scConnection)
                 cmdCommand.Parameters.AddRange(aspParams)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
@@ -2070,7 +2070,7 @@ Friend NotInheritable Class clsxLogo
         Dim dtTable As DataTable
 
         Try
-            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using cmdCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
 
@@ -2159,7 +2159,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using cmdCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdCommand.Parameters.AddRange(aspParams)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
@@ -2261,7 +2261,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using cmdCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdCommand.Parameters.AddRange(aspParams)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
@@ -2321,7 +2321,7 @@ Friend NotInheritable Class clsxLogo
         Dim dtsDataSet As DataSet
 
         Try
-            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [Logo], [LinkID] FROM [xLogo]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using cmdCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
 
@@ -2410,7 +2410,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using cmdCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdCommand.Parameters.AddRange(aspParams)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)
@@ -2512,7 +2512,7 @@ Friend NotInheritable Class clsxLogo
             If lst.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lst.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using cmdCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdCommand.Parameters.AddRange(aspParams)
                 Using adpAdapter As New SqlDataAdapter(cmdCommand)

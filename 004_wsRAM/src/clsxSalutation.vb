@@ -2719,10 +2719,9 @@ Friend NotInheritable Class clsxSalutation
   ''' here.
   ''' </summary>
   Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-    ' Nothing is returned unchanged and an empty string passes the loop. Either way ORDER BY is
-    ' left with no column, and the server rejects the statement, which surfaces as the caller's
-    ' wrapped ApplicationException.
-    If strOrderBy Is Nothing Then Return strOrderBy
+    ' Nothing and blank text come back as a constant sort, so ORDER BY is never left with no
+    ' column.
+    If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
     For Each chrOrderBy As Char In strOrderBy
       ' Letters, digits, space, comma, square brackets, dot and underscore are accepted, so
       ' "[SalutationName] DESC, SalutationID" passes. A clause containing ';', '-', quotes or

@@ -8,12 +8,13 @@ Friend NotInheritable Class clsxStates
 
     '''<summary>Guards an ORDER BY clause against anything but column names, sort keywords and separators.</summary>
     '''<param name="strOrderBy">The ORDER BY clause.</param>
-    '''<returns>The unchanged ORDER BY clause.</returns>
+    '''<returns>The unchanged ORDER BY clause, or a constant sort when it is Nothing or blank.</returns>
     Private Shared Function ValidateOrderBy(strOrderBy As String) As String
         ' Only letters, digits, underscore, whitespace, square brackets, dots and commas pass. So
         ' "[StateName] DESC, StateID" is accepted, while text holding a semicolon, quote,
-        ' parenthesis or hyphen is rejected before any SQL is built. Nothing skips the check and
-        ' is handed back as is, and an empty string also matches the pattern.
+        ' parenthesis or hyphen is rejected before any SQL is built. Nothing and blank text come back
+        ' as a constant sort, so ORDER BY is never left bare.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\]\.,]*$") Then
             ' This is thrown inside the callers' Try blocks, so callers receive it as the
             ' InnerException of their own wrapping ApplicationException.

@@ -818,8 +818,7 @@ Friend NotInheritable Class clsxStatus
 
 
     ''' <summary>
-    ''' Returns every status, sorted by the caller's ORDER BY text, which must be non-empty and pass
-    ''' CheckOrderBy.
+    ''' Returns every status, sorted by the caller's ORDER BY text, which must pass CheckOrderBy.
     ''' </summary>
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
 
@@ -4483,9 +4482,9 @@ Friend NotInheritable Class clsxStatus
     ''' </summary>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
 
-        ' A null or empty sort is returned unchanged. The Sort methods then send "ORDER BY " with
-        ' nothing after it, which SQL Server rejects. The resulting SqlException comes back
-        ' wrapped by the calling method's catch.
+        ' A null or empty sort comes back as a constant sort, so the Sort methods never send
+        ' "ORDER BY " with nothing after it.
+        If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
         If Not String.IsNullOrEmpty(strOrderBy) Then
             For Each chChar As Char In strOrderBy
                 If Not (Char.IsLetterOrDigit(chChar) OrElse " _,.[]".IndexOf(chChar) >= 0) Then
