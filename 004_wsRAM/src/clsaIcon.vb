@@ -6046,13 +6046,13 @@ Friend NotInheritable Class clsaIcon
     ''' <exception cref="System.ApplicationException">Thrown when the sort order holds other characters.</exception>
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
 
-        ' Only these characters pass: word characters (letters, digits and underscore, where \w in
-        ' .NET also covers non-ASCII letters), whitespace, square brackets, commas and periods.
+        ' Only a comma-separated list of column names passes, each plain or [bracketed], optionally
+        ' dotted and followed by an optional ASC or DESC.
         ' "[IconForm] DESC, IconItem" passes, while "LEN(IconText)" fails on its parentheses. A
         ' Nothing or blank sort order is returned as a constant sort, so the caller's statement does
         ' not end in a bare "ORDER BY" and its rows come back in no particular order.
         If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
             ' Every caller calls this inside its own Try, so this exception never reaches the
             ' caller as it is. The caller's Catch wraps it in a second ApplicationException whose
             ' message starts with the calling method's name, and this one becomes the

@@ -101,10 +101,11 @@ Partial Friend NotInheritable Class clsaMaintenance
       If aliParameterList.Count > 0 Then strSQL &= " WHERE " & Join(aliParameterList.ToArray, " AND ")
 
       'Check that the ORDER BY clause holds only column names and sort keywords.
-      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then
-        ' The pattern admits only letters, digits, underscore, square brackets, whitespace, commas
-        ' and dots. "[MaintenanceNextDate] DESC, AssetID" passes, but quotes, semicolons, hyphens
-        ' and parentheses are rejected. An empty string passes, and Nothing skips the check;
+      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
+        ' The pattern admits only a comma-separated list of column names, each plain or [bracketed],
+        ' optionally dotted, with an optional ASC or DESC. "[MaintenanceNextDate] DESC, AssetID"
+        ' passes, but quotes, semicolons, hyphens, parentheses and further words are rejected. An
+        ' empty string passes, and Nothing skips the check;
         ' either one leaves out the ORDER BY, so the rows come back in no particular order.
         Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
       End If
@@ -240,7 +241,7 @@ Partial Friend NotInheritable Class clsaMaintenance
       If aliParameterList.Count > 0 Then strSQL &= " WHERE " & Join(aliParameterList.ToArray, " AND ")
 
       'Check that the ORDER BY clause holds only column names and sort keywords.
-      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then
+      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
         Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
       End If
 
@@ -330,7 +331,7 @@ Partial Friend NotInheritable Class clsaMaintenance
     ' string leaves out the ORDER BY.
     Try
       'Check that the ORDER BY clause holds only column names and sort keywords.
-      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then
+      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
         Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
       End If
 
@@ -424,7 +425,7 @@ Partial Friend NotInheritable Class clsaMaintenance
 
     Try
       'Check that the ORDER BY clause holds only column names and sort keywords.
-      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then
+      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
         Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
       End If
 
@@ -547,7 +548,7 @@ Partial Friend NotInheritable Class clsaMaintenance
       If aliParameterList.Count > 0 Then strSQL &= " WHERE " & Join(aliParameterList.ToArray, " AND ")
 
       'Check that the ORDER BY clause holds only column names and sort keywords.
-      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then
+      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
         Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
       End If
 
@@ -681,7 +682,7 @@ Partial Friend NotInheritable Class clsaMaintenance
       If aliParameterList.Count > 0 Then strSQL &= " WHERE " & Join(aliParameterList.ToArray, " AND ")
 
       'Check that the ORDER BY clause holds only column names and sort keywords.
-      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then
+      If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
         Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
       End If
 

@@ -593,13 +593,13 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
     Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
         ' strOrderBy goes into the SQL text as given, because SQL Server cannot take ORDER BY
         ' column names as parameters. The pattern check is the only limit on that text: it allows
-        ' word characters, whitespace, square brackets, commas and dots. For example,
+        ' a comma-separated list of column names, each with an optional ASC or DESC. For example,
         ' "[MaintenanceAdditionalFleetNo] DESC, [MaintenanceAdditionalYear]" passes, but any
         ' quote, semicolon, hyphen or parenthesis is rejected.
         Try
 
             ' Ensure the sort clause holds only column names and directions
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 ' This throw is inside the Try, so the caller gets it wrapped by the catch below,
                 ' with this message as the inner exception. An empty string matches the pattern
                 ' and Nothing skips the test. Either way the ORDER BY is left out.
@@ -833,7 +833,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
             End If
 
             ' Ensure the sort clause holds only column names and directions
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 ' This is the same pattern rule as the unfiltered GetDataTableSort. It runs after
                 ' the WHERE clause is built but before anything is sent, so a rejected clause
                 ' never reaches the database. An empty string or Nothing leaves out the ORDER BY.

@@ -128,7 +128,7 @@ Partial Friend NotInheritable Class clsaMaintenanceAdditional
             If strWhereConditions.Count > 0 Then strSQL &= " WHERE " & Join(strWhereConditions.ToArray, " AND ")
 
             ' Only column names, brackets, commas and sort directions are allowed in the ORDER BY clause
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 

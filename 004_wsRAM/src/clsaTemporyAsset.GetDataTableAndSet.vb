@@ -823,13 +823,14 @@ Partial Friend NotInheritable Class clsaTemporyAsset
     'Allows only column names, brackets, commas, dots and sort words in an ORDER BY list.
     Private Shared Function ValidateOrderBy(ByVal strOrderBy As String) As String
 
-        ' The pattern allows letters, digits, underscore, whitespace, square brackets, commas and
-        ' dots. "[TemporyAssetCode] DESC, TemporyAssetPO" passes, while quotes, semicolons,
-        ' parentheses and dashes are rejected. In .NET, \w also matches non-Latin letters and
-        ' digits. Nothing and blank text come back as a constant sort, so "ORDER BY" is not left
+        ' The pattern allows a comma-separated list of column names, each plain or [bracketed],
+        ' optionally dotted, with an optional ASC or DESC. "[TemporyAssetCode] DESC, TemporyAssetPO"
+        ' passes, while quotes, semicolons, parentheses, dashes and further words are rejected. In
+        ' .NET, \w also matches non-Latin letters and digits. Nothing and blank text come back as a
+        ' constant sort, so "ORDER BY" is not left
         ' without a list and the rows come back in no particular order.
         If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
             Throw New ApplicationException("Invalid ORDER BY list: " & strOrderBy)
         End If
 

@@ -1071,6 +1071,9 @@ Partial Friend NotInheritable Class clsaTemporyAsset
                     Throw New ApplicationException("Invalid sort order: " & strOrderBy)
                 End If
             Next
+            ' Beyond the characters, each comma-separated item must be one name, optionally dotted,
+            ' and an optional ASC or DESC, so no further words can follow a column.
+            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
         End If
         ' The text is returned exactly as given. It is neither trimmed nor bracketed, and column
         ' names in it are not checked against the table.

@@ -163,10 +163,10 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         Dim dtData As DataTable
 
         Try
-            ' The pattern admits only word characters (letters, digits, underscore), whitespace,
-            ' square brackets, commas and periods, e.g. "[TransactionInfoNumber] DESC,
+            ' The pattern admits only a comma-separated list of column names, each with an optional
+            ' ASC or DESC, e.g. "[TransactionInfoNumber] DESC,
             ' [CustomerID]". A null or empty expression passes this check and leaves out the ORDER BY.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 ' This ArgumentException is caught by the Catch below and rethrown as an
                 ' ApplicationException. Callers must look at InnerException to tell a bad sort
                 ' expression from a database error.
@@ -277,7 +277,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
 
             ' The sort check runs after the WHERE clause is built, so a bad parameter name is
             ' reported before a bad sort expression.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strQuery = strQuery & " ORDER BY " & strOrderBy
@@ -390,7 +390,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                 strQuery = strQuery & " WHERE " & Join(alParams.ToArray, " AND ")
             End If
 
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strQuery = strQuery & " ORDER BY " & strOrderBy
@@ -448,7 +448,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         Dim dtData As DataTable
 
         Try
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
@@ -506,7 +506,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
         Dim dsData As DataSet
 
         Try
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
 
@@ -608,7 +608,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                 strQuery = strQuery & " WHERE " & Join(alParams.ToArray, " AND ")
             End If
 
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
             End If
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strQuery = strQuery & " ORDER BY " & strOrderBy

@@ -89,14 +89,14 @@ Partial Friend NotInheritable Class clseaAsset
             End If
 
             'Only column names, brackets, commas and sort directions are allowed in the sort order
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then
                 ' An empty sort order also fails the pattern and ends up here, while a sort order
                 ' of Nothing makes IsMatch throw instead. Either way the general Catch below wraps
                 ' the error in a second ApplicationException.
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
             ' ORDER BY cannot take a parameter, so the checked text is concatenated as is. The
-            ' pattern accepts letters, digits, underscore, brackets, whitespace, commas and dots,
+            ' pattern accepts a comma-separated list of column names, each with an optional ASC or DESC,
             ' for example "[AssetNo] DESC, AssetID", and rejects quotes, semicolons, hyphens and
             ' parentheses. A column name that passes the pattern but is not in eaAsset fails only
             ' at the server.
@@ -217,7 +217,7 @@ Partial Friend NotInheritable Class clseaAsset
             Dim strSQL As String
 
             'Only column names, brackets, commas and sort directions are allowed in the sort order
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
 
@@ -944,7 +944,7 @@ Partial Friend NotInheritable Class clseaAsset
             Dim strSQL As String
 
             'Only column names, brackets, commas and sort directions are allowed in the sort order
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
 

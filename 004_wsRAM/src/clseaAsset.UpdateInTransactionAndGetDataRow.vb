@@ -408,14 +408,14 @@ Partial Friend NotInheritable Class clseaAsset
         Return dtTemp
     End Function
     ''' <summary>
-    ''' strOrderBy is appended to the SQL text as given, so it must be a complete ORDER BY list such
-    ''' as "[AssetNo] DESC, [AssetID]". Column names are not checked here; an unknown name fails on
-    ''' the server.
+    ''' strOrderBy is appended to the SQL text as given, so it must be an ORDER BY list of column
+    ''' names, each optionally followed by ASC or DESC, such as "[AssetNo] DESC, [AssetID]". Column
+    ''' names are not checked here; an unknown name fails on the server.
     ''' </summary>
     Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As DataTable
         Dim dtTemp As DataTable
         Try
-            If InStr(strOrderBy, ";") > 0 OrElse InStr(strOrderBy, "'") > 0 OrElse InStr(strOrderBy, "--") > 0 OrElse InStr(strOrderBy, "/*") > 0 Then
+            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 ' This is thrown inside the Try, so the caller receives it wrapped as
                 ' "clseaAsset.GetDataTable: Error retrieving data from table "eaAsset": Invalid
                 ' sort expression.", with this exception as InnerException.

@@ -16,10 +16,10 @@ Partial Friend NotInheritable Class clseaAssetType
                                             ByVal stTransaction As SqlClient.SqlTransaction, _
                                             ByVal lngAssetTypeID As Long) As DataTable
         Try
-            ' The sort text is joined straight into the SQL, so it may hold only word characters,
-            ' whitespace, square brackets, commas and dots, e.g. "[AssetTypeName] DESC,
+            ' The sort text is joined straight into the SQL, so it may hold only a comma-separated list
+            ' of column names, each with an optional ASC or DESC, e.g. "[AssetTypeName] DESC,
             ' [AssetTypeID]". Anything else throws before a query is sent.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             Dim strSQL As String = "SELECT [AssetTypeID], [AssetTypeName], [AssetTypeDescription], [AssetTypeModel], [AssetTypeLength], [AssetTypeWidth], [AssetTypeHeight], [AssetTypeWeight], [AssetTypeCheckoutLength], [AssetCategoryID], [AssetManufacturerID], [CompanyID], [AssetTypeIsActive] FROM [eaAssetType] WHERE [AssetTypeID] = @AssetTypeID" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using sqlcmdGetTable As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 ' AddWithValue with a Long sends the ID as bigint.
@@ -67,7 +67,7 @@ Partial Friend NotInheritable Class clseaAssetType
                                           ByVal scConnection As SqlClient.SqlConnection, _
                                           ByVal stTransaction As SqlClient.SqlTransaction) As DataSet
         Try
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             Dim strSQL As String = "SELECT [AssetTypeID], [AssetTypeName], [AssetTypeDescription], [AssetTypeModel], [AssetTypeLength], [AssetTypeWidth], [AssetTypeHeight], [AssetTypeWeight], [AssetTypeCheckoutLength], [AssetCategoryID], [AssetManufacturerID], [CompanyID], [AssetTypeIsActive] FROM [eaAssetType]" & If(String.IsNullOrWhiteSpace(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using sqlcmdGetSet As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 Using sqldaGetSet As New SqlClient.SqlDataAdapter(sqlcmdGetSet)
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class clseaAssetType
             End If
             ' The sort text is checked before any command is built, so a rejected order never
             ' reaches the server.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using sqlcmdGetSet As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 sqlcmdGetSet.Parameters.AddRange(aspParams)
@@ -217,7 +217,7 @@ Partial Friend NotInheritable Class clseaAssetType
             If asWhere.Count > 0 Then
                 strSQL &= " WHERE " & Join(asWhere.ToArray(), " AND ")
             End If
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using sqlcmdGetSet As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 sqlcmdGetSet.Parameters.AddRange(aspParams)

@@ -17,11 +17,11 @@ Partial Friend NotInheritable Class clseaAssetType
     'Returns a Dataset containing the current row based on PK(s) passed in and order by Values passed in
     Try
       ' The sort text is joined into the SQL instead of being passed as a parameter, so it may
-      ' hold only letters, digits, underscores, square brackets, dots, whitespace and commas.
+      ' hold only a comma-separated list of column names, each with an optional ASC or DESC.
       ' "[AssetTypeName] DESC, [AssetTypeID]" passes. Text with a quote, semicolon, parenthesis or
       ' hyphen raises ArgumentException, which the general catch below wraps in an
       ' ApplicationException.
-      If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+      If Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
 
       Dim strSQL As String = "SELECT " & _
                              "[AssetTypeID], " & _
@@ -480,7 +480,7 @@ Partial Friend NotInheritable Class clseaAssetType
     'Returns a DataTable based on the query's criteria
 
     Try
-      If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+      If Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
 
       Dim strSQL As String = "SELECT " & _
                              "[AssetTypeID], " & _
@@ -600,7 +600,7 @@ Partial Friend NotInheritable Class clseaAssetType
 
       ' The sort text is checked after the WHERE text is built but still before any query runs.
       ' ORDER BY must follow WHERE, so it is appended last.
-      If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+      If Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
       If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
 
@@ -722,7 +722,7 @@ Partial Friend NotInheritable Class clseaAssetType
 
       ' Same character check as the other sort methods, applied after the WHERE text so that ORDER
       ' BY comes last.
-      If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+      If Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
       If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)

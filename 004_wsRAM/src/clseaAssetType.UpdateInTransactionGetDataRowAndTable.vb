@@ -649,11 +649,12 @@ Partial Friend NotInheritable Class clseaAssetType
 
   ' Allows only column names, brackets, dots, commas and whitespace in an ORDER BY clause
   Private Shared Function CheckedOrderBy(strOrderBy As String) As String
-    ' \w also matches keywords such as ASC and DESC, so "AssetTypeName DESC, [AssetTypeID]"
-    ' passes. Quotes, semicolons, hyphens and parentheses fail. Nothing and blank text come back
+    ' Only a comma-separated list of column names, each with an optional ASC or DESC, passes, so
+    ' "AssetTypeName DESC, [AssetTypeID]" does. Quotes, semicolons, hyphens, parentheses and
+    ' further words fail. Nothing and blank text come back
     ' as a constant sort, so ORDER BY always has an expression.
     If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
-    If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+    If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
     Return strOrderBy
   End Function
 

@@ -461,14 +461,14 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     '-------------------------------------------------------------------------------
     Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataTable
         ' strOrderBy is pasted into the SQL text rather than passed as a parameter, so it is
-        ' checked first. Only letters, digits, underscore, square brackets, dots, commas and
-        ' whitespace pass. "ContactID DESC, [CheckOutFrequencyDateTime]" is accepted. Anything
+        ' checked first. Only a comma-separated list of column names, each with an optional ASC or
+        ' DESC, passes. "ContactID DESC, [CheckOutFrequencyDateTime]" is accepted. Anything
         ' containing a quote, semicolon, dash or parenthesis is refused, and so is an empty
         ' string. Column names themselves are not checked, so an unknown column passes the pattern
         ' and fails at the server.
         Try
             'only allow a plain field list in the sort expression
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
 
             'compose the SELECT command
             Dim strSQL As String = "SELECT " & _
@@ -576,7 +576,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         ' reaches the server.
         Try
             'only allow a plain field list in the sort expression
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
 
             Dim astrCriteria As New List(Of String)
 
@@ -706,7 +706,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         ' GetDataTableSort.
         Try
             'only allow a plain field list in the sort expression
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
 
             Dim astrCriteria As New List(Of String)
 
@@ -821,7 +821,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         ' WHERE before ORDER BY.
         Try
             'only allow a plain field list in the sort expression
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
 
             'compose the SELECT command
             Dim strSQL As String = "SELECT " & _
@@ -912,7 +912,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
         ' in GetDataTableSort.
         Try
             'only allow a plain field list in the sort expression
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
 
             'compose the SELECT command
             Dim strSQL As String = "SELECT " & _

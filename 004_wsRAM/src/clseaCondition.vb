@@ -558,13 +558,13 @@ Friend NotInheritable Class clseaCondition
     ''' </summary>
     Private Shared Function ValidateOrderBy(strOrderBy As String) As String
 
-        ' Only word characters, whitespace, square brackets, commas and dots are accepted.
+        ' Only a comma-separated list of column names, each with an optional ASC or DESC, is accepted.
         ' "[ConditionDescription] DESC, ConditionID" passes. Any text with a quote, semicolon,
         ' parenthesis or hyphen is rejected, which keeps those characters out of the ORDER BY text
         ' that is concatenated into the statement. Null or empty skips the check and comes back as
         ' a constant sort, so ORDER BY always has an expression.
         If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
-        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]+$") Then
+        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then
 
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 

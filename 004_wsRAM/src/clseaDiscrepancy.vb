@@ -3363,17 +3363,18 @@ Friend NotInheritable Class clseaDiscrepancy
 #Region "Sort Expression Check"
     ''' <summary>
     ''' Used by every Sort variant before strOrderBy is pasted into the SQL text. ORDER BY cannot be
-    ''' sent as a parameter, so this character check is the only gate on that text.
+    ''' sent as a parameter, so this pattern check is the only gate on that text.
     ''' </summary>
     Private Shared Function ValidatedOrderBy(ByVal strOrderBy As String) As String
         ' A null or empty sort expression comes back as a constant sort, without the pattern check,
         ' so ORDER BY always has an expression.
         If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
 
-        ' The pattern allows only word characters, whitespace, square brackets, dots and commas.
+        ' The pattern allows only a comma-separated list of column names, each with an optional ASC
+        ' or DESC.
         ' "LocationID DESC, [DiscrepancyAssetNo]" passes. "LocationID-1" or anything with a quote,
         ' semicolon or parenthesis throws before any SQL runs.
-        If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\]\.,]+$") Then
+        If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then
             Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
         End If
 

@@ -3593,11 +3593,12 @@ Friend NotInheritable Class clseaJob
     ''' <param name="strOrderBy"></param> 
     ''' <remarks></remarks>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' The pattern allows only word characters, whitespace, square brackets, commas and dots.
+        ' The pattern allows only a comma-separated list of column names, each with an optional ASC
+        ' or DESC.
         ' "[JobDate] DESC, JobCode" passes, but any quote, semicolon, dash or parenthesis is
         ' refused. Column names are not checked against the table, so an unknown name gets through
         ' here and is rejected by SQL Server when the query runs.
-        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
             Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
         End If
         ' Nothing or an empty string passes the check and comes back as a constant sort

@@ -7,7 +7,7 @@ Imports System.Text.RegularExpressions
 Friend NotInheritable Class clseaLocation
 
     ''' <summary>
-    ''' Allows only letters, digits, underscore, square brackets, dots, commas and whitespace.
+    ''' Allows only a comma-separated list of column names, each with an optional ASC or DESC.
     ''' "[LocationName] DESC, SiteID" passes, but any quote, semicolon, parenthesis or dash raises
     ''' ApplicationException before the text reaches the SQL. Nothing and blank text come back as a
     ''' constant sort, so ORDER BY always has an expression.
@@ -15,7 +15,7 @@ Friend NotInheritable Class clseaLocation
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
         ' only column names, brackets, commas and sort directions are allowed
         If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
         ' The text is returned as given, so any column names in it must be the table's real names.

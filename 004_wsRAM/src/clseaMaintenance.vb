@@ -16,7 +16,7 @@ Friend NotInheritable Class clseaMaintenance
         ' Nothing and blank text come back as a constant sort, so the statement does not end in a
         ' bare "ORDER BY " and the rows come back in no particular order.
         If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
-        If strOrderBy IsNot Nothing AndAlso (strOrderBy.Contains(";") OrElse strOrderBy.Contains("--") OrElse strOrderBy.Contains("/*") OrElse strOrderBy.Contains("'")) Then
+        If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
             Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
         ' The text is not trimmed, quoted or bracketed here, so column names must already be

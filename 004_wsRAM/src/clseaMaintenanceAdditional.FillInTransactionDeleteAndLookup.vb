@@ -101,7 +101,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
 			End If
 
 			' Only column names, brackets, commas and sort directions are allowed in the ORDER BY clause
-			If Not Regex.IsMatch(If(strOrderBy, String.Empty), "^[\w\s\[\],\.]+$") Then
+			If Not Regex.IsMatch(If(strOrderBy, String.Empty), "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then
 				' Nothing or an empty string also fails the pattern. For example,
 				' "[AdditionalDateTime] DESC, [AssetID]" passes, while a semicolon, quote or
 				' hyphen is rejected.
@@ -219,7 +219,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
 			End If
 
 			' Only column names, brackets, commas and sort directions are allowed in the ORDER BY clause
-			If Not Regex.IsMatch(If(strOrderBy, String.Empty), "^[\w\s\[\],\.]+$") Then
+			If Not Regex.IsMatch(If(strOrderBy, String.Empty), "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
 			strSQL = strSQL & " ORDER BY " & strOrderBy

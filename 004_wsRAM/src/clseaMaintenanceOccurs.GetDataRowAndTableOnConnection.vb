@@ -504,12 +504,12 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
 
 	''' <summary>Allows only column names, brackets, commas, periods and sort keywords in an 'order by' string</summary>
 	Private Shared Function CheckOrderBy(strOrderBy As String) As String
-		' The pattern accepts letters, digits, underscores, whitespace, square brackets, commas
-		' and periods. So "[MaintenanceOccursDescription] DESC, MaintenanceOccursID" passes, but
+		' The pattern accepts a comma-separated list of column names, each with an optional ASC or
+		' DESC. So "[MaintenanceOccursDescription] DESC, MaintenanceOccursID" passes, but
 		' anything with quotes, semicolons, dashes or parentheses is rejected. Nothing and blank
 		' text come back as a constant sort, so "ORDER BY" is never left bare.
 		If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
-		If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+		If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
 			' This is thrown inside the callers' Try blocks, so it reaches the caller wrapped
 			' again in their ApplicationException.
 			Throw New ApplicationException("Invalid sort expression: " & strOrderBy)

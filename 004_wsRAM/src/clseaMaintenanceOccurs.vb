@@ -507,7 +507,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
     Dim strSQL As String
     Try
       'Only column names, brackets, commas and sort directions are allowed in the sort list
-      If Not Regex.IsMatch(If(strOrderBy, String.Empty), "^[\w\[\]\s.,]*$") Then
+      If Not Regex.IsMatch(If(strOrderBy, String.Empty), "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
         ' An empty or Nothing sort list passes the check and leaves out the ORDER BY.
         Throw New ApplicationException("Invalid sort list: " & strOrderBy)
       End If
@@ -638,7 +638,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
       End If
 
       'Only column names, brackets, commas and sort directions are allowed in the sort list
-      If Not Regex.IsMatch(If(strOrderBy, String.Empty), "^[\w\[\]\s.,]*$") Then
+      If Not Regex.IsMatch(If(strOrderBy, String.Empty), "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
         Throw New ApplicationException("Invalid sort list: " & strOrderBy)
       End If
 
@@ -780,7 +780,7 @@ Partial Friend NotInheritable Class clseaMaintenanceOccurs
       End If
 
       'Only column names, brackets, commas and sort directions are allowed in the sort list
-      If Not Regex.IsMatch(If(strOrderBy, String.Empty), "^[\w\[\]\s.,]*$") Then
+      If Not Regex.IsMatch(If(strOrderBy, String.Empty), "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
         Throw New ApplicationException("Invalid sort list: " & strOrderBy)
       End If
 

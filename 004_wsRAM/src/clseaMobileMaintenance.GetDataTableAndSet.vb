@@ -134,13 +134,13 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                 End If
             Next
             If aParams.Count > 0 Then strSQL &= " WHERE " & Join(aParams.ToArray(), " AND ")
-            ' The sort text goes into the SQL verbatim, so it may hold only letters, digits,
-            ' underscores, brackets, whitespace, commas and dots.
+            ' The sort text goes into the SQL verbatim, so it may hold only a comma-separated list of
+            ' column names, each with an optional ASC or DESC.
             ' "[MobileMaintenanceCompletionDate] DESC, MobileMaintenanceID" passes, while any text
             ' with a quote, semicolon, dash or parenthesis is refused. An empty string also passes
             ' and leaves out the ORDER BY. The ArgumentException thrown
             ' here is wrapped by the catch below like any other error.
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()
@@ -224,7 +224,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
         Try
             Dim strSQL As String
 
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
             strSQL = "SELECT [MobileMaintenanceID]" & _
                    ", [MobileMaintenanceAssetNo]" & _
                    ", [MobileMaintenanceNotes]" & _
@@ -330,7 +330,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
         Try
             Dim strSQL As String
 
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
             strSQL = "SELECT [MobileMaintenanceID]" & _
                    ", [MobileMaintenanceAssetNo]" & _
                    ", [MobileMaintenanceNotes]" & _
@@ -477,7 +477,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
             If aParams.Count > 0 Then strSQL &= " WHERE " & Join(aParams.ToArray(), " AND ")
             ' The sort text is checked only after the WHERE clause is built, but still before the
             ' connection opens, so a refused sort never reaches the database.
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()
@@ -610,7 +610,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
             Next
             If aParams.Count > 0 Then strSQL &= " WHERE " & Join(aParams.ToArray(), " AND ")
             ' An empty strOrderBy passes this check and leaves out the ORDER BY.
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()
@@ -692,7 +692,7 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
         Try
             Dim strSQL As String
 
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
             strSQL = "SELECT [MobileMaintenanceID]" & _
                    ", [MobileMaintenanceAssetNo]" & _
                    ", [MobileMaintenanceNotes]" & _

@@ -438,8 +438,8 @@ Partial Friend Class clseaMobileMaintenance
 	End Function
 
 	''' <summary>
-	''' strOrderBy is inserted as text into the SQL, so it is first limited to word characters,
-	''' square brackets, dots, commas and whitespace. "[MaintenanceNumber] DESC, ContactID" passes;
+	''' strOrderBy is inserted as text into the SQL, so it is first limited to a comma-separated
+	''' list of column names, each with an optional ASC or DESC. "[MaintenanceNumber] DESC, ContactID" passes;
 	''' quotes, semicolons, parentheses and hyphens are rejected.
 	''' </summary>
 	Friend Shared Overloads Function GetDataTableSort(strOrderBy As String) As DataTable
@@ -452,7 +452,7 @@ Partial Friend Class clseaMobileMaintenance
 			' ORDER BY. The exception thrown here is caught
 			' below and wrapped again, so the message reaches the caller with the GetDataTable
 			' prefix.
-			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\[\]\.,\s]*$") Then
+			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
 				Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 			End If
 
@@ -566,7 +566,7 @@ Partial Friend Class clseaMobileMaintenance
 
 			' Appending "" lets a Nothing sort expression reach the regex as an empty string. That
 			' string passes the test and leaves out the ORDER BY.
-			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\[\]\.,\s]*$") Then
+			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
 				Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 			End If
 

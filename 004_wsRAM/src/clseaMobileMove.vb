@@ -3930,13 +3930,13 @@ Friend NotInheritable Class clseaMobileMove
     ''' </summary>
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
         ' Sort text cannot be passed as a SQL parameter, so it is spliced into the statement once
-        ' it passes this check. Only letters, digits, underscore, square brackets, dots,
-        ' whitespace and commas are accepted. For example, "eaMobileMoveSiteCode DESC,
+        ' it passes this check. Only a comma-separated list of column names, each with an optional
+        ' ASC or DESC, is accepted. For example, "eaMobileMoveSiteCode DESC,
         ' [eaMobileMoveQuantity]" passes, while text with a quote, semicolon, hyphen or
         ' parenthesis is rejected. Nothing and the empty string are rejected as well, because the
-        ' pattern needs at least one character. Column names are not compared with the table here,
+        ' pattern needs at least one name. Column names are not compared with the table here,
         ' so an unknown name passes and then fails on the server.
-        If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[A-Za-z0-9_\[\]\.\s,]+$") Then
+        If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[A-Za-z0-9_\s]+\]|[A-Za-z0-9_]+)(\.(\[[A-Za-z0-9_\s]+\]|[A-Za-z0-9_]+))*(\s+(ASC|DESC))?(\s*,\s*(\[[A-Za-z0-9_\s]+\]|[A-Za-z0-9_]+)(\.(\[[A-Za-z0-9_\s]+\]|[A-Za-z0-9_]+))*(\s+(ASC|DESC))?)*\s*$") Then
             Throw New System.ApplicationException("Invalid sort expression: " & strOrderBy)
         End If
         ' Returned as given. The check only accepts or rejects; it never trims or rewrites the

@@ -2664,11 +2664,11 @@ Friend NotInheritable Class clsiTax
 
     ''' Rejects sort clauses holding anything but column names, brackets, commas and sort directions
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Allows only letters, digits, underscore, whitespace, square brackets, commas and dots.
+        ' Allows only a comma-separated list of column names, each with an optional ASC or DESC.
         ' "TaxAmount DESC, [TaxID]" passes, while "TaxAmount;" is rejected at the semicolon. An
         ' empty string or Nothing comes back as a constant sort.
         If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
-        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
         ' The clause comes back unchanged and callers paste it into the SQL text as it is.

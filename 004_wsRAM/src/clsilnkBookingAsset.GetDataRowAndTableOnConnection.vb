@@ -333,11 +333,12 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 		Try
 			Dim strSql As String
 
-			' The sort text may hold only word characters, brackets, dots, commas and whitespace.
+			' The sort text may hold only a comma-separated list of column names, each with an optional
+			' ASC or DESC.
 			' "[BookingID] DESC, [AssetID]" passes, while text with a quote, semicolon, hyphen or
 			' parenthesis throws. Nothing or an empty string also fails. The ArgumentException is
 			' wrapped in ApplicationException by the handler below.
-			If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
+			If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
 
 			'#	Standard SELECT
 
@@ -438,7 +439,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 
 			'#	Get the record(s)
 
-			If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
+			If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
 			' ORDER BY has to follow the WHERE clause, so it is appended only after the filters
 			' are joined. The sort text has already passed the same character check used by the
 			' other Sort methods. A bad sort text is caught before the command is created.
@@ -550,7 +551,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 
 			'#	Get the record(s)
 
-			If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
+			If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
 			' ORDER BY goes last because SQL Server requires it after WHERE.
 			strSql &= " ORDER BY " & strOrderBy
 
@@ -615,7 +616,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 
 			' This check runs before any SQL is built. A failure becomes an ArgumentException,
 			' which the handler wraps in ApplicationException.
-			If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
+			If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
 
 			'#	Standard SELECT
 
@@ -691,7 +692,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
 
 			' A failed check is wrapped in ApplicationException by the handler below, so callers
 			' see that type rather than ArgumentException.
-			If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
+			If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
 
 			'#	Standard SELECT
 

@@ -410,7 +410,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
     Try
       ' Nothing becomes "" and fails the one-or-more match, so a sort expression is required. Text
       ' of only spaces passes here but fails at the server instead.
-      If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\.\s,]+$") Then
+      If Not Regex.IsMatch(If(strOrderBy, ""), "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then
         Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
       End If
       strSQL = "SELECT [lnkBookingAssetID], [AssetInventoryID], [LocationID], [BookingID], [lnkBookingAssetIsActive], [lnkBookingAssetQty], [lnkBookingAssetEnteredBy], [lnkBookingAssetIsConsumable], [lnkBookingReturnQty], [lnkBookingIsCheckedOut], [lnkBookingCheckedOutQty], [InventoryID], [AssetID] FROM [ilnkBookingAsset] ORDER BY " & strOrderBy
@@ -494,7 +494,7 @@ Partial Friend NotInheritable Class clsilnkBookingAsset
         strSQL += " WHERE " & Join(colSQL.ToArray, " AND ")
       End If
       ' Uses the same pattern and null handling as the unfiltered GetDataTableSort.
-      If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\.\s,]+$") Then
+      If Not Regex.IsMatch(If(strOrderBy, ""), "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then
         Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
       End If
       strSQL += " ORDER BY " & strOrderBy

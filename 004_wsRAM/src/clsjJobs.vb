@@ -11,11 +11,12 @@ Friend NotInheritable Class clsjJobs
     ''' <param name="strOrderBy">The ORDER BY clause to check</param>
     ''' <remarks>Returns the clause unchanged</remarks>
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
-        ' The pattern allows only word characters, whitespace, square brackets, commas and dots.
+        ' The pattern allows only a comma-separated list of column names, each with an optional ASC
+        ' or DESC.
         ' "[JobDate] DESC, JobNumber" passes. Anything with ';', quotes, '-', '(' or '=' throws
         ' before any SQL is built. Nothing and blank text come back as a constant sort.
         If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
-        If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
         ' Callers concatenate this right after "ORDER BY ".

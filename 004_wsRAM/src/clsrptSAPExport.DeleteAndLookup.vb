@@ -37,8 +37,8 @@ Partial Friend NotInheritable Class clsrptSAPExport
 
             If lstrFilterFields.Count > 0 Then ssqlCommand &= " WHERE " & String.Join(" AND ", lstrFilterFields.ToArray)
             ' strOrderBy is placed into the SQL text as written, not as a parameter. That is why
-            ' statement separators and comment markers are rejected here before it is appended.
-            If strOrderBy IsNot Nothing AndAlso (strOrderBy.Contains(";") OrElse strOrderBy.Contains("--") OrElse strOrderBy.Contains("/*")) Then
+            ' anything but column names, each optionally followed by ASC or DESC, is rejected here.
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             If Not String.IsNullOrEmpty(strOrderBy) Then ssqlCommand &= " ORDER BY " & strOrderBy

@@ -136,11 +136,11 @@ Partial Friend NotInheritable Class clsrptSAPExport
                 strSelect &= " WHERE " & Join(alstrWhereClause.ToArray, " AND ")
             End If
 
-            ' The ORDER BY text is concatenated, not parameterised. So only letters, digits,
-            ' underscores, whitespace, square brackets, commas and dots are accepted.
+            ' The ORDER BY text is concatenated, not parameterised. So only a comma-separated list of
+            ' column names, each with an optional ASC or DESC, is accepted.
             ' "[SAPExportCode] DESC, [SAPExportID]" passes, while any text containing ';', quotes
             ' or parentheses is rejected. A value of Nothing skips this check.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
@@ -212,7 +212,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
 
             ' The ORDER BY text is checked before the statement is built. The same character rule
             ' as in the other Sort methods applies.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
@@ -593,7 +593,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
 
             ' The ORDER BY text goes into the SQL as written. This check limits it to identifiers,
             ' brackets, commas, dots and whitespace.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
@@ -685,7 +685,7 @@ Partial Friend NotInheritable Class clsrptSAPExport
                 strSelect &= " WHERE " & Join(alstrWhereClause.ToArray, " AND ")
             End If
 
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 

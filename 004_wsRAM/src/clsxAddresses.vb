@@ -3917,12 +3917,12 @@ Friend NotInheritable Class clsxAddresses
 
 	' Accepts only column names, brackets, dots, commas and spaces (e.g. "[AddressLine1] DESC, SuburbID")
 	Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-		' The pattern accepts only word characters (letters of any script, digits, underscore),
-		' square brackets, dots, whitespace and commas. A quote, semicolon, parenthesis, dash or
-		' slash makes it throw. ASC and DESC pass as ordinary words. A value that is Nothing or
+		' The pattern accepts only a comma-separated list of column names, each plain or [bracketed]
+		' and optionally dotted, with an optional ASC or DESC. A quote, semicolon, parenthesis, dash,
+		' slash or further word makes it throw. A value that is Nothing or
 		' empty skips the check and comes back as a constant sort, so ORDER BY is not left bare.
 		If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
-		If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]+$") Then
+		If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then
 			Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
 		End If
 		' The text is returned unchanged, not bracketed or rewritten. Callers place it straight

@@ -6281,7 +6281,7 @@ Friend NotInheritable Class clsxCompanyTypes
     End Function
 
     ''' <summary>
-    ''' Checks characters only: word characters, whitespace, square brackets, commas and dots. For
+    ''' Accepts only a comma-separated list of column names, each with an optional ASC or DESC. For
     ''' example, "[CompanyTypeName] DESC, CompanyTypeID" passes, while any text containing ';',
     ''' quotes, parentheses or '-' throws. Column names are not checked against the table, so an
     ''' unknown name fails at the server.
@@ -6291,7 +6291,7 @@ Friend NotInheritable Class clsxCompanyTypes
         ' Nothing and blank text come back as a constant sort, so ORDER BY always has a term.
         If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
         If strOrderBy IsNot Nothing AndAlso _
-                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
             ' Thrown inside the caller's Try, so callers receive it wrapped in their own
             ' ApplicationException.
             Throw New ApplicationException("Invalid sort expression: " & strOrderBy)

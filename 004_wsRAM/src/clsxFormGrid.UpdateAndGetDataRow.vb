@@ -680,11 +680,11 @@ Partial Friend NotInheritable Class clsxFormGrid
 		Try
 			Dim strSQL As String
 
-			' Allows only word characters, square brackets, whitespace, commas and dots. For
+			' Allows only a comma-separated list of column names, each with an optional ASC or DESC. For
 			' example, "[FormGridColumOrder] DESC, FormName" passes, while quotes, semicolons,
 			' dashes and parentheses are refused. Nothing skips this check, and an empty string
 			' passes it. Either way the ORDER BY is left out.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
 				Throw New ApplicationException("Invalid sort expression.")
 			End If
 

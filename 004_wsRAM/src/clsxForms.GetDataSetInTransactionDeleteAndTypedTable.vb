@@ -6,15 +6,15 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class clsxForms
 
     ''' <summary>
-    ''' Guards the one piece of SQL text that callers pass in raw. Only letters, digits,
-    ''' underscores, brackets, dots, spaces and commas are let through, so "FormsName,
+    ''' Guards the one piece of SQL text that callers pass in raw. Only a comma-separated list of
+    ''' column names, each with an optional ASC or DESC, is let through, so "FormsName,
     ''' [FormsObjectName] DESC" passes. Semicolons, quotes, dashes and parentheses are rejected,
     ''' which also rules out expressions and function calls. Nothing throws here, and blank text
     ''' comes back as a constant sort, so ORDER BY always has an expression.
     ''' </summary>
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
         If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length = 0 Then Return "(SELECT NULL)"
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
         Return strOrderBy

@@ -2731,6 +2731,9 @@ Friend NotInheritable Class clsxSalutation
         Throw New ApplicationException("Invalid character in sort order: " & strOrderBy)
       End If
     Next
+    ' Each comma-separated item must also be one name, optionally dotted, and an optional ASC or
+    ' DESC, so no further words can follow a column.
+    If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
     Return strOrderBy
   End Function
 

@@ -10,12 +10,12 @@ Friend NotInheritable Class clsxStates
     '''<param name="strOrderBy">The ORDER BY clause.</param>
     '''<returns>The unchanged ORDER BY clause, or a constant sort when it is Nothing or blank.</returns>
     Private Shared Function ValidateOrderBy(strOrderBy As String) As String
-        ' Only letters, digits, underscore, whitespace, square brackets, dots and commas pass. So
+        ' Only a comma-separated list of column names, each with an optional ASC or DESC, passes. So
         ' "[StateName] DESC, StateID" is accepted, while text holding a semicolon, quote,
         ' parenthesis or hyphen is rejected before any SQL is built. Nothing and blank text come back
         ' as a constant sort, so ORDER BY is never left bare.
         If String.IsNullOrWhiteSpace(strOrderBy) Then Return "(SELECT NULL)"
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\]\.,]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$") Then
             ' This is thrown inside the callers' Try blocks, so callers receive it as the
             ' InnerException of their own wrapping ApplicationException.
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
