@@ -57,7 +57,7 @@ Partial Friend NotInheritable Class clsxContacts
         Dim strType As String = ""
         Dim strSQL As String
         Try
-            Dim cnn As New SqlClient.SqlConnection(gConnectionString)
+            Using cnn As New SqlClient.SqlConnection(gConnectionString)
             cnn.Open()
             strSQL = "Select xCompanyTypes.CompanyTypeName " &
                      "FROM xContacts INNER JOIN xCompanies On xContacts.CompanyID = xCompanies.CompanyID " &
@@ -79,6 +79,7 @@ Partial Friend NotInheritable Class clsxContacts
             cmd.Dispose()
             cnn.Close()
             cnn.Dispose()
+            End Using
 
             If strType = "Internal" Then strType = "Employee"
 
@@ -454,7 +455,7 @@ Partial Friend NotInheritable Class clsxContacts
                 Dim reader As SqlDataReader = objCommand.ExecuteReader
 
                 While reader.Read
-                    If Not String.IsNullOrEmpty(reader("CompanyCode")) Then
+                    If Not IsDBNull(reader("CompanyCode")) AndAlso Not String.IsNullOrEmpty(reader("CompanyCode")) Then
                         strCode = reader("CompanyCode")
                     Else
                         ' Mid returns the whole name when it is shorter than four characters, so
