@@ -407,15 +407,17 @@ Partial Friend NotInheritable Class clsxForms
         Dim strSQL As String
         Dim blnFound As Boolean = False
         strSQL = "SELECT FormsName FROM xForms WHERE (FormsName = @FormsName)"
-        Dim cmd As New SqlCommand(strSQL, cnn)
-        cmd.Parameters.AddWithValue("@FormsName", strFormName).Value = strFormName
-        Dim dr As SqlDataReader = cmd.ExecuteReader()
-        ' Every matching row is read only to set the flag. A screen with many rows still just
-        ' returns True.
-        While dr.Read()
-            blnFound = True
-        End While
-        dr.Close()
+        Using cmd As New SqlCommand(strSQL, cnn)
+            cmd.Parameters.AddWithValue("@FormsName", strFormName).Value = strFormName
+            Using dr As SqlDataReader = cmd.ExecuteReader()
+                ' Every matching row is read only to set the flag. A screen with many rows still just
+                ' returns True.
+                While dr.Read()
+                    blnFound = True
+                End While
+                dr.Close()
+            End Using
+        End Using
         Return blnFound
     End Function
 
@@ -427,14 +429,16 @@ Partial Friend NotInheritable Class clsxForms
         Dim strSQL As String
         Dim blnFound As Boolean = False
         strSQL = "SELECT FormsName FROM xForms WHERE (FormsName = @FormsName) AND (FormsObjectName = @FormsObjectName)"
-        Dim cmd As New SqlCommand(strSQL, cnn)
-        cmd.Parameters.AddWithValue("@FormsName", strFormName).Value = strFormName
-        cmd.Parameters.AddWithValue("@FormsObjectName", strObjectName).Value = strObjectName
-        Dim dr As SqlDataReader = cmd.ExecuteReader()
-        While dr.Read()
-            blnFound = True
-        End While
-        dr.Close()
+        Using cmd As New SqlCommand(strSQL, cnn)
+            cmd.Parameters.AddWithValue("@FormsName", strFormName).Value = strFormName
+            cmd.Parameters.AddWithValue("@FormsObjectName", strObjectName).Value = strObjectName
+            Using dr As SqlDataReader = cmd.ExecuteReader()
+                While dr.Read()
+                    blnFound = True
+                End While
+                dr.Close()
+            End Using
+        End Using
         Return blnFound
     End Function
 
