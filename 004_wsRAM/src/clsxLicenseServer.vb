@@ -3169,7 +3169,7 @@ Friend NotInheritable Class clsxLicenseServer
                     ' For example, Active = 'True'.
                     lst.Add(sp.ParameterName.Substring(1) & " = '" & CStr(CBool(sp.Value)) & "'")
                 ElseIf TypeOf (sp.Value) Is DateTime Then
-                    lst.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
+                    lst.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = #{0}#", sp.Value))
                 ElseIf IsNumeric(sp.Value) Then
                     ' Numbers are formatted with the invariant culture so the decimal separator is
                     ' always a period. The value 1234.5 becomes Field = 1234.5 even on a thread
@@ -3213,7 +3213,7 @@ Friend NotInheritable Class clsxLicenseServer
         Dim newtable As DataTable
 
         Try
-            newtable = New DataTable
+            newtable = dtTable.Clone()
 
             For Each sp As SqlParameter In aspParams
                 If Not sp.ParameterName.StartsWith("@") Then
@@ -3225,7 +3225,7 @@ Friend NotInheritable Class clsxLicenseServer
                 ElseIf TypeOf (sp.Value) Is Boolean Then
                     lst.Add(sp.ParameterName.Substring(1) & " = '" & CStr(CBool(sp.Value)) & "'")
                 ElseIf TypeOf (sp.Value) Is DateTime Then
-                    lst.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
+                    lst.Add(String.Format(CultureInfo.InvariantCulture.DateTimeFormat, sp.ParameterName.Substring(1) & " = #{0}#", sp.Value))
                 ElseIf IsNumeric(sp.Value) Then
                     lst.Add(String.Format(CultureInfo.InvariantCulture.NumberFormat, sp.ParameterName.Substring(1) & " = {0}", sp.Value))
                 Else
