@@ -2997,7 +2997,7 @@ Friend NotInheritable Class clsxLicenses
 					astrFilters.Add(spParameter.ParameterName.Substring(1) & " = '" & CType(spParameter.Value, Boolean) & "'")
 				ElseIf TypeOf spParameter.Value Is Date Then
 					' Treat the parameter as a UTC date formatted date
-					astrFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParameter.ParameterName.Substring(1) & " = {0}", spParameter.Value))
+					astrFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParameter.ParameterName.Substring(1) & " = #{0}#", spParameter.Value))
 				ElseIf IsNumeric(spParameter.Value) Then
 					' Treat the parameter as a number (int, decimal, etc.)
 					astrFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParameter.ParameterName.Substring(1) & " = {0}", spParameter.Value))
@@ -3045,7 +3045,7 @@ Friend NotInheritable Class clsxLicenses
 		Try
 			' Created before any filtering, so that no match gives an empty table rather than
 			' Nothing.
-			dtNewTable = New DataTable
+			dtNewTable = dtTable.Clone()
 
 			For Each spParameter AS SqlParameter in aspParams
 				' The first character is cut off to form the column name, so without the '@' the
@@ -3063,7 +3063,7 @@ Friend NotInheritable Class clsxLicenses
 					astrFilters.Add(spParameter.ParameterName.Substring(1) & " = '" & CType(spParameter.Value, Boolean) & "'")
 				ElseIf TypeOf spParameter.Value Is Date Then
 					' Treat the parameter as a UTC date formatted date
-					astrFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParameter.ParameterName.Substring(1) & " = {0}", spParameter.Value))
+					astrFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat, spParameter.ParameterName.Substring(1) & " = #{0}#", spParameter.Value))
 				ElseIf IsNumeric(spParameter.Value) Then
 					' Treat the parameter as a number (int, decimal, etc.)
 					astrFilters.Add(String.Format(System.Globalization.CultureInfo.InvariantCulture.NumberFormat, spParameter.ParameterName.Substring(1) & " = {0}", spParameter.Value))
