@@ -182,6 +182,7 @@ Public Class frmAddressEdit
 		Dim AddressTypeEdit As New frmAddressTypeEdit
 
 		AddressTypeEdit.ShowDialog()
+		AddressTypeEdit.Dispose()
 
 		' Reloads after the modal editor closes, so changes made there show in the list.
 		PoplulateAddressTypes()
@@ -194,6 +195,7 @@ Public Class frmAddressEdit
 		Dim SuburbEdit As New frmSuburbEdit
 
 		SuburbEdit.ShowDialog()
+		SuburbEdit.Dispose()
 
 		PoplulateSuburbs()
 
@@ -205,6 +207,7 @@ Public Class frmAddressEdit
 		Dim PostcodeEdit As New frmPostcodeEdit
 
 		PostcodeEdit.ShowDialog()
+		PostcodeEdit.Dispose()
 
 		PoplulatePostcodes()
 
@@ -216,6 +219,7 @@ Public Class frmAddressEdit
 		Dim StateEdit As New frmStateEdit
 
 		StateEdit.ShowDialog()
+		StateEdit.Dispose()
 
 		PoplulateStates()
 
@@ -226,6 +230,7 @@ Public Class frmAddressEdit
 		Dim CountryEdit As New frmCountryEdit
 
 		CountryEdit.ShowDialog()
+		CountryEdit.Dispose()
 
 		PoplulateCountries()
 
@@ -239,14 +244,14 @@ Public Class frmAddressEdit
 		Dim drAddresses As System.Data.DataSet
 		Dim params(0) As System.Data.SqlClient.SqlParameter
 
-		params(0) = New System.Data.SqlClient.SqlParameter("@CountryID", intCompanyID)
+		params(0) = New System.Data.SqlClient.SqlParameter("@CompanyID", intCompanyID)
 
 		'Get ALL the address
 		drAddresses = clsxAddresses.GetDataSet(params)
 		For i As Integer = 0 To drAddresses.Tables(0).Rows.Count - 1
 			' Only the first address whose type column matches is taken, so later rows of the same
 			' type are never updated.
-			If intType = drAddresses.Tables(0).Rows(i)(8) Then ' is our type
+			If intType = drAddresses.Tables(0).Rows(i)(5) Then ' is our type
 				lngAddressID = drAddresses.Tables(0).Rows(i)(0)
 				Exit For
 			End If
@@ -259,10 +264,10 @@ Public Class frmAddressEdit
 	Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
 
 		Dim lngAddressID As Long = ValidateData(cmbAddressTypes.Value, gCompanyID)
+		If gAddressID <> 0 Then lngAddressID = gAddressID
 
 		' Zero means this company has no address of the chosen type yet, so a new row is created.
-		' Otherwise that type's existing row is overwritten, even if the form was opened for a
-		' different address.
+		' Otherwise the opened address, or else that type's existing row, is overwritten.
 		If lngAddressID > 0 Then ' Update Existing row
 			clsxAddresses.Update(lngAddressID, txtLine1.Text, txtLine2.Text, cmbSuburbs.Value, cmbStates.Value, cmbAddressTypes.Value, cmbPostcode.Value, cmbCountries.Value, gCompanyID)
 		Else ' Create a totally new row
