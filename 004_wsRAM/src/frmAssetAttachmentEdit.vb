@@ -90,7 +90,7 @@ Public Class frmAssetAttachmentEdit
         Try
             ' Types are bound first so that setting cmdType.Value can match a row.
             PopulateAttachmentType()
-            PopulateForm(ApplicationVariables.gAttachmentForeignID)
+            PopulateForm(ApplicationVariables.gAssetAttachmentID)
         Catch ex As Exception
             MessageBox.Show(ex.Message & "")
         End Try
