@@ -77,19 +77,20 @@ Partial Public Class frmAssetEdit
 #Region "CheckAssetNoExist()"
     ''' <summary>
     ''' Returns True when at least one eaAsset row matches. Any exception, including a failed query,
-    ''' returns the default False.
+    ''' is passed on to the caller.
     ''' </summary>
     Private Function CheckAssetExist(ByVal strAssetNo As String) As Boolean
         Try
-            ' Single quotes are doubled so the value stays inside the N'' literal. Because LIKE is
-            ' used, % and _ in strAssetNo match as wildcards.
-            Dim dsCheck As DataSet = clsGeneralMethods.returnSQLDataset("SELECT AssetNo FROM eaAsset WHERE (AssetNo LIKE N'" & Replace(strAssetNo, "'", "''") & "')", "table1")
+            ' Single quotes are doubled so the value stays inside the N'' literal. The value is
+            ' compared exactly, so % and _ in strAssetNo are ordinary characters.
+            Dim dsCheck As DataSet = clsGeneralMethods.returnSQLDataset("SELECT AssetNo FROM eaAsset WHERE (AssetNo = N'" & Replace(strAssetNo, "'", "''") & "')", "table1")
             If dsCheck.Tables(0).Rows.Count > 0 Then
                 Return True
             Else
                 Return False
             End If
         Catch ex As Exception
+            Throw
         End Try
     End Function
 #End Region
