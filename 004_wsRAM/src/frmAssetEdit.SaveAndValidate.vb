@@ -196,7 +196,9 @@ Partial Public Class frmAssetEdit
                         tada.Fill(ds, ApplicationVariables.gOccursID) ' for edit
                         ApplicationVariables.gMaintenanceID = ds.eaMaintenance(0).MaintenanceID
 
-                        clsDatabaseFunctions.MaintenanceInsert(ApplicationVariables.gOccursID, "", 0, Now(), Now(), Now(), "", True)
+                        If ApplicationVariables.gMaintenanceID = 0 Then
+                            clsDatabaseFunctions.MaintenanceInsert(ApplicationVariables.gOccursID, "", 0, Now(), Now(), Now(), "", True)
+                        End If
 
                     End If
 
@@ -246,8 +248,9 @@ Partial Public Class frmAssetEdit
                     '2021May19 Need to re-check over due status and determine if a new 
                     '      maintenance item has to be created, if the current one was changed
                     '      to not active.
-                    Dim y As New frmMainParent()
-                    y.CheckOverdueMaintenance()
+                    Using y As New frmMainParent()
+                        y.CheckOverdueMaintenance()
+                    End Using
 
                 End If
 
