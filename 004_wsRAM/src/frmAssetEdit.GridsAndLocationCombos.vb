@@ -365,7 +365,6 @@ Partial Public Class frmAssetEdit
         Try
             If TypeOf cmbZone.Value Is Long Then
                 ApplicationVariables.gZoneID = CLng(cmbZone.Value)
-                PopulateSite()
 
                 ' A new zone clears the site and enables it. Location stays disabled until a site
                 ' is picked.
@@ -376,6 +375,8 @@ Partial Public Class frmAssetEdit
                 cbLocation.Text = ""
                 cbLocation.Enabled = False
                 btnLocation.Enabled = False
+
+                PopulateSite()
 
                 Application.DoEvents()
                 Application.DoEvents()
