@@ -59,7 +59,7 @@ Partial Public Class frmAssetEdit
         Try
             ' The next number is only fetched while the asset number box is empty, so a number
             ' already loaded or typed in is kept when the type changes.
-            If String.IsNullOrEmpty(Me.txtAssetNo.Text) Then Me.txtAssetNo.Text = clseaAsset.GetNextAssetNumber(CLng(Me.cbType.Value))
+            If String.IsNullOrEmpty(Me.txtAssetNo.Text) AndAlso TypeOf Me.cbType.Value Is Long Then Me.txtAssetNo.Text = clseaAsset.GetNextAssetNumber(CLng(Me.cbType.Value))
             ' Type details load only when the combo value is a boxed Long. Typed text or an empty
             ' value skips the lookup and leaves the labels as they were.
             If TypeOf cbType.Value Is Long Then
@@ -272,8 +272,10 @@ Partial Public Class frmAssetEdit
 
     Private Sub cbNoOfWeeks_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbNoOfWeeks.InitializeLayout
         Me.cbNoOfWeeks.DisplayLayout.Bands(0).Columns(0).Width = 50
-        Me.cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Width = 0
-        Me.cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Hidden = True
+        If Me.cbNoOfWeeks.DisplayLayout.Bands(0).Columns.Count > 1 Then
+            Me.cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Width = 0
+            Me.cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Hidden = True
+        End If
     End Sub
 
     Private Sub cbNoOfWeeks_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbNoOfWeeks.ValueChanged
@@ -444,14 +446,16 @@ Partial Public Class frmAssetEdit
 #Region "Picture"
     Private Sub OpenFile(ByVal strFileName As String)
         Try
-            Dim myProcess As New Process()
-            Dim myProcessStartInfo As New ProcessStartInfo(strFileName)
-            ' Shell execute opens a document path in the program associated with its extension. A
-            ' path with no association raises, and the error is shown in a message box.
-            myProcessStartInfo.UseShellExecute = True
-            myProcessStartInfo.WindowStyle = ProcessWindowStyle.Normal
-            myProcess.StartInfo = myProcessStartInfo
-            myProcess.Start()
+            Using myProcess As New Process()
+                Dim myProcessStartInfo As New ProcessStartInfo(strFileName)
+                ' Shell execute opens a document path in the program associated with its
+                ' extension. A path with no association raises, and the error is shown in a
+                ' message box.
+                myProcessStartInfo.UseShellExecute = True
+                myProcessStartInfo.WindowStyle = ProcessWindowStyle.Normal
+                myProcess.StartInfo = myProcessStartInfo
+                myProcess.Start()
+            End Using
         Catch Ex As Exception
             MessageBox.Show("Error OpenFile " & Ex.Message)
         End Try
@@ -469,11 +473,10 @@ Partial Public Class frmAssetEdit
 
             If fd.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 strFileName = fd.FileName
-                ' The byte array is replaced before the image is built from it. If decoding
-                ' throws, m_objAssetPicture already holds the new file's bytes while the picture
-                ' box still shows the previous image.
+                ' The image is built before the byte array is replaced. If decoding throws,
+                ' m_objAssetPicture keeps the previous bytes to match the picture box.
+                Me.pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(clsGeneralMethods.ReadImageToByteArray(strFileName, 0))
                 m_objAssetPicture = clsGeneralMethods.ReadImageToByteArray(strFileName, 0)
-                Me.pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(m_objAssetPicture)
             End If
         Catch Ex As Exception
             MessageBox.Show("Error Saving picture " & Ex.Message)

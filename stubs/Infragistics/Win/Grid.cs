@@ -467,6 +467,8 @@ namespace Infragistics.Win.UltraWinGrid
 
 		public UltraGridColumn this[int index] { get { return Items[index]; } }
 
+		public int Count { get { return Items.Count; } }
+
 		public UltraGridColumn this[string key]
 		{
 			get
