@@ -200,10 +200,21 @@ Partial Public Class frmAssetEdit
                 Exit Sub
             End If
 
-            ' Nothing is written when no maintenance record exists, and no message is shown.
+            ' When no maintenance record exists, a new one is inserted as in the date path.
             If clsDatabaseFunctions.checkMaintenanceExits(gMaintenanceID) Then
                 clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, calWeekStart.Value.ToString, 0, 0, intDayOfWeek, lngNoOfWeeks, True, 1, True)
                 clsDatabaseFunctions.MaintenanceUpdate(gMaintenanceID, gOccursID, txtInstructions.Text, cbAssignedTo.Value, calWeekStart.Value, calWarrantyEnds.Value, calWarrantyBegins.Value, txtProvider.Text, True)
+            Else
+                If gOccursID = 0 Then
+                    Dim ds As DataSet = clsDatabaseFunctions.MaintenanceOccursGetDataset(gAssetID.ToString)
+
+                    For Each dr As DataRow In ds.Tables(0).Rows
+                        gOccursID = dr.Item("MaintenanceOccursID")
+                    Next
+                End If
+
+                clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, calWeekStart.Value.ToString, 0, 0, intDayOfWeek, lngNoOfWeeks, True, 1, True)
+                clsDatabaseFunctions.MaintenanceInsert(gOccursID, txtInstructions.Text, cbAssignedTo.Value, calWeekStart.Value, calWarrantyEnds.Value, calWarrantyBegins.Value, txtProvider.Text, True)
             End If
 
         Catch ex As Exception
