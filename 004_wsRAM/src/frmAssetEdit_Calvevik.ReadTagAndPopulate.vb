@@ -59,9 +59,9 @@ Partial Public Class frmAssetEdit_Calvevik
 #Region "Check Asset"
     Private Function CheckAssetExist(ByVal strAssetNo As String) As Boolean
         Try
-            ' Single quotes are doubled to keep the value inside the literal; with LIKE, a % or _
-            ' in the asset number matches as a pattern.
-            Dim SQL As String = "SELECT AssetNo FROM eaAsset WHERE (AssetNo LIKE N'" + Replace(strAssetNo, "'", "''") + "')"
+            ' Single quotes are doubled to keep the value inside the literal; a % or _ in the
+            ' asset number is compared as an ordinary character.
+            Dim SQL As String = "SELECT AssetNo FROM eaAsset WHERE (AssetNo = N'" + Replace(strAssetNo, "'", "''") + "')"
             Dim ds As DataSet = clsGeneralMethods.returnSQLDataset(SQL, "table1")
             If ds.Tables(0).Rows.Count > 0 Then
                 Return True
@@ -69,7 +69,7 @@ Partial Public Class frmAssetEdit_Calvevik
                 Return False
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 #End Region
