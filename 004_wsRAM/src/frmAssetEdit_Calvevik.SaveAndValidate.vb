@@ -171,7 +171,9 @@ Partial Public Class frmAssetEdit_Calvevik
                         ApplicationVariables.gMaintenanceID = tbMaint.eaMaintenance(0).MaintenanceID
 
                         'Insert Maintenance Entry
-                        clsDatabaseFunctions.MaintenanceInsert(ApplicationVariables.gOccursID, "", Nothing, Date.Now, Date.Now, Date.Now, "", True)
+                        If ApplicationVariables.gMaintenanceID = 0 Then
+                            clsDatabaseFunctions.MaintenanceInsert(ApplicationVariables.gOccursID, "", Nothing, Date.Now, Date.Now, Date.Now, "", True)
+                        End If
 
                     End If
 
