@@ -96,7 +96,7 @@ Partial Public Class frmAssetEdit_V2
 
             ' Doubling single quotes keeps the asset number inside the N'' literal. The N prefix
             ' keeps Unicode characters in the comparison.
-            If returnSQLDataset("SELECT AssetNo FROM eaAsset WHERE (AssetNo LIKE N'" & Replace(strAssetNo, "'", "''") & "')", "table1").Tables(0).Rows.Count > 0 Then
+            If returnSQLDataset("SELECT AssetNo FROM eaAsset WHERE (AssetNo = N'" & Replace(strAssetNo, "'", "''") & "')", "table1").Tables(0).Rows.Count > 0 Then
                 Return True
             Else
                 Return False
