@@ -9,6 +9,8 @@ Partial Public Class frmAssetEdit_V2
 
     ' Asset 
 
+    Private m_blnToolCaption As Boolean = False
+
     ''' <summary>
     ''' An ID of 0 means a new record, which is seeded from the global defaults with the asset tabs
     ''' hidden. Any other ID loads that asset's stored record.
@@ -247,7 +249,7 @@ Partial Public Class frmAssetEdit_V2
             lstbarAction.Groups("Asset").Items("Print Label").Visible = False
 
         ElseIf Not String.IsNullOrEmpty(mdlStartUp.Settings.LabelActivate) Then
-            lstbarAction.Groups("Asset").Items("Print Label").Visible = False
+            lstbarAction.Groups("Asset").Items("Print Label").Visible = CBool(mdlStartUp.Settings.LabelActivate)
         Else
             lstbarAction.Groups("Asset").Items("Print Label").Visible = True
         End If
@@ -324,6 +326,7 @@ Partial Public Class frmAssetEdit_V2
 
             txtAssetNo.Text = gAssetNo
         End If
+        If m_blnToolCaption Then Me.Text = Me.Text.Replace("Asset", "Tool")
     End Sub
 
 #Region "Customisation"
@@ -338,6 +341,7 @@ Partial Public Class frmAssetEdit_V2
                 SetCustomLabels(Me.Controls, lab)
 
                 Text = Text.Replace("Asset", "Tool")
+                m_blnToolCaption = True
 
                 '       not available on the asset/tool edit form
                 cmbDeptCode.Enabled = False
