@@ -193,9 +193,11 @@ Partial Public Class frmAssetEdit_V2
 
                         gMaintenanceID = ds.eaMaintenance(0).MaintenanceID
 
-                        clsDatabaseFunctions.MaintenanceInsert(
-                            gOccursID, "", 0, Date.Now, Date.Now, Date.Now, "", True
-                        )
+                        If gMaintenanceID = 0 Then
+                            clsDatabaseFunctions.MaintenanceInsert(
+                                gOccursID, "", 0, Date.Now, Date.Now, Date.Now, "", True
+                            )
+                        End If
                     End If
 
                     clseaAsset.Update(
@@ -433,9 +435,9 @@ Partial Public Class frmAssetEdit_V2
                 End Select
             End If
 
-            ' The duplicate-number check applies to new assets only. An existing asset may keep
+            ' The duplicate-number check skips the asset's own record. An existing asset may keep
             ' its own number.
-            If gAssetID = 0 Then
+            If gAssetID = 0 OrElse lngTestAssetID <> gAssetID Then
                 If lngTestAssetID > -1 Then
                     ValidateForm = False
                     lstValidation.Add(String.Format("This {0} No already exists", ApplicationVariables.g_strAssetLabelText))
@@ -481,7 +483,7 @@ Partial Public Class frmAssetEdit_V2
         End Try
 
         ' Messages are listed one per line.
-        If ValidateForm = False Then
+        If ValidateForm = False AndAlso lstValidation.Count > 0 Then
             MessageBox.Show(String.Join(vbNewLine, lstValidation), "Form Validation Error(s)")
         End If
     End Function
