@@ -373,8 +373,8 @@ Partial Public Class frmAssetEdit_V2
         Try
             If TypeOf Me.cbSite.Value Is Long Then
                 gSiteID = Me.cbSite.Value
-                Call PopulateLocation()
                 cbLocation.Text = ""
+                Call PopulateLocation()
                 cbLocation.Enabled = True
                 btnLocation.Enabled = True
                 System.Windows.Forms.Application.DoEvents()
