@@ -251,6 +251,13 @@ Partial Public Class frmAssetEdit_V2
 
             Dim objDataSet As DataSet
 
+            ' This makes sure a department named Default exists, creating it on first use, and
+            ' preselects it for a new asset.
+            Dim lngDefaultDepartmentID As Long = clsxDepartment.GetID("Default")
+            If lngDefaultDepartmentID <= 0 Then
+                lngDefaultDepartmentID = clsxDepartment.Insert("Default", "Default")
+            End If
+
             objDataSet = clsxDepartment.GetDataSetSort("DepartmentName")
 
             cmbDeptCode.DataSource = objDataSet
@@ -259,12 +266,6 @@ Partial Public Class frmAssetEdit_V2
 
             cmbDeptCode.DataBind()
 
-            ' This makes sure a department named Default exists, creating it on first use, and
-            ' preselects it for a new asset.
-            Dim lngDefaultDepartmentID As Long = clsxDepartment.GetID("Default")
-            If lngDefaultDepartmentID <= 0 Then
-                lngDefaultDepartmentID = clsxDepartment.Insert("Default", "Default")
-            End If
             cmbDeptCode.Value = lngDefaultDepartmentID
 
         Catch ex As Exception
@@ -324,8 +325,10 @@ Partial Public Class frmAssetEdit_V2
 
     Private Sub cbNoOfWeeks_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbNoOfWeeks.InitializeLayout
         cbNoOfWeeks.DisplayLayout.Bands(0).Columns(0).Width = 50
-        cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Width = 0
-        cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Hidden = True
+        If cbNoOfWeeks.DisplayLayout.Bands(0).Columns.Count > 1 Then
+            cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Width = 0
+            cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Hidden = True
+        End If
     End Sub
 
     Private Sub cbNoOfWeeks_ValueChanged(sender As Object, e As EventArgs) Handles cbNoOfWeeks.ValueChanged
