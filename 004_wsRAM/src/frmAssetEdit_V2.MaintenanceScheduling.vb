@@ -177,7 +177,7 @@ Partial Public Class frmAssetEdit_V2
 
                 Dim AssignedTo As Long = ds.Tables(0).Rows(0).Item("MaintenanceAssignedToID")
                 cmbAssignedTo.Value = AssignedTo
-                If AssignedTo > 1 Then lblAssignedTo.Text = clsxContacts.GetName(AssignedTo)
+                If AssignedTo > 0 Then lblAssignedTo.Text = clsxContacts.GetName(AssignedTo) Else lblAssignedTo.Text = ""
 
                 calWarrantyBegins.Value = ds.Tables(0).Rows(0).Item("MaintenanceWarrantyBegins")
                 calWarrantyEnds.Value = ds.Tables(0).Rows(0).Item("MaintenanceWarrantyEnds")
@@ -333,17 +333,15 @@ Partial Public Class frmAssetEdit_V2
                         clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, txtNextDate.Text, [cType], cbMonthlyMonth2.Value, cNoOfMonths, 0, False, 2, True)
                     End If
 
-                    clsDatabaseFunctions.MaintenanceUpdate(gMaintenanceID, gOccursID, txtInstructions.Text, cmbAssignedTo.Value, calNextDate.Value, calWarrantyEnds.Value, calWarrantyBegins.Value, txtProvider.Text, True)
+                    clsDatabaseFunctions.MaintenanceUpdate(gMaintenanceID, gOccursID, txtInstructions.Text, cmbAssignedTo.Value, calMonthlyStart.Value, calWarrantyEnds.Value, calWarrantyBegins.Value, txtProvider.Text, True)
                 End If
 
             Else
                 Dim i As DateTime
                 Dim calID As Guid
-                ' Formatting to text and converting back drops the time of day, so a next date at
-                ' 15:20 is stored as 00:00 on the same day. The text is parsed back under the
-                ' current culture, so the dd/MM order only keeps its meaning where that culture
-                ' reads the day first.
-                i = Format(CDate(txtNextDate.Text), "dd/MM/yyyy 00:00:00")
+                ' Only the date part is kept, so a next date at 15:20 is stored as 00:00 on the
+                ' same day.
+                i = CDate(txtNextDate.Text).Date
 
                 Dim conn As New SqlConnection(gConnectionString)
                 Try
