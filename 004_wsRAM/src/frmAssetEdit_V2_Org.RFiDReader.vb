@@ -70,17 +70,15 @@ Partial Public Class frmAssetEdit_V2_Org
     End Function
 
     ''' <summary>
-    ''' True only if at least one row comes back. Any exception is swallowed and the function
-    ''' returns False.
+    ''' True only if at least one row comes back. Any exception is passed on to the caller.
     ''' </summary>
     Private Function CheckAssetExist(ByVal strAssetNo As String) As Boolean
 
         Try
             Dim dst As DataSet
-            ' Quotes are doubled to keep the number inside the N'' Unicode literal. LIKE has no
-            ' wildcards added, so a plain number only matches itself, but % or _ typed in the
-            ' number act as patterns.
-            Dim strSQLStatement As String = "SELECT AssetNo FROM eaAsset WHERE (AssetNo LIKE N'" & Replace(strAssetNo, "'", "''") & "')"
+            ' Quotes are doubled to keep the number inside the N'' Unicode literal. The number is
+            ' compared with =, so % or _ typed in the number only match themselves.
+            Dim strSQLStatement As String = "SELECT AssetNo FROM eaAsset WHERE (AssetNo = N'" & Replace(strAssetNo, "'", "''") & "')"
             dst = clsGeneralMethods.returnSQLDataset(strSQLStatement, "table1")
             If dst.Tables(0).Rows.Count > 0 Then
                 CheckAssetExist = True
@@ -89,7 +87,7 @@ Partial Public Class frmAssetEdit_V2_Org
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
