@@ -17,9 +17,9 @@ Partial Public Class frmAssetEdit_V2_Org
             If gLocationID > 0 Then
                 cbLocation.Value = gLocationID
             End If
-            ' gDeptCode must convert to a number here. This branch sits outside the Try, so text
-            ' CDbl cannot convert stops the load.
-            If CDbl(gDeptCode) > 0 Then
+            ' gDeptCode is used only when it is numeric. Blank or other text leaves the department
+            ' combo unset.
+            If IsNumeric(gDeptCode) AndAlso CDbl(gDeptCode) > 0 Then
                 cmbDeptCode.Value = gDeptCode
             End If
             txtSerialNo.Text = gSerialNo
@@ -95,8 +95,8 @@ Partial Public Class frmAssetEdit_V2_Org
                 calUserDefined14.Value = dsTemp.Tables(0).Rows(0).Item("AssetUserDefined14")
                 calUserDefined15.Value = dsTemp.Tables(0).Rows(0).Item("AssetUserDefined15")
 
-                ' gAssetNo is refreshed from the record. The Load handler uses it to choose the
-                ' Add or Edit title.
+                ' gAssetNo is refreshed from the record. The Load handler copies it to the asset
+                ' number box.
                 gAssetNo = CStr(dsTemp.Tables(0).Rows(0).Item("AssetNo"))
                 txtAssetNo.Text = gAssetNo
                 ' A null picture leaves m_objAssetPicture and the picture box as they were. The
@@ -242,9 +242,9 @@ Partial Public Class frmAssetEdit_V2_Org
         PopulateComboBoxes()
         PopulateForm(gAssetID)
         PopulateMaintenance()
-        ' The title follows gAssetNo, not gAssetID. A new asset opened with gAssetNo already set
-        ' shows "Asset Edit V2".
-        If gAssetNo = "" Then
+        ' The title follows gAssetID. A new asset (ID 0) shows "Asset Add V2" even when
+        ' gAssetNo is already set.
+        If gAssetID = 0 Then
             Me.Text = "Asset Add V2"
         Else
             Me.Text = "Asset Edit V2"
