@@ -306,7 +306,7 @@ Partial Public Class frmAssetEdit_V2_Org
             End If
 
             ' A result above -1 is treated as an existing asset with this number (see the
-            ' new-asset check below).
+            ' duplicate-number check below).
             Dim intAssetID As Long = clsDatabaseFunctions.getAssetID(txtAssetNo.Text)
 
 
@@ -335,8 +335,8 @@ Partial Public Class frmAssetEdit_V2_Org
                 End If
             End If
 
-            ' The duplicate-number check applies only to new assets.
-            If gAssetID = 0 Then
+            ' The duplicate-number check applies to new assets and to any other asset's number.
+            If gAssetID = 0 OrElse intAssetID <> gAssetID Then
                 If intAssetID > -1 Then
                     bPass = False
                     objMessageList.Add(String.Format("This {0} No already exists", g_strAssetLabelText))
