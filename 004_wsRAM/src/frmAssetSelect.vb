@@ -61,8 +61,9 @@ Public Class frmAssetSelect
 
             dg.DataSource = DS
 
-            ' On zero rows the grid is rebound but the position text is left unchanged.
+            ' On zero rows the grid is rebound and the position text shows an empty grid.
             If DS.Tables(0).Rows.Count = 0 Then
+                txtGridLocation.Text = "0 of 0"
             Else
                 dg.PerformAction(UltraGridAction.FirstRowInGrid)
                 Application.DoEvents()
@@ -209,6 +210,7 @@ Public Class frmAssetSelect
                     End Select
 
                     frm.ShowDialog()
+                    frm.Dispose()
                     ' Reloads with every filter empty after the dialog closes, ignoring what is in
                     ' the search fields.
                     Call PopulateDG("", "", "", "", "", "", "")
