@@ -231,14 +231,14 @@ Public Class frmAssetTypeEdit
             ' The global name is set on every item click, before any check passes.
             gAssetTypeName = strName
 
-            ' These length checks run before the item is looked at, so they also apply to Exit. An
+            ' These length checks run before the item is looked at, and are skipped for Exit. An
             ' over-long name or description keeps the form open until it is shortened.
-            If strName.Length > 50 Then
+            If strName.Length > 50 And e.Item.Text <> "Exit" Then
                 MessageBox.Show("Asset Type Name is longer than allowable number of characters - (50 characters)")
                 Exit Sub
             End If
 
-            If strDescription.Length > 150 Then
+            If strDescription.Length > 150 And e.Item.Text <> "Exit" Then
                 MessageBox.Show("Asset Type Description is longer than allowable number of characters - (150 characters)")
                 Exit Sub
             End If
@@ -295,15 +295,15 @@ Public Class frmAssetTypeEdit
         Dim manId As Long = 0
         Try
 
-            ' Any result above -1 counts as a name already in use. The duplicate check applies
-            ' only when adding, so an edit that keeps its own name passes.
+            ' Any result above -1 counts as a name already in use. A match on the type being
+            ' edited is not a duplicate, so an edit that keeps its own name passes.
             Dim typeId As Long = clsDatabaseFunctions.AssetTypeGetID(txtTypeName.Text, -1)
             If txtTypeName.Text = "" Then
                 validated = False
                 MessageBox.Show("Must enter a Type Name")
             End If
 
-            If typeId > -1 And gAssetTypeID = 0 Then
+            If typeId > -1 And typeId <> gAssetTypeID Then
                 validated = False
                 MessageBox.Show("Type Already Exists")
             End If
@@ -352,6 +352,7 @@ Public Class frmAssetTypeEdit
             End If
 
         Catch ex As Exception
+            validated = False
             MessageBox.Show("Error Validating " & ex.Message)
         End Try
 
