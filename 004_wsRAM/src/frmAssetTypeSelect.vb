@@ -18,11 +18,11 @@ Public Class frmAssetTypeSelect
             ' captions columns 2 to 11 by position, and the Select and Edit actions read
             ' AssetTypeID from cell 0.
             Dim ds As DataSet = SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, Sql, Nothing)
-            ' If the query throws, the error is swallowed and the grid keeps whatever it showed
+            ' If the query throws, the error is reported and the grid keeps whatever it showed
             ' before.
             dg.DataSource = ds
         Catch ex As Exception
-
+            MessageBox.Show("Error Populating Grid " & ex.Message)
         End Try
     End Sub
 
