@@ -84,7 +84,7 @@ Public Class frmAssetTypeView
                 dg.Rows(intVisibleRowCount - 1).Activate()
             End Try
             Application.DoEvents()
-            dg.Rows(m_intSelectIndex).Activate()
+            If m_intSelectIndex < dg.Rows.Count Then dg.Rows(m_intSelectIndex).Activate()
             ' Reset so a later search does not scroll again.
             m_intSelectIndex = 0
         End If
@@ -121,8 +121,8 @@ Public Class frmAssetTypeView
             e.Cancel = True
             Return
         Else
-            ' The ID comes from the active row, not from e.Rows.
-            m_intAssetTypeID = CInt(dg.ActiveRow.Cells("AssetTypeID").Value)
+            ' The ID comes from the row being deleted in e.Rows.
+            m_intAssetTypeID = CInt(e.Rows(0).Cells("AssetTypeID").Value)
             Dim ds As DataSet = clseaAsset.GetDataSetLike(New SqlParameter("@AssetTypeID", m_intAssetTypeID))
             ' Any asset still using this type blocks the delete, and its asset numbers are listed.
             If ds.Tables(0).Rows.Count > 0 Then
@@ -209,8 +209,8 @@ Public Class frmAssetTypeView
         End Try
         Dim frm As New frmAssetTypeEdit
         frm.ShowDialog()
-        ' Filters are cleared on reload; the row index saved above restores the scroll position.
-        PopulateDG("", "", "", "")
+        ' Filters are kept on reload so the row index saved above restores the scroll position.
+        PopulateDG(cbCategory.Text, cbSupplier.Text, txtTypeName.Text, txtDescription.Text)
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
