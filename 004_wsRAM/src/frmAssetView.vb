@@ -34,10 +34,12 @@ Public Class frmAssetView
 
     Private Sub frmAssetView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This overrides the Maximized state set in the designer with the parent's state.
-        If FormParent.WindowState = FormWindowState.Maximized Then
-            Me.WindowState = FormWindowState.Maximized
-        Else
-            Me.WindowState = FormWindowState.Normal
+        If FormParent IsNot Nothing Then
+            If FormParent.WindowState = FormWindowState.Maximized Then
+                Me.WindowState = FormWindowState.Maximized
+            Else
+                Me.WindowState = FormWindowState.Normal
+            End If
         End If
         PopulateComboBoxes()
         ' Initial load with every filter passed as an empty string.
@@ -490,6 +492,7 @@ Public Class frmAssetView
 
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
         Try
+            Dim lngAddedAssetID As Long = 0
             ' Matches on the item Text, not the Key. Renaming an item's caption stops its branch
             ' from running.
             Select Case e.Item.Text
@@ -503,7 +506,7 @@ Public Class frmAssetView
 
                     ' gAssetID was reset to 0 before the dialog, so a row is only selected if the
                     ' dialog changed it.
-                    Call SelectRow(ApplicationVariables.gAssetID)
+                    lngAddedAssetID = ApplicationVariables.gAssetID
 
                 Case "Edit"
                     If Not dg.ActiveRow.Cells(0).Value Is Nothing Then
@@ -559,11 +562,19 @@ Public Class frmAssetView
             ' Every branch, including Case Else and a No answer, reloads the grid with the current
             ' filters.
             PopulateDG(cbLocation.Text, cbSite.Text, cbCondition.Text, txtSerialNo.Text, "", "", txtAsset.Text)
+            If lngAddedAssetID <> 0 Then
+                Call SelectRow(lngAddedAssetID)
+            End If
             txtAsset.Focus()
             Call Application.DoEvents()
 
-        Catch
-            MsgBox("Need to select record to update.", MsgBoxStyle.OkCancel, "No Record Selected")
+        Catch ex As Exception
+            Call LogError("frmAssetView - UltraExplorerBar1_ItemClick:" & ex.Message)
+            If e.Item.Text = "Edit" AndAlso dg.ActiveRow Is Nothing Then
+                MsgBox("Need to select record to update.", MsgBoxStyle.OkCancel, "No Record Selected")
+            Else
+                MsgBox(ex.Message)
+            End If
         End Try
 
         ' Runs after success and after the Catch, so the status text and cursor are always reset.
