@@ -41,12 +41,13 @@ Partial Public Class frmAssetView_V2
             Dim FormAdapter As New SqlDataAdapter(FormCommand)
             FormAdapter.Fill(FormDataSet, "tTransactions")
         Catch ex As Exception
-
+            MessageBox.Show("(" & CStr(ApplicationVariables.gUserID) & ") DataGridLayout - " & ex.Message)
+            FormDataSet = New DataSet
         End Try
         Try
-            ' If the first fill threw, the data set has no table, so Tables(0) throws and the
-            ' outer handler shows the message.
-            If FormDataSet.Tables(0).Rows.Count = 0 Then
+            ' If the first fill threw, the data set has no table, so the shared default layout
+            ' is tried instead.
+            If FormDataSet.Tables.Count = 0 OrElse FormDataSet.Tables(0).Rows.Count = 0 Then
                 FormDataSet.Dispose()
                 SQL = "Select FormName, FormGridName, FormGridColumName, FormGridColumVisible, FormGridColumSort, FormGridColumOrder, FormGridIsActive, FormGridMachineName, FormGridColumWidth " & _
                       "FROM xFormGrid WHERE (FormName = @FormName) And (FormGridMachineName = @FormGridMachineName) And (FormGridName = @FormGridName) ORDER BY FormGridColumOrder, FormGridName"
@@ -113,10 +114,11 @@ Partial Public Class frmAssetView_V2
             Dim FormAdapter As New SqlDataAdapter(FormCommand)
             FormAdapter.Fill(FormDataSet, "tTransactions")
         Catch ex As Exception
-
+            MessageBox.Show("(" & CStr(ApplicationVariables.gUserID) & ") DataGridLayout - " & ex.Message)
+            FormDataSet = New DataSet
         End Try
         Try
-            If FormDataSet.Tables(0).Rows.Count = 0 Then
+            If FormDataSet.Tables.Count = 0 OrElse FormDataSet.Tables(0).Rows.Count = 0 Then
                 FormDataSet.Dispose()
                 SQL = "Select FormName, FormGridName, FormGridColumName, FormGridColumVisible, FormGridColumSort, FormGridColumOrder, FormGridIsActive, FormGridMachineName, FormGridColumWidth " & _
                       "FROM xFormGrid WHERE (FormName = @FormName) And (FormGridMachineName = @FormGridMachineName) And (FormGridName = @FormGridName) ORDER BY FormGridColumOrder, FormGridName"
