@@ -173,11 +173,11 @@ Partial Public Class frmAssetView_V2
                         dg.Rows(m_intSelectIndex + intCount).Activate()
                     Catch ex As Exception
                         intCount = dg.Rows.VisibleRowCount
-                        dg.Rows(intCount - 1).Activate() 'select last visible row
+                        If intCount > 0 Then dg.Rows(intCount - 1).Activate() 'select last visible row
                     End Try
                     ' Lets the grid finish scrolling before the saved row is activated.
                     Windows.Forms.Application.DoEvents()
-                    dg.Rows(m_intSelectIndex).Activate()
+                    If m_intSelectIndex < dg.Rows.Count Then dg.Rows(m_intSelectIndex).Activate()
                     ' Cleared so later refreshes do not jump back to this row.
                     m_intSelectIndex = 0
                 End If
@@ -240,6 +240,7 @@ Partial Public Class frmAssetView_V2
 
             ' The form is shown modally, so the refresh below runs only after it closes.
             frm.ShowDialog()
+            frm.Dispose()
 
             ' Reloads with the stored region, zone, location and site and the current text boxes.
             ' It passes empty department and category and leaves rows unselected for printing.
