@@ -106,6 +106,11 @@ Partial Public Class frmAssetView_V2
                         xdataSet = New DataSet
 
                         sqlDataAdapter.Fill(xdataSet, "eaAsset")
+
+                        dgConsumables.DataSource = xdataSet
+                        dgConsumables.ActiveRow = Nothing
+
+                        DataGridLayoutConsumable()
                 End Select
 
             Else
