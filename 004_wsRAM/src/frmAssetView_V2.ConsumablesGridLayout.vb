@@ -34,7 +34,7 @@ Partial Public Class frmAssetView_V2
         dgConsumables.DisplayLayout.Bands(0).Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True
 
         ' InventoryID is hidden but must stay in the bound data, because deletion reads it from
-        ' the active row.
+        ' the row being deleted.
         dgConsumables.DisplayLayout.Bands(0).Columns("InventoryID").Hidden = True
         dgConsumables.DisplayLayout.Bands(0).Columns("AssetID").Hidden = True
 
@@ -260,6 +260,7 @@ Partial Public Class frmAssetView_V2
         ' leaves the ID at 0.
         If CInt(e.Rows.Length.ToString) > 1 Then
             MessageBox.Show("You can only delete 1 row at a time.", "Delete rows?", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            e.Cancel = True
 
         Else
             ' This branch handles a single row, so the message normally reports 1 row.
@@ -271,9 +272,9 @@ Partial Public Class frmAssetView_V2
                 ' Cancelling keeps the row in the grid, and the ID stays 0.
                 e.Cancel = True
             Else
-                ' The ID is read from the grid's active row, not from e.Rows. It needs the hidden
+                ' The ID is read from the row being deleted in e.Rows. It needs the hidden
                 ' InventoryID column to still be in the bound data.
-                m_intInventoryID = CInt(dgConsumables.ActiveRow.Cells("InventoryID").Value)
+                m_intInventoryID = CInt(e.Rows(0).Cells("InventoryID").Value)
             End If
 
         End If
