@@ -23,11 +23,8 @@ Partial Public Class frmAssetView_V2
                     Case "Site"
                         Call clseaSite.GetDataSet({New SqlClient.SqlParameter("@SiteIsActive", True)})
                         dsAssets = clsDatabaseFunctions.GetDatasetStockLevelSite(strRegion, strZone, strSiteName, strLocationName)
-                        If Not dsAssets Is Nothing Then
-                            dgConsumables.DataSource = dsAssets
-                            dgConsumables.ActiveRow = Nothing
-                            DataGridLayoutConsumable()
-                        End If
+                        ' The stock-level list holds every consumable; this grid shows the welding ones.
+                        If Not dsAssets Is Nothing Then dsAssets.Tables(0).DefaultView.RowFilter = "AssetCategoryDescription = 'welding consumable'"
                     Case "Location"
                         If LCase(clsxConfigurations.GetValue("Customer")) = "brarinor" Then
                             strSQL = "SELECT iInventory.InventoryID, eaAsset.AssetID, eaAsset.AssetNo, eaAssetType.AssetTypeDescription, eaRegion.RegionName, eaZone.ZoneName, eaSite.SiteName, eaLocation.LocationName," & _
@@ -86,6 +83,15 @@ Partial Public Class frmAssetView_V2
                         dsAssets = New DataSet
                         daAssetAdapter.Fill(dsAssets, "eaAsset")
                 End Select
+                ' The grid's layout names the Select column, so it is added as for the plain list below.
+                If Not dsAssets Is Nothing Then
+                    dsAssets.Tables(0).Columns.Add("Select", blnPrintSelect.GetType)
+                    For Each drow As DataRow In dsAssets.Tables(0).Rows
+                        drow("Select") = blnPrintSelect
+                    Next
+                    dgWeldingConsumables.DataSource = dsAssets.Tables(0).DefaultView
+                    dgWeldingConsumables.ActiveRow = Nothing
+                End If
             Else
                 If LCase(clsxConfigurations.GetValue("Customer")) = "brarinor" Then
                     strSQL = "SELECT iInventory.InventoryID, eaAsset.AssetID, eaAsset.AssetNo, eaAssetType.AssetTypeDescription, eaRegion.RegionName, eaZone.ZoneName, eaSite.SiteName, eaLocation.LocationName," & _
