@@ -299,12 +299,6 @@ Partial Public Class frmAssetView_V2
 
                 intTemporyAssetID = Guid.NewGuid
 
-                ' The new ID is written into the grid row and pushed to the template before the
-                ' insert. This relies on an active row, which the edit template is showing. From
-                ' now on the ID proxy is no longer empty.
-                dgTempAsset.ActiveRow.Cells("TemporyAssetID").Value = intTemporyAssetID
-                ugcpTemporyAssetID.Update()
-
                 ' Comparing a String to Nothing with = is also True for an empty string in VB, so
                 ' a blank pickup date takes this branch and is saved as Nothing, just as a cleared
                 ' one is.
@@ -328,13 +322,12 @@ Partial Public Class frmAssetView_V2
 
                     ' Keeps only the calendar day chosen for pickup and stamps it with the clock
                     ' time at save. A day picked as midnight and saved at 15:42:10 is stored with
-                    ' 15:42:10. CDate parses the day-first text under the current culture, so that
-                    ' culture's date order must read dd/MM/yyyy the same way.
+                    ' 15:42:10. The day and the time are combined as dates, so no rebuilt text is
+                    ' parsed again.
                     strTemporyAssetPickupDate = _
                         CDate _
                             ( _
-                            Format(CDate(strTemporyAssetPickupDate), "dd/MM/yyyy") & _
-                            " " & Format(Now, "HH:mm:ss") _
+                            CDate(strTemporyAssetPickupDate).Date.Add(New TimeSpan(Now.Hour, Now.Minute, Now.Second)) _
                             )
 
                     clsaTemporyAsset.Insert _
@@ -352,6 +345,12 @@ Partial Public Class frmAssetView_V2
                     )
 
                 End If
+
+                ' The new ID is written into the grid row and pushed to the template after the
+                ' insert. This relies on an active row, which the edit template is showing. From
+                ' now on the ID proxy is no longer empty.
+                dgTempAsset.ActiveRow.Cells("TemporyAssetID").Value = intTemporyAssetID
+                ugcpTemporyAssetID.Update()
 
             Else
 
@@ -382,8 +381,7 @@ Partial Public Class frmAssetView_V2
                     strTemporyAssetPickupDate = _
                         CDate _
                             ( _
-                            Format(CDate(strTemporyAssetPickupDate), "dd/MM/yyyy") & _
-                            " " & Format(Now, "HH:mm:ss") _
+                            CDate(strTemporyAssetPickupDate).Date.Add(New TimeSpan(Now.Hour, Now.Minute, Now.Second)) _
                             )
 
                     clsaTemporyAsset.Update _
@@ -413,7 +411,7 @@ Partial Public Class frmAssetView_V2
             Populate_dgTempAsset()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
 
