@@ -48,7 +48,7 @@ Partial Public Class frmAssetView_V2
             Populate_dgweldingConsumables(m_strRegion, m_strZone, m_strLocation, m_strSite, "", "", txtAsset.Text, txtTypeDescription.Text, False)
 
         Catch ex As Exception
-
+            MessageBox.Show("tvLocationMenu_NodeMouseDoubleClick -" & ex.Message)
         Finally
 
             Cursor.Current = Cursors.Default
@@ -159,10 +159,12 @@ Partial Public Class frmAssetView_V2
 
                 Next
             Catch ex As Exception
-
+                g_blnSorted = False
+                MessageBox.Show("InsertSort -" & ex.Message)
             End Try
         Catch ex As Exception
-
+            g_blnSorted = False
+            MessageBox.Show("InsertSort -" & ex.Message)
         End Try
 
 
