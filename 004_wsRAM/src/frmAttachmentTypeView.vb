@@ -30,6 +30,7 @@ Public Class frmAttachmentTypeView
     End Sub
 
     Private Sub dg_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dg.MouseDoubleClick
+        If dg.ActiveRow Is Nothing Then Exit Sub
         Dim object1 As Object = dg.ActiveRow.Cells(0).Value
         Try
             ' The edit dialog reads this shared value; 0 is the value Add sets.
@@ -49,8 +50,8 @@ Public Class frmAttachmentTypeView
     End Sub
 
     Private Sub frmAttachmentTypeView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Needs the form passed to New(frm), the only place FormParent is set.
-        If Me.FormParent.WindowState = FormWindowState.Maximized Then
+        ' Follows the form passed to New(frm), the only place FormParent is set.
+        If Me.FormParent IsNot Nothing AndAlso Me.FormParent.WindowState = FormWindowState.Maximized Then
             Me.WindowState = FormWindowState.Maximized
         Else
             Me.WindowState = FormWindowState.Normal
@@ -95,6 +96,7 @@ Public Class frmAttachmentTypeView
                             dataset1.xAttachmentType(0).Delete()
                             Adapter1.Update(dataset1)
                         Catch ex As Exception
+                            MessageBox.Show("Error Deleting Attachment Type " & ex.Message)
                         End Try
                     End If
             End Select
