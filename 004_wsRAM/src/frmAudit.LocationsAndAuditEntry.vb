@@ -65,7 +65,7 @@ Partial Public Class frmAudit
             Application.DoEvents()
             Application.DoEvents()
         Catch ex As Exception
-
+            LogError("frmAudit - cbSite_ValueChanged:" & ex.Message)
         End Try
     End Sub
     Private Sub PopulateLocation()
