@@ -101,7 +101,7 @@ Partial Public Class frmAudit
             Next
             myInventorysObjects3.Tables.Add(myDataTable9)
         Catch ex As Exception
-
+            Throw
         End Try
         ' This runs outside the Try, so it relies on the Status table having been added above.
         myInventorysObjects3.Tables(0).TableName = "Status"
@@ -199,14 +199,14 @@ Partial Public Class frmAudit
             ' The relation makes each status row the parent of the assets sharing its ID. By
             ' default it puts a unique constraint on the status IDs and a foreign key on the asset
             ' IDs, so a repeated status ID or an asset ID with no status row throws. The Catch
-            ' then swallows it and dgExport is not rebound.
+            ' then passes it on, so nothing is exported.
             Dim myInventorysRelation As New DataRelation("Audit", myInventorysObjects.Tables(0).Columns("ID"), myInventorysObjects.Tables(1).Columns("ID"))
             myInventorysObjects.Relations.Add(myInventorysRelation)
 
             dgExport.DataSource = myInventorysObjects
             dgExport.DataBind()
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -397,8 +397,9 @@ Partial Public Class frmAudit
                             ' in grid order.
                             ApplicationVariables.gAssetNo = cRow.Cells(4).Value
                             ApplicationVariables.gAssetID = 0
-                            Dim frmMain As New frmAssetEdit()
-                            frmMain.ShowDialog()
+                            Using frmMain As New frmAssetEdit()
+                                frmMain.ShowDialog()
+                            End Using
                         End If
                     End While
                     ' Runs once, after every selected asset has had its edit dialog.
