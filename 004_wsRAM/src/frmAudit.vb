@@ -182,7 +182,7 @@ Partial Public Class frmAudit
         Catch ex As Exception
             MessageBox.Show("PopulateMissingStock:" + ex.Message)
         Finally
-            ds.Dispose()
+            If ds IsNot Nothing Then ds.Dispose()
         End Try
     End Sub
     Private Sub populateDG(ByVal intLocationID As Long)
@@ -202,7 +202,7 @@ Partial Public Class frmAudit
         Finally
             ' Disposing the DataSet does not clear its tables, so the table bound to the grid
             ' stays populated.
-            ds.Dispose()
+            If ds IsNot Nothing Then ds.Dispose()
         End Try
     End Sub
     ''' <summary>
