@@ -148,6 +148,7 @@ Partial Public Class frmAudit_V2
 
     Private Sub tvLocationMenu_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs) Handles tvLocationMenu.NodeMouseDoubleClick
         Try
+            Cursor.Current = Cursors.WaitCursor
             ' FullPath joins node texts with the TreeView's path separator, which defaults to "\";
             ' a region, zone, site or location name containing "\" would shift every later
             ' segment.
@@ -189,9 +190,10 @@ Partial Public Class frmAudit_V2
 
                 End Select
             Next
-            Cursor.Current = Cursors.WaitCursor
 
         Catch ex As Exception
+            m_strLocation = ""
+            MessageBox.Show("Error tvLocationMenu_NodeMouseDoubleClick " & ex.Message)
         Finally
             Cursor.Current = Cursors.Default
         End Try
@@ -250,13 +252,13 @@ Partial Public Class frmAudit_V2
             Dim params(0) As SqlClient.SqlParameter
             params(0) = New SqlClient.SqlParameter("@LocationID", m_intLocationID)
 
-            ' The asset's location is changed and its discrepancy at this location removed before
-            ' doMovement writes the move transactions.
+            ' doMovement writes the move transactions before the asset's location is set here and
+            ' its discrepancy at this location removed.
+            doMovement(intCurrentAssetId)
+
             clseaAsset.Update(intCurrentAssetId, params)
 
             clseaDiscrepancy.DiscrepancyDeleteByAssetNo(strAssetNo, m_intLocationID)
-
-            doMovement(intCurrentAssetId)
 
         Catch ex As Exception
             MessageBox.Show("Error MoveToThisLocation " & ex.Message)
@@ -433,6 +435,10 @@ Partial Public Class frmAudit_V2
 
         Try
             If tabControl.ActiveTab.Text = "Assets" Then
+                If String.IsNullOrEmpty(m_strLocation) Then
+                    MessageBox.Show("You have not select a location. Please select a location.", "Select location", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                    Exit Sub
+                End If
 
                 Dim intCurrentAssetId As Long = 0
                 Dim strComment As String = ""
