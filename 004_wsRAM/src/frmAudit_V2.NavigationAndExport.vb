@@ -225,10 +225,10 @@ Partial Public Class frmAudit_V2
             dsAudit.Tables.Add(dtTable)
 
         Catch ex As Exception
+            Throw
         End Try
 
-        ' This runs outside the Try, so it fails when the lookup above failed and no table was
-        ' added.
+        ' This runs outside the Try and is reached only when the table above was added.
         dsAudit.Tables(0).TableName = "Status"
 
         Return dsAudit
@@ -341,13 +341,14 @@ Partial Public Class frmAudit_V2
             ' Links each asset row to the status row with the same ID, so assets nest under their
             ' status in band 1. Adding the relation also adds constraints: status IDs must be
             ' unique and every asset ID must exist among them. A duplicate 0 or an unmatched asset
-            ' status throws, and the catch below leaves dgExport unbound.
+            ' status throws, and the catch below passes it on, leaving dgExport unbound.
             Dim drRelation As New DataRelation("Audit", dsReportingDS.Tables(0).Columns("ID"), dsReportingDS.Tables(1).Columns("ID"))
             dsReportingDS.Relations.Add(drRelation)
 
             dgExport.DataSource = dsReportingDS
             dgExport.DataBind()
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -391,8 +392,8 @@ Partial Public Class frmAudit_V2
 
         ' A new dialog is made each time, so FileName is empty when the user cancels.
         If SaveFileDialog.FileName <> "" Then
-            ' Rebuilds the grid from the database just before exporting. If that fails silently,
-            ' the export writes whatever dgExport already holds.
+            ' Rebuilds the grid from the database just before exporting. If that fails, the error
+            ' goes to the caller and nothing is exported.
             PopulatedgExport()
             CreateReport(SaveFileDialog.FileName)                ' Create the report
         End If
