@@ -139,6 +139,10 @@ Partial Public Class frmAutoCheckInOut
     End Sub
 
     Private Sub bg_SaveTansaction_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bg_SaveTansaction.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            lblStatus.Text = "Check In failed - " & m_strAssetNo & " (" & e.Error.Message & ")"
+            Exit Sub
+        End If
         lblStatus.Text = "Checked In - " & m_strAssetNo & " (" & m_strContact & ")"
         ' Cleared so a later run with no new asset skips the save.
         m_lngAssetID = 0
