@@ -86,9 +86,10 @@ Partial Public Class frmAutoCheckInOut
                 dgAssets.Rows(0).Activated = False
             End If
             dgAssets.DisplayLayout.Appearance.FontData.SizeInPoints = 12
-            ' Any failure in this method is swallowed without a log.
+            ' Any failure in this method is logged.
             dgAssets.Refresh()
         Catch ex As Exception
+            LogError("frmAutoCheckInOut - PopulateCheckedOut:" & ex.Message)
         End Try
     End Function
 
@@ -113,7 +114,7 @@ Partial Public Class frmAutoCheckInOut
                 ' Numbers accumulate across calls as one "::"-separated string, so the grid shows
                 ' every asset scanned so far. Under Option Compare Text this InStr match ignores
                 ' case, while the Split below is binary.
-                If InStr(m_strSearchAssetNo, "::" & strAssetNo) > 0 Then
+                If InStr("::" & m_strSearchAssetNo & "::", "::" & strAssetNo & "::") > 0 Then
                     'the search number is already in the search string, so leave
                     Exit Sub
                 Else
@@ -256,7 +257,7 @@ Partial Public Class frmAutoCheckInOut
         ' This is today at midnight, so the difference counts whole days. For example, if an item
         ' was due back on the 1st and today is the 4th, Days is 3. With the default warning of 1,
         ' 3 > 1 marks it red. An item one day late is not marked.
-        Dim strToday As Date = Format(Now, "dd/MM/yyyy 00:00:00")
+        Dim strToday As Date = Now.Date
         Dim tsDiff As TimeSpan
         Try
             ' Rows from PopulateDGAssets have no AssetDueBackDate column, and a null due date
@@ -358,6 +359,7 @@ Partial Public Class frmAutoCheckInOut
             dgConsumables.Refresh()
 
         Catch ex As Exception
+            LogError("frmAutoCheckInOut - PopulateDGConsumables:" & ex.Message)
         End Try
 
     End Sub
