@@ -116,7 +116,7 @@ Partial Public Class frmAutoCheckInOut
                 btnEnableKeyboard.Appearance.ForeColor = Color.Red
                 Settings.SaveSettings()
             Else
-                If m_strDefaultTouchScreenLockInterval > 0 Then
+                If IsNumeric(m_strDefaultTouchScreenLockInterval) AndAlso m_strDefaultTouchScreenLockInterval > 0 Then
                     ' The lock interval is in seconds, so "30" gives 30000 ms.
                     m_tmrLockKeyboard.Interval = 1000 * CInt(m_strDefaultTouchScreenLockInterval)
                     m_tmrLockKeyboard.Enabled = True
@@ -168,6 +168,7 @@ Partial Public Class frmAutoCheckInOut
                 Settings.EnableKeyboard = True
                 g_blnEnableKeyboard = True
                 lblStatus.Text = "Onscreen Keyboard is Enabled"
+                lblStatus.Refresh()
                 Thread.Sleep(1000)
                 lblStatus.Text = ""
                 Settings.SaveSettings()
@@ -176,6 +177,7 @@ Partial Public Class frmAutoCheckInOut
                 Settings.EnableKeyboard = False
                 g_blnEnableKeyboard = False
                 lblStatus.Text = "Onscreen Keyboard is Disabled"
+                lblStatus.Refresh()
                 Thread.Sleep(1000)
                 lblStatus.Text = ""
                 Settings.SaveSettings()
@@ -283,7 +285,7 @@ Partial Public Class frmAutoCheckInOut
             End If
 
         Catch ex As Exception
-
+            LogError("frmAutoCheckInOut - btnLogOff_Click:" & ex.Message)
         Finally
             conCon.Close()
             conCon.Dispose()
@@ -336,7 +338,7 @@ Partial Public Class frmAutoCheckInOut
             ' so callers must set the field before calling Display.
             PopulateDGConsumables(conCon, m_blnIsCheckIn)
         Catch ex As Exception
-
+            LogError("frmAutoCheckInOut - Display:" & ex.Message)
         Finally
             conCon.Close()
             conCon.Dispose()
@@ -359,8 +361,8 @@ Partial Public Class frmAutoCheckInOut
                     ' empty.
                     g_strScanner1 = "-"
                     g_strScanner2 = "-"
-                    Settings.Scanner1 = " - "
-                    Settings.Scanner2 = " - "
+                    Settings.Scanner1 = "-"
+                    Settings.Scanner2 = "-"
                     Settings.SaveSettings()
             End Select
         Else
@@ -423,8 +425,9 @@ Partial Public Class frmAutoCheckInOut
             End If
         Catch ex As Exception
             LogError("frmAutoCheckInOut - CheckIfAmountOfDaysAllowed:" & ex.Message)
+            blnIsAllowed = False
         Finally
-            dsAsset.Dispose()
+            If dsAsset IsNot Nothing Then dsAsset.Dispose()
         End Try
 
         Return blnIsAllowed
@@ -513,7 +516,7 @@ Partial Public Class frmAutoCheckInOut
             Settings.SaveSettings()
 
         Catch ex As Exception
-
+            LogError("frmAutoCheckInOut - btnEnableKeyboard_Click:" & ex.Message)
         End Try
 
     End Sub
@@ -558,6 +561,7 @@ Partial Public Class frmAutoCheckInOut
                     .Top = -1
                 }
         f.ShowDialog()
+        f.Dispose()
         Me.TopMost = True
 
         If Not String.IsNullOrEmpty(g_strScanner1) AndAlso g_strScanner1 <> "-" Then
