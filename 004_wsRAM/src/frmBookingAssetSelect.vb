@@ -39,7 +39,7 @@ Public Class frmBookingAssetSelect
 
         ' Cells(0) is read as the asset ID, so the bound table must keep AssetID as its first
         ' column.
-        If dg.ActiveRow.Cells(0).Value IsNot Nothing Then
+        If dg.ActiveRow IsNot Nothing AndAlso dg.ActiveRow.Cells(0).Value IsNot Nothing Then
             Dim vValue As Object = dg.ActiveRow.Cells(0).Value()
 
             ' A value CLng cannot convert, such as DBNull, lands in the Catch, which zeroes both
