@@ -34,6 +34,7 @@ Public Class frmBookingAssetUnavailableView
 
         Catch ex As Exception
 
+            MessageBox.Show("Error loading unavailable assets: " & ex.Message)
 
         End Try
 
@@ -95,6 +96,7 @@ Public Class frmBookingAssetUnavailableView
             ' The grid is not reloaded after the modal edit form closes, so changes show only on
             ' reopening this screen.
             frm.ShowDialog()
+            frm.Dispose()
             Application.DoEvents()
         Else
             MsgBox("Need to select record to update.", MsgBoxStyle.OkCancel, "No Record Selected")
@@ -126,6 +128,7 @@ Public Class frmBookingAssetUnavailableView
 
         Catch ex As Exception
 
+            MessageBox.Show("Error loading consumables: " & ex.Message)
 
         End Try
 
