@@ -97,7 +97,7 @@ Public Class frmBookingCheckIn
                 "eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID INNER JOIN " &
                 "ilnkBookingAsset INNER JOIN eaSite INNER JOIN eaLocation ON eaSite.SiteID = eaLocation.SiteID ON " &
                 "ilnkBookingAsset.LocationID = eaLocation.LocationID ON eaAsset.AssetID = ilnkBookingAsset.AssetInventoryID " &
-                "WHERE (ilnkBookingAsset.lnkBookingAssetISConsumable = 0) AND (ilnkBookingAsset.BookingID = " & CStr(lngBookingID) & ") "
+                "WHERE (ilnkBookingAsset.lnkBookingAssetISConsumable = 0) AND (ilnkBookingAsset.BookingID = " & CStr(lngBookingID) & ") AND (eaAsset.AssetIsCheckedOut = 1) "
 
             DS = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, sSQL, Nothing)
             ' Selected is a client-side Boolean column that does not exist in the database. Staff
@@ -196,7 +196,7 @@ Public Class frmBookingCheckIn
             ' whatever its checked-out flag, together with the computed OutstandingQty.
             sSQL = "SELECT iInventory.InventoryID, eaAsset.AssetID, eaAsset.AssetNo, eaAssetCategory.AssetCategoryDescription, eaAssetType.AssetTypeDescription, eaSite.SiteDescription, " &
                 "eaLocation.LocationDescription, ilnkBookingAsset.lnkBookingAssetQty, ilnkBookingAsset.BookingID, ilnkBookingAsset.lnkBookingReturnQty, ilnkBookingAsset.lnkBookingCheckedOutQty, " &
-                "ilnkBookingAsset.lnkBookingAssetQty - ilnkBookingAsset.lnkBookingCheckedOutQty AS OutstandingQty " &
+                "ilnkBookingAsset.lnkBookingCheckedOutQty - ilnkBookingAsset.lnkBookingReturnQty AS OutstandingQty " &
                 "FROM eaSite INNER JOIN eaLocation ON eaSite.SiteID = eaLocation.SiteID INNER JOIN " &
                 "ilnkBookingAsset INNER JOIN iInventory ON ilnkBookingAsset.AssetInventoryID = iInventory.InventoryID INNER JOIN " &
                 "eaAsset ON iInventory.AssetID = eaAsset.AssetID ON eaLocation.LocationID = ilnkBookingAsset.LocationID INNER JOIN " &
@@ -210,9 +210,9 @@ Public Class frmBookingCheckIn
             ' it come from OutstandingQty.
             DS.Tables(0).Columns.Add("Check Qty", lngStockQty.GetType)
             For Each oRow As DataRow In DS.Tables(0).Rows()
-                ' Check Qty is pre-filled with the booked quantity less the checked-out quantity.
-                ' For example, booked 10 and checked out 4 gives 6. Staff then lower or clear it
-                ' before saving.
+                ' Check Qty is pre-filled with the checked-out quantity less the quantity already
+                ' returned. For example, checked out 6 and returned 2 gives 4. Staff then lower or
+                ' clear it before saving.
                 oRow("Check Qty") = oRow("OutstandingQty")
             Next
 
@@ -358,7 +358,7 @@ Public Class frmBookingCheckIn
         Dim DS As DataSet
         Try
             ' check for consumable and asset issued still
-            sSQL = "SELECT lnkBookingAssetID FROM ilnkBookingAsset WHERE (lnkBookingIsCheckedOut = 0) AND (lnkBookingAssetID = 1) OR (lnkBookingAssetQty - lnkBookingCheckedOutQty > 0) And (lnkBookingAssetID = " & lngBookingId & ")"
+            sSQL = "SELECT lnkBookingAssetID FROM ilnkBookingAsset WHERE (BookingID = " & lngBookingId & ") AND ((lnkBookingIsCheckedOut = 0) OR (lnkBookingAssetQty - lnkBookingCheckedOutQty > 0))"
             DS = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, sSQL, Nothing)
             If DS.Tables(0).Rows.Count = 0 Then
                 sSQL = "UPDATE iBookingSchedule SET BookingIsComplete = 1 WHERE(BookingID = " & lngBookingId & ")"
@@ -488,10 +488,9 @@ Public Class frmBookingCheckIn
         ' Assets are processed before consumables. Each item is written on its own, with no
         ' transaction spanning the whole save.
         For Each row As UltraGridRow In dgConsumables.Rows
-            ' CInt on an empty or non-numeric cell throws, and this handler has no Try. Assets
-            ' already checked in above stay checked in, and later consumable rows are not
-            ' processed.
-            If CInt(row.Cells("Check Qty").Text) > 0 Then
+            ' An empty or non-numeric cell reads as 0, so that row is skipped and later
+            ' consumable rows are still processed.
+            If Val(row.Cells("Check Qty").Text) > 0 Then
                 ' Cells(0) is InventoryID because it is the first column in the consumables
                 ' SELECT.
                 lngCurrentInventoryID = row.Cells(0).Value
