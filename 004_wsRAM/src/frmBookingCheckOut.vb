@@ -13,6 +13,7 @@ Public Class frmBookingCheckOut
     Dim lngBookingID As Long = 0
     Dim dtCheckOutTo As Date
     Dim lngCheckOutToContactID As Long
+    Dim blnItemCheckedOut As Boolean = False
 
 #End Region
 
@@ -331,6 +332,7 @@ Public Class frmBookingCheckOut
         Dim dateCheckedOutTill As Date
         Dim dateTransactionTime As Date
         Try
+            blnItemCheckedOut = False
             lngEnteredByID = ApplicationVariables.gUserID
             lngReasonID = mdlGeneralFunctions.FindReasonID("No Reason")
             strDescription = "Booking Check out"
@@ -350,6 +352,7 @@ Public Class frmBookingCheckOut
                 clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3),
                                                                    Date.Now, lngCheckedOutToSiteID, lngCheckedOutToLocationID, lngAssetID, _
                                                                    lngEnteredByID, lngReasonID, strDescription, 0, 0, "", "", "0", lngCheckOutToContactID, Nothing)
+                blnItemCheckedOut = True
             Else
                 Dim Msg As Long
                 Msg = MsgBox("The quantity value entered exceeds the value in stock. Proceed?", MsgBoxStyle.OkCancel, "Checking Out Asset")
@@ -358,6 +361,7 @@ Public Class frmBookingCheckOut
                     clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3),
                                  Date.Now, lngCheckedOutToSiteID, lngCheckedOutToLocationID, lngAssetID, _
                                  lngEnteredByID, lngReasonID, strDescription, 0, 0, "", "", "0", lngCheckOutToContactID, Nothing)
+                    blnItemCheckedOut = True
 
                 End If
             End If
@@ -462,7 +466,7 @@ Public Class frmBookingCheckOut
 
         Try
 
-            strSQL = "SELECT lnkBookingAssetID FROM ilnkBookingAsset WHERE (lnkBookingIsCheckedOut = 0) AND (lnkBookingAssetID = 1) OR (lnkBookingAssetQty - lnkBookingCheckedOutQty > 0) And (lnkBookingAssetID = " & lngBookingId & ")"
+            strSQL = "SELECT lnkBookingAssetID FROM ilnkBookingAsset WHERE (BookingID = " & lngBookingId & ") AND (((lnkBookingIsCheckedOut = 0) AND (lnkBookingAssetIsConsumable = 0)) OR ((lnkBookingAssetQty - lnkBookingCheckedOutQty > 0) AND (lnkBookingAssetIsConsumable = 1)))"
             dsomrList = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSQL, Nothing)
 
             If dsomrList.Tables(0).Rows.Count = 0 Then
@@ -490,6 +494,7 @@ Public Class frmBookingCheckOut
         Dim dateCheckedOutTill As Date
         Dim dateTransactionTime As Date
         Try
+            blnItemCheckedOut = False
             intAssetID = intCurrentAssetId
             lngEnteredByID = ApplicationVariables.gUserID
 
@@ -512,6 +517,7 @@ Public Class frmBookingCheckOut
                 clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3),
                                                                        Date.Now, lngCheckedOutToSiteID, lngCheckedOutToLocationID, intAssetID, _
                                                                        lngEnteredByID, lngReasonID, strDescription, 0, 0, "", "", "0", lngCheckOutToContactID, Nothing)
+                blnItemCheckedOut = True
 
             Else
                 Dim Msg As Long
@@ -522,6 +528,7 @@ Public Class frmBookingCheckOut
                     clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3),
                                           Date.Now, lngCheckedOutToSiteID, lngCheckedOutToLocationID, intAssetID, _
                                           lngEnteredByID, lngReasonID, strDescription, 0, 0, "", "", "0", lngCheckOutToContactID, Nothing)
+                    blnItemCheckedOut = True
 
                 End If
             End If
@@ -669,7 +676,7 @@ Public Class frmBookingCheckOut
 
         Dim lngAssetID As Long = 0
         Dim lngInventoryID As Long
-        Dim intQty, intAlreadyCheckedOutQty As Integer
+        Dim intQty, intAlreadyCheckedOutQty, intCheckQty As Integer
         Dim x As Infragistics.Win.UltraWinGrid.UltraGridRow
         For Each x In Me.dg.Rows
             ' The Boolean cell's text is compared with "True". Unticked rows show "False" and are
@@ -678,7 +685,7 @@ Public Class frmBookingCheckOut
                 ' Cells(0) is AssetID because of the column order in the asset query.
                 lngAssetID = x.Cells(0).Value
                 Call doCheckOut(lngAssetID)
-                Call BookingMarkAssetCheckedOut(ApplicationVariables.gBookingID, lngAssetID)
+                If blnItemCheckedOut Then Call BookingMarkAssetCheckedOut(ApplicationVariables.gBookingID, lngAssetID)
             End If
         Next
 
@@ -687,20 +694,22 @@ Public Class frmBookingCheckOut
         Dim y As Infragistics.Win.UltraWinGrid.UltraGridRow
         For Each y In Me.dgConsumables.Rows
             ' The cell text must convert to an integer. Rows of zero or below are skipped.
-            If CInt(y.Cells("Check Qty").Text) > 0 Then
+            If Integer.TryParse(y.Cells("Check Qty").Text, intCheckQty) AndAlso intCheckQty > 0 Then
                 ' Cells(0) is InventoryID because of the column order in the consumables query.
                 lngInventoryID = y.Cells(0).Value
-                intQty = y.Cells("Check Qty").Value
+                intQty = intCheckQty
                 intAlreadyCheckedOutQty = y.Cells("lnkBookingCheckedOutQty").Value
                 Call doCheckOutConsumables(lngInventoryID, intQty)
                 ' Adds the earlier total, because the link row stores a running total. For
                 ' example, 4 already out plus 3 now stores 7.
                 intQty = intQty + intAlreadyCheckedOutQty
-                Call BookingMarkConsumableCheckedOut(ApplicationVariables.gBookingID, lngInventoryID, intQty)
+                If blnItemCheckedOut Then Call BookingMarkConsumableCheckedOut(ApplicationVariables.gBookingID, lngInventoryID, intQty)
             End If
         Next
 
         Call BookingCheckIfComplete(ApplicationVariables.gBookingID)
+        Call PopulatedgAsset(ApplicationVariables.gBookingID)
+        Call PopulatedgConsumables(ApplicationVariables.gBookingID)
         lblMsg.Text = "Assets checked out..successfully"
 
     End Sub
