@@ -49,13 +49,15 @@ Public Class frmCategoryEdit
             ' The controls are filled only when exactly one row matches.
             If dsFormData.Tables(0).Rows.Count = 1 Then
 
-                txtAssetCategoryCode.Text = CStr(dsFormData.Tables(0).Rows(0)("AssetCategoryCode"))
-                txtCategoryDescription.Text = CStr(dsFormData.Tables(0).Rows(0)("AssetCategoryDescription"))
+                txtAssetCategoryCode.Text = dsFormData.Tables(0).Rows(0)("AssetCategoryCode").ToString()
+                txtCategoryDescription.Text = dsFormData.Tables(0).Rows(0)("AssetCategoryDescription").ToString()
                 chkIsActive.Checked = CBool(dsFormData.Tables(0).Rows(0)("AssetCategoryIsActive"))
 
             End If
 
         Catch ex As Exception
+
+            MessageBox.Show("Error Loading Category " + ex.Message)
 
         End Try
 
