@@ -100,7 +100,7 @@ Public Class frmCategoryView
                         Try
                             clseaAssetCategory.Delete(CLng(lngCategoryID))
                         Catch ex As Exception
-
+                            MessageBox.Show("Error Deleting Category " + ex.Message)
                         End Try
                     End If
 
