@@ -187,6 +187,10 @@ Partial Public Class frmCheckIn
 
         Catch ex As Exception
             LogError("frmCheckIn - PopulateDG:" & ex.Message & " - " & Now)
+            Dim dtOld As DataTable = TryCast(dg.DataSource, DataTable)
+            If dtOld IsNot Nothing Then dtOld.Rows.Clear()
+            txtGridLocation.Text = ""
+            MessageBox.Show("Error Populate Grid :" & ex.Message)
             Threading.Thread.Sleep(100)
         End Try
     End Sub
@@ -240,16 +244,16 @@ Partial Public Class frmCheckIn
         ' This branch addresses columns by index, not by name, so it depends on the column order
         ' of the bound table. Changing the SELECT list shifts what each index refers to.
         If ApplicationVariables.gCheckedOutWarning Then
-            dg.DisplayLayout.Bands(0).Columns(8).Width = 50
-            dg.DisplayLayout.Bands(0).Columns(8).Header.Caption = "Checked Out"
-            dg.DisplayLayout.Bands(0).Columns(8).CellActivation = Activation.NoEdit
+            dg.DisplayLayout.Bands(0).Columns(11).Width = 50
+            dg.DisplayLayout.Bands(0).Columns(11).Header.Caption = "Checked Out"
+            dg.DisplayLayout.Bands(0).Columns(11).CellActivation = Activation.NoEdit
 
             dg.DisplayLayout.Bands(0).Columns(9).Width = 70
-            dg.DisplayLayout.Bands(0).Columns(9).Header.Caption = "DueDate"
+            dg.DisplayLayout.Bands(0).Columns(9).Header.Caption = "Category"
 
             dg.DisplayLayout.Bands(0).Columns(10).Hidden = True
 
-            dg.DisplayLayout.Bands(0).Columns(11).Width = 70
+            dg.DisplayLayout.Bands(0).Columns(12).Width = 70
 
             ' The flag is cleared after one use, so only the next layout takes the index branch
             ' and later layouts use the named columns.
