@@ -334,7 +334,7 @@ Partial Public Class frmCheckIn
             Me.txtAsset.SelectAll()
             Me.txtAsset.Focus()
         Catch ex As Exception
-
+            MessageBox.Show("Error btnSearch_Click " & ex.Message)
         End Try
 
     End Sub
