@@ -195,7 +195,7 @@ Partial Public Class frmCheckIn
             Me.dg.DataSource = objMDS.Tables(0)
 
         Catch ex As Exception
-
+            MessageBox.Show("Error PopulateWarning " & ex.Message)
         End Try
     End Sub
 
@@ -227,5 +227,6 @@ Partial Public Class frmCheckIn
     Private Sub btnReadTag_Click(sender As Object, e As EventArgs) Handles btnReadTag.Click
         Dim frmScanner As New frmCheckInScanner
         frmScanner.ShowDialog()
+        frmScanner.Dispose()
     End Sub
 End Class
