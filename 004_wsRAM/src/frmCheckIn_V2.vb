@@ -234,7 +234,7 @@ Public Class frmCheckIn_V2
             Search()
 
         Catch ex As Exception
-            Exit Sub
+            MessageBox.Show("Error tvLocationMenu_NodeMouseDoubleClick " & ex.Message)
 
         Finally
             Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -252,11 +252,11 @@ Public Class frmCheckIn_V2
         Dim lstParameters As New List(Of SqlParameter)
 
         Try
-            ' Name filters are prefix matches (value + '%'), and the type description is a
-            ' contains match. A blank region, zone, site or location therefore leaves that level
-            ' unrestricted, which is how a search above location level covers every location below
-            ' it.
-            strSearchTmp = "(eaAsset.AssetIsConsumable = 0) AND (eaLocation.LocationName LIKE @LocationName + '%') AND (eaSite.SiteName LIKE @SiteName + '%') AND (xDepartment.DepartmentName LIKE @DepartmentName + '%') AND (eaAssetCategory.AssetCategoryDescription LIKE @CategoryDescription + '%') AND (eaAssetType.AssetTypeDescription LIKE '%' + @AssetTypeDescription + '%') AND (eaAsset.AssetIsDisposed = 0) AND (eaRegion.RegionName LIKE @RegionName + '%') AND (eaZone.ZoneName LIKE @ZoneName + '%')"
+            ' Region, zone, site and location are exact matches, department and category are
+            ' prefix matches (value + '%'), and the type description is a contains match. A blank
+            ' region, zone, site or location leaves that level unrestricted, which is how a search
+            ' above location level covers every location below it.
+            strSearchTmp = "(eaAsset.AssetIsConsumable = 0) AND (@LocationName = '' OR eaLocation.LocationName = @LocationName) AND (@SiteName = '' OR eaSite.SiteName = @SiteName) AND (xDepartment.DepartmentName LIKE @DepartmentName + '%') AND (eaAssetCategory.AssetCategoryDescription LIKE @CategoryDescription + '%') AND (eaAssetType.AssetTypeDescription LIKE '%' + @AssetTypeDescription + '%') AND (eaAsset.AssetIsDisposed = 0) AND (@RegionName = '' OR eaRegion.RegionName = @RegionName) AND (@ZoneName = '' OR eaZone.ZoneName = @ZoneName)"
             lstParameters.Add(New SqlParameter("@LocationName", If(strLocationName, "")))
             lstParameters.Add(New SqlParameter("@SiteName", If(strSiteName, "")))
             lstParameters.Add(New SqlParameter("@DepartmentName", If(strDepartmentName, "")))
@@ -657,7 +657,7 @@ Public Class frmCheckIn_V2
             txtAsset.SelectAll()
             txtAsset.Focus()
         Catch ex As Exception
-
+            MessageBox.Show("Error Search " & ex.Message)
         End Try
     End Sub
     Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
