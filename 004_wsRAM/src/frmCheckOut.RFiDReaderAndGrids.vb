@@ -235,6 +235,11 @@ Partial Public Class frmCheckOut
                 'Show current row number of total number of rows
                 Me.txtGridLocation.Text = 1 & " of " & dg.Rows.Count
 
+            Else
+
+                'Show that no assets were found
+                Me.txtGridLocation.Text = ""
+
             End If
 
         Catch ex As Exception
@@ -369,7 +374,7 @@ Partial Public Class frmCheckOut
                         "eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN " & _
                         "eaRegion ON eaZone.RegionID = eaRegion.RegionID " & _
                         "WHERE(eaAsset.AssetIsConsumable = 1) AND (eaLocation.LocationName LIKE @LocationName + '%') AND (eaSite.SiteName LIKE @SiteName + " & _
-                        "'%') AND (eaAsset.AssetSerialNo LIKE '%') AND (xDepartment.DepartmentName LIKE @DepartmentName + '%') AND " & _
+                        "'%') AND (eaAsset.AssetSerialNo LIKE @SerialNo + '%') AND (xDepartment.DepartmentName LIKE @DepartmentName + '%') AND " & _
                         "(eaAssetCategory.AssetCategoryDescription LIKE @CategoryDescription + '%') AND (eaAssetType.AssetTypeDescription LIKE " & _
                         "@AssetTypeDescription + '%') AND (eaAsset.AssetIsDisposed = 0) AND " & _
                         "(eaAsset.AssetNo LIKE @AssetNo + '%') AND (eaRegion.RegionName LIKE @RegionName + '%') AND (eaZone.ZoneName LIKE @ZoneName + '%')"
@@ -377,6 +382,7 @@ Partial Public Class frmCheckOut
             Dim arrParameters As SqlClient.SqlParameter() = {
                 New SqlClient.SqlParameter("@LocationName", If(strLocationName, "")),
                 New SqlClient.SqlParameter("@SiteName", If(strSiteName, "")),
+                New SqlClient.SqlParameter("@SerialNo", If(strSerialNo, "")),
                 New SqlClient.SqlParameter("@DepartmentName", If(strDepartmentName, "")),
                 New SqlClient.SqlParameter("@CategoryDescription", If(strCategoryDescription, "")),
                 New SqlClient.SqlParameter("@AssetTypeDescription", If(strAssetTypeDescription, "")),
