@@ -187,6 +187,7 @@ Partial Public Class frmCheckOut
             cbSite.DataBind()
 
         Catch ex As Exception
+            cbSite.DataSource = Nothing
             Call LogError("frmAssetView - PopulateSite:" & ex.Message)
         End Try
     End Sub
@@ -230,6 +231,7 @@ Partial Public Class frmCheckOut
 
             cbLocation.DataBind()
         Catch ex As Exception
+            cbLocation.DataSource = Nothing
             Call LogError("frmAssetView - PopulateLocation:" & ex.Message)
         End Try
     End Sub
@@ -381,6 +383,7 @@ Partial Public Class frmCheckOut
         If osCheckedOutTo.Value = "Employee" Then
             frmE = New frmEmployeeSelect
             frmE.ShowDialog()
+            frmE.Dispose()
             ' A zero ID means the dialog made no selection, so the combo is left unchanged.
             If gEmployeeID <> 0 Then
                 cbCheckedOutTo.Value = gEmployeeID
@@ -393,6 +396,7 @@ Partial Public Class frmCheckOut
             gCustomerID = 0
             frmC = New frmCustomerSelect
             frmC.ShowDialog()
+            frmC.Dispose()
             If gCustomerID <> 0 Then
                 cbCheckedOutTo.Value = gCustomerID
                 gCustomerID = 0
@@ -408,6 +412,7 @@ Partial Public Class frmCheckOut
 
         frmRG = New frmRegionSelect
         frmRG.ShowDialog()
+        frmRG.Dispose()
         ' Assigning the value raises cmbRegion_ValueChanged when it differs, which reloads zones
         ' and resets site and location. If the dialog leaves gRegionID unchanged, nothing is
         ' reloaded.
