@@ -5,6 +5,9 @@ Imports Infragistics.Win.UltraWinExplorerBar
 Partial Public Class frmCheckOut
     Inherits System.Windows.Forms.Form
 
+    ' True when the latest doCheckOut call saved its transaction.
+    Private blnAssetCheckOutSaved As Boolean
+
     ''' <summary>
     ''' Region, zone, site and location are picked in order. Each button copies its parent combo's
     ''' value into the shared global, and the selector reads it from there. A value of 0 means
@@ -303,6 +306,7 @@ Partial Public Class frmCheckOut
         Dim strNotes, strName As String
         Dim dateDue As Date
         Try
+            blnAssetCheckOutSaved = False
             lngAssetID = intCurrentAssetId
             lngToUserID = gUserID
             lngReasonID = FindReasonID("No Reason")
@@ -319,12 +323,14 @@ Partial Public Class frmCheckOut
                 ' The due date is saved before the transaction row is written.
                 clsGeneralMethods.SaveDateCheckedOut(lngAssetID, dateDue)
                 clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), Date.Now, lngRecID, lngLocationID, lngAssetID, lngToUserID, lngReasonID, strNotes, Nothing, Nothing, "", "", osCheckedOutTo.Value, cbCheckedOutTo.Value, Nothing)
+                blnAssetCheckOutSaved = True
             Else
                 ' Cancel saves neither the due date nor the transaction for this asset.
                 Select Case MsgBox("This exceeds the normal Checkout for this Asset. Proceed?", MsgBoxStyle.OkCancel, "Checking Out Asset")
                     Case vbOK
                         clsGeneralMethods.SaveDateCheckedOut(lngAssetID, dateDue)
                         clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), Date.Now, lngRecID, lngLocationID, lngAssetID, lngToUserID, lngReasonID, strNotes, Nothing, Nothing, "", "", osCheckedOutTo.Value, cbCheckedOutTo.Value, Nothing)
+                        blnAssetCheckOutSaved = True
                 End Select
             End If
             lblStatus.Text = "Asset(s) checked out"
@@ -431,7 +437,7 @@ Partial Public Class frmCheckOut
                                 lngRowID = dgRow.Cells(0).Value
 
                                 doCheckOut(lngRowID)
-                                blnHasChecked = True
+                                If blnAssetCheckOutSaved Then blnHasChecked = True
 
                             End If
                         Next
