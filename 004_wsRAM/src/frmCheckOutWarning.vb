@@ -454,7 +454,7 @@ Public Class frmCheckOutWarning
     Private Sub btnGridPrevious_Click(sender As System.Object, e As System.EventArgs) Handles btnGridPrevious.Click
         Try
             If dg.Rows.Count > 1 Then
-                dg.PerformAction(UltraGridAction.AboveCell)
+                dg.PerformAction(UltraGridAction.PrevRow)
                 txtGridLocation.Text = dg.ActiveRow.Index + 1 & " of " & dg.Rows.Count
             End If
         Catch ex As Exception
@@ -465,7 +465,7 @@ Public Class frmCheckOutWarning
     Private Sub btnGridNext_Click(sender As System.Object, e As System.EventArgs) Handles btnGridNext.Click
         Try
             If dg.Rows.Count > 1 Then
-                dg.PerformAction(UltraGridAction.BelowCell)
+                dg.PerformAction(UltraGridAction.NextRow)
                 txtGridLocation.Text = dg.ActiveRow.Index + 1 & " of " & dg.Rows.Count
             End If
         Catch ex As Exception
