@@ -97,15 +97,15 @@ Partial Public Class frmCheckOut_V2
         m_strSite = g_strDefaultSite
 
         If tvLocationMenu.Nodes.Count > 0 Then
-            If g_strDefaultRegion <> "" Then
-                ' Find matches keys, so each default name must exist among the active nodes loaded
-                ' above. The later Find calls search only below the node just selected.
+            If g_strDefaultRegion <> "" AndAlso tvLocationMenu.Nodes.Find(g_strDefaultRegion, True).Length > 0 Then
+                ' Find matches keys, so a default name missing from the active nodes loaded above
+                ' stops the selection at that level. The later Find calls search only below the node just selected.
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultRegion, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
-                If g_strDefaultZone <> "" Then
+                If g_strDefaultZone <> "" AndAlso tvLocationMenu.SelectedNode.Nodes.Find(g_strDefaultZone, True).Length > 0 Then
                     tvLocationMenu.SelectedNode = tvLocationMenu.SelectedNode.Nodes.Find(g_strDefaultZone, True)(0)
                     tvLocationMenu.SelectedNode.Expand()
-                    If g_strDefaultSite <> "" Then
+                    If g_strDefaultSite <> "" AndAlso tvLocationMenu.SelectedNode.Nodes.Find(g_strDefaultSite, True).Length > 0 Then
                         tvLocationMenu.SelectedNode = tvLocationMenu.SelectedNode.Nodes.Find(g_strDefaultSite, True)(0)
                         tvLocationMenu.SelectedNode.Expand()
                         tvLocationMenu.SelectedNode.ForeColor = Color.Red
@@ -153,7 +153,8 @@ Partial Public Class frmCheckOut_V2
             Search()
 
         Catch ex As Exception
-
+            LogError("frmCheckOut - tvLocationMenu_NodeMouseDoubleClick:" & ex.Message)
+            MsgBox(ex.Message)
         Finally
             ' The cursor is restored even when the search throws.
             Cursor.Current = Cursors.Default
@@ -305,10 +306,10 @@ Partial Public Class frmCheckOut_V2
             dg.DataSource = ds.Tables(0)
 
             If ds.Tables(0).Rows.Count <> 0 Then
-                ' The grid moves to its last row, but the position text still reads "1 of N".
+                ' The grid moves to its last row, and the position text reads "N of N".
                 dg.PerformAction(UltraGridAction.LastRowInGrid)
                 Application.DoEvents()
-                txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+                txtGridLocation.Text = dg.Rows.Count & " of " & dg.Rows.Count
             End If
 
 
