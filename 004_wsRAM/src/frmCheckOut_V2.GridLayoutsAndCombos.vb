@@ -153,6 +153,7 @@ Partial Public Class frmCheckOut_V2
 
         Catch ex As Exception
             LogError("frmCheckOut - PopulateDGConsumables:" & ex.Message)
+            MessageBox.Show("The stock list could not be loaded, so the rows shown do not reflect the current filter." & vbCrLf & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
