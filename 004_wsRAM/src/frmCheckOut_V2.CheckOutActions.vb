@@ -5,6 +5,8 @@ Imports Infragistics.Win.UltraWinGrid
 Partial Public Class frmCheckOut_V2
     Inherits System.Windows.Forms.Form
 
+    Private m_blnAssetCheckOutSaved As Boolean
+
     Private Sub btnGridPrevious_Click(sender As Object, e As EventArgs) Handles btnGridPrevious.Click
         Try
             If blnIsConsumable Then
@@ -340,6 +342,7 @@ Partial Public Class frmCheckOut_V2
     ''' its type allows.
     ''' </summary>
     Private Sub doCheckOut(intCurrentAssetId As Long)
+        m_blnAssetCheckOutSaved = False
         Try
             Dim lngAssetId, lngUserId, lngReasonId, lngToLocationId, lngForwardingContactId, lngLocationID As Long
             Dim strNotes, strContact As String
@@ -376,15 +379,17 @@ Partial Public Class frmCheckOut_V2
                     clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), System.DateTime.Now, lngForwardingContactId,
                                                            lngLocationID, lngAssetId, lngUserId, lngReasonId, strNotes,
                                                            0, 0, String.Empty, String.Empty, osCheckedOutTo.Value, cbCheckedOutTo.Value, Nothing)
+                    m_blnAssetCheckOutSaved = True
                 End If
             Else
                 clsGeneralMethods.SaveDateCheckedOut(lngAssetId, datCheckOutDueBack)
                 clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), System.DateTime.Now, lngForwardingContactId,
                                                        lngLocationID, lngAssetId, lngUserId, lngReasonId, strNotes,
                                                        0, 0, String.Empty, String.Empty, osCheckedOutTo.Value, cbCheckedOutTo.Value, Nothing)
+                m_blnAssetCheckOutSaved = True
             End If
 
-            lblStatus.Text = "Asset(s) checked out"
+            If m_blnAssetCheckOutSaved Then lblStatus.Text = "Asset(s) checked out"
 
         Catch ex As Exception
             LogError("frmCheckOut - doCheckOut:" & ex.Message)
@@ -482,7 +487,7 @@ Partial Public Class frmCheckOut_V2
                             If idrAssets.Cells("Selected").Text = "True" Then
                                 lngAssetID = idrAssets.Cells(0).Value
                                 doCheckOut(lngAssetID)
-                                blnIsCounterAdded = True
+                                If m_blnAssetCheckOutSaved Then blnIsCounterAdded = True
                             End If
                         Next
                         ' The grid is refreshed before ClearFields so the reload still uses the
