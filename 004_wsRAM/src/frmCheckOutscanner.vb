@@ -26,6 +26,7 @@ Public Class frmCheckOutscanner
 #Region "Variables Definition"
     Dim FormParent As Form
     Dim blnIsConsumable As Boolean = False
+    Dim blnCheckedOut As Boolean = False
 #End Region
 
 #Region "Arguments Constructors"
@@ -83,6 +84,7 @@ Public Class frmCheckOutscanner
     Function WaitForSerialData(ByVal strRFiDData As String, ByVal Worker As System.ComponentModel.BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs) As String
         Dim strReceivedData As String = ""
         cls = New clsScannerSerialPort()
+        Try
         While Not BackgroundWorker1.CancellationPending
 
             strReceivedData = cls.MonitorSerialPort
@@ -94,7 +96,9 @@ Public Class frmCheckOutscanner
             Threading.Thread.Sleep(200)
 
         End While
-        cls.CloseSerialPort()
+        Finally
+            cls.CloseSerialPort()
+        End Try
         Return strReceivedData
     End Function
     ''' <summary>
@@ -560,6 +564,7 @@ Public Class frmCheckOutscanner
             If CheckIfAmountOfDaysAllowed(intAssetId, dteDueDate) = True Then
                 clsGeneralMethods.SaveDateCheckedOut(intAssetId, dteDueDate)
                 clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), DateTime.Now, intDestinationLocationId, intSourceLocationId, intAssetId, intUserId, intReasonId, strDescription, 0, 0, "", "", osCheckedOutTo.Value, cbCheckedOutTo.Value, Nothing)
+                blnCheckedOut = True
             Else
                 ' Only OK (1) saves the due date and records the transaction. Cancel leaves the
                 ' asset unchanged.
@@ -567,6 +572,7 @@ Public Class frmCheckOutscanner
                 If lngResult = 1 Then
                     clsGeneralMethods.SaveDateCheckedOut(intAssetId, dteDueDate)
                     clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), DateTime.Now, intDestinationLocationId, intSourceLocationId, intAssetId, intUserId, intReasonId, strDescription, 0, 0, "", "", osCheckedOutTo.Value, cbCheckedOutTo.Value, Nothing)
+                    blnCheckedOut = True
                 End If
             End If
             ' ItemClick overwrites this label after the loop, so the text here is replaced.
@@ -603,7 +609,7 @@ Public Class frmCheckOutscanner
         Catch ex As Exception
             mdlLogging.LogError("frmCheckOut - CheckIfAmountOfDaysAllowed:" & ex.Message)
         Finally
-            ds.Dispose()
+            If ds IsNot Nothing Then ds.Dispose()
         End Try
         Return returnValue
     End Function
@@ -654,8 +660,9 @@ Public Class frmCheckOutscanner
                                 ' the first column of the SELECT in PopulateDG, even though it is
                                 ' hidden.
                                 lngAssetID = CLng(rw.Cells(0).Value)
+                                blnCheckedOut = False
                                 doCheckOut(lngAssetID)
-                                blnSelected = True
+                                If blnCheckedOut Then blnSelected = True
                             End If
                         Next
                     Else
@@ -722,6 +729,7 @@ Public Class frmCheckOutscanner
             End If
 
         Catch ex As Exception
+            blnReturn = False
             mdlLogging.LogError("frmCheckOut - validateForm:" & ex.Message)
         End Try
 
