@@ -95,6 +95,9 @@ Public Class frmCleanAssetType
 
     Else
 
+      If Not String.IsNullOrEmpty(Me.m_strErrorMsg) Then
+        MessageBox.Show(Me.m_strErrorMsg)
+      End If
       m_strErrorMsg = ""
 
     End If
@@ -124,7 +127,7 @@ Public Class frmCleanAssetType
       Me.dg.DataBind()
 
     Catch ex As Exception
-
+      MessageBox.Show(ex.Message)
     End Try
   End Sub
 
