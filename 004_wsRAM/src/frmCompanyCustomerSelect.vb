@@ -69,10 +69,11 @@ Public Class frmCompanyCustomerSelect
                             gCompanyID = 0
                             Dim frm As New frmCompanyEdit
                             frm.ShowDialog()
+                            frm.Dispose()
 
-                            ' This reloads with empty filters, so the grid can show rows that no
-                            ' longer match the Code and Name boxes.
-                            PopulateDG("", "")
+                            ' This reloads with the current filters, so the grid shows rows that
+                            ' match the Code and Name boxes.
+                            PopulateDG(txtCode.Text, txtName.Text)
 
                         Case "Exit"
                             Me.Close()
