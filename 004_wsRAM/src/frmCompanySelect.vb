@@ -9,11 +9,13 @@ Public Class frmCompanySelect
         Try
             dsCompanys = clsxCompanies.GetDataSet(strCode, strName, strType, True, True)
             dg.DataSource = dsCompanys
-            ' With no rows, no row is activated and the location text is not changed.
+            ' With no rows, no row is activated and the location text shows 0 of 0.
             If dsCompanys.Tables(0).Rows.Count <> 0 Then
                 dg.PerformAction(UltraGridAction.FirstRowInGrid)
                 Application.DoEvents()
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+            Else
+                txtGridLocation.Text = "0 of 0"
             End If
         Catch ex As Exception
             MessageBox.Show("PopulateDG:" & ex.Message)
@@ -119,7 +121,11 @@ Public Class frmCompanySelect
                         Case "Select"
                             ' Column 0 is the column hidden in dg_InitializeLayout; its value
                             ' becomes gCompanyID, and 0 counts as nothing chosen.
-                            gCompanyID = dg.ActiveRow.Cells(0).Value
+                            If dg.ActiveRow Is Nothing Then
+                                gCompanyID = 0
+                            Else
+                                gCompanyID = dg.ActiveRow.Cells(0).Value
+                            End If
                             If gCompanyID = 0 Then
                                 MessageBox.Show("Select an Employee")
                             Else
@@ -131,6 +137,7 @@ Public Class frmCompanySelect
                             gCompanyID = 0
                             frmComAdd = New frmCompanyEdit
                             frmComAdd.ShowDialog()
+                            frmComAdd.Dispose()
                             ' Reloads with empty filters, not the current filter boxes, so the
                             ' grid may not match the text still shown in them.
                             PopulateDG("", "", "")
