@@ -75,7 +75,7 @@ Partial Class frmCompanyTypeEdit
         Me.MinimizeBox = False
         Me.Name = "frmCompanyTypeEdit"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Department Edit"
+        Me.Text = "Company Type Edit"
         CType(Me.txtName, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
