@@ -88,7 +88,7 @@ Public Class frmCompanyView
 
     Private Sub frmCompaniesView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            If FormParent.WindowState = FormWindowState.Maximized Then
+            If FormParent IsNot Nothing AndAlso FormParent.WindowState = FormWindowState.Maximized Then
                 Me.WindowState = FormWindowState.Maximized
             Else
                 Me.WindowState = FormWindowState.Normal
@@ -179,12 +179,14 @@ Public Class frmCompanyView
                     End If
                 ' Delete only marks the company inactive; the row stays in the database.
                 Case "Delete"
-                    If MsgBox("Are you sure you want to delete Company?", MsgBoxStyle.OkCancel, "Deleting") = MsgBoxResult.Ok Then
+                    If dg.ActiveRow Is Nothing Then
+                        MsgBox("Need to select record to delete.", MsgBoxStyle.OkOnly, "No Record Selected")
+                    ElseIf MsgBox("Are you sure you want to delete Company?", MsgBoxStyle.OkCancel, "Deleting") = MsgBoxResult.Ok Then
                         Dim lngID As Object = dg.ActiveRow.Cells(0).Value
                         Try
                             clsxCompanies.Update(CLng(lngID), New SqlParameter() {New SqlParameter("@CompanyIsActive", False)})
                         Catch ex As Exception
-
+                            MessageBox.Show("Error Delete " & ex.Message)
                         End Try
                     End If
                 Case "Add Contact"
