@@ -57,6 +57,7 @@ Public Class frmConditionView
         End Try
         Dim Form As New frmConditionEdit
         Form.ShowDialog()
+        Form.Dispose()
     End Sub
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
         Dim [Object] As Object
@@ -68,6 +69,7 @@ Public Class frmConditionView
                     gConditionID = 0
                     Dim Form As New frmConditionEdit
                     Form.ShowDialog()
+                    Form.Dispose()
                 Case "Edit"
                     [Object] = dg.ActiveRow.Cells(0).Value
                     Try
@@ -77,6 +79,7 @@ Public Class frmConditionView
                     End Try
                     Dim Form As New frmConditionEdit
                     Form.ShowDialog()
+                    Form.Dispose()
                 Case "Delete"
                     If MsgBox("Are you sure you want to delete Condition?", MsgBoxStyle.OkCancel, "Deleting Condition") = MsgBoxResult.Ok Then
                         [Object] = dg.ActiveRow.Cells(0).Value
@@ -88,7 +91,7 @@ Public Class frmConditionView
                             param(0) = New SqlClient.SqlParameter("@ConditionIsActive", False)
                             clseaCondition.Update(CLng([Object]), param)
                         Catch ex As Exception
-
+                            MessageBox.Show("Error Delete " & ex.Message)
                         End Try
                     End If
             End Select
