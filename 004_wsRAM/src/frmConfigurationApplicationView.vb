@@ -84,6 +84,7 @@ Public Class frmConfigurationApplicationView
 
         Dim frm As frmConfigurationApplicationEdit = New frmConfigurationApplicationEdit
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
