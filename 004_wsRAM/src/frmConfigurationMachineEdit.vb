@@ -17,6 +17,7 @@ Public Class frmConfigurationMachineEdit
             End If
 
             txtKey.Text = strKey
+            txtValue.Text = ValidateData1(strKey)
             'disable so cant be edited
             txtKey.Enabled = False
 
@@ -39,7 +40,7 @@ Public Class frmConfigurationMachineEdit
             objDataSet = clsxConfigurations.GetDataSet(strKey)
 
             If objDataSet.Tables(0).Rows.Count = 1 Then
-                strValue = objDataSet.Tables(0).Rows(0).Item(0)
+                strValue = objDataSet.Tables(0).Rows(0).Item("ConfigurationValue")
             Else
                 strValue = ""
             End If
