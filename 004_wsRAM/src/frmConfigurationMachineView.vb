@@ -60,6 +60,7 @@ Public Class frmConfigurationMachineView
         Dim strKey As Object
 
         ' Needs an active row; only the key assignment below is inside the Try.
+        If dg.ActiveRow Is Nothing Then Exit Sub
         strKey = dg.ActiveRow.Cells(0).Value
 
         ' If the cell value can't be stored in gConfigurationKey, the key falls back to "", as Add
@@ -70,7 +71,7 @@ Public Class frmConfigurationMachineView
             gConfigurationKey = ""
         End Try
 
-        Dim frm As New frmConfigurationApplicationEdit
+        Dim frm As New frmConfigurationMachineEdit
 
         frm.ShowDialog()
 
