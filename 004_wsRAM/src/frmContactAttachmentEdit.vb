@@ -84,7 +84,7 @@ Public Class frmContactAttachmentEdit
             ' Types are bound first so the AttachmentTypeID set by PopulateForm has a row to
             ' select.
             PopulateAttachmentType()
-            PopulateForm(ApplicationVariables.gAttachmentForeignID)
+            PopulateForm(ApplicationVariables.gContactAttachmentID)
 
         Catch ex As Exception
             MessageBox.Show(ex.Message & "")

@@ -396,6 +396,7 @@ Public Class frmContactEdit_V2
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Try
 
+            gContactAttachmentID = 0
             Dim frmCA As New frmContactAttachmentEdit
 
             frmCA.ShowDialog()
