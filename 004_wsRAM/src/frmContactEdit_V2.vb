@@ -429,12 +429,11 @@ Public Class frmContactEdit_V2
     End Sub
 
     Private Sub btnToFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnToFile.Click
-        Dim strSource As String = Me.dgAttachments.ActiveRow.Cells(1).Value
-        ' gstrSavePath is joined by plain concatenation, so it must end in a path separator.
-        ' Example: "D:\Save\" and "C:\docs\a.pdf" give "D:\Save\a.pdf".
-        Dim strDestination As String = gstrSavePath & Path.GetFileName(strSource)
-
         Try
+            Dim strSource As String = Me.dgAttachments.ActiveRow.Cells(1).Value
+            ' gstrSavePath is joined by plain concatenation, so it must end in a path separator.
+            ' Example: "D:\Save\" and "C:\docs\a.pdf" give "D:\Save\a.pdf".
+            Dim strDestination As String = gstrSavePath & Path.GetFileName(strSource)
 
             ' File.Copy without overwrite throws if the destination exists. The message is shown
             ' and the attachment's file name is left unchanged.
