@@ -25,7 +25,7 @@ Public Class frmContactRegisterRFiD
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         ' Empty input keeps the dialog open, saving nothing; the stored code is trimmed.
-        If Not String.IsNullOrEmpty(txtRFiD.Text) Then
+        If Not String.IsNullOrEmpty(Trim(txtRFiD.Text)) Then
             clsxContacts.Update(m_lngContactID, New SqlClient.SqlParameter("@ContactRFID", Trim(txtRFiD.Text)))
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
