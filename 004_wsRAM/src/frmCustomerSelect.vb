@@ -30,6 +30,8 @@ Public Class frmCustomerSelect
                 Application.DoEvents()
                 ' With 25 rows this shows "1 of 25".
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
         Catch ex As Exception
             LogException(ex)
@@ -210,6 +212,7 @@ Public Class frmCustomerSelect
 
                 Case "Exit"
 
+                    gCustomerID = 0
                     Me.Close()
 
             End Select
