@@ -64,8 +64,8 @@ Public Class frmDataManipulation
     ''' <summary>
     ''' Applies each pending check-out, oldest scan first. A row is applied only when both an
     ''' inventory record and a contact are found; otherwise it stays in eaMobileInvCheckOut and
-    ''' appears in the grid. One Try wraps the whole loop, so the first error silently stops the
-    ''' remaining rows.
+    ''' appears in the grid. An error in one row is reported, and the remaining rows are still
+    ''' processed.
     ''' </summary>
     Private Sub ConsumableCheckOutFromMobile()
         Dim rs As DataSet
@@ -91,6 +91,7 @@ Public Class frmDataManipulation
             rs = SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, strSQL, Nothing)
 
             For count As Integer = 0 To rs.Tables(0).Rows.Count - 1
+                Try
 
                 'if cannot find asset then skip
                 lngAssetID = clsDatabaseFunctions.AssetGetID(Trim(rs.Tables(0).Rows(count).Item("AssetNo")))
@@ -123,6 +124,9 @@ Public Class frmDataManipulation
                     'update transaction
                     clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), Now, 0, lngLocationID, lngAssetID, gUserID, lngReasonID, strBy, 0, 0, "", "", strContactName, rs.Tables(0).Rows(count).Item("ContactID"), Nothing)
                 End If
+                Catch exRow As Exception
+                    MessageBox.Show("Error: ConsumableCheckOutFromMobile - " & exRow.Message)
+                End Try
             Next
 
         Catch ex As Exception
@@ -153,6 +157,7 @@ Public Class frmDataManipulation
             rs = SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, strSQL, Nothing)
 
             For count As Integer = 0 To rs.Tables(0).Rows.Count - 1
+                Try
 
                 'if cannot find asset then skip
                 lngAssetID = clsDatabaseFunctions.AssetGetID(rs.Tables(0).Rows(count).Item("AssetNo"))
@@ -178,7 +183,7 @@ Public Class frmDataManipulation
                     ' message text records Now.
                     clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(4), dtmDate, lngLocationID, 0, lngAssetID, gUserID, lngReasonID, strBy, 0, 0, "", "", "", gDefaultContactID, Nothing)
 
-                Else
+                ElseIf lngAssetID > 0 And lngLocationID > 0 Then
                     'Create record in Inventory and continue with the transaction
                     strSQL = "" &
                         "SELECT Top(1) InventoryMinStockQty, InventoryMaxStockQty, InventoryReorderStockQty, InventoryPackedQty, " &
@@ -250,6 +255,9 @@ Public Class frmDataManipulation
                     End If
 
                 End If
+                Catch exRow As Exception
+                    MessageBox.Show("Error: ConsumableCheckInFromMobile - " & exRow.Message)
+                End Try
             Next
 
         Catch ex As Exception
@@ -397,6 +405,7 @@ Public Class frmDataManipulation
             gAssetTypeCode = strAssetType
             gAssetTypeDescription = strDescription
             gCODuration = strCODuration
+            gAssetTypeID = 0
             Dim frmAssetTypeEdit As New frmAssetTypeEdit
 
             frmAssetTypeEdit.ShowDialog()
