@@ -103,7 +103,7 @@ Public Class frmDatabaseConnectionRemote
             Dim arr1() As String = Split(strDatasource, "=")
             Dim arr2() As String = Split(strInitialCatalog, "=")
             Dim arr3() As String = Split(strUserID, "=")
-            Dim arr4() As String = Split(strPassword, "=")
+            Dim arr4() As String = Split(strPassword, "=", 2)
 
             ' If any of the four keys is missing, index 1 does not exist and this throws. The
             ' catch then shows the message, and GetSQLInstances is never reached.
@@ -122,7 +122,7 @@ Public Class frmDatabaseConnectionRemote
         If Not String.IsNullOrEmpty(cmbServerNames.Text) Then
             ' Lists databases with Windows authentication, not the typed login, so the current
             ' Windows user needs access to master. Exceptions from Open reach the caller.
-            Dim sqlCon As New SqlConnection("Data Source=" & Trim(cmbServerNames.Text) & ";Database=Master;integrated security=SSPI;")
+            Using sqlCon As New SqlConnection("Data Source=" & Trim(cmbServerNames.Text) & ";Database=Master;integrated security=SSPI;")
             sqlCon.Open()
 
             ' The list is cleared only after Open succeeds, so a failed connect leaves the
@@ -130,18 +130,23 @@ Public Class frmDatabaseConnectionRemote
             cmbDatabaseNames.Items.Clear()
 
             Dim sqlCmd As New SqlCommand("select * from sysdatabases", sqlCon)
-            Dim dtrResult As SqlDataReader = sqlCmd.ExecuteReader
+            Using dtrResult As SqlDataReader = sqlCmd.ExecuteReader
             Do While dtrResult.Read()
                 cmbDatabaseNames.Items.Add(dtrResult.Item(0))
             Loop
-            dtrResult.Close()
+            End Using
+            End Using
         Else
             MessageBox.Show("Server is empty... Select a server...")
         End If
         DoEvents()
     End Sub
     Private Sub cmbServerNames_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbServerNames.SelectedIndexChanged
-        RefreshDatabase()
+        Try
+            RefreshDatabase()
+        Catch ex As Exception
+            MessageBox.Show("frmDatabaseConnection (cmbServerNames_SelectedIndexChanged) - " & ex.Message)
+        End Try
     End Sub
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim strConnectionString As String
@@ -236,7 +241,11 @@ Public Class frmDatabaseConnectionRemote
         ParseContents = strParsedContent.ToString
     End Function
     Private Sub btnRefresh_Click(sender As Object, e As EventArgs) Handles btnRefresh.Click
-        GetSQLInstances()
+        Try
+            GetSQLInstances()
+        Catch ex As Exception
+            MessageBox.Show("frmDatabaseConnection (btnRefresh_Click) - " & ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
