@@ -13,10 +13,11 @@ Public Class frmDatabaseConnectionWASP
 
     Private Sub RefreshDatabase()
         If Not String.IsNullOrEmpty(Me.cmbServerNames.Text) Then
-            Dim cn As SqlClient.SqlConnection
+            Dim cn As SqlClient.SqlConnection = Nothing
             ' The database list is read with the current Windows account (SSPI) against master,
             ' not with the login typed below, so it only fills when that Windows account can
             ' connect to the server.
+            Try
             cn = New SqlClient.SqlConnection("Data Source=" & Trim(Me.cmbServerNames.Text) & ";Database=Master;integrated security=SSPI;")
             cn.Open()
 
@@ -38,6 +39,13 @@ Public Class frmDatabaseConnectionWASP
             End With
 
             myData.Close()
+            Catch ex As Exception
+                MessageBox.Show("frmDatabaseConnection (RefreshDatabase) - " & ex.Message)
+            Finally
+                If cn IsNot Nothing Then
+                    cn.Close()
+                End If
+            End Try
         Else
             MessageBox.Show("Server is empty... Select a server...")
         End If
@@ -127,7 +135,7 @@ Public Class frmDatabaseConnectionWASP
 
                 strUser = strTemp(1)
 
-                strTemp = Split(strPassword, "=")
+                strTemp = Split(strPassword, "=", 2)
                 Dim strPWD As String
 
                 strPWD = strTemp(1)
