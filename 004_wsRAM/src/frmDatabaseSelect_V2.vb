@@ -143,7 +143,7 @@ Public Class frmDatabaseSelect_V2
             dgEdit.Close(True)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
 
     End Sub
@@ -162,8 +162,13 @@ Public Class frmDatabaseSelect_V2
         If Not String.IsNullOrEmpty(Fbd.SelectedPath) Then
             Dim g_strMyCompanyFolder As String
             g_strMyCompanyFolder = Fbd.SelectedPath
-            ' Each doubled backslash becomes a single one, e.g. C:\\Backup becomes C:\Backup.
-            g_strMyCompanyFolder = Replace(g_strMyCompanyFolder, "\\", "\")
+            ' Each doubled backslash becomes a single one, e.g. C:\\Backup becomes C:\Backup,
+            ' except the leading one of a network share path.
+            If g_strMyCompanyFolder.StartsWith("\\") Then
+                g_strMyCompanyFolder = "\" & Replace(Mid(g_strMyCompanyFolder, 2), "\\", "\")
+            Else
+                g_strMyCompanyFolder = Replace(g_strMyCompanyFolder, "\\", "\")
+            End If
             ' The template edits the active row, and Update refreshes the proxy so it shows the
             ' new cell value.
             dg.ActiveRow.Cells("DatabaseSharedFolder").Value = g_strMyCompanyFolder
