@@ -3,12 +3,12 @@ Public Class frmDefaultEdit
         Dim lValidData As Long = 0
         Try
             '----- Check Fields -----
-            If String.IsNullOrEmpty(txtKey.Text) Then
+            If String.IsNullOrWhiteSpace(txtKey.Text) Then
                 MsgBox("Default Key can not be empty", MsgBoxStyle.OkOnly, "Invalid Data")
                 lValidData = -1
             End If
             ' Checked on its own, not with ElseIf, so both empty fields are reported.
-            If String.IsNullOrEmpty(txtValue.Text) Then
+            If String.IsNullOrWhiteSpace(txtValue.Text) Then
                 MsgBox("Default Value can not be empty", MsgBoxStyle.OkOnly, "Invalid Data")
                 lValidData = -1
             End If
@@ -26,7 +26,9 @@ Public Class frmDefaultEdit
         Catch ex As Exception
             MessageBox.Show("Error Save\Exit " & ex.Message)
         End Try
-        Me.Close()
+        If lValidData = 0 Then
+            Me.Close()
+        End If
     End Sub
 
     Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
