@@ -44,6 +44,7 @@ Public Class frmDefaultView
     End Sub
 
     Private Sub dg_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles dg.MouseDoubleClick
+        If dg.ActiveRow Is Nothing Then Exit Sub
         Dim filename As Object
         filename = dg.ActiveRow.Cells(0).Value
         Try
