@@ -23,15 +23,17 @@ Public Class frmDepartmentEdit
 
     Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
         Try
-            If String.IsNullOrEmpty(txtDepartmentCode.Text) Or String.IsNullOrEmpty(lblDepartmentName.Text) Then
+            If String.IsNullOrEmpty(txtDepartmentCode.Text) Or String.IsNullOrEmpty(txtDepartmentName.Text) Then
                 MsgBox("Department Code is empty.", MsgBoxStyle.OkOnly, "Data Error")
                 Exit Sub
             End If
             ' Zero inserts and any other ID updates that row. Only inserts are checked for
-            ' duplicate codes and empty names.
+            ' duplicate codes.
             If ApplicationVariables.gDepartmentID = 0 Then
                 If ValidateDepartmentCode(txtDepartmentCode.Text) Then
                     clsDatabaseFunctions.DepartmentInsert(txtDepartmentCode.Text, txtDepartmentName.Text)
+                Else
+                    Exit Sub
                 End If
             Else
                 clsDatabaseFunctions.DepartmentUpdate(ApplicationVariables.gDepartmentID, txtDepartmentCode.Text, txtDepartmentName.Text)
