@@ -15,13 +15,15 @@ Public Class frmDepartmentSelect
             dsDepartment = clsDatabaseFunctions.DepartmentGetDataset(strDepartmentCode)
 
             dg.DataSource = dsDepartment.Tables(0)
-            ' The position box is set only when rows came back.
+            ' The position box is set when rows came back, and cleared otherwise.
             If Not dsDepartment.Tables(0).Rows.Count = 0 Then
 
                 dg.PerformAction(UltraGridAction.FirstRowInGrid)
                 Application.DoEvents()
                 Threading.Thread.Sleep(1)
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
 
         Catch ex As Exception
@@ -141,8 +143,9 @@ Public Class frmDepartmentSelect
                             ' pick does not remain.
                             ApplicationVariables.gDepartmentID = 0
 
-                            Dim frm As New frmDepartmentEdit
-                            frm.ShowDialog()
+                            Using frm As New frmDepartmentEdit
+                                frm.ShowDialog()
+                            End Using
 
                             ' This reloads with "%", so any filter typed in the name box is
                             ' dropped.
