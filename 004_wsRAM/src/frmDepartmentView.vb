@@ -110,6 +110,7 @@ Public Class frmDepartmentView
                         Try
                             clsxDepartment.Delete(obj)
                         Catch ex As Exception
+                            MessageBox.Show("Error Delete Department " + ex.Message)
                         End Try
                     End If
             End Select
