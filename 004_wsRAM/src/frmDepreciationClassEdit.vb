@@ -52,7 +52,11 @@ Public Class frmDepreciationClassEdit
                 If ValidateDepreciationClassName(txtDepreClassName.Text) Then
                     If ValidateGLCode(txtGLCode.Text) Then
                         DepreciationClassInsert(txtDepreClassName.Text, 1, 0, 0, CInt(txtDepreciationClassMonth.Text.Trim), txtGLCode.Text, 0)
+                    Else
+                        Exit Sub
                     End If
+                Else
+                    Exit Sub
                 End If
 
             Else
@@ -65,7 +69,10 @@ Public Class frmDepreciationClassEdit
                         MsgBox("Error ! Can not update Depreciation Class !", MsgBoxStyle.Information, "Error")
                     End If
                 Else
-                    DepreciationClassUpdate(gDepreciationClassID, txtDepreClassName.Text, 1, 0, 0, CInt(txtDepreciationClassMonth.Text.Trim), txtGLCode.Text, 0)
+                    If Not DepreciationClassUpdate(gDepreciationClassID, txtDepreClassName.Text, 1, 0, 0, CInt(txtDepreciationClassMonth.Text.Trim), txtGLCode.Text, 0) Then
+                        MsgBox("Error ! Can not update Depreciation Class !", MsgBoxStyle.Information, "Error")
+                        Exit Sub
+                    End If
                     Dim dsAsset As New DataSet
                     dsAsset = AssetNeedToBeUpdatedDepreciationPeriod(gDepreciationClassID)
                     If Not dsAsset Is Nothing Then
@@ -78,7 +85,7 @@ Public Class frmDepreciationClassEdit
                                     ' before it keep the new period.
                                     If Not DepreciationPeriodUpdate(CLng(dtrowpi.Item("AssetID")), CInt(txtDepreciationClassMonth.Text.Trim)) Then
                                         MsgBox("Error ! Can not update Depreciation Class !", MsgBoxStyle.Information, "Error")
-                                        Exit For
+                                        Exit Sub
                                     End If
                                 Next
                                 MsgBox("Depreciation Class Updated !" + vbCrLf + "You may need to re-calculate Depreciation for Assets !", MsgBoxStyle.Information, "Update Depreciation Class")
@@ -105,6 +112,7 @@ Public Class frmDepreciationClassEdit
             End If
         Catch exErr As Exception
             MessageBox.Show("Error ValidateDepreciationClassName" & exErr.Message)
+            ValidateDepreciationClassName = False
         End Try
     End Function
 
@@ -118,6 +126,7 @@ Public Class frmDepreciationClassEdit
             End If
         Catch exErr As Exception
             MessageBox.Show("Error ValidateGLCode" & exErr.Message)
+            ValidateGLCode = False
         End Try
     End Function
 
