@@ -93,9 +93,9 @@ Public Class frmDepreciationClassView
                     If oResult = MsgBoxResult.Ok Then
                         Try
                             Dim oT As Object = Me.dg.ActiveRow.Cells(0).Value
-                            ' A class that is in use is never deleted. A failed delete exits
-                            ' before the reload below; every other outcome, including a swallowed
-                            ' error, falls through to it.
+                            ' A class that is in use is never deleted. A failed delete or an
+                            ' error exits before the reload below; every other outcome falls
+                            ' through to it.
                             If Not clsDatabaseFunctions.DepreciationClassInUse(oT) Then
                                 If Not clsDatabaseFunctions.DepreciationClassDelete(oT) Then
                                     MsgBox("Can not Delete !" & vbCrLf & "Data might be in use.", MsgBoxStyle.Information, "Delete Data")
@@ -105,6 +105,8 @@ Public Class frmDepreciationClassView
                                 MsgBox("Can not Delete !" & vbCrLf & "Data in use.", MsgBoxStyle.Information, "Delete Data")
                             End If
                         Catch ex As Exception
+                            MsgBox("Can not Delete !" & vbCrLf & ex.Message, MsgBoxStyle.Information, "Delete Data")
+                            Exit Sub
                         End Try
                     End If
                 Case Else
