@@ -52,6 +52,7 @@ Public Class frmDispose
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If Me.IsDisposed OrElse Me.Disposing Then Exit Sub
         If e.Error IsNot Nothing Then
             MsgBox(e.Error.Message)
         ElseIf e.Cancelled Then
@@ -647,7 +648,7 @@ Public Class frmDispose
             ' in the designer silently turns the click into a plain refresh.
             Select Case e.Item.Text
                 Case "Dispose"
-                    If Not Me.dg.ActiveRow.Cells(0).Value Is Nothing Then
+                    If Me.dg.ActiveRow Is Nothing OrElse Not Me.dg.ActiveRow.Cells(0).Value Is Nothing Then
                         For Each dr As Infragistics.Win.UltraWinGrid.UltraGridRow In dg.Rows
                             If dr.Cells("Selected").Value = True Then
                                 ' Cells(0) is AssetID only because AssetID is the first column in
@@ -672,7 +673,7 @@ Public Class frmDispose
 
                 Case "Recall"
 
-                    If Not Me.dg.ActiveRow.Cells(0).Value Is Nothing Then
+                    If Me.dg.ActiveRow Is Nothing OrElse Not Me.dg.ActiveRow.Cells(0).Value Is Nothing Then
                         For Each dr As Infragistics.Win.UltraWinGrid.UltraGridRow In dg.Rows
                             If dr.Cells("Selected").Value = True Then
                                 lngAssetID = dr.Cells(0).Value
@@ -692,7 +693,7 @@ Public Class frmDispose
             End Select
             ' Reloads with every tick cleared, so a second click does not act on the same rows
             ' again unless they are re-ticked.
-            PopulateDG(cmbRegion.Text, cmbZone.Text, Me.txtLocation.Text, Me.txtSite.Text, Me.txtCondition.Text, Me.txtSerialNo.Text, "", "", Me.txtAsset.Text, Me.chkIsDisposed.Checked, False)
+            PopulateDG(cmbRegion.Text, cmbZone.Text, cbLocation.Text, cbSite.Text, Me.txtCondition.Text, Me.txtSerialNo.Text, "", "", Me.txtAsset.Text, Me.chkIsDisposed.Checked, False)
             ' Resets the reason to its default value of 1, as set in PopulateReason.
             PopulateReason("")
             Me.txtNotes.Text = ""
