@@ -85,6 +85,9 @@ Public Class frmDispose_V2
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
+        ' The form may have closed while the read was still waiting.
+        If Me.IsDisposed Then Return
+
         ' e.Result throws when e.Error is set, so the error is checked first.
         If (e.Error Is Nothing) Then
             If e.Cancelled = True Then
@@ -165,6 +168,8 @@ Public Class frmDispose_V2
             End If
 
         Catch ex As Exception
+            dg.DataSource = Nothing
+            MessageBox.Show("Error Populating PopulateDG :" & ex.Message)
         End Try
     End Sub
 
