@@ -20,6 +20,7 @@ Public Class frmEmployeeEdit
             da.Fill(ds, strFirstName, strLastName)
             dg.DataSource = ds
             If ds.Tables(0).Rows.Count = 0 Then
+                txtGridLocation.Text = ""
                 Exit Sub
             Else
                 dg.PerformAction(UltraGridAction.FirstRowInGrid)
