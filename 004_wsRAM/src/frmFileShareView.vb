@@ -66,6 +66,8 @@ Public Class frmFileShareView
         End Try
         Dim frmE As New frmFileShareEdit()
         frmE.ShowDialog()
+        frmE.Dispose()
+        PopulateDG()
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
@@ -78,6 +80,7 @@ Public Class frmFileShareView
                     gFileShareKey = ""
                     Dim frmE As New frmFileShareEdit()
                     frmE.ShowDialog()
+                    frmE.Dispose()
 
                 Case "Edit"
                     ' With no active row this throws; the outer handler shows the message and the
@@ -91,6 +94,7 @@ Public Class frmFileShareView
                     End Try
                     Dim frmE As New frmFileShareEdit()
                     frmE.ShowDialog()
+                    frmE.Dispose()
             End Select
             ' Runs after the modal dialog closes, for every item clicked.
             PopulateDG()
