@@ -47,6 +47,7 @@ Public Class frmImageLogo
 
     Private Sub dg_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dg.MouseDoubleClick
         Dim ID As Object
+        If dg.ActiveRow Is Nothing Then Exit Sub
         ID = dg.ActiveRow.Cells(0).Value
         Try
             ' A key that cannot convert to Long becomes 0, the same value Add sets.
@@ -57,6 +58,7 @@ Public Class frmImageLogo
         Dim frm As New frmDefaultEdit
         ' gDefaultID carries the key to the dialog, so it must be set before ShowDialog.
         frm.ShowDialog()
+        Call PopulateDG()
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
