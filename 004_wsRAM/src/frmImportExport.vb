@@ -271,8 +271,8 @@ Public Class frmImportExport
 		Dim strSQL As String
 		Dim gmObject As New clsGeneralMethods
 
-		' Any exception is swallowed. The function then returns False (the Boolean default) and
-		' leaves lblSummary unchanged.
+		' Any exception sets lblSummary to the failure text, so Import refuses the data still
+		' loaded from an earlier file; the function then returns False (the Boolean default).
 		Try
 
 			If blnIsImport Then
@@ -332,6 +332,8 @@ Public Class frmImportExport
 			End If
 
 		Catch ex As Exception
+			lblSummary.Text = "File format is incorrect... please check data in import file."
+			lblSummary.ForeColor = Color.Red
 		End Try
 
 	End Function
@@ -1369,7 +1371,7 @@ Public Class frmImportExport
 						End If
 
 						'Check if asset type exist? - Type
-						If GetAssetTypeID(strType, strModel, strManufacturer) = 0 Then
+						If GetAssetTypeID(strType & "_" & strModel, strModel, strManufacturer) = 0 Then
 
 							If ds.Tables(0).Rows(n)("Description") Is System.DBNull.Value Then
 								strDescription = ""
@@ -1810,7 +1812,7 @@ Public Class frmImportExport
 							intReorderLevel = CInt(ds.Tables(0).Rows(n)("Reorder"))
 							intPacket = CInt(ds.Tables(0).Rows(n)("Packet"))
 
-							clsDatabaseFunctions.InventoryInsert(intMin, intMax, intReorderLevel, intPacket, intQuantity, lngAssetID, "unit", 0.0, lngLocationID, lngDepartmentID)
+							clsDatabaseFunctions.InventoryInsert(intMin, intMax, intReorderLevel, intPacket, intQuantity, lngAssetID, If(String.IsNullOrEmpty(strUnit), "unit", strUnit), dblCost, lngLocationID, lngDepartmentID)
 
 							intSuccessfulRows = intSuccessfulRows + 1
 						Else
@@ -1836,9 +1838,12 @@ Public Class frmImportExport
 
 						If strImportType = "Asset" Then
 
-							' The daily rate of an existing asset is still updated, but the row
-							' counts as failed and is logged as already existing.
-							clseaAsset.Update(lngAssetID, New SqlClient.SqlParameter("@AssetUserDefined6", decDailyRate))
+							' When the file has a Daily Rate column, the daily rate of an existing
+							' asset is still updated, but the row counts as failed and is logged
+							' as already existing.
+							If ds.Tables(0).Columns.Contains("Daily Rate") Then
+								clseaAsset.Update(lngAssetID, New SqlClient.SqlParameter("@AssetUserDefined6", decDailyRate))
+							End If
 
 							clsDatabaseFunctions.ImportLogInsert(strAssetNumber, "Asset Number already exists...", Now)
 
