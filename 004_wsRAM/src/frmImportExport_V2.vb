@@ -216,12 +216,15 @@ Public Class frmImportExport_V2
                 Case "Customer"
 
                 Case "Asset"
-                    ' The setting is a comma-separated list of field names, split without
-                    ' trimming, so "Site, Zone" yields " Zone", which will not match a header
+                    ' The setting is a comma-separated list of field names; each name is
+                    ' trimmed, so "Site, Zone" yields "Zone", which matches a header
                     ' named "Zone".
                     Dim strField As String = clsxConfigurations.GetValue("ImportAssetColumnHeader")
                     Dim arrField() As String
                     arrField = Split(strField, ",")
+                    For k As Integer = 0 To arrField.Length - 1
+                        arrField(k) = Trim(arrField(k))
+                    Next
                     '##########Delete all data in Table aImportLinkField
                     SQLCmd = "DELETE FROM aImportLinkField WHERE (ImportLinkFieldType = @ImportLinkFieldType)"
                     Using db As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -261,6 +264,7 @@ Public Class frmImportExport_V2
 
             End Select
         Catch Ex As Exception
+            MessageBox.Show("Error Populate Mapping " & Ex.Message)
         End Try
 
     End Sub
@@ -319,6 +323,7 @@ Public Class frmImportExport_V2
         Else
             Me.WindowState = FormWindowState.Normal
         End If
+        PopulateCompany()
         PopulateCombo()
     End Sub
 
@@ -334,6 +339,7 @@ Public Class frmImportExport_V2
         SaveFileDialog1.RestoreDirectory = True
         SaveFileDialog1.AddExtension = True
         SaveFileDialog1.OverwritePrompt = False
+        SaveFileDialog1.CheckFileExists = True
         SaveFileDialog1.ShowDialog()
         ' This only stores the path. The mapping is rebuilt the next time the import type text
         ' changes.
