@@ -242,8 +242,8 @@ Public Class frmImportTransferFiles
                         If lngNewLocationID = 0 Then
                             lngNewLocationID = clseaLocation.Insert(SqlConnection, lngSiteID, "T-" & dgRow.Cells("New Location").Value, "T-" & dgRow.Cells("New Location").Value, "Imported from file import", True)
                         End If
-                        ' GetNames only assigns when a row is found. If the location has no row,
-                        ' the names keep the values from the previous call.
+                        ' GetNames clears both names first. If the location has no row, the names
+                        ' are left empty.
                         GetNames(SqlConnection, lngCurrentLocationID, strSiteName, strLocationName)
                         strMessage = "Move from " & strSiteName & " at " & strLocationName
                         ' Both transaction records carry the same from and to IDs. Only the
@@ -298,7 +298,7 @@ Public Class frmImportTransferFiles
             strFolder = clsxConfigurations.GetValue(SqlConnection, "DefaultImportTransferFolder")
             strFolderCompleted = clsxConfigurations.GetValue(SqlConnection, "DefaultImportTransferFolderCompleted")
 
-            lngOriginatingPersonID = clsxContacts.GetID(SqlConnection, strOriginatingUser, strOriginatingPerson)
+            lngOriginatingPersonID = clsxContacts.GetID(SqlConnection, strOriginatingPerson, strOriginatingUser)
             If lngOriginatingPersonID = 0 Then
                 lngSalutationID = clsxConfigurations.GetValue(SqlConnection, "DefaultImportSalutation")
                 lngCompanyID = clsxConfigurations.GetValue(SqlConnection, "DefaultImportCompany")
@@ -357,6 +357,9 @@ Public Class frmImportTransferFiles
     ''' </summary>
     Private Sub GetNames(SqlConnection As SqlClient.SqlConnection, lngLocationID As Long, ByRef strSiteName As String, ByRef strLocationName As String)
         Dim strSQL As String
+
+        strSiteName = Nothing
+        strLocationName = Nothing
 
         strSQL = "SELECT eaLocation.LocationName, eaSite.SiteName FROM eaLocation INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID WHERE (eaLocation.LocationID = @LocationID)"
 
