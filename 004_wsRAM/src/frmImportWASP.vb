@@ -10,6 +10,7 @@ Public Class frmImportWASP
     Private m_strWASPAssetConnection As String
     Private m_strWASPInventoryConnection As String
     Private m_objAssetPicture As Byte()
+    Private ReadOnly m_objImportLock As New Object
     ''' <summary>
     ''' Set on the UI thread by each RunWorkerCompleted handler and polled by the wait loop in
     ''' btnStart_Click.
@@ -260,6 +261,7 @@ Public Class frmImportWASP
             Exit Sub
 
         Catch ex As Exception
+            Throw
 
         Finally
             SQLConnection_WASP_Asset.Close()
@@ -401,9 +403,9 @@ Public Class frmImportWASP
                 Code = dr("Code")
 
                 ' Split without a delimiter splits on spaces. The first word becomes the first
-                ' name, and the second and third words are joined with no space as the last name;
-                ' later words are dropped. For example, "Mary Ann Smith" gives "Mary" and
-                ' "AnnSmith", and "A B C D" gives "A" and "BC".
+                ' name, and the remaining words, separated by spaces, become the last name. For
+                ' example, "Mary Ann Smith" gives "Mary" and "Ann Smith", and "A B C D" gives "A"
+                ' and "B C D".
                 Dim FullName() As String = Split(dr("Name"))
                 Select Case FullName.Length
                     Case 1
@@ -414,10 +416,10 @@ Public Class frmImportWASP
                         LastName = FullName(1)
                     Case 3
                         FirstName = FullName(0)
-                        LastName = FullName(1) & FullName(2)
+                        LastName = FullName(1) & " " & FullName(2)
                     Case Is > 3
                         FirstName = FullName(0)
-                        LastName = FullName(1) & FullName(2)
+                        LastName = String.Join(" ", FullName, 1, FullName.Length - 1)
                 End Select
 
                 If dr("Department") Is DBNull.Value Then
@@ -488,6 +490,7 @@ Public Class frmImportWASP
             Exit Sub
 
         Catch ex As Exception
+            Throw
 
         Finally
             SQLConnection_WASP_Asset.Close()
@@ -649,8 +652,8 @@ Public Class frmImportWASP
                 Dim Department As String = "Default"
 
                 Dim Category As String
-                ' An empty category or manufacturer falls back to "Inventory" or "Unassigned".
-                If String.IsNullOrEmpty(dr("Category")) Then
+                ' A null or empty category or manufacturer falls back to "Inventory" or "Unassigned".
+                If dr("Category") Is DBNull.Value OrElse String.IsNullOrEmpty(dr("Category")) Then
                     Category = "Inventory"
                 Else
                     Category = dr("Category")
@@ -665,7 +668,7 @@ Public Class frmImportWASP
 
                 Dim Model As String = ""
                 Dim Manufacturer As String
-                If String.IsNullOrEmpty(dr("Manufacturer")) Then
+                If dr("Manufacturer") Is DBNull.Value OrElse String.IsNullOrEmpty(dr("Manufacturer")) Then
                     Manufacturer = "Unassigned"
                 Else
                     Manufacturer = dr("Manufacturer")
@@ -736,6 +739,7 @@ Public Class frmImportWASP
             Exit Sub
 
         Catch ex As Exception
+            Throw
 
         Finally
             SQLConnection_WASP_Asset.Close()
@@ -817,6 +821,7 @@ Public Class frmImportWASP
         Dim Model As String = ""
 
         Try
+            SyncLock m_objImportLock
 
             ' A null or empty model becomes ".". The model is only used when a new type is
             ' created.
@@ -1092,6 +1097,14 @@ Public Class frmImportWASP
 
                 Else
 
+                    ' These values are converted to Integer before the asset is written, so a null
+                    ' or non-numeric value throws before anything is inserted.
+                    intQuantity = dr("Quantity")
+                    intMin = dr("Min")
+                    intMax = dr("Max")
+                    intReOrder = dr("Reorder")
+                    intPacket = dr("Packet")
+
                     ' lngAssetKeyNew is still 0 on this branch, so consumables are inserted
                     ' without a maintenance record.
                     Call clsDatabaseFunctions.AssetInsert(sqlConn, lngLocationKey, lngDepartmentKey, strAssetField, 3,
@@ -1103,15 +1116,6 @@ Public Class frmImportWASP
                     lngAssetKey = clseaAsset.GetID(sqlConn, strAssetValue)
 
                     Dim blnResult As Boolean = clseaAsset.Update(sqlConn, lngAssetKey, New System.Data.SqlClient.SqlParameter("@AssetItemBarCode", strBarcode))
-
-                    ' These values are converted to Integer only after the asset and its barcode
-                    ' have been written. A null or non-numeric value throws at this point, and the
-                    ' asset stays without an inventory record.
-                    intQuantity = dr("Quantity")
-                    intMin = dr("Min")
-                    intMax = dr("Max")
-                    intReOrder = dr("Reorder")
-                    intPacket = dr("Packet")
 
                     Call clsDatabaseFunctions.InventoryInsert(sqlConn,
                                                         intMin, intMax, intReOrder, intPacket, intQuantity, lngAssetKey, "unit", 0,
@@ -1148,6 +1152,7 @@ Public Class frmImportWASP
             '**************************************************************************************************'
             ' End Catch Error
             '**************************************************************************************************'
+            End SyncLock
 
         Catch ex As Exception
 
@@ -1456,8 +1461,6 @@ Public Class frmImportWASP
 
     Private Sub btnStart_Click(sender As Object, e As EventArgs) Handles btnStart.Click
 
-        btnStart.Enabled = False
-
         ' Both connection strings are needed; with either box empty, none of the imports starts.
         If String.IsNullOrEmpty(txtWASPAsset.Text) Then
             Exit Sub
@@ -1470,6 +1473,8 @@ Public Class frmImportWASP
         End If
 
         m_strWASPInventoryConnection = txtWASPInventory.Text
+
+        btnStart.Enabled = False
 
         m_blnAssetComplete = False
         m_blnInventoryComplete = False
