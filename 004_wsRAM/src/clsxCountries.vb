@@ -35,7 +35,7 @@ Friend NotInheritable Class clsxCountries
 				sqlConnection.Open()
 				Using sqlCommand As New SqlClient.SqlCommand(_SQL, sqlConnection)
 					sqlCommand.Parameters.Add("@CountryName", SqlDbType.NVarChar).Value = strCountryName
-					sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = strCountryCode
+					sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = If(strCountryCode Is Nothing, DBNull.Value, CObj(strCountryCode))
 					sqlCommand.ExecuteNonQuery()
 				End Using
 				Using sqlCommand As New SqlClient.SqlCommand(_GET_LAST_IDENTITY, sqlConnection)
