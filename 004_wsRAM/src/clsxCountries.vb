@@ -76,7 +76,7 @@ Friend NotInheritable Class clsxCountries
 				Using sqlCommand As New SqlClient.SqlCommand(_SQL, sqlConnection)
 					sqlCommand.Parameters.Add("@CountryID", SqlDbType.BigInt).Value = lngCountryID
 					sqlCommand.Parameters.Add("@CountryName", SqlDbType.NVarChar).Value = strCountryName
-					sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = strCountryCode
+					sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = If(strCountryCode Is Nothing, DBNull.Value, CObj(strCountryCode))
 					sqlCommand.ExecuteNonQuery()
 				End Using
 				sqlConnection.Close()
@@ -112,7 +112,7 @@ Friend NotInheritable Class clsxCountries
 		Try
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection)
 				sqlCommand.Parameters.Add("@CountryName", SqlDbType.NVarChar).Value = strCountryName
-				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = strCountryCode
+				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = If(strCountryCode Is Nothing, DBNull.Value, CObj(strCountryCode))
 				sqlCommand.ExecuteNonQuery()
 			End Using
 			Using sqlCommand As New SqlClient.SqlCommand(_GET_LAST_IDENTITY, scConnection)
@@ -150,7 +150,7 @@ Friend NotInheritable Class clsxCountries
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection)
 				sqlCommand.Parameters.Add("@CountryID", SqlDbType.BigInt).Value = lngCountryID
 				sqlCommand.Parameters.Add("@CountryName", SqlDbType.NVarChar).Value = strCountryName
-				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = strCountryCode
+				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = If(strCountryCode Is Nothing, DBNull.Value, CObj(strCountryCode))
 				sqlCommand.ExecuteNonQuery()
 			End Using
 		Catch exThreadAbort As System.Threading.ThreadAbortException
@@ -185,7 +185,7 @@ Friend NotInheritable Class clsxCountries
 		Try
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection, stTransaction)
 				sqlCommand.Parameters.Add("@CountryName", SqlDbType.NVarChar).Value = strCountryName
-				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = strCountryCode
+				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = If(strCountryCode Is Nothing, DBNull.Value, CObj(strCountryCode))
 				sqlCommand.ExecuteNonQuery()
 			End Using
 			Using sqlCommand As New SqlClient.SqlCommand(_GET_LAST_IDENTITY, scConnection, stTransaction)
@@ -224,7 +224,7 @@ Friend NotInheritable Class clsxCountries
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection, stTransaction)
 				sqlCommand.Parameters.Add("@CountryID", SqlDbType.BigInt).Value = lngCountryID
 				sqlCommand.Parameters.Add("@CountryName", SqlDbType.NVarChar).Value = strCountryName
-				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = strCountryCode
+				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = If(strCountryCode Is Nothing, DBNull.Value, CObj(strCountryCode))
 				sqlCommand.ExecuteNonQuery()
 			End Using
 		Catch exThreadAbort As System.Threading.ThreadAbortException
@@ -258,7 +258,7 @@ Friend NotInheritable Class clsxCountries
 				Using sqlCommand As New SqlClient.SqlCommand(_SQL, sqlConnection)
 					sqlCommand.Parameters.Add("@CountryID", SqlDbType.BigInt).Value = lngCountryID
 					sqlCommand.Parameters.Add("@CountryName", SqlDbType.NVarChar).Value = strCountryName
-					sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = strCountryCode
+					sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = If(strCountryCode Is Nothing, DBNull.Value, CObj(strCountryCode))
 					sqlCommand.ExecuteNonQuery()
 				End Using
 				sqlConnection.Close()
@@ -342,7 +342,7 @@ Friend NotInheritable Class clsxCountries
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection)
 				sqlCommand.Parameters.Add("@CountryID", SqlDbType.BigInt).Value = lngCountryID
 				sqlCommand.Parameters.Add("@CountryName", SqlDbType.NVarChar).Value = strCountryName
-				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = strCountryCode
+				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = If(strCountryCode Is Nothing, DBNull.Value, CObj(strCountryCode))
 				sqlCommand.ExecuteNonQuery()
 			End Using
 		Catch exThreadAbort As System.Threading.ThreadAbortException
@@ -419,7 +419,7 @@ Friend NotInheritable Class clsxCountries
 			Using sqlCommand As New SqlClient.SqlCommand(_SQL, scConnection, stTransaction)
 				sqlCommand.Parameters.Add("@CountryID", SqlDbType.BigInt).Value = lngCountryID
 				sqlCommand.Parameters.Add("@CountryName", SqlDbType.NVarChar).Value = strCountryName
-				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = strCountryCode
+				sqlCommand.Parameters.Add("@CountryCode", SqlDbType.NVarChar).Value = If(strCountryCode Is Nothing, DBNull.Value, CObj(strCountryCode))
 				sqlCommand.ExecuteNonQuery()
 			End Using
 		Catch exThreadAbort As System.Threading.ThreadAbortException
