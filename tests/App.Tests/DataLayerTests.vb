@@ -192,6 +192,20 @@ Public Class DataLayerTests
         Assert.True(clsDatabaseFunctions.InventoryDelete(CInt(lngInventoryID)))
     End Sub
 
+    ' Grid layouts: a Sort method given no sort order returns the matching rows unsorted.
+    <Fact>
+    Public Sub FormGridSort_WithoutSortOrder_ReturnsTheRows()
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Using scCommand As New SqlCommand("INSERT INTO [xFormGrid] ([FormGridID], [FormName]) VALUES (@ID, N'frmSortless')", scConnection)
+                scCommand.Parameters.AddWithValue("@ID", Guid.NewGuid())
+                scCommand.ExecuteNonQuery()
+            End Using
+            Assert.Equal(1, clsxFormGrid.GetDataSetSort("", New SqlParameter("@FormName", "frmSortless")).Tables(0).Rows.Count)
+            Assert.Equal(1, clsxFormGrid.GetDataTableSort(Nothing, scConnection, New SqlParameter("@FormName", "frmSortless")).Rows.Count)
+        End Using
+    End Sub
+
     Private Shared Function CountRows(ByVal scConnection As SqlConnection, ByVal strSql As String, ByVal gGuid As Guid) As Integer
         Using scCommand As New SqlCommand(strSql, scConnection)
             scCommand.Parameters.AddWithValue("@Guid", gGuid)
