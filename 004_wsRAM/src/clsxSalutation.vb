@@ -2681,6 +2681,7 @@ Friend NotInheritable Class clsxSalutation
         SqlReader.Close()
       End Using
     Catch ex As Exception
+      Throw New ApplicationException("clsxSalutation.GetID: Error retrieving data from table ""xSalutation"": " & ex.Message, ex)
     End Try
 
     Return lngRecord
