@@ -4536,7 +4536,7 @@ Friend NotInheritable Class clsxUsers
 
         Try
 
-            strQuery = "SELECT UserID FROM xUsers WHERE UserName LIKE @Name"
+            strQuery = "SELECT UserID FROM xUsers WHERE UserName = @Name"
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
@@ -4584,6 +4584,7 @@ Friend NotInheritable Class clsxUsers
             End Using
 
         Catch ex As Exception
+            If dReader IsNot Nothing AndAlso Not dReader.IsClosed Then dReader.Close()
             Throw New ApplicationException("clsxUsers.GetID: Error retrieving data from table ""xUsers"": " & ex.Message, ex)
 
         End Try
@@ -4692,7 +4693,7 @@ Friend NotInheritable Class clsxUsers
 
                     Using drRead As SqlDataReader = scCommand.ExecuteReader()
                         While drRead.Read
-                            GetDomainUser = drRead(0)
+                            If Not drRead.IsDBNull(0) Then GetDomainUser = CStr(drRead(0))
                         End While
                         drRead.Close()
                     End Using
