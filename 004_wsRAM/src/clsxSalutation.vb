@@ -2659,8 +2659,7 @@ Friend NotInheritable Class clsxSalutation
   End Function
 
   ''' <summary>
-  ''' Looks up an ID by name on its own connection. The name is matched with LIKE, so '%' or '_'
-  ''' inside it act as wildcards. Returns 0 when nothing matches.
+  ''' Looks up an ID by name on its own connection. Returns 0 when nothing matches.
   ''' </summary>
   Friend Shared Function GetID(ByVal strSalutation As String) As Long
     Dim strSQL As String
@@ -2668,13 +2667,13 @@ Friend NotInheritable Class clsxSalutation
 
     Try
       strSQL = "SELECT SalutationID FROM xSalutation " & _
-               "WHERE SalutationName LIKE @SalutationName"
+               "WHERE SalutationName = @SalutationName"
       Using SqlConnection As New SqlClient.SqlConnection(gConnectionString)
         Dim SqlCommand As New SqlCommand(strSQL, SqlConnection)
         SqlConnection.Open()
         SqlCommand.Parameters.AddWithValue("@SalutationName", strSalutation).Value = strSalutation
         Dim SqlReader As SqlDataReader = SqlCommand.ExecuteReader
-        ' If the pattern matches several names, the ID of the last row read is returned.
+        ' If several rows have the name, the ID of the last row read is returned.
         While SqlReader.Read
           lngRecord = SqlReader.Item(0)
         End While
@@ -2697,7 +2696,7 @@ Friend NotInheritable Class clsxSalutation
 
     Try
       strSQL = "SELECT SalutationID FROM xSalutation " & _
-               "WHERE SalutationName LIKE @SalutationName"
+               "WHERE SalutationName = @SalutationName"
       Dim SqlCommand As New SqlCommand(strSQL, SQLConnection)
       SqlCommand.Parameters.AddWithValue("@SalutationName", strSalutation).Value = strSalutation
       Dim SqlReader As SqlDataReader = SqlCommand.ExecuteReader

@@ -4570,7 +4570,7 @@ Friend NotInheritable Class clsxUsers
 
         Try
 
-            strQuery = "SELECT UserID FROM xUsers WHERE UserName LIKE @Name"
+            strQuery = "SELECT UserID FROM xUsers WHERE UserName = @Name"
 
             Using cmCommand As SqlCommand = New SqlCommand(strQuery, SqlConnection)
                 cmCommand.Parameters.AddWithValue("@Name", strName)
