@@ -93,6 +93,24 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    ' Handheld sync: a user name with an underscore finds that user, not another whose name the
+    ' underscore would match as a wildcard.
+    <Fact>
+    Public Sub UserGetID_UnderscoreInName_FindsThatUser()
+        Dim lngUserID As Long = clsxUsers.Insert("jo_smith", "pw", True, 1)
+        clsxUsers.Insert("jo1smith", "pw", True, 1)
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Assert.Equal(lngUserID, clsxUsers.GetID(scConnection, "jo_smith"))
+        End Using
+    End Sub
+
+    ' User screen: a user added without a domain user (as the sync adds them) opens with none.
+    <Fact>
+    Public Sub UserGetDomainUser_NotSet_ReturnsNothing()
+        Assert.Null(clsxUsers.GetDomainUser(clsxUsers.Insert("synced", "pw", True, 1)))
+    End Sub
+
     ' A site without a zone (ZoneID NULL) loads, saves one at a time and saves in bulk.
     <Fact>
     Public Sub SiteWithoutZone_LoadsAndSaves()
