@@ -68,6 +68,7 @@ Public Class frmCompanyTypeView
 
         Dim f As New frmCompanyTypeEdit
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(sender As Object, e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
@@ -81,6 +82,7 @@ Public Class frmCompanyTypeView
                     gCompanyTypeID = 0
                     Dim f As New frmCompanyTypeEdit
                     f.ShowDialog()
+                    f.Dispose()
 
                 Case Is = "Edit"
                     ' With no active row this throws, and the outer Catch shows the message.
@@ -94,6 +96,7 @@ Public Class frmCompanyTypeView
 
                     Dim f As New frmCompanyTypeEdit
                     f.ShowDialog()
+                    f.Dispose()
                 Case Is = "Delete"
 
                     If MsgBox("Are you sure you want to delete Company Type?", MsgBoxStyle.OkCancel, "Deleting Company Type") = MsgBoxResult.Ok Then

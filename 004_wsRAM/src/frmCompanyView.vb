@@ -133,6 +133,7 @@ Public Class frmCompanyView
                 Dim o As New frmContactEdit_V2
 
                 o.ShowDialog()
+                o.Dispose()
             End If
 
         End If
@@ -163,6 +164,7 @@ Public Class frmCompanyView
                     ' A Nothing type value converts to 0.
                     Dim o As New frmCompanyEdit(CLng(cmbTypes.Value))
                     o.ShowDialog()
+                    o.Dispose()
                 Case "Edit"
                     If dg.ActiveRow IsNot Nothing AndAlso Not dg.ActiveRow.Cells(0).Value Is Nothing Then
                         Dim lngID As Object = dg.ActiveRow.Cells(0).Value
@@ -174,6 +176,7 @@ Public Class frmCompanyView
                         End Try
                         Dim o As New frmCompanyEdit
                         o.ShowDialog()
+                        o.Dispose()
                     Else
                         MsgBox("Need to select record to update.", MsgBoxStyle.OkCancel, "No Record Selected")
                     End If
@@ -197,6 +200,7 @@ Public Class frmCompanyView
                             Dim o As New frmContactEdit_V2
 
                             o.ShowDialog()
+                            o.Dispose()
                         End If
                     End If
 

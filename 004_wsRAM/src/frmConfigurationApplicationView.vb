@@ -97,6 +97,7 @@ Public Class frmConfigurationApplicationView
                     gConfigurationKey = ""
                     Dim frm As frmConfigurationApplicationEdit = New frmConfigurationApplicationEdit
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Edit"
                     ' With no active row this throws, and the outer Catch shows the error without
                     ' reloading.
@@ -108,6 +109,7 @@ Public Class frmConfigurationApplicationView
                     End Try
                     Dim frm As frmConfigurationApplicationEdit = New frmConfigurationApplicationEdit
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Delete"
                     MsgBox("Configuration settings can not be deleted?", MsgBoxStyle.Critical, "Deleting Configuration")
             End Select

@@ -74,6 +74,7 @@ Public Class frmConfigurationMachineView
         Dim frm As New frmConfigurationMachineEdit
 
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
     Private Sub UltraExplorerBar1_ItemClick(sender As Object, e As ItemEventArgs) Handles UltraExplorerBar1.ItemClick
@@ -87,6 +88,7 @@ Public Class frmConfigurationMachineView
                     gConfigurationKey = ""
                     Dim frm As New frmConfigurationApplicationEdit
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Edit"
                     Dim strKey As Object
                     strKey = dg.ActiveRow.Cells(0).Value
@@ -97,6 +99,7 @@ Public Class frmConfigurationMachineView
                     End Try
                     Dim frm As New frmConfigurationMachineEdit
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Delete"
 
                     MsgBox("Configuration settings can not be deleted?", MsgBoxStyle.Critical, "Deleting Configuration")

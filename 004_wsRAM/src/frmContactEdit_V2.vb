@@ -384,6 +384,7 @@ Public Class frmContactEdit_V2
         Try
             Dim frmSalutation As New frmSalutationEdit
             frmSalutation.ShowDialog()
+            frmSalutation.Dispose()
 
             PoplulateSalutation()
 
@@ -400,6 +401,7 @@ Public Class frmContactEdit_V2
             Dim frmCA As New frmContactAttachmentEdit
 
             frmCA.ShowDialog()
+            frmCA.Dispose()
 
             PopulateDataGrid(gContactID)
 
@@ -424,6 +426,7 @@ Public Class frmContactEdit_V2
         Dim frmCA As New frmContactAttachmentEdit
 
         frmCA.ShowDialog()
+        frmCA.Dispose()
 
         PopulateDataGrid(gContactID)
     End Sub

@@ -189,12 +189,14 @@ Public Class frmCustomerSelect
                         gCustomerID = 0
                         Dim frm As New frmContactAddEdit
                         frm.ShowDialog()
+                        frm.Dispose()
                     Else
                         ' Only the company ID is cleared here; gCustomerID keeps the active row's
                         ' value.
                         gCompanyID = 0
                         Dim frm As New frmCompanyEdit
                         frm.ShowDialog()
+                        frm.Dispose()
                     End If
                     ' Reloads with the current filter so the editor's changes appear in the grid.
                     PopulateDG(txtName.Text)
@@ -204,9 +206,11 @@ Public Class frmCustomerSelect
                     If IsIndependantParts = True Then
                         Dim frm As New frmContactAddEdit
                         frm.ShowDialog()
+                        frm.Dispose()
                     Else
                         Dim frm As New frmCompanyEdit
                         frm.ShowDialog()
+                        frm.Dispose()
                     End If
                     PopulateDG(txtName.Text)
 

@@ -299,6 +299,7 @@ Public Class frmDataManipulation
             gLocationName = strLocation.ToString
             Dim frmLocation As New frmLocationEdit
             frmLocation.ShowDialog()
+            frmLocation.Dispose()
 
             If gLocationID <> 0 Then
                 clsDatabaseFunctions.MobileLocationDelete(dgNewLocation.ActiveRow.Cells(2).Value)
@@ -409,6 +410,7 @@ Public Class frmDataManipulation
             Dim frmAssetTypeEdit As New frmAssetTypeEdit
 
             frmAssetTypeEdit.ShowDialog()
+            frmAssetTypeEdit.Dispose()
 
             If gAssetTypeID <> 0 Then
                 clsDatabaseFunctions.MobileAssetTypeDelete(dgNewAssetTypes.ActiveRow.Cells(4).Value)
@@ -523,6 +525,7 @@ Public Class frmDataManipulation
                     End If
             End Select
             frmAssetEdit.ShowDialog()
+            frmAssetEdit.Dispose()
 
             If gAssetID <> 0 Then
                 clsDatabaseFunctions.MobileAssetDelete(id)
