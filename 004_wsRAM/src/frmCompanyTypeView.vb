@@ -41,9 +41,8 @@ Public Class frmCompanyTypeView
 
     End Sub
     Private Sub frmCompanyTypeView_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' This needs the constructor that takes the parent form, because FormParent is Nothing
-        ' otherwise.
-        If FormParent.WindowState = FormWindowState.Maximized Then
+        ' The window state follows the form passed to New(frm), if any.
+        If FormParent IsNot Nothing AndAlso FormParent.WindowState = FormWindowState.Maximized Then
             Me.WindowState = FormWindowState.Maximized
         Else
             Me.WindowState = FormWindowState.Normal

@@ -26,7 +26,7 @@ Public Class frmConditionView
     Private Sub frmConditionView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' The window state follows the form passed to New(frm).
-            If FormParent.WindowState = FormWindowState.Maximized Then
+            If FormParent IsNot Nothing AndAlso FormParent.WindowState = FormWindowState.Maximized Then
                 Me.WindowState = FormWindowState.Maximized
             Else
                 Me.WindowState = FormWindowState.Normal

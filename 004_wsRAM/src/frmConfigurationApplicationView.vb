@@ -53,8 +53,8 @@ Public Class frmConfigurationApplicationView
 
     Private Sub frmConfigurations_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Load reads FormParent, so open this form through New(frm).
-        If FormParent.WindowState = System.Windows.Forms.FormWindowState.Maximized Then
+        ' The window state follows the form passed to New(frm), if any.
+        If FormParent IsNot Nothing AndAlso FormParent.WindowState = System.Windows.Forms.FormWindowState.Maximized Then
             Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Else
             Me.WindowState = System.Windows.Forms.FormWindowState.Normal

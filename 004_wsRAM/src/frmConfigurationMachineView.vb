@@ -4,7 +4,7 @@ Imports Infragistics.Win.UltraWinExplorerBar
 Public Class frmConfigurationMachineView
 
     ''' <summary>
-    ''' Load reads FormParent.WindowState, so this form must be built with New(frm) for Load to run.
+    ''' The form given to New(frm); Load copies its window state. Nothing with New().
     ''' </summary>
     Private FormParent As System.Windows.Forms.Form = Nothing
 
@@ -39,7 +39,7 @@ Public Class frmConfigurationMachineView
     Private Sub frmConfigurations_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Any parent state other than Maximized, including Minimized, opens this form as Normal.
-        If FormParent.WindowState = System.Windows.Forms.FormWindowState.Maximized Then
+        If FormParent IsNot Nothing AndAlso FormParent.WindowState = System.Windows.Forms.FormWindowState.Maximized Then
             WindowState = FormWindowState.Maximized
         Else
             WindowState = FormWindowState.Normal

@@ -14,12 +14,12 @@ Public Class frmDataManipulation
         FormParent = frm
     End Sub
     ''' <summary>
-    ''' Requires the form to be built with New(frm), since FormParent is read here. Pending
-    ''' check-ins and check-outs are applied to inventory before the grids are filled, so the grids
-    ''' show only rows that could not be applied.
+    ''' The window state follows the form passed to New(frm), if any. Pending check-ins and
+    ''' check-outs are applied to inventory before the grids are filled, so the grids show only
+    ''' rows that could not be applied.
     ''' </summary>
     Private Sub frmDataManipulation_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If FormParent.WindowState = FormWindowState.Maximized Then
+        If FormParent IsNot Nothing AndAlso FormParent.WindowState = FormWindowState.Maximized Then
             Me.WindowState = FormWindowState.Maximized
         Else
             Me.WindowState = FormWindowState.Normal
