@@ -98,7 +98,9 @@ Public Class frmCompanyTypeView
                     f.Dispose()
                 Case Is = "Delete"
 
-                    If MsgBox("Are you sure you want to delete Company Type?", MsgBoxStyle.OkCancel, "Deleting Company Type") = MsgBoxResult.Ok Then
+                    If dg.ActiveRow Is Nothing Then
+                        MsgBox("Need to select record to delete.", MsgBoxStyle.OkOnly, "No Record Selected")
+                    ElseIf MsgBox("Are you sure you want to delete Company Type?", MsgBoxStyle.OkCancel, "Deleting Company Type") = MsgBoxResult.Ok Then
                         strVal = dg.ActiveRow.Cells(0).Value
                         ' Deleting only sets CompanyTypeShow to False, so the row stays in the
                         ' table and is hidden from lists that ask for shown types.

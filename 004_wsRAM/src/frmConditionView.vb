@@ -81,7 +81,9 @@ Public Class frmConditionView
                     Form.ShowDialog()
                     Form.Dispose()
                 Case "Delete"
-                    If MsgBox("Are you sure you want to delete Condition?", MsgBoxStyle.OkCancel, "Deleting Condition") = MsgBoxResult.Ok Then
+                    If dg.ActiveRow Is Nothing Then
+                        MsgBox("Need to select record to delete.", MsgBoxStyle.OkOnly, "No Record Selected")
+                    ElseIf MsgBox("Are you sure you want to delete Condition?", MsgBoxStyle.OkCancel, "Deleting Condition") = MsgBoxResult.Ok Then
                         [Object] = dg.ActiveRow.Cells(0).Value
                         Try
                             Dim param(0) As SqlClient.SqlParameter  'Prepare sql parameter
