@@ -138,9 +138,8 @@ Public Class frmCompanySelect
                             frmComAdd = New frmCompanyEdit
                             frmComAdd.ShowDialog()
                             frmComAdd.Dispose()
-                            ' Reloads with empty filters, not the current filter boxes, so the
-                            ' grid may not match the text still shown in them.
-                            PopulateDG("", "", "")
+                            ' Reloads with the current filter boxes, as Search does.
+                            PopulateDG(txtCode.Text, txtName.Text, cmbTypes.Text)
                         Case "Exit"
                             Me.Close()
                     End Select
