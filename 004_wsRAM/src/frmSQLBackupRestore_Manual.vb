@@ -214,7 +214,7 @@ Public Class frmSQLBackupRestore_Manual
         If String.IsNullOrEmpty(cmbServerName.Text) = False Then
 
             ' Uses Windows authentication, not the credentials from the stored connection string.
-            Dim myConnection = New SqlConnection("Data Source=" & Trim(cmbServerName.Text) & ";Database=Master;integrated security=SSPI;")
+            Using myConnection As New SqlConnection("Data Source=" & Trim(cmbServerName.Text) & ";Database=Master;integrated security=SSPI;")
             myConnection.Open()
 
             cmbDatabaseName.Items.Clear()
@@ -228,6 +228,7 @@ Public Class frmSQLBackupRestore_Manual
             End While
 
             drDatabases.Close()
+            End Using
 
         Else
             MessageBox.Show("Server is empty... Select a server...")
