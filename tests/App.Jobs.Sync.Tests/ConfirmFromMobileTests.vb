@@ -52,6 +52,29 @@ Public Class ConfirmFromMobileTests
                                                    "AND AssetID = (SELECT AssetID FROM eaAsset WHERE AssetNo = N'C-1')")))
     End Sub
 
+    ''' <summary>
+    ''' A consumable check-in of an asset number this database does not have stays pending: no stock
+    ''' row is made for it and the scan is kept.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfirmFromMobile_KeepsACheckInOfAnUnknownAssetPending()
+        Dim strDb As String = m_servers.ConnectionString
+        m_servers.Execute(strDb, "INSERT INTO eaSite (SiteName, SiteIsActive) VALUES (N'Quay', 1)")
+        m_servers.Execute(strDb, "INSERT INTO eaLocation (SiteID, LocationName, LocationIsActive) SELECT SiteID, N'Rack 9', 1 FROM eaSite WHERE SiteName = N'Quay'")
+        m_servers.Execute(strDb, "INSERT INTO eaMobileInvCheckIn (MobileInvCheckInAssetNo, MobileInvCheckInScannedDate, MobileInvCheckInQty, MobileInvCheckInSite, MobileInvCheckInLocation) " &
+                          "VALUES (N'NO-SUCH', @Scanned, 4, N'Quay', N'Rack 9')", New SqlParameter("@Scanned", Now.AddHours(-1)))
+
+        Using frmMain As frmMainParent = MainWindow.Open()
+            ClickExplorerItem(frmMain.UltraExplorerBar1, "Mobility", "Confirm From Mobile")
+            Assert.Contains(frmMain.MdiChildren, Function(f) TypeOf f Is frmDataManipulation)
+            frmMain.Close()
+        End Using
+
+        Assert.Equal(0, CInt(m_servers.Scalar(strDb, "SELECT COUNT(*) FROM iInventory WHERE AssetID = 0")))
+        Assert.Equal(1, CInt(m_servers.Scalar(strDb, "SELECT COUNT(*) FROM eaMobileInvCheckIn WHERE MobileInvCheckInAssetNo = N'NO-SUCH'")))
+        m_servers.Execute(strDb, "DELETE FROM eaMobileInvCheckIn WHERE MobileInvCheckInAssetNo = N'NO-SUCH'")
+    End Sub
+
     <Fact>
     Public Sub ConfirmFromMobile_AppliesAMoveAndACheckOutUploadedFromTheHandheld()
         Dim strDb As String = m_servers.ConnectionString

@@ -52,6 +52,21 @@ Public Class StartTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The remote connection screen shows a saved password whole, "=" and all, so Save stores it back
+    ''' unchanged. Listing the server's databases fails here (Windows login); its message is closed.
+    ''' </summary>
+    <Fact>
+    Public Sub RemoteConnection_ShowsASavedPasswordHoldingAnEqualsSign()
+        Using frmConnect As New frmDatabaseConnectionRemote("Data Source=127.0.0.1,1;Initial Catalog=Assets;User ID=sync;Password=a=b", True),
+              tmrClose As New Timer With {.Interval = 200}
+            AddHandler tmrClose.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot frmConnect AndAlso f.Modal).ToList().ForEach(Sub(f) f.Close())
+            tmrClose.Start()
+            frmConnect.Show()
+            Assert.Equal("a=b", FindControl(frmConnect, "txtPassword").Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ModeFrontEnd_RestartsIntoTheKioskAndTheChangeModePasswordReturnsToTheMainWindow()
         Dim strSettings As String = Nothing
