@@ -56,6 +56,7 @@ Public Class frmDefaultView
 
         Dim vt As New frmDefaultEdit
         vt.ShowDialog()
+        PopulateDG()
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(sender As Object, e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick

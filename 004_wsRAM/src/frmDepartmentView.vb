@@ -66,6 +66,7 @@ Public Class frmDepartmentView
 
         Dim frmEdit As New frmDepartmentEdit
         frmEdit.ShowDialog()
+        PopulateDG(txtDepartmentCode.Text)
 
     End Sub
 
