@@ -541,9 +541,7 @@ Public Class frmDispose_V2
 
             Select Case e.Item.Text
                 Case "Dispose" 'Dispose
-                    ' With no active row, ActiveRow is Nothing and this throws. The Catch below
-                    ' reports it and no asset is touched.
-                    If dg.ActiveRow.Cells(0).Value IsNot Nothing Then
+                    If dg.ActiveRow Is Nothing OrElse dg.ActiveRow.Cells(0).Value IsNot Nothing Then
                         ' Only rows with Selected set to True are acted on. Each row gets its
                         ' status change and then its transaction, with no wrapping transaction. If
                         ' a call throws partway, the rows already done stay changed and the rest
@@ -566,7 +564,7 @@ Public Class frmDispose_V2
                         Application.DoEvents()
                     End If
                 Case "Recall" 'Recall
-                    If dg.ActiveRow.Cells(0).Value IsNot Nothing Then
+                    If dg.ActiveRow Is Nothing OrElse dg.ActiveRow.Cells(0).Value IsNot Nothing Then
                         For Each UsersRow As UltraGridRow In dg.Rows
                             If UsersRow.Cells("Selected").Value = True Then
                                 lngAssetID = UsersRow.Cells(0).Value
