@@ -144,12 +144,14 @@ Public Class frmDispose
             ' and the added Selected column must stay in step with that handler.
             dg.DataSource = ds.Tables(0)
 
-            ' On an empty result no row is activated and the position text is not updated.
+            ' On an empty result no row is activated and the position text is cleared.
             If ds.Tables(0).Rows.Count <> 0 Then
                 dg.PerformAction(UltraGridAction.FirstRowInGrid)
                 System.Windows.Forms.Application.DoEvents()
                 ' After moving to the first row the position reads "1 of N".
                 Me.txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+            Else
+                Me.txtGridLocation.Text = ""
             End If
         Catch ex As Exception
             MessageBox.Show("frmDispose - PopulateDG:" & ex.Message)

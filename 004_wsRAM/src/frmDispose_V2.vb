@@ -165,6 +165,8 @@ Public Class frmDispose_V2
                 dg.PerformAction(UltraGridAction.FirstRowInGrid)
                 Application.DoEvents()
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
 
         Catch ex As Exception
