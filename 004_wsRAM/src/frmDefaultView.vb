@@ -56,6 +56,7 @@ Public Class frmDefaultView
 
         Dim vt As New frmDefaultEdit
         vt.ShowDialog()
+        vt.Dispose()
         PopulateDG()
     End Sub
 
@@ -70,6 +71,7 @@ Public Class frmDefaultView
                     gDefaultID = 0
                     Dim frm As New frmDefaultEdit
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Edit"
                     Dim filename As Object
                     filename = dg.ActiveRow.Cells(0).Value
@@ -80,6 +82,7 @@ Public Class frmDefaultView
                     End Try
                     Dim vt As New frmDefaultEdit
                     vt.ShowDialog()
+                    vt.Dispose()
                 Case "Delete"
                     If MsgBox("Are you sure you want to delete Defaults?", vbOKCancel, "Deleting Defaults") = MsgBoxResult.Ok Then
                         Dim filename As Object

@@ -66,6 +66,7 @@ Public Class frmDepartmentView
 
         Dim frmEdit As New frmDepartmentEdit
         frmEdit.ShowDialog()
+        frmEdit.Dispose()
         PopulateDG(txtDepartmentCode.Text)
 
     End Sub
@@ -95,6 +96,7 @@ Public Class frmDepartmentView
                     gDepartmentID = 0
                     Dim frmNew As New frmDepartmentEdit
                     frmNew.ShowDialog()
+                    frmNew.Dispose()
                 Case "Edit"
                     obj = dg.ActiveRow.Cells(0).Value
                     Try
@@ -105,6 +107,7 @@ Public Class frmDepartmentView
 
                     Dim frmEdit As New frmDepartmentEdit
                     frmEdit.ShowDialog()
+                    frmEdit.Dispose()
                 Case "Delete"
                     If MsgBox("Are you sure you want to delete Department?", MsgBoxStyle.OkCancel, "Deleting Department") = MsgBoxResult.Ok Then
                         obj = dg.ActiveRow.Cells(0).Value

@@ -76,6 +76,7 @@ Public Class frmDepreciationClassView
                     ApplicationVariables.gDepreciationClassID = 0
                     Dim frmEdits As New frmDepreciationClassEdit()
                     frmEdits.ShowDialog()
+                    frmEdits.Dispose()
                 Case "Update"
                     Try
                         Dim oT As Object = Me.dg.ActiveRow.Cells(0).Value
@@ -85,6 +86,7 @@ Public Class frmDepreciationClassView
                     End Try
                     Dim frmEdits As New frmDepreciationClassEdit()
                     frmEdits.ShowDialog()
+                    frmEdits.Dispose()
                 Case "Delete"
                     Dim oDialog As Object
                     Dim oResult As Object

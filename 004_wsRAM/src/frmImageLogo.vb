@@ -58,6 +58,7 @@ Public Class frmImageLogo
         Dim frm As New frmDefaultEdit
         ' gDefaultID carries the key to the dialog, so it must be set before ShowDialog.
         frm.ShowDialog()
+        frm.Dispose()
         Call PopulateDG()
     End Sub
 
@@ -73,6 +74,7 @@ Public Class frmImageLogo
                     gDefaultID = 0
                     Dim frm As New frmDefaultEdit
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Edit"
                     ID = dg.ActiveRow.Cells(0).Value
                     Try
@@ -82,6 +84,7 @@ Public Class frmImageLogo
                     End Try
                     Dim frm As New frmDefaultEdit
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Delete"
                     Result = MsgBox("Are you sure you want to delete Defaults?", MsgBoxStyle.OkCancel, "Deleting Defaults")
                     If Result = MsgBoxResult.Ok Then
