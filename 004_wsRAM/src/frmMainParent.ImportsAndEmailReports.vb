@@ -210,7 +210,7 @@ Partial Public Class frmMainParent
 
             ' The import contact is looked up by these two names and created once with configured
             ' defaults. Mid(…, 1, 5) gives "File ", trailing space included.
-            lngContactID = clsxContacts.GetID(SqlConnection, strContact, strFirstName)
+            lngContactID = clsxContacts.GetID(SqlConnection, strFirstName, strContact)
             If lngContactID = 0 Then
                 lngSalutationID = clsxConfigurations.GetValue(SqlConnection, "DefaultImportSalutation")
                 lngCompanyID = clsxConfigurations.GetValue(SqlConnection, "DefaultImportCompany")
@@ -531,7 +531,7 @@ Partial Public Class frmMainParent
             strSourceFolder = clsxConfigurations.GetValue(SqlConnection, "DefaultImportTransferFolder")
             strCompleteFolder = clsxConfigurations.GetValue(SqlConnection, "DefaultImportTransferFolderCompleted")
 
-            Dim lngContactID As Long = clsxContacts.GetID(SqlConnection, strContact, strFirstName)
+            Dim lngContactID As Long = clsxContacts.GetID(SqlConnection, strFirstName, strContact)
             If lngContactID = 0 Then
                 lngSalutationID = clsxConfigurations.GetValue(SqlConnection, "DefaultImportSalutation")
                 lngCompanyID = clsxConfigurations.GetValue(SqlConnection, "DefaultImportCompany")
