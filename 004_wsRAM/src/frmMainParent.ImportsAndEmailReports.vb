@@ -258,8 +258,8 @@ Partial Public Class frmMainParent
                                                              "Imported from file import", _
                                                              True)
                     End If
-                    ' GetNames leaves both strings unchanged when it finds no row, so a
-                    ' description can carry the previous asset's site and location names.
+                    ' GetNames clears both strings first, so a location with no row gives empty
+                    ' names.
                     GetNames(SqlConnection, lngFromLocationID, strFromSite, strFromLocation)
                     strDescription = "Move from " & strFromSite & " at " & strFromLocation
 
@@ -328,12 +328,15 @@ Partial Public Class frmMainParent
     End Sub
     ''' <summary>
     ''' Fills site and location names for a location ID over its own connection from
-    ''' gConnectionString, not the one passed in. A null LocationName leaves both outputs unchanged.
+    ''' gConnectionString, not the one passed in. No row or a null LocationName leaves both empty.
     ''' </summary>
     Private Sub GetNames(ByVal SqlConnection As SqlConnection, ByVal lngLocationID As Long, ByRef strSiteName As String, ByRef strLocationName As String)
         Dim strSQL As String = "SELECT eaLocation.LocationName, eaSite.SiteName " & _
                                 "FROM eaLocation INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID " & _
                                 "WHERE (eaLocation.LocationID = @LocationID)"
+
+        strSiteName = Nothing
+        strLocationName = Nothing
 
         Using objConnection As New SqlConnection(gConnectionString)
             objConnection.Open()
