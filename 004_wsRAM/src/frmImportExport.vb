@@ -971,6 +971,7 @@ Public Class frmImportExport
 
 		SaveFileDialog1.AddExtension = True
 		SaveFileDialog1.OverwritePrompt = False
+		SaveFileDialog1.CheckFileExists = True
 		SaveFileDialog1.ShowDialog()
 
 		txtLocation.Text = SaveFileDialog1.FileName
