@@ -73,18 +73,35 @@ Module AdminJob
                                 ClickMenu("Options>Configurations>Set As HQ")
                                 Add("HQ " & m_frmMain.lblHQ.Text & " " & m_frmMain.lblHQ.Visible & " menu " & m_frmMain.SetAsHQToolStripMenuItem.Text)
                             Case "import"
-                                ' Administration > Import (type Asset): the file, Validate Data, Import; the error view's rows
+                                ' Administration > Import (type Asset, or the fields given after the files): each file ("a|b")
+                                ' chosen and Validate Data in turn, then Import; the error view's rows
                                 Dim frmImport As Form = OpenItem("Administration", "Import")
-                                Fill(frmImport, "txtLocation=" & astrArgs(1))
+                                If astrArgs.Length > 2 Then Fill(frmImport, astrArgs(2))
                                 Expect(Sub(f)
                                            PrintGrid("ERRORS", Grid(f))
                                            Button(f, "Close").PerformClick()
                                        End Sub)
-                                For Each strItem As String In {"Validate Data", "Import"}
-                                    FindControl(frmImport, "UltraExplorerBar1").Controls.OfType(Of Button)().First(Function(b) b.Text = strItem AndAlso Not b.Font.Bold).PerformClick()
+                                Dim subClick As Action(Of String) = Sub(strItem) FindControl(frmImport, "UltraExplorerBar1").Controls.OfType(Of Button)().First(Function(b) b.Text = strItem AndAlso Not b.Font.Bold).PerformClick()
+                                For Each strFile As String In astrArgs(1).Split("|"c)
+                                    Fill(frmImport, "txtLocation=" & strFile)
+                                    subClick("Validate Data")
                                 Next
+                                subClick("Import")
                                 Add("SUMMARY " & FindControl(frmImport, "lblSummary").Text)
                                 frmImport.Close()
+                            Case "wasp"
+                                ' Options > Configurations > Integration > WASP: both WASP connections astrArgs(1), Start; the
+                                ' window closes when its three imports end; their status
+                                Expect(Sub(f)
+                                           ' (a connection string holds the ";" that Fill splits on)
+                                           FindControl(f, "txtWASPAsset").Text = astrArgs(1)
+                                           FindControl(f, "txtWASPInventory").Text = astrArgs(1)
+                                           FillAndSave(f, "", "btnStart")
+                                           For Each strLabel As String In {"lblStatusAsset", "lblStatusInventory", "lblStatusCustomer"}
+                                               Add("STATUS " & FindControl(f, strLabel).Text)
+                                           Next
+                                       End Sub)
+                                ClickMenu("Options>Configurations>Integration>WASP")
                             Case "act" : Act(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7))
                             Case "click" : Click(astrArgs(1), astrArgs(2), astrArgs(3))
                             Case "await" : Await(astrArgs(1), astrArgs(2))
@@ -402,14 +419,21 @@ Module AdminJob
         Return m_frmMain.ActiveMdiChild
     End Function
 
+    ''' <summary>
+    ''' The fields set, then the button strSave; "Save|Exit" presses Exit when the window is still
+    ''' open after Save (a save it refused).
+    ''' </summary>
     Private Sub FillAndSave(ByVal frmEdit As Form, ByVal strFields As String, ByVal strSave As String)
         Fill(frmEdit, strFields)
-        Dim actlSave() As Control = frmEdit.Controls.Find(strSave, True)
-        If actlSave.Length > 0 AndAlso TypeOf actlSave(0) Is Button Then
-            CType(actlSave(0), Button).PerformClick()
-        Else
-            Button(frmEdit, strSave).PerformClick()
-        End If
+        For Each strButton As String In strSave.Split("|"c)
+            If frmEdit.DialogResult <> DialogResult.None OrElse Not frmEdit.Visible Then Exit For
+            Dim actlSave() As Control = frmEdit.Controls.Find(strButton, True)
+            If actlSave.Length > 0 AndAlso TypeOf actlSave(0) Is Button Then
+                CType(actlSave(0), Button).PerformClick()
+            Else
+                Button(frmEdit, strButton).PerformClick()
+            End If
+        Next
     End Sub
 
     ''' <summary>

@@ -72,6 +72,20 @@ Public Class AdminJobsTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' A department edited with its name cleared is refused (the window stays open for a fix) and
+    ''' keeps its name.
+    ''' </summary>
+    <Fact>
+    Public Sub Department_EditWithTheNameClearedIsRefused()
+        m_db.Execute("INSERT INTO xDepartment (DepartmentCode, DepartmentName) VALUES (N'OPS', N'Operations')")
+
+        Dim astrLines() As String = m_db.RunJob("lookup", "Maintenance", "Department", "btnSaveExit|btnExit", "", "", "Operations", "txtDepartmentName=", "")
+
+        Assert.Contains("DIALOG Data Error: Department Code is empty.", astrLines)
+        Assert.Equal("Operations", CStr(m_db.Scalar("SELECT DepartmentName FROM xDepartment WHERE DepartmentCode = N'OPS'")))
+    End Sub
+
     <Fact>
     Public Sub Customers_AddContact_SavesTheContactOfTheCompany()
         SeedCompanyTypes()
@@ -129,8 +143,8 @@ Public Class AdminJobsTests
     <Fact>
     Public Sub Import_AddsTheGoodRowsAndShowsTheBadOne()
         Dim strFile As String = Path.Combine(m_db.WorkFolder, "import.csv")
-        Dim strRow As String = "W.A.,Karratha,Warehouse,Shelf3,Tools,Power Tool,Drill,GSB 18VE,Bosch,"
-        File.WriteAllText(strFile, "Region,Zone,Site,Location,Department,Category,Type,Model,Manufacturer,Asset Number,Barcode,Serial Number,Additional Information,Qty" & vbLf &
+        Dim strRow As String = ImportRow
+        File.WriteAllText(strFile, ImportHeader & vbLf &
                           strRow & "IMP-1,B1,S1,,1" & vbLf & strRow & "IMP-1,B1,S1,,1" & vbLf & strRow & "IMP-2,B2,S2,,1" & vbLf)
 
         Dim astrLines() As String = m_db.RunJob("import", strFile)
@@ -140,6 +154,72 @@ Public Class AdminJobsTests
         Assert.Contains("SUMMARY File imported with errors... Total records: 3   Successful: 2   Failed: 1", astrLines)
         ' The other jobs' lists (asset labels) show only their own assets
         m_db.Execute("DELETE FROM eaAsset WHERE AssetNo IN ('IMP-1', 'IMP-2')")
+    End Sub
+
+    Private Const ImportHeader As String = "Region,Zone,Site,Location,Department,Category,Type,Model,Manufacturer,Asset Number,Barcode,Serial Number,Additional Information,Qty"
+    Private Const ImportRow As String = "W.A.,Karratha,Warehouse,Shelf3,Tools,Power Tool,Drill,GSB 18VE,Bosch,"
+
+    ''' <summary>
+    ''' A file that fails to load, validated after a good one, is refused: the good file's rows
+    ''' still loaded are not imported in its place.
+    ''' </summary>
+    <Fact>
+    Public Sub Import_ABadFileValidatedAfterAGoodOneIsRefused()
+        Dim strGood As String = Path.Combine(m_db.WorkFolder, "good.csv")
+        Dim strBad As String = Path.Combine(m_db.WorkFolder, "bad.csv")
+        File.WriteAllText(strGood, ImportHeader & vbLf & ImportRow & "IMP-5,B5,S5,,1" & vbLf)
+        File.WriteAllText(strBad, ImportHeader & vbLf & "W.A.,""Karratha,Warehouse" & vbLf)
+
+        Dim astrLines() As String = m_db.RunJob("import", strGood & "|" & strBad)
+
+        Assert.Contains("SUMMARY File format is incorrect... please check data in import file.", astrLines)
+        Assert.Equal(0, Count("SELECT COUNT(*) FROM eaAsset WHERE AssetNo = 'IMP-5'"))
+    End Sub
+
+    ''' <summary>
+    ''' An asset number that already exists is listed as failed; from a file without a Daily Rate
+    ''' column, the asset keeps its daily rate.
+    ''' </summary>
+    <Fact>
+    Public Sub Import_AnExistingAssetKeepsItsDailyRate()
+        m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetUserDefined6, AssetIsConsumable, AssetIsDisposed) VALUES (N'IMP-9', N'25', 0, 0)")
+        Dim strFile As String = Path.Combine(m_db.WorkFolder, "existing.csv")
+        File.WriteAllText(strFile, ImportHeader & vbLf & ImportRow & "IMP-9,B9,S9,,1" & vbLf)
+
+        m_db.RunJob("import", strFile)
+
+        Assert.Equal("25", CStr(m_db.Scalar("SELECT AssetUserDefined6 FROM eaAsset WHERE AssetNo = 'IMP-9'")))
+        m_db.Execute("DELETE FROM eaAsset WHERE AssetNo = 'IMP-9'")
+    End Sub
+
+    ''' <summary>
+    ''' A new consumable's stock record takes the Unit and Cost of its row.
+    ''' </summary>
+    <Fact>
+    Public Sub Import_NewConsumableKeepsItsUnitAndCost()
+        Dim strFile As String = Path.Combine(m_db.WorkFolder, "consumable.csv")
+        File.WriteAllText(strFile, "Region,Zone,Site,Location,Department,Category,Type,Model,Manufacturer,Asset Number,Serial Number,Additional Information,Quantity,Min,Max,Reorder,Packet,Unit,Cost" & vbLf &
+                          ImportRow & "CON-1,,,5,1,10,2,1,box,12" & vbLf)
+
+        m_db.RunJob("import", strFile, "cmbType=Consumable")
+
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM iInventory i JOIN eaAsset a ON a.AssetID = i.AssetID WHERE a.AssetNo = 'CON-1' AND i.InventoryUnit = 'box' AND i.InventoryCost = 12"))
+        m_db.Execute("DELETE FROM iInventory WHERE AssetID IN (SELECT AssetID FROM eaAsset WHERE AssetNo = 'CON-1')")
+        m_db.Execute("DELETE FROM eaAsset WHERE AssetNo = 'CON-1'")
+    End Sub
+
+    ''' <summary>
+    ''' An asset type file imported twice adds each type once (stored as type_model).
+    ''' </summary>
+    <Fact>
+    Public Sub Import_AssetTypeFileTwiceAddsTheTypeOnce()
+        Dim strFile As String = Path.Combine(m_db.WorkFolder, "types.csv")
+        File.WriteAllText(strFile, "Type,Model,Manufacturer,Description,Supplier,Category" & vbLf & "Hoist,H1,Lifts Co,Chain hoist,Bolts Ltd,Lifting" & vbLf)
+
+        m_db.RunJob("import", strFile, "cmbType=Asset Type")
+        m_db.RunJob("import", strFile, "cmbType=Asset Type")
+
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM eaAssetType WHERE AssetTypeName = 'Hoist_H1'"))
     End Sub
 
     ''' <summary>

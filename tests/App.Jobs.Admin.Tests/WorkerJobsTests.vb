@@ -31,6 +31,17 @@ Public Class WorkerJobsTests
     End Sub
 
     ''' <summary>
+    ''' Options > Configurations > Integration > WASP on a database without the WASP tables: the
+    ''' asset, inventory and employee imports report their error, not their completion.
+    ''' </summary>
+    <Fact>
+    Public Sub Wasp_ImportsThatFailReportTheError()
+        Dim astrLines() As String = m_db.RunJob("wasp", m_db.CreateCatalog("WaspEmpty"))
+
+        Assert.Equal(Enumerable.Repeat("STATUS Error occurred!", 3), astrLines.Where(Function(s) s.StartsWith("STATUS ")))
+    End Sub
+
+    ''' <summary>
     ''' Options > Configurations > Integration > Exo saved with an outside Exo database; at the next
     ''' start the Exo worker imports its location (a site under Aus / WA), stock and job.
     ''' </summary>
