@@ -196,8 +196,9 @@ Partial Public Class frmAssetEdit_Calvevik
 
                     ' CheckOverdueMaintenance runs on a new frmMainParent instance created just
                     ' for this call.
-                    Dim mdiParent As New frmMainParent
-                    mdiParent.CheckOverdueMaintenance()
+                    Using mdiParent As New frmMainParent
+                        mdiParent.CheckOverdueMaintenance()
+                    End Using
 
                 End If
 

@@ -246,8 +246,9 @@ Partial Public Class frmAssetEdit_V2
                 ' open instance.
                 If chkMaintainAsset.Checked Then
                     SaveMaintenance()
-                    Dim objMain As New frmMainParent
-                    objMain.CheckOverdueMaintenance()
+                    Using objMain As New frmMainParent
+                        objMain.CheckOverdueMaintenance()
+                    End Using
                 End If
                 ' The next maintenance date comes from txtNextDate only when calibration is
                 ' unchecked. CDate throws on text it cannot parse.

@@ -164,9 +164,9 @@ Partial Public Class frmAssetEdit_V2_Org
                     SaveMaintenance()
 
                     ' A new frmMainParent instance runs the overdue check and is not shown.
-                    Dim objFrmMain As New frmMainParent
-
-                    objFrmMain.CheckOverdueMaintenance()
+                    Using objFrmMain As New frmMainParent
+                        objFrmMain.CheckOverdueMaintenance()
+                    End Using
 
                 End If
 
