@@ -459,10 +459,10 @@ Partial Public Class frmAssetEdit
             End If
 
             'Check for existence of Asset Number.
-            If ApplicationVariables.gAssetID = 0 AndAlso chkExstAssetID > -1 Then
-                'Asset new.
+            If (ApplicationVariables.gAssetID = 0 OrElse chkExstAssetID <> ApplicationVariables.gAssetID) AndAlso chkExstAssetID > -1 Then
                 retVal = False
-                ' The duplicate check applies only to new assets.
+                ' The duplicate check skips the asset's own record, so an existing asset may keep
+                ' its own number.
                 errStr.Add($"This {ApplicationVariables.g_strAssetLabelText} No already exists")
             End If
 

@@ -374,9 +374,8 @@ Partial Public Class frmAssetEdit_Calvevik
                 End If
             End If
 
-            ' For a new asset, any ID above -1 means the number is already taken. For an existing
-            ' asset, reusing a number is only guarded by the rename prompt above.
-            If (ApplicationVariables.gAssetID = 0 And id > -1) Then
+            ' Any ID above -1 other than this asset's own means the number is already taken.
+            If ((ApplicationVariables.gAssetID = 0 OrElse id <> ApplicationVariables.gAssetID) And id > -1) Then
 
                 bRet = False
                 strMessage.Add(String.Format("This {0} No already exists", ApplicationVariables.g_strAssetLabelText))
