@@ -319,8 +319,8 @@ Partial Public Class frmAssetEdit_Calvevik
                     "number.", ApplicationVariables.g_strAssetLabelText, ApplicationVariables.g_strAssetLabelText), String.Format("No {0} " & _
                     "number", ApplicationVariables.g_strAssetLabelText), MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 bRet = False
-                ' Exit Try skips the lookups but still reaches the summary box at the end. The
-                ' strMessage list is empty at that point.
+                ' Exit Try skips the lookups. The summary box at the end shows only collected
+                ' messages, and strMessage is empty at that point.
                 Exit Try
             End If
 
@@ -430,7 +430,7 @@ Partial Public Class frmAssetEdit_Calvevik
         End Try
 
         ' All collected problems are shown together, one per line.
-        If Not bRet Then
+        If Not bRet AndAlso strMessage.Count > 0 Then
             MessageBox.Show(String.Join(Environment.NewLine, strMessage), _
                             "Form Validation Error(s)")
         End If

@@ -280,7 +280,7 @@ Partial Public Class frmAssetEdit_V2_Org
             If String.IsNullOrEmpty(AssetNo) Then
                 MessageBox.Show(String.Format("Error no {0} number. Please enter an {1} number.", g_strAssetLabelText, g_strAssetLabelText), String.Format("No {0} number", g_strAssetLabelText), MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 bPass = False
-                ' Exit Try skips every later check and goes straight to the summary dialog.
+                ' Exit Try skips every later check. With no messages, no summary dialog follows.
                 Exit Try
             Else
                 ' Cleaned text is written back into the controls, so the form keeps the cleaned
@@ -392,7 +392,7 @@ Partial Public Class frmAssetEdit_V2_Org
             objMessageList.Add("Error ValidateForm " & ex.Message)
         End Try
 
-        If bPass = False Then
+        If bPass = False AndAlso objMessageList.Count > 0 Then
             MessageBox.Show(String.Join(vbNewLine, objMessageList), "Form Validation Error(s)")
         End If
 
