@@ -93,9 +93,9 @@ Partial Public Class frmInventoryEdit
     ''' </summary>
     Private Function CheckAssetExist(ByVal strAssetNo As String) As Boolean
         Try
-            ' Doubling single quotes keeps the number inside the N'...' literal. Because the match
-            ' uses LIKE, any % or _ in strAssetNo acts as a wildcard.
-            Dim ds As DataSet = clsGeneralMethods.returnSQLDataset("SELECT AssetNo FROM eaAsset WHERE (AssetNo LIKE N'" & Replace(strAssetNo, "'", "''") & "')", "table1")
+            ' Doubling single quotes keeps the number inside the N'...' literal. The match is
+            ' exact, so any % or _ in strAssetNo is an ordinary character.
+            Dim ds As DataSet = clsGeneralMethods.returnSQLDataset("SELECT AssetNo FROM eaAsset WHERE (AssetNo = N'" & Replace(strAssetNo, "'", "''") & "')", "table1")
             If ds.Tables(0).Rows.Count > 0 Then
                 Return True
             Else
