@@ -90,8 +90,8 @@ Partial Public Class frmAssetEdit_V2
 
     Private Function CheckAssetExist(strAssetNo As String) As Boolean
 
-        ' If the query throws, the exception is swallowed and the function falls through to its
-        ' default of False. A failed lookup therefore reads the same as "does not exist".
+        ' If the query throws, the exception is passed on, so a failed lookup does not read as
+        ' "does not exist".
         Try
 
             ' Doubling single quotes keeps the asset number inside the N'' literal. The N prefix
@@ -104,7 +104,7 @@ Partial Public Class frmAssetEdit_V2
 
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 

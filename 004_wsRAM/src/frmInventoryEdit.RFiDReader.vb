@@ -88,8 +88,8 @@ Partial Public Class frmInventoryEdit
         Me.txtQtyInStock.Enabled = blnEnable
     End Sub
     ''' <summary>
-    ''' Returns True when at least one row matches. If the query throws, the exception is swallowed
-    ''' and the function returns the Boolean default, False.
+    ''' Returns True when at least one row matches. If the query throws, the exception is passed
+    ''' on to the caller.
     ''' </summary>
     Private Function CheckAssetExist(ByVal strAssetNo As String) As Boolean
         Try
@@ -103,7 +103,7 @@ Partial Public Class frmInventoryEdit
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 End Class
