@@ -301,7 +301,6 @@ Partial Public Class frmAssetEdit
             ' leaves the lower pickers as they were.
             If TypeOf cmbRegion.Value Is Long Then
                 ApplicationVariables.gRegionID = CLng(cmbRegion.Value)
-                PopulateZone()
 
                 ' A new region invalidates everything below it. Zone is cleared and enabled, while
                 ' site and location are cleared and disabled until their parent is chosen.
@@ -316,6 +315,8 @@ Partial Public Class frmAssetEdit
                 cbLocation.Text = ""
                 cbLocation.Enabled = False
                 btnLocation.Enabled = False
+
+                PopulateZone()
 
                 Application.DoEvents()
                 Application.DoEvents()
@@ -428,12 +429,13 @@ Partial Public Class frmAssetEdit
         Try
             If TypeOf cbSite.Value Is Long Then
                 ApplicationVariables.gSiteID = CLng(cbSite.Value)
-                PopulateLocation()
 
                 ' A new site clears the location and enables it for choosing.
                 cbLocation.Text = ""
                 cbLocation.Enabled = True
                 btnLocation.Enabled = True
+
+                PopulateLocation()
 
                 Application.DoEvents()
                 Application.DoEvents()

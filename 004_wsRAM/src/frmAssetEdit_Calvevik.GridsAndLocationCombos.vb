@@ -230,9 +230,8 @@ Partial Public Class frmAssetEdit_Calvevik
             ' leaves them as they are.
             If TypeOf (cmbRegion.Value) Is Long Then
                 gRegionID = CType(cmbRegion.Value, Long)
-                ' Zones are reloaded first. Site and location are then cleared and disabled,
-                ' because any earlier choice belonged to the old region.
-                PopulateZone()
+                ' Zone, site and location are cleared, because any earlier choice belonged to the
+                ' old region. The zones are reloaded after that, so a stored zone stays chosen.
                 Me.cmbZone.Text = ""
                 Me.cmbZone.Enabled = True
                 Me.btnZone.Enabled = True
@@ -242,6 +241,7 @@ Partial Public Class frmAssetEdit_Calvevik
                 Me.cbLocation.Text = ""
                 Me.cbLocation.Enabled = False
                 Me.btnLocation.Enabled = False
+                PopulateZone()
                 Application.DoEvents()
                 Application.DoEvents()
 
@@ -285,13 +285,13 @@ Partial Public Class frmAssetEdit_Calvevik
                 gZoneID = CType(cmbZone.Value, Long)
                 ' Sites are reloaded for the new zone. Location is cleared and disabled until a
                 ' site is picked.
-                PopulateSite()
                 Me.cbSite.Text = ""
                 Me.cbSite.Enabled = True
                 Me.btnSite.Enabled = True
                 Me.cbLocation.Text = ""
                 Me.cbLocation.Enabled = False
                 Me.btnLocation.Enabled = False
+                PopulateSite()
                 Application.DoEvents()
                 Application.DoEvents()
             End If
@@ -338,12 +338,12 @@ Partial Public Class frmAssetEdit_Calvevik
         Try
             If TypeOf (cbSite.Value) Is Long Then
                 gSiteID = CType(cbSite.Value, Long)
-                ' Locations are reloaded before the location picker is enabled, so it never opens
-                ' on another site's list.
-                PopulateLocation()
+                ' The location is cleared before the locations are reloaded, so a stored location
+                ' stays chosen.
                 Me.cbLocation.Text = ""
                 Me.cbLocation.Enabled = True
                 Me.btnLocation.Enabled = True
+                PopulateLocation()
                 Application.DoEvents()
                 Application.DoEvents()
             End If

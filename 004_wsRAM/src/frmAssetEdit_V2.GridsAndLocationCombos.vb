@@ -251,9 +251,9 @@ Partial Public Class frmAssetEdit_V2
             If TypeOf Me.cmbRegion.Value Is Long Then
 
                 gRegionID = Me.cmbRegion.Value
-                ' Zones are reloaded before the pickers below are reset. Site and location stay
-                ' disabled until a zone is chosen, so a location cannot be picked out of order.
-                Call PopulateZone()
+                ' The pickers below are reset before the zones are reloaded, so a stored zone stays
+                ' chosen. Site and location stay disabled until a zone is chosen, so a location
+                ' cannot be picked out of order.
                 cmbZone.Text = ""
                 cmbZone.Enabled = True
                 btnZone.Enabled = True
@@ -263,6 +263,7 @@ Partial Public Class frmAssetEdit_V2
                 cbLocation.Text = ""
                 cbLocation.Enabled = False
                 btnLocation.Enabled = False
+                Call PopulateZone()
                 ' This lets queued messages, such as repaints of the cleared pickers, run now.
                 ' Other pending event handlers can also run here, before this handler returns.
                 System.Windows.Forms.Application.DoEvents()
@@ -314,13 +315,13 @@ Partial Public Class frmAssetEdit_V2
             If TypeOf Me.cmbZone.Value Is Long Then
 
                 gZoneID = Me.cmbZone.Value
-                Call PopulateSite()
                 cbSite.Text = ""
                 cbSite.Enabled = True
                 btnSite.Enabled = True
                 cbLocation.Text = ""
                 cbLocation.Enabled = False
                 btnLocation.Enabled = False
+                Call PopulateSite()
                 System.Windows.Forms.Application.DoEvents()
                 System.Windows.Forms.Application.DoEvents()
 

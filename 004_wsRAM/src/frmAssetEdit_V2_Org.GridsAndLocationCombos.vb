@@ -229,7 +229,6 @@ Partial Public Class frmAssetEdit_V2_Org
             ' exception in this handler is discarded without a message.
             If TypeOf cmbRegion.Value Is Long Then
                 gRegionID = cmbRegion.Value
-                PopulateZone()
                 ' Choosing a region clears and enables the zone list. Site and location are
                 ' cleared and disabled until a zone and then a site are chosen.
                 cmbZone.Text = ""
@@ -244,6 +243,7 @@ Partial Public Class frmAssetEdit_V2_Org
                 cbLocation.Enabled = False
                 Me.btnLocation.Enabled = False
 
+                PopulateZone()
                 ' This processes pending window messages so the cleared and re-enabled controls
                 ' repaint before the handler returns. Queued input also runs here and can re-enter
                 ' these handlers.
@@ -287,7 +287,6 @@ Partial Public Class frmAssetEdit_V2_Org
         Try
             If TypeOf cmbZone.Value Is Long Then
                 gZoneID = cmbZone.Value
-                PopulateSite()
 
                 cbSite.Text = ""
                 cbSite.Enabled = True
@@ -296,6 +295,8 @@ Partial Public Class frmAssetEdit_V2_Org
                 cbLocation.Text = ""
                 cbLocation.Enabled = False
                 Me.btnLocation.Enabled = False
+
+                PopulateSite()
 
                 Application.DoEvents()
                 Application.DoEvents()
@@ -338,10 +339,10 @@ Partial Public Class frmAssetEdit_V2_Org
         Try
             If TypeOf cbSite.Value Is Long Then
                 gSiteID = Me.cbSite.Value
-                PopulateLocation()
                 cbLocation.Text = ""
                 cbLocation.Enabled = True
                 Me.btnLocation.Enabled = True
+                PopulateLocation()
                 Application.DoEvents()
                 Application.DoEvents()
             End If

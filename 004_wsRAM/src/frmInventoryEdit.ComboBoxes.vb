@@ -15,9 +15,6 @@ Partial Public Class frmInventoryEdit
             ' PopulateZone filters by gRegionID, so it must be set before the zone list is
             ' rebuilt.
             gRegionID = CLng(Me.cmbRegion.Value)
-            ' If m_strZone is set, this also selects that zone and cascades into the site list
-            ' before the zone text is cleared below.
-            Call PopulateZone()
             Me.cmbZone.Text = ""
             Me.cmbZone.Enabled = True
             Me.btnZone.Enabled = True
@@ -29,6 +26,9 @@ Partial Public Class frmInventoryEdit
             Me.cbLocation.Text = ""
             Me.cbLocation.Enabled = False
             Me.btnLocation.Enabled = False
+            ' If m_strZone is set, this also selects that zone and cascades into the site list
+            ' after the pickers are cleared above.
+            Call PopulateZone()
             ' Lets queued messages, such as repaints from the rebinding, run before the handler
             ' returns.
             Application.DoEvents()
@@ -78,13 +78,13 @@ Partial Public Class frmInventoryEdit
         Try
             ' PopulateSite filters by gZoneID, so it must be set first.
             gZoneID = CLng(Me.cmbZone.Value)
-            Call PopulateSite()
             Me.cbSite.Text = ""
             Me.cbSite.Enabled = True
             Me.btnSite.Enabled = True
             Me.cbLocation.Text = ""
             Me.cbLocation.Enabled = False
             Me.btnLocation.Enabled = False
+            Call PopulateSite()
             Application.DoEvents()
             Application.DoEvents()
         Catch ex As Exception
@@ -141,10 +141,10 @@ Partial Public Class frmInventoryEdit
         Try
             ' PopulateLocation filters by gSiteID, so it must be set first.
             gSiteID = CLng(Me.cbSite.Value)
-            Call PopulateLocation()
             Me.cbLocation.Text = ""
             Me.cbLocation.Enabled = True
             Me.btnLocation.Enabled = True
+            Call PopulateLocation()
             Application.DoEvents()
             Application.DoEvents()
         Catch ex As Exception
