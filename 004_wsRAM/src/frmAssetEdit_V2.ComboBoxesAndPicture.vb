@@ -71,7 +71,7 @@ Partial Public Class frmAssetEdit_V2
 
             ' The asset number is filled only while the box is empty, so a number already typed or
             ' loaded is kept when the type is changed later.
-            If String.IsNullOrEmpty(txtAssetNo.Text) Then txtAssetNo.Text = clseaAsset.GetNextAssetNumber(CLng(cbType.Value))
+            If String.IsNullOrEmpty(txtAssetNo.Text) AndAlso TypeOf cbType.Value Is Long Then txtAssetNo.Text = clseaAsset.GetNextAssetNumber(CLng(cbType.Value))
 
             ' Type details refresh only when the combo value is a Long. Any other value type
             ' leaves the description, model, category, manufacturer and supplier labels as they

@@ -53,10 +53,9 @@ Partial Public Class frmAssetEdit_V2_Org
         Try
 
 
-            ' A number is generated only while the box is empty, so a number that was typed or
-            ' loaded is never overwritten. This runs before the type check below, so it receives
-            ' whatever cbType.Value holds.
-            If String.IsNullOrEmpty(txtAssetNo.Text) = True Then
+            ' A number is generated only while the box is empty and a type is picked, so a number
+            ' that was typed or loaded is never overwritten.
+            If String.IsNullOrEmpty(txtAssetNo.Text) = True AndAlso TypeOf cbType.Value Is Int64 Then
                 txtAssetNo.Text = clseaAsset.GetNextAssetNumber(cbType.Value)
             End If
 
