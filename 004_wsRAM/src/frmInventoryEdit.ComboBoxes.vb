@@ -416,8 +416,10 @@ Partial Public Class frmInventoryEdit
     End Sub
     Private Sub cbNoOfWeeks_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbNoOfWeeks.InitializeLayout
         cbNoOfWeeks.DisplayLayout.Bands(0).Columns(0).Width = 50
-        cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Width = 0
-        cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Hidden = True
+        If cbNoOfWeeks.DisplayLayout.Bands(0).Columns.Count > 1 Then
+            cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Width = 0
+            cbNoOfWeeks.DisplayLayout.Bands(0).Columns(1).Hidden = True
+        End If
     End Sub
 
     Private Sub cbNoOfWeeks_ValueChanged(sender As Object, e As EventArgs) Handles cbNoOfWeeks.ValueChanged
