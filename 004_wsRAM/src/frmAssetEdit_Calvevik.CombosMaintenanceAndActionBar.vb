@@ -441,12 +441,13 @@ Partial Public Class frmAssetEdit_Calvevik
 
     Private Sub OpenFile(ByVal strFileName As String)
         Try
-            Dim myProcess As New Process()
-            Dim myProcessStartInfo As New ProcessStartInfo(strFileName)
-            myProcessStartInfo.UseShellExecute = True
-            myProcessStartInfo.WindowStyle = ProcessWindowStyle.Normal
-            myProcess.StartInfo = myProcessStartInfo
-            myProcess.Start()
+            Using myProcess As New Process()
+                Dim myProcessStartInfo As New ProcessStartInfo(strFileName)
+                myProcessStartInfo.UseShellExecute = True
+                myProcessStartInfo.WindowStyle = ProcessWindowStyle.Normal
+                myProcess.StartInfo = myProcessStartInfo
+                myProcess.Start()
+            End Using
         Catch Ex As Exception
             MessageBox.Show("Error OpenFile " & Ex.Message)
         End Try

@@ -550,15 +550,16 @@ Partial Public Class frmAssetEdit_V2
 
         Try
 
-            Dim p As New Process()
-            Dim s As New ProcessStartInfo(strFileName)
+            Using p As New Process()
+                Dim s As New ProcessStartInfo(strFileName)
 
-            ' With shell execute, a document path opens in the application registered for its file
-            ' type rather than needing to be an executable.
-            s.UseShellExecute = True
-            s.WindowStyle = ProcessWindowStyle.Normal
-            p.StartInfo = s
-            p.Start()
+                ' With shell execute, a document path opens in the application registered for its
+                ' file type rather than needing to be an executable.
+                s.UseShellExecute = True
+                s.WindowStyle = ProcessWindowStyle.Normal
+                p.StartInfo = s
+                p.Start()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Error OpenFile " + ex.Message)

@@ -463,12 +463,13 @@ Partial Public Class frmAssetEdit_V2_Org
     ''' </summary>
     Private Sub OpenFile(strFileName As String)
         Try
-            Dim objProcess As Process = New Process()
-            Dim objStartInfo As ProcessStartInfo = New ProcessStartInfo(strFileName)
-            objStartInfo.UseShellExecute = True
-            objStartInfo.WindowStyle = ProcessWindowStyle.Normal
-            objProcess.StartInfo = objStartInfo
-            objProcess.Start()
+            Using objProcess As Process = New Process()
+                Dim objStartInfo As ProcessStartInfo = New ProcessStartInfo(strFileName)
+                objStartInfo.UseShellExecute = True
+                objStartInfo.WindowStyle = ProcessWindowStyle.Normal
+                objProcess.StartInfo = objStartInfo
+                objProcess.Start()
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error OpenFile " & ex.Message)
         End Try

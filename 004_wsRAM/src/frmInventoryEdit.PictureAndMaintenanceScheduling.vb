@@ -132,14 +132,15 @@ Partial Public Class frmInventoryEdit
 
 
         Try
-            Dim p As New Process
-            Dim psi As ProcessStartInfo = New ProcessStartInfo(strFileName)
-            ' Shell execute opens documents with their associated program rather than only running
-            ' executables.
-            psi.UseShellExecute = True
-            psi.WindowStyle = ProcessWindowStyle.Normal
-            p.StartInfo = psi
-            p.Start()
+            Using p As New Process
+                Dim psi As ProcessStartInfo = New ProcessStartInfo(strFileName)
+                ' Shell execute opens documents with their associated program rather than only
+                ' running executables.
+                psi.UseShellExecute = True
+                psi.WindowStyle = ProcessWindowStyle.Normal
+                p.StartInfo = psi
+                p.Start()
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error OpenFile " & ex.Message)
         End Try
