@@ -462,8 +462,8 @@ Partial Public Class frmAssetEdit_Calvevik
             fd.FilterIndex = 2
             fd.RestoreDirectory = True
             If fd.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Me.pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(clsGeneralMethods.ReadImageToByteArray(fd.FileName, 0))
                 m_objAssetPicture = clsGeneralMethods.ReadImageToByteArray(fd.FileName, 0)
-                Me.pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(m_objAssetPicture)
             End If
         Catch Ex As Exception
             MessageBox.Show("Error Saving picture " & Ex.Message)

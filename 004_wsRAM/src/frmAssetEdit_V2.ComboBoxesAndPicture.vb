@@ -590,10 +590,10 @@ Partial Public Class frmAssetEdit_V2
             ' unchanged.
             If ofdImage.ShowDialog() = DialogResult.OK Then
                 FileName = ofdImage.FileName
-                ' The displayed image is rebuilt from the stored bytes, so what is shown matches
-                ' what m_objAssetPicture holds.
+                ' The image is built before the stored bytes are replaced, so a file that is not
+                ' an image leaves both the picture and m_objAssetPicture as they were.
+                pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(clsGeneralMethods.ReadImageToByteArray(FileName, 0))
                 m_objAssetPicture = clsGeneralMethods.ReadImageToByteArray(FileName, 0)
-                pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(m_objAssetPicture)
 
             End If
 

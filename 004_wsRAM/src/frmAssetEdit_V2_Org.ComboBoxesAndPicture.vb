@@ -489,8 +489,8 @@ Partial Public Class frmAssetEdit_V2_Org
             ' Cancelling the dialog leaves the current picture and bytes unchanged.
             If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 strfilename = openFileDialog1.FileName
+                pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(clsGeneralMethods.ReadImageToByteArray(strfilename, 0))
                 m_objAssetPicture = clsGeneralMethods.ReadImageToByteArray(strfilename, 0)
-                pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(m_objAssetPicture)
             End If
         Catch ex As Exception
             MessageBox.Show("Error Saving picture " & ex.Message)

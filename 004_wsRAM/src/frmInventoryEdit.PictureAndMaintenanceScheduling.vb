@@ -162,10 +162,10 @@ Partial Public Class frmInventoryEdit
 
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
                 file = OpenFileDialog1.FileName
-                ' The picture is kept as bytes and the display is rebuilt from them, so the shown
-                ' image matches what is held for saving. Cancelling leaves the current picture.
+                ' The image is built before the bytes held for saving are replaced, so a file that
+                ' is not an image leaves both as they were. Cancelling leaves the current picture.
+                pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(clsGeneralMethods.ReadImageToByteArray(file, 0))
                 m_objAssetPicture = clsGeneralMethods.ReadImageToByteArray(file, 0)
-                pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(m_objAssetPicture)
             End If
         Catch ex As Exception
             MessageBox.Show("Error Saving picture " & ex.Message)
