@@ -98,9 +98,8 @@ Partial Public Class frmAssetEdit
             ' *** Assigned To ***
             lngAssignedID = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceAssignedToID")
             cbAssignedTo.Value = lngAssignedID
-            ' The contact name is looked up only for IDs above 1. For 0 or 1 the label is left as
-            ' it was.
-            If lngAssignedID > 1 Then lblAssignedTo.Text = clsxContacts.GetName(lngAssignedID)
+            ' The contact name is looked up for any ID above 0. For 0 the label is cleared.
+            If lngAssignedID > 0 Then lblAssignedTo.Text = clsxContacts.GetName(lngAssignedID) Else lblAssignedTo.Text = ""
 
             ' *** Warranty ***
             calWarrantyBegins.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceWarrantyBegins")

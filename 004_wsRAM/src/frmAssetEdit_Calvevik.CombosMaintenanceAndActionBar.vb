@@ -189,7 +189,7 @@ Partial Public Class frmAssetEdit_Calvevik
             ' *** Assigned To ***
             lngAssignedID = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceAssignedToID")
             cbAssignedTo.Value = lngAssignedID
-            If lngAssignedID > 1 Then lblAssignedTo.Text = clsxContacts.GetName(lngAssignedID)
+            If lngAssignedID > 0 Then lblAssignedTo.Text = clsxContacts.GetName(lngAssignedID) Else lblAssignedTo.Text = ""
 
             ' *** Warranty ***
             calWarrantyBegins.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceWarrantyBegins")

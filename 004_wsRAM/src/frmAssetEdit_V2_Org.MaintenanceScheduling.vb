@@ -178,7 +178,7 @@ Partial Public Class frmAssetEdit_V2_Org
 
                 Dim AssignedTo As Long = ds.Tables(0).Rows(0).Item("MaintenanceAssignedToID")
                 cbAssignedTo.Value = AssignedTo
-                If AssignedTo > 1 Then lblAssignedTo.Text = clsxContacts.GetName(AssignedTo)
+                If AssignedTo > 0 Then lblAssignedTo.Text = clsxContacts.GetName(AssignedTo) Else lblAssignedTo.Text = ""
 
                 calWarrantyBegins.Value = ds.Tables(0).Rows(0).Item("MaintenanceWarrantyBegins")
                 calWarrantyEnds.Value = ds.Tables(0).Rows(0).Item("MaintenanceWarrantyEnds")

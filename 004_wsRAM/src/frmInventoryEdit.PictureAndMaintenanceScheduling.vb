@@ -317,10 +317,11 @@ Partial Public Class frmInventoryEdit
 
                     newofficer = objDataset.Tables(0).Rows(0).Item("MaintenanceAssignedToID")
                     cbAssignedTo.Value = newofficer
-                    ' Contact IDs of 0 or 1 leave the label untouched, so it can keep showing an
-                    ' earlier name.
-                    If newofficer > 1 Then
+                    ' A contact ID of 0 clears the label, so it does not keep showing an earlier name.
+                    If newofficer > 0 Then
                         lblAssignedTo.Text = clsxContacts.GetName(newofficer)
+                    Else
+                        lblAssignedTo.Text = ""
                     End If
 
                     calWarrantyBegins.Value = objDataset.Tables(0).Rows(0).Item("MaintenanceWarrantyBegins")
