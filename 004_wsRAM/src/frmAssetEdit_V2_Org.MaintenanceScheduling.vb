@@ -335,7 +335,7 @@ Partial Public Class frmAssetEdit_V2_Org
                         clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, txtNextDate.Text, [cType], cbMonthlyMonth2.Value, cNoOfMonths, 0, False, 2, True)
                     End If
 
-                    clsDatabaseFunctions.MaintenanceUpdate(gMaintenanceID, gOccursID, txtInstructions.Text, cbAssignedTo.Value, calNextDate.Value, calWarrantyEnds.Value, calWarrantyBegins.Value, txtProvider.Text, True)
+                    clsDatabaseFunctions.MaintenanceUpdate(gMaintenanceID, gOccursID, txtInstructions.Text, cbAssignedTo.Value, calMonthlyStart.Value, calWarrantyEnds.Value, calWarrantyBegins.Value, txtProvider.Text, True)
                 End If
 
             Else

@@ -452,7 +452,7 @@ Partial Public Class frmInventoryEdit
                     clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, txtNextDate.Text, lngOccursNoOfMonths, cbMonthlyMonth2.Value, lngDayOfWeek, 0, False, 2, True)
                 End If
 
-                clsDatabaseFunctions.MaintenanceUpdate(gMaintenanceID, gOccursID, txtInstructions.Text, cbAssignedTo.Value, calNextDate.Value, calWarrantyEnds.Value, calWarrantyBegins.Value, txtProvider.Text, True)
+                clsDatabaseFunctions.MaintenanceUpdate(gMaintenanceID, gOccursID, txtInstructions.Text, cbAssignedTo.Value, calMonthlyStart.Value, calWarrantyEnds.Value, calWarrantyBegins.Value, txtProvider.Text, True)
             End If
 
         Catch ex As Exception
