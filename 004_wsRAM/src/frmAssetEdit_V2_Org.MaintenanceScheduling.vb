@@ -341,11 +341,9 @@ Partial Public Class frmAssetEdit_V2_Org
             Else
                 Dim i As DateTime
                 Dim calID As Guid
-                ' Formatting to text and converting back drops the time of day, so a next date at
-                ' 15:20 is stored as 00:00 on the same day. The text is parsed back under the
-                ' current culture, so the dd/MM order only keeps its meaning where that culture
-                ' reads the day first.
-                i = Format(CDate(txtNextDate.Text), "dd/MM/yyyy 00:00:00")
+                ' Only the date part is kept, so a next date at 15:20 is stored as 00:00 on the
+                ' same day.
+                i = CDate(txtNextDate.Text).Date
 
                 Dim conn As New SqlConnection(gConnectionString)
                 Try
