@@ -372,6 +372,7 @@ Partial Public Class frmAssetEdit_Calvevik
                                     clsPrintLabel.PrintProductLabel(gAssetNo, g_strProductLabel, 1, True, False)
                                 End If
                             Catch ex As Exception
+                                MessageBox.Show("Error Printing Label " & ex.Message)
                             End Try
                         Case "Exit"
                             Me.Close()

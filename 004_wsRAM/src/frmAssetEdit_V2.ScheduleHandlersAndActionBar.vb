@@ -271,14 +271,14 @@ Partial Public Class frmAssetEdit_V2
                         Case "Print Label"
                             Try
                                 ' gAssetNo is empty until the asset is saved, and a label needs
-                                ' the saved number. Printing errors are ignored.
+                                ' the saved number. Printing errors are reported to the user.
                                 If String.IsNullOrEmpty(gAssetNo) Then
                                     MessageBox.Show("Must save item first....")
                                 Else
                                     clsPrintLabel.PrintProductLabel(gAssetNo, g_strProductLabel, 1, True, False)
                                 End If
                             Catch ex As Exception
-
+                                MessageBox.Show("Error Printing Label " & ex.Message)
                             End Try
 
                         Case "Exit"
