@@ -17,8 +17,8 @@ Partial Public Class frmAssetEdit
             End If
 
 
-            ' Only a department code above zero is applied.
-            If CDbl(ApplicationVariables.gDeptCode) > 0 Then
+            ' Only a numeric department code above zero is applied.
+            If IsNumeric(ApplicationVariables.gDeptCode) AndAlso CDbl(ApplicationVariables.gDeptCode) > 0 Then
                 cmbDeptCode.Value = ApplicationVariables.gDeptCode
             End If
 

@@ -83,7 +83,7 @@ Partial Public Class frmAssetEdit_Calvevik
         If intID = 0 Then
             If gSiteID > 0 Then cbSite.Value = gSiteID
             If gLocationID > 0 Then cbLocation.Value = gLocationID
-            If gDeptCode > 0 Then cmbDeptCode.Value = gDeptCode
+            If IsNumeric(gDeptCode) AndAlso CDbl(gDeptCode) > 0 Then cmbDeptCode.Value = gDeptCode
             txtSerialNo.Text = gSerialNo
             txtAssetNo.Text = gAssetNo
             cbType.Value = clsDatabaseFunctions.AssetTypeGetID(gAssetTypeCode, -1)

@@ -28,7 +28,7 @@ Partial Public Class frmAssetEdit_V2
                 cbLocation.Value = gLocationID
             End If
 
-            If gDeptCode > 0 Then
+            If IsNumeric(gDeptCode) AndAlso CDbl(gDeptCode) > 0 Then
                 cmbDeptCode.Value = gDeptCode
             End If
 

@@ -18,9 +18,9 @@ Partial Public Class frmInventoryEdit
             If gLocationID > 0 Then
                 cbLocation.Value = gLocationID
             End If
-            ' gDeptCode must convert to a number here. This branch sits outside the Try, so text
-            ' CDbl cannot convert stops the load.
-            If CDbl(gDeptCode) > 0 Then
+            ' gDeptCode is used only when it is numeric. Blank or other text leaves the department
+            ' combo unset.
+            If IsNumeric(gDeptCode) AndAlso CDbl(gDeptCode) > 0 Then
                 cbDeptCode.Value = gDeptCode
             End If
             txtSerialNo.Text = gSerialNo
