@@ -232,7 +232,7 @@ Partial Public Class frmAssetEdit
 
         ' Order matters: controls are cleared before anything is filled, and PopulateForm sets the
         ' combos by ID after PopulateComboBoxes has run. PopulateForm also sets gAssetNo, which
-        ' the title check below reads.
+        ' the number box below reads.
         clearAllControls()
         PopulateLabels()
         PopulateComboBoxes()
@@ -252,10 +252,9 @@ Partial Public Class frmAssetEdit
                 'When Viewer Is logged in
         End Select
 
-        ' gAssetNo decides the title. PopulateForm sets it from the row for an existing asset,
-        ' while for a new asset it is whatever the caller left in it, so a preset asset number
-        ' gives "Asset Edit".
-        If ApplicationVariables.gAssetNo = "" Then
+        ' gAssetID decides the title, so a new asset opened with a preset asset number (an
+        ' audit's New) is titled "Asset Add".
+        If ApplicationVariables.gAssetID = 0 Then
             Me.Text = "Asset Add"
         Else
             Me.Text = "Asset Edit"

@@ -149,7 +149,7 @@ Partial Public Class frmAssetEdit_Calvevik
             calUserDefined13.Value = dsAsset.Tables(0).Rows(0)("AssetUserDefined13")
             calUserDefined14.Value = dsAsset.Tables(0).Rows(0)("AssetUserDefined14")
             calUserDefined15.Value = dsAsset.Tables(0).Rows(0)("AssetUserDefined15")
-            ' gAssetNo is replaced here, and the form title chosen after loading depends on it.
+            ' gAssetNo is replaced here, and the Load handler copies it to the asset number box.
             gAssetNo = dsAsset.Tables(0).Rows(0)("AssetNo")
             txtAssetNo.Text = gAssetNo
             ' The picture bytes are kept in m_objAssetPicture only when the column holds data.
@@ -281,8 +281,8 @@ Partial Public Class frmAssetEdit_Calvevik
         PopulateForm(gAssetID)
         PopulateMaintenance()
 
-        ' The title follows gAssetNo, not gAssetID.
-        If gAssetNo = "" Then
+        ' The title follows gAssetID, so a new asset with a preset number is titled "Asset Add".
+        If gAssetID = 0 Then
             Me.Text = "Asset Add"
         Else
             Me.Text = "Asset Edit"

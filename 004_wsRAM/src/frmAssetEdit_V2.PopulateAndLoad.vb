@@ -317,9 +317,9 @@ Partial Public Class frmAssetEdit_V2
 
         End If
 
-        ' An empty asset number means a new record. For an existing one, PopulateForm has already
-        ' set gAssetNo from the database.
-        If gAssetNo = "" Then
+        ' An ID of 0 means a new record, even with a preset asset number. For an existing one,
+        ' PopulateForm has already set gAssetNo from the database.
+        If gAssetID = 0 Then
             Me.Text = "Asset Add V2"
         Else
             Me.Text = "Asset Edit V2"
