@@ -143,7 +143,8 @@ Module AssetJobs
     ''' <summary>
     ''' List Assets, "Edit" on the asset's row: picks Smith from Assigned To and the department with its
     ''' button (searched by code), exports the transaction history to the workbook when one is given,
-    ''' and saves. Values: asset number, department code, [workbook].
+    ''' types the new number when one is given (Yes to the change) and saves. Values: asset number,
+    ''' department code, [workbook or ""], [new number].
     ''' </summary>
     Private Sub EditAsset(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
         Dim frmView As Form = OpenJob(frmMain, "List Assets")
@@ -164,7 +165,11 @@ Module AssetJobs
         m_subWork = Sub(frmEdit As Form)
                         PickEntry(frmEdit, If(frmEdit.Name = "frmAssetEdit_V2", "cmbAssignedTo", "cbAssignedTo"), "Smith")
                         CType(FindControl(frmEdit, "btnDeptCode"), Button).PerformClick()
-                        If astrValues.Length > 2 Then ClickItem(frmEdit, "lstbarAction", "Transaction History", "Export Excel")
+                        If astrValues.Length > 2 AndAlso astrValues(2) <> "" Then ClickItem(frmEdit, "lstbarAction", "Transaction History", "Export Excel")
+                        If astrValues.Length > 3 Then
+                            m_dicAnswers("Warning Changing Asset Number.") = "Yes"
+                            FindControl(frmEdit, "txtAssetNo").Text = astrValues(3)
+                        End If
                         ClickItem(frmEdit, "lstbarAction", "Asset", "Save")
                         Add("SAVED " & frmEdit.Name)
                         frmEdit.Close()

@@ -55,7 +55,8 @@ Public Class AssetJobsTests
     ''' <summary>
     ''' Editing an asset bought at 10:30 on 15/03/2024 that has a transaction, in both editors: the department
     ''' picked with its button (the one it has) is saved, the purchase date stays without an error,
-    ''' Assigned To lists Smith of the internal company and the history is exported to a workbook.
+    ''' Assigned To lists Smith of the internal company, the history is exported to a workbook and
+    ''' the asset, which had no maintenance record, gets one.
     ''' </summary>
     <Fact>
     Public Sub ListAssets_EditKeepsThePickedDepartmentAndPurchaseDateAndExportsTheHistory()
@@ -81,9 +82,32 @@ Public Class AssetJobsTests
             Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
             Assert.True("Works" = CStr(m_db.Scalar("SELECT DepartmentName FROM eaAsset INNER JOIN xDepartment ON eaAsset.DepartmentID = xDepartment.DepartmentID WHERE AssetNo = @AssetNo", New SqlParameter("@AssetNo", strAssetNo))), strWhy)
             Assert.True(New Date(2024, 3, 15, 10, 30, 0) = CDate(m_db.Scalar("SELECT DepreciationPurchaseDate FROM eaDepreciation INNER JOIN eaAsset ON eaDepreciation.AssetID = eaAsset.AssetID WHERE AssetNo = @AssetNo", New SqlParameter("@AssetNo", strAssetNo))), strWhy)
-            ' (The version 2 editor's weeks combo lays out a column its list lacks: a fault of its own.)
-            Assert.Equal({"OPENED frmAssetView_V2", "SAVED " & If(strVersion = "1", "frmAssetEdit", "frmAssetEdit_V2")}, astrLines.Where(Function(s) Not s.Contains("PopulateWeeklyComboBox")))
+            Assert.Equal({"OPENED frmAssetView_V2", "SAVED " & If(strVersion = "1", "frmAssetEdit", "frmAssetEdit_V2")}, astrLines)
             Assert.Contains("Left at the yard", ReadWorkbook(strBook))
+            Assert.True(1 = CInt(m_db.Scalar("SELECT COUNT(*) FROM eaMaintenance WHERE MaintenanceOccursID = (SELECT eaMaintenance.MaintenanceOccursID FROM eaAsset " &
+                                             "INNER JOIN eaMaintenance ON eaAsset.MaintenanceID = eaMaintenance.MaintenanceID WHERE AssetNo = @AssetNo)", New SqlParameter("@AssetNo", strAssetNo))), strWhy)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Editing an asset's number to another asset's, in both editors (Yes to the change): the save
+    ''' is refused as a duplicate and the number stays the other asset's alone.
+    ''' </summary>
+    <Fact>
+    Public Sub ListAssets_EditToAnotherAssetsNumberIsRefused()
+        m_db.AddAsset("A-1", "Store")
+        For Each strVersion As String In {"1", "2"}
+            m_db.AddAsset("A-" & strVersion & "X", "Store")
+            m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceVersion', @Version, N'')", New SqlParameter("@Version", strVersion))
+            Dim astrLines() As String
+            Try
+                astrLines = m_db.RunJob("EditAsset", "A-" & strVersion & "X", "WK", "", "A-1")
+            Finally
+                m_db.Execute("DELETE FROM xConfigurations WHERE ConfigurationKey = N'MaintenanceVersion'")
+            End Try
+            Dim strWhy As String = String.Join(vbLf, astrLines)
+            Assert.True(1 = CInt(m_db.Scalar("SELECT COUNT(*) FROM eaAsset WHERE AssetNo = N'A-1'")), strWhy)
+            Assert.True(astrLines.Any(Function(s) s.StartsWith("DIALOG Form Validation Error(s)") AndAlso s.Contains("This Asset No already exists")), strWhy)
         Next
     End Sub
 
