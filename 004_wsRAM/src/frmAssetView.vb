@@ -149,7 +149,7 @@ Public Class frmAssetView
             If Not ds Is Nothing Then
                 dg.DataSource = ds
                 If ds.Tables(0).Rows.Count = 0 Then
-                    'There are no rows to display
+                    txtGridLocation.Text = "0 of 0"
                 Else
                     dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.FirstRowInGrid)
                     Call Application.DoEvents()
