@@ -241,6 +241,7 @@ Public Class frmAssetView
 
             Dim frm As New frmAssetEdit
             frm.ShowDialog()
+            frm.Dispose()
 
             'Reload grid
             PopulateDG(cbLocation.Text, cbSite.Text, cbCondition.Text, txtSerialNo.Text, "", "", txtAsset.Text)
@@ -503,6 +504,7 @@ Public Class frmAssetView
 
                     Dim frm As New frmAssetEdit
                     frm.ShowDialog()
+                    frm.Dispose()
 
                     ' gAssetID was reset to 0 before the dialog, so a row is only selected if the
                     ' dialog changed it.

@@ -23,6 +23,7 @@ Partial Public Class frmAssetView_V2
                         frm = New frmAssetEdit
                     End If
                     frm.ShowDialog()
+                    frm.Dispose()
                     PopulateDG(m_strRegion, m_strZone, m_strLocation, m_strSite, "", "", txtAsset.Text, txtTypeDescription.Text, False)
                 Case "Edit"
                     If dg.ActiveRow Is Nothing Then
@@ -83,6 +84,7 @@ Partial Public Class frmAssetView_V2
                     gAssetNo = ""
                     Dim objInventoryEdit As New frmInventoryEdit
                     objInventoryEdit.ShowDialog()
+                    objInventoryEdit.Dispose()
                     PopulatedgConsumables(m_strRegion, m_strZone, m_strLocation, m_strSite, "", "", txtAsset.Text, txtTypeDescription.Text, False)
                 Case "EditConsumable"
                     If dgConsumables.ActiveRow Is Nothing Then

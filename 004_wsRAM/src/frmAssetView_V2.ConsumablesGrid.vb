@@ -267,6 +267,7 @@ skippy:
 
             Dim objInventoryEdit As New frmInventoryEdit
             objInventoryEdit.ShowDialog()
+            objInventoryEdit.Dispose()
             PopulatedgConsumables(m_strRegion, m_strZone, m_strLocation, m_strSite, "", "", txtAsset.Text, txtTypeDescription.Text, False)
             txtAsset.Focus()
             Application.DoEvents()

@@ -222,6 +222,7 @@ Partial Public Class frmAssetView_V2
             End Try
             Dim frmInvEdit = New frmInventoryEdit
             frmInvEdit.ShowDialog()
+            frmInvEdit.Dispose()
 
             Call Populate_dgweldingConsumables(m_strRegion, m_strZone, m_strLocation, m_strSite, "", "", txtAsset.Text, txtTypeDescription.Text, False)
             txtAsset.Focus()

@@ -146,6 +146,7 @@ Partial Public Class frmAudit_V2
                                 ApplicationVariables.gAssetID = 0
                                 Dim oForm As New frmAssetEdit()
                                 oForm.ShowDialog()
+                                oForm.Dispose()
                             End If
                         Next row
                     End With
