@@ -212,11 +212,11 @@ Partial Public Class frmAssetView_V2
                         dgConsumables.Rows(m_intSelectIndex + xcount).Activate()
                     Catch ex As Exception
                         xcount = dgConsumables.Rows.VisibleRowCount
-                        dgConsumables.Rows(xcount - 1).Activate()
+                        If xcount > 0 Then dgConsumables.Rows(xcount - 1).Activate()
                     End Try
 
                     Application.DoEvents()
-                    dgConsumables.Rows(m_intSelectIndex).Activate()
+                    If m_intSelectIndex < dgConsumables.Rows.Count Then dgConsumables.Rows(m_intSelectIndex).Activate()
 
                     m_intSelectIndex = 0
                 End If

@@ -170,12 +170,12 @@ Partial Public Class frmAssetView_V2
                             dgWeldingConsumables.Rows(m_intSelectIndex + intVisibleRows).Activate()
                         Catch ex As Exception
                             intVisibleRows = dgWeldingConsumables.Rows.VisibleRowCount
-                            dgWeldingConsumables.Rows(intVisibleRows - 1).Activate()
+                            If intVisibleRows > 0 Then dgWeldingConsumables.Rows(intVisibleRows - 1).Activate()
                         End Try
 
                         Application.DoEvents()
 
-                        dgWeldingConsumables.Rows(m_intSelectIndex).Activate()
+                        If m_intSelectIndex < dgWeldingConsumables.Rows.Count Then dgWeldingConsumables.Rows(m_intSelectIndex).Activate()
                         m_intSelectIndex = 0
                     End If
                 End If
