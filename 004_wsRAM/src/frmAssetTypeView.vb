@@ -33,13 +33,13 @@ Public Class frmAssetTypeView
     End Sub
 
     ''' <summary>
-    ''' Requires the New(frm) constructor: with the parameterless one FormParent is Nothing, and the
-    ''' error is caught here before any list is filled.
+    ''' Follows the window state of the form passed to New(frm); with the parameterless constructor
+    ''' FormParent is Nothing and the form opens normal.
     ''' </summary>
     Private Sub frmAssetTypeView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
 
-            If FormParent.WindowState = FormWindowState.Maximized Then
+            If FormParent IsNot Nothing AndAlso FormParent.WindowState = FormWindowState.Maximized Then
                 Me.WindowState = FormWindowState.Maximized
             Else
                 Me.WindowState = FormWindowState.Normal

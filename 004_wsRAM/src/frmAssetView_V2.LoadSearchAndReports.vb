@@ -316,7 +316,7 @@ Partial Public Class frmAssetView_V2
 
             End If
 
-            If FormParent.WindowState = FormWindowState.Maximized Then
+            If FormParent IsNot Nothing AndAlso FormParent.WindowState = FormWindowState.Maximized Then
                 Me.WindowState = FormWindowState.Maximized
             Else
                 Me.WindowState = FormWindowState.Normal

@@ -100,8 +100,8 @@ Partial Public Class frmAudit
         Call StopThread()
     End Sub
     Private Sub frmAudit_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        ' FormParent is dereferenced here, so it must be set before the form is shown.
-        If FormParent.WindowState = FormWindowState.Maximized Then
+        ' FormParent is set only by New(frm); without it the form opens normal.
+        If FormParent IsNot Nothing AndAlso FormParent.WindowState = FormWindowState.Maximized Then
             Me.WindowState = FormWindowState.Maximized
         Else
             Me.WindowState = FormWindowState.Normal

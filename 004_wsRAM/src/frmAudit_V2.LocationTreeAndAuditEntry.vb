@@ -221,8 +221,8 @@ Partial Public Class frmAudit_V2
         grpDiscrepancy.Height = containerHeight / 2
 
         lblInstruction.Text = "Select location from tree menu."
-        ' FormParent must be assigned before the form loads; this line reads it unconditionally.
-        If FormParent.WindowState = FormWindowState.Maximized Then
+        ' FormParent is set only by New(frm); without it the form opens normal.
+        If FormParent IsNot Nothing AndAlso FormParent.WindowState = FormWindowState.Maximized Then
             Me.WindowState = FormWindowState.Maximized
 
         Else
