@@ -126,11 +126,11 @@ Partial Public Class frmAudit
         Dim intCurrentAssetId As Long = 0
         Try
             intCurrentAssetId = getAssetID(strAssetNo)
-            ' The location is updated first, then this asset's discrepancy at the location is
-            ' cleared, then the movement transactions are written.
+            ' The movement transactions are written first, while the asset still holds its old
+            ' location, then the location is set and this asset's discrepancy there is cleared.
+            Call doMovement(intCurrentAssetId)
             Call clseaAsset.Update(intCurrentAssetId, New SqlParameter("@LocationID", cbLocation.Value))
             Call clseaDiscrepancy.DiscrepancyDeleteByAssetNo(strAssetNo, cbLocation.Value)
-            Call doMovement(intCurrentAssetId)
         Catch ex As Exception
             MessageBox.Show("Error MoveToThisLocation " & ex.Message)
         End Try
