@@ -270,6 +270,10 @@ Partial Public Class frmAudit
         End If
 
         Try
+            If String.IsNullOrEmpty(cbLocation.Text) Then
+                MessageBox.Show("You have not select a location. Please select a location.", "Select location", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                Exit Sub
+            End If
             ' The tab caption picks the mode. "Assets" checks one asset against the chosen
             ' location, and every other tab records a counted quantity. Renaming the tab changes
             ' which branch runs.

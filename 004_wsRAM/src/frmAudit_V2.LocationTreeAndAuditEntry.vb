@@ -434,11 +434,11 @@ Partial Public Class frmAudit_V2
         End If
 
         Try
+            If String.IsNullOrEmpty(m_strLocation) Then
+                MessageBox.Show("You have not select a location. Please select a location.", "Select location", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                Exit Sub
+            End If
             If tabControl.ActiveTab.Text = "Assets" Then
-                If String.IsNullOrEmpty(m_strLocation) Then
-                    MessageBox.Show("You have not select a location. Please select a location.", "Select location", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
-                    Exit Sub
-                End If
 
                 Dim intCurrentAssetId As Long = 0
                 Dim strComment As String = ""
