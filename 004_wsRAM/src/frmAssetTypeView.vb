@@ -235,7 +235,7 @@ Public Class frmAssetTypeView
                         End Try
                         Dim frm As New frmAssetTypeEdit
                         frm.ShowDialog()
-                        PopulateDG("", "", "", "")
+                        PopulateDG(cbCategory.Text, cbSupplier.Text, txtTypeName.Text, txtDescription.Text)
                     Else
                         MsgBox("Need to select record to update.", MsgBoxStyle.OkCancel, "No Record Selected")
                     End If
