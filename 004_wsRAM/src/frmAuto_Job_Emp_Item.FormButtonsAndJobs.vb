@@ -239,6 +239,7 @@ Partial Public Class frmAuto_Job_Emp_Item
                 End Using
             End If
         Catch ex As Exception
+            LogError("frmAuto_Job_Emp_Item - btnLogOff_Click:" & ex.Message)
         End Try
     End Sub
 
@@ -301,6 +302,7 @@ Partial Public Class frmAuto_Job_Emp_Item
             End If
             Settings.SaveSettings()
         Catch ex As Exception
+            LogError("frmAuto_Job_Emp_Item - btnEnableKeyboard_Click:" & ex.Message)
         End Try
     End Sub
 

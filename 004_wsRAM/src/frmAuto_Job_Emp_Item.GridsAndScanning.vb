@@ -74,9 +74,10 @@ Partial Public Class frmAuto_Job_Emp_Item
                 dgAssets.Rows(0).Activated = False
             End If
             dgAssets.DisplayLayout.Appearance.FontData.SizeInPoints = 12
-            ' Any failure in this method is swallowed without a log.
+            ' Any failure in this method is logged.
             dgAssets.Refresh()
         Catch ex As Exception
+            LogError("frmAuto_Job_Emp_Item - PopulateCheckedOut:" & ex.Message)
         End Try
     End Function
 
@@ -338,6 +339,7 @@ Partial Public Class frmAuto_Job_Emp_Item
             dgConsumables.Refresh()
 
         Catch ex As Exception
+            LogError("frmAuto_Job_Emp_Item - PopulateDGConsumables:" & ex.Message)
         End Try
 
     End Sub
@@ -443,6 +445,7 @@ Partial Public Class frmAuto_Job_Emp_Item
                 conCon.Close()
             End Using
         Catch ex As Exception
+            LogError("frmAuto_Job_Emp_Item - Display:" & ex.Message)
         End Try
     End Sub
 
