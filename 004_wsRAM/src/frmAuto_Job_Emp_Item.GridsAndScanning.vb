@@ -101,7 +101,7 @@ Partial Public Class frmAuto_Job_Emp_Item
                 ' Numbers accumulate across calls as one "::"-separated string, so the grid shows
                 ' every asset scanned so far. Under Option Compare Text this InStr match ignores
                 ' case, while the Split below is binary.
-                If InStr(m_strSearchAssetNo, "::" & strAssetNo) > 0 Then
+                If InStr("::" & m_strSearchAssetNo & "::", "::" & strAssetNo & "::") > 0 Then
                     'the search number is already in the search string, so leave
                     Exit Sub
                 Else
