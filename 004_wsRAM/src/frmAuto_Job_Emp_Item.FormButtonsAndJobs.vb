@@ -154,6 +154,7 @@ Partial Public Class frmAuto_Job_Emp_Item
                 Settings.EnableKeyboard = True
                 g_blnEnableKeyboard = True
                 lblStatus.Text = "Onscreen Keyboard is Enabled"
+                lblStatus.Refresh()
                 Thread.Sleep(1000)
                 lblStatus.Text = ""
                 Settings.SaveSettings()
@@ -162,6 +163,7 @@ Partial Public Class frmAuto_Job_Emp_Item
                 Settings.EnableKeyboard = False
                 g_blnEnableKeyboard = False
                 lblStatus.Text = "Onscreen Keyboard is Disabled"
+                lblStatus.Refresh()
                 Thread.Sleep(1000)
                 lblStatus.Text = ""
                 Settings.SaveSettings()
