@@ -458,8 +458,8 @@ Partial Public Class frmAuto_Job_Emp_Item
                 Case Windows.Forms.DialogResult.No
                     g_strScanner1 = "-"
                     g_strScanner2 = "-"
-                    Settings.Scanner1 = " - "
-                    Settings.Scanner2 = " - "
+                    Settings.Scanner1 = "-"
+                    Settings.Scanner2 = "-"
                     Settings.SaveSettings()
             End Select
         Else

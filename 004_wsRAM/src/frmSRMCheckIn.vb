@@ -331,8 +331,8 @@ Public Class frmSRMCheckIn
                 Case Windows.Forms.DialogResult.No
                     g_strScanner1 = "-"
                     g_strScanner2 = "-"
-                    Settings.Scanner1 = " - "
-                    Settings.Scanner2 = " - "
+                    Settings.Scanner1 = "-"
+                    Settings.Scanner2 = "-"
                     Settings.SaveSettings()
             End Select
 
