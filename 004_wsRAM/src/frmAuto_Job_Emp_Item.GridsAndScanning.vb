@@ -493,6 +493,7 @@ Partial Public Class frmAuto_Job_Emp_Item
             End Using
         Catch ex As Exception
             LogError("frmAuto_Job_Emp_Item - CheckIfAmountOfDaysAllowed:" & ex.Message)
+            blnIsAllowed = False
         End Try
         Return blnIsAllowed
     End Function
