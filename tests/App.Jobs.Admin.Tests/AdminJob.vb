@@ -434,6 +434,8 @@ Module AdminJob
                 Button(frmEdit, strButton).PerformClick()
             End If
         Next
+        ' A window whose save was refused is closed, as its Exit would.
+        If frmEdit.Visible Then frmEdit.Close()
     End Sub
 
     ''' <summary>

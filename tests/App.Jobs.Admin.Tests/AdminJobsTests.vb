@@ -51,6 +51,26 @@ Public Class AdminJobsTests
     End Sub
 
     ''' <summary>
+    ''' Application Setup > Asset Type, Edit: a type renamed to another type's name is refused, and both
+    ''' types keep their names.
+    ''' </summary>
+    <Fact>
+    Public Sub AssetType_EditToAnotherTypesNameIsRefused()
+        SeedParents()
+        For Each strName As String In {"Winch", "Jack"}
+            m_db.Execute("INSERT INTO eaAssetType (AssetTypeName, AssetTypeDescription, AssetTypeModel, AssetTypeLength, AssetTypeWidth, AssetTypeHeight, AssetTypeWeight, AssetTypeCheckoutLength, " &
+                         "AssetCategoryID, AssetManufacturerID, CompanyID, AssetTypeIsActive) SELECT @Name, @Name, N'M', 0, 0, 0, 0, 7, AssetCategoryID, " &
+                         "(SELECT CompanyID FROM xCompanies WHERE CompanyCode = N'M1'), (SELECT CompanyID FROM xCompanies WHERE CompanyCode = N'S1'), 1 FROM eaAssetCategory WHERE AssetCategoryCode = N'AC'",
+                         New SqlParameter("@Name", strName))
+        Next
+        Dim astrLines() As String = m_db.RunJob("lookup", "Application Setup", "Asset Type", "Save", "", "", "Winch", "txtTypeName=Jack", "")
+
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM eaAssetType WHERE AssetTypeName = 'Jack'"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM eaAssetType WHERE AssetTypeName = 'Winch'"))
+        Assert.Contains(astrLines, Function(s) s.StartsWith("DIALOG ") AndAlso s.EndsWith("Type Already Exists"))
+    End Sub
+
+    ''' <summary>
     ''' The rows the look-ups pick from: regions and a zone, a category, and the companies an
     ''' asset type names (the company types the program names: Supplier, Manufacturer, ...).
     ''' </summary>

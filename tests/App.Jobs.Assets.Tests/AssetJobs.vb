@@ -71,6 +71,7 @@ Module AssetJobs
                     Case "Dispose" : Dispose(frmMain, astrValues)
                     Case "Maintenance" : Maintenance(frmMain, astrValues)
                     Case "Audit" : Audit(frmMain, astrValues)
+                    Case "AuditMove" : AuditMove(frmMain, astrValues)
                     Case "Booking" : Booking(frmMain, "Schedule Booking", astrValues)
                     Case "Return" : Booking(frmMain, "Return", astrValues)
                     Case "EditAsset" : EditAsset(frmMain, astrValues)
@@ -444,6 +445,28 @@ Module AssetJobs
             Next
         Next
         Application.DoEvents()
+        frmAudit.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Audit: double-clicks the location in the tree (none for "-"), enters the asset number, then
+    ''' ticks it on the Move list and presses "Move Here". Values: location, asset number.
+    ''' </summary>
+    Private Sub AuditMove(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmAudit As Form = OpenJob(frmMain, "Audit")
+        If astrValues(0) <> "-" Then
+            Dim tvTree As TreeView = CType(FindControl(frmAudit, "tvLocationMenu"), TreeView)
+            tvTree.SelectedNode = tvTree.Nodes(0).Nodes("North").Nodes("Z1").Nodes("Depot").Nodes(astrValues(0))
+            GetType(TreeView).GetMethod("OnNodeMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tvTree, {New TreeNodeMouseClickEventArgs(tvTree.SelectedNode, MouseButtons.Left, 2, 0, 0)})
+        End If
+        FindControl(frmAudit, "txtAsset").Text = astrValues(1)
+        CType(FindControl(frmAudit, "btnEnter"), Button).PerformClick()
+        FindItemButton(FindControl(frmAudit, "UltraExplorerBar1"), Nothing, "Move").PerformClick()
+        Application.DoEvents()
+        For Each drRow As UltraGridRow In CType(FindControl(frmAudit, "dgEnteredItems"), UltraGrid).Rows
+            If CStr(drRow.Cells("DiscrepancyAssetNo").Value) = astrValues(1) Then drRow.Cells("Selected").Value = True
+        Next
+        ClickItem(frmAudit, "UltraExplorerBar1", Nothing, "Move Here")
         frmAudit.Close()
     End Sub
 

@@ -330,6 +330,34 @@ Public Class AssetJobsTests
         Assert.True({"GROUP Missing: U-5", "GROUP New Asset: X-405"}.SequenceEqual(astrLines.Where(Function(s) s.StartsWith("GROUP "))), String.Join(vbLf, astrLines))
     End Sub
 
+    ''' <summary>
+    ''' An asset kept at Store, scanned at Yard and moved there with Move Here: the move is logged from Store.
+    ''' </summary>
+    <Fact>
+    Public Sub Audit_MoveHereLogsTheMoveFromTheOldLocation()
+        m_db.AddAsset("U-6", "Store")
+        Dim lngLog As Long = LastLogId()
+        Dim astrLines() As String = m_db.RunJob("AuditMove", "Yard", "U-6")
+        Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+        Assert.True(Equals("Yard", AssetValue("LocationName", "U-6")), strWhy)
+        Assert.True(1 = CInt(m_db.Scalar("SELECT COUNT(*) FROM eaTransaction INNER JOIN eaAsset ON eaTransaction.AssetID = eaAsset.AssetID " &
+                                         "WHERE AssetNo = N'U-6' AND TransactionComments = N'Move from Depot at Store'")), strWhy)
+    End Sub
+
+    ''' <summary>
+    ''' A scan before a location is chosen in the tree is refused: nothing is recorded, and Move Here
+    ''' leaves the asset where it is.
+    ''' </summary>
+    <Fact>
+    Public Sub Audit_ScanBeforeALocationIsChosenIsRefused()
+        m_db.AddAsset("U-7", "Store")
+        Dim astrLines() As String = m_db.RunJob("AuditMove", "-", "U-7")
+        Dim strWhy As String = String.Join(vbLf, astrLines)
+        Assert.True(0 = CInt(m_db.Scalar("SELECT COUNT(*) FROM eaDiscrepancy WHERE DiscrepancyAssetNo = N'U-7'")), strWhy)
+        Assert.True(Equals("Store", AssetValue("LocationName", "U-7")), strWhy)
+        Assert.True(astrLines.Any(Function(s) s.StartsWith("DIALOG Select location")), strWhy)
+    End Sub
+
     <Fact>
     Public Sub MaintenanceEntry_RecordsTheMaintenance()
         m_db.AddAsset("S-1", "Store")
