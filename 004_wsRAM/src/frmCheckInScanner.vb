@@ -300,20 +300,20 @@ Public Class frmCheckInScanner
             .DisplayLayout.Bands(0).Columns("AssetCategoryDescription").CellActivation = Activation.NoEdit
 
             If gCheckedOutWarning Then
-                ' These lines address columns by position. For PopulateDG's query, positions 8 to
-                ' 11 are DepartmentName, AssetCategoryDescription, AssetIsDisposed and
-                ' AssetIsCheckedOut, so reordering the SELECT changes which columns they touch.
+                ' These lines address columns by position. For PopulateDG's query, positions 9 to
+                ' 12 are AssetCategoryDescription, AssetIsDisposed, AssetIsCheckedOut and Selected,
+                ' so reordering the SELECT changes which columns they touch.
                 ' The flag is reset so that this layout applies once.
-                .DisplayLayout.Bands(0).Columns(8).Width = 50
-                .DisplayLayout.Bands(0).Columns(8).Header.Caption = "Checked Out"
-                .DisplayLayout.Bands(0).Columns(8).CellActivation = Activation.NoEdit
+                .DisplayLayout.Bands(0).Columns(11).Width = 50
+                .DisplayLayout.Bands(0).Columns(11).Header.Caption = "Checked Out"
+                .DisplayLayout.Bands(0).Columns(11).CellActivation = Activation.NoEdit
 
                 .DisplayLayout.Bands(0).Columns(9).Width = 70
-                .DisplayLayout.Bands(0).Columns(9).Header.Caption = "DueDate"
+                .DisplayLayout.Bands(0).Columns(9).Header.Caption = "Category"
 
                 .DisplayLayout.Bands(0).Columns(10).Hidden = True
 
-                .DisplayLayout.Bands(0).Columns(11).Width = 70
+                .DisplayLayout.Bands(0).Columns(12).Width = 70
 
                 gCheckedOutWarning = False
 

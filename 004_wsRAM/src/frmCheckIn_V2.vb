@@ -371,13 +371,13 @@ Public Class frmCheckIn_V2
         ' The flag is cleared at the end, so this positional layout applies to one binding only,
         ' and later bindings fall back to the named layout.
         If ApplicationVariables.gCheckedOutWarning Then
-            dg.DisplayLayout.Bands(0).Columns(8).Width = 50
-            dg.DisplayLayout.Bands(0).Columns(8).Header.Caption = "Checked Out"
-            dg.DisplayLayout.Bands(0).Columns(8).CellActivation = Activation.Disabled
+            dg.DisplayLayout.Bands(0).Columns(11).Width = 50
+            dg.DisplayLayout.Bands(0).Columns(11).Header.Caption = "Checked Out"
+            dg.DisplayLayout.Bands(0).Columns(11).CellActivation = Activation.Disabled
             dg.DisplayLayout.Bands(0).Columns(9).Width = 70
-            dg.DisplayLayout.Bands(0).Columns(9).Header.Caption = "DueDate"
+            dg.DisplayLayout.Bands(0).Columns(9).Header.Caption = "Category"
             dg.DisplayLayout.Bands(0).Columns(10).Hidden = True
-            dg.DisplayLayout.Bands(0).Columns(11).Width = 70
+            dg.DisplayLayout.Bands(0).Columns(12).Width = 70
             ApplicationVariables.gCheckedOutWarning = False
         Else
             dg.DisplayLayout.Bands(0).Columns("AssetIsDisposed").Hidden = True
