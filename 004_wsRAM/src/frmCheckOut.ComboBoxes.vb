@@ -271,7 +271,7 @@ Partial Public Class frmCheckOut
         End Try
     End Sub
 
-    Private Sub cbDepartment_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbDepartment_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbDepartment.InitializeLayout
         ' Position-based, like the location layout: column 0 is hidden and columns 1 and 2 are
         ' shown at 100 wide.
         cbDepartment.DisplayLayout.Bands(0).Columns(0).Width = 0

@@ -389,7 +389,7 @@ Public Class frmCheckOutWarning
         End Try
     End Sub
 
-    Private Sub cbDepartment_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbDepartment_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbDepartment.InitializeLayout
         cbDepartment.DisplayLayout.Bands(0).Columns(0).Width = 0
         cbDepartment.DisplayLayout.Bands(0).Columns(0).Hidden = True
         cbDepartment.DisplayLayout.Bands(0).Columns(1).Width = 100

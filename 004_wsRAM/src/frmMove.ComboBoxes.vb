@@ -76,7 +76,7 @@ Partial Public Class frmMove
             MessageBox.Show("Error Populating PopulateDepartmentCode :" & ex.Message)
         End Try
     End Sub
-    Private Sub cbDepartment_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cbDepartment_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbDepartment.InitializeLayout
 
         Me.cbDepartment.DisplayLayout.Bands(0).Columns(0).Width = 0
         Me.cbDepartment.DisplayLayout.Bands(0).Columns(0).Hidden = True
