@@ -540,14 +540,14 @@ Public Class frmCheckIn_V2
         Try
             If blnIsConsumable = True Then
                 If dgConsumables.Rows.Count > 1 Then
-                    dgConsumables.PerformAction(UltraGridAction.AboveCell)
+                    dgConsumables.PerformAction(UltraGridAction.PrevRow)
                     txtGridLocation.Text = dgConsumables.ActiveRow.Index + 1 & " of " & dgConsumables.Rows.Count
                 End If
 
             Else
                 If dg.Rows.Count > 1 Then
                     ' Get the focus onto the Grid.
-                    dg.PerformAction(UltraGridAction.AboveCell)
+                    dg.PerformAction(UltraGridAction.PrevRow)
                     txtGridLocation.Text = dg.ActiveRow.Index + 1 & " of " & dg.Rows.Count
                 End If
             End If
@@ -561,13 +561,13 @@ Public Class frmCheckIn_V2
         Try
             If blnIsConsumable = True Then
                 If dgConsumables.Rows.Count > 1 Then
-                    dgConsumables.PerformAction(UltraGridAction.BelowCell)
+                    dgConsumables.PerformAction(UltraGridAction.NextRow)
                     txtGridLocation.Text = dgConsumables.ActiveRow.Index + 1 & " of " & dgConsumables.Rows.Count
                 End If
             Else
                 If dg.Rows.Count > 1 Then
                     ' Get the focus onto the Grid.
-                    dg.PerformAction(UltraGridAction.BelowCell)
+                    dg.PerformAction(UltraGridAction.NextRow)
                     txtGridLocation.Text = dg.ActiveRow.Index + 1 & " of " & dg.Rows.Count
                 End If
             End If

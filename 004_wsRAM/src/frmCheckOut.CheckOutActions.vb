@@ -74,12 +74,12 @@ Partial Public Class frmCheckOut
         Try
             If blnIsConsumable Then
                 If dgConsumables.Rows.Count > 1 Then
-                    dgConsumables.PerformAction(UltraGridAction.AboveCell)
+                    dgConsumables.PerformAction(UltraGridAction.PrevRow)
                     txtGridLocation.Text = dgConsumables.ActiveRow.Index + 1 & " of " & dgConsumables.Rows.Count
                 End If
             Else
                 If dg.Rows.Count > 1 Then
-                    dg.PerformAction(UltraGridAction.AboveCell)
+                    dg.PerformAction(UltraGridAction.PrevRow)
                     txtGridLocation.Text = dg.ActiveRow.Index + 1 & " of " & dg.Rows.Count
                 End If
             End If
@@ -92,12 +92,12 @@ Partial Public Class frmCheckOut
         Try
             If blnIsConsumable Then
                 If dgConsumables.Rows.Count > 1 Then
-                    dgConsumables.PerformAction(UltraGridAction.BelowCell)
+                    dgConsumables.PerformAction(UltraGridAction.NextRow)
                     txtGridLocation.Text = dgConsumables.ActiveRow.Index + 1 & " of " & dgConsumables.Rows.Count
                 End If
             Else
                 If dg.Rows.Count > 1 Then
-                    dg.PerformAction(UltraGridAction.BelowCell)
+                    dg.PerformAction(UltraGridAction.NextRow)
                     txtGridLocation.Text = dg.ActiveRow.Index + 1 & " of " & dg.Rows.Count
                 End If
             End If

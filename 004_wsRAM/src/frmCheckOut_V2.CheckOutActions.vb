@@ -13,14 +13,14 @@ Partial Public Class frmCheckOut_V2
                 ' With zero or one row there is nowhere to move, so neither the grid nor the
                 ' position text changes.
                 If dgConsumables.Rows.Count > 1 Then
-                    dgConsumables.PerformAction(UltraGridAction.AboveCell)
+                    dgConsumables.PerformAction(UltraGridAction.PrevRow)
 
                     ' The position is shown 1-based: the row at index 0 of 5 shows "1 of 5".
                     txtGridLocation.Text = (dgConsumables.ActiveRow.Index + 1) & " of " & dgConsumables.Rows.Count
                 End If
             Else
                 If dg.Rows.Count > 1 Then
-                    dg.PerformAction(UltraGridAction.AboveCell)
+                    dg.PerformAction(UltraGridAction.PrevRow)
 
                     txtGridLocation.Text = (dg.ActiveRow.Index + 1) & " of " & dg.Rows.Count
                 End If
@@ -35,13 +35,13 @@ Partial Public Class frmCheckOut_V2
 
             If blnIsConsumable Then
                 If dgConsumables.Rows.Count > 1 Then
-                    dgConsumables.PerformAction(UltraGridAction.BelowCell)
+                    dgConsumables.PerformAction(UltraGridAction.NextRow)
 
                     txtGridLocation.Text = (dgConsumables.ActiveRow.Index + 1) & " of " & dgConsumables.Rows.Count
                 End If
             Else
                 If dg.Rows.Count > 1 Then
-                    dg.PerformAction(UltraGridAction.BelowCell)
+                    dg.PerformAction(UltraGridAction.NextRow)
 
                     txtGridLocation.Text = (dg.ActiveRow.Index + 1) & " of " & dg.Rows.Count
                 End If

@@ -383,7 +383,7 @@ Public Class frmCheckOutscanner
         Try
             If blnIsConsumable = False Then
                 If dg.Rows.Count > 1 Then
-                    dg.PerformAction(UltraGridAction.AboveCell)
+                    dg.PerformAction(UltraGridAction.PrevRow)
                     Me.txtGridLocation.Text = Me.dg.ActiveRow.Index + 1 & " of " & Me.dg.Rows.Count
                 End If
             End If
@@ -396,7 +396,7 @@ Public Class frmCheckOutscanner
         Try
             If blnIsConsumable = False Then
                 If dg.Rows.Count > 1 Then
-                    dg.PerformAction(UltraGridAction.BelowCell)
+                    dg.PerformAction(UltraGridAction.NextRow)
                     Me.txtGridLocation.Text = Me.dg.ActiveRow.Index + 1 & " of " & Me.dg.Rows.Count
                 End If
             End If
