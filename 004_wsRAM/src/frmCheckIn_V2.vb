@@ -175,20 +175,19 @@ Public Class frmCheckIn_V2
         m_strSite = ApplicationVariables.g_strDefaultSite
 
         If tvLocationMenu.Nodes.Count > 0 Then
-            If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultRegion) Then
-                ' Find searches the whole tree by key, and (0) takes the first match. The default
-                ' region must exist as a node key, otherwise indexing the empty result throws, and
-                ' this method has no handler of its own.
+            If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultRegion) AndAlso tvLocationMenu.Nodes.Find(ApplicationVariables.g_strDefaultRegion, True).Length > 0 Then
+                ' Find searches the whole tree by key, and (0) takes the first match. A default
+                ' name missing from the tree stops the selection at that level.
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(ApplicationVariables.g_strDefaultRegion, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
 
-                If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultZone) Then
+                If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultZone) AndAlso tvLocationMenu.SelectedNode.Nodes.Find(ApplicationVariables.g_strDefaultZone, True).Length > 0 Then
                     ' Zone and site are searched only beneath the node selected one level up, so a
                     ' default zone of the same name in another region is not picked.
                     tvLocationMenu.SelectedNode = tvLocationMenu.SelectedNode.Nodes.Find(ApplicationVariables.g_strDefaultZone, True)(0)
                     tvLocationMenu.SelectedNode.Expand()
 
-                    If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultSite) Then
+                    If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultSite) AndAlso tvLocationMenu.SelectedNode.Nodes.Find(ApplicationVariables.g_strDefaultSite, True).Length > 0 Then
                         tvLocationMenu.SelectedNode = tvLocationMenu.SelectedNode.Nodes.Find(ApplicationVariables.g_strDefaultSite, True)(0)
                         tvLocationMenu.SelectedNode.Expand()
                         tvLocationMenu.SelectedNode.ForeColor = Color.Red

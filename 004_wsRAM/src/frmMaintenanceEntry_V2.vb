@@ -737,17 +737,17 @@ Public Class frmMaintenanceEntry_V2
         m_strSite = g_strDefaultSite
 
         ' Only the most specific default is selected and expanded. Find searches every level by
-        ' key, and (0) throws when no active node carries that name.
+        ' key, and a default that no active node carries is passed over.
         If tvLocationMenu.Nodes.Count > 0 Then
 
-            If Not String.IsNullOrEmpty(g_strDefaultSite) Then
+            If Not String.IsNullOrEmpty(g_strDefaultSite) AndAlso tvLocationMenu.Nodes.Find(g_strDefaultSite, True).Length > 0 Then
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultSite, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
                 tvLocationMenu.SelectedNode.ForeColor = Color.Red
-            ElseIf Not String.IsNullOrEmpty(g_strDefaultZone) Then
+            ElseIf Not String.IsNullOrEmpty(g_strDefaultZone) AndAlso tvLocationMenu.Nodes.Find(g_strDefaultZone, True).Length > 0 Then
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultZone, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
-            ElseIf Not String.IsNullOrEmpty(g_strDefaultRegion) Then
+            ElseIf Not String.IsNullOrEmpty(g_strDefaultRegion) AndAlso tvLocationMenu.Nodes.Find(g_strDefaultRegion, True).Length > 0 Then
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultRegion, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
             End If

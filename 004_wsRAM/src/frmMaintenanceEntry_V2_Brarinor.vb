@@ -912,20 +912,20 @@ Public Class frmMaintenanceEntry_V2_Brarinor
 
         If tvLocationMenu.Nodes.Count > 0 Then
 
-            If Not String.IsNullOrEmpty(g_strDefaultSite) Then
+            If Not String.IsNullOrEmpty(g_strDefaultSite) AndAlso tvLocationMenu.Nodes.Find(g_strDefaultSite, True).Length > 0 Then
 
-                ' Find searches the whole tree by key and takes the first hit. If no node has that
-                ' name, the (0) index throws and Load fails.
+                ' Find searches the whole tree by key and takes the first hit. A name that no node
+                ' has is passed over.
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultSite, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
                 tvLocationMenu.SelectedNode.ForeColor = Color.Red
 
-            ElseIf Not String.IsNullOrEmpty(g_strDefaultZone) Then
+            ElseIf Not String.IsNullOrEmpty(g_strDefaultZone) AndAlso tvLocationMenu.Nodes.Find(g_strDefaultZone, True).Length > 0 Then
 
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultZone, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
 
-            ElseIf Not String.IsNullOrEmpty(g_strDefaultRegion) Then
+            ElseIf Not String.IsNullOrEmpty(g_strDefaultRegion) AndAlso tvLocationMenu.Nodes.Find(g_strDefaultRegion, True).Length > 0 Then
 
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultRegion, True)(0)
                 tvLocationMenu.SelectedNode.Expand()

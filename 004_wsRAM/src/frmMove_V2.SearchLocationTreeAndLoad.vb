@@ -300,15 +300,15 @@ Partial Public Class frmMove_V2
         m_strSite = g_strDefaultSite
 
         If tvLocationMenu.Nodes.Count > 0 Then
-            If Not String.IsNullOrEmpty(g_strDefaultRegion) Then
-                ' Find searches the whole subtree, and index (0) requires the default name to
-                ' exist in it.
+            If Not String.IsNullOrEmpty(g_strDefaultRegion) AndAlso tvLocationMenu.Nodes.Find(g_strDefaultRegion, True).Length > 0 Then
+                ' Find searches the whole subtree. A default name missing from it stops the
+                ' selection at that level.
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultRegion, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
-                If Not String.IsNullOrEmpty(g_strDefaultZone) Then
+                If Not String.IsNullOrEmpty(g_strDefaultZone) AndAlso tvLocationMenu.SelectedNode.Nodes.Find(g_strDefaultZone, True).Length > 0 Then
                     tvLocationMenu.SelectedNode = tvLocationMenu.SelectedNode.Nodes.Find(g_strDefaultZone, True)(0)
                     tvLocationMenu.SelectedNode.Expand()
-                    If Not String.IsNullOrEmpty(g_strDefaultSite) Then
+                    If Not String.IsNullOrEmpty(g_strDefaultSite) AndAlso tvLocationMenu.SelectedNode.Nodes.Find(g_strDefaultSite, True).Length > 0 Then
                         tvLocationMenu.SelectedNode = tvLocationMenu.SelectedNode.Nodes.Find(g_strDefaultSite, True)(0)
                         tvLocationMenu.SelectedNode.Expand()
                         ' Only the default site is marked in red. Region and zone are just

@@ -139,16 +139,16 @@ Public Class frmTesJobReport
         ' The site default wins over zone, and zone over region. Only a site default is also
         ' marked in red.
         If tvLocationMenu.Nodes.Count > 0 Then
-            If Not String.IsNullOrEmpty(g_strDefaultSite) Then
-                ' Find searches node keys at every level and takes the first match. The default
-                ' name must exist in the tree, or indexing the empty result throws.
+            If Not String.IsNullOrEmpty(g_strDefaultSite) AndAlso tvLocationMenu.Nodes.Find(g_strDefaultSite, True).Length > 0 Then
+                ' Find searches node keys at every level and takes the first match. A default
+                ' name missing from the tree is passed over.
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultSite, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
                 tvLocationMenu.SelectedNode.ForeColor = Color.Red
-            ElseIf Not String.IsNullOrEmpty(g_strDefaultZone) Then
+            ElseIf Not String.IsNullOrEmpty(g_strDefaultZone) AndAlso tvLocationMenu.Nodes.Find(g_strDefaultZone, True).Length > 0 Then
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultZone, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
-            ElseIf Not String.IsNullOrEmpty(g_strDefaultRegion) Then
+            ElseIf Not String.IsNullOrEmpty(g_strDefaultRegion) AndAlso tvLocationMenu.Nodes.Find(g_strDefaultRegion, True).Length > 0 Then
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(g_strDefaultRegion, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
             End If
