@@ -409,16 +409,16 @@ Public Class frmCheckIn_V2
                    & "eaLocation ON eaSite.SiteID = eaLocation.SiteID ON iInventory.LocationID = eaLocation.LocationID INNER JOIN " _
                    & "xDepartment ON iInventory.DepartmentID = xDepartment.DepartmentID ON eaZone.ZoneID = eaSite.ZoneID " _
                    & "WHERE (eaAsset.AssetIsConsumable = 1) AND " _
-                   & "(eaLocation.LocationName LIKE @LocationName + '%') AND " _
-                   & "(eaSite.SiteName LIKE @SiteName + '%') AND " _
+                   & "(@LocationName = '' OR eaLocation.LocationName = @LocationName) AND " _
+                   & "(@SiteName = '' OR eaSite.SiteName = @SiteName) AND " _
                    & "(eaAsset.AssetSerialNo LIKE '%') AND " _
                    & "(xDepartment.DepartmentName LIKE @DepartmentName + '%') AND " _
                    & "(eaAssetCategory.AssetCategoryDescription LIKE @CategoryDescription + '%') AND " _
                    & "(eaAssetType.AssetTypeDescription LIKE '%' + @AssetTypeDescription + '%') AND " _
                    & "(eaAsset.AssetIsDisposed = 0) AND " _
                    & "(eaAsset.AssetNo LIKE '%' + @AssetNo + '%') AND " _
-                   & "(eaRegion.RegionName LIKE @RegionName + '%') AND " _
-                   & "(eaZone.ZoneName LIKE @ZoneName + '%')"
+                   & "(@RegionName = '' OR eaRegion.RegionName = @RegionName) AND " _
+                   & "(@ZoneName = '' OR eaZone.ZoneName = @ZoneName)"
             lstParameters.Add(New SqlParameter("@LocationName", If(strLocationName, "")))
             lstParameters.Add(New SqlParameter("@SiteName", If(strSiteName, "")))
             lstParameters.Add(New SqlParameter("@DepartmentName", If(strDepartmentName, "")))

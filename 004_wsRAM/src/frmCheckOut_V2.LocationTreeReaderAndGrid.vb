@@ -241,19 +241,20 @@ Partial Public Class frmCheckOut_V2
 
         Try
 
-            ' Most filters are prefix matches, so an empty value matches any non-null column. Rows
+            ' Region, zone, site and location are exact matches, left unrestricted when blank. The
+            ' other filters are prefix matches, so an empty value matches any non-null column. Rows
             ' with NULL in a filtered column never match. Asset type is matched anywhere in the
             ' text, not only at the start.
             strLocationSearch = "(eaAsset.AssetIsConsumable = 0) AND " & _
-            "(eaLocation.LocationName LIKE @LocationName + '%') AND " & _
-            "(eaSite.SiteName LIKE @SiteName + '%') AND " & _
+            "(@LocationName = '' OR eaLocation.LocationName = @LocationName) AND " & _
+            "(@SiteName = '' OR eaSite.SiteName = @SiteName) AND " & _
             "(eaAsset.AssetSerialNo LIKE @SerialNo + '%') AND " & _
             "(xDepartment.DepartmentName LIKE @DepartmentName + '%') AND " & _
             "(eaAssetCategory.AssetCategoryDescription LIKE @CategoryDescription + '%') AND " & _
             "(eaAssetType.AssetTypeDescription LIKE '%' + @AssetTypeDescription + '%') AND " & _
             "(eaAsset.AssetIsDisposed = 0) AND " & _
-            "(eaRegion.RegionName LIKE @Region + '%') AND " & _
-            "(eaZone.ZoneName LIKE @Zone + '%') AND " & _
+            "(@Region = '' OR eaRegion.RegionName = @Region) AND " & _
+            "(@Zone = '' OR eaZone.ZoneName = @Zone) AND " & _
             "(eaAsset.AssetIsCheckedOut = @AssetIsCheckedOut)"
 
             ' Nothing becomes "", which turns that filter into match-any rather than a NULL
