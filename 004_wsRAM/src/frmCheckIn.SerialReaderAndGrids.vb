@@ -174,7 +174,6 @@ Partial Public Class frmCheckIn
             Next
 
             dg.DataSource = Ds.Tables(0)
-            ' On an empty result, txtGridLocation keeps whatever it showed before.
             If Not Ds.Tables(0).Rows.Count = 0 Then
 
                 ' Moves to the last column, which is Selected because it is added after the query
@@ -183,6 +182,8 @@ Partial Public Class frmCheckIn
                 Application.DoEvents()
                 ' Shows the first row against the top-level row count, for example "1 of 12".
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
 
         Catch ex As Exception
@@ -344,6 +345,8 @@ Partial Public Class frmCheckIn
                 dgConsumables.PerformAction(UltraGridAction.LastColumn)
                 Application.DoEvents()
                 txtGridLocation.Text = 1 & " of " & dgConsumables.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
 
         Catch ex As Exception

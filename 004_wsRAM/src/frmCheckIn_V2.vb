@@ -322,6 +322,8 @@ Public Class frmCheckIn_V2
                 ' The position text is 1-based, for example "1 of 12" after a load that returns 12
                 ' rows.
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
         Catch ex As Exception
             LogError("frmCheckIn - PopulateDG:" & ex.Message & " - " & Now())

@@ -416,6 +416,8 @@ Partial Public Class frmCheckOut
                 'Show current row number of total number of rows
                 Me.txtGridLocation.Text = 1 & " of " & dgConsumables.Rows.Count
 
+            Else
+                Me.txtGridLocation.Text = ""
             End If
 
         Catch ex As Exception

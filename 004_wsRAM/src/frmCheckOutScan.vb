@@ -120,7 +120,7 @@ Public Class frmCheckOutScan
             ' Binding raises dg.InitializeLayout, which applies the captions and hidden columns.
             dg.DataSource = ds.Tables(0)
             If ds.Tables(0).Rows.Count = 0 Then
-
+                txtGridLocation.Text = ""
             Else
 
                 dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.FirstRowInGrid)

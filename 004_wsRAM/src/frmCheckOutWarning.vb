@@ -95,7 +95,6 @@ Public Class frmCheckOutWarning
             Next
 
             dg.DataSource = dsAssets.Tables(0)
-            ' When no rows match, the position box keeps its previous text.
             If dsAssets.Tables(0).Rows.Count <> 0 Then
                 dg.PerformAction(UltraGridAction.FirstRowInGrid)
                 Application.DoEvents()
@@ -103,6 +102,8 @@ Public Class frmCheckOutWarning
                 ' of 12".
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
 
+            Else
+                txtGridLocation.Text = ""
             End If
 
         Catch ex As Exception

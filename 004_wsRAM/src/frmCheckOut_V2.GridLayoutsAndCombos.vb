@@ -149,6 +149,8 @@ Partial Public Class frmCheckOut_V2
                 ' can run before the position text is set.
                 System.Windows.Forms.Application.DoEvents()
                 txtGridLocation.Text = 1 & " of " & dgConsumables.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
 
         Catch ex As Exception

@@ -311,6 +311,8 @@ Partial Public Class frmCheckOut_V2
                 dg.PerformAction(UltraGridAction.LastRowInGrid)
                 Application.DoEvents()
                 txtGridLocation.Text = dg.Rows.Count & " of " & dg.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
 
 

@@ -193,13 +193,14 @@ Public Class frmCheckOutscanner
 
             Me.dg.DataSource = ds.Tables(0)
 
-            ' With no rows, txtGridLocation keeps its previous text.
             If ds.Tables(0).Rows.Count <> 0 Then
                 dg.PerformAction(UltraGridAction.FirstRowInGrid)
                 ' Lets the grid process the new data source before its row count is read.
                 Application.DoEvents()
 
                 Me.txtGridLocation.Text = 1 & " of " & Me.dg.Rows.Count
+            Else
+                Me.txtGridLocation.Text = ""
             End If
 
 
