@@ -790,6 +790,7 @@ Public Class frmCheckOutScan
             End If
 
         Catch ex As Exception
+            boolUserPass = False
             LogError("frmCheckOut - validateForm:" & ex.Message)
         End Try
         Return boolUserPass
