@@ -10,6 +10,8 @@ Public Class frmCheckOutScan
     Private FormParent As Form
     'This variable will reference the the scan thread
     Private WithEvents BackgroundWorker1 As New System.ComponentModel.BackgroundWorker
+    ' True when the latest doCheckOut call saved its transaction.
+    Private blnAssetCheckOutSaved As Boolean
 #End Region
 
 #Region "Initialization"
@@ -569,6 +571,7 @@ Public Class frmCheckOutScan
     ''' </summary>
     Private Sub doCheckOut(ByVal intCurrentAssetId As Long)
         Try
+            blnAssetCheckOutSaved = False
             Dim intAssetID As Long
             Dim intEmployeeID As Long
             Dim intTransTypeID As Long
@@ -605,6 +608,7 @@ Public Class frmCheckOutScan
                 SaveDateCheckedOut(intAssetID, dateCheckedOutTill)
                 TransactionInsert(getTransactionTypeID(3), Date.Now, intReceiptNoID, intCustomerID, intAssetID, intEmployeeID, intTransTypeID, strNotes, _
                                   intPackListID, intRepairID, "", "", osCheckedOutTo.Value, cbCheckedOutTo.Value)
+                blnAssetCheckOutSaved = True
 
             Else
                 ' Asked once per over-limit asset in the loop. Cancel writes nothing for that
@@ -614,7 +618,7 @@ Public Class frmCheckOutScan
                     SaveDateCheckedOut(intAssetID, dateCheckedOutTill)
                     TransactionInsert(getTransactionTypeID(3), Date.Now, intReceiptNoID, intCustomerID, intAssetID, intEmployeeID, intTransTypeID, strNotes, _
                                       intPackListID, intRepairID, "", "", osCheckedOutTo.Value, cbCheckedOutTo.Value)
-
+                    blnAssetCheckOutSaved = True
 
                 End If
             End If
@@ -750,6 +754,7 @@ Public Class frmCheckOutScan
             Dim strClick As String = e.Item.Text
             If strClick = "Check Out" Then
                 Dim intCurrentAssetId As Long = 0
+                Dim blnHasChecked As Boolean = False
                 If validateForm() = True Then
 
                     For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In dg.Rows
@@ -758,9 +763,10 @@ Public Class frmCheckOutScan
                         If row.Cells("Selected").Text = "True" Then
                             intCurrentAssetId = row.Cells(0).Value
                             doCheckOut(intCurrentAssetId)
+                            If blnAssetCheckOutSaved Then blnHasChecked = True
                         End If
                     Next
-
+                    If Not blnHasChecked Then Exit Sub
                     PopulateDG(cbLocation.Text, cbSite.Text, "", cbDepartment.Text, "", txtAsset.Text, cbType.Text, chkIsCheckedOut.Checked, False)
                     lblStatus.Visible = True
                     ClearFields()
