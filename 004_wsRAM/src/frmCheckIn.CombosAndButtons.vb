@@ -247,6 +247,7 @@ Partial Public Class frmCheckIn
     Private Sub btnRegion_Click(sender As Object, e As EventArgs) Handles btnRegion.Click
         Dim frm As New frmRegionSelect
         frm.ShowDialog()
+        frm.Dispose()
         ' The combo takes whatever gRegionID holds after the dialog closes. Setting Value raises
         ' ValueChanged when the value differs, which cascades into the dependent lists.
         cmbRegion.Value = gRegionID

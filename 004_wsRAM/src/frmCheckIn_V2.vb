@@ -1054,6 +1054,7 @@ Public Class frmCheckIn_V2
     Private Sub btnAssignedTo_Click(sender As Object, e As EventArgs) Handles btnAssignedTo.Click
         Dim formEmployeeSelect As New frmEmployeeSelect
         formEmployeeSelect.ShowDialog()
+        formEmployeeSelect.Dispose()
         ' A non-zero employee ID means a selection was made. The list is reloaded first so a newly
         ' added employee exists before being set as the value. The ID is then reset to zero so a
         ' later cancelled dialog does not reuse it.

@@ -560,6 +560,7 @@ Partial Public Class frmCheckOut
     Private Sub btnReadTag_Click(sender As System.Object, e As System.EventArgs) Handles btnReadTag.Click
         Dim frmScanner As New frmCheckOutscanner
         frmScanner.ShowDialog()
+        frmScanner.Dispose()
     End Sub
 
 

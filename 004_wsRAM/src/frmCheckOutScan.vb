@@ -414,6 +414,7 @@ Public Class frmCheckOutScan
         If osCheckedOutTo.Value = "Employee" Then
             Dim frmEmp As New frmEmployeeSelect
             frmEmp.ShowDialog()
+            frmEmp.Dispose()
             If gEmployeeID = 0 Then
             Else
                 cbCheckedOutTo.Value = gEmployeeID
@@ -423,6 +424,7 @@ Public Class frmCheckOutScan
             gCustomerID = 0
             Dim frmCust As New frmCustomerSelect
             frmCust.ShowDialog()
+            frmCust.Dispose()
             If gCustomerID = 0 Then
             Else
                 cbCheckedOutTo.Value = gCustomerID

@@ -324,6 +324,7 @@ Partial Public Class frmCheckOut_V2
         If osCheckedOutTo.Value = "Employee" Then
             Dim objEmployee As New frmEmployeeSelect()
             objEmployee.ShowDialog()
+            objEmployee.Dispose()
 
             ' The select dialog passes back its choice through gEmployeeID, where 0 means nothing
             ' was chosen. The list is reloaded before Value is set, so a contact added in the
@@ -347,6 +348,7 @@ Partial Public Class frmCheckOut_V2
             Dim objCustomer As New frmCustomerSelect
             objCustomer.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedDialog
             objCustomer.ShowDialog()
+            objCustomer.Dispose()
             If gCustomerID <> 0 Then
                 PopulateCustomers()
                 cbCheckedOutTo.Value = gCustomerID

@@ -350,6 +350,7 @@ Public Class frmCheckOutscanner
         If osCheckedOutTo.Value = "Employee" Then
             Dim objForm As New frmEmployeeSelect()
             objForm.ShowDialog()
+            objForm.Dispose()
             If gEmployeeID <> 0 Then
                 Me.cbCheckedOutTo.Value = gEmployeeID
                 gEmployeeID = 0
@@ -358,6 +359,7 @@ Public Class frmCheckOutscanner
             gCustomerID = 0
             Dim objForm As New frmCustomerSelect()
             objForm.ShowDialog()
+            objForm.Dispose()
             If gCustomerID <> 0 Then
                 Me.cbCheckedOutTo.Value = gCustomerID
                 gCustomerID = 0
