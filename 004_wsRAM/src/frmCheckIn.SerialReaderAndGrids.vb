@@ -350,8 +350,8 @@ Partial Public Class frmCheckIn
             End If
 
         Catch ex As Exception
-            ' Errors here are logged and not shown, and the grid keeps its previous rows.
             LogError("frmCheckOut - PopulateDGConsumables:" & ex.Message)
+            MessageBox.Show("Error Populate Grid :" & ex.Message)
         End Try
 
     End Sub

@@ -327,6 +327,7 @@ Public Class frmCheckIn_V2
             End If
         Catch ex As Exception
             LogError("frmCheckIn - PopulateDG:" & ex.Message & " - " & Now())
+            MessageBox.Show("Error Populate Grid :" & ex.Message)
             System.Threading.Thread.Sleep(100)
         End Try
     End Sub
@@ -448,6 +449,7 @@ Public Class frmCheckIn_V2
             ' The log prefix names frmCheckOut, so search the log under that name for failures
             ' from this form.
             LogError("frmCheckOut - PopulateDGConsumables:" & ex.Message)
+            MessageBox.Show("Error Populate Grid :" & ex.Message)
             Exit Sub
         End Try
     End Sub

@@ -244,6 +244,7 @@ Partial Public Class frmCheckOut
 
         Catch ex As Exception
             LogError("frmCheckOut - PopulateDG:" & ex.Message)
+            MessageBox.Show("Error Populate Grid :" & ex.Message)
         End Try
     End Sub
 
@@ -421,8 +422,8 @@ Partial Public Class frmCheckOut
             End If
 
         Catch ex As Exception
-            ' Errors are only logged; dgConsumables keeps its previous data.
             LogError("frmCheckOut - PopulateDGConsumables:" & ex.Message)
+            MessageBox.Show("Error Populate Grid :" & ex.Message)
         End Try
 
     End Sub

@@ -318,6 +318,7 @@ Partial Public Class frmCheckOut_V2
 
         Catch ex As Exception
             LogError("frmCheckOut - PopulateDG:" & ex.Message)
+            MessageBox.Show("Error Populate Grid :" & ex.Message)
         End Try
     End Sub
 
