@@ -62,6 +62,7 @@ Partial Public Class frmCheckIn
 
         Catch ex As Exception
             ' Failures are only logged, so the user just sees an empty site list.
+            Me.cbSite.DataSource = Nothing
             LogError("frmAssetView - PopulateSite:" & ex.Message)
         End Try
     End Sub
@@ -95,6 +96,7 @@ Partial Public Class frmCheckIn
             Me.cbLocation.DisplayMember = "LocationName"
             Me.cbLocation.DataBind()
         Catch ex As Exception
+            Me.cbLocation.DataSource = Nothing
             LogError("frmAssetView - PopulateLocation:" & ex.Message)
         End Try
     End Sub

@@ -253,6 +253,7 @@ Public Class frmCheckOutScan
 
             cbLocation.DataBind()
         Catch ex As Exception
+            cbLocation.DataSource = Nothing
             LogError("frmCheckOut - PopulateLocation:" & ex.Message)
         End Try
     End Sub

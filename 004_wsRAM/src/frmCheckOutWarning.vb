@@ -301,7 +301,7 @@ Public Class frmCheckOutWarning
             cbSite.DataBind()
 
         Catch ex As Exception
-
+            cbSite.DataSource = Nothing
             LogError("frmAssetView - PopulateSite:" & ex.Message)
         End Try
     End Sub
@@ -344,7 +344,7 @@ Public Class frmCheckOutWarning
             cbLocation.DataBind()
 
         Catch ex As Exception
-
+            cbLocation.DataSource = Nothing
             LogError("frmAssetView - PopulateLocation:" & ex.Message)
         End Try
     End Sub
