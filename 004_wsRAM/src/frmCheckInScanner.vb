@@ -76,6 +76,7 @@ Public Class frmCheckInScanner
 
         'Call MonitorSerialPort to start monitoring the serial port 
         'and wait for data 
+        Try
         While Not bgSerialPort.CancellationPending
             strSerialData = cls.MonitorSerialPort()
 
@@ -88,8 +89,9 @@ Public Class frmCheckInScanner
             'Sleep 200 ms before looping again 
             System.Threading.Thread.Sleep(200)
         End While
-
-        cls.CloseSerialPort()
+        Finally
+            cls.CloseSerialPort()
+        End Try
 
         Return strSerialData
 
