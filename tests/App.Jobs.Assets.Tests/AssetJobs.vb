@@ -402,7 +402,8 @@ Module AssetJobs
 
     ''' <summary>
     ''' Schedule Booking (check-out of a booking) or Return: the booking chosen (gBookingID, as a
-    ''' booking list sets it), its asset ticked, then the form's button. Values: booking id, asset number.
+    ''' booking list sets it), its asset ticked, then the form's button; prints the assets the form
+    ''' then lists ("LISTED number"). Values: booking id, asset number.
     ''' </summary>
     Private Sub Booking(ByVal frmMain As frmMainParent, ByVal strItemKey As String, ByVal astrValues() As String)
         SetGlobal("gBookingID", CLng(astrValues(0)))
@@ -412,6 +413,9 @@ Module AssetJobs
         TickRow(dgBooking, "Selected", astrValues(1))
         CType(FindControl(frmBooking, "btnCheckOut"), Button).PerformClick()
         Add("STATUS " & FindControl(frmBooking, "lblMsg").Text)
+        For Each drRow As UltraGridRow In dgBooking.Rows
+            Add("LISTED " & CStr(drRow.Cells("AssetNo").Value))
+        Next
         frmBooking.Close()
     End Sub
 

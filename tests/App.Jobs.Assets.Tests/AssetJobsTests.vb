@@ -389,6 +389,55 @@ Public Class AssetJobsTests
         Assert.True(1 = CInt(TransactionCount("B-1", "Check In")), strWhy)
     End Sub
 
+    <Fact>
+    Public Sub Booking_CancelAtTheOverLengthPromptLeavesTheLineToCheckOut()
+        m_db.AddAsset("B-2", "Store")
+        ' Returned in 60 days, past the type's 30: the check-out asks first, and the job answers Cancel
+        Dim strBookingID As String = AddBooking(60, False, "B-2")
+        Dim lngLog As Long = LastLogId()
+
+        Dim astrLines() As String = m_db.RunJob("Booking", strBookingID, "B-2")
+        Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+        Assert.False(CBool(AssetValue("AssetIsCheckedOut", "B-2")), strWhy)
+        Assert.False(CBool(m_db.Scalar("SELECT lnkBookingIsCheckedOut FROM ilnkBookingAsset WHERE BookingID = @ID", New SqlParameter("@ID", CLng(strBookingID)))), strWhy)
+    End Sub
+
+    <Fact>
+    Public Sub Return_ListsOnlyWhatIsStillOutAndOffersTheQuantityDueBack()
+        m_db.AddAsset("B-3", "Store", True)
+        m_db.AddAsset("C-3", "Store")
+        m_db.Execute("UPDATE eaAsset SET AssetIsConsumable = 1 WHERE AssetNo = N'C-3'")
+        m_db.Execute("INSERT INTO iInventory (AssetID, LocationID, DepartmentID, InventoryMinStockQty, InventoryInStockQty) SELECT AssetID, LocationID, DepartmentID, 0, 20 FROM eaAsset WHERE AssetNo = N'C-3'")
+        ' B-3 is out; of the 10 C-3 booked, 4 went out
+        Dim strBookingID As String = AddBooking(3, True, "B-3")
+        m_db.Execute("INSERT INTO ilnkBookingAsset (AssetInventoryID, LocationID, BookingID, lnkBookingAssetIsActive, lnkBookingAssetQty, lnkBookingAssetIsConsumable, lnkBookingReturnQty, lnkBookingIsCheckedOut, lnkBookingCheckedOutQty, AssetID) " &
+                     "SELECT InventoryID, LocationID, @BookingID, 1, 10, 1, 0, 1, 4, AssetID FROM iInventory WHERE AssetID = (SELECT AssetID FROM eaAsset WHERE AssetNo = N'C-3')", New SqlParameter("@BookingID", CLng(strBookingID)))
+        Dim lngLog As Long = LastLogId()
+
+        Dim astrLines() As String = m_db.RunJob("Return", strBookingID, "B-3")
+        Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+        Assert.False(CBool(AssetValue("AssetIsCheckedOut", "B-3")), strWhy)
+        ' Back in, so it cannot be checked in again
+        Assert.DoesNotContain("LISTED B-3", astrLines)
+        ' The 4 that went out come back, not the 6 never issued
+        Assert.True(4 = CInt(m_db.Scalar("SELECT lnkBookingReturnQty FROM ilnkBookingAsset WHERE lnkBookingAssetIsConsumable = 1 AND BookingID = @ID", New SqlParameter("@ID", CLng(strBookingID)))), strWhy)
+        Assert.True(24 = CInt(m_db.Scalar("SELECT InventoryInStockQty FROM iInventory WHERE AssetID = (SELECT AssetID FROM eaAsset WHERE AssetNo = N'C-3')")), strWhy)
+    End Sub
+
+    ''' <summary>
+    ''' A booking for Smith from today, returned in this many days, with the asset's line (checked
+    ''' out for the booking or not); its id.
+    ''' </summary>
+    Private Function AddBooking(ByVal intReturnDays As Integer, ByVal blnLineOut As Boolean, ByVal strAssetNo As String) As String
+        m_db.Execute("INSERT INTO iBookingSchedule (BookingDateTime, ContactID, BookingReturnDate, BookingIsReturn, BookingEnteredBy, BookingIsCancelled) " &
+                     "SELECT @From, ContactID, @To, 0, 1, 0 FROM xContacts WHERE ContactLastName = N'Smith'", New SqlParameter("@From", Date.Today), New SqlParameter("@To", Date.Today.AddDays(intReturnDays)))
+        Dim strBookingID As String = CStr(m_db.Scalar("SELECT MAX(BookingID) FROM iBookingSchedule"))
+        m_db.Execute("INSERT INTO ilnkBookingAsset (AssetInventoryID, LocationID, BookingID, lnkBookingAssetIsActive, lnkBookingAssetQty, lnkBookingAssetIsConsumable, lnkBookingReturnQty, lnkBookingIsCheckedOut, lnkBookingCheckedOutQty, AssetID) " &
+                     "SELECT AssetID, LocationID, @BookingID, 1, 1, 0, 0, @Out, 0, AssetID FROM eaAsset WHERE AssetNo = @AssetNo",
+                     New SqlParameter("@BookingID", CLng(strBookingID)), New SqlParameter("@Out", blnLineOut), New SqlParameter("@AssetNo", strAssetNo))
+        Return strBookingID
+    End Function
+
     Private Function TransactionCount(ByVal strAssetNo As String, ByVal strType As String) As Object
         Return m_db.Scalar("SELECT COUNT(*) FROM eaTransaction INNER JOIN eaAsset ON eaTransaction.AssetID = eaAsset.AssetID " &
                            "INNER JOIN eaTransactionTypes ON eaTransaction.TransactionTypeID = eaTransactionTypes.TransactionTypeID " &
