@@ -458,6 +458,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -474,7 +476,7 @@ Friend NotInheritable Class clsxAttachmentType
                 Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, sccCommand)
 
                     ' Build the SqlCommand.Parameters collection.
-                    smcCommand.Parameters.AddRange(aspParams)
+                    smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                     ' Initialize SQL DataAdapter object using a `using block`...
                     Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -3864,7 +3866,9 @@ Friend NotInheritable Class clsxAttachmentType
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 Else
-                    If TypeOf spParam.Value Is String Then
+                    If spParam.Value Is Nothing Then
+                        strFilterExpression.Add(spParam.ParameterName.Substring(1) & " IS NULL")
+                    ElseIf TypeOf spParam.Value Is String Then
                         strFilterExpression.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, String).Replace("'", "''") & "'")
                     ElseIf TypeOf spParam.Value Is Boolean Then
                         strFilterExpression.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
