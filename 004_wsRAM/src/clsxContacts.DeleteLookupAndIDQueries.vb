@@ -491,7 +491,9 @@ Partial Friend NotInheritable Class clsxContacts
             Dim drSQLService As SqlClient.SqlDataReader = cmdSQLService.ExecuteReader
 
             While drSQLService.Read
-                lngValue = drSQLService(0)
+                If drSQLService(0) IsNot DBNull.Value Then
+                    lngValue = drSQLService(0)
+                End If
             End While
             drSQLService.Close()
             SQLConnection.Close()
