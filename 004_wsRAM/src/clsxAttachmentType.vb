@@ -726,6 +726,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -741,7 +743,7 @@ Friend NotInheritable Class clsxAttachmentType
                 Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, sccCommand)
 
                     ' Build the SqlCommand.Parameters collection.
-                    smcCommand.Parameters.AddRange(aspParams)
+                    smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                     ' Initialize SqlDataAdapter object using a `using block`...
                     Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -792,6 +794,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -811,7 +815,7 @@ Friend NotInheritable Class clsxAttachmentType
                 Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, sccCommand)
 
                     ' Build the SqlCommand.Parameters collection.
-                    smcCommand.Parameters.AddRange(aspParams)
+                    smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                     ' Initialize SqlDataAdapter object using a `using block`...
                     Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -1153,6 +1157,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -1168,7 +1174,7 @@ Friend NotInheritable Class clsxAttachmentType
                 Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, sccCommand)
 
                     ' Build the SqlCommand.Parameters collection.
-                    smcCommand.Parameters.AddRange(aspParams)
+                    smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                     ' Initialize SqlDataAdapter object using a `using block`...
                     Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -1219,6 +1225,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -1238,7 +1246,7 @@ Friend NotInheritable Class clsxAttachmentType
                 Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, sccCommand)
 
                     ' Build the SqlCommand.Parameters collection.
-                    smcCommand.Parameters.AddRange(aspParams)
+                    smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                     ' Initialize SqlDataAdapter object using a `using block`...
                     Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -1541,6 +1549,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -1556,7 +1566,7 @@ Friend NotInheritable Class clsxAttachmentType
                 Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, sccCommand)
 
                     ' Build the SqlCommand.Parameters collection.
-                    smcCommand.Parameters.AddRange(aspParams)
+                    smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                     ' Initialize SqlDataAdapter object using a `using block`...
                     Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -1703,6 +1713,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -1713,7 +1725,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SQL DataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -1764,7 +1776,9 @@ Friend NotInheritable Class clsxAttachmentType
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 Else
-                    If TypeOf spParam.Value Is String Then
+                    If spParam.Value Is Nothing Then
+                        strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
+                    ElseIf TypeOf spParam.Value Is String Then
                         strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                     Else
                         strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
@@ -1777,7 +1791,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SQL DataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -1940,6 +1954,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -1949,7 +1965,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SqlDataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -1998,6 +2014,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -2011,7 +2029,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SqlDataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -2303,6 +2321,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -2312,7 +2332,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SqlDataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -2361,6 +2381,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -2374,7 +2396,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SqlDataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -2635,6 +2657,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -2644,7 +2668,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SqlDataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -2783,6 +2807,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -2793,7 +2819,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SQL DataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -2845,7 +2871,9 @@ Friend NotInheritable Class clsxAttachmentType
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 Else
-                    If TypeOf spParam.Value Is String Then
+                    If spParam.Value Is Nothing Then
+                        strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
+                    ElseIf TypeOf spParam.Value Is String Then
                         strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                     Else
                         strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
@@ -2858,7 +2886,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SQL DataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -3025,6 +3053,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -3034,7 +3064,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SqlDataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -3084,6 +3114,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -3097,7 +3129,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SqlDataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -3394,6 +3426,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -3403,7 +3437,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SqlDataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -3453,6 +3487,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -3466,7 +3502,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SqlDataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -3689,6 +3725,8 @@ Friend NotInheritable Class clsxAttachmentType
             For Each spParam As SqlClient.SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                ElseIf spParam.Value Is Nothing Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -3698,7 +3736,7 @@ Friend NotInheritable Class clsxAttachmentType
             Using smcCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQLStatement, scConnection, stTransaction)
 
                 ' Build the SqlCommand.Parameters collection.
-                smcCommand.Parameters.AddRange(aspParams)
+                smcCommand.Parameters.AddRange(Array.FindAll(aspParams, Function(sp) sp.Value IsNot Nothing))
 
                 ' Initialize SqlDataAdapter object using a `using block`...
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(smcCommand)
@@ -3928,7 +3966,9 @@ Friend NotInheritable Class clsxAttachmentType
                 If Not spParam.ParameterName.StartsWith("@"c) Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 Else
-                    If TypeOf spParam.Value Is String Then
+                    If spParam.Value Is Nothing Then
+                        strFilterExpression.Add(spParam.ParameterName.Substring(1) & " IS NULL")
+                    ElseIf TypeOf spParam.Value Is String Then
                         strFilterExpression.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, String).Replace("'", "''") & "'")
                     ElseIf TypeOf spParam.Value Is Boolean Then
                         strFilterExpression.Add(spParam.ParameterName.Substring(1) & " = '" & CType(spParam.Value, Boolean) & "'")
