@@ -4407,7 +4407,7 @@ Friend NotInheritable Class clseaSite
     Friend Shared Function GetID(ByVal SqlConnection As SqlClient.SqlConnection, ByVal strSiteName As String) As Long
 
         ' Same matching as GetID above, on the caller's open connection. Returns 0 when there is
-        ' no match or on any error.
+        ' no match; errors reach the caller.
         Dim strSql As String
         Dim sID As Long = 0
 
@@ -4426,6 +4426,7 @@ Friend NotInheritable Class clseaSite
                 myReader.Close()
             End Using
         Catch ex As Exception
+            Throw New ApplicationException("clseaSite.GetID: Error retrieving data from table ""eaSite"": " & ex.Message, ex)
         End Try
 
         Return sID
