@@ -65,10 +65,10 @@ Partial Public Class clsDatabaseFunctions
         Try
             cnn = New SqlClient.SqlConnection(gConnectionString)
             cnn.Open()
-            ' LIKE treats % and _ in strAssetNo as wildcards, so a number containing them can
-            ' match other assets. The first row read wins, and with no ORDER BY that row is not
-            ' fixed. Returns 0 when nothing matches.
-            strQuery = "SELECT AssetID FROM eaAsset WHERE (AssetNo LIKE @AssetNo)"
+            ' The number is compared exactly, so % and _ in strAssetNo are ordinary characters.
+            ' The first row read wins, and with no ORDER BY that row is not fixed. Returns 0 when
+            ' nothing matches.
+            strQuery = "SELECT AssetID FROM eaAsset WHERE (AssetNo = @AssetNo)"
             Dim cmdCount As New SqlClient.SqlCommand(strQuery, cnn)
             cmdCount.CommandType = CommandType.Text
             cmdCount.Parameters.AddWithValue("@AssetNo", strAssetNo)
@@ -314,14 +314,14 @@ Partial Public Class clsDatabaseFunctions
 
         Try
 
-            strQuery = "SELECT ReasonID FROM eaReason WHERE (ReasonDescription LIKE @ReasonDescription)"
+            strQuery = "SELECT ReasonID FROM eaReason WHERE (ReasonDescription = @ReasonDescription)"
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
                 cmdCount = New SqlClient.SqlCommand(strQuery, cnn)
                 cnn.Open()
 
                 cmdCount.Parameters.AddWithValue("@ReasonDescription", strReasonDescription).Value = strReasonDescription
                 resultsReader = cmdCount.ExecuteReader()
-                ' No Exit While here, so with several LIKE matches the last row read wins. 0 means
+                ' No Exit While here, so with several matches the last row read wins. 0 means
                 ' no match or a logged error.
                 While resultsReader.Read()
                     lngID = resultsReader(0)
@@ -419,13 +419,13 @@ Partial Public Class clsDatabaseFunctions
 
         Try
 
-            strQuery = "SELECT TransactionTypeID FROM eaTransactionTypes WHERE (TransactionTypeDescription LIKE @Type)"
+            strQuery = "SELECT TransactionTypeID FROM eaTransactionTypes WHERE (TransactionTypeDescription = @Type)"
             Using cnnQuery As New SqlConnection(gConnectionString)
                 cmdCount = New SqlClient.SqlCommand(strQuery, cnnQuery)
                 cnnQuery.Open()
                 cmdCount.Parameters.AddWithValue("@Type", strTypeDescription).Value = strTypeDescription
                 resultsReader = cmdCount.ExecuteReader()
-                ' The last LIKE match wins. Errors are rethrown here, whereas the other lookups in
+                ' The last match wins. Errors are rethrown here, whereas the other lookups in
                 ' this class log them.
                 While resultsReader.Read()
                     lngID = resultsReader(0)

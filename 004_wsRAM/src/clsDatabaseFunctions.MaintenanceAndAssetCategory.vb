@@ -487,9 +487,9 @@ Partial Public Class clsDatabaseFunctions
         Dim strSQL As String
         AssetCategoryGetID = 0
         Try
-            ' No wildcard is appended, so this is an exact match unless the input holds % or _. If
-            ' several rows match, the last one read wins. No match, or any error, returns 0.
-            strSQL = "SELECT AssetCategoryID FROM eaAssetCategory WHERE AssetCategoryDescription LIKE @Description"
+            ' An exact match, % and _ included. If several rows match, the last one read wins. No
+            ' match, or any error, returns 0.
+            strSQL = "SELECT AssetCategoryID FROM eaAssetCategory WHERE AssetCategoryDescription = @Description"
             Using conn As New SqlConnection(ApplicationVariables.gConnectionString)
                 Dim cmd As SqlCommand = New SqlCommand(strSQL, conn)
                 conn.Open()

@@ -4098,9 +4098,9 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            ' LIKE treats '%' and '_' in strName as wildcards. A name without them matches as an
-            ' equality test under the column's collation.
-            Dim strSQL As String = "SELECT RegionID FROM eaRegion WHERE RegionName LIKE @Name"
+            ' An equality test under the column's collation, so '%' and '_' in strName are
+            ' ordinary characters.
+            Dim strSQL As String = "SELECT RegionID FROM eaRegion WHERE RegionName = @Name"
             Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
 
             cmd.Parameters.AddWithValue("@Name", strName).Value = strName
@@ -4168,7 +4168,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT RegionID FROM eaRegion WHERE RegionName LIKE @Name"
+            Dim strSQL As String = "SELECT RegionID FROM eaRegion WHERE RegionName = @Name"
             Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
 
             cmd.Parameters.AddWithValue("@Name", strName).Value = strName
@@ -4201,7 +4201,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT RegionID FROM eaRegion WHERE RegionName LIKE @Name"
+            Dim strSQL As String = "SELECT RegionID FROM eaRegion WHERE RegionName = @Name"
 
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
                 Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
@@ -4235,7 +4235,7 @@ Friend NotInheritable Class clseaRegion
 
         Try
 
-            Dim strSQL As String = "SELECT RegionID FROM eaRegion WHERE RegionName LIKE @Name"
+            Dim strSQL As String = "SELECT RegionID FROM eaRegion WHERE RegionName = @Name"
             Using cnn As New SqlClient.SqlConnection(gConnectionString)
                 Dim cmd As New SqlClient.SqlCommand(strSQL, cnn)
                 cnn.Open()

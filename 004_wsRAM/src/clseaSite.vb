@@ -4338,10 +4338,9 @@ Friend NotInheritable Class clseaSite
 
         Try
 
-            ' No wildcards are added, so the whole name must match. Any '%', '_' or '[' inside
-            ' strSiteName still acts as a LIKE wildcard, and case sensitivity follows the column
-            ' collation.
-            strSql = "SELECT SiteID FROM eaSite WHERE (SiteName LIKE @SiteName)"
+            ' The whole name must match; '%', '_' and '[' in strSiteName are ordinary characters,
+            ' and case sensitivity follows the column collation.
+            strSql = "SELECT SiteID FROM eaSite WHERE (SiteName = @SiteName)"
 
             Using cn As New SqlClient.SqlConnection(gConnectionString)
                 Dim myCommand As New SqlClient.SqlCommand(strSql, cn)
@@ -4413,7 +4412,7 @@ Friend NotInheritable Class clseaSite
 
         Try
 
-            strSql = "SELECT SiteID FROM eaSite WHERE (SiteName LIKE @SiteName)"
+            strSql = "SELECT SiteID FROM eaSite WHERE (SiteName = @SiteName)"
 
             Using myCommand As New SqlClient.SqlCommand(strSql, SqlConnection)
 
@@ -4476,7 +4475,7 @@ Friend NotInheritable Class clseaSite
 
         Try
 
-            strSql = "SELECT SiteID FROM eaSite WHERE (ZoneID = @ZoneID) AND (SiteName LIKE @SiteName)"
+            strSql = "SELECT SiteID FROM eaSite WHERE (ZoneID = @ZoneID) AND (SiteName = @SiteName)"
 
             Dim myCommand As New SqlClient.SqlCommand(strSql, cnn)
             myCommand.Parameters.AddWithValue("@SiteName", strSiteName).Value = strSiteName
@@ -4506,7 +4505,7 @@ Friend NotInheritable Class clseaSite
 
         Try
 
-            strSql = "SELECT SiteID FROM eaSite WHERE (ZoneID = @ZoneID) AND (SiteName LIKE @SiteName)"
+            strSql = "SELECT SiteID FROM eaSite WHERE (ZoneID = @ZoneID) AND (SiteName = @SiteName)"
 
             Using cn As New SqlClient.SqlConnection(gConnectionString)
 

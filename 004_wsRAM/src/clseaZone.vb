@@ -176,7 +176,7 @@ Friend NotInheritable Class clseaZone
     Public Shared Function CheckName(ByVal strName As String) As Long
         CheckName = 0
         Try
-            Dim ds As DataSet = clsGeneralMethods.SqlDataSet("SELECT ZoneID FROM eaZone WHERE ZoneName LIKE @Name", "eaZone", New SqlClient.SqlParameter("@Name", strName))
+            Dim ds As DataSet = clsGeneralMethods.SqlDataSet("SELECT ZoneID FROM eaZone WHERE ZoneName = @Name", "eaZone", New SqlClient.SqlParameter("@Name", strName))
             For Each dr As DataRow In ds.Tables(0).Rows
                 CheckName = CLng(dr(0))
             Next
@@ -193,7 +193,7 @@ Friend NotInheritable Class clseaZone
     Friend Shared Function GetIDInRegion(ByVal cnn As SqlClient.SqlConnection, ByVal lngRegionID As Long, ByVal strZoneName As String, Optional ByVal blnAutoInsert As Boolean = True) As Long
         Dim sID As Long = 0
         Try
-            Using myCommand As New SqlClient.SqlCommand("SELECT ZoneID FROM eaZone WHERE (RegionID = @RegionID) AND (ZoneName LIKE @ZoneName)", cnn)
+            Using myCommand As New SqlClient.SqlCommand("SELECT ZoneID FROM eaZone WHERE (RegionID = @RegionID) AND (ZoneName = @ZoneName)", cnn)
                 myCommand.Parameters.AddWithValue("@RegionID", lngRegionID)
                 myCommand.Parameters.AddWithValue("@ZoneName", strZoneName)
                 Using myReader As SqlClient.SqlDataReader = myCommand.ExecuteReader()

@@ -854,7 +854,7 @@ Partial Friend NotInheritable Class clsxFormGrid
                                   strColumnName As String,
                                   strMachineName As String) As System.Guid
 
-        ' Uses its own connection, and matches form, column and machine with LIKE.
+        ' Uses its own connection, and matches form, column and machine exactly.
         Dim strSQL As String
         ' Nothing for a Guid is Guid.Empty, which is what the caller receives when no row matches.
         Dim Result As Guid = Nothing
@@ -862,9 +862,9 @@ Partial Friend NotInheritable Class clsxFormGrid
         'SQL query containing named parameter(s)
         strSQL = "SELECT FormGridID " &
                    "FROM xFormGrid " &
-                   "WHERE (FormName Like @FormName) " &
-                   "And (FormGridColumName Like @FormGridColumName) " &
-                   "AND (FormGridMachineName LIKE @FormGridMachineName)"
+                   "WHERE (FormName = @FormName) " &
+                   "And (FormGridColumName = @FormGridColumName) " &
+                   "AND (FormGridMachineName = @FormGridMachineName)"
 
         'create and init the connection
         Using CNN As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -874,9 +874,8 @@ Partial Friend NotInheritable Class clsxFormGrid
             CNN.Open()
             'supply parameter values
             CMD.Parameters.AddWithValue("@FormName", strFormName)
-            ' Strings are passed to LIKE as given, so "%" or "_" in a name acts as a wildcard. A
-            ' Nothing argument leaves the parameter without a value, which SqlClient reports as a
-            ' parameter not supplied.
+            ' A Nothing argument leaves the parameter without a value, which SqlClient reports as
+            ' a parameter not supplied.
             CMD.Parameters.AddWithValue("@FormGridColumName", strColumnName)
             ' Machine name is part of the match, so settings saved on one machine are not found
             ' for another.
@@ -923,10 +922,10 @@ Partial Friend NotInheritable Class clsxFormGrid
         'SQL query containing named parameter(s)
         strSQL = "SELECT FormGridID " &
                     "FROM xFormGrid " &
-                    "WHERE (FormName Like @FormName) " &
-                    "And (FormGridColumName Like @FormGridColumName) " &
-                    "AND (FormGridMachineName LIKE @FormGridMachineName) " &
-                    "AND (FormGridName LIKE @FormGridName)"
+                    "WHERE (FormName = @FormName) " &
+                    "And (FormGridColumName = @FormGridColumName) " &
+                    "AND (FormGridMachineName = @FormGridMachineName) " &
+                    "AND (FormGridName = @FormGridName)"
 
         'open connection if not open
         If SqlConnection.State = ConnectionState.Closed Then SqlConnection.Open()
@@ -934,7 +933,6 @@ Partial Friend NotInheritable Class clsxFormGrid
         Dim CMD As New SqlCommand(strSQL, SqlConnection)
         'supply parameter values
         CMD.Parameters.AddWithValue("@FormName", strFormName)
-        ' Strings go to LIKE unchanged, so "%" and "_" in them are wildcards.
         CMD.Parameters.AddWithValue("@FormGridColumName", strColumnName)
         CMD.Parameters.AddWithValue("@FormGridMachineName", strMachineName)
         ' The grid name is matched as well, so the same form and column in two grids give
