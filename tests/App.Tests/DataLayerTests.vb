@@ -243,6 +243,37 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    ' Contact screens: a company without a code numbers its contacts after its name, and a contact
+    ' without a company has company 0.
+    <Fact>
+    Public Sub ContactLookups_ReadNullCompanyCodeAndCompany()
+        Dim lngCompanyID, lngContactID As Long
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Using scCommand As New SqlCommand("INSERT INTO [xCompanies] ([CompanyName]) VALUES (N'Zephyr Tools'); SELECT SCOPE_IDENTITY()", scConnection)
+                lngCompanyID = CLng(scCommand.ExecuteScalar())
+            End Using
+            Using scCommand As New SqlCommand("INSERT INTO [xContacts] ([ContactFirstName]) VALUES (N'Pat'); SELECT SCOPE_IDENTITY()", scConnection)
+                lngContactID = CLng(scCommand.ExecuteScalar())
+            End Using
+        End Using
+        Assert.Equal("Zeph001", clsxContacts.GetNextCodeNumber(lngCompanyID))
+        Assert.Equal(0L, clsxContacts.GetCompanyID(lngContactID))
+    End Sub
+
+    ' Contact import: a code holding an underscore is new, though an existing code fits it as a
+    ' LIKE pattern.
+    <Fact>
+    Public Sub ContactCodeCheck_TakesAnUnderscoreLiterally()
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Using scCommand As New SqlCommand("INSERT INTO [xContacts] ([ContactCode]) VALUES (N'ABX1')", scConnection)
+                scCommand.ExecuteNonQuery()
+            End Using
+        End Using
+        Assert.Equal(0L, clsxContacts.CheckCodeImport("AB_1"))
+    End Sub
+
     ' Kiosk check-in/out: the names the screens pass resolve through the lookups the start fills
     ' after login, the same IDs as the tables hold (the transaction types and condition Good come with the schema).
     <Fact>
