@@ -567,14 +567,14 @@ Partial Friend NotInheritable Class clsxContacts
     End Function
 
     ''' <summary>
-    ''' strCode is a LIKE pattern, so % or _ in it can match several codes, and the last row read
+    ''' strCode is compared exactly, % and _ included; if several rows share it, the last row read
     ''' decides the ID. Returns 0 when nothing matches. The connection must be open and stays open.
     ''' </summary>
     Friend Shared Function GetID(ByVal cnn As SqlConnection, ByVal strCode As String) As Long
         Dim strSQL As String
         Dim lngContactID As Long = 0
 
-        strSQL = "SELECT ContactID FROM xContacts WHERE (ContactCode LIKE @ContactCode)"
+        strSQL = "SELECT ContactID FROM xContacts WHERE (ContactCode = @ContactCode)"
         Dim cmd As SqlCommand = New SqlCommand(strSQL, cnn)
 
         cmd.Parameters.AddWithValue("@ContactCode", strCode)
@@ -596,7 +596,7 @@ Partial Friend NotInheritable Class clsxContacts
         Dim strSQL As String
         Dim lngContactID As Long = 0
 
-        strSQL = "SELECT ContactID FROM xContacts WHERE (ContactCode LIKE @ContactCode)"
+        strSQL = "SELECT ContactID FROM xContacts WHERE (ContactCode = @ContactCode)"
 
         Using cnn As New SqlConnection(gConnectionString)
             Dim cmd As SqlCommand = New SqlCommand(strSQL, cnn)
@@ -645,7 +645,7 @@ Partial Friend NotInheritable Class clsxContacts
 
     ''' <summary>
     ''' A failed query is swallowed and also returns 0, so 0 means either no such code or an error.
-    ''' The code is a LIKE pattern, and the last match wins.
+    ''' The code is compared exactly, and the last match wins.
     ''' </summary>
     Friend Shared Function CheckCodeImport(ByVal strCode As String) As Long
         'Use this function to check if a given code exists; returns its ContactID, or 0 if it doesn't exist
@@ -653,7 +653,7 @@ Partial Friend NotInheritable Class clsxContacts
         Dim lngContactID As Long = 0
         'test Existence of contact
         Try
-            SQLString = "SELECT ContactID FROM xContacts WHERE ContactCode LIKE @Code"
+            SQLString = "SELECT ContactID FROM xContacts WHERE ContactCode = @Code"
 
             Using SQLConnection As SqlConnection = New SqlConnection(gConnectionString)
                 Dim objCommand As SqlCommand = New SqlCommand(SQLString, SQLConnection)
@@ -686,7 +686,7 @@ Partial Friend NotInheritable Class clsxContacts
         Dim lngContactID As Long = 0
         'test Existence of contact
         Try
-            SQLString = "SELECT ContactID FROM xContacts WHERE ContactCode LIKE @Code"
+            SQLString = "SELECT ContactID FROM xContacts WHERE ContactCode = @Code"
 
             Dim objCommand As SqlCommand = New SqlCommand(SQLString, SQLConnection)
             With objCommand

@@ -414,16 +414,16 @@ Partial Friend NotInheritable Class clsxContacts
     End Function
 
     ''' <summary>
-    ''' The names go to LIKE as given, so an exact name behaves as equality. With several matches
-    ''' the last row read is returned; with none, the result is 0.
+    ''' The names are compared exactly. With several matches the last row read is returned; with
+    ''' none, the result is 0.
     ''' </summary>
     Friend Shared Function GetID(ByVal cnn As System.Data.SqlClient.SqlConnection, ByVal strFirstName As String, ByVal strLastName As String) As Long
         Dim strSQL As String
         Dim Value As Long = 0
 
         strSQL = "SELECT ContactID FROM xContacts " & _
-          "WHERE (ContactFirstName LIKE @ContactFirstName) " & _
-          "AND (ContactLastName LIKE @ContactLastName)"
+          "WHERE (ContactFirstName = @ContactFirstName) " & _
+          "AND (ContactLastName = @ContactLastName)"
         Using cmdSQLService As New SqlClient.SqlCommand(strSQL, cnn)
             With cmdSQLService
                 .Parameters.AddWithValue("@ContactFirstName", strFirstName)
