@@ -119,20 +119,19 @@ Partial Public Class frmAudit_V2
         If tvLocationMenu.Nodes.Count > 0 Then
             ' The most specific default wins: a site default is used before a zone default, and a
             ' zone default before a region default. Only a site default is painted red.
-            If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultSite) Then
-                ' Find searches the whole tree by key and takes the first match. With no matching
-                ' node the array is empty and indexing it throws, so the default name must be an
-                ' active node's name.
+            If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultSite) AndAlso tvLocationMenu.Nodes.Find(ApplicationVariables.g_strDefaultSite, True).Length > 0 Then
+                ' Find searches the whole tree by key and takes the first match. A default name
+                ' that no active node has is passed over.
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(ApplicationVariables.g_strDefaultSite, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
                 tvLocationMenu.SelectedNode.ForeColor = Color.Red
 
             Else
-                If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultZone) Then
+                If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultZone) AndAlso tvLocationMenu.Nodes.Find(ApplicationVariables.g_strDefaultZone, True).Length > 0 Then
                     tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(ApplicationVariables.g_strDefaultZone, True)(0)
                     tvLocationMenu.SelectedNode.Expand()
                 Else
-                    If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultRegion) Then
+                    If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultRegion) AndAlso tvLocationMenu.Nodes.Find(ApplicationVariables.g_strDefaultRegion, True).Length > 0 Then
                         tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(ApplicationVariables.g_strDefaultRegion, True)(0)
                         tvLocationMenu.SelectedNode.Expand()
 

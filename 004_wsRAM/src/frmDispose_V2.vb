@@ -341,16 +341,16 @@ Public Class frmDispose_V2
         m_strSite = ApplicationVariables.g_strDefaultSite
 
         If tvLocationMenu.Nodes.Count > 0 Then
-            If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultRegion) Then
-                ' Find with searchAllChildren True matches at any depth, and (0) throws if no node
-                ' has that key. There is no Try here, so the exception reaches frmDispose_Load. A
-                ' default node is only turned red when region, zone and site are all set.
+            If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultRegion) AndAlso tvLocationMenu.Nodes.Find(ApplicationVariables.g_strDefaultRegion, True).Length > 0 Then
+                ' Find with searchAllChildren True matches at any depth. A default name missing
+                ' from the tree stops the selection at that level. A default node is only turned
+                ' red when region, zone and site are all set.
                 tvLocationMenu.SelectedNode = tvLocationMenu.Nodes.Find(ApplicationVariables.g_strDefaultRegion, True)(0)
                 tvLocationMenu.SelectedNode.Expand()
-                If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultZone) Then
+                If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultZone) AndAlso tvLocationMenu.SelectedNode.Nodes.Find(ApplicationVariables.g_strDefaultZone, True).Length > 0 Then
                     tvLocationMenu.SelectedNode = tvLocationMenu.SelectedNode.Nodes.Find(ApplicationVariables.g_strDefaultZone, True)(0)
                     tvLocationMenu.SelectedNode.Expand()
-                    If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultSite) Then
+                    If Not String.IsNullOrEmpty(ApplicationVariables.g_strDefaultSite) AndAlso tvLocationMenu.SelectedNode.Nodes.Find(ApplicationVariables.g_strDefaultSite, True).Length > 0 Then
                         tvLocationMenu.SelectedNode = tvLocationMenu.SelectedNode.Nodes.Find(ApplicationVariables.g_strDefaultSite, True)(0)
                         tvLocationMenu.SelectedNode.Expand()
                         tvLocationMenu.SelectedNode.ForeColor = Color.Red
