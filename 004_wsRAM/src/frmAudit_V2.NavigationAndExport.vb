@@ -56,9 +56,9 @@ Partial Public Class frmAudit_V2
 
         Try
             If dg.Rows.Count > 1 Then
-                ' AboveCell moves the active cell up one row. The counter is then read from the
+                ' PrevRow moves the active row up one. The counter is then read from the
                 ' new active row.
-                dg.PerformAction(UltraGridAction.AboveCell)
+                dg.PerformAction(UltraGridAction.PrevRow)
 
                 txtGridLocation1.Text = CStr(dg.ActiveRow.Index + 1) & " of " & dg.Rows.Count
             End If
@@ -72,7 +72,7 @@ Partial Public Class frmAudit_V2
         Try
 
             If dg.Rows.Count > 1 Then
-                dg.PerformAction(UltraGridAction.BelowCell)
+                dg.PerformAction(UltraGridAction.NextRow)
 
                 txtGridLocation1.Text = CStr(dg.ActiveRow.Index + 1) & " of " & dg.Rows.Count
             End If
@@ -110,7 +110,7 @@ Partial Public Class frmAudit_V2
     Private Sub btnGridPrevious_Click2(sender As Object, e As EventArgs) Handles btnGridPrevious2.Click
         Try
             If dgEnteredItems.Rows.Count > 1 Then
-                dgEnteredItems.PerformAction(UltraGridAction.AboveCell)
+                dgEnteredItems.PerformAction(UltraGridAction.PrevRow)
 
                 txtGridLocation2.Text = CStr(dgEnteredItems.ActiveRow.Index + 1) & " of " & dgEnteredItems.Rows.Count
             End If
@@ -121,7 +121,7 @@ Partial Public Class frmAudit_V2
     Private Sub btnGridNext_Click2(sender As Object, e As EventArgs) Handles btnGridNext2.Click
         Try
             If dgEnteredItems.Rows.Count > 1 Then
-                dgEnteredItems.PerformAction(UltraGridAction.BelowCell)
+                dgEnteredItems.PerformAction(UltraGridAction.NextRow)
 
                 txtGridLocation2.Text = CStr(dgEnteredItems.ActiveRow.Index + 1) & " of " & dgEnteredItems.Rows.Count
             End If

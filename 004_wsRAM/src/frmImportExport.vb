@@ -2474,7 +2474,7 @@ Public Class frmImportExport
 		Try
 
 			If dg.Rows.Count > 1 Then
-				dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.AboveCell)
+				dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.PrevRow)
 				txtGridLocation.Text = dg.ActiveRow.Index + 1 & " of " & dg.Rows.Count
 			End If
 
@@ -2486,7 +2486,7 @@ Public Class frmImportExport
 	Private Sub btnGridNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGridNext.Click
 		Try
 			If dg.Rows.Count > 1 Then
-				dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.BelowCell)
+				dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.NextRow)
 				txtGridLocation.Text = dg.ActiveRow.Index + 1 & " of " & dg.Rows.Count
 			End If
 

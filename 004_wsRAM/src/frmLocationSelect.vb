@@ -103,7 +103,7 @@ Public Class frmLocationSelect
   Private Sub btnGridPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGridPrevious.Click
     Try
       If dg.Rows.Count > 1 Then
-        dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.AboveCell)
+        dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.PrevRow)
         txtGridLocation.Text = CStr(dg.ActiveRow.Index + 1) & " of " & dg.Rows.Count()
       End If
     Catch ex As Exception
@@ -113,7 +113,7 @@ Public Class frmLocationSelect
   Private Sub btnGridNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGridNext.Click
     Try
       If dg.Rows.Count > 1 Then
-        dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.BelowCell)
+        dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.NextRow)
         txtGridLocation.Text = CStr(dg.ActiveRow.Index + 1) & " of " & dg.Rows.Count()
       End If
     Catch ex As Exception
