@@ -57,8 +57,8 @@ Partial Public Class frmAssetView_V2
                                 & "eaRegion INNER JOIN eaZone ON eaRegion.RegionID = eaZone.RegionID ON " _
                                 & "eaSite.ZoneID = eaZone.ZoneID WHERE (eaSite.SiteDescription LIKE @SiteName + '%') AND " _
                                 & "(eaLocation.LocationDescription LIKE @LocationName + '%') AND (eaAsset.AssetNo LIKE @AssetNo + '%') AND " _
-                                & "(eaRegion.RegionName LIKE @Region + '%') AND " _
-                                & "(eaZone.ZoneName LIKE @Zone + '%') AND " _
+                                & "(@Region = '' OR eaRegion.RegionName = @Region) AND " _
+                                & "(@Zone = '' OR eaZone.ZoneName = @Zone) AND " _
                                 & "(eaAsset.AssetIsConsumable = 1) AND " _
                                 & "(eaAsset.AssetIsDisposed = 0) AND " _
                                 & "(eaAssetType.AssetTypeDescription LIKE '%' + @TypeDescription + '%') AND (iInventory.InventoryInStockQty - iInventory.InventoryMinStockQty <= 0) " _
@@ -86,8 +86,8 @@ Partial Public Class frmAssetView_V2
                                 & "eaRegion INNER JOIN eaZone ON eaRegion.RegionID = eaZone.RegionID ON " _
                                 & "eaSite.ZoneID = eaZone.ZoneID WHERE (eaSite.SiteDescription LIKE @SiteName + '%') AND " _
                                 & "(eaLocation.LocationDescription LIKE @LocationName + '%') AND (eaAsset.AssetNo LIKE @AssetNo + '%') AND " _
-                                & "(eaRegion.RegionName LIKE @Region + '%') AND " _
-                                & "(eaZone.ZoneName LIKE @Zone + '%') AND " _
+                                & "(@Region = '' OR eaRegion.RegionName = @Region) AND " _
+                                & "(@Zone = '' OR eaZone.ZoneName = @Zone) AND " _
                                 & "(eaAsset.AssetIsConsumable = 1) AND " _
                                 & "(eaAsset.AssetIsDisposed = 0) AND " _
                                 & "(eaAssetType.AssetTypeDescription LIKE '%' + @TypeDescription + '%') AND (iInventory.InventoryInStockQty - iInventory.InventoryMinStockQty <= 0) " _
@@ -137,10 +137,10 @@ Partial Public Class frmAssetView_V2
                                 & "iInventory.AssetID ON eaLocation.LocationID = iInventory.LocationID INNER JOIN " _
                                 & "xDepartment ON iInventory.DepartmentID = xDepartment.DepartmentID INNER JOIN " _
                                 & "eaRegion INNER JOIN eaZone ON eaRegion.RegionID = eaZone.RegionID ON " _
-                                & "eaSite.ZoneID = eaZone.ZoneID WHERE (eaSite.SiteName LIKE @SiteName + '%') AND " _
-                                & "(eaLocation.LocationName LIKE @LocationName + '%') AND (eaAsset.AssetNo LIKE @AssetNo + '%') AND " _
-                                & "(eaRegion.RegionName LIKE @Region + '%') AND " _
-                                & "(eaZone.ZoneName LIKE @Zone + '%') AND " _
+                                & "eaSite.ZoneID = eaZone.ZoneID WHERE (@SiteName = '' OR eaSite.SiteName = @SiteName) AND " _
+                                & "(@LocationName = '' OR eaLocation.LocationName = @LocationName) AND (eaAsset.AssetNo LIKE @AssetNo + '%') AND " _
+                                & "(@Region = '' OR eaRegion.RegionName = @Region) AND " _
+                                & "(@Zone = '' OR eaZone.ZoneName = @Zone) AND " _
                                 & "(eaAsset.AssetIsConsumable = 1) AND " _
                                 & "(eaAsset.AssetIsDisposed = 0) AND " _
                                 & "(eaAssetType.AssetTypeDescription LIKE '%' + @TypeDescription + '%') " _
@@ -166,10 +166,10 @@ Partial Public Class frmAssetView_V2
                                 & "iInventory.AssetID ON eaLocation.LocationID = iInventory.LocationID INNER JOIN " _
                                 & "xDepartment ON iInventory.DepartmentID = xDepartment.DepartmentID INNER JOIN " _
                                 & "eaRegion INNER JOIN eaZone ON eaRegion.RegionID = eaZone.RegionID ON " _
-                                & "eaSite.ZoneID = eaZone.ZoneID WHERE (eaSite.SiteName LIKE @SiteName + '%') AND " _
-                                & "(eaLocation.LocationName LIKE @LocationName + '%') AND (eaAsset.AssetNo LIKE @AssetNo + '%') AND " _
-                                & "(eaRegion.RegionName LIKE @Region + '%') AND " _
-                                & "(eaZone.ZoneName LIKE @Zone + '%') AND " _
+                                & "eaSite.ZoneID = eaZone.ZoneID WHERE (@SiteName = '' OR eaSite.SiteName = @SiteName) AND " _
+                                & "(@LocationName = '' OR eaLocation.LocationName = @LocationName) AND (eaAsset.AssetNo LIKE @AssetNo + '%') AND " _
+                                & "(@Region = '' OR eaRegion.RegionName = @Region) AND " _
+                                & "(@Zone = '' OR eaZone.ZoneName = @Zone) AND " _
                                 & "(eaAsset.AssetIsConsumable = 1) AND " _
                                 & "(eaAsset.AssetIsDisposed = 0) AND " _
                                 & "(eaAssetType.AssetTypeDescription LIKE '%' + @TypeDescription + '%') " _

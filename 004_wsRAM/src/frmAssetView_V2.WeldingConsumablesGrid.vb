@@ -44,7 +44,7 @@ Partial Public Class frmAssetView_V2
                                         " eaZone ON eaRegion.RegionID = eaZone.RegionID ON eaSite.ZoneID = eaZone.ZoneID" & _
                                         " WHERE (eaSite.SiteDescription LIKE @SiteName + '%') " & _
                                         "AND (eaLocation.LocationDescription LIKE @LocationName + '%') AND (eaAsset.AssetNo LIKE @AssetNo + '%')" & _
-                                        " AND (eaRegion.RegionName LIKE @Region + '%') AND (eaZone.ZoneName LIKE @Zone + '%')" & _
+                                        " AND (@Region = '' OR eaRegion.RegionName = @Region) AND (@Zone = '' OR eaZone.ZoneName = @Zone)" & _
                                         " AND (eaAsset.AssetIsConsumable = 1) AND (eaAsset.AssetIsDisposed = 0) AND" & _
                                         " (eaAssetType.AssetTypeDescription LIKE '%' + @TypeDescription + '%') AND (iInventory.InventoryInStockQty - iInventory.InventoryMinStockQty <= 0) " & _
                                         "AND (eaAssetCategory.AssetCategoryDescription = N'welding consumable') ORDER BY eaAsset.AssetNo"
@@ -66,7 +66,7 @@ Partial Public Class frmAssetView_V2
                                         " eaZone ON eaRegion.RegionID = eaZone.RegionID ON eaSite.ZoneID = eaZone.ZoneID" & _
                                         " WHERE (eaSite.SiteDescription LIKE @SiteName + '%') " & _
                                         "AND (eaLocation.LocationDescription LIKE @LocationName + '%') AND (eaAsset.AssetNo LIKE @AssetNo + '%')" & _
-                                        " AND (eaRegion.RegionName LIKE @Region + '%') AND (eaZone.ZoneName LIKE @Zone + '%')" & _
+                                        " AND (@Region = '' OR eaRegion.RegionName = @Region) AND (@Zone = '' OR eaZone.ZoneName = @Zone)" & _
                                         " AND (eaAsset.AssetIsConsumable = 1) AND (eaAsset.AssetIsDisposed = 0) AND" & _
                                         " (eaAssetType.AssetTypeDescription LIKE '%' + @TypeDescription + '%') AND (iInventory.InventoryInStockQty - iInventory.InventoryMinStockQty <= 0) " & _
                                         "ORDER BY eaAsset.AssetNo"
@@ -111,7 +111,7 @@ Partial Public Class frmAssetView_V2
                                 " eaZone ON eaRegion.RegionID = eaZone.RegionID ON eaSite.ZoneID = eaZone.ZoneID" & _
                                 " WHERE (eaSite.SiteDescription LIKE @SiteName + '%') " & _
                                 "AND (eaLocation.LocationDescription LIKE @LocationName + '%') AND (eaAsset.AssetNo LIKE @AssetNo + '%')" & _
-                                " AND (eaRegion.RegionName LIKE @Region + '%') AND (eaZone.ZoneName LIKE @Zone + '%')" & _
+                                " AND (@Region = '' OR eaRegion.RegionName = @Region) AND (@Zone = '' OR eaZone.ZoneName = @Zone)" & _
                                 " AND (eaAsset.AssetIsConsumable = 1) AND (eaAsset.AssetIsDisposed = 0) AND" & _
                                 " (eaAssetType.AssetTypeDescription LIKE '%' + @TypeDescription + '%') AND" & _
                                 " (eaAssetCategory.AssetCategoryDescription = N'welding consumable') " & m_strAdvanceSearch & _
@@ -134,7 +134,7 @@ Partial Public Class frmAssetView_V2
                                 " eaZone ON eaRegion.RegionID = eaZone.RegionID ON eaSite.ZoneID = eaZone.ZoneID" & _
                                 " WHERE (eaSite.SiteDescription LIKE @SiteName + '%') " & _
                                 "AND (eaLocation.LocationDescription LIKE @LocationName + '%') AND (eaAsset.AssetNo LIKE @AssetNo + '%')" & _
-                                " AND (eaRegion.RegionName LIKE @Region + '%') AND (eaZone.ZoneName LIKE @Zone + '%')" & _
+                                " AND (@Region = '' OR eaRegion.RegionName = @Region) AND (@Zone = '' OR eaZone.ZoneName = @Zone)" & _
                                 " AND (eaAsset.AssetIsConsumable = 1) AND (eaAsset.AssetIsDisposed = 0) AND" & _
                                 " (eaAssetType.AssetTypeDescription LIKE '%' + @TypeDescription + '%') " & m_strAdvanceSearch & _
                                 "ORDER BY eaAsset.AssetNo"

@@ -88,8 +88,8 @@ Partial Public Class frmAudit
                                   ByVal strAssetNo As String)
         Try
             Dim strSQL As String
-            ' Each filter is a prefix match (LIKE value + '%'), so an empty value matches every
-            ' non-null name, and AssetNo "A1" also matches "A10" and "A123". Only consumable
+            ' Site, location, region and zone match exactly, and an empty one matches any. AssetNo
+            ' is a prefix match, so "A1" also matches "A10" and "A123". Only consumable
             ' assets are returned. Every join is INNER, so an inventory row with no matching
             ' department, location, site, zone or region is left out.
             strSQL = "SELECT iInventory.InventoryID, eaAsset.AssetID, eaAsset.AssetNo, eaAssetType.AssetTypeDescription, eaRegion.RegionName, " & _
@@ -98,13 +98,12 @@ Partial Public Class frmAudit
                     "JOIN eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID ON eaAssetCategory.AssetCategoryID = eaAssetType.AssetCategoryID " & _
                     "INNER JOIN iInventory ON eaAsset.AssetID = iInventory.AssetID ON eaLocation.LocationID = iInventory.LocationID INNER JOIN xDepartment ON " & _
                     "iInventory.DepartmentID = xDepartment.DepartmentID INNER JOIN eaRegion INNER JOIN eaZone ON eaRegion.RegionID = eaZone.RegionID ON eaSite.ZoneID = eaZone.ZoneID " & _
-                    "WHERE (eaSite.SiteName LIKE @SiteName + '%') AND (eaLocation.LocationName LIKE @LocationName + '%') AND (eaAsset.AssetNo LIKE @AssetNo + '%') AND " & _
-                    "(eaRegion.RegionName LIKE @RegionName + '%') AND (eaZone.ZoneName LIKE @ZoneName + '%') AND (eaAsset.AssetIsConsumable = 1) " & _
+                    "WHERE (@SiteName = '' OR eaSite.SiteName = @SiteName) AND (@LocationName = '' OR eaLocation.LocationName = @LocationName) AND (eaAsset.AssetNo LIKE @AssetNo + '%') AND " & _
+                    "(@RegionName = '' OR eaRegion.RegionName = @RegionName) AND (@ZoneName = '' OR eaZone.ZoneName = @ZoneName) AND (eaAsset.AssetIsConsumable = 1) " & _
                     "ORDER BY eaAsset.AssetNo"
             ' If() turns a Nothing text into an empty string, so every parameter always has a
             ' value; ADO.NET leaves a parameter with a Nothing value unsupplied. Region and zone
-            ' filter on the pickers' text, not their IDs, so partly typed text also works as a
-            ' prefix.
+            ' filter on the pickers' text, not their IDs.
             Dim sparms As SqlParameter() = {New SqlParameter("@SiteName", If(strSiteName, "")), _
                                             New SqlParameter("@LocationName", If(strLocationName, "")), _
                                             New SqlParameter("@AssetNo", If(strAssetNo, "")), _

@@ -124,20 +124,21 @@ Public Class frmDispose_V2
             ' The inner joins drop any asset that lacks a type, category, department or full
             ' location chain. The disposed flag is an exact match, so disposed and live assets
             ' never appear together. txtDescription filters on the asset type description.
-            SQlString = "SELECT eaAsset.AssetID, eaAsset.AssetNo,eaAsset.AssetSerialNo, eaAsset.AssetItemBarCode, eaAssetType.AssetTypeDescription, eaRegion.RegionName, eaZone.ZoneName, eaSite.SiteName, eaLocation.LocationName, xDepartment.DepartmentName, eaAssetCategory.AssetCategoryDescription, eaAsset.AssetIsDisposed, eaAsset.AssetIsCheckedOut FROM eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID INNER JOIN eaLocation ON eaAsset.LocationID = eaLocation.LocationID INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON eaZone.RegionID = eaRegion.RegionID INNER JOIN xDepartment ON eaAsset.DepartmentID = xDepartment.DepartmentID INNER JOIN eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID WHERE (eaAsset.AssetIsDisposed = @AssetIsDisposed) AND (eaRegion.RegionName LIKE @RegionName) AND (eaZone.ZoneName LIKE @ZoneName) AND (eaAsset.AssetNo LIKE @AssetNo) AND (eaSite.SiteName LIKE @SiteName) AND (eaLocation.LocationName LIKE @LocationName) AND (eaAssetType.AssetTypeDescription LIKE @AssetTypeDescription)"
+            SQlString = "SELECT eaAsset.AssetID, eaAsset.AssetNo,eaAsset.AssetSerialNo, eaAsset.AssetItemBarCode, eaAssetType.AssetTypeDescription, eaRegion.RegionName, eaZone.ZoneName, eaSite.SiteName, eaLocation.LocationName, xDepartment.DepartmentName, eaAssetCategory.AssetCategoryDescription, eaAsset.AssetIsDisposed, eaAsset.AssetIsCheckedOut FROM eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID INNER JOIN eaLocation ON eaAsset.LocationID = eaLocation.LocationID INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON eaZone.RegionID = eaRegion.RegionID INNER JOIN xDepartment ON eaAsset.DepartmentID = xDepartment.DepartmentID INNER JOIN eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID WHERE (eaAsset.AssetIsDisposed = @AssetIsDisposed) AND (@RegionName = '' OR eaRegion.RegionName = @RegionName) AND (@ZoneName = '' OR eaZone.ZoneName = @ZoneName) AND (eaAsset.AssetNo LIKE @AssetNo) AND (@SiteName = '' OR eaSite.SiteName = @SiteName) AND (@LocationName = '' OR eaLocation.LocationName = @LocationName) AND (eaAssetType.AssetTypeDescription LIKE @AssetTypeDescription)"
             Using SQLConnection As New SqlConnection(gConnectionString)
                 SQLCommand = New SqlClient.SqlCommand(SQlString, SQLConnection)
                 SQLConnection.Open()
                 With SQLCommand
                     ' AddWithValue takes its type from the raw value, and Value is then replaced
-                    ' with the LIKE pattern. For example, "North" is sent as "%North%". An empty
-                    ' filter becomes "%%", which matches any non-null name. A % or _ typed by the
-                    ' user acts as a wildcard.
+                    ' with the LIKE pattern. For example, asset "A1" is sent as "%A1%". An empty
+                    ' filter becomes "%%", which matches any non-null text. A % or _ typed by the
+                    ' user acts as a wildcard. Region, zone, site and location from the tree match
+                    ' exactly, and an empty one matches any.
                     .Parameters.AddWithValue("@AssetIsDisposed", blnIsDisposed).Value = blnIsDisposed
-                    .Parameters.AddWithValue("@RegionName", strRegionName).Value = "%" & strRegionName & "%"
-                    .Parameters.AddWithValue("@ZoneName", strZoneName).Value = "%" & strZoneName & "%"
-                    .Parameters.AddWithValue("@SiteName", strSiteName).Value = "%" & strSiteName & "%"
-                    .Parameters.AddWithValue("@LocationName", strLocationName).Value = "%" & strLocationName & "%"
+                    .Parameters.AddWithValue("@RegionName", strRegionName).Value = If(strRegionName, "")
+                    .Parameters.AddWithValue("@ZoneName", strZoneName).Value = If(strZoneName, "")
+                    .Parameters.AddWithValue("@SiteName", strSiteName).Value = If(strSiteName, "")
+                    .Parameters.AddWithValue("@LocationName", strLocationName).Value = If(strLocationName, "")
                     .Parameters.AddWithValue("@AssetNo", strAssetNo).Value = "%" & strAssetNo & "%"
                     .Parameters.AddWithValue("@AssetTypeDescription", strDescription).Value = "%" & strDescription & "%"
                 End With

@@ -212,12 +212,12 @@ Public Class frmTesJobReport
                         " INNER JOIN eaAsset" &
                         " INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID ON aCost.AssetID = eaAsset.AssetID" &
                 " INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID ON eaZone.ZoneID = eaSite.ZoneID" &
-                " WHERE (eaRegion.RegionName LIKE @RegionName) AND" &
-                        " (eaZone.ZoneName LIKE @ZoneName) AND" &
-                        " (eaSite.SiteName LIKE @SiteName) AND" &
+                " WHERE (@RegionName = '' OR eaRegion.RegionName = @RegionName) AND" &
+                        " (@ZoneName = '' OR eaZone.ZoneName = @ZoneName) AND" &
+                        " (@SiteName = '' OR eaSite.SiteName = @SiteName) AND" &
                       " (eaAsset.AssetNo LIKE @AssetNo) AND (eaAssetType.AssetTypeName LIKE @AssetTypeName)" &
                       " GROUP BY eaLocation.LocationName" &
-                        " HAVING (eaLocation.LocationName LIKE @LocationName)" &
+                        " HAVING (@LocationName = '' OR eaLocation.LocationName = @LocationName)" &
                 " ORDER BY eaLocation.LocationName"
 
         ' Fill dataset
@@ -227,13 +227,13 @@ Public Class frmTesJobReport
             Dim cmd_master As New SqlCommand(strSQL, conn_master)
             conn_master.Open()
             With cmd_master
-                ' Every filter is a prefix match. AddWithValue's value is replaced with the text
-                ' plus "%". For example, site "Depot" becomes "Depot%", which also matches "Depot
-                ' 2". An empty box becomes "%", which matches every non-null name.
-                .Parameters.AddWithValue("@RegionName", m_strRegion).Value = m_strRegion & "%"
-                .Parameters.AddWithValue("@ZoneName", m_strZone).Value = m_strZone & "%"
-                .Parameters.AddWithValue("@SiteName", m_strSite).Value = m_strSite & "%"
-                .Parameters.AddWithValue("@LocationName", m_strLocation).Value = m_strLocation & "%"
+                ' Region, zone, site and location match exactly, and an empty one matches any.
+                ' Asset and type are prefix matches: AddWithValue's value is replaced with the
+                ' text plus "%", and an empty box becomes "%", which matches every non-null name.
+                .Parameters.AddWithValue("@RegionName", m_strRegion).Value = If(m_strRegion, "")
+                .Parameters.AddWithValue("@ZoneName", m_strZone).Value = If(m_strZone, "")
+                .Parameters.AddWithValue("@SiteName", m_strSite).Value = If(m_strSite, "")
+                .Parameters.AddWithValue("@LocationName", m_strLocation).Value = If(m_strLocation, "")
                 .Parameters.AddWithValue("@AssetNo", txtAsset.Text).Value = txtAsset.Text & "%"
                 .Parameters.AddWithValue("@AssetTypeName", txtTypeDescription.Text).Value = txtTypeDescription.Text & "%"
             End With
@@ -255,10 +255,10 @@ Public Class frmTesJobReport
                         " INNER JOIN eaAsset" &
                         " INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID ON aCost.AssetID = eaAsset.AssetID" &
                 " INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID ON eaZone.ZoneID = eaSite.ZoneID" &
-                " WHERE (eaRegion.RegionName LIKE @RegionName) AND" &
-                        " (eaZone.ZoneName LIKE @ZoneName) AND" &
-                        " (eaSite.SiteName LIKE @SiteName) AND" &
-                      " (eaLocation.LocationName LIKE @LocationName) AND " &
+                " WHERE (@RegionName = '' OR eaRegion.RegionName = @RegionName) AND" &
+                        " (@ZoneName = '' OR eaZone.ZoneName = @ZoneName) AND" &
+                        " (@SiteName = '' OR eaSite.SiteName = @SiteName) AND" &
+                      " (@LocationName = '' OR eaLocation.LocationName = @LocationName) AND " &
                       " (eaAsset.AssetNo LIKE @AssetNo) AND (eaAssetType.AssetTypeName LIKE @AssetTypeName) " &
                 "ORDER BY eaLocation.LocationName, aCost.CostStartDate, aCost.CostEndDate, eaRegion.RegionName, eaZone.ZoneName, " &
                             "eaSite.SiteName, eaAsset.AssetNo, eaAssetType.AssetTypeName"
@@ -271,10 +271,10 @@ Public Class frmTesJobReport
             Dim cmd As New SqlCommand(strSQL, conn)
             conn.Open()
             With cmd
-                .Parameters.AddWithValue("@RegionName", m_strRegion).Value = m_strRegion & "%"
-                .Parameters.AddWithValue("@ZoneName", m_strZone).Value = m_strZone & "%"
-                .Parameters.AddWithValue("@SiteName", m_strSite).Value = m_strSite & "%"
-                .Parameters.AddWithValue("@LocationName", m_strLocation).Value = m_strLocation & "%"
+                .Parameters.AddWithValue("@RegionName", m_strRegion).Value = If(m_strRegion, "")
+                .Parameters.AddWithValue("@ZoneName", m_strZone).Value = If(m_strZone, "")
+                .Parameters.AddWithValue("@SiteName", m_strSite).Value = If(m_strSite, "")
+                .Parameters.AddWithValue("@LocationName", m_strLocation).Value = If(m_strLocation, "")
                 .Parameters.AddWithValue("@AssetNo", txtAsset.Text).Value = txtAsset.Text & "%"
                 .Parameters.AddWithValue("@AssetTypeName", txtTypeDescription.Text).Value = txtTypeDescription.Text & "%"
             End With
