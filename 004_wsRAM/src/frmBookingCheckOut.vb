@@ -543,7 +543,6 @@ Public Class frmBookingCheckOut
     ''' length. For example, 7 allowed and 10 requested gives False, while 7 and 7 gives True.
     ''' </summary>
     Private Function CheckIfAmountOfDaysAllowed(intAssetID As Long, dateCheckedOutTill As Date) As Boolean
-        ' Starts as True, so an exception lets the check-out go ahead without the prompt.
         Dim bln As Boolean = True
         Dim lngNumOfDaysAllowed As Long = 0
         Dim intNumOfDays As Long = 0
@@ -557,6 +556,7 @@ Public Class frmBookingCheckOut
             End If
         Catch ex As Exception
             Call LogError("frmBookingCheckOut - CheckIfAmountOfDaysAllowed:" & ex.Message)
+            bln = False
         End Try
         Return bln
     End Function

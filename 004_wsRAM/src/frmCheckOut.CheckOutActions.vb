@@ -364,8 +364,6 @@ Partial Public Class frmCheckOut
         Dim intDestinationAssetTypeID, lngNumberOfDays, lngNmbrOfDaysAllowed As Long
         Dim blnAmountOfDaysReturn As Boolean
 
-        ' Starts as True, so if any lookup throws, the error is only logged and the checkout goes
-        ' ahead without the over-limit prompt.
         blnAmountOfDaysReturn = True
         lngNumberOfDays = Nothing
 
@@ -384,6 +382,7 @@ Partial Public Class frmCheckOut
 
         Catch ex As Exception
             LogError("frmCheckOut - CheckIfAmountOfDaysAllowed:" & ex.Message)
+            blnAmountOfDaysReturn = False
         End Try
 
         Return blnAmountOfDaysReturn

@@ -633,8 +633,8 @@ Public Class frmCheckOutScan
 
     ''' <summary>
     ''' Returns True when the requested days do not exceed the asset type's checkout length. Any
-    ''' exception, such as no asset row at index 0, is logged and also returns True, so the loan
-    ''' goes ahead without the prompt.
+    ''' exception, such as no asset row at index 0, is logged and returns False, so the user is
+    ''' asked.
     ''' </summary>
     Private Function CheckIfAmountOfDaysAllowed(ByVal intAssetID As Long, ByVal dateCheckedOutTill As Date) As Boolean
         Dim boolYesMessage As Boolean = True
@@ -668,6 +668,7 @@ Public Class frmCheckOutScan
 
         Catch ex As Exception
             LogError("frmCheckOut - CheckIfAmountOfDaysAllowed:" & ex.Message)
+            boolYesMessage = False
         Finally
             eaDS.Dispose()
             eaTypeDS.Dispose()

@@ -397,15 +397,13 @@ Partial Public Class frmCheckOut_V2
     End Sub
 
     ''' <summary>
-    ''' Returns False only when the due date lies further ahead than the asset type's checkout
-    ''' length in days.
+    ''' Returns False when the due date lies further ahead than the asset type's checkout length in
+    ''' days, or when that length could not be read.
     ''' </summary>
     Private Function CheckIfAmountOfDaysAllowed(intAssetID As Long, dateCheckedOutTill As Date) As Boolean
         Dim blnResult As Boolean = True
         Dim lngNumberOfDays, lngMaxTime As Long
 
-        ' Any failure here, such as an asset with no row, is logged and the result stays True, so
-        ' the checkout goes ahead without a prompt.
         Try
             lngMaxTime = clseaAssetType.GetCheckOutLength(CLng(clseaAsset.GetDataSet(intAssetID).Tables(0).Rows(0).Item("AssetTypeID")))
 
@@ -421,6 +419,7 @@ Partial Public Class frmCheckOut_V2
 
         Catch ex As Exception
             LogError("frmCheckOut - CheckIfAmountOfDaysAllowed:" & ex.Message)
+            blnResult = False
         End Try
 
         Return blnResult

@@ -590,7 +590,7 @@ Public Class frmCheckOutscanner
     ''' Returns False only when the due date is further away than the asset type's allowed check-out
     ''' length. Example: a length of 7 days with a due date 10 days from now gives 7 &lt; 10, so it
     ''' returns False and the caller asks for confirmation. A due date exactly 7 days away is still
-    ''' allowed. If the lookup throws, the initial True is returned, so no warning is shown.
+    ''' allowed. If the lookup throws, False is returned, so the user is asked.
     ''' </summary>
     Private Function CheckIfAmountOfDaysAllowed(ByVal intAssetID As Long, ByVal dateCheckedOutTill As Date) As Boolean
         Dim returnValue As Boolean = True
@@ -611,6 +611,7 @@ Public Class frmCheckOutscanner
 
         Catch ex As Exception
             mdlLogging.LogError("frmCheckOut - CheckIfAmountOfDaysAllowed:" & ex.Message)
+            returnValue = False
         Finally
             If ds IsNot Nothing Then ds.Dispose()
         End Try
