@@ -234,7 +234,6 @@ Public Class frmCheckInScanner
             dg.DataSource = ds.Tables(0)
 
 
-            ' With no rows, the position text is left as it was.
             If ds.Tables(0).Rows.Count <> 0 Then
 
                 dg.PerformAction(UltraGridAction.FirstRowInGrid)
@@ -242,6 +241,8 @@ Public Class frmCheckInScanner
 
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
 
+            Else
+                txtGridLocation.Text = ""
             End If
 
             txtAsset.Text = ""

@@ -19,12 +19,14 @@ Public Class frmEmployeeSelect
 
         dg.DataSource = objDS
 
-        ' On an empty result no row is activated and the location text keeps its previous value.
+        ' On an empty result no row is activated and the location text is cleared.
         If objDS.Tables(0).Rows.Count > 0 Then
             dg.PerformAction(UltraWinGrid.UltraGridAction.FirstRowInGrid)
             System.Windows.Forms.Application.DoEvents()
             ' The counter is 1-based, so the first row reads "1 of N".
             txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+        Else
+            txtGridLocation.Text = ""
         End If
     End Sub
     ''' <summary>

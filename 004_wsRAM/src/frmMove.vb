@@ -135,6 +135,8 @@ Partial Public Class frmMove
                 ' The counter shares txtGridLocation with the consumables grid, so whichever grid
                 ' was filled last sets it.
                 Me.txtGridLocation.Text = 1 & " of " & Me.dg.Rows.Count
+            Else
+                Me.txtGridLocation.Text = ""
             End If
 
         Catch ex As Exception
@@ -252,6 +254,8 @@ Partial Public Class frmMove
                 Me.dgConsumables.PerformAction(UltraGridAction.FirstRowFirstCell)
                 Application.DoEvents()
                 Me.txtGridLocation.Text = 1 & " of " & Me.dgConsumables.Rows.Count
+            Else
+                Me.txtGridLocation.Text = ""
             End If
 
         Catch ex As Exception

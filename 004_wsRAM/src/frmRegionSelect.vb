@@ -13,6 +13,8 @@ Public Class frmRegionSelect
                 dg.PerformAction(UltraGridAction.FirstRowInGrid)
                 Application.DoEvents()
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
         Catch Ex As Exception
             MessageBox.Show("PopulateDG:" & Ex.Message)

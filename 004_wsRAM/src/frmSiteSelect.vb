@@ -14,6 +14,8 @@ Public Class frmSiteSelect
                 dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.FirstRowInGrid)
                 Windows.Forms.Application.DoEvents()
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
         Catch ex As Exception
             MessageBox.Show("PopulateDG:" & ex.Message)

@@ -3,11 +3,13 @@ Public Class frmSupplierSelect
         Try
             Dim ds As DataSet = clsxCompanies.GetDataSet(strSupplierCode, strSupplierName, "Supplier", True, True)
             dg.DataSource = ds.Tables(0)
-            ' An empty result leaves the location text as it was before this search.
+            ' An empty result clears the location text.
             If ds.Tables(0).Rows.Count <> 0 Then
                 dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.FirstRowInGrid)
                 Application.DoEvents()
                 txtGridLocation.Text = 1 & " of " & dg.Rows.Count
+            Else
+                txtGridLocation.Text = ""
             End If
         Catch ex As Exception
             MessageBox.Show("PopulateDG:" & ex.Message)

@@ -5,9 +5,12 @@ Public Class frmZoneSelect
             ds = clseaZone.GetDataSet(gRegionID, strLocationName, True)
             dg.DataSource = ds.Tables(0)
 
-            ' With no rows there is nothing to activate, so the method returns before the
-            ' first-row action and the position update.
-            If ds.Tables(0).Rows.Count = 0 Then Return
+            ' With no rows there is nothing to activate, so the method clears the position box
+            ' and returns before the first-row action.
+            If ds.Tables(0).Rows.Count = 0 Then
+                txtGridLocation.Text = ""
+                Return
+            End If
 
             dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.FirstRowInGrid)
 
