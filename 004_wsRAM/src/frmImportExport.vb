@@ -998,12 +998,12 @@ Public Class frmImportExport
 
 				strSQL = "SELECT xCompanies.CompanyID " & _
 								 "FROM xCompanies INNER JOIN xCompanyTypes ON xCompanies.CompanyTypeID = xCompanyTypes.CompanyTypeID " & _
-								 "WHERE (xCompanyTypes.CompanyTypeName LIKE N'Supplier') AND (xCompanies.CompanyName LIKE @Name) AND (xCompanies.CompanyIsActive = 1)"
+								 "WHERE (xCompanyTypes.CompanyTypeName LIKE N'Supplier') AND (xCompanies.CompanyName = @Name) AND (xCompanies.CompanyIsActive = 1)"
 
 			Else
 				strSQL = "SELECT xCompanies.CompanyID " & _
 								 "FROM xCompanies INNER JOIN xCompanyTypes ON xCompanies.CompanyTypeID = xCompanyTypes.CompanyTypeID " & _
-								 "WHERE (xCompanyTypes.CompanyTypeName LIKE N'Manufacturer') AND (xCompanies.CompanyName LIKE @Name) AND (xCompanies.CompanyIsActive = 1)"
+								 "WHERE (xCompanyTypes.CompanyTypeName LIKE N'Manufacturer') AND (xCompanies.CompanyName = @Name) AND (xCompanies.CompanyIsActive = 1)"
 			End If
 
 			Using Connection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -1093,7 +1093,7 @@ Public Class frmImportExport
 
 		Try
 
-			Dim strSQL As String = "SELECT AssetID FROM eaAsset WHERE (AssetNo LIKE @AssetNo)"
+			Dim strSQL As String = "SELECT AssetID FROM eaAsset WHERE (AssetNo = @AssetNo)"
 
 			Using Connection As New SqlConnection(ApplicationVariables.gConnectionString)
 				Dim command As New SqlCommand(strSQL, Connection)
@@ -1127,7 +1127,7 @@ Public Class frmImportExport
 
 		Try
 
-			Dim strSQL As String = "SELECT DepartmentID FROM xDepartment WHERE (DepartmentName LIKE @Name)"
+			Dim strSQL As String = "SELECT DepartmentID FROM xDepartment WHERE (DepartmentName = @Name)"
 
 			Using Connection As New SqlConnection(ApplicationVariables.gConnectionString)
 				Dim command As New SqlCommand(strSQL, Connection)
@@ -1153,7 +1153,7 @@ Public Class frmImportExport
 	End Function
 
 	''' <summary>
-	''' Matches on type name and model with LIKE. Whether case matters depends on the database
+	''' Matches on type name and model exactly. Whether case matters depends on the database
 	''' collation. Errors are swallowed and give 0.
 	''' </summary>
 	Private Function GetAssetTypeID(ByVal strType As String, ByVal strModel As String, ByVal strManufacturer As String) As Long
@@ -1167,7 +1167,7 @@ Public Class frmImportExport
 			strSQL = "SELECT eaAssetType.AssetTypeID, eaAssetType.AssetTypeName, eaAssetType.AssetTypeModel, xCompanies.CompanyName " & _
 			"FROM eaAssetType INNER JOIN " & _
 			"xCompanies ON eaAssetType.AssetManufacturerID = xCompanies.CompanyID " & _
-			"WHERE (eaAssetType.AssetTypeName LIKE @Type) AND (eaAssetType.AssetTypeModel LIKE @Model) "
+			"WHERE (eaAssetType.AssetTypeName = @Type) AND (eaAssetType.AssetTypeModel = @Model) "
 
 
 			Using Connection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -1206,7 +1206,7 @@ Public Class frmImportExport
 
 			Dim strSQL As String
 
-			strSQL = "SELECT AssetCategoryID FROM eaAssetCategory WHERE AssetCategoryDescription LIKE @Description"
+			strSQL = "SELECT AssetCategoryID FROM eaAssetCategory WHERE AssetCategoryDescription = @Description"
 
 			Using Connection As New SqlConnection(ApplicationVariables.gConnectionString)
 				Dim command As New SqlCommand(strSQL, Connection)
@@ -1241,7 +1241,7 @@ Public Class frmImportExport
 
 			Dim strSQL As String
 
-			strSQL = "SELECT SiteID FROM eaSite WHERE SiteName LIKE @Name"
+			strSQL = "SELECT SiteID FROM eaSite WHERE SiteName = @Name"
 
 			Using Connection As New SqlConnection(ApplicationVariables.gConnectionString)
 				Dim command As New SqlCommand(strSQL, Connection)
@@ -1276,7 +1276,7 @@ Public Class frmImportExport
 
 			Dim strSQL As String
 
-			strSQL = "SELECT LocationID FROM eaLocation WHERE LocationName LIKE @Name AND SiteID LIKE @SiteID"
+			strSQL = "SELECT LocationID FROM eaLocation WHERE LocationName = @Name AND SiteID LIKE @SiteID"
 
 			Using Connection As New SqlConnection(ApplicationVariables.gConnectionString)
 				Dim command As New SqlCommand(strSQL, Connection)
@@ -1571,9 +1571,8 @@ Public Class frmImportExport
 					strType = "Default"
 				Else
 					strType = Trim(ds.Tables(0).Rows(n)("Type"))
-					' In SQL Server LIKE, brackets mark a character set, so a name containing them
-					' would not match itself in GetAssetTypeID. "Drill [18V]" is stored as "Drill
-					' (18V)".
+					' Brackets become parentheses, so "Drill [18V]" is stored as "Drill (18V)" and
+					' matches the types stored by earlier imports.
 					strType = Replace(strType, "[", "(")
 					strType = Replace(strType, "]", ")")
 					' The type name is cut to its first 50 characters.
