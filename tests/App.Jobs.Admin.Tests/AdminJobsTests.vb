@@ -213,6 +213,22 @@ Public Class AdminJobsTests
     End Sub
 
     ''' <summary>
+    ''' A new asset number holding an underscore is imported, not taken for an existing number that
+    ''' differs in that place.
+    ''' </summary>
+    <Fact>
+    Public Sub Import_AnAssetNumberWithAnUnderscoreIsNew()
+        m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetIsConsumable, AssetIsDisposed) VALUES (N'IMPX8', 0, 0)")
+        Dim strFile As String = Path.Combine(m_db.WorkFolder, "underscore.csv")
+        File.WriteAllText(strFile, ImportHeader & vbLf & ImportRow & "IMP_8,B8,S8,,1" & vbLf)
+
+        m_db.RunJob("import", strFile)
+
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM eaAsset WHERE AssetNo = 'IMP_8'"))
+        m_db.Execute("DELETE FROM eaAsset WHERE AssetNo IN ('IMPX8', 'IMP_8')")
+    End Sub
+
+    ''' <summary>
     ''' A new consumable's stock record takes the Unit and Cost of its row.
     ''' </summary>
     <Fact>

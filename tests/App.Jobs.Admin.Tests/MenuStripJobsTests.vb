@@ -187,6 +187,24 @@ Public Class MenuStripJobsTests
     End Sub
 
     ''' <summary>
+    ''' With a default zone no longer in the location tree, Dispose and Audit still open.
+    ''' </summary>
+    <Fact>
+    Public Sub DisposeAndAudit_OpenWithADefaultZoneMissingFromTheTree()
+        SeedSite()
+        Dim strOld As String = SettingsText
+        Try
+            File.WriteAllText(Path.Combine(m_db.WorkFolder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager", "settings.xml"),
+                              strOld.Replace("</Settings>", "<DefaultRegion>DefR</DefaultRegion><DefaultZone>GoneZ</DefaultZone><DefaultSite>GoneS</DefaultSite></Settings>"))
+            Dim astrLines() As String = m_db.RunJob("click", "bar>Asset System>Dispose|bar>Asset System>Audit", "", "")
+            Assert.Contains("CHILD frmDispose_V2", astrLines)
+            Assert.Contains("CHILD frmAudit_V2", astrLines)
+        Finally
+            File.WriteAllText(Path.Combine(m_db.WorkFolder, "C:", "ProgramData", "Valtatia Pty Ltd", "Cyrofen Asset Consumable Manager", "settings.xml"), strOld)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Options > Configurations > Email > Test Email without SMTP settings: the error is shown, the main window stays.
     ''' </summary>
     <Fact>
