@@ -130,7 +130,7 @@ Public Class frmInspectionCreate
                 End If
             Next
         Catch ex As Exception
-
+            MessageBox.Show("Not all rows were saved: " & ex.Message, "Save", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
