@@ -58,19 +58,29 @@ Public Class frmIntegrationOptions
             If String.IsNullOrEmpty(vConnectionString) Then
                 ' These key names must stay exactly as the Load parser looks for them, or the
                 ' boxes come back empty next time.
-                vConnectionString = "Data Source=" & txtSQLServer.Text & ";Initial Catalog=" & txtDatabaseName.Text & ";Persist Security Info=True;User ID=" & txtUserName.Text & ";Password=" & txtPassword.Text
+                vConnectionString = BuildConnectionString()
                 Try
                     clsxConfigurations.Insert("IntegrationConnectionString", vConnectionString, "Connection string to 3rd party program.")
                 Catch ex As Exception
                     clsxConfigurations.Update("IntegrationConnectionString", vConnectionString, "Connection string to 3rd party program.")
                 End Try
             Else
-                vConnectionString = "Data Source=" & txtSQLServer.Text & ";Initial Catalog=" & txtDatabaseName.Text & ";Persist Security Info=True;User ID=" & txtUserName.Text & ";Password=" & txtPassword.Text
+                vConnectionString = BuildConnectionString()
                 clsxConfigurations.Update("IntegrationConnectionString", vConnectionString, "Connection string to 3rd party program.")
             End If
         End If
         Me.Close()
     End Sub
+
+    Private Function BuildConnectionString() As String
+        Dim oBuilder As New SqlClient.SqlConnectionStringBuilder()
+        oBuilder.DataSource = txtSQLServer.Text
+        oBuilder.InitialCatalog = txtDatabaseName.Text
+        oBuilder.PersistSecurityInfo = True
+        oBuilder.UserID = txtUserName.Text
+        oBuilder.Password = txtPassword.Text
+        Return oBuilder.ConnectionString
+    End Function
 
     Private Sub btnExit_Click(sender As System.Object, e As System.EventArgs) Handles btnExit.Click
         Me.Close()
@@ -108,6 +118,16 @@ Public Class frmIntegrationOptions
                     txtPassword.Text = Replace(vDataArr(i), "Password=", "")
                 End If
             Next
+
+            ' Values holding ";" are stored quoted, so a full parse is preferred when it succeeds.
+            Try
+                Dim oBuilder As New SqlClient.SqlConnectionStringBuilder(vConnectionString)
+                txtSQLServer.Text = oBuilder.DataSource
+                txtDatabaseName.Text = oBuilder.InitialCatalog
+                txtUserName.Text = oBuilder.UserID
+                txtPassword.Text = oBuilder.Password
+            Catch ex As ArgumentException
+            End Try
         End If
     End Sub
 
@@ -265,7 +285,7 @@ Public Class frmIntegrationOptions
             Next
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         Finally
             ' Both connections are closed whether the import finishes or stops early.
             If oApplicationConn IsNot Nothing Then
