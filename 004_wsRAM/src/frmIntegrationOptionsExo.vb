@@ -140,7 +140,11 @@ Public Class frmIntegrationOptionsExo
     End Sub
 
     Private Sub btnSynchData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSynchData.Click
-        SynchData()
+        Try
+            SynchData()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Sync data", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     ''' <summary>
@@ -315,8 +319,6 @@ Public Class frmIntegrationOptionsExo
                     clsxContacts.Insert(lDJobNumber, "", "", lDJobTitle, "", "", "", "", "", "", "", True, lSalutationID, lSupplierID, lDeptID, Nothing, True, Nothing, Nothing)
                 End If
             Next
-
-        Catch ex As Exception
 
         Finally
             ' A connection is Nothing here when its creation was not reached.
