@@ -13,22 +13,22 @@ Public Class frmIntegrationOptionsSRM
         g_blnSRMEnable = rbEnable.Checked
         grbConnectionString.Enabled = rbEnable.Checked
 
-        If String.IsNullOrEmpty(txtServerName.Text) Then
+        If rbEnable.Checked AndAlso String.IsNullOrEmpty(txtServerName.Text) Then
             txtServerName.BackColor = Color.Red
             Exit Sub
         End If
 
-        If String.IsNullOrEmpty(txtDatabaseName.Text) Then
+        If rbEnable.Checked AndAlso String.IsNullOrEmpty(txtDatabaseName.Text) Then
             txtDatabaseName.BackColor = Color.Red
             Exit Sub
         End If
 
-        If String.IsNullOrEmpty(txtUserName.Text) Then
+        If rbEnable.Checked AndAlso String.IsNullOrEmpty(txtUserName.Text) Then
             txtUserName.BackColor = Color.Red
             Exit Sub
         End If
 
-        If String.IsNullOrEmpty(txtPassword.Text) Then
+        If rbEnable.Checked AndAlso String.IsNullOrEmpty(txtPassword.Text) Then
             txtPassword.BackColor = Color.Red
             Exit Sub
         End If
@@ -252,13 +252,17 @@ Public Class frmIntegrationOptionsSRM
             Next
 
         Catch ex As Exception
-
+            MessageBox.Show("Synchronisation failed. Error: " & ex.Message, "Error")
         Finally
-            cn_SRM.Close()
-            cn_SRM.Dispose()
+            If cn_SRM IsNot Nothing Then
+                cn_SRM.Close()
+                cn_SRM.Dispose()
+            End If
 
-            cn.Close()
-            cn.Dispose()
+            If cn IsNot Nothing Then
+                cn.Close()
+                cn.Dispose()
+            End If
         End Try
 
     End Sub
@@ -266,6 +270,10 @@ Public Class frmIntegrationOptionsSRM
     Private Sub btnTestConn_Click(sender As Object, e As EventArgs) Handles btnTestConn.Click
         Try
             SaveSetting(False)
+            If String.IsNullOrEmpty(txtServerName.Text) OrElse String.IsNullOrEmpty(txtDatabaseName.Text) OrElse String.IsNullOrEmpty(txtUserName.Text) OrElse String.IsNullOrEmpty(txtPassword.Text) Then
+                MsgBox("Connection Failed!", MsgBoxStyle.MsgBoxSetForeground)
+                Exit Sub
+            End If
             Using conn As New OdbcConnection()
                 conn.ConnectionString = g_strSRMConnectionString
                 conn.Open()
