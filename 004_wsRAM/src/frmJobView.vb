@@ -44,6 +44,7 @@ Public Class frmJobView
             Dim frmMyTaskAddEdit As New frmJobAddEdit()
             frmMyTaskAddEdit.ShowDialog()
         Catch ex As Exception
+            MessageBox.Show("Error Double Click " & ex.Message)
         End Try
     End Sub
 
