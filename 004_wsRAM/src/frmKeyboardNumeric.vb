@@ -115,10 +115,14 @@ Public Class frmKeyboardNumeric
         g_strKeyboardData = txtData.Text
 
         g_intQuantity = 0
-        ' Empty input leaves 0; CInt turns "42" into 42 and throws on text that does not fit an
-        ' Integer.
+        ' Empty input leaves 0; CInt turns "42" into 42, and text too large for an Integer also
+        ' leaves 0.
         If Not String.IsNullOrEmpty(txtData.Text) Then
-            g_intQuantity = CInt(txtData.Text)
+            Try
+                g_intQuantity = CInt(txtData.Text)
+            Catch ex As OverflowException
+                g_intQuantity = 0
+            End Try
         End If
 
         Me.Close()
