@@ -6,8 +6,9 @@ Public Class frmLocationSelect
     Try
       ds = clseaLocation.GetDataSet(gSiteID, "", "", True)
       dg.DataSource = ds.Tables(0)
-      ' An empty result leaves the counter text as it was, for example "0 of 0" on first load.
+      ' An empty result sets the counter text to "0 of 0".
       If ds.Tables(0).Rows.Count = 0 Then
+        txtGridLocation.Text = "0 of 0"
       Else
         dg.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.FirstRowInGrid)
         Application.DoEvents()
@@ -17,7 +18,7 @@ Public Class frmLocationSelect
     Catch ex As Exception
       MessageBox.Show("PopulateDG:" & ex.Message)
     Finally
-      ds.Dispose()
+      If ds IsNot Nothing Then ds.Dispose()
     End Try
   End Sub
 
