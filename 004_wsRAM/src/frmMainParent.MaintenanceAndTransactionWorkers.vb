@@ -204,19 +204,19 @@ Partial Public Class frmMainParent
             adpAsset.Fill(dstAsset, "eaAsset")
 
             For dr As Integer = 0 To dstAsset.Tables(0).Rows.Count - 1
-                If Not String.IsNullOrEmpty(dstAsset.Tables(0).Rows(dr)("MaintenanceOccursDescription")) Then
-                    MaintenanceNextDate = dstAsset.Tables(0).Rows(dr)("MaintenanceOccursDescription")
+                If Not String.IsNullOrEmpty(dstAsset.Tables(0).Rows(dr)("MaintenanceStartDate")) Then
+                    MaintenanceNextDate = dstAsset.Tables(0).Rows(dr)("MaintenanceStartDate")
                     MaintenanceNextDate = MaintenanceNextDate.AddMonths(24)
                     clseaAsset.Update(m_SqlConnection,
                                       dstAsset.Tables(0).Rows(dr)("AssetID"),
                                       New SqlClient.SqlParameter("@AssetNextMaintenance", MaintenanceNextDate)
                                       )
                     ' Only this tab-4 pass writes back to eaMaintenance. It stores the date read
-                    ' from MaintenanceOccursDescription as the new MaintenanceStartDate. It also
-                    ' reads that column, not MaintenanceStartDate, as the base for the next date.
+                    ' from MaintenanceStartDate as the MaintenanceStartDate, and uses that same
+                    ' column as the base for the next date.
                     clseaMaintenance.Update(m_SqlConnection,
                                             dstAsset.Tables(0).Rows(dr)("MaintenanceID"),
-                                            New SqlClient.SqlParameter("@MaintenanceStartDate", CDate(dstAsset.Tables(0).Rows(dr)("MaintenanceOccursDescription")))
+                                            New SqlClient.SqlParameter("@MaintenanceStartDate", CDate(dstAsset.Tables(0).Rows(dr)("MaintenanceStartDate")))
                                             )
                 End If
             Next dr
@@ -442,7 +442,7 @@ Partial Public Class frmMainParent
     Private Sub bgTransactions_RunWorkerCompleted(ByVal sender As Object,
                                          ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
         Handles bgTransactions.RunWorkerCompleted
-        bgWarnings.Dispose()
+        bgTransactions.Dispose()
     End Sub
 
     '############################################################################
