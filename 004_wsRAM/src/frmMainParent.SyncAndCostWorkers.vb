@@ -35,15 +35,15 @@ Partial Public Class frmMainParent
             Loop Until bgWarnings.CancellationPending = True
             If bgWarnings.CancellationPending Then e.Cancel = True
         Catch CheckMaintenanceEX As Exception
-            ' Any exception ends the loop and is reported as a cancellation, so e.Error stays
-            ' Nothing.
-            e.Cancel = True
+            ' Any exception ends the loop and is passed on, so it arrives as e.Error.
+            Throw
         End Try
     End Sub
 
     Private Sub bgWarnings_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWarnings.RunWorkerCompleted
-        ' DoWork turns failures into e.Cancel, so both failure and cancellation arrive here as
-        ' Cancelled and the worker is disposed either way.
+        ' A failure arrives here as e.Error and is logged; a cancellation arrives as Cancelled.
+        ' Only a cancellation disposes the worker.
+        If e.Error IsNot Nothing Then LogError("frmMainParent - bgWarnings:" & e.Error.Message)
         If e.Error Is Nothing Then
             If e.Cancelled Then
                 bgWarnings.Dispose()
@@ -147,7 +147,8 @@ Partial Public Class frmMainParent
                                 "FROM aCost " &
                                 "WHERE (AssetID = @AssetID) AND " &
                                         "(CostStartDate BETWEEN CONVERT(DATETIME, @CostStartDate, 102) AND " &
-                                                            "CONVERT(DATETIME, @CostStartDate, 102))"
+                                                            "CONVERT(DATETIME, @CostStartDate, 102)) " &
+                                "ORDER BY CASE WHEN CostEndDate IS NULL THEN 1 ELSE 0 END"
 
 
                     ' BETWEEN with the same value at both ends is an exact match on the start
@@ -161,8 +162,8 @@ Partial Public Class frmMainParent
 
                     ' The loop runs to Count - 2, so the last row returned survives. Three rows
                     ' with the same asset and start delete the first two, and a single matched row
-                    ' deletes nothing. The query has no ORDER BY, so the survivor is whichever row
-                    ' the server returns last.
+                    ' deletes nothing. The query returns open rows last, so an open row survives
+                    ' when there is one.
                     For x1 As Integer = 0 To myDataSet1.Tables(0).Rows.Count - 2 'keep the last record
                         strCostID = If(myDataSet1.Tables(0).Rows(x1).Item("CostID") Is Nothing, New Guid, DirectCast(myDataSet1.Tables(0).Rows(x1).Item("CostID"), Guid))
                         Call clsaCost.Delete(mySqlConnection, strCostID)
@@ -177,13 +178,15 @@ Partial Public Class frmMainParent
             End Using
 
         Catch bg_CorrectCostEX As Exception
+            Throw
         End Try
     End Sub
 
     Private Sub bg_CorrectCost_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bg_CorrectCost.RunWorkerCompleted
-        ' DoWork never sets e.Cancel and catches every exception, so once it returns the chain
-        ' always goes on. This worker runs first, then bg_CorrectCostMoveBetweenLocations, then
-        ' bgSynchCost.
+        ' DoWork never sets e.Cancel and passes every exception on, so the chain goes on only
+        ' when it returns without error. This worker runs first, then bg_CorrectCostMoveBetweenLocations, then
+        ' bgSynchCost. An error is logged.
+        If e.Error IsNot Nothing Then LogError("frmMainParent - bg_CorrectCost:" & e.Error.Message)
         If e.Error Is Nothing Then
             If e.Cancelled Then
                 bg_CorrectCost.Dispose()
@@ -228,8 +231,9 @@ Partial Public Class frmMainParent
                     Dim mySqlCommand As New SqlClient.SqlCommand(strSQLString, mySqlConnectionMobility)
                     mySqlConnectionMobility.Open()
                     Dim mySqlAdapter1 As New SqlClient.SqlDataAdapter(mySqlCommand)
-                    ' The data set is created once before the loop, so each pass fills the same
-                    ' table. Rows are only inserted below when their lookup returns zero or less.
+                    ' The data set is created once before the loop and cleared before each fill.
+                    ' Rows are only inserted below when their lookup returns zero or less.
+                    myDataSet.Clear()
                     mySqlAdapter1.Fill(myDataSet, "tblJob")
                     mySqlConnectionMobility.Close()
                 End Using
@@ -293,11 +297,12 @@ Partial Public Class frmMainParent
             Loop Until bgSynch.CancellationPending = True
             If bgSynch.CancellationPending Then e.Cancel = True
         Catch bgSynchEX As Exception
-            e.Cancel = True
+            Throw
         End Try
     End Sub
 
     Private Sub bgSynch_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgSynch.RunWorkerCompleted
+        If e.Error IsNot Nothing Then LogError("frmMainParent - bgSynch:" & e.Error.Message)
         If e.Error Is Nothing Then
             If e.Cancelled Then
                 bgSynch.Dispose()
@@ -326,7 +331,7 @@ Partial Public Class frmMainParent
         Dim SQLString As String = ""
         Dim myDataSet As DataSet
         ' This is read once and outside the Try. A value that cannot convert to Date raises out of
-        ' DoWork and arrives as e.Error, which the completion handler ignores.
+        ' DoWork and arrives as e.Error, which the completion handler logs.
         Dim dtSynchStartDate As Date = clsxConfigurations.GetValue("LastCostSynch")
         Try
 
@@ -460,11 +465,12 @@ Partial Public Class frmMainParent
 
             If bgSynchCost.CancellationPending Then e.Cancel = True
         Catch bgSynchCostEX As Exception
-            e.Cancel = True
+            Throw
         End Try
     End Sub
 
     Private Sub bgSynchCost_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgSynchCost.RunWorkerCompleted
+        If e.Error IsNot Nothing Then LogError("frmMainParent - bgSynchCost:" & e.Error.Message)
         If e.Error Is Nothing Then
             If e.Cancelled Then
                 bgSynchCost.Dispose()
@@ -550,8 +556,8 @@ Partial Public Class frmMainParent
                         mySqlCommand = New SqlClient.SqlCommand(SQLString, mySqlConnection)
                         mySqlCommand.Parameters.AddWithValue("@AssetID", strAssetID).Value = strAssetID
                         ' The window opens ten minutes before the cost start, so a move logged
-                        ' shortly before the cost row is still seen. A cost starting at 09:05
-                        ' reads transactions from 08:55 up to now.
+                        ' shortly before the cost row is still read; the loop below passes over
+                        ' it. A cost starting at 09:05 reads transactions from 08:55 up to now.
                         mySqlCommand.Parameters.AddWithValue("@DateFrom", Format(dtCostStartDate.AddMinutes(-10), "yyyy-MM-dd HH:mm:ss"))
                         mySqlCommand.Parameters.AddWithValue("@DateTo", Format(Now(), "yyyy-MM-dd HH:mm:ss"))
                         mySqlAdapter = New SqlClient.SqlDataAdapter(mySqlCommand)
@@ -559,10 +565,10 @@ Partial Public Class frmMainParent
                         mySqlAdapter.Fill(myDataSet2, "tTransactions")
 
                         For x2 As Integer = 0 To myDataSet2.Tables(0).Rows.Count - 1
-                            ' The first transaction in date order that targets another location
-                            ' ends this cost at that transaction's date. Later transactions are
-                            ' not looked at.
-                            If intLocationID <> myDataSet2.Tables(0).Rows(x2).Item("TransactionLocationToID") Then
+                            ' The first transaction in date order, not before the cost start, that
+                            ' targets another location ends this cost at that transaction's date.
+                            ' Later transactions are not looked at.
+                            If intLocationID <> myDataSet2.Tables(0).Rows(x2).Item("TransactionLocationToID") AndAlso CDate(myDataSet2.Tables(0).Rows(x2).Item("TransactionDate")) >= dtCostStartDate Then
                                 Dim dtCostEndDate As Date = myDataSet2.Tables(0).Rows(x2).Item("TransactionDate")
                                 Call clsaCost.Update(mySqlConnection, strCostID, New SqlClient.SqlParameter("@CostEndDate", dtCostEndDate))
                                 Exit For
@@ -577,11 +583,13 @@ Partial Public Class frmMainParent
 
 
         Catch CheckMaintenanceEX As Exception
+            Throw
         End Try
 
     End Sub
 
     Private Sub bg_CorrectCostMoveBetweenLocations_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bg_CorrectCostMoveBetweenLocations.RunWorkerCompleted
+        If e.Error IsNot Nothing Then LogError("frmMainParent - bg_CorrectCostMoveBetweenLocations:" & e.Error.Message)
         If e.Error Is Nothing Then
             If e.Cancelled Then
                 bg_CorrectCostMoveBetweenLocations.Dispose()
