@@ -20,8 +20,8 @@ Partial Public Class frmMainParent
         If e.Error IsNot Nothing Then
         ElseIf e.Cancelled = True Then
         Else
-            ' An exception in this block is swallowed before bg_LocationImport_Start is reached.
-            ' The location stage then does not run, and neither does the timer restart at its end.
+            ' An exception in this block is logged, and the location stage is then started unless
+            ' it is already running, so the timer restart at its end still happens.
             Try
                 If m_ds.Tables(0).Rows.Count > 0 Then
                     If m_blnWrongLocation Then
@@ -52,6 +52,8 @@ Partial Public Class frmMainParent
                 End If
                 m_ds.Dispose()
             Catch ex As Exception
+                LogError("frmMainParent - bg_TransistsImport:" & ex.Message)
+                If Not bg_LocationImport.IsBusy Then bg_LocationImport_Start()
 
             End Try
 
@@ -96,16 +98,17 @@ Partial Public Class frmMainParent
                         If objDataset.Tables(0).Rows(i)(2) Is DBNull.Value Then
                             Exit For
                         Else
-                            ' The file name must have at least six comma-separated parts, or
-                            ' arrFile(5) and arrFile(3) throw.
+                            ' A file name with fewer than six comma-separated parts is skipped,
+                            ' as arrFile(5) and arrFile(3) would throw.
                             arrFile = Split(Path.GetFileName(strFile), ",")
+                            If arrFile.Length < 6 Then Exit For
                             strAssetNo = objDataset.Tables(0).Rows(i)(2)
 
                             If String.IsNullOrEmpty(strAssetNo) Then
                                 Exit For
                             End If
 
-                            strLocation = Trim(objDataset.Tables(0).Rows(i)(5))
+                            strLocation = Trim(objDataset.Tables(0).Rows(i)(5).ToString())
                             ' Every "T-" in the database name is removed, so an asset sitting at a
                             ' transit location "T-X" compares equal to X. The comparison is
                             ' case-insensitive and the file side is trimmed.
@@ -315,9 +318,9 @@ Partial Public Class frmMainParent
                     ' False for the rest, so each file is renamed once.
                     If System.IO.File.Exists(Item("FileName")) Then
                         strNewFileName = Path.GetFileName(Item("FileName"))
-                        ' Replace is case-sensitive and replaces every occurrence in the name.
+                        ' Replace ignores case and replaces every occurrence in the name.
                         ' RenameFile takes a bare name, so the file stays in its folder.
-                        strNewFileName = Replace(strNewFileName, "Requested", "Shipped")
+                        strNewFileName = Replace(strNewFileName, "Requested", "Shipped", 1, -1, CompareMethod.Text)
                         My.Computer.FileSystem.RenameFile(Item("FileName"), strNewFileName)
                     End If
                 End If
@@ -371,7 +374,7 @@ Partial Public Class frmMainParent
     End Sub
     ''' <summary>
     ''' Runs on a worker thread, and Load_Received replaces m_ds there. Every exception is
-    ''' swallowed, so RunWorkerCompleted sees no error.
+    ''' passed on, so RunWorkerCompleted sees it in e.Error.
     ''' </summary>
     Private Sub bg_LocationImport_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bg_LocationImport.DoWork
         Try
@@ -393,6 +396,7 @@ Partial Public Class frmMainParent
                 SqlConnection.Close()
             End Using
         Catch ex As Exception
+            Throw
 
         End Try
     End Sub
@@ -435,7 +439,8 @@ Partial Public Class frmMainParent
 #Region "Temp Placement"
     ''' <summary>
     ''' Works like Load_Transist for "received" sheets. The expected location comes from the sixth
-    ''' comma part of the file name without its extension, not from sheet column 5.
+    ''' comma part of the file name without its extension, followed by a space and the trimmed
+    ''' fourth part, not from sheet column 5.
     ''' </summary>
     Private Sub Load_Received(ByVal SqlConnection As SqlConnection)
         Dim objGeneralMethods As New clsGeneralMethods
@@ -467,10 +472,10 @@ Partial Public Class frmMainParent
                                 Exit For
                             End If
 
-                            ' Example: "a,b,c,Dock,e,Main.xlsx" gives "Main", and the asset's
+                            ' Example: "a,b,c,Dock,e,Main.xlsx" gives "Main Dock", and the asset's
                             ' database location, with "T-" removed, must equal it
                             ' case-insensitively.
-                            strLocation = Replace(Replace(arrFile(5), ".xlsx", ""), ".xls", "")
+                            strLocation = Replace(Replace(arrFile(5), ".xlsx", "") & " " & Trim(arrFile(3)), ".xls", "")
                             strCheck = Replace(Trim(clseaAsset.GetLocationName(SqlConnection, strAssetNo)), "T-", "")
                             If LCase(strLocation) = LCase(strCheck) Then
                                 rowNew = m_ds.Tables(0).NewRow
@@ -634,7 +639,7 @@ Partial Public Class frmMainParent
                     ' File.Exists is False, so each file is handled once.
                     If System.IO.File.Exists(Item("FileName")) Then
                         strNewFileName = Path.GetFileName(Item("FileName"))
-                        strNewFileName = Replace(strNewFileName, "Received", "Completed")
+                        strNewFileName = Replace(strNewFileName, "Received", "Completed", 1, -1, CompareMethod.Text)
                         My.Computer.FileSystem.RenameFile(Item("FileName"), strNewFileName)
                         ' Each message box is modal and waits for the user before the move.
                         MessageBox.Show("Source - " & strSourceFolder & "\" & strNewFileName)
