@@ -172,9 +172,6 @@ Public Class frmMaintenanceAddEdit
             If Not lngTransactionID = 0 Then
                 ds = clsDatabaseFunctions.TransactionGetSingleDataset(lngTransactionID)
                 Me.dtDatePast.Value = ds.Tables(0).Rows(0)("TransactionDate")
-                ' This writes the latest past transaction's time into dtTime, which Save combines
-                ' with dtDate. Picking a machine therefore changes the time that gets saved.
-                Me.dtTime.Value = ds.Tables(0).Rows(0)("TransactionDate")
                 sqlCommandString = "SELECT TransactionInfoID, TransactionID, CustomerID, TransactionInfoNumber, TransactionInfoMachine, TransactionInfoAirHumidity, TransactionInfoFilterType, TransactionInfoDirtyWetWgt, TransactionInfoDirtyDriedWgt, TransactionInfoDirtyDriedBackPressure, TransactionInfoDirtyDriedHumidity, TransactionInfoCleanDriedWgt, TransactionInfoCleanDriedBackPressure, TransactionInfoCleanDriedHumidity, TransactionInfoStartHours, TransactionInfoEndHours, TransactionInfoModel FROM aTransactionInfo WHERE(TransactionID = @TransactionID)"
                 Using connection = New SqlConnection(gConnectionString)
                     Dim command As SqlCommand = New SqlCommand(sqlCommandString, connection)
@@ -327,9 +324,7 @@ Public Class frmMaintenanceAddEdit
             ElseIf Me.cbCondition.Value = 0 Then
                 isvalid = False
                 MessageBox.Show("Condition must not be empty")
-            ElseIf Me.txtCost.Text = "" Then
-                Me.txtCost.Text = 0
-            ElseIf Not IsNumeric(Me.txtCost.Text) Then
+            ElseIf Me.txtCost.Text <> "" AndAlso Not IsNumeric(Me.txtCost.Text) Then
                 isvalid = False
                 MessageBox.Show("Cost must be numeric")
             ElseIf Not IsNumeric(Me.txtStartHours.Text) Then
@@ -340,8 +335,8 @@ Public Class frmMaintenanceAddEdit
                 End If
             End If
         Catch ex As Exception
-            ' After an exception the function still returns isvalid, which is True unless a check
-            ' had already failed.
+            ' After an exception the function returns False.
+            isvalid = False
             MessageBox.Show("Error Validate Form" & ex.Message)
         End Try
         validateform = isvalid
@@ -419,7 +414,7 @@ Public Class frmMaintenanceAddEdit
                             ' seven. For example, if that first day is a Wednesday and NoOfDays is
                             ' 1, it moves 5 + 1 + 7 = 13 days.
                             intdiffervalue = Now.Day - 1
-                            dtsubsequentdate = Now.AddMonths(intmonths).AddDays(intdiffervalue * -1) 'first day of nextmonth
+                            dtsubsequentdate = Now.AddDays(intdiffervalue * -1).AddMonths(intmonths) 'first day of nextmonth
                             Dim intdiffer As Integer
                             Select Case dtsubsequentdate.DayOfWeek
                                 Case DayOfWeek.Sunday
@@ -560,14 +555,12 @@ Public Class frmMaintenanceAddEdit
                 If Me.txtCost.Text = "" Then
                     Me.txtCost.Text = 0
                 End If
-                ' Only the date part of dtDate and the time part of dtTime are used. CDate parses
-                ' the joined string by the current culture, so the dd/MM order holds only where
-                ' that culture reads the day first.
-                dtCreateDate = Format(CDate(Format(Me.dtDate.Value, "dd/MM/yyyy") & " " & Format(Me.dtTime.Value, "HH:mm:ss")), "dd/MM/yyyy HH:mm:ss")
+                ' Only the date part of dtDate and the time part of dtTime are used.
+                dtCreateDate = CDate(Me.dtDate.Value).Date.Add(CDate(Me.dtTime.Value).TimeOfDay)
                 If gTransactionID <= 0 Then
                     ' CLng rounds the cost to a whole number using banker's rounding: 12.5 becomes
                     ' 12 and 13.5 becomes 14.
-                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(1), dtCreateDate, 0, 0, ApplicationVariables.gAssetID, intUserID, intentryType, strComments, CLng(Me.txtCost.Text), Me.cbAssignedTo.Value, Me.txtPONo.Text, "", CStr(Me.osCheckedOutTo.Value), Me.cbAssignedTo.Value, Nothing)
+                    clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(1), dtCreateDate, 0, 0, ApplicationVariables.gAssetID, intUserID, intentryType, strComments, CLng(Me.txtCost.Text), Me.cbAssignedTo.Value, Me.txtPONo.Text, Me.txtInvoiceNo.Text, CStr(Me.osCheckedOutTo.Value), Me.cbAssignedTo.Value, Nothing)
                 Else
                     clsDatabaseFunctions.TransactionUpdate(gTransactionID, clsDatabaseFunctions.getTransactionTypeID(1), dtCreateDate, 0, 0, gAssetID, intUserID, 1, strComments, CLng(clsGeneralMethods.CleanInput(Me.txtCost.Text)), Me.cbAssignedTo.Value, clsGeneralMethods.CleanInput(Me.txtPONo.Text), clsGeneralMethods.CleanInput(Me.txtInvoiceNo.Text), CStr(Me.osCheckedOutTo.Value), gDefaultContactID)
                 End If
@@ -591,7 +584,7 @@ Public Class frmMaintenanceAddEdit
                 Dim dtendhours As Decimal
 
                 ' The text is converted to Decimal implicitly, so a non-numeric reading throws.
-                ' The empty Catch then returns False with no message, after the transaction and
+                ' The Catch then shows the error and returns False, after the transaction and
                 ' maintenance writes above have already run.
                 If String.IsNullOrEmpty(Me.txtDirtyWetWgt.Text) Then
                     dtdirtywetwgt = 0.0
@@ -657,6 +650,7 @@ Public Class frmMaintenanceAddEdit
                 Me.Close()
             End If
         Catch ex As Exception
+            MessageBox.Show("Error Saving " & ex.Message)
         End Try
         Save = isSaved
     End Function
@@ -789,6 +783,7 @@ Public Class frmMaintenanceAddEdit
         ' 1100 by 850 page that gives 1045 by 807.
         Dim hgt As Integer = CInt(e.PageBounds.Height * 0.95)
         e.Graphics.DrawImage(bm, 0, 0, wid, hgt)
+        bm.Dispose()
 
         ' Dispose of system resources.
         Win32APICall.DeleteDC(dest_dc)
