@@ -61,7 +61,7 @@ Public Class frmMaintenanceEdit
     Private Sub cbAssignedTo_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cbAssignedTo.InitializeLayout
         ' Column indexes follow the column order of the bound table. The employee or company
         ' layout is picked from the option set's value when the grid binds.
-        If osCheckedOutTo.Value = "Employee" Then
+        If osCheckedOutTo.Value = "Employee" OrElse osCheckedOutTo.Value = "Mobile" Then
             cbAssignedTo.DisplayLayout.Bands(0).Columns(0).Width = 150
             cbAssignedTo.DisplayLayout.Bands(0).Columns(0).Header.Caption = "First Name"
 
@@ -105,7 +105,7 @@ Public Class frmMaintenanceEdit
 
 
     Private Sub btnAssignedTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAssignedTo.Click
-        If osCheckedOutTo.Value = "Employee" Then
+        If osCheckedOutTo.Value = "Employee" OrElse osCheckedOutTo.Value = "Mobile" Then
             Dim frmSelect As New frmEmployeeSelect
             frmSelect.ShowDialog()
             ' The global is cleared after use so the next selection starts from zero.
@@ -142,13 +142,16 @@ Public Class frmMaintenanceEdit
                 Dim intIdx As Integer = 0
 
                 ' Comments and mileage share one stored field, split here at "Mileage ". Example:
-                ' "Oil change Mileage 12000" gives comments "Oil change " and mileage "12000".
+                ' "Oil change Mileage 12000" gives comments "Oil change" and mileage "12000".
                 intIdx = TransactionComments.IndexOf("Mileage ")
 
                 ' The test is > 0, not >= 0, so text that starts with "Mileage " stays whole in
                 ' the comments.
                 If intIdx > 0 Then
                     txtComments.Text = TransactionComments.Substring(0, intIdx)
+                    If txtComments.Text.EndsWith(" ") Then
+                        txtComments.Text = txtComments.Text.Substring(0, txtComments.Text.Length - 1)
+                    End If
                     ' The 8 is the length of "Mileage ". It must match the separator that Save
                     ' appends.
                     txtMileage.Text = TransactionComments.Substring(intIdx + 8)
@@ -225,7 +228,8 @@ Public Class frmMaintenanceEdit
                                 Dim sLastName As String
 
 
-                                strSQL = "SELECT xContacts.ContactFirstName, xContacts.ContactLastName FROM eaMaintenance INNER JOIN xContacts ON eaMaintenance.MaintenanceAssignedToID = xContacts.ContactID INNER JOIN eaAsset ON eaMaintenance.MaintenanceID = eaAsset.MaintenanceID WHERE(eaAsset.AssetID = " & gAssetID & ") And (xContacts.ContactID = " & CLng(cbAssignedTo.Value) & ")"
+                                ' A company matches when the asset's assignee is one of its contacts.
+                                strSQL = "SELECT xContacts.ContactFirstName, xContacts.ContactLastName FROM eaMaintenance INNER JOIN xContacts ON eaMaintenance.MaintenanceAssignedToID = xContacts.ContactID INNER JOIN eaAsset ON eaMaintenance.MaintenanceID = eaAsset.MaintenanceID WHERE(eaAsset.AssetID = " & gAssetID & ") And (xContacts." & If(osCheckedOutTo.Value = "Company", "CompanyID", "ContactID") & " = " & CLng(cbAssignedTo.Value) & ")"
                                 dstMaintenance = clsGeneralMethods.returnSQLDataset(strSQL, "table")
 
                                 ' A row here means the selected contact is the assignee on the
