@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Collections.Generic
 
 Partial Public Class frmMaintenanceEntry
     Inherits System.Windows.Forms.Form
@@ -262,10 +263,22 @@ Partial Public Class frmMaintenanceEntry
                                 ' This finds the contact on the asset's maintenance record only
                                 ' when it matches the chosen assignee. No row means the person or
                                 ' company picked here is not the one the asset is assigned to.
-                                Dim dsMaintnence As DataSet = clsGeneralMethods.returnSQLDataset("SELECT xContacts.ContactFirstName, xContacts.ContactLastName FROM eaMaintenance INNER JOIN " &
+                                Dim strAssigneeFilter As String = "xContacts.ContactID = " & CLng(cbAssignedTo.Value)
+                                If osCheckedOutTo.Value = "Company" Then
+                                    Dim lstContactIDs As New List(Of String)
+                                    For Each drContact As DataRow In clsxCompanies.GetContactID(CLng(cbAssignedTo.Value)).Tables(0).Rows
+                                        lstContactIDs.Add(CLng(drContact("ContactID")).ToString())
+                                    Next
+                                    If lstContactIDs.Count = 0 Then
+                                        strAssigneeFilter = "1 = 0"
+                                    Else
+                                        strAssigneeFilter = "xContacts.ContactID IN (" & String.Join(",", lstContactIDs.ToArray()) & ")"
+                                    End If
+                                End If
+                                Dim dsMaintnence As DataSet = clsGeneralMethods.returnSQLDataset("SELECT xContacts.ContactID, xContacts.ContactFirstName, xContacts.ContactLastName FROM eaMaintenance INNER JOIN " &
                                                                                    "xContacts ON eaMaintenance.MaintenanceAssignedToID = xContacts.ContactID INNER JOIN " &
                                                                                    "eaAsset ON eaMaintenance.MaintenanceID = eaAsset.MaintenanceID WHERE(eaAsset.AssetID = " _
-                                                                                   & lngAssetID & ") And (xContacts.ContactID = " & CLng(cbAssignedTo.Value) & ")", "table")
+                                                                                   & lngAssetID & ") And (" & strAssigneeFilter & ")", "table")
 
                                 Dim strAssignedToName As String
                                 Dim lngAssignedToID As Long
@@ -338,6 +351,7 @@ Partial Public Class frmMaintenanceEntry
                                     ' The assignee matched the maintenance record, so the name
                                     ' comes straight from the check query.
                                     strAssignedToName = dsMaintnence.Tables(0).Rows(0)("ContactFirstName") & ", " & dsMaintnence.Tables(0).Rows(0)("ContactLastName")
+                                    lngAssignedToID = dsMaintnence.Tables(0).Rows(0)("ContactID")
                                 End If
 
                                 ' -- Transaction Table
@@ -478,6 +492,7 @@ Partial Public Class frmMaintenanceEntry
 
             End If
         Catch ex As Exception
+            blnStatus = False
             MessageBox.Show("Error Validate Form" & ex.Message)
         End Try
 
