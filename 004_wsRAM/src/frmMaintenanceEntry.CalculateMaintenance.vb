@@ -15,7 +15,7 @@ Partial Public Class frmMaintenanceEntry
         Dim intCount As Integer
         Dim dtNextDate As Date
 
-        ' Any error skips the rest of the rows without a message, and updates already sent stay
+        ' Any error skips the rest of the rows and shows a message, and updates already sent stay
         ' saved.
         Try
             dsCalculate = clsGeneralMethods.returnSQLDataset("SELECT eaAsset.AssetID, eaMaintenance.MaintenanceStartDate, eaMaintenanceOccurs.MaintenanceOccursDescription, eaMaintenanceOccurs.MaintenanceOccursNoOfWeeks, eaMaintenanceOccurs.MaintenanceOccursDayOfTheWeek, eaMaintenanceOccurs.MaintenanceOccursNoOfDays, eaMaintenanceOccurs.MaintenanceOccursNoOfMonths, eaMaintenanceOccurs.MaintenanceOccursIsActive, eaMaintenanceOccurs.MaintenanceOccursUseMonthMethod1, eaMaintenanceOccurs.MaintenanceOccursTabSelected, eaAsset.AssetNextMaintenance FROM eaAsset INNER JOIN eaMaintenance ON eaAsset.MaintenanceID = eaMaintenance.MaintenanceID INNER JOIN eaMaintenanceOccurs ON eaMaintenance.MaintenanceOccursID = eaMaintenanceOccurs.MaintenanceOccursID WHERE (eaAsset.AssetIsMaintained = 1) AND (eaAsset.AssetID = " & lngID & ")", "table1")
@@ -49,7 +49,7 @@ Partial Public Class frmMaintenanceEntry
 
             Next
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Maintenance")
         End Try
     End Sub
     ''' <summary>
@@ -86,8 +86,8 @@ Partial Public Class frmMaintenanceEntry
                         intCustomWeeks = dsCalculate.Tables(0).Rows(intCount)("MaintenanceOccursNoOfWeeks") * 7
                         intDayOfTheWeek = dsCalculate.Tables(0).Rows(intCount)("MaintenanceOccursDayOfTheWeek")
 
-                        'find out what day today is, and set the start to next Monday
-                        Select Case Date.Now.DayOfWeek
+                        'find out what day the completion date is, and set the start to the Monday after it
+                        Select Case calCompletionDate.Value.DayOfWeek
 
                             ' Sunday maps to 8, not 1, so the offset is always between 2 and 8
                             ' days.
@@ -107,9 +107,9 @@ Partial Public Class frmMaintenanceEntry
                                 intDiffToday = 2
                         End Select
                         dtNextDate = calCompletionDate.Value
-                        ' The Monday offset is based on today's weekday, but it is added to the
-                        ' completion date. If today is a Wednesday and the schedule is 2 weeks,
-                        ' the result is the completion date plus 5 + 14 = 19 days.
+                        ' The Monday offset is based on the completion date's weekday. If it is a
+                        ' Wednesday and the schedule is 2 weeks, the result is the completion date
+                        ' plus 5 + 14 = 19 days.
                         dtNextDate = dtNextDate.AddDays(intDiffToday + intCustomWeeks)
 
 
@@ -119,33 +119,32 @@ Partial Public Class frmMaintenanceEntry
                         intCustomDays = dsCalculate.Tables(0).Rows(intCount)("MaintenanceOccursNoOfDays")
                         intDayOfTheWeek = dsCalculate.Tables(0).Rows(intCount)("MaintenanceOccursDayOfTheWeek")
 
-                        ' In the weekday option, NoOfDays is also counted as weeks, so 2 adds 14
+                        ' In the weekday option, NoOfDays is counted as weeks, so 2 adds 14
                         ' days.
                         intDaysToAdd = dsCalculate.Tables(0).Rows(intCount)("MaintenanceOccursNoOfDays") * 7
                         ' A DayOfTheWeek of 0 selects the fixed day-of-month option.
                         If intDayOfTheWeek = 0 Then
                             ' fixed day of month option
 
-                            intDiffToday = Now.Day - intCustomDays
-                            ' intDiffToday comes from today's day of month, not the completion
-                            ' date's. If today is the 20th, NoOfDays is 15 and the completion date
-                            ' is 20 March, one month on is 20 April, then 5 days back gives 15
-                            ' April.
+                            intDiffToday = calCompletionDate.Value.Day - intCustomDays
+                            ' intDiffToday comes from the completion date's day of month. If
+                            ' NoOfDays is 15 and the completion date is 20 March, one month on is
+                            ' 20 April, then 5 days back gives 15 April.
                             dtNextDate = calCompletionDate.Value
                             'go back the difference then go forward selected# of months then move back diff to set on end of month
 
                             dtNextDate = dtNextDate.AddMonths(intCustomMonths).AddDays(-intDiffToday)
 
                         Else
-                            ' Stepping back today's day minus 1 lands on the 1st only when the
-                            ' completion date falls on the same day of month as today.
-                            intDiffToday = Now.Day - 1
+                            ' Stepping back the completion date's day minus 1 lands on the 1st
+                            ' before the months are added.
+                            intDiffToday = calCompletionDate.Value.Day - 1
 
 
                             dtNextDate = calCompletionDate.Value
                             'go back the difference then go forward selected# of months then move back diff to set on end of month
 
-                            dtNextDate = dtNextDate.AddMonths(intCustomMonths).AddDays(-intDiffToday)
+                            dtNextDate = dtNextDate.AddDays(-intDiffToday).AddMonths(intCustomMonths)
 
                             Select Case dtNextDate.DayOfWeek
 
@@ -165,10 +164,10 @@ Partial Public Class frmMaintenanceEntry
                                     intDiffToday = 2 + intCustomDays
                             End Select
 
-                            ' The total added is the Monday offset plus NoOfDays times 8. If the
-                            ' 1st is a Wednesday and NoOfDays is 1, that is 5 + 1 + 7 = 13 days,
-                            ' giving the 14th.
-                            dtNextDate = dtNextDate.AddDays(intDiffToday + intDaysToAdd)
+                            ' The total added is the Monday offset plus NoOfDays weeks. If the
+                            ' 1st is a Wednesday and NoOfDays is 1, that is 5 + 7 = 12 days,
+                            ' giving the 13th.
+                            dtNextDate = dtNextDate.AddDays(intDiffToday - intCustomDays + intDaysToAdd)
 
 
                         End If
@@ -187,7 +186,7 @@ Partial Public Class frmMaintenanceEntry
 
             Next
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Maintenance")
         End Try
     End Sub
 
