@@ -938,9 +938,9 @@ Public Class frmMaintenanceEntry_V2
                                         CalculateMaintenance(lngAssetID)
                                     End If
                                 End If
-                                ClearFields()
                             End If
                         Next
+                        ClearFields()
                         lblStatus.Text = "Maintance Saved..."
                         lblStatus.Visible = True
                     End If
@@ -1162,6 +1162,7 @@ Public Class frmMaintenanceEntry_V2
                 End Using
             Next
         Catch ex As Exception
+            Throw
         Finally
             cn.Close()
             cn.Dispose()
@@ -1304,6 +1305,7 @@ Public Class frmMaintenanceEntry_V2
                 intSelectedCustomerAssetSetting = -1
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
