@@ -1085,6 +1085,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
                                 If dsLoanee.Tables(0).Rows.Count > 0 Then
 
                                     strUser = dsLoanee.Tables(0).Rows(0)("ContactFirstName") & ", " & dsLoanee.Tables(0).Rows(0)("ContactLastName")
+                                    lngNewContact = CLng(cbAssignedTo.Value)
 
                                 Else
                                     If MessageBox.Show("Maintenance was not done by assigned personel. Did you want to proceed?", "Maintnence Warning", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No Then
@@ -1283,6 +1284,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
     Private Function validateform() As Boolean
         Dim blnOK As Boolean = True
         Try
+            If txtCost.Text = "" Then txtCost.Text = 0
             If calCompletionDate.Value Is System.DBNull.Value Then
                 blnOK = False
                 MessageBox.Show("Completion Date must not be empty")
