@@ -76,6 +76,7 @@ Public Class frmManufacturerSelect
                             gCompanyType = "Manufacturer"
                             Dim frmCompany As New frmCompanyEdit
                             frmCompany.ShowDialog()
+                            frmCompany.Dispose()
                             ' Reloads with the current filter after the editor closes, however it
                             ' was closed.
                             Call PopulateDG(txtManufacturerCode.Text, txtManufacturerName.Text)
