@@ -42,9 +42,12 @@ Partial Public Class frmMove
 
         Me.dgConsumables.DisplayLayout.Bands(0).Columns("Selected").Width = 50
         Me.dgConsumables.DisplayLayout.Bands(0).Columns("Selected").Header.Caption = "Selected"
-        ' AllowUpdate is set for the whole band so that the Selected flag can be ticked. Any
-        ' column not locked by its own activation is editable too.
+        ' AllowUpdate is set for the whole band so that the Selected flag can be ticked. The
+        ' other columns are locked by their own activation.
         Me.dgConsumables.DisplayLayout.Bands(0).Columns("Selected").ResetCellActivation()
+        For Each col As UltraGridColumn In Me.dgConsumables.DisplayLayout.Bands(0).Columns
+            If col.Key <> "Selected" Then col.CellActivation = Activation.NoEdit
+        Next
         Me.dgConsumables.DisplayLayout.Bands(0).Override.AllowUpdate = DefaultableBoolean.True
     End Sub
     ''' <summary>
