@@ -93,6 +93,12 @@ Partial Public Class frmMove
             Dim intItemReorderStockQty As Integer = CInt(dsCurrentStockLevels.Tables(0).Rows(0).Item("InventoryReorderStockQty"))
             Dim intItemPackedQty As Integer = CInt(dsCurrentStockLevels.Tables(0).Rows(0).Item("InventoryPackedQty"))
             Dim intItemInStockQty As Integer = CInt(dsCurrentStockLevels.Tables(0).Rows(0).Item("InventoryInStockQty"))
+            If intItemQty <= 0 Then
+                MessageBox.Show("The quantity to move must be greater than zero.", "Incorrect Quantity Value", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+            ' As at a check-out, a quantity above the stock is moved only when the user agrees.
+            If intItemQty > intItemInStockQty AndAlso MsgBox("The quantity value entered exceeds the value in stock. Proceed?", MsgBoxStyle.OkCancel, "Moving Asset") <> MsgBoxResult.Ok Then Exit Sub
             Dim lngItemCatalogue As Long = CLng(dsCurrentStockLevels.Tables(0).Rows(0).Item("AssetID"))
             Dim strItemUom As String = CStr(dsCurrentStockLevels.Tables(0).Rows(0).Item("InventoryUnit"))
             Dim dblItemCost As Double = CDbl(dsCurrentStockLevels.Tables(0).Rows(0).Item("InventoryCost"))
