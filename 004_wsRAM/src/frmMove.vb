@@ -89,7 +89,7 @@ Partial Public Class frmMove
         Dim strCriteriaLeft As String = "(eaLocation.LocationDescription LIKE '%" & EscapeSqlText(strLocationName) & "%') AND (eaSite.SiteDescription LIKE '%" & EscapeSqlText(strSiteName) & "%') AND " & _
                                         "(eaAsset.AssetSerialNo LIKE '%" & EscapeSqlText(strSerialNo) & "%') AND " & _
                                         "(xDepartment.DepartmentName LIKE '%" & EscapeSqlText(strDepartmentName) & "%') AND (eaAssetCategory.AssetCategoryDescription LIKE '%" & EscapeSqlText(strCategoryDescription) & "%') AND " & _
-                                        "(eaAssetType.AssetTypeDescription LIKE '%" & EscapeSqlText(strAssetTypeDescription) & "%') AND (eaAsset.AssetIsDisposed = 0) AND (eaRegion.RegionName LIKE '%" & EscapeSqlText(strRegion) & "%') AND (eaZone.ZoneName LIKE '%" & EscapeSqlText(strZone) & "%')"
+                                        "(eaAssetType.AssetTypeDescription LIKE '%" & EscapeSqlText(strAssetTypeDescription) & "%') AND (eaAsset.AssetIsDisposed = 0) AND (eaRegion.RegionName LIKE '%" & EscapeSqlText(strRegion) & "%') AND (eaZone.ZoneName LIKE '%" & EscapeSqlText(strZone) & "%') AND (eaAsset.AssetIsConsumable = 0)"
         ' Each "::"-separated asset number becomes its own OR branch that repeats the full filter
         ' set. For example, "A1::A2" gives WHERE (AssetNo LIKE N'A1') AND filters OR (AssetNo LIKE
         ' N'A2') AND filters.
@@ -211,7 +211,7 @@ Partial Public Class frmMove
         Dim strCriteriaLeft As String = "(eaLocation.LocationName LIKE '%" & EscapeSqlText(strLocationName) & "%') AND (eaSite.SiteName LIKE '%" & EscapeSqlText(strSiteName) & "%') AND " &
                                         "(eaAsset.AssetSerialNo LIKE '%" & EscapeSqlText(strSerialNo) & "%') AND " &
                                         "(xDepartment.DepartmentName LIKE '%" & EscapeSqlText(strDepartmentName) & "%') AND (eaAssetCategory.AssetCategoryDescription LIKE '%" & EscapeSqlText(strCategoryDescription) & "%') AND " &
-                                        "(eaAssetType.AssetTypeDescription LIKE '%" & EscapeSqlText(strAssetTypeDescription) & "%') AND (eaAsset.AssetIsDisposed = 0) AND (eaRegion.RegionName LIKE '%" & EscapeSqlText(strRegion) & "%') AND (eaZone.ZoneName LIKE '%" & EscapeSqlText(strZone) & "%')"
+                                        "(eaAssetType.AssetTypeDescription LIKE '%" & EscapeSqlText(strAssetTypeDescription) & "%') AND (eaAsset.AssetIsDisposed = 0) AND (eaRegion.RegionName LIKE '%" & EscapeSqlText(strRegion) & "%') AND (eaZone.ZoneName LIKE '%" & EscapeSqlText(strZone) & "%') AND (eaAsset.AssetIsConsumable = 1)"
 
         If Not String.IsNullOrEmpty(strAssetNo) Then
             Dim strSplitOR As String()
