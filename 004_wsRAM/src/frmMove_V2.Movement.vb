@@ -152,6 +152,12 @@ Partial Public Class frmMove_V2
             Dim intReorderStockLevel As Integer = CInt(dsTemp.Tables(0).Rows(0)("InventoryReorderStockQty"))
             Dim intqtyPacked As Integer = CInt(dsTemp.Tables(0).Rows(0)("InventoryPackedQty"))
             Dim intqtyInStock As Integer = CInt(dsTemp.Tables(0).Rows(0)("InventoryInStockQty"))
+            If Quantity <= 0 Then
+                MessageBox.Show("Quantity to move must be greater than zero.", "Incorrect Data Quantity Value", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+            ' As at a check-out, a quantity above the stock is moved only when the user agrees.
+            If Quantity > intqtyInStock AndAlso MsgBox("The quantity value entered exceeds the value in stock. Proceed?", MsgBoxStyle.OkCancel, "Moving Asset") <> MsgBoxResult.Ok Then Exit Sub
             Dim lngAssetID As Long = CLng(dsTemp.Tables(0).Rows(0)("AssetID"))
             Dim lngDepartmentID As Long
             Dim strUnit As String = CStr(dsTemp.Tables(0).Rows(0)("InventoryUnit"))
@@ -197,9 +203,9 @@ Partial Public Class frmMove_V2
 
                 objConnection.Open()
 
-                ' The removal prompt is offered only when this asset's in-stock total is zero or
-                ' less after the move.
-                If clsiInventory.GetInStockTotal(objConnection, lngAssetID) <= 0 Then
+                ' The removal prompt is offered only when the source row's in-stock quantity is
+                ' zero or less after the move.
+                If intqtyInStock - Quantity <= 0 Then
 
                     Dim strPrevLocation As DialogResult = MessageBox.Show("Do you want to remove old location?", _
                                    "Delete Previous Location", _
