@@ -15,8 +15,9 @@ Public Class frmPostcodeEdit
             End If
 
         Catch ex As Exception
-            ' After the message this returns False, so an insert is still attempted.
+            ' After the message the error is passed on, so no insert is attempted.
             MessageBox.Show("Error Validate Data " & ex.Message)
+            Throw
         End Try
 
     End Function
