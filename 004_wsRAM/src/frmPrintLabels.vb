@@ -306,7 +306,7 @@ Public Class frmPrintLabels
                 For Each row As UltraGridRow In dg.Rows
                     ' This compares the cell's displayed text, so only a Boolean True tick
                     ' matches.
-                    If row.Cells("Select").Text = "True" Then
+                    If row.Band.Columns.Exists("Select") AndAlso row.Cells("Select").Text = "True" Then
                         dr = dt.NewRow()
                         dr.Item("AssetNo") = row.Cells("AssetNo").Value
                         dr.Item("Description") = row.Cells("AssetTypeName").Value
@@ -329,7 +329,7 @@ Public Class frmPrintLabels
             Case "Consumables"
 
                 For Each row As UltraGridRow In dg.Rows
-                    If row.Cells("Select").Text = "True" Then
+                    If row.Band.Columns.Exists("Select") AndAlso row.Cells("Select").Text = "True" Then
                         dr = dt.NewRow()
                         dr.Item("AssetNo") = row.Cells("AssetNo").Value
                         dr.Item("Description") = row.Cells("AssetTypeName").Value
@@ -350,7 +350,7 @@ Public Class frmPrintLabels
             Case "Contact"
 
                 For Each row As UltraGridRow In dg.Rows
-                    If row.Cells("Select").Text = "True" Then
+                    If row.Band.Columns.Exists("Select") AndAlso row.Cells("Select").Text = "True" Then
                         dr = dt.NewRow()
                         dr.Item("AssetNo") = row.Cells("ContactCode").Value
                         dr.Item("Description") = row.Cells("Name").Value
