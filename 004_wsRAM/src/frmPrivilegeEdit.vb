@@ -25,14 +25,14 @@ Public Class frmPrivilegeEdit
             If nInvalidData = 0 Then
                 'Save......
                 clsxPrivileges.Insert(CInt(txtPrivilegeLevel.Text), txtPrivilegeDescription.Text)
+
+                'Close Form......
+                Me.Close()
             End If
 
         Catch ex As Exception
             MessageBox.Show("Error Save/Exit " & ex.Message)
         End Try
-
-        'Close Form......
-        Me.Close()
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
