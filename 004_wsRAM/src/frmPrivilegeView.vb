@@ -35,6 +35,8 @@ Public Class frmPrivilegeView
         End Try
         Dim FMS As New frmPrivilegeEdit
         FMS.ShowDialog()
+        FMS.Dispose()
+        PopulateDG()
 
 
     End Sub
@@ -60,9 +62,9 @@ Public Class frmPrivilegeView
         FormParent = frm
     End Sub
     Private Sub frmPrivilegeView_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Requires the constructor taking a parent form, because FormParent is otherwise Nothing
-        ' here.
-        If FormParent.WindowState = FormWindowState.Maximized Then
+        ' Without a parent form (parameterless constructor) FormParent is Nothing and the form
+        ' opens in the normal state.
+        If FormParent IsNot Nothing AndAlso FormParent.WindowState = FormWindowState.Maximized Then
             Me.WindowState = FormWindowState.Maximized
         Else
             Me.WindowState = FormWindowState.Normal
@@ -85,6 +87,7 @@ Public Class frmPrivilegeView
                     gPrivilegeID = 0
                     Dim FMS As New frmPrivilegeEdit
                     FMS.ShowDialog()
+                    FMS.Dispose()
 
                 Case "Edit"
 
@@ -96,6 +99,7 @@ Public Class frmPrivilegeView
                     End Try
                     Dim FMS As New frmPrivilegeEdit
                     FMS.ShowDialog()
+                    FMS.Dispose()
 
                 Case "Delete"
 
