@@ -75,7 +75,19 @@ Public Class frmQuantity
                 End If
             End If
         Catch ex As Exception
-            'Do nothing
+            'Enable the scanner again so the dialog keeps taking scans
+            Try
+                If intScanner = 1 Then
+                    If Not String.IsNullOrEmpty(g_strScanner1) AndAlso g_strScanner1 <> "-" Then
+                        scScanner1.Enable()
+                    End If
+                ElseIf intScanner = 2 Then
+                    If Not String.IsNullOrEmpty(g_strScanner2) AndAlso g_strScanner2 <> "-" Then
+                        scScanner2.Enable()
+                    End If
+                End If
+            Catch
+            End Try
         End Try
     End Sub
 #End Region
@@ -136,6 +148,7 @@ Public Class frmQuantity
     End Sub
 
     Private Sub frmQuantity_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        m_tmrCloseForm.Enabled = False
         If m_blnCloseConnection Then
             m_SQLConnection.Close()
             m_SQLConnection.Dispose()
@@ -207,6 +220,7 @@ Public Class frmQuantity
 
         frmKeyboard = New frmKeyboardNumeric(Nothing)
         frmKeyboard.ShowDialog()
+        frmKeyboard.Dispose()
 
         ' An empty keypad result leaves the quantity unchanged.
         If Not String.IsNullOrEmpty(g_strKeyboardData) Then
