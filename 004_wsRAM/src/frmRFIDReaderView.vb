@@ -27,10 +27,11 @@ Public Class frmRFIDReaderView
 
     ''' <summary>
     ''' Converts pairs of hex digits to bytes, e.g. "0A1B" gives {&amp;H0A, &amp;H1B}. The
-    ''' even-length check runs before spaces are removed.
+    ''' even-length check runs after spaces are removed.
     ''' </summary>
     Private Function HexToByte(ByVal msg As String) As Byte()
-        If msg.Length Mod 2 = 0 Then
+        Me._msg = msg.Replace(" ", "")
+        If Me._msg.Length Mod 2 = 0 Then
             Me._msg = msg
             Me._msg = msg.Replace(" ", "")
 
@@ -131,7 +132,7 @@ Public Class frmRFIDReaderView
             End Select
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
