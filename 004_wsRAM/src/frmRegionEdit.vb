@@ -58,12 +58,13 @@ Public Class frmRegionEdit
                             True)
                     Else
                         MessageBox.Show("This Region Already Exists")
+                        Return
                     End If
                 Else
                     clseaRegion.Update(gRegionID, txtName.Text, txtDescription.Text, txtNotes.Text, _
                         True)
                 End If
-                ' Reached after insert, update or the duplicate message alike.
+                ' Reached after insert or update; a duplicate name keeps the form open.
                 Me.Close()
             End If
 
