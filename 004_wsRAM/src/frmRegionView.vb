@@ -37,8 +37,9 @@ Public Class frmRegionView
             End Try
             Dim frm As New frmRegionEdit
             frm.ShowDialog()
+            PopulateDG(txtRegionName.Text)
         Catch ex As Exception
-
+            MessageBox.Show("Error Double Click " & ex.Message)
         End Try
     End Sub
 
