@@ -205,7 +205,7 @@ Public Class frmReportAsset
             Me.cmbDepartment.DataSource = ds.Tables(0)
             cmbDepartment.ValueMember = "DepartmentID"
             cmbDepartment.DisplayMember = "DepartmentName"
-            Me.cbLocation.DataBind()
+            Me.cmbDepartment.DataBind()
         Catch ex As Exception
             LogError("frmAssetView - PopulateDepartment:" & ex.Message)
         End Try
