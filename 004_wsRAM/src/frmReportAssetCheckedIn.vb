@@ -66,8 +66,9 @@ Partial Public Class frmReportAssetCheckedIn
                         gstrOption = "All"
                     End If
 
-                    Dim RptViewer As New frmReportsViewer(String.Empty)
-                    RptViewer.ShowDialog()
+                    Using RptViewer As New frmReportsViewer(String.Empty)
+                        RptViewer.ShowDialog()
+                    End Using
 
             End Select
         Catch ex As Exception
