@@ -291,9 +291,9 @@ Partial Public Class frmReportAssetCheckedOut
             Me.cmbSalute.ValueMember = "SalutationName"
             Me.cmbSalute.DisplayMember = "SalutationName"
             Me.cmbSalute.DataBind()
-            Me.cmbSalute.Value = "ALL"
+            Me.cmbSalute.Value = ".ALL"
         Catch ex As Exception
-
+            MessageBox.Show("Error Populating PopulateSalute :" & ex.Message)
         End Try
     End Sub
 
