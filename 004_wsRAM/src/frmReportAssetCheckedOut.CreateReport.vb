@@ -68,7 +68,7 @@ Partial Public Class frmReportAssetCheckedOut
             Dim rpt As String = LCase(clsxConfigurations.GetValue("Customer"))
             ' This query and the Format2 one share columns, joins and filters. They differ only in
             ' Crew, which comes from the salutation here and from the contact's position there.
-            If rpt = LCase("ZALVITIA_Christmas_Creek") Then
+            If rpt = LCase("ZALVITIA_Christmas Creek") Then
                 strCommandText = "SELECT xCompanies.CompanyID, xCompanies.CompanyName AS Company, xSalutation.SalutationName AS Crew, xDepartment.DepartmentName, eaAsset.AssetNo AS [Asset No], " &
                "eaAssetType.AssetTypeDescription AS Description, eaAsset.AssetSerialNo AS Serial, xContacts.ContactCode, xContacts.ContactLastName + ', ' + xContacts.ContactFirstName AS Name, " &
                "eaCondition.ConditionDescription AS Condition, eaTransaction.TransactionDate AS [Checkout Date], eaLocation.LocationName AS [Location]" &
@@ -115,11 +115,11 @@ Partial Public Class frmReportAssetCheckedOut
                "(xSalutation.SalutationName LIKE @Salute) " &
                "ORDER BY Company, Crew, xDepartment.DepartmentName, eaAsset.AssetDueBackDate"
             Else
-                ' This shorter query returns six columns and no CompanyID or ContactCode. It takes
+                ' This shorter query returns six report columns plus CompanyID and ContactCode. It takes
                 ' the department from the asset rather than the contact, and it has no salutation
                 ' condition.
                 strCommandText = "Select eaAsset.AssetNo As [Asset No], eaAssetType.AssetTypeDescription As Description, eaAsset.AssetSerialNo As Serial, xContacts.ContactLastName +', ' + xContacts.ContactFirstName AS Name, " &
-                "eaCondition.ConditionDescription AS Condition, eaTransaction.TransactionDate AS [Checkout Date] " &
+                "eaCondition.ConditionDescription AS Condition, eaTransaction.TransactionDate AS [Checkout Date], xContacts.CompanyID, xContacts.ContactCode " &
                 "FROM eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID " &
                 "INNER JOIN eaLocation ON eaAsset.LocationID = eaLocation.LocationID INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID " &
                 "INNER JOIN eaCondition ON eaAsset.ConditionID = eaCondition.ConditionID INNER JOIN xDepartment ON eaAsset.DepartmentID = xDepartment.DepartmentID " &
@@ -155,7 +155,7 @@ Partial Public Class frmReportAssetCheckedOut
                 cmd.Parameters.AddWithValue("@Description", strDescription & "%")
                 cmd.Parameters.AddWithValue("@FirstName", gFirstName & "%")
                 cmd.Parameters.AddWithValue("@LastName", gLastName & "%")
-                cmd.Parameters.AddWithValue("@ContactCode", ApplicationVariables.gContactCode & "%")
+                cmd.Parameters.AddWithValue("@ContactCode", "%")
                 ' No "%" is appended here, so a specific salutation must match exactly. Only the
                 ' "ALL" choice becomes a wildcard.
                 cmd.Parameters.AddWithValue("@Salute", strSalute & "")
@@ -423,6 +423,10 @@ Partial Public Class frmReportAssetCheckedOut
             e.Layout.Bands(0).Columns(2).Width = 200
             e.Layout.Bands(0).Columns(3).Width = 300
             e.Layout.Bands(0).Columns(4).Width = 100
+            If Not e.Layout.Bands(0).Columns.Exists("Company") Then
+                e.Layout.Bands(0).Columns("CompanyID").Hidden = True
+                e.Layout.Bands(0).Columns("ContactCode").Hidden = True
+            End If
         End If
     End Sub
 
