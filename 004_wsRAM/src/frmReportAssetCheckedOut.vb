@@ -118,10 +118,15 @@ Partial Public Class frmReportAssetCheckedOut
     End Sub
 
     Private Sub cbSite_ValueChanged(sender As Object, e As EventArgs) Handles cmbSite.ValueChanged
-        ' An empty site selection (Nothing) converts to 0 and is passed on as the site ID. The
-        ' conversion runs before the call, so its errors are not caught by PopulateLocation's
-        ' handler.
-        PopulateLocation(CType(Me.cmbSite.Value, Long))
+        ' An empty site selection (Nothing) converts to 0 and is passed on as the site ID. Typed
+        ' text that is not a number is passed on as 0 in the same way.
+        Dim lngSiteID As Long = 0
+        If TypeOf Me.cmbSite.Value Is String Then
+            Long.TryParse(CStr(Me.cmbSite.Value), lngSiteID)
+        Else
+            lngSiteID = CType(Me.cmbSite.Value, Long)
+        End If
+        PopulateLocation(lngSiteID)
         ' Clear the old choice only after the list has been reloaded for the new site, so a
         ' location from the previous site never stays selected.
         Me.cmbLocation.Value = ""
