@@ -43,8 +43,9 @@ Public Class frmReportAssetType
             ' Cleared first so a value left from an earlier pick is not read as this dialog's
             ' result; 0 means no supplier was chosen.
             gSupplierID = 0
-            Dim frm As New frmSupplierSelect
-            frm.ShowDialog()
+            Using frm As New frmSupplierSelect
+                frm.ShowDialog()
+            End Using
             If gSupplierID <> 0 Then
                 ' The dialog's ID lands in Value because ValueMember is CompanyID, and the combo
                 ' then shows the matching CompanyName.
@@ -75,8 +76,9 @@ Public Class frmReportAssetType
                 Case "Open"
                     ' The report gets the displayed name (CompanyName), not the CompanyID.
                     gSupplierString = cbSupplier.Text
-                    Dim frm As New frmReportsViewer("")
-                    frm.ShowDialog()
+                    Using frm As New frmReportsViewer("")
+                        frm.ShowDialog()
+                    End Using
                 Case Else
             End Select
         Catch ex As Exception
