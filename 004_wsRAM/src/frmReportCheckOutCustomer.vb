@@ -62,6 +62,7 @@ Public Class frmReportCheckOutCustomer
         ApplicationVariables.gCompanyID = 0
         Dim frm As New frmCompanyCustomerSelect
         frm.ShowDialog()
+        frm.Dispose()
         ' Zero after the dialog means nothing was picked, so the current customer stays selected.
         If ApplicationVariables.gCompanyID <> 0 Then
             Me.cbCustomer.Value = ApplicationVariables.gCompanyID
@@ -99,6 +100,7 @@ Public Class frmReportCheckOutCustomer
                     Dim frm As New frmReportsViewer("")
                     '----------------------------------------
                     frm.ShowDialog()
+                    frm.Dispose()
 
             End Select
         Catch ex As Exception
