@@ -275,8 +275,9 @@ Public Class frmReportCheckOutSummary
                         End If
                     End If
 
-                    Dim frm As New frmReportsViewer("")
-                    frm.ShowDialog()
+                    Using frm As New frmReportsViewer("")
+                        frm.ShowDialog()
+                    End Using
                 Case "Export Excel"
             End Select
 
