@@ -151,7 +151,7 @@ Public Class frmReportConsumable
     Private Sub cbSite_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSite.ValueChanged
         ' The location list is rebuilt for the new site first. The old location is cleared after
         ' that because it belongs to the previous site's list.
-        PopulateLocation(CType(cbSite.Value, Long))
+        PopulateLocation(If(IsNumeric(cbSite.Value), CLng(cbSite.Value), 0))
         cbLocation.Value = ""
     End Sub
     Private Sub btnSite_Click(sender As Object, e As EventArgs) Handles btnSite.Click
@@ -230,6 +230,10 @@ Public Class frmReportConsumable
             MessageBox.Show("Error Action Bar " & ex.Message)
         End Try
     End Sub
+    Private Function IsAllText(ByVal strText As String) As Boolean
+        Dim strUpper As String = UCase(Trim(strText))
+        Return strUpper = "ALL" OrElse strUpper.StartsWith("ALL ")
+    End Function
     Private Sub CreateReport(ByVal strFilelocation As String)
         Dim strCmdText As String
         Dim ds As DataSet
@@ -335,9 +339,9 @@ Public Class frmReportConsumable
                 If String.IsNullOrEmpty(ApplicationVariables.gSiteName) = True Then
                     strSiteName = "%"
                 Else
-                    ' Any name containing ALL in any case, such as "All Sites" or "Hall", widens
-                    ' to "%". Other names are matched whole by LIKE, not by prefix.
-                    If InStr(UCase(ApplicationVariables.gSiteName), "ALL") > 0 Then
+                    ' A name that is ALL in any case, or starts with "All " such as "All Sites",
+                    ' widens to "%". Other names are matched whole by LIKE, not by prefix.
+                    If IsAllText(ApplicationVariables.gSiteName) Then
                         strSiteName = "%"
                     Else
                         strSiteName = ApplicationVariables.gSiteName
@@ -347,7 +351,7 @@ Public Class frmReportConsumable
                 If String.IsNullOrEmpty(ApplicationVariables.gLocationName) = True Then
                     strLocationName = "%"
                 Else
-                    If InStr(UCase(ApplicationVariables.gLocationName), "ALL") > 0 Then
+                    If IsAllText(ApplicationVariables.gLocationName) Then
                         strLocationName = "%"
                     Else
                         strLocationName = ApplicationVariables.gLocationName
@@ -357,7 +361,7 @@ Public Class frmReportConsumable
                 If String.IsNullOrEmpty(ApplicationVariables.g_strCategory) = True Then
                     strAssetCategoryDescription = "%"
                 Else
-                    If InStr(UCase(ApplicationVariables.g_strCategory), "ALL") > 0 Then
+                    If IsAllText(ApplicationVariables.g_strCategory) Then
                         strAssetCategoryDescription = "%"
                     Else
                         strAssetCategoryDescription = ApplicationVariables.g_strCategory
@@ -426,13 +430,13 @@ Public Class frmReportConsumable
 
             System.Threading.Thread.Sleep(1000)
             ' Exports the hidden grid with the widths set in dg_InitializeLayout. Any failure in
-            ' this method, including here, lands in the empty Catch, so no message is shown and no
+            ' this method, including here, lands in the Catch, which shows a message, and no
             ' file is written.
             UltraGridExcelExporter1.Export(dg, strFilelocation)
             ds.Dispose()
 
         Catch ex As Exception
-
+            MessageBox.Show("Error Creating Report " & ex.Message)
         Finally
             ' Runs on every path, so the wait cursor never stays after an error.
             Cursor.Current = Cursors.Default
