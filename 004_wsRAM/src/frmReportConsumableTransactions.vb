@@ -175,6 +175,7 @@ Public Class frmReportConsumableTransactions
 
         Dim frm As New frmEmployeeSelect()
         frm.ShowDialog()
+        frm.Dispose()
 
         If gEmployeeID <> 0 Then
             cmbEmployee.Value = gEmployeeID
@@ -277,6 +278,7 @@ Public Class frmReportConsumableTransactions
                     ' for its whole lifetime.
                     Dim frm As New frmReportsViewer("")
                     frm.ShowDialog()
+                    frm.Dispose()
 
 
                 Case "Export Excel"
