@@ -107,12 +107,14 @@ Public Class frmReportConsumableTransactionsAll
     Private Sub cmbSites_ValueChanged(sender As Object, e As EventArgs) Handles cmbSites.ValueChanged
         ' A zero site means none is chosen, so the location is cleared first and an old location
         ' ID is not carried into the report settings.
-        If cmbSites.Value = 0 Then
+        Dim lngSiteID As Long = 0
+        If IsNumeric(cmbSites.Value) Then lngSiteID = CLng(cmbSites.Value)
+        If lngSiteID = 0 Then
             cmbLocation.Value = Nothing
         End If
         ' This runs on every site change, so the location list is always rebuilt from the active
         ' locations of the newly chosen site.
-        PopulateLocations(cmbSites.Value)
+        PopulateLocations(lngSiteID)
 
     End Sub
 
@@ -155,6 +157,7 @@ Public Class frmReportConsumableTransactionsAll
         ApplicationVariables.gEmployeeID = 0
         Dim frm = New frmEmployeeSelect()
         frm.ShowDialog()
+        frm.Dispose()
         If Not ApplicationVariables.gEmployeeID = 0 Then
             cbEmployee.Value = ApplicationVariables.gEmployeeID
         End If
@@ -218,6 +221,7 @@ Public Class frmReportConsumableTransactionsAll
 
                     Dim frm = New frmReportsViewer("")
                     frm.ShowDialog()
+                    frm.Dispose()
 
             End Select
 
