@@ -61,7 +61,7 @@ Public Class frmReportConsumableUsage
             dsCategory.Tables(0).Rows.Add(rowNew)
             tblSortedData = dsCategory.Tables(0).DefaultView
             tblSortedData.Sort = "DepartmentName"
-            Me.cmbDepartment.DataSource = tblSortedData.Table
+            Me.cmbDepartment.DataSource = tblSortedData
             ' Value is the department name, and that is what later goes into gDeptName.
             Me.cmbDepartment.ValueMember = "DepartmentName"
             Me.cmbDepartment.DisplayMember = "DepartmentName"
@@ -100,7 +100,7 @@ Public Class frmReportConsumableUsage
                 ' Nothing for a Guid is Guid.Empty, which means there is no saved row yet, so the
                 ' column is inserted.
                 idxID = clsxFormGrid.GetID(Me.Name, strGridName, ApplicationVariables.gUserID)
-                ' The hidden state goes into the IsActive argument. InSort and IsVisible are
+                ' The hidden state goes into the IsActive and IsVisible arguments. InSort is
                 ' always sent as True.
                 If Cell.Column.Hidden Then
                     blnIsActive = False
@@ -108,7 +108,7 @@ Public Class frmReportConsumableUsage
                     blnIsActive = True
                 End If
                 blnInSort = True
-                blnIsVisible = True
+                blnIsVisible = Not Cell.Column.Hidden
                 w = Cell.Column.Width
                 intColumOrder = Cell.Column.Header.VisiblePosition
                 If idxID = Nothing Then
@@ -149,7 +149,8 @@ Public Class frmReportConsumableUsage
             End Using
 
         Catch ex As Exception
-
+            mdlLogging.LogError(Me.Name & " - DataGridLayout:" & ex.Message)
+            Exit Sub
         End Try
         Try
             '//----- check rows available
@@ -260,6 +261,7 @@ Public Class frmReportConsumableUsage
 
             dgContacts.DataSource = dsComp
             dgContacts.DataBind()
+            btnSelectAll.Text = If(blnSelected, "Deselect All", "Select All")
 
         Catch ex As Exception
             mdlLogging.LogError(Me.Name & " - PopulateContacts:" & ex.Message)
@@ -434,7 +436,7 @@ Public Class frmReportConsumableUsage
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"
                     SaveFileDialog1.FilterIndex = 0
                     SaveFileDialog1.Title = "Save Excel File"
-                    SaveFileDialog1.ShowDialog()
+                    Dim dlgResult As DialogResult = SaveFileDialog1.ShowDialog()
 
                     ApplicationVariables.gContactCode = ""
                     For Each dr As UltraGridRow In Me.dgContacts.Rows
@@ -452,9 +454,9 @@ Public Class frmReportConsumableUsage
                     ApplicationVariables.gStatus = Me.cmbSalute.Text
                     ApplicationVariables.gDeptName = Me.cmbDepartment.Value
 
-                    ' The export only runs when the dialog left a file name. The globals above are
-                    ' set whether or not the user cancelled.
-                    If SaveFileDialog1.FileName <> "" Then
+                    ' The export only runs when the dialog was confirmed with a file name. The
+                    ' globals above are set whether or not the user cancelled.
+                    If dlgResult = DialogResult.OK AndAlso SaveFileDialog1.FileName <> "" Then
                         CreateReport(SaveFileDialog1.FileName)
                     End If
             End Select
