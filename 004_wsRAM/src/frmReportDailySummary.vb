@@ -114,13 +114,13 @@ Public Class frmReportDailySummary
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"
                     SaveFileDialog1.FilterIndex = 0
                     SaveFileDialog1.Title = "Save Excel File"
-                    SaveFileDialog1.ShowDialog()
+                    Dim dlgResult As DialogResult = SaveFileDialog1.ShowDialog()
                     gStatus = cmbStatus.Text
 
                     gContactCode = CStr(cbCheckedOutTo.Value)
 
-                    ' The export runs only when the dialog leaves a file name set.
-                    If SaveFileDialog1.FileName <> "" Then
+                    ' The export runs only when the dialog is confirmed with a file name set.
+                    If dlgResult = DialogResult.OK AndAlso SaveFileDialog1.FileName <> "" Then
                         CreateReport(SaveFileDialog1.FileName)
                     End If
             End Select
@@ -155,8 +155,8 @@ Public Class frmReportDailySummary
 
         Cursor.Current = Cursors.WaitCursor
 
-        If gStatus = "Checked Out" Then
-            ' The due-date cutoff depends on gStatus. Only the exact text "Checked Out" pushes it
+        If gStatus = "Check Out" Then
+            ' The due-date cutoff depends on gStatus. Only the exact text "Check Out" pushes it
             ' a hundred years ahead, which takes in every checked-out asset. Any other status cuts
             ' off at the end of yesterday, so a run on day D lists items due up to D-1 at
             ' 23:59:59.
