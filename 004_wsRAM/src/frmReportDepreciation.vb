@@ -180,7 +180,9 @@ Public Class frmReportDepreciation
     Private Sub cbSite_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSite.ValueChanged
         ' The location list is reloaded for the new site and its selection cleared. This stops a
         ' location from the previous site staying selected.
-        PopulateLocation(CLng(cbSite.Value))
+        Dim lngSiteID As Long = 0
+        Long.TryParse(Convert.ToString(cbSite.Value), lngSiteID)
+        PopulateLocation(lngSiteID)
         cbLocation.Value = ""
     End Sub
 
@@ -226,6 +228,7 @@ Public Class frmReportDepreciation
             gAssetID = 0
             Dim frm As New frmAssetSelect()
             frm.ShowDialog()
+            frm.Dispose()
 
             If gAssetID = 0 Then
                 Exit Sub
@@ -245,6 +248,7 @@ Public Class frmReportDepreciation
 
         Dim frm As New frmSiteSelect()
         frm.ShowDialog()
+        frm.Dispose()
 
         cbSite.Value = gSiteID
 
@@ -264,6 +268,7 @@ Public Class frmReportDepreciation
         Else
             Dim frm As New frmLocationSelect()
             frm.ShowDialog()
+            frm.Dispose()
 
             cbLocation.Value = gLocationID
 
@@ -299,6 +304,7 @@ Public Class frmReportDepreciation
                     ' while it reads them.
                     Dim frmNew As New frmReportsViewer()
                     frmNew.ShowDialog()
+                    frmNew.Dispose()
             End Select
 
         Catch ex As Exception
