@@ -62,9 +62,9 @@ Public Class frmReportDisposal
 
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
         Try
-            ' This runs before the item key is read and whether or not the dates are enabled, so a
-            ' reversed range blocks every item.
-            If calFrom.Value > calTo.Value Then
+            ' This runs before the item key is read, so while the dates are enabled a reversed
+            ' range blocks every item.
+            If calFrom.Enabled = True And calTo.Enabled = True And calFrom.Value > calTo.Value Then
                 MsgBox("From Date must be < To Date!", MsgBoxStyle.Information, "Invalid Date")
 
                 Return
