@@ -63,8 +63,9 @@ Public Class frmReportEmployee
                 Case "Open"
                     ' The picked department's code; with nothing picked it is empty (all departments).
                     gDeptCode = cbDeptCode.Value
-                    Dim f As New frmReportsViewer("")
-                    f.ShowDialog()
+                    Using f As New frmReportsViewer("")
+                        f.ShowDialog()
+                    End Using
 
             End Select
         Catch ex As Exception
