@@ -202,11 +202,12 @@ Public Class frmReportFuelConsumableTransactions
                 da.Fill(ds, "tTransactions")
                 sqlConnection1.Close()
             End Using
-            ' The grid is only rebound when everything above succeeds. Any exception is discarded,
+            ' The grid is only rebound when everything above succeeds. Any exception is reported,
             ' and the grid keeps its previous rows.
             dg.DataSource = CreateDataset(ds)
             dg.DataBind()
         Catch ex As Exception
+            MessageBox.Show("Error Populating Populate_dg " & ex.Message)
         End Try
 
 
