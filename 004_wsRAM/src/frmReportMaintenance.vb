@@ -128,8 +128,9 @@ Public Class frmReportMaintenance
             ' Cleared before the dialog so that a value of 0 afterwards means nothing was picked
             ' and the current selection is kept.
             ApplicationVariables.gAssetID = 0
-            Dim frm As New frmAssetSelect
-            frm.ShowDialog()
+            Using frm As New frmAssetSelect
+                frm.ShowDialog()
+            End Using
             If ApplicationVariables.gAssetID <> 0 Then
                 cbAsset.Value = ApplicationVariables.gAssetID
             End If
@@ -225,6 +226,7 @@ Public Class frmReportMaintenance
 
             If ex.Message.Contains("it is being used by another process.") Then
             End If
+            MsgBox(ex.Message)
 
         Catch ex As Exception
 
@@ -268,7 +270,7 @@ Public Class frmReportMaintenance
             dg.DataBind()
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -350,7 +352,8 @@ Public Class frmReportMaintenance
         strsql = "SELECT top(1) eaTransaction.TransactionDate FROM eaTransaction INNER JOIN eaTransactionTypes ON eaTransaction.TransactionTypeID = eaTransactionTypes.TransactionTypeID INNER JOIN eaAsset ON eaTransaction.AssetID = eaAsset.AssetID " _
          & "WHERE (eaTransactionTypes.TransactionTypeDescription LIKE @TransactionTypeDescription) AND (eaAsset.AssetNo = @AssetNo) AND (eaTransaction.TransactionDate BETWEEN " _
       & "CONVERT(DATETIME, '" & Format(dtDate.AddMinutes(+1), "yyyy-MM-dd HH:mm:ss") & "', 102) AND " _
-        & "CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', 102))"
+        & "CONVERT(DATETIME, '" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "', 102)) " _
+        & "ORDER BY eaTransaction.TransactionDate"
 
         Using Conn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
 
