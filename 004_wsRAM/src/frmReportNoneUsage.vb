@@ -156,7 +156,7 @@ Public Class frmReportNoneUsage
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"
                     SaveFileDialog1.FilterIndex = 0
                     SaveFileDialog1.Title = "Save Excel File"
-                    SaveFileDialog1.ShowDialog()
+                    If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Select
 
                     gContactCode = ""
                     For Each selRow As UltraGridRow In dgContacts.Rows
@@ -181,6 +181,7 @@ Public Class frmReportNoneUsage
 
     Private Sub CreateReport(ByVal strFilelocation As String)
         Dim dsAudit As New DataSet
+        Dim blnExported As Boolean = False
 
         Try
 
@@ -211,6 +212,7 @@ Public Class frmReportNoneUsage
                 dg.DataBind()
                 System.Threading.Thread.Sleep(1000)
                 UltraGridExcelExporter1.Export(dg, strFilelocation)
+                blnExported = True
             End If
 
             dsAudit.Dispose()
@@ -219,7 +221,11 @@ Public Class frmReportNoneUsage
         Finally
             ' This status line is set in Finally, so it runs after an error as well.
             Cursor.Current = Cursors.Default
-            lblStatus.Text = "Exported Complete... - " & strFilelocation
+            If blnExported Then
+                lblStatus.Text = "Exported Complete... - " & strFilelocation
+            Else
+                lblStatus.Text = ""
+            End If
             System.Windows.Forms.Application.DoEvents()
         End Try
 
