@@ -131,10 +131,10 @@ Public Class frmReportScanOutFrequency
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"
                     SaveFileDialog1.FilterIndex = 0
                     SaveFileDialog1.Title = "Save Excel File"
-                    SaveFileDialog1.ShowDialog()
+                    Dim dlgResult As Windows.Forms.DialogResult = SaveFileDialog1.ShowDialog()
 
                     ' An empty name means no file was chosen, and nothing is written.
-                    If SaveFileDialog1.FileName <> "" Then
+                    If dlgResult = Windows.Forms.DialogResult.OK AndAlso SaveFileDialog1.FileName <> "" Then
                         CreateReport(SaveFileDialog1.FileName)
                     End If
 
