@@ -56,8 +56,9 @@ Public Class frmReportTempAsset
                     End If
                     g_strFor = txtFor.Text
                     g_strReceivedBy = txtReceivedBy.Text
-                    Dim frm As New frmReportsViewer("")
-                    frm.ShowDialog()
+                    Using frm As New frmReportsViewer("")
+                        frm.ShowDialog()
+                    End Using
 
             End Select
         Catch ex As Exception
