@@ -75,6 +75,7 @@ Partial Public Class frmReportTransfer
                     ApplicationVariables.gdtTo = CDate(calTo.Value)
                     Dim f As New frmReportsViewer
                     f.ShowDialog()
+                    f.Dispose()
             End Select
         Catch ex As Exception
             MessageBox.Show("Error Action Bar " & ex.Message)
@@ -90,6 +91,7 @@ Partial Public Class frmReportTransfer
     Private Sub btnGLCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGLCode.Click
         Dim f As New frmDepreciationClassEdit
         f.ShowDialog()
+        f.Dispose()
         ' The list reloads only after the modal edit closes, so edited classes appear.
         PopulateGLCode()
     End Sub
