@@ -58,7 +58,7 @@ Public Class frmReports
 
             ' With both pickers in use, the file name carries the range, for example "Backorder
             ' Report_01-03-2024_07-03-2024".
-            If dtpStartDate.Enabled = True And dtpEndDate.Enabled = True Then
+            If dtpStartDate.Visible = True And dtpEndDate.Visible = True Then
                 strFile = Report & "_" & dtpStartDate.Value.Date.ToString("dd-MM-yyyy") & "_" & dtpEndDate.Value.Date.ToString("dd-MM-yyyy")
             End If
 
