@@ -115,7 +115,8 @@ Public Class frmReportsViewer
             ' Rethrown unchanged; frmReportsViewer_Load catches it and shows the message.
             Throw
 
-
+        Finally
+            cn.Close()
         End Try
 
     End Sub
@@ -146,8 +147,10 @@ Public Class frmReportsViewer
         Dim cmb As Integer
         Dim objClass As New clsGeneralMethods
 
+        Dim crReportDocument As ReportDocument = Nothing
+
         Try
-            Dim crReportDocument As New ReportDocument
+            crReportDocument = New ReportDocument
             Dim objText As CrystalDecisions.CrystalReports.Engine.TextObject
             Dim strCompany As String
             Dim strCondition As String
@@ -348,7 +351,7 @@ Public Class frmReportsViewer
                              "eaTransaction.ContactID = xContacts.ContactID INNER JOIN xCompanies ON xContacts.CompanyID = xCompanies.CompanyID " & _
                              "INNER JOIN xDepartment ON xContacts.DepartmentID = xDepartment.DepartmentID " & _
                              "WHERE (eaTransactionTypes.TransactionTypeDescription Like @TransactionType) And " & _
-                             "(eaTransaction.TransactionDate BETWEEN CONVERT(DATETIME, '2016-06-01 00:00:00', 102) AND CONVERT(DATETIME, '2016-06-15 00:00:00', 102)) " & _
+                             "(eaTransaction.TransactionDate BETWEEN CONVERT(DATETIME, '" & Format(gdtFrom, "yyyy-MM-dd") & " 00:00:00', 102) AND CONVERT(DATETIME, '" & Format(gdtTo, "yyyy-MM-dd") & " 23:59:59', 102)) " & _
                              "AND (xCompanies.CompanyName Like @CompanyName) And (xDepartment.DepartmentName Like @Department) " & _
                              "And (xContacts.ContactFirstName + N' ' + xContacts.ContactLastName LIKE @Name)"
 
@@ -623,6 +626,8 @@ Public Class frmReportsViewer
                         LogError("Error " & emx.Message)
                     End Try
 
+                    dsData = ds
+
                 Case "\Reports\rptConsumableTransaction.rpt"
                     Try
                         ' The table comes back in the fixed CreateDataset shape and is renamed
@@ -646,8 +651,8 @@ Public Class frmReportsViewer
                                     Dim vstr() As String
                                     ' The quantity is the text before the first "Item" in the
                                     ' comments, so "3 Item(s)" gives 3. CInt throws if that text
-                                    ' is not a number, and the empty Catch below then drops the
-                                    ' rest of this branch without logging.
+                                    ' is not a number, and the Catch below then logs it and drops
+                                    ' the rest of this branch.
                                     vstr = Split(dr("AssetAdditionalInfo"), "Item")
                                     ' For this layout InventoryInStockQty carries the issued
                                     ' quantity, not stock on hand.
@@ -696,7 +701,7 @@ Public Class frmReportsViewer
                             objText.Text = strEmployee
                         End If
                     Catch ex As Exception
-
+                        LogError("Error " & ex.Message)
                     End Try
 
                 Case "\Reports\rptConsumableTransactionAll.rpt"
@@ -1099,9 +1104,9 @@ Public Class frmReportsViewer
                                  "eaTransaction ON eaAsset.AssetID = eaTransaction.AssetID INNER JOIN xContacts ON eaTransaction.ContactID = xContacts.ContactID " & _
                                  "INNER JOIN xCompanies ON xContacts.CompanyID = xCompanies.CompanyID " & _
                                  "WHERE (eaAsset.AssetIsCheckedOut = 1) AND (eaTransaction.TransactionIsCurrent = 1) AND (eaAsset.AssetIsDisposed = 0) AND (eaLocation.LocationDescription LIKE '" & SqlText(strLocationName) & "%') " & _
-                                 "AND (eaSite.SiteDescription LIKE '" & SqlText(strSiteName) & "%') AND (eaAsset.AssetSerialNo LIKE '" & SqlText(strSerialNo) & "%') " & _
-                                 "AND (xDepartment.DepartmentName LIKE '" & SqlText(strDepartment) & "%') AND (eaAssetCategory.AssetCategoryDescription LIKE '" & SqlText(strCategory) & "%') AND (eaAsset.AssetNo LIKE '" & SqlText(strAssetNo) & "%') " & _
-                                 "AND (eaAssetType.AssetTypeDescription LIKE '" & SqlText(strAssetType) & "%') AND (xContacts.ContactFirstName LIKE N'" & SqlText(strFirstName) & "%') AND (xContacts.ContactLastName LIKE N'" & SqlText(strLastName) & "%') AND (xContacts.ContactCode LIKE N'" & SqlText(gContactCode) & "%') " & _
+                                 "AND (eaSite.SiteDescription LIKE '" & SqlText(strSiteName) & "%') AND (ISNULL(eaAsset.AssetSerialNo, '') LIKE '" & SqlText(strSerialNo) & "%') " & _
+                                 "AND (ISNULL(xDepartment.DepartmentName, '') LIKE '" & SqlText(strDepartment) & "%') AND (ISNULL(eaAssetCategory.AssetCategoryDescription, '') LIKE '" & SqlText(strCategory) & "%') AND (ISNULL(eaAsset.AssetNo, '') LIKE '" & SqlText(strAssetNo) & "%') " & _
+                                 "AND (ISNULL(eaAssetType.AssetTypeDescription, '') LIKE '" & SqlText(strAssetType) & "%') AND (xContacts.ContactFirstName LIKE N'" & SqlText(strFirstName) & "%') AND (xContacts.ContactLastName LIKE N'" & SqlText(strLastName) & "%') AND (xContacts.ContactCode LIKE N'" & SqlText(gContactCode) & "%') " & _
                                  " AND (eaAsset.AssetDueBackDate BETWEEN CONVERT(DATETIME, '2000-01-01 00:00:00', 102) AND CONVERT(DATETIME,'" & Format(CDate(strBackDate), "yyyy-MM-dd") & " 23:59:59', 102)) AND (eaTransaction.TransactionTypeID = " & intTransactionType & ")" & _
                                  " ORDER BY eaAsset.AssetDueBackDate"
 
@@ -1231,7 +1236,7 @@ Public Class frmReportsViewer
                         For Each dr As DataRow In dsData.Tables(0).Rows
                             dr("DepartmentName") = dr("TransactionDate")
                             dr("AssetCategoryDescription") = dr("CompanyName")
-                            If Not String.IsNullOrEmpty(dr("AssetSerialNo")) Then
+                            If Not IsDBNull(dr("AssetSerialNo")) AndAlso Not String.IsNullOrEmpty(dr("AssetSerialNo")) Then
                                 dr("AssetTypeDescription") = dr("AssetTypeDescription") & "(" & dr("AssetSerialNo") & ")"
                             End If
                             dr("AssetSerialNo") = dr("AssetItemBarCode")
@@ -1289,9 +1294,9 @@ Public Class frmReportsViewer
                                  "INNER JOIN eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID INNER JOIN " & _
                                  "eaTransaction ON eaAsset.AssetID = eaTransaction.AssetID INNER JOIN xContacts ON eaTransaction.ContactID = xContacts.ContactID " & _
                                  "WHERE (eaAsset.AssetIsCheckedOut = 1) And (eaAsset.AssetIsDisposed = 0) And (eaLocation.LocationDescription Like '" & SqlText(strLocationName) & "%') " & _
-                                 "AND (eaSite.SiteDescription LIKE '" & SqlText(strSiteName) & "%') AND (eaAsset.AssetSerialNo LIKE '" & SqlText(strSerialNo) & "%') " & _
-                                 "AND (xDepartment.DepartmentName LIKE '" & SqlText(strDepartment) & "%') AND (eaAssetCategory.AssetCategoryDescription LIKE '" & SqlText(strCategory) & "%') AND (eaAsset.AssetNo LIKE '" & SqlText(strAssetNo) & "%') " & _
-                                 "AND (eaAssetType.AssetTypeDescription LIKE '" & SqlText(strAssetType) & "%') AND (xContacts.ContactFirstName LIKE N'" & SqlText(strFirstName) & "%') AND (xContacts.ContactLastName LIKE N'" & SqlText(strLastName) & "%') AND (xContacts.ContactCode LIKE N'" & SqlText(gContactCode) & "%') " & _
+                                 "AND (eaSite.SiteDescription LIKE '" & SqlText(strSiteName) & "%') AND (ISNULL(eaAsset.AssetSerialNo, '') LIKE '" & SqlText(strSerialNo) & "%') " & _
+                                 "AND (ISNULL(xDepartment.DepartmentName, '') LIKE '" & SqlText(strDepartment) & "%') AND (ISNULL(eaAssetCategory.AssetCategoryDescription, '') LIKE '" & SqlText(strCategory) & "%') AND (ISNULL(eaAsset.AssetNo, '') LIKE '" & SqlText(strAssetNo) & "%') " & _
+                                 "AND (ISNULL(eaAssetType.AssetTypeDescription, '') LIKE '" & SqlText(strAssetType) & "%') AND (xContacts.ContactFirstName LIKE N'" & SqlText(strFirstName) & "%') AND (xContacts.ContactLastName LIKE N'" & SqlText(strLastName) & "%') AND (xContacts.ContactCode LIKE N'" & SqlText(gContactCode) & "%') " & _
                                  " AND (eaAsset.AssetDueBackDate BETWEEN CONVERT(DATETIME, '2000-01-01 00:00:00', 102) AND CONVERT(DATETIME,'" & Format(CDate(strBackDate), "yyyy-MM-dd") & " 23:59:59', 102)) AND (eaTransaction.TransactionIsCurrent = 1) AND (eaTransaction.TransactionTypeID = " & intTransactionType & ")" & _
                                  " ORDER BY eaAsset.AssetDueBackDate"
 
@@ -1661,6 +1666,10 @@ Public Class frmReportsViewer
 
         Catch ex As Exception
             MessageBox.Show("Report Error :" & ex.Message)
+            If Not crReportDocument Is Nothing AndAlso Not CrystalReportViewer1.ReportSource Is crReportDocument Then
+                crReportDocument.Close()
+                crReportDocument.Dispose()
+            End If
         Finally
             ' Runs on every path, including the early Exit Sub for a missing layout file, where
             ' dsData is still Nothing.
@@ -1791,15 +1800,16 @@ Public Class frmReportsViewer
         Dim strSql As String
         Dim dr As DataRow
         Dim locationToId, locationFromId As Integer
+        Dim SQLConnection As SqlConnection = Nothing
 
         Try
-            Dim SQLConnection As New SqlConnection(gConnectionString)
+            SQLConnection = New SqlConnection(gConnectionString)
             SQLConnection.Open()
 
             dsReturn = CreateDataset(SQLConnection)
 
             ' gReportFilter must be one of these three. Otherwise dsData gets no table, the loop's
-            ' Tables(0) throws, the empty Catch swallows it, and an empty table is returned.
+            ' Tables(0) throws, the Catch logs it, and an empty table is returned.
             Select Case gReportFilter
                 Case "All"
                     ' AND binds tighter than OR, so this reads as (type 3 rows matching every
@@ -1979,10 +1989,12 @@ Public Class frmReportsViewer
             Next
 
         Catch ex As Exception
-
+            LogError("Error " & ex.Message)
+        Finally
+            If Not SQLConnection Is Nothing Then SQLConnection.Dispose()
         End Try
 
-        ' Whatever was added before an error is returned; the empty Catch gives no other signal.
+        ' Whatever was added before an error is returned; the error is only logged.
         Return dsReturn
     End Function
 
