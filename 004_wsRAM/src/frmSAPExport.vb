@@ -72,8 +72,8 @@ Public Class frmSAPExport
             ' as it is.
             If ds.Tables(0).Rows.Count > 0 Then
                 For Each dr In ds.Tables(0).Rows
-                    ' A NULL comment makes CStr throw, and no handler is in place here.
-                    strComment = CStr(dr("TransactionComments"))
+                    ' A NULL comment is read as empty text and so is skipped below.
+                    strComment = If(IsDBNull(dr("TransactionComments")), "", CStr(dr("TransactionComments")))
                     ' Only a comment that splits into exactly two parts with a numeric leading
                     ' part, such as "3 Item(s) issued", adds to the order. Any other comment is
                     ' skipped.
