@@ -12,6 +12,7 @@ Public Class frmSQLBackupRestore_Auto
     Private WithEvents m_tmr As New Timer
     Dim m_strBackupFile As String
     Private m_guidDatabaseID As Guid = New Guid
+    Private m_strSqlError As String
 
     Public Sub New(ByVal strAction As String)
         InitializeComponent()
@@ -37,13 +38,17 @@ Public Class frmSQLBackupRestore_Auto
             Me.m_strServerName = ExtractConnectionString(ApplicationVariables.gConnectionString, True)
             Me.m_strDatabaseName = ExtractConnectionString(ApplicationVariables.gConnectionString, False)
             ' The connection is pointed at master so the target database can be backed up, set to
-            ' single user and restored while nobody is using it. Replace swaps every occurrence of
-            ' the name in the string.
-            Me.m_strConnectionstring = Replace(ApplicationVariables.gConnectionString, Me.m_strDatabaseName, "master")
+            ' single user and restored while nobody is using it. Only the catalog is changed; the
+            ' other parts of the string are kept.
+            Dim csbMaster As New SqlConnectionStringBuilder(ApplicationVariables.gConnectionString)
+            csbMaster.InitialCatalog = "master"
+            Me.m_strConnectionstring = csbMaster.ConnectionString
         Else
             Me.m_strServerName = ExtractConnectionString(m_strConnectionstring, True)
             Me.m_strDatabaseName = ExtractConnectionString(m_strConnectionstring, False)
-            Me.m_strConnectionstring = Replace(m_strConnectionstring, Me.m_strDatabaseName, "master")
+            Dim csbMaster As New SqlConnectionStringBuilder(m_strConnectionstring)
+            csbMaster.InitialCatalog = "master"
+            Me.m_strConnectionstring = csbMaster.ConnectionString
         End If
     End Sub
 
@@ -55,6 +60,11 @@ Public Class frmSQLBackupRestore_Auto
 
         ' "50 percent processed." becomes "50". With STATS=10 the bar moves in steps of 10, and
         ' the Catch drops any value outside 0 to 100.
+        For Each sqlErr As SqlError In e.Errors
+            If sqlErr.Class > 10 Then
+                m_strSqlError = sqlErr.Message
+            End If
+        Next
         Dim strValue As String = Replace(e.Message, " percent processed.", "")
         Try
             If IsNumeric(strValue) = True Then
@@ -80,6 +90,7 @@ Public Class frmSQLBackupRestore_Auto
 
             GetConnectionString()
             m_strInfoContext = "BACKUP " & databaseName
+            m_strSqlError = Nothing
 
             Using conn As New SqlConnection(Me.m_strConnectionstring)
 
@@ -113,6 +124,9 @@ Public Class frmSQLBackupRestore_Auto
                     .CommandTimeout = 0
                     ' Execute the backup command. This does all the work.
                     .ExecuteNonQuery()
+                    If m_strSqlError IsNot Nothing Then
+                        Throw New InvalidOperationException(m_strSqlError)
+                    End If
                 End With 'cmd
 
             End Using 'new SqlConnection()
@@ -139,6 +153,7 @@ Public Class frmSQLBackupRestore_Auto
             ' Call GetConnectionString so that the connection is made to master.
             GetConnectionString()
             m_strInfoContext = "RESTORE " & databaseName
+            m_strSqlError = Nothing
 
             Using conn As New SqlConnection(Me.m_strConnectionstring)
 
@@ -170,24 +185,34 @@ Public Class frmSQLBackupRestore_Auto
                 End If
 
 
-                ' Build the SQL Restore command options.
-                Dim strReplaceOption As String = "STATS=10"
-                If blnReplaceExistingOption = True Then
-                    ' Add the REPLACE option for overwriting any existing database.
-                    strReplaceOption = "REPLACE, " & strReplaceOption
-                End If
+                Try
+                    ' Build the SQL Restore command options.
+                    Dim strReplaceOption As String = "STATS=10"
+                    If blnReplaceExistingOption = True Then
+                        ' Add the REPLACE option for overwriting any existing database.
+                        strReplaceOption = "REPLACE, " & strReplaceOption
+                    End If
 
-                ' Execute the restore command. This does all the work.
-                cmd.CommandText = String.Format("RESTORE DATABASE @DatabaseName FROM DISK = @BackupFile WITH {0};", strReplaceOption)
-                cmd.Parameters.AddWithValue("@DatabaseName", databaseName)
-                cmd.Parameters.AddWithValue("@BackupFile", backupFilename)
-                cmd.CommandTimeout = 0
-                cmd.ExecuteNonQuery()
+                    ' Execute the restore command. This does all the work.
+                    cmd.CommandText = String.Format("RESTORE DATABASE @DatabaseName FROM DISK = @BackupFile WITH {0};", strReplaceOption)
+                    cmd.Parameters.AddWithValue("@DatabaseName", databaseName)
+                    cmd.Parameters.AddWithValue("@BackupFile", backupFilename)
+                    cmd.CommandTimeout = 0
+                    cmd.ExecuteNonQuery()
+                    If m_strSqlError IsNot Nothing Then
+                        Throw New InvalidOperationException(m_strSqlError)
+                    End If
 
-                ' Put the database back into normal multiuser access, to be safe.
-                cmd.Parameters.Clear()
-                cmd.CommandText = String.Format("ALTER DATABASE {0} SET MULTI_USER;", strQuotedName)
-                cmd.ExecuteNonQuery()
+                Finally
+                    ' Put the database back into normal multiuser access, to be safe.
+                    If conn.State <> System.Data.ConnectionState.Open Then
+                        conn.Close()
+                        conn.Open()
+                    End If
+                    cmd.Parameters.Clear()
+                    cmd.CommandText = String.Format("ALTER DATABASE {0} SET MULTI_USER;", strQuotedName)
+                    cmd.ExecuteNonQuery()
+                End Try
 
             End Using
 
@@ -336,7 +361,10 @@ Public Class frmSQLBackupRestore_Auto
             If String.IsNullOrEmpty(m_strBackupFile) = True Then
                 Me.ProgressBar1.Visible = True
                 Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
-                Me.OpenFileDialog1.ShowDialog()
+                If Me.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+                    Me.Close()
+                    Exit Sub
+                End If
                 Me.m_strBackupFile = Me.OpenFileDialog1.FileName
             End If
 
