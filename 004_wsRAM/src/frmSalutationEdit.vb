@@ -34,7 +34,7 @@ Public Class frmSalutationEdit
 
         Try
 
-            If String.IsNullOrEmpty(txtSalutation.Text) Then
+            If String.IsNullOrWhiteSpace(txtSalutation.Text) Then
 
                 MsgBox("Salutation is empty.", vbOKOnly, "Data Error")
 
@@ -43,7 +43,7 @@ Public Class frmSalutationEdit
                 ' Zero means a new salutation; otherwise this is the ID to update.
                 If gSalutationID = 0 Then
 
-                    clsxSalutation.Insert(txtSalutation.Text)
+                    clsxSalutation.Insert(txtSalutation.Text.Trim)
 
                 Else
 
