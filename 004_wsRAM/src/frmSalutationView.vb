@@ -134,12 +134,12 @@ Public Class frmSalutationView
                 Case "Delete"
                     If MsgBox("Are you sure you want to delete user?", MsgBoxStyle.OkCancel, "Deleting User") = MsgBoxResult.Ok Then
                         Try
-                            ' Any failure here, including having no active row, is ignored, and
-                            ' the grid still reloads.
+                            ' Any failure here, including having no active row, goes to the outer
+                            ' handler, which shows the message, and the grid is not reloaded.
                             vId = dg.ActiveRow.Cells(0).Value
                             clsxSalutation.Delete(CLng(vId))
                         Catch ex As Exception
-
+                            Throw
                         End Try
 
                     End If
