@@ -28,9 +28,13 @@ Public Class frmScannerSelect
     End Sub
 
     Private Sub btnSelect_Click(sender As Object, e As EventArgs) Handles btnSelect.Click
+        ' With nothing selected in the list of an enabled scanner, nothing is saved and the user
+        ' is asked to pick one.
+        If (chkIsEnable1.Checked AndAlso lstScanner1.SelectedItem Is Nothing) OrElse (chkIsEnable2.Checked AndAlso lstScanner2.SelectedItem Is Nothing) Then
+            MsgBox("Please select a scanner from the list", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         If chkIsEnable1.Checked = True Then
-            ' With nothing selected in the list, SelectedItem is Nothing and that is what gets
-            ' saved.
             g_strScanner1 = lstScanner1.SelectedItem
             Settings.Scanner1 = g_strScanner1
             Settings.SaveSettings()
