@@ -88,10 +88,9 @@ Public Class frmSelectDefaultSite
 
         '06. Upload the Regions to the Root node
         For Each drvRegion As DataRowView In l_DataViewRegion
-            ' Each node's key is its display name, and the child lookups below and Find in the
-            ' default-selection code go by that key. If two siblings share a name, lookups return
-            ' the first one, so children of both end up under it.
-            tvLocationMenu.Nodes(0).Nodes.Add(CType(drvRegion("RegionName"), String), CType(drvRegion("RegionName"), String))
+            ' Each node's key is its display name, and Find in the default-selection code goes by
+            ' that key. Children are added through the node just created, not looked up by key.
+            Dim l_nodeRegion As TreeNode = tvLocationMenu.Nodes(0).Nodes.Add(CType(drvRegion("RegionName"), String), CType(drvRegion("RegionName"), String))
             ' The filter is built by concatenating the ID, so it assumes a numeric ID column, e.g.
             ' "RegionID = 5". Each Fill above loads only one table, so Tables(0) is that table.
             l_DataViewZone.RowFilter = "RegionID = " & drvRegion("RegionID")
@@ -99,20 +98,20 @@ Public Class frmSelectDefaultSite
 
             '07. Upload the Zones to the Regions
             For Each drvZone As DataRowView In l_DataViewZone
-                tvLocationMenu.Nodes(0).Nodes(drvRegion("RegionName")).Nodes.Add(drvZone("ZoneName"), drvZone("ZoneName"))
+                Dim l_nodeZone As TreeNode = l_nodeRegion.Nodes.Add(drvZone("ZoneName"), drvZone("ZoneName"))
                 l_DataViewSite.RowFilter = "ZoneID = " & drvZone("ZoneID")
                 l_DataViewSite.Sort = "SiteName"
 
                 '08. Upload the Sites to the Zones
                 For Each drvSite As DataRowView In l_DataViewSite
-                    tvLocationMenu.Nodes(0).Nodes(drvRegion("RegionName")).Nodes(drvZone("ZoneName")).Nodes.Add(drvSite("SiteName"), drvSite("SiteName"))
+                    Dim l_nodeSite As TreeNode = l_nodeZone.Nodes.Add(drvSite("SiteName"), drvSite("SiteName"))
 
                     '11. Upload the Locations to the Sites
                     l_DataViewLocation.RowFilter = "SiteID = " & drvSite("SiteID")
                     l_DataViewLocation.Sort = "LocationName"
 
                     For Each drvLocation As DataRowView In l_DataViewLocation
-                        tvLocationMenu.Nodes(0).Nodes(drvRegion("RegionName")).Nodes(drvZone("ZoneName")).Nodes(drvSite("SiteName")).Nodes.Add(drvLocation("LocationName"), drvLocation("LocationName"))
+                        l_nodeSite.Nodes.Add(drvLocation("LocationName"), drvLocation("LocationName"))
                     Next drvLocation
                 Next drvSite
             Next drvZone
