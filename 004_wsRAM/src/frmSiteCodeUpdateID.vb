@@ -45,18 +45,21 @@ Public Class frmSiteCodeUpdateID
             Call UpdateAssetTypeID()
             Call UpdateTransactionID()
         Catch ex As Exception
-            ' Only UpdateAssetID rethrows. A failure there skips all later steps, and the run ends
-            ' as cancelled. The other steps swallow their own errors, so the next step still runs.
+            ' Each step rethrows its errors. A failure skips all later steps, and the error is
+            ' passed on to RunWorkerCompleted.
             e.Cancel = True
+            Throw
         End Try
 
     End Sub
 
     Private Sub bgUpdateTableID_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgUpdateTableID.RunWorkerCompleted
-        ' The form closes only after a run that neither failed nor was cancelled. Otherwise it
-        ' stays open with no control box.
+        ' A failed run shows its error and closes the form. A cancelled run leaves it open with
+        ' no control box.
         If Not (e.Error Is Nothing) Then
             bgUpdateTableID.Dispose()
+            MessageBox.Show(e.Error.Message)
+            Me.Close()
         ElseIf e.Cancelled Then
             bgUpdateTableID.Dispose()
         Else
@@ -113,7 +116,7 @@ Public Class frmSiteCodeUpdateID
                 Dim sAdapter As SqlDataAdapter
                 sCon.Open()
                 ' CLng throws if the site code is not a whole number. Here that error is
-                ' swallowed, and no asset type is changed.
+                ' rethrown, and no asset type is changed.
                 sCmd.Parameters.AddWithValue("@AssetTypeID", CLng(g_strSiteCode)).Value = CLng(g_strSiteCode) 'For changing AssetTypeID
                 sAdapter = New SqlDataAdapter(sCmd)
                 sAdapter.Fill(ds, "eaAssetType")
@@ -130,8 +133,7 @@ Public Class frmSiteCodeUpdateID
                     Me.bgUpdateTableID.ReportProgress((100 * intCount) / Math.Max(1, ds.Tables(0).Rows.Count - 1), "Please Wait... Asset Type ID update... ")
                     lngCurrentAssetTypeID = ds.Tables(0).Rows(intCount).Item("AssetTypeID")
                     ' These string and boolean columns are read without a DBNull check. A null
-                    ' fails the conversion and, through the empty Catch, ends the asset type step
-                    ' at that row.
+                    ' fails the conversion and, through the Catch, ends the run at that row.
                     strAssetTypeName = ds.Tables(0).Rows(intCount).Item("AssetTypeName")
                     strAssetTypeDescription = ds.Tables(0).Rows(intCount).Item("AssetTypeDescription")
                     strAssetTypeModel = ds.Tables(0).Rows(intCount).Item("AssetTypeModel")
@@ -176,7 +178,7 @@ Public Class frmSiteCodeUpdateID
             End Using
 
         Catch ex As Exception
-
+            Throw New ApplicationException(ex.Message)
         End Try
 
     End Sub
@@ -428,7 +430,7 @@ Public Class frmSiteCodeUpdateID
         Dim TransactionIsCost As Object = Nothing
         Dim TransactionIsUpdated As Object = Nothing
 
-        ' Errors in this step are swallowed, so a failure leaves the rows processed so far
+        ' Errors in this step are rethrown, so a failure leaves the rows processed so far
         ' renumbered and the rest unchanged.
         Try
             strSQL = "SELECT TransactionID, TransactionDate, TransactionLocationToID, TransactionLocationFromID, AssetID, UserID, ReasonID, TransactionComments, TransactionTypeID, TransactionPO, TransactionInvoice, TransactionAssignedTo, TransactionCost, TransactionAssignedType, ContactID, TransactionIsCurrent, TransactionIsCost, TransactionIsUpdated FROM eaTransaction WHERE (TransactionID <= @TransactionID) ORDER BY TransactionID"
@@ -521,7 +523,7 @@ Public Class frmSiteCodeUpdateID
             End Using
 
         Catch ex As Exception
-
+            Throw New ApplicationException(ex.Message)
         End Try
 
     End Sub
