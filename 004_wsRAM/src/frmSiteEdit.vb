@@ -3,8 +3,8 @@ Imports ZenlaRixBusinessFramework
 Public Class frmSiteEdit
 
     ''' <summary>
-    ''' New sites keep this fresh GUID; PopulateForm replaces it with the stored one so an update
-    ''' keeps the site's GUID.
+    ''' New sites keep this fresh GUID; PopulateForm replaces it with the stored one (Nothing for
+    ''' none) so an update keeps the site's GUID.
     ''' </summary>
     Private gSiteGuid = Guid.NewGuid
 
@@ -20,12 +20,13 @@ Public Class frmSiteEdit
             End If
             Dim dsOrganization = clseaSite.GetDataSet(intSiteID)
             ' Only the first row of the first table is read; if no row comes back, the error is
-            ' shown and the form stays open.
-            Me.txtName.Text = dsOrganization.Tables(0).Rows(0).Item("SiteName")
-            Me.txtDescription.Text = dsOrganization.Tables(0).Rows(0).Item("SiteDescription")
-            Me.txtNotes.Text = dsOrganization.Tables(0).Rows(0).Item("SiteNotes")
-            Me.gSiteGuid = dsOrganization.Tables(0).Rows(0).Item("SiteGUID")
+            ' shown, saving is disabled and the form stays open.
+            Me.gSiteGuid = If(IsDBNull(dsOrganization.Tables(0).Rows(0).Item("SiteGUID")), Nothing, dsOrganization.Tables(0).Rows(0).Item("SiteGUID"))
+            Me.txtName.Text = dsOrganization.Tables(0).Rows(0).Item("SiteName").ToString()
+            Me.txtDescription.Text = dsOrganization.Tables(0).Rows(0).Item("SiteDescription").ToString()
+            Me.txtNotes.Text = dsOrganization.Tables(0).Rows(0).Item("SiteNotes").ToString()
         Catch ex As Exception
+            Me.btnSaveExit.Enabled = False
             MessageBox.Show("Error Populating Form " & ex.Message)
         End Try
 
@@ -54,9 +55,8 @@ Public Class frmSiteEdit
         Try
 
             ''Validate Site Name
-            If String.IsNullOrEmpty(txtName.Text) Or String.IsNullOrEmpty(txtDescription.Text) Then
-                ' Names or descriptions of only spaces pass this check and are saved empty after
-                ' Trim.
+            If String.IsNullOrWhiteSpace(txtName.Text) Or String.IsNullOrWhiteSpace(txtDescription.Text) Then
+                ' Names or descriptions of only spaces are treated as empty.
                 MsgBox("Site Name or Description is empty.", , "Data Error")
                 Exit Sub
             End If
