@@ -46,6 +46,7 @@ Public Class frmSiteView
 
         ' This needs an active row. The Try below covers only the assignment, so a cell value that
         ' will not convert to gSiteID leaves it at 0.
+        If dg.ActiveRow Is Nothing Then Exit Sub
         id = dg.ActiveRow.Cells(0).Value
         Try
             gSiteID = id
@@ -56,6 +57,7 @@ Public Class frmSiteView
         Dim frm As frmSiteEdit
         frm = New frmSiteEdit
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -219,6 +221,7 @@ Public Class frmSiteView
             End Select
             If Not frm Is Nothing Then
                 frm.ShowDialog()
+                frm.Dispose()
             End If
             ' This runs after every item, including a cancelled delete and the zone prompt.
             ' ShowDialog blocks first, so the grid reloads after the edit form closes.
