@@ -15,20 +15,20 @@ Public Class frmStateEdit
             End If
 
         Catch ex As Exception
-            ' After this message the function falls through and returns False, so the caller still
-            ' inserts.
+            ' After this message the error is raised again, so the caller does not insert.
             MessageBox.Show("Error Validate Data " & ex.Message)
+            Throw
         End Try
 
     End Function
 
     Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
         Try
-            ' Whitespace-only text passes this check.
-            If String.IsNullOrEmpty(Me.txtState.Text) Then
+            ' The text is trimmed before this check, so whitespace-only text is rejected.
+            If String.IsNullOrEmpty(Me.txtState.Text.Trim()) Then
                 MsgBox("State is empty.", vbOKOnly, "Data Error")
             Else
-                If ValidateData(Me.txtState.Text) = False Then clsxStates.Insert(Me.txtState.Text)
+                If ValidateData(Me.txtState.Text.Trim()) = False Then clsxStates.Insert(Me.txtState.Text.Trim())
                 Me.Close()
             End If
         Catch ex As Exception
