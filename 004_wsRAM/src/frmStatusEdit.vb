@@ -15,6 +15,7 @@ Public Class frmStatusEdit
             End If
         Catch ex As Exception
             MessageBox.Show("Error Validate Data " + ex.Message)
+            Throw
         End Try
 
     End Function
@@ -28,7 +29,7 @@ Public Class frmStatusEdit
             If String.IsNullOrEmpty(txtStatus.Text) = True Then
                 MsgBox("Status is empty", MsgBoxStyle.OkOnly, "Data Error")
             Else
-                If (ValidateData(txtStatus.Text) = 0) Then
+                If (ValidateData(txtStatus.Text.Trim) = 0) Then
                     clsxStatus.Insert(txtStatus.Text.Trim)
                     ' The form closes only after a successful insert, so a duplicate or a failed
                     ' insert leaves it open for correction.
