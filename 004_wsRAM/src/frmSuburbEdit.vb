@@ -8,8 +8,8 @@ Public Class frmSuburbEdit
     End Sub
 
     ''' <summary>
-    ''' True means the lookup returned at least one row, so the name exists. A failed lookup returns
-    ''' False, so the caller still tries to insert.
+    ''' True means the lookup returned at least one row, so the name exists. A failed lookup passes
+    ''' the error on, so the caller does not insert.
     ''' </summary>
     Private Function ValidateData(ByVal strData As String) As Boolean
         Try
@@ -24,7 +24,7 @@ Public Class frmSuburbEdit
 
 
         Catch ex As Exception
-            Return False
+            Throw
         End Try
     End Function
 
