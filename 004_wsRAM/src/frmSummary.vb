@@ -16,7 +16,7 @@ Public Class frmSummary
         If Now.Month < 7 Then
             Me.dtpkDepreciationFrom.Value = New Date(Now.Year - 1, 7, 1)
         Else
-            Me.dtpkDepreciationFrom.Value = New Date(gdtFrom.Year, 7, 1)
+            Me.dtpkDepreciationFrom.Value = New Date(Now.Year, 7, 1)
         End If
         Dim focused As Boolean
         Me.dtpkDepreciationTo.Value = Now
@@ -96,8 +96,9 @@ Public Class frmSummary
                 gGLCode = Me.cbGLCode.Text
                 gdtFrom = CDate(Me.dtpkDepreciationFrom.Value)
                 gdtTo = CDate(Me.dtpkDepreciationTo.Value)
-                Dim frmServices As New frmReportsViewer
-                Call frmServices.ShowDialog()
+                Using frmServices As New frmReportsViewer
+                    Call frmServices.ShowDialog()
+                End Using
             End If
         Catch ex As Exception
             MessageBox.Show("Error Action Bar " & ex.Message)
