@@ -120,7 +120,7 @@ Public Class frmSyncSettings
     ''' earlier writes.
     ''' </summary>
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
-        ' Any exception is swallowed silently. The form stays open with no message shown.
+        ' Any exception is shown in a message. The form stays open.
         Try
             Using cn As New SqlConnection(gConnectionString)
                 cn.Open()
@@ -154,16 +154,17 @@ Public Class frmSyncSettings
                 _syncAppStart = chkSyncWhenAppStart.Checked
                 _syncInterval = txtSyncInterval.Text
 
+                ' Non-numeric interval text returns here before anything is written, and the form
+                ' stays open. Empty text falls through and is saved as "0".
+                If String.IsNullOrEmpty(_syncInterval) = False AndAlso IsNumeric(_syncInterval) = False Then
+                    MessageBox.Show("Sync interval must be a number.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Return
+                End If
+
                 If String.IsNullOrEmpty(_syncAppStart) = True Then
                     _syncAppStart = False
                 End If
                 clsxConfigurations.Update(cn, "SyncAppStart", _syncAppStart, "Sync App Start")
-
-                ' Empty or non-numeric interval text returns here. SyncAppStart has already been
-                ' written above, nothing after it is saved, and the form stays open.
-                If IsNumeric(txtSyncInterval.Text) = False Then
-                    Return
-                End If
 
                 If String.IsNullOrEmpty(_syncInterval) = True Then
                     _syncInterval = "0"
@@ -209,6 +210,7 @@ Public Class frmSyncSettings
 
             Me.Close()
         Catch ex As Exception
+            MessageBox.Show("Settings could not be saved: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
