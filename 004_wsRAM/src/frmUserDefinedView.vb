@@ -71,6 +71,7 @@ Public Class frmUserDefinedView
         End Try
         Dim fm As New frmConfigurationApplicationEdit
         fm.ShowDialog()
+        fm.Dispose()
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
@@ -86,6 +87,7 @@ Public Class frmUserDefinedView
                     End Try
                     Dim fm As New frmConfigurationApplicationEdit
                     fm.ShowDialog()
+                    fm.Dispose()
 
             End Select
             ' Reloads the list after the edit dialog closes.
