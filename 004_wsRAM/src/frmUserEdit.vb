@@ -32,7 +32,7 @@ Public Class frmUserEdit
         Dim strConnection As String
 
         strConnection = gConnectionString
-        strSql = "SELECT UserID FROM xUsers WHERE (UserName LIKE @UserName)"
+        strSql = "SELECT UserID FROM xUsers WHERE (UserName = @UserName)"
 
         Using AssetMgr_SQL_Connection As New SqlClient.SqlConnection(strConnection)
             Dim AssetMgr_SQL_Command As New SqlClient.SqlCommand(strSql, AssetMgr_SQL_Connection)
@@ -109,9 +109,13 @@ Public Class frmUserEdit
                         End If
                     End If
                 End If
+            Else
+                MessageBox.Show("Please enter a password.")
+                Exit Sub
             End If
         Catch ex As Exception
             MessageBox.Show("Error on Save/Exit " & ex.Message)
+            Exit Sub
         End Try
 
         Me.Close()
