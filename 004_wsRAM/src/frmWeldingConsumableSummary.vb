@@ -31,7 +31,7 @@ Public Class frmWeldingConsumableSummary
                 "eaLocation.LocationDescription FROM eaAsset INNER JOIN eaTransaction ON eaAsset.AssetID = eaTransaction.AssetID INNER JOIN " & _
                 "eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID INNER JOIN eaLocation ON eaAsset.LocationID = eaLocation.LocationID INNER JOIN xContacts ON " & _
                 "eaTransaction.ContactID = xContacts.ContactID INNER JOIN eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID LEFT OUTER JOIN " & _
-                "aRemoveAdditional ON eaTransaction.TransactionID = aRemoveAdditional.TransactionID WHERE (eaTransaction.TransactionDate BETWEEN @DateFrom AND @DateTo) AND (eaAsset.AssetNo LIKE @AssetNo) AND (eaAssetType.AssetTypeDescription LIKE @AssetTypeDescription) AND (aRemoveAdditional.RemoveAdditionalJobNumber LIKE @RemoveAdditionalJobNumber) AND " & _
+                "aRemoveAdditional ON eaTransaction.TransactionID = aRemoveAdditional.TransactionID WHERE (eaTransaction.TransactionDate BETWEEN @DateFrom AND @DateTo) AND (eaAsset.AssetNo LIKE @AssetNo) AND (eaAssetType.AssetTypeDescription LIKE @AssetTypeDescription) AND (ISNULL(aRemoveAdditional.RemoveAdditionalJobNumber, '') LIKE @RemoveAdditionalJobNumber) AND " & _
                 "(xContacts.ContactFirstName LIKE @ContactFirstName) AND (xContacts.ContactLastName LIKE @ContactLastName) AND (eaAssetCategory.AssetCategoryDescription LIKE @AssetCategoryDescription) ORDER BY aRemoveAdditional.RemoveAdditionalJobNumber, eaAsset.AssetNo, eaTransaction.TransactionDate, eaLocation.LocationDescription"
 
         Using cn As New SqlConnection(gConnectionString)
@@ -48,8 +48,8 @@ Public Class frmWeldingConsumableSummary
                 ' matches any non-null value. Any % or _ the user types acts as a wildcard.
                 .Parameters.AddWithValue("@AssetNo", txtAsset.Text).Value = "%" & txtAsset.Text & "%"
                 .Parameters.AddWithValue("@AssetTypeDescription", txtTypeDescription.Text).Value = "%" & txtTypeDescription.Text & "%"
-                ' The job number comes from a LEFT OUTER JOIN, and NULL LIKE '%...%' is never
-                ' true, so transactions with no aRemoveAdditional row are left out even when this
+                ' The job number comes from a LEFT OUTER JOIN, so a missing one is compared as an
+                ' empty string: transactions with no aRemoveAdditional row are kept when this
                 ' box is empty.
                 .Parameters.AddWithValue("@RemoveAdditionalJobNumber", txtJobNumber.Text).Value = "%" & txtJobNumber.Text & "%"
                 .Parameters.AddWithValue("@ContactFirstName", txtFirstName.Text).Value = "%" & txtFirstName.Text & "%"
@@ -121,7 +121,7 @@ Public Class frmWeldingConsumableSummary
         ' TransactionComments is shown as Qty. Only the text before the first space is kept, so
         ' "12 kg rods" becomes "12". The new value is written into the bound row, so the Excel
         ' export shows the trimmed text too.
-        If Not String.IsNullOrEmpty(CStr(e.Row.Cells("TransactionComments").Value)) Then
+        If Not String.IsNullOrEmpty(Convert.ToString(e.Row.Cells("TransactionComments").Value)) Then
             Dim strSplit As String()
             strSplit = Split(CStr(e.Row.Cells("TransactionComments").Value), " ")
             e.Row.Cells("TransactionComments").Value = strSplit(0)
