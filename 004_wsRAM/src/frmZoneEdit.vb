@@ -50,6 +50,7 @@ Public Class frmZoneEdit
                         clseaZone.Insert(gRegionID, txtName.Text, txtDescription.Text, txtNotes.Text, True)
                     Else
                         MessageBox.Show("This Region Already Exists")
+                        Exit Sub
                     End If
 
                 Else
