@@ -139,17 +139,23 @@ Public Class frmZoneView
                         MessageBox.Show("Please Select an Region")
                         Exit Select
                     End If
-                    Dim str As Object = dg.ActiveRow.Cells(0).Value
+                    Dim str As Object = Nothing
+                    If dg.ActiveRow IsNot Nothing Then str = dg.ActiveRow.Cells(0).Value
                     Try
                         gZoneID = CLng(str)
                     Catch ex As Exception
                         gZoneID = 0
                     End Try
+                    If gZoneID = 0 Then
+                        MessageBox.Show("Must Select a Zone to Edit")
+                        Exit Select
+                    End If
 
                     Dim frm As New frmZoneEdit()
                     frm.ShowDialog()
                 Case "Delete"
-                    Dim str As Object = dg.ActiveRow.Cells(0).Value
+                    Dim str As Object = Nothing
+                    If dg.ActiveRow IsNot Nothing Then str = dg.ActiveRow.Cells(0).Value
                     Try
                         gZoneID = CLng(str)
                     Catch ex As Exception
