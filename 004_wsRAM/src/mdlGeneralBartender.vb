@@ -104,11 +104,12 @@ Public Class mdlGeneralBartender
         Try
             Dim wshShell
             wshShell = CreateObject("WScript.Shell")
-            ' An empty global path always opens the file dialog, since "" is never an existing
-            ' file.
-            If String.IsNullOrEmpty(g_strBartenderPath) Then
+            ' An empty or declined ("-") global path always opens the file dialog, since "" is
+            ' never an existing file.
+            If String.IsNullOrEmpty(g_strBartenderPath) OrElse g_strBartenderPath = "-" Then
                 g_strBartenderPath = FindBartenderPath("")
             End If
+            If g_strBartenderPath = "-" Then Exit Sub
 
             Dim strCmd As String
             ' Quotes keep a path with spaces as one argument. For example, C:\Program
