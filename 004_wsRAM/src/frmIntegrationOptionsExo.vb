@@ -70,24 +70,14 @@ Public Class frmIntegrationOptionsExo
 
             lIntegrationConnectionString = clsxConfigurations.GetValue("IntegrationConnectionString")
             If (String.IsNullOrEmpty(lIntegrationConnectionString) = True) Then
-                ' This key order and format are what the Load parser expects, so keep the two in
-                ' step.
-                lConnectionString = "Data Source=" + txtSQLServer.Text + ";" + _
-                                    "Initial Catalog=" + txtDatabaseName.Text + ";" + _
-                                    "Persist Security Info=True;" + _
-                                    "User ID=" + txtUserName.Text + ";" + _
-                                    "Password=" + txtPassword.Text
+                lConnectionString = BuildConnectionString()
                 Try
                     clsxConfigurations.Insert("IntegrationConnectionString", lConnectionString, "Connection string to 3rd party program.")
                 Catch ex As Exception
                     clsxConfigurations.Update("IntegrationConnectionString", lConnectionString, "Connection string to 3rd party program.")
                 End Try
             Else
-                lConnectionString = "Data Source=" + txtSQLServer.Text + ";" + _
-                                    "Initial Catalog=" + txtDatabaseName.Text + ";" + _
-                                    "Persist Security Info=True;" + _
-                                    "User ID=" + txtUserName.Text + ";" + _
-                                    "Password=" + txtPassword.Text
+                lConnectionString = BuildConnectionString()
                 clsxConfigurations.Update("IntegrationConnectionString", lConnectionString, "Connection string to 3rd party program.")
             End If
 
@@ -96,6 +86,19 @@ Public Class frmIntegrationOptionsExo
         Me.Close()
 
     End Sub
+
+    ''' <summary>
+    ''' The connection string of the four fields; a value holding ";" is quoted.
+    ''' </summary>
+    Private Function BuildConnectionString() As String
+        Dim lBuilder As New SqlClient.SqlConnectionStringBuilder()
+        lBuilder.DataSource = txtSQLServer.Text
+        lBuilder.InitialCatalog = txtDatabaseName.Text
+        lBuilder.PersistSecurityInfo = True
+        lBuilder.UserID = txtUserName.Text
+        lBuilder.Password = txtPassword.Text
+        Return lBuilder.ConnectionString
+    End Function
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Me.Close()
@@ -120,9 +123,8 @@ Public Class frmIntegrationOptionsExo
 
         lConnectionString = clsxConfigurations.GetValue("IntegrationConnectionString")
         If (String.IsNullOrEmpty(lConnectionString) = False) Then
-            ' Values must not contain ";" because each one is cut there. "Data Source=srv;Initial
-            ' Catalog=db;Persist Security Info=True;User ID=u;Password=p" gives 5 parts, and the
-            ' Persist Security Info part matches no key.
+            ' "Data Source=srv;Initial Catalog=db;Persist Security Info=True;User ID=u;Password=p"
+            ' gives 5 parts, and the Persist Security Info part matches no key.
             lParts = Split(lConnectionString, ";")
             For lCtr As Integer = 0 To lParts.Length - 1
                 If (InStr(lParts(lCtr), "Data Source=") > 0) Then
@@ -135,6 +137,16 @@ Public Class frmIntegrationOptionsExo
                     txtPassword.Text = Replace(lParts(lCtr), "Password=", "")
                 End If
             Next
+
+            ' Values holding ";" are stored quoted, so a full parse is preferred when it succeeds.
+            Try
+                Dim lBuilder As New SqlClient.SqlConnectionStringBuilder(lConnectionString)
+                txtSQLServer.Text = lBuilder.DataSource
+                txtDatabaseName.Text = lBuilder.InitialCatalog
+                txtUserName.Text = lBuilder.UserID
+                txtPassword.Text = lBuilder.Password
+            Catch ex As ArgumentException
+            End Try
         End If
 
     End Sub
