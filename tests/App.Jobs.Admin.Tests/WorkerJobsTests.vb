@@ -126,6 +126,26 @@ Public Class WorkerJobsTests
     End Sub
 
     ''' <summary>
+    ''' A consumable checked out today without a comment (NULL) is passed over: the SAP order is
+    ''' still written, with the commented check-out.
+    ''' </summary>
+    <Fact>
+    Public Sub CalvevikExport_PassesOverACheckOutWithoutComment()
+        SeedCheckOut()
+        m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetTypeID, AssetIsConsumable) SELECT N'SAP78', AssetTypeID, 1 FROM eaAssetType WHERE AssetTypeName = N'Gloves'")
+        m_db.Execute("INSERT INTO eaTransaction (AssetID, TransactionDate, TransactionTypeID) " &
+                     "SELECT a.AssetID, @Now, t.TransactionTypeID FROM eaAsset a, eaTransactionTypes t WHERE a.AssetNo = N'SAP78' AND t.TransactionTypeDescription = N'Check Out'",
+                     New SqlParameter("@Now", Now))
+        Configure("ExportReportInterval", "0.05", "ReportExportFilePath", m_strFolder)
+        Try
+            Assert.Contains(m_db.RunJob("await", m_strFolder, "SAP Export *.xls"), Function(s) s.StartsWith("FILE SAP Export "))
+            Assert.Contains("SAP77", SheetText(Directory.GetFiles(m_strFolder, "SAP Export *.xls")(0)))
+        Finally
+            Configure("ExportReportInterval", Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' With the SMTP configuration set, the exported report is emailed to the recipient (a loopback
     ''' SMTP listener) with the report attached.
     ''' </summary>
