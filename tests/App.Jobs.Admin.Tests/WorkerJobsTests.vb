@@ -80,6 +80,21 @@ Public Class WorkerJobsTests
     End Sub
 
     ''' <summary>
+    ''' An Exo database without the Exo tables: the worker's import fails, and its error is logged
+    ''' instead of the status "Exo: imported".
+    ''' </summary>
+    <Fact>
+    Public Sub Exo_AFailedImportIsLoggedNotReportedAsImported()
+        Configure("Integration", "Axo", "IntegrationConnectionString", m_db.CreateCatalog("ExoEmpty"))
+        Try
+            Assert.DoesNotContain(m_db.RunJob("await", "status", "Exo: imported"), Function(s) s.StartsWith("STATUS "))
+            Assert.NotEqual(0, CInt(m_db.Scalar("SELECT COUNT(*) FROM xErrorLogging WHERE LogDescription LIKE N'frmMainParent - bg_ExoInterface:%'")))
+        Finally
+            Configure("Integration", "Disable")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' "tes electrical" on its master machine: the Job Cost report, never run before, is written
     ''' into the report folder at once, and its run is kept.
     ''' </summary>
