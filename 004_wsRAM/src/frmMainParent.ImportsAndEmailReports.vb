@@ -466,6 +466,7 @@ Partial Public Class frmMainParent
                             Exit For
                         Else
                             arrFile = Split(Path.GetFileName(strFile), ",")
+                            If arrFile.Length < 6 Then Exit For
                             strAssetNo = objDataset.Tables(0).Rows(i)(2)
 
                             If String.IsNullOrEmpty(strAssetNo) Then
