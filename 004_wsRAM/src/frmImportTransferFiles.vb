@@ -260,9 +260,8 @@ Public Class frmImportTransferFiles
                         If System.IO.File.Exists(dgRow.Cells("FileName").Value) Then
                             strFileName = System.IO.Path.GetFileName(dgRow.Cells("FileName").Value)
                             ' RenameFile takes only the new name, so the file stays in its folder.
-                            ' Replace is case-sensitive, so only "Requested" with exactly that
-                            ' casing becomes "Shipped".
-                            My.Computer.FileSystem.RenameFile(dgRow.Cells("FileName").Value, Replace(strFileName, "Requested", "Shipped"))
+                            ' Replace ignores case, so "requested" also becomes "Shipped".
+                            My.Computer.FileSystem.RenameFile(dgRow.Cells("FileName").Value, Replace(strFileName, "Requested", "Shipped", 1, -1, CompareMethod.Text))
 
                         End If
                     End If
@@ -334,7 +333,7 @@ Public Class frmImportTransferFiles
                             strFileName = System.IO.Path.GetFileName(dgRow.Cells("FileName").Value)
                             ' The file is renamed from "Received" to "Completed" first. The move
                             ' below then archives it under that new name.
-                            strFileName = Replace(strFileName, "Received", "Completed")
+                            strFileName = Replace(strFileName, "Received", "Completed", 1, -1, CompareMethod.Text)
                             My.Computer.FileSystem.RenameFile(dgRow.Cells("FileName").Value, strFileName)
                             ' After the rename, the file is looked up by name in the configured
                             ' import folder. This move only finds it if the row's file was in that
