@@ -22,8 +22,15 @@ Public Class frmSQLBackupRestore_Manual
         m_strServerName = ExtractConnectionString(gConnectionString, True)
         m_strDatabaseName = ExtractConnectionString(gConnectionString, False)
         ' Point the connection at master, because a database cannot be restored while this
-        ' connection is using it. Every occurrence of the database name in the string is replaced.
-        m_strConnectionstring = Replace(gConnectionString, m_strDatabaseName, "master")
+        ' connection is using it. Only the database entry of the string is changed, and the server
+        ' is the one chosen in the list.
+        Dim builder As New SqlConnectionStringBuilder(gConnectionString)
+        builder.InitialCatalog = "master"
+        If Not String.IsNullOrEmpty(Trim(cmbServerName.Text)) Then
+            m_strServerName = Trim(cmbServerName.Text)
+            builder.DataSource = m_strServerName
+        End If
+        m_strConnectionstring = builder.ConnectionString
 
     End Sub
 
@@ -31,6 +38,12 @@ Public Class frmSQLBackupRestore_Manual
            ByVal e As System.Data.SqlClient.SqlInfoMessageEventArgs)
 
         Console.WriteLine("{0}: {1}", m_strInfoContext, e.Message)
+        ' An error (severity above 10) that arrives as a message is shown to the user.
+        For Each sqlErr As SqlError In e.Errors
+            If sqlErr.Class > 10 Then
+                MessageBox.Show(sqlErr.Message)
+            End If
+        Next
         ' Progress messages from STATS=10 look like "10 percent processed." and reduce to "10".
         ' Any other message is not numeric and is ignored.
         Dim iPercentage As String = Replace(e.Message, " percent processed.", "")
@@ -128,9 +141,17 @@ Public Class frmSQLBackupRestore_Manual
                     options = "REPLACE, " + options
                 End If
                 ' The N prefix keeps non-ASCII characters in the path.
-                cmd.CommandText = String.Format("RESTORE DATABASE {0} FROM DISK = N'{1}' WITH {2};", QuoteIdentifier(databaseName), QuoteLiteral(backupFilename), options)
-                cmd.CommandTimeout = 0
-                cmd.ExecuteNonQuery()
+                ' The database is set back to multi-user whether or not the restore succeeds.
+                Try
+                    cmd.CommandText = String.Format("RESTORE DATABASE {0} FROM DISK = N'{1}' WITH {2};", QuoteIdentifier(databaseName), QuoteLiteral(backupFilename), options)
+                    cmd.CommandTimeout = 0
+                    cmd.ExecuteNonQuery()
+                Finally
+                    If bAlterDb Then
+                        cmd.CommandText = String.Format("ALTER DATABASE {0} SET MULTI_USER;", QuoteIdentifier(databaseName))
+                        cmd.ExecuteNonQuery()
+                    End If
+                End Try
 
             End Using
         Catch ex As SqlException
@@ -297,7 +318,7 @@ Public Class frmSQLBackupRestore_Manual
             Dim PwdLine As String() = Split(strPassword, "=")
 
             ' If either key is missing, index 1 throws. The instance lookup and the progress range
-            ' below are then skipped.
+            ' below are then skipped, and the error is shown.
             Me.cmbServerName.Text = strLineData(1)
             Me.cmbDatabaseName.Text = strLineCatalog(1)
 
@@ -308,7 +329,7 @@ Public Class frmSQLBackupRestore_Manual
             Me.ProgressBar1.Maximum = 100
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -317,8 +338,12 @@ Public Class frmSQLBackupRestore_Manual
         Me.ProgressBar1.Visible = True
         OpenFileDialog1 = New OpenFileDialog
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            ' A rethrown SqlException leaves this handler uncaught.
-            RestoreDatabase(Me.cmbDatabaseName.Text, OpenFileDialog1.FileName)
+            ' A rethrown SqlException is shown to the user here.
+            Try
+                RestoreDatabase(Me.cmbDatabaseName.Text, OpenFileDialog1.FileName)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
         End If
     End Sub
 
@@ -327,7 +352,11 @@ Public Class frmSQLBackupRestore_Manual
         SaveFileDialog1 = New SaveFileDialog
         SaveFileDialog1.FileName = Me.cmbDatabaseName.Text
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
-            BackupDatabase(Me.cmbDatabaseName.Text, SaveFileDialog1.FileName)
+            Try
+                BackupDatabase(Me.cmbDatabaseName.Text, SaveFileDialog1.FileName)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
         End If
     End Sub
 #End Region
