@@ -325,4 +325,16 @@ Public Class AdminJobsTests
         Assert.Equal("Kept", CStr(m_db.Scalar("SELECT DepartmentName FROM xDepartment WHERE DepartmentCode = N'KEEP'")))
     End Sub
 
+    ''' <summary>
+    ''' File > Database > Restore of a file that is not a backup: the restore worker reports the
+    ''' failure, not a restore.
+    ''' </summary>
+    <Fact>
+    Public Sub Restore_OfAFileThatIsNoBackupReportsTheFailure()
+        Dim strFile As String = Path.Combine(m_db.WorkFolder, "notes.bak")
+        File.WriteAllText(strFile, "not a backup")
+
+        Assert.Contains(m_db.RunJob("restore", strFile), Function(s) s.StartsWith("DIALOG Restore: Restore failed - "))
+    End Sub
+
 End Class

@@ -6,8 +6,9 @@ Imports Xunit
 
 ''' <summary>
 ''' The main window's timers and workers (AdminJob "await" leaves the window to them): the Exo
-''' import, the automatic Job Cost report, the SAP export on its interval, and the emailing of the
-''' exported reports; each job's configuration is reset after it.
+''' import, the automatic Job Cost report and the cost correction, the transfer import, the SAP
+''' export on its interval, and the emailing of the exported reports; each job's configuration is
+''' reset after it.
 ''' </summary>
 <Collection("AdminDatabase")>
 Public Class WorkerJobsTests
@@ -117,6 +118,80 @@ Public Class WorkerJobsTests
             Assert.Equal(Format(Now, "yyyy-MM-dd"), CStr(m_db.Scalar("SELECT ConfigurationValue FROM xConfigurations WHERE ConfigurationKey = N'AutomateReportLastStartDate'")))
         Finally
             Configure("Customer", Nothing, "Master Machine", Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' "tes electrical" on its master machine corrects the costs at the start: of an open and a
+    ''' closed cost with the same start the open one is kept, and the cost of an asset moved on
+    ''' within ten minutes of an earlier move stays open instead of ending before it starts.
+    ''' </summary>
+    <Fact>
+    Public Sub CostCorrection_KeepsTheOpenCostAndEndsNoCostBeforeItsStart()
+        ' (No site: the Exo import gives every site a stock row)
+        m_db.Execute("INSERT INTO eaLocation (LocationName, LocationIsActive) VALUES (N'Bay A', 1)")
+        m_db.Execute("INSERT INTO eaLocation (LocationName, LocationIsActive) VALUES (N'Bay B', 1)")
+        m_db.Execute("INSERT INTO eaAsset (AssetNo) VALUES (N'CC1')")
+        m_db.Execute("INSERT INTO eaAsset (AssetNo) VALUES (N'CC2')")
+        Dim dtStart As Date = Today.AddDays(-1).AddHours(9)
+        Dim subCost = Sub(strNo As String, strLocation As String, dtFrom As Date, objTo As Object)
+                          m_db.Execute("INSERT INTO aCost (CostID, CostStartDate, CostEndDate, LocationID, AssetID, CostRate, CostIsActive, CostTotal) " &
+                                       "SELECT @ID, @Start, @End, l.LocationID, a.AssetID, 10, 1, 0 FROM eaLocation l, eaAsset a WHERE l.LocationName = @Location AND a.AssetNo = @No",
+                                       New SqlParameter("@ID", Guid.NewGuid()), New SqlParameter("@Start", dtFrom), New SqlParameter("@End", objTo),
+                                       New SqlParameter("@Location", strLocation), New SqlParameter("@No", strNo))
+                      End Sub
+        ' CC1: an open cost, then a closed one, both starting at 9:00 in Bay A
+        subCost("CC1", "Bay A", dtStart, DBNull.Value)
+        subCost("CC1", "Bay A", dtStart, dtStart.AddHours(1))
+        ' CC2: moved to Bay A at 9:00 and to Bay B at 9:05, an open cost for each
+        For Each objMove In {("Bay A", dtStart), ("Bay B", dtStart.AddMinutes(5))}
+            subCost("CC2", objMove.Item1, objMove.Item2, DBNull.Value)
+            m_db.Execute("INSERT INTO eaTransaction (AssetID, TransactionDate, TransactionLocationToID, TransactionComments) " &
+                         "SELECT a.AssetID, @Date, l.LocationID, N'Move To' FROM eaLocation l, eaAsset a WHERE l.LocationName = @Location AND a.AssetNo = N'CC2'",
+                         New SqlParameter("@Date", objMove.Item2), New SqlParameter("@Location", objMove.Item1))
+        Next
+        Configure("Customer", "tes electrical", "Master Machine", Dns.GetHostName(), "ReportExportFilePath", m_strFolder, "AutomateReportLastStartDate", Nothing)
+        Try
+            ' The correction runs at the start, before the report's first tick
+            Assert.Contains(m_db.RunJob("await", m_strFolder, "Job Cost *.xls"), Function(s) s.StartsWith("FILE Job Cost "))
+
+            Const strCosts As String = "SELECT COUNT(*) FROM aCost c JOIN eaAsset a ON a.AssetID = c.AssetID JOIN eaLocation l ON l.LocationID = c.LocationID WHERE "
+            Assert.Equal(1, CInt(m_db.Scalar(strCosts & "a.AssetNo = N'CC1'")))
+            Assert.Equal(1, CInt(m_db.Scalar(strCosts & "a.AssetNo = N'CC1' AND c.CostEndDate IS NULL")))
+            Assert.Equal(1, CInt(m_db.Scalar(strCosts & "a.AssetNo = N'CC2' AND l.LocationName = N'Bay B' AND c.CostEndDate IS NULL")))
+        Finally
+            Configure("Customer", Nothing, "Master Machine", Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The transfer import (DefaultImportEnable): a "received" sheet lists an asset standing at the
+    ''' transit location its file name names (part six, then part four); at the start the asset is
+    ''' moved to that location and the file, renamed "Completed", to the completed folder.
+    ''' </summary>
+    <Fact>
+    Public Sub TransferImport_ReceivesTheAssetAtTheLocationTheFileNames()
+        m_db.Execute("INSERT INTO eaLocation (LocationName, LocationIsActive) VALUES (N'T-Main Dock', 1)")
+        m_db.Execute("INSERT INTO eaAsset (AssetNo, LocationID) SELECT N'TR1', LocationID FROM eaLocation WHERE LocationName = N'T-Main Dock'")
+        Dim strDone As String = Path.Combine(m_strFolder, "done")
+        Directory.CreateDirectory(strDone)
+        Using epBook As New OfficeOpenXml.ExcelPackage(New FileInfo(Path.Combine(m_strFolder, "received,b,c,Dock,e,Main.xlsx")))
+            Dim wsPage As OfficeOpenXml.ExcelWorksheet = epBook.Workbook.Worksheets.Add("Page1")
+            ' The sheet's asset rows start at its 14th row: description, number
+            For intRow As Integer = 1 To 13
+                wsPage.Cells(intRow, 1, intRow, 6).Value = "-"
+            Next
+            wsPage.Cells(14, 2).Value = "Drill"
+            wsPage.Cells(14, 3).Value = "TR1"
+            epBook.Save()
+        End Using
+        Configure("DefaultImportEnable", "True", "DefaultImportTransferFolder", m_strFolder, "DefaultImportTransferFolderCompleted", strDone,
+                  "DefaultImportSalutation", "0", "DefaultImportCompany", "0")
+        Try
+            Assert.Contains("FILE Completed,b,c,Dock,e,Main.xlsx", m_db.RunJob("await", strDone, "*.xlsx"))
+            Assert.Equal("Main Dock", CStr(m_db.Scalar("SELECT l.LocationName FROM eaAsset a JOIN eaLocation l ON l.LocationID = a.LocationID WHERE a.AssetNo = N'TR1'")))
+        Finally
+            Configure("DefaultImportEnable", Nothing)
         End Try
     End Sub
 
