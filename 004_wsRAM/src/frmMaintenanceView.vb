@@ -219,10 +219,11 @@ Public Class frmMaintenanceView
                             ' "12000".
                             intItemIndex = strComment.IndexOf("Mileage")
 
-                            If intItemIndex >= 0 Then
-                                ' Everything after the separator must convert with CInt. Trailing
-                                ' text, a null odometer or a non-numeric interval throws and ends
-                                ' the whole load in the catch, leaving the grid as it was.
+                            ' A reading that is not a number, or an asset with no odometer value,
+                            ' counts as no reading, and the asset stays listed.
+                            If intItemIndex >= 0 AndAlso IsNumeric(strComment.Substring(intItemIndex + 8)) AndAlso IsNumeric(rowOdoRP.Item("CurrentOdo")) Then
+                                ' A non-numeric interval throws and ends the whole load in the
+                                ' catch, leaving the grid as it was.
                                 NumericoData = CInt(strComment.Substring(intItemIndex + 8))
                                 Dim intCurrentOdo As Integer = CInt(rowOdoRP.Item("CurrentOdo"))
                                 intNumericoOdoMaintenance = rowOdoRP.Item("MaintenanceOccursDescription")
