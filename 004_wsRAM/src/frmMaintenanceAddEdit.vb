@@ -495,7 +495,7 @@ Public Class frmMaintenanceAddEdit
                & "FROM eaMaintenance INNER JOIN " _
                & "xContacts ON eaMaintenance.MaintenanceAssignedToID = xContacts.ContactID INNER JOIN " _
                & "eaAsset ON eaMaintenance.MaintenanceID = eaAsset.MaintenanceID " _
-               & "WHERE(eaAsset.AssetID = " & ApplicationVariables.gAssetID & ") And (xContacts.ContactID = " & CLng(Me.cbAssignedTo.Value) & ")"
+               & "WHERE(eaAsset.AssetID = " & ApplicationVariables.gAssetID & ") And (xContacts." & If(Me.osCheckedOutTo.Value = "Company", "CompanyID", "ContactID") & " = " & CLng(Me.cbAssignedTo.Value) & ")"
                 dstable = clsGeneralMethods.returnSQLDataset(strSQL, "table")
                 ' No row means the chosen contact is not the one assigned on the asset's
                 ' maintenance plan.

@@ -857,12 +857,13 @@ Public Class frmMaintenanceEntry_V2
                             If dg.Rows(x).Cells("Selected").Value Then
                                 'Transaction Details
                                 lngAssetID = dg.Rows(x).Cells(0).Value
-                                ' Returns a name only when the chosen contact is the one the
-                                ' asset's maintenance record is assigned to.
-                                dsTemp = returnSQLDataset("SELECT xContacts.ContactFirstName, xContacts.ContactLastName FROM eaMaintenance INNER JOIN xContacts ON eaMaintenance.MaintenanceAssignedToID = xContacts.ContactID INNER JOIN eaAsset ON eaMaintenance.MaintenanceID = eaAsset.MaintenanceID WHERE(eaAsset.AssetID = " & lngAssetID & ") And (xContacts.ContactID = " & CLng(cbAssignedTo.Value) & ")", "table")
+                                ' Returns a name only when the chosen contact (or a contact of the
+                                ' chosen company) is the one the asset's maintenance record is
+                                ' assigned to.
+                                dsTemp = returnSQLDataset("SELECT xContacts.ContactID, xContacts.ContactFirstName, xContacts.ContactLastName FROM eaMaintenance INNER JOIN xContacts ON eaMaintenance.MaintenanceAssignedToID = xContacts.ContactID INNER JOIN eaAsset ON eaMaintenance.MaintenanceID = eaAsset.MaintenanceID WHERE(eaAsset.AssetID = " & lngAssetID & ") And (xContacts." & If(osCheckedOutTo.Value = "Company", "CompanyID", "ContactID") & " = " & CLng(cbAssignedTo.Value) & ")", "table")
                                 If dsTemp.Tables(0).Rows.Count > 0 Then
 
-                                    lngPersonID = cbAssignedTo.Value
+                                    lngPersonID = dsTemp.Tables(0).Rows(0).Item("ContactID")
                                     strPersonName = dsTemp.Tables(0).Rows(0).Item("ContactFirstName") & ", " & dsTemp.Tables(0).Rows(0).Item("ContactLastName")
                                 Else
                                     'Maintenance was not done by assigned personel.

@@ -1077,15 +1077,15 @@ Public Class frmMaintenanceEntry_V2_Brarinor
                                 ' SELECT in PopulateDG.
                                 lngAssetID = dg.Rows(i).Cells(0).Value
 
-                                ' The chosen value is compared with the contact assigned to the
-                                ' asset's maintenance. No match means someone else did the work,
-                                ' and the user must confirm.
-                                dsLoanee = clsGeneralMethods.returnSQLDataset("SELECT xContacts.ContactFirstName, xContacts.ContactLastName FROM eaMaintenance INNER JOIN xContacts ON eaMaintenance.MaintenanceAssignedToID = xContacts.ContactID INNER JOIN eaAsset ON eaMaintenance.MaintenanceID = eaAsset.MaintenanceID WHERE(eaAsset.AssetID = " & lngAssetID & ") And (xContacts.ContactID = " & CLng(cbAssignedTo.Value) & ")", "table")
+                                ' The chosen contact (or the chosen company's contacts) is compared
+                                ' with the contact assigned to the asset's maintenance. No match
+                                ' means someone else did the work, and the user must confirm.
+                                dsLoanee = clsGeneralMethods.returnSQLDataset("SELECT xContacts.ContactID, xContacts.ContactFirstName, xContacts.ContactLastName FROM eaMaintenance INNER JOIN xContacts ON eaMaintenance.MaintenanceAssignedToID = xContacts.ContactID INNER JOIN eaAsset ON eaMaintenance.MaintenanceID = eaAsset.MaintenanceID WHERE(eaAsset.AssetID = " & lngAssetID & ") And (xContacts." & If(osCheckedOutTo.Value = "Company", "CompanyID", "ContactID") & " = " & CLng(cbAssignedTo.Value) & ")", "table")
 
                                 If dsLoanee.Tables(0).Rows.Count > 0 Then
 
                                     strUser = dsLoanee.Tables(0).Rows(0)("ContactFirstName") & ", " & dsLoanee.Tables(0).Rows(0)("ContactLastName")
-                                    lngNewContact = CLng(cbAssignedTo.Value)
+                                    lngNewContact = dsLoanee.Tables(0).Rows(0)("ContactID")
 
                                 Else
                                     If MessageBox.Show("Maintenance was not done by assigned personel. Did you want to proceed?", "Maintnence Warning", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No Then
