@@ -456,8 +456,8 @@ Partial Public Class frmMaintenanceEntry
     End Sub
 
     ''' <summary>
-    ''' The checks form one ElseIf chain, so only the first problem is reported. An empty cost is
-    ''' filled with 0 and ends the chain, so mileage is not checked in that case.
+    ''' The checks form one ElseIf chain, so only the first problem is reported. An empty cost passes;
+    ''' Save stores it as 0.
     ''' </summary>
     Private Function validateform() As Boolean
         Dim blnStatus As Boolean = True
@@ -477,9 +477,7 @@ Partial Public Class frmMaintenanceEntry
 
                 blnStatus = False
                 MessageBox.Show("Condition must not be empty")
-            ElseIf txtCost.Text = "" Then
-                txtCost.Text = 0
-            ElseIf Not IsNumeric(txtCost.Text) Then
+            ElseIf txtCost.Text <> "" AndAlso Not IsNumeric(txtCost.Text) Then
                 blnStatus = False
                 MessageBox.Show("Cost must be numeric")
 

@@ -1037,8 +1037,8 @@ Public Class frmMaintenanceEntry_V2
 #End Region
 
     ''' <summary>
-    ''' The checks stop at the first failure and show one message per call. An empty cost is set to
-    ''' 0 and passes.
+    ''' The checks stop at the first failure and show one message per call. An empty cost passes;
+    ''' Save stores it as 0.
     ''' </summary>
     Private Function validateform() As Boolean
         Dim blnAllOK As Boolean = True
@@ -1056,9 +1056,7 @@ Public Class frmMaintenanceEntry_V2
                 blnAllOK = False
                 MessageBox.Show("Condition must not be empty")
 
-            ElseIf txtCost.Text = "" Then
-                txtCost.Text = 0
-            ElseIf Not IsNumeric(txtCost.Text) Then
+            ElseIf txtCost.Text <> "" AndAlso Not IsNumeric(txtCost.Text) Then
                 blnAllOK = False
                 MessageBox.Show("Cost must be numeric")
             ElseIf Not IsNumeric(txtMileage.Text) Then
