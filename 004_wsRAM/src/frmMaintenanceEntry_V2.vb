@@ -1067,6 +1067,7 @@ Public Class frmMaintenanceEntry_V2
             End If
 
         Catch ex As Exception
+            blnAllOK = False
             MessageBox.Show("Error Validate Form" & ex.Message)
         End Try
         Return blnAllOK

@@ -1304,6 +1304,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
                 MessageBox.Show("Mileage must be numeric")
             End If
         Catch ex As Exception
+            blnOK = False
             MessageBox.Show("Error Validate Form" & ex.Message)
         End Try
 
