@@ -1205,13 +1205,12 @@ Public Class frmMaintenanceEntry_V2_Brarinor
 
                                 End If
 
-                                ClearFields()
-
 
                             End If
 
                         Next
 
+                        ClearFields()
                         lblStatus.Text = "Maintance Saved..."
                         lblStatus.Visible = True
 
