@@ -404,10 +404,10 @@ Public Class frmMaintenanceAddEdit
                         intweeks = dstable.Tables(0).Rows(iCounter)("MaintenanceOccursNoOfDays") * 7
                         ' With no weekday set, the result is the given day number in the month
                         ' intmonths ahead. For example, on the 20th with 1 month and day 5,
-                        ' AddMonths(1) and then back 15 days gives the 5th of next month.
+                        ' back 15 days and then AddMonths(1) gives the 5th of next month.
                         If intdayoftheweek = 0 Then
                             intdiffervalue = Now.Day - intdays
-                            dtsubsequentdate = Now.AddMonths(intmonths).AddDays(intdiffervalue * -1)
+                            dtsubsequentdate = Now.AddDays(intdiffervalue * -1).AddMonths(intmonths)
                         Else
                             ' This steps back to day 1 of the target month, then forward to the
                             ' Monday after it plus intdays plus intweeks, which is NoOfDays times

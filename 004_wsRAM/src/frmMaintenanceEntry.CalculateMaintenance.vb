@@ -128,12 +128,12 @@ Partial Public Class frmMaintenanceEntry
 
                             intDiffToday = calCompletionDate.Value.Day - intCustomDays
                             ' intDiffToday comes from the completion date's day of month. If
-                            ' NoOfDays is 15 and the completion date is 20 March, one month on is
-                            ' 20 April, then 5 days back gives 15 April.
+                            ' NoOfDays is 15 and the completion date is 20 March, 5 days back is
+                            ' 15 March, then one month on gives 15 April.
                             dtNextDate = calCompletionDate.Value
                             'go back the difference then go forward selected# of months then move back diff to set on end of month
 
-                            dtNextDate = dtNextDate.AddMonths(intCustomMonths).AddDays(-intDiffToday)
+                            dtNextDate = dtNextDate.AddDays(-intDiffToday).AddMonths(intCustomMonths)
 
                         Else
                             ' Stepping back the completion date's day minus 1 lands on the 1st

@@ -1231,20 +1231,20 @@ Public Class frmMaintenanceEntry_V2
 
                         'Calculate On day of the month
                         intWeeks = dsTemp.Tables(0).Rows(intCnt).Item("MaintenanceOccursNoOfDays") * 7
-                        ' Day 0 picks a fixed day of the month. After adding the months, (today's
-                        ' day − NoOfDays) is subtracted. On the 20th with 3 months and day 5: 20 −
-                        ' 5 = 15, so the result is the 5th, three months ahead.
+                        ' Day 0 picks a fixed day of the month. (Today's day − NoOfDays) is
+                        ' subtracted before the months are added. On the 20th with 3 months and
+                        ' day 5: 20 − 5 = 15, so the result is the 5th, three months ahead.
                         If intdayoftheweek = 0 Then
                             'Get Number of Days then subtract 
                             intTempDays = Now.Day - intDays
-                            MyDate = Now.AddMonths(intMonths).AddDays(-intTempDays)
+                            MyDate = Now.AddDays(-intTempDays).AddMonths(intMonths)
                         Else
                             ' Otherwise the date starts from the 1st of the month that many months
                             ' ahead, steps to the following Monday (2 to 8 days), then adds
                             ' NoOfDays and NoOfDays × 7. If the 1st is a Wednesday and NoOfDays is
                             ' 1: 5 + 1 + 7 = 13 days, landing on the 14th.
                             intTempDays = Now.Day - 1
-                            MyDate = Now.AddMonths(intMonths).AddDays(-intTempDays)
+                            MyDate = Now.AddDays(-intTempDays).AddMonths(intMonths)
 
                             Select Case MyDate.DayOfWeek
                                 Case DayOfWeek.Sunday

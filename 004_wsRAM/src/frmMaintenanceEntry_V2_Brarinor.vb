@@ -1518,20 +1518,16 @@ Public Class frmMaintenanceEntry_V2_Brarinor
                         If intWeekDay = 0 Then ' Last Day of the previous Month
 
                             ' This gives day intDay of the month intNoOfMonths ahead. On the 20th
-                            ' with 1 month and day 15, the 20th of next month minus 5 is the 15th.
-                            ' Day 0 gives the last day of the month before. AddMonths clamps, so
-                            ' from the 31st into a 30-day month the result is one day earlier than
-                            ' intDay.
+                            ' with 1 month and day 15, the 15th plus one month is next month's
+                            ' 15th.
                             Dim intDayTomake0 As Integer = Now.Day - intDay
-                            dtmNextOccurs = Now.AddMonths(intNoOfMonths).AddDays(0 - intDayTomake0)
+                            dtmNextOccurs = Now.AddDays(0 - intDayTomake0).AddMonths(intNoOfMonths)
 
                         Else
 
-                            ' This moves to the 1st of the month intNoOfMonths ahead. When
-                            ' AddMonths clamps (31st into a 30-day month), it lands on the last
-                            ' day of the month before instead.
+                            ' This moves to the 1st of the month intNoOfMonths ahead.
                             Dim intDayTomake0 As Integer = Now.Day - 1
-                            dtmNextOccurs = Now.AddMonths(intNoOfMonths).AddDays(0 - intDayTomake0)
+                            dtmNextOccurs = Now.AddDays(0 - intDayTomake0).AddMonths(intNoOfMonths)
 
                             ' This adds the days to the following Monday plus intDay, and
                             ' intBalance then adds intDay weeks, so the date lands 8 × intDay days

@@ -1059,19 +1059,19 @@ Public Class frmMaintenanceView
                         nextWeek = ds1.Tables(0).Rows(r).Item("MaintenanceOccursNoOfDays") * 7
 
 
-                        ' In day-of-month mode, subtracting (today's day minus NoOfDays) after
+                        ' In day-of-month mode, subtracting (today's day minus NoOfDays) before
                         ' AddMonths lands on day NoOfDays. Example: on the 20th with 1 month and
-                        ' NoOfDays 5, next month's 20th minus 15 gives the 5th.
+                        ' NoOfDays 5, the 5th plus one month gives next month's 5th.
                         If intDayOfTheWeek = 0 Then 'Using the number of days on the month
 
                             DaysToBeAdded1 = CInt(Now.Day - intDaysForMonth)
-                            NextMaintenance = Now.AddMonths(nextMonth).AddDays(-DaysToBeAdded1)
+                            NextMaintenance = Now.AddDays(-DaysToBeAdded1).AddMonths(nextMonth)
 
                         Else 'Using the day of the week
 
                             ' Moves to the 1st of the target month before a weekday is picked.
                             DaysToBeAdded1 = Now.Day - 1
-                            NextMaintenance = Now.AddMonths(nextMonth).AddDays(-DaysToBeAdded1)
+                            NextMaintenance = Now.AddDays(-DaysToBeAdded1).AddMonths(nextMonth)
 
                             ' Then jumps to the first Monday after the 1st (a Monday 1st goes to
                             ' the 8th), plus NoOfDays days, plus NoOfDays weeks from nextWeek.
