@@ -410,9 +410,9 @@ Public Class frmMaintenanceAddEdit
                             dtsubsequentdate = Now.AddDays(intdiffervalue * -1).AddMonths(intmonths)
                         Else
                             ' This steps back to day 1 of the target month, then forward to the
-                            ' Monday after it plus intdays plus intweeks, which is NoOfDays times
-                            ' seven. For example, if that first day is a Wednesday and NoOfDays is
-                            ' 1, it moves 5 + 1 + 7 = 13 days.
+                            ' Monday after it plus intweeks, which is NoOfDays times seven. For
+                            ' example, if that first day is a Wednesday and NoOfDays is 1, it moves
+                            ' 5 + 7 = 12 days.
                             intdiffervalue = Now.Day - 1
                             dtsubsequentdate = Now.AddDays(intdiffervalue * -1).AddMonths(intmonths) 'first day of nextmonth
                             Dim intdiffer As Integer
@@ -432,7 +432,7 @@ Public Class frmMaintenanceAddEdit
                                 Case DayOfWeek.Saturday
                                     intdiffer = 2 + intdays
                             End Select
-                            dtsubsequentdate = dtsubsequentdate.AddDays(intdiffer + intweeks)
+                            dtsubsequentdate = dtsubsequentdate.AddDays(intdiffer - intdays + intweeks)
                         End If
                     Case 3
                         dtsubsequentdate = Now.AddYears(1) ' determine

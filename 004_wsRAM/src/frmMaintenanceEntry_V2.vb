@@ -1241,8 +1241,8 @@ Public Class frmMaintenanceEntry_V2
                         Else
                             ' Otherwise the date starts from the 1st of the month that many months
                             ' ahead, steps to the following Monday (2 to 8 days), then adds
-                            ' NoOfDays and NoOfDays × 7. If the 1st is a Wednesday and NoOfDays is
-                            ' 1: 5 + 1 + 7 = 13 days, landing on the 14th.
+                            ' NoOfDays × 7. If the 1st is a Wednesday and NoOfDays is 1: 5 + 7 =
+                            ' 12 days, landing on the 13th.
                             intTempDays = Now.Day - 1
                             MyDate = Now.AddDays(-intTempDays).AddMonths(intMonths)
 
@@ -1263,7 +1263,7 @@ Public Class frmMaintenanceEntry_V2
                                     intAdd = 2 + intDays
                             End Select
                             'Calculate Day
-                            MyDate = MyDate.AddDays(intAdd + intWeeks)
+                            MyDate = MyDate.AddDays(intAdd - intDays + intWeeks)
 
                         End If
                     Case 3 '1 Year

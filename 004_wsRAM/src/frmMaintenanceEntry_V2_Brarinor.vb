@@ -1529,10 +1529,9 @@ Public Class frmMaintenanceEntry_V2_Brarinor
                             Dim intDayTomake0 As Integer = Now.Day - 1
                             dtmNextOccurs = Now.AddDays(0 - intDayTomake0).AddMonths(intNoOfMonths)
 
-                            ' This adds the days to the following Monday plus intDay, and
-                            ' intBalance then adds intDay weeks, so the date lands 8 × intDay days
-                            ' past that Monday. If the 1st is a Wednesday and intDay is 1: 5 + 1 +
-                            ' 7 = 13, giving the 14th.
+                            ' This adds the days to the following Monday, and intBalance then
+                            ' adds intDay weeks. If the 1st is a Wednesday and intDay is 1: 5 + 7
+                            ' = 12, giving the 13th.
                             Select Case dtmNextOccurs.DayOfWeek
                                 Case DayOfWeek.Sunday
 
@@ -1564,7 +1563,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
 
                             End Select
 
-                            dtmNextOccurs = dtmNextOccurs.AddDays(intDayOffset + intBalance)
+                            dtmNextOccurs = dtmNextOccurs.AddDays(intDayOffset - intDay + intBalance)
 
                         End If
 

@@ -1074,9 +1074,8 @@ Public Class frmMaintenanceView
                             NextMaintenance = Now.AddDays(-DaysToBeAdded1).AddMonths(nextMonth)
 
                             ' Then jumps to the first Monday after the 1st (a Monday 1st goes to
-                            ' the 8th), plus NoOfDays days, plus NoOfDays weeks from nextWeek.
-                            ' Example: a Wednesday 1st with NoOfDays 1 gives 5 + 1 + 7 = 13 days,
-                            ' landing on the 14th.
+                            ' the 8th), plus NoOfDays weeks from nextWeek. Example: a Wednesday
+                            ' 1st with NoOfDays 1 gives 5 + 7 = 12 days, landing on the 13th.
                             Select Case NextMaintenance.DayOfWeek
                                 Case DayOfWeek.Sunday
                                     DaysToBeAdded = 8 + intDaysForMonth
@@ -1094,7 +1093,7 @@ Public Class frmMaintenanceView
                                     DaysToBeAdded = 2 + intDaysForMonth
                             End Select
 
-                            NextMaintenance = NextMaintenance.AddDays(DaysToBeAdded + nextWeek)
+                            NextMaintenance = NextMaintenance.AddDays(DaysToBeAdded - intDaysForMonth + nextWeek)
 
                         End If
 
