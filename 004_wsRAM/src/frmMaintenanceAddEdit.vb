@@ -343,7 +343,7 @@ Public Class frmMaintenanceAddEdit
     End Function
     ''' <summary>
     ''' Sets eaAsset.AssetNextMaintenance from the asset's occurrence rule, counted from the current
-    ''' date rather than the form's date. Any failure is swallowed with no message.
+    ''' date rather than the form's date. Any failure is shown.
     ''' </summary>
     Private Sub CalculateMaintenance(lngID As Long)
         Dim dstable As DataSet
@@ -446,6 +446,7 @@ Public Class frmMaintenanceAddEdit
                 clsGeneralMethods.nonquerySQL(ssqlstring)
             Next
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Maintenance")
         End Try
     End Sub
     ''' <summary>

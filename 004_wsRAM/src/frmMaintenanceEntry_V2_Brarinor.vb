@@ -1355,7 +1355,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
     ''' <summary>
     ''' Variant chosen in Save from the Customer setting. Tab 0 reads a fixed date, and tabs 1 to 4
     ''' add 3, 6 or 12 months or 2 years to now. There is no odometer case, and exceptions are
-    ''' swallowed.
+    ''' shown.
     ''' </summary>
     Private Sub CalculateMaintenance_Calvevik(ByVal lngID As Long)
         ' Get All the maintenance records for this ID and cacluate the next
@@ -1415,7 +1415,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
             Next
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Maintenance")
         Finally
 
         End Try
@@ -1424,7 +1424,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
 
     ''' <summary>
     ''' Writes the next due date for one asset from its schedule type. Dates are computed from now,
-    ''' not from the completion date or the stored start date. Any exception is swallowed, and the
+    ''' not from the completion date or the stored start date. Any exception is shown, and the
     ''' transaction and start date written by the caller stay in place.
     ''' </summary>
     Private Sub CalculateMaintenance(ByVal lngID As Long)
@@ -1597,7 +1597,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
             Next
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Maintenance")
         Finally
 
         End Try
