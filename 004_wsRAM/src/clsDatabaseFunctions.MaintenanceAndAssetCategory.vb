@@ -283,11 +283,12 @@ Partial Public Class clsDatabaseFunctions
                         Dim intPosition As Integer
                         strTransactionComments = CStr(dtsMileageDataset.Tables(0).Rows(0)("TransactionComments"))
                         intPosition = strTransactionComments.IndexOf("Mileage")
-                        If intPosition >= 0 Then
+                        ' A reading that is not a number, or an asset with no odometer value,
+                        ' counts as no reading, and the asset stays in the count.
+                        If intPosition >= 0 AndAlso IsNumeric(strTransactionComments.Substring(intPosition + 8)) AndAlso IsNumeric(rowMileage("CurrentOdo")) Then
                             ' Reads the number starting 8 characters after the start of "Mileage",
                             ' which skips the word and one separator. For "Odo Mileage:45000" this
-                            ' gives "45000". Text after the number makes CInt throw, and the whole
-                            ' count is then logged and returned as 0.
+                            ' gives "45000".
                             intMileageAdded = CInt(strTransactionComments.Substring(intPosition + 8))
                             Dim intCurrentOdo As Integer = CInt(rowMileage("CurrentOdo"))
                             intMileageTransaction = CInt(rowMileage("MaintenanceOccursDescription"))

@@ -250,11 +250,11 @@ Partial Public Class frmMaintenanceEntry
                             Dim strS As String = CStr(dsPurchaseStart.Tables(0).Rows(0)("TransactionComments"))
                             ' Only the latest type 1 transaction per asset is checked.
                             Dim intMileageIndex As Integer = strS.IndexOf("Mileage")
-                            If intMileageIndex >= 0 Then
+                            ' A reading that is not a number, or an asset with no odometer
+                            ' value, counts as no reading, and the asset stays listed.
+                            If intMileageIndex >= 0 AndAlso IsNumeric(strS.Substring(intMileageIndex + 8)) AndAlso IsNumeric(drServiceGrade("CurrentOdo")) Then
                                 ' Skips the 7 letters of "Mileage" plus one separator, so
-                                ' "Purchased Mileage:45000" gives "45000". Text that is not a
-                                ' whole number throws, the outer Catch shows a message, and the
-                                ' grid is not loaded.
+                                ' "Purchased Mileage:45000" gives "45000".
                                 iStart = strS.Substring(intMileageIndex + 8)
                                 intLast = CInt(drServiceGrade("CurrentOdo"))
                                 ' For schedules with tab 4, the description is read as a

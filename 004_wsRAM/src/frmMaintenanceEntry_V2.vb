@@ -212,11 +212,13 @@ Public Class frmMaintenanceEntry_V2
                         sqlDataAdapter.Fill(dsTemp, "eaAsset")
                     End Using
 
-                    ' Both columns must hold whole numbers. A null or text value throws, and
-                    ' PopulateDG reports it through the outer Catch.
+                    ' An asset with no reading yet is passed over. The interval must hold a
+                    ' whole number; text throws, and PopulateDG reports it through the outer
+                    ' Catch.
                     For Each row As DataRow In dsTemp.Tables(0).Rows
                         lngAssetID = row.Item("AssetID")
                         intOdoSetting = row.Item("OdoSetting")
+                        If IsDBNull(row.Item("CurrentOdoReading")) Then Continue For
                         intCurrentOdoReading = row.Item("CurrentOdoReading")
                         ' An interval of 0 is skipped, which also avoids Mod by zero.
                         If intOdoSetting <> 0 Then
@@ -272,6 +274,7 @@ Public Class frmMaintenanceEntry_V2
                     For Each row As DataRow In dsTemp.Tables(0).Rows
                         lngAssetID = row.Item("AssetID")
                         intOdoSetting = row.Item("OdoSetting")
+                        If IsDBNull(row.Item("CurrentOdoReading")) Then Continue For
                         intCurrentOdoReading = row.Item("CurrentOdoReading")
                         If intOdoSetting <> 0 Then
                             intDaysTimesSetting = intCurrentOdoReading Mod intOdoSetting

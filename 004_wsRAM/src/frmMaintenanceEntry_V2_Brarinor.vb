@@ -316,19 +316,19 @@ Public Class frmMaintenanceEntry_V2_Brarinor
 
                                     j = lastTransactionMileAge.IndexOf("Mileage")
 
-                                    If j >= 0 Then
+                                    ' A tail that is not a number, or an asset with no odometer
+                                    ' value, counts as no reading, and the asset stays listed.
+                                    If j >= 0 AndAlso IsNumeric(lastTransactionMileAge.Substring(j + 8)) AndAlso IsNumeric(dr("CurrentOdo")) Then
 
                                         ' "Mileage" is 7 characters plus one space, so the reading
                                         ' starts 8 past j. In "... Mileage 54321" the tail is
-                                        ' "54321". A tail that is not a whole number throws, the
-                                        ' outer Catch shows the message, and the grid is not
-                                        ' rebound.
+                                        ' "54321".
                                         i = lastTransactionMileAge.Substring(j + 8)
 
 
                                         ' CurrentOdo comes from eaAsset.AssetUserDefined10, and
                                         ' for this schedule type MaintenanceOccursDescription
-                                        ' holds the cycle length in km. Both must convert to
+                                        ' holds the cycle length in km, which must convert to
                                         ' Integer or the whole load fails.
                                         intCurrentMileage = dr("CurrentOdo")
 
