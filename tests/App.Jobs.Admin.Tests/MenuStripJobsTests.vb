@@ -111,14 +111,7 @@ Public Class MenuStripJobsTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Warnings: an asset due for maintenance, one overdue back, a consumable under its minimum and an audit
-    ''' discrepancy are reported at the start and turn their items on; each opens its list: Maintenance the
-    ''' maintained asset (it stays off while only assets its list leaves out are due), Checked Out the check
-    ''' in list with the asset, Consumables Low the low consumable alone; the asset list opened after lists all.
-    ''' </summary>
-    <Fact>
-    Public Sub Warnings_OpenTheirLists()
+    Private Sub SeedWarnedLocation()
         SeedSite()
         If Count("SELECT COUNT(*) FROM eaLocation WHERE LocationName = N'DefL'") = 0 Then
             m_db.Execute("INSERT INTO eaLocation (LocationName, LocationDescription, LocationIsActive, SiteID) SELECT N'DefL', N'Default location', 1, SiteID FROM eaSite WHERE SiteName = N'DefS'")
@@ -127,20 +120,34 @@ Public Class MenuStripJobsTests
             m_db.Execute("INSERT INTO eaCondition (ConditionDescription) VALUES (N'Fair')")
             m_db.Execute("INSERT INTO xDepartment (DepartmentCode, DepartmentName) VALUES (N'OPS', N'Operations')")
         End If
-        ' Flags: consumable, checked out, maintained, schedule; each asset due (back and for maintenance) two days ago
-        Dim subAsset = Sub(strAssetNo As String, strFlags As String) m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetTypeID, LocationID, ConditionID, DepartmentID, AssetIsDisposed, AssetDueBackDate, AssetNextMaintenance, AssetIsConsumable, AssetIsCheckedOut, AssetIsMaintained, MaintenanceID) " &
+    End Sub
+
+    ' Flags: consumable, checked out, maintained, schedule; each asset due (back and for maintenance) two days ago
+    Private Sub AddWarnedAsset(ByVal strAssetNo As String, ByVal strFlags As String)
+        m_db.Execute("INSERT INTO eaAsset (AssetNo, AssetTypeID, LocationID, ConditionID, DepartmentID, AssetIsDisposed, AssetDueBackDate, AssetNextMaintenance, AssetIsConsumable, AssetIsCheckedOut, AssetIsMaintained, MaintenanceID) " &
                      "SELECT @No, (SELECT AssetTypeID FROM eaAssetType WHERE AssetTypeName = N'Hoist'), LocationID, (SELECT ConditionID FROM eaCondition WHERE ConditionDescription = N'Fair'), " &
                      "(SELECT DepartmentID FROM xDepartment WHERE DepartmentCode = N'OPS'), 0, @Due, @Due, " & strFlags & " FROM eaLocation WHERE LocationName = N'DefL'", New SqlParameter("@No", strAssetNo), New SqlParameter("@Due", Date.Today.AddDays(-2)))
-        subAsset("W-1", "0, 1, 0, NULL")
-        subAsset("W-4", "1, 0, 0, NULL")
-        subAsset("W-5", "1, 0, 0, NULL")
+    End Sub
+
+    ''' <summary>
+    ''' Warnings: an asset due for maintenance, one overdue back, a consumable under its minimum and an audit
+    ''' discrepancy are reported at the start and turn their items on; each opens its list: Maintenance the
+    ''' maintained asset (it stays off while only assets its list leaves out are due), Checked Out the check
+    ''' in list with the asset, Consumables Low the low consumable alone; the asset list opened after lists all.
+    ''' </summary>
+    <Fact>
+    Public Sub Warnings_OpenTheirLists()
+        SeedWarnedLocation()
+        AddWarnedAsset("W-1", "0, 1, 0, NULL")
+        AddWarnedAsset("W-4", "1, 0, 0, NULL")
+        AddWarnedAsset("W-5", "1, 0, 0, NULL")
         m_db.Execute("INSERT INTO iInventory (AssetID, LocationID, DepartmentID, InventoryMinStockQty, InventoryInStockQty) SELECT AssetID, LocationID, DepartmentID, 5, CASE AssetNo WHEN N'W-4' THEN 1 ELSE 9 END FROM eaAsset WHERE AssetNo IN (N'W-4', N'W-5')")
         m_db.Execute("INSERT INTO eaDiscrepancy (LocationID, DiscrepancyAssetNo) SELECT LocationID, N'W-2' FROM eaLocation WHERE LocationName = N'DefL'")
         Try
             Assert.DoesNotContain("CHILD frmMaintenanceEntry_V2", m_db.RunJob("click", "wait|Warnings>Maintenance", "", ""))
             m_db.Execute("INSERT INTO eaMaintenanceOccurs (MaintenanceOccursDescription, MaintenanceOccursTabSelected) VALUES (N'W-3 days', 0)")
             m_db.Execute("INSERT INTO eaMaintenance (MaintenanceOccursID, MaintenanceIsActive) SELECT MaintenanceOccursID, 1 FROM eaMaintenanceOccurs WHERE MaintenanceOccursDescription = N'W-3 days'")
-            subAsset("W-3", "0, 0, 1, (SELECT MAX(MaintenanceID) FROM eaMaintenance)")
+            AddWarnedAsset("W-3", "0, 0, 1, (SELECT MAX(MaintenanceID) FROM eaMaintenance)")
 
             Dim astrLines() As String = m_db.RunJob("click", "wait|Warnings>Maintenance|Warnings>Checked Out|Warnings>Consumables Low|wait|bar>Assets/Consumables>Assets/Consumables|wait|Warnings>Audit - Discrepancy", "", "")
             ' The grids printed after a window's line; the asset lists' once loaded (after "wait")
@@ -159,6 +166,27 @@ Public Class MenuStripJobsTests
             m_db.Execute("DELETE FROM iInventory WHERE AssetID IN (SELECT AssetID FROM eaAsset WHERE AssetNo LIKE N'W-%')")
             m_db.Execute("DELETE FROM eaAsset WHERE AssetNo LIKE N'W-%'")
             m_db.Execute("DELETE FROM eaDiscrepancy WHERE DiscrepancyAssetNo = N'W-2'")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Warnings > Maintenance lists the asset due beside an asset on a mileage schedule that has no
+    ''' odometer reading yet.
+    ''' </summary>
+    <Fact>
+    Public Sub WarningsMaintenance_ListsTheDueAssetBesideAMileageAssetWithoutAReading()
+        SeedWarnedLocation()
+        For Each strOccurs As String In {"0|W-6 days", "4|5000"}
+            m_db.Execute("INSERT INTO eaMaintenanceOccurs (MaintenanceOccursDescription, MaintenanceOccursTabSelected) VALUES (@Text, @Tab)", New SqlParameter("@Text", strOccurs.Split("|"c)(1)), New SqlParameter("@Tab", CInt(strOccurs.Split("|"c)(0))))
+            m_db.Execute("INSERT INTO eaMaintenance (MaintenanceOccursID, MaintenanceIsActive) SELECT MAX(MaintenanceOccursID), 1 FROM eaMaintenanceOccurs")
+        Next
+        AddWarnedAsset("W-6", "0, 0, 1, (SELECT MAX(MaintenanceID) - 1 FROM eaMaintenance)")
+        AddWarnedAsset("W-7", "0, 0, 1, (SELECT MAX(MaintenanceID) FROM eaMaintenance)")
+        Try
+            Dim astrLines() As String = m_db.RunJob("click", "wait|Warnings>Maintenance", "", "")
+            Assert.Contains("W-6|", String.Join(vbLf, astrLines.SkipWhile(Function(s) s <> "CHILD frmMaintenanceEntry_V2").Skip(1).TakeWhile(Function(s) s.StartsWith("GRID "))))
+        Finally
+            m_db.Execute("DELETE FROM eaAsset WHERE AssetNo IN (N'W-6', N'W-7')")
         End Try
     End Sub
 

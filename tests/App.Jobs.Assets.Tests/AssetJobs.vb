@@ -382,7 +382,8 @@ Module AssetJobs
 
     ''' <summary>
     ''' Maintenance Entry: searches the asset, ticks it, picks who did it and the condition, saves
-    ''' (answering Yes when the one picked is not the one assigned). Values: asset number.
+    ''' (answering Yes when the one picked is not the one assigned). Values: asset number, or the
+    ''' search text and then the asset numbers to tick.
     ''' </summary>
     Private Sub Maintenance(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
         m_dicAnswers("Maintnence Warning") = "Yes"
@@ -391,7 +392,9 @@ Module AssetJobs
         FindControl(frmEntry, "txtAsset").Text = astrValues(0)
         CType(FindControl(frmEntry, "btnSearch"), Button).PerformClick()
         WaitFor(Function() dgEntry.Rows.Count > 0)
-        TickRow(dgEntry, "Selected", astrValues(0))
+        For Each strAssetNo As String In If(astrValues.Length > 1, astrValues.Skip(1), astrValues)
+            TickRow(dgEntry, "Selected", strAssetNo)
+        Next
         PickEntry(frmEntry, "cbAssignedTo", "Smith")
         PickEntry(frmEntry, "cbCondition", "Good")
         FindControl(frmEntry, "txtDescription").Text = "Serviced"

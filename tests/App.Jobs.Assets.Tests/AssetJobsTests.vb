@@ -368,6 +368,22 @@ Public Class AssetJobsTests
         Assert.True(1 = CInt(TransactionCount("S-1", "Maintenance")), strWhy)
     End Sub
 
+    ''' <summary>
+    ''' Two assets ticked: both are recorded with the one picked and the description.
+    ''' </summary>
+    <Fact>
+    Public Sub MaintenanceEntry_RecordsEveryTickedAssetAlike()
+        m_db.AddAsset("M-1", "Store")
+        m_db.AddAsset("M-2", "Store")
+        m_db.Execute("UPDATE eaAsset SET AssetIsMaintained = 1 WHERE AssetNo IN (N'M-1', N'M-2')")
+        Dim lngLog As Long = LastLogId()
+        Dim astrLines() As String = m_db.RunJob("Maintenance", "M-", "M-1", "M-2")
+        Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+        Assert.True(2 = CInt(m_db.Scalar("SELECT COUNT(*) FROM eaTransaction INNER JOIN eaAsset ON eaTransaction.AssetID = eaAsset.AssetID " &
+                                         "WHERE AssetNo IN (N'M-1', N'M-2') AND TransactionComments LIKE N'%Smith(Serviced)' " &
+                                         "AND ContactID = (SELECT ContactID FROM xContacts WHERE ContactLastName = N'Smith')")), strWhy)
+    End Sub
+
     <Fact>
     Public Sub BookingAndReturn_CheckTheBookedAssetOutAndBackIn()
         m_db.AddAsset("B-1", "Store")
