@@ -54,8 +54,8 @@ Partial Public Class frmMove_V2
 #Region "Searching/Populating"
     ''' <summary>
     ''' Reads the region, zone, site and location fields set by the tree or by Load, and fills the
-    ''' grid for the active tab. Any exception is swallowed, so a failed search leaves the grid as
-    ''' it was.
+    ''' grid for the active tab. Any exception is shown to the user, and a failed search leaves the
+    ''' grid as it was.
     ''' </summary>
     Private Sub Search()
 
@@ -88,6 +88,7 @@ Partial Public Class frmMove_V2
             txtAsset.Focus()
 
         Catch ex As Exception
+            MessageBox.Show("Search-" & ex.Message)
         End Try
     End Sub
 
