@@ -57,10 +57,11 @@ Partial Public Class frmMove_V2
             For Each row As DataRow In ds.Tables(0).Rows
                 row.Item("Selected") = boolValue
             Next
-            ' Binding raises dg_InitializeLayout. If the query throws, the empty Catch leaves the
-            ' grid showing its previous rows with no message.
+            ' Binding raises dg_InitializeLayout. If the query throws, the grid keeps showing its
+            ' previous rows and the error is shown.
             dg.DataSource = ds.Tables(0)
         Catch ex As Exception
+            MessageBox.Show("PopulateDG:" & ex.Message)
         End Try
     End Sub
 
