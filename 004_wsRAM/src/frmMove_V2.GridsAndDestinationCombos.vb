@@ -25,7 +25,7 @@ Partial Public Class frmMove_V2
             Dim strSQL As String = ""
             ' Each filter is wrapped in %...%, so an empty filter matches any value, but a row
             ' whose column is NULL fails LIKE and is left out even when that filter is blank.
-            Dim strParams As String = "(eaLocation.LocationName LIKE '%" & EscapeSqlText(strLocationName) & "%') AND (eaSite.SiteName LIKE '%" & EscapeSqlText(strSiteName) & "%') AND (eaAsset.AssetSerialNo LIKE '%" & EscapeSqlText(strSerialNo) & "%') AND (xDepartment.DepartmentName LIKE '%" & EscapeSqlText(strDepartmentName) & "%') AND (eaAssetCategory.AssetCategoryDescription LIKE '%" & EscapeSqlText(strCategoryDescription) & "%') AND (eaAssetType.AssetTypeDescription LIKE '%" & EscapeSqlText(strAssetTypeDescription) & "%') AND (eaAsset.AssetIsDisposed = 0) AND (eaRegion.RegionName LIKE '%" & EscapeSqlText(strRegion) & "%') AND (eaZone.ZoneName LIKE '%" & EscapeSqlText(strZone) & "%')"
+            Dim strParams As String = "(eaLocation.LocationName LIKE '%" & EscapeSqlText(strLocationName) & "%') AND (eaSite.SiteName LIKE '%" & EscapeSqlText(strSiteName) & "%') AND (eaAsset.AssetSerialNo LIKE '%" & EscapeSqlText(strSerialNo) & "%') AND (xDepartment.DepartmentName LIKE '%" & EscapeSqlText(strDepartmentName) & "%') AND (eaAssetCategory.AssetCategoryDescription LIKE '%" & EscapeSqlText(strCategoryDescription) & "%') AND (eaAssetType.AssetTypeDescription LIKE '%" & EscapeSqlText(strAssetTypeDescription) & "%') AND (eaAsset.AssetIsDisposed = 0) AND (eaRegion.RegionName LIKE '%" & EscapeSqlText(strRegion) & "%') AND (eaZone.ZoneName LIKE '%" & EscapeSqlText(strZone) & "%') AND (eaAsset.AssetIsConsumable = 0)"
             If Not String.IsNullOrEmpty(strAssetNo) Then
                 Dim assets() As String = Split(strAssetNo, "::")
                 For i As Integer = 0 To assets.Length - 1
@@ -45,9 +45,8 @@ Partial Public Class frmMove_V2
                 strSQL = "WHERE " & strParams
             End If
 
-            ' The consumable flag is appended after the built WHERE text, and every column named
-            ' in this SELECT is looked up by name in dg_InitializeLayout, so a renamed or dropped
-            ' column must be changed in both places.
+            ' Every column named in this SELECT is looked up by name in dg_InitializeLayout, so a
+            ' renamed or dropped column must be changed in both places.
             ds = clsGeneralMethods.returnSQLDataset("SELECT eaAsset.AssetID, eaAsset.AssetNo, eaAsset.AssetSerialNo, eaAssetType.AssetTypeDescription, eaRegion.RegionName, eaZone.ZoneName, eaSite.SiteName, eaLocation.LocationName, xDepartment.DepartmentName, eaCondition.ConditionDescription, eaAssetCategory.AssetCategoryDescription, eaAsset.AssetIsDisposed, eaAsset.AssetIsCheckedOut FROM eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID INNER JOIN eaLocation ON eaAsset.LocationID = eaLocation.LocationID INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN eaCondition ON eaAsset.ConditionID = eaCondition.ConditionID INNER JOIN xDepartment ON eaAsset.DepartmentID = xDepartment.DepartmentID INNER JOIN eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON eaZone.RegionID = eaRegion.RegionID " & strSQL & " AND (eaAsset.AssetIsConsumable = 0)", "Move")
             ' The Selected column is added after loading and before binding, because the
             ' InitializeLayout handlers reference it by name. Every row starts at boolChecked,
@@ -130,7 +129,7 @@ Partial Public Class frmMove_V2
         Try
             Dim ds As DataSet
             Dim strSQL As String = ""
-            Dim strParams As String = "(eaLocation.LocationName LIKE '%" & EscapeSqlText(strLocationName) & "%') AND (eaSite.SiteName LIKE '%" & EscapeSqlText(strSiteName) & "%') AND (eaAsset.AssetSerialNo LIKE '%" & EscapeSqlText(strSerialNo) & "%') AND (xDepartment.DepartmentName LIKE '%" & EscapeSqlText(strDepartmentName) & "%') AND (eaAssetCategory.AssetCategoryDescription LIKE '%" & EscapeSqlText(strCategoryDescription) & "%') AND (eaAssetType.AssetTypeDescription LIKE '%" & EscapeSqlText(strAssetTypeDescription) & "%') AND (eaAsset.AssetIsDisposed = 0) AND (eaRegion.RegionName LIKE '%" & EscapeSqlText(strRegion) & "%') AND (eaZone.ZoneName LIKE '%" & EscapeSqlText(strZone) & "%')"
+            Dim strParams As String = "(eaLocation.LocationName LIKE '%" & EscapeSqlText(strLocationName) & "%') AND (eaSite.SiteName LIKE '%" & EscapeSqlText(strSiteName) & "%') AND (eaAsset.AssetSerialNo LIKE '%" & EscapeSqlText(strSerialNo) & "%') AND (xDepartment.DepartmentName LIKE '%" & EscapeSqlText(strDepartmentName) & "%') AND (eaAssetCategory.AssetCategoryDescription LIKE '%" & EscapeSqlText(strCategoryDescription) & "%') AND (eaAssetType.AssetTypeDescription LIKE '%" & EscapeSqlText(strAssetTypeDescription) & "%') AND (eaAsset.AssetIsDisposed = 0) AND (eaRegion.RegionName LIKE '%" & EscapeSqlText(strRegion) & "%') AND (eaZone.ZoneName LIKE '%" & EscapeSqlText(strZone) & "%') AND (eaAsset.AssetIsConsumable = 1)"
 
             If Not String.IsNullOrEmpty(strAssetNo) Then
                 Dim assets() As String = Split(strAssetNo, "::")
