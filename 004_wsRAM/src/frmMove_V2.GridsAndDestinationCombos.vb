@@ -191,6 +191,9 @@ Partial Public Class frmMove_V2
         dgConsumables.DisplayLayout.Bands(0).Columns.Item("Selected").Width = 50
         dgConsumables.DisplayLayout.Bands(0).Columns.Item("Selected").Header.Caption = "Selected"
         dgConsumables.DisplayLayout.Bands(0).Columns.Item("Selected").ResetCellActivation()
+        For Each col As UltraGridColumn In dgConsumables.DisplayLayout.Bands(0).Columns
+            If col.Key <> "Selected" Then col.CellActivation = Activation.NoEdit
+        Next
         dgConsumables.DisplayLayout.Bands(0).Override.AllowUpdate = DefaultableBoolean.True
     End Sub
 
