@@ -485,6 +485,7 @@ Partial Public Class frmAutoCheckInOut
                         g_strKeyboardData = ""
                         Dim frmKeyboard As New frmKeyboard("")
                         frmKeyboard.ShowDialog()
+                        frmKeyboard.Dispose()
 
                         If String.IsNullOrEmpty(g_strKeyboardData) Then
                             Exit Sub

@@ -289,6 +289,7 @@ Partial Public Class frmAuto_Job_Emp_Item
                     g_strKeyboardData = ""
                     Dim frmKeyboard As New frmKeyboard("")
                     frmKeyboard.ShowDialog()
+                    frmKeyboard.Dispose()
                     If String.IsNullOrEmpty(g_strKeyboardData) Then Exit Sub
                     If LCase(g_strKeyboardData) <> LCase(clsxConfigurations.GetValue("TouchKeyboardPassword")) Then Exit Sub
                 End If
