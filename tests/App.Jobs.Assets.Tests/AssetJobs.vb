@@ -67,7 +67,9 @@ Module AssetJobs
                     Case "EditConsumable" : EditConsumable(frmMain, astrValues)
                     Case "CheckOut" : CheckOut(frmMain, astrValues)
                     Case "CheckIn" : CheckIn(frmMain, astrValues)
+                    Case "ScanScreenLabels" : ScanScreenLabels(frmMain)
                     Case "Move" : Move(frmMain, astrValues)
+                    Case "MoveConsumable" : MoveConsumable(frmMain, astrValues)
                     Case "Dispose" : Dispose(frmMain, astrValues)
                     Case "Maintenance" : Maintenance(frmMain, astrValues)
                     Case "Audit" : Audit(frmMain, astrValues)
@@ -351,6 +353,25 @@ Module AssetJobs
     End Sub
 
     ''' <summary>
+    ''' Check In, "Scan Check In": in the scan screen "Print Label", in its label list "Print" and OK
+    ''' to the quantity; then both screens are closed.
+    ''' </summary>
+    Private Sub ScanScreenLabels(ByVal frmMain As frmMainParent)
+        Dim frmIn As Form = OpenJob(frmMain, "Check In")
+        m_dicDialogWork("frmAutoCheckInOut") = Sub(frmScan As Form)
+                                                   CType(FindControl(frmScan, "btnPrintLabel"), Button).PerformClick()
+                                                   frmScan.Close()
+                                               End Sub
+        m_dicDialogWork("frmPrintLabels") = Sub(frmLabels As Form)
+                                                CType(FindControl(frmLabels, "btnPrintLabel"), Button).PerformClick()
+                                                frmLabels.Close()
+                                            End Sub
+        m_dicDialogWork("frmQuantity") = Sub(frmQty As Form) CType(FindControl(frmQty, "btnOK"), Button).PerformClick()
+        CType(FindControl(frmIn, "btnScanCheckIn"), Button).PerformClick()
+        frmIn.Close()
+    End Sub
+
+    ''' <summary>
     ''' Move: picks the place to move to, ticks the asset's row and presses "Move".
     ''' Values: asset number, location to move to.
     ''' </summary>
@@ -358,12 +379,35 @@ Module AssetJobs
         Dim frmMove As Form = OpenJob(frmMain, "Move")
         Dim dgMove As UltraGrid = CType(FindControl(frmMove, "dg"), UltraGrid)
         WaitFor(Function() dgMove.Rows.Count > 0)
+        PickMoveDestination(frmMove, astrValues(1))
+        TickRow(dgMove, "Selected", astrValues(0))
+        ClickItem(frmMove, "UltraExplorerBar1", Nothing, "Move")
+        frmMove.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Picks North / Z1 / Depot and the given location as the place to move to.
+    ''' </summary>
+    Private Sub PickMoveDestination(ByVal frmMove As Form, ByVal strLocation As String)
         PickEntry(frmMove, "cmbRegionTo", "North")
         PickEntry(frmMove, "cmbZoneTo", "Z1")
         PickEntry(frmMove, "cbSiteTo", "Depot")
-        PickEntry(frmMove, "cbLocationTo", astrValues(1))
+        PickEntry(frmMove, "cbLocationTo", strLocation)
+    End Sub
+
+    ''' <summary>
+    ''' Move, Consumables tab: picks the place to move to, ticks the consumable's row, types the
+    ''' quantity and presses the tab's "Move". Values: number, location to move to, quantity.
+    ''' </summary>
+    Private Sub MoveConsumable(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmMove As Form = OpenJob(frmMain, "Move")
+        CObj(FindControl(frmMove, "tabControl")).Tabs("Consumables").Selected = True
+        Dim dgMove As UltraGrid = CType(FindControl(frmMove, "dgConsumables"), UltraGrid)
+        WaitFor(Function() dgMove.Rows.Count > 0)
+        PickMoveDestination(frmMove, astrValues(1))
         TickRow(dgMove, "Selected", astrValues(0))
-        ClickItem(frmMove, "UltraExplorerBar1", Nothing, "Move")
+        FindControl(frmMove, "txtQty").Text = astrValues(2)
+        ClickItem(frmMove, "UltraExplorerBar1", Nothing, "MoveConsumables")
         frmMove.Close()
     End Sub
 

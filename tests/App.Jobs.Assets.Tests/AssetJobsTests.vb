@@ -274,6 +274,17 @@ Public Class AssetJobsTests
         Assert.True(1 = CInt(TransactionCount("I-1", "Check In")), strWhy)
     End Sub
 
+    ''' <summary>
+    ''' With label printing not activated the label list has no tick column; its Print goes on to
+    ''' the label layout, which is missing here, instead of failing.
+    ''' </summary>
+    <Fact>
+    Public Sub CheckIn_ScanScreenLabelPrintWithoutTickColumnReachesTheLayoutCheck()
+        m_db.AddAsset("L-1", "Store")
+        Dim astrLines() As String = m_db.RunJob("ScanScreenLabels")
+        Assert.Contains(astrLines, Function(s) s.StartsWith("DIALOG") AndAlso s.Contains("Missing asset label format"))
+    End Sub
+
     <Fact>
     Public Sub Move_ChangesTheAssetsLocation()
         m_db.AddAsset("M-1", "Store")
@@ -282,6 +293,32 @@ Public Class AssetJobsTests
         Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
         Assert.True("Yard" = CStr(AssetValue("LocationName", "M-1")), strWhy)
         Assert.True(CInt(TransactionCount("M-1", "Move")) > 0, strWhy)
+    End Sub
+
+    ''' <summary>
+    ''' A consumable move of more than the stock asks first, as a check-out does; cancelled, both
+    ''' locations keep their stock.
+    ''' </summary>
+    <Fact>
+    Public Sub Move_ConsumableAboveItsStockIsCancelledAtTheQuestion()
+        AddConsumableStock("CM-1", "Store", 5)
+        Dim astrLines() As String = m_db.RunJob("MoveConsumable", "CM-1", "Yard", "8")
+        Dim strWhy As String = String.Join(vbLf, astrLines)
+        Assert.Contains("DIALOG Moving Asset The quantity value entered exceeds the value in stock. Proceed?", astrLines)
+        Assert.True(5 = CInt(StockAt("CM-1", "Store")), strWhy)
+        Assert.True(StockAt("CM-1", "Yard") Is Nothing, strWhy)
+    End Sub
+
+    ''' <summary>
+    ''' Moving a consumable's whole stock offers to remove its old location.
+    ''' </summary>
+    <Fact>
+    Public Sub Move_ConsumableWholeStockOffersToRemoveTheOldLocation()
+        AddConsumableStock("CM-2", "Store", 5)
+        Dim astrLines() As String = m_db.RunJob("MoveConsumable", "CM-2", "Yard", "5")
+        Dim strWhy As String = String.Join(vbLf, astrLines)
+        Assert.Contains(astrLines, Function(s) s.StartsWith("DIALOG Delete Previous Location"))
+        Assert.True(5 = CInt(StockAt("CM-2", "Yard")), strWhy)
     End Sub
 
     <Fact>
@@ -452,6 +489,20 @@ Public Class AssetJobsTests
                      "SELECT AssetID, LocationID, @BookingID, 1, 1, 0, 0, @Out, 0, AssetID FROM eaAsset WHERE AssetNo = @AssetNo",
                      New SqlParameter("@BookingID", CLng(strBookingID)), New SqlParameter("@Out", blnLineOut), New SqlParameter("@AssetNo", strAssetNo))
         Return strBookingID
+    End Function
+
+    ''' <summary>A consumable of type Drill with this stock at the location, as the consumable editor saves one.</summary>
+    Private Sub AddConsumableStock(ByVal strAssetNo As String, ByVal strLocation As String, ByVal intStock As Integer)
+        m_db.AddAsset(strAssetNo, strLocation)
+        m_db.Execute("UPDATE eaAsset SET AssetIsConsumable = 1 WHERE AssetNo = @AssetNo", New SqlParameter("@AssetNo", strAssetNo))
+        m_db.Execute("INSERT INTO iInventory (InventoryMinStockQty, InventoryMaxStockQty, InventoryReorderStockQty, InventoryPackedQty, InventoryInStockQty, AssetID, InventoryUnit, InventoryCost, LocationID, DepartmentID) " &
+                     "SELECT 0, 0, 0, 0, @Stock, AssetID, N'', 0, LocationID, DepartmentID FROM eaAsset WHERE AssetNo = @AssetNo",
+                     New SqlParameter("@Stock", intStock), New SqlParameter("@AssetNo", strAssetNo))
+    End Sub
+
+    Private Function StockAt(ByVal strAssetNo As String, ByVal strLocation As String) As Object
+        Return m_db.Scalar("SELECT InventoryInStockQty FROM iInventory INNER JOIN eaAsset ON iInventory.AssetID = eaAsset.AssetID INNER JOIN eaLocation ON iInventory.LocationID = eaLocation.LocationID " &
+                           "WHERE AssetNo = @AssetNo AND LocationName = @Location", New SqlParameter("@AssetNo", strAssetNo), New SqlParameter("@Location", strLocation))
     End Function
 
     Private Function TransactionCount(ByVal strAssetNo As String, ByVal strType As String) As Object
