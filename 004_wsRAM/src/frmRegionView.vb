@@ -37,6 +37,7 @@ Public Class frmRegionView
             End Try
             Dim frm As New frmRegionEdit
             frm.ShowDialog()
+            frm.Dispose()
             PopulateDG(txtRegionName.Text)
         Catch ex As Exception
             MessageBox.Show("Error Double Click " & ex.Message)
@@ -94,6 +95,7 @@ ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dg.I
                     ApplicationVariables.gRegionID = 0
                     Dim frm As New frmRegionEdit
                     frm.ShowDialog()
+                    frm.Dispose()
 
                 Case "Edit"
 
@@ -105,6 +107,7 @@ ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dg.I
                     End Try
                     Dim frm As New frmRegionEdit
                     frm.ShowDialog()
+                    frm.Dispose()
 
                 Case "Delete"
                     obj = dg.ActiveRow.Cells(0).Value

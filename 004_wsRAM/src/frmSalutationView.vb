@@ -66,6 +66,7 @@ Public Class frmSalutationView
 
         Dim frmEdit As New frmSalutationEdit
         frmEdit.ShowDialog()
+        frmEdit.Dispose()
 
     End Sub
 
@@ -115,6 +116,7 @@ Public Class frmSalutationView
                     gSalutationID = CLng(0)
                     Dim frmEdit As New frmSalutationEdit()
                     frmEdit.ShowDialog()
+                    frmEdit.Dispose()
 
                 Case "Edit"
                     ' With no active row this throws, the outer handler shows the message, and the
@@ -130,6 +132,7 @@ Public Class frmSalutationView
 
                     Dim frmEdit As New frmSalutationEdit()
                     frmEdit.ShowDialog()
+                    frmEdit.Dispose()
 
                 Case "Delete"
                     If MsgBox("Are you sure you want to delete user?", MsgBoxStyle.OkCancel, "Deleting User") = MsgBoxResult.Ok Then
