@@ -67,6 +67,7 @@ Public Class frmSalutationView
         Dim frmEdit As New frmSalutationEdit
         frmEdit.ShowDialog()
         frmEdit.Dispose()
+        PopulateDG(txtSalutation.Text)
 
     End Sub
 

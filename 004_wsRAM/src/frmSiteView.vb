@@ -58,6 +58,7 @@ Public Class frmSiteView
         frm = New frmSiteEdit
         frm.ShowDialog()
         frm.Dispose()
+        PopulateDG()
 
     End Sub
 
