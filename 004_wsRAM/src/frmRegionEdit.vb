@@ -47,7 +47,7 @@ Public Class frmRegionEdit
     Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
         Try
 
-            If String.IsNullOrEmpty(txtName.Text) Or String.IsNullOrEmpty(txtDescription.Text) Then
+            If String.IsNullOrWhiteSpace(txtName.Text) Or String.IsNullOrWhiteSpace(txtDescription.Text) Then
                 MsgBox("Name or Description is empty.", MsgBoxStyle.OkOnly, "Data Error")
             Else
                 gRegionName = txtName.Text

@@ -40,7 +40,7 @@ Public Class frmZoneEdit
     Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
         Try
             ' Notes may be empty; only name and description are required.
-            If (String.IsNullOrEmpty(txtName.Text) = True) Or (String.IsNullOrEmpty(txtDescription.Text) = True) Then
+            If (String.IsNullOrWhiteSpace(txtName.Text) = True) Or (String.IsNullOrWhiteSpace(txtDescription.Text) = True) Then
                 MsgBox("Name or Description is empty.", MsgBoxStyle.OkOnly, "Data Error")
             Else
                 gZoneName = txtName.Text
