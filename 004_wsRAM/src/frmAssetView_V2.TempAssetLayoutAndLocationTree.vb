@@ -208,9 +208,9 @@ Partial Public Class frmAssetView_V2
 
 
         For Each rowRegion In dvRegion
-            ' Each node's key is its display name. The later lookups by name resolve to the first
-            ' node with that key, so children of a duplicate name all go under the first node.
-            tvLocationMenu.Nodes(0).Nodes.Add(rowRegion.Item("RegionName"), rowRegion.Item("RegionName"))
+            ' Each node's key is its display name. Children are added through the node just
+            ' created, not looked up by key.
+            Dim tnRegion As TreeNode = tvLocationMenu.Nodes(0).Nodes.Add(rowRegion.Item("RegionName"), rowRegion.Item("RegionName"))
 
             ' Each child view is filtered again for every parent and only by its own parent loop,
             ' so no view's filter changes while that view is being enumerated.
@@ -218,21 +218,19 @@ Partial Public Class frmAssetView_V2
             dvZone.Sort = "ZoneName"
 
             For Each rowZone In dvZone
-                ' The region node is found again by name rather than kept in a variable, so the
-                ' key used here must equal the one used when it was added.
-                tvLocationMenu.Nodes(0).Nodes(rowRegion.Item("RegionName")).Nodes.Add(rowZone.Item("ZoneName"), rowZone.Item("ZoneName"))
+                Dim tnZone As TreeNode = tnRegion.Nodes.Add(rowZone.Item("ZoneName"), rowZone.Item("ZoneName"))
 
                 dvSite.RowFilter = "ZoneID = " & rowZone.Item("ZoneID")
                 dvSite.Sort = "SiteName"
 
                 For Each rowSite In dvSite
-                    tvLocationMenu.Nodes(0).Nodes(rowRegion.Item("RegionName")).Nodes(rowZone.Item("ZoneName")).Nodes.Add(rowSite.Item("SiteName"), rowSite.Item("SiteName"))
+                    Dim tnSite As TreeNode = tnZone.Nodes.Add(rowSite.Item("SiteName"), rowSite.Item("SiteName"))
 
                     dvLocation.RowFilter = "SiteID = " & rowSite.Item("SiteID")
                     dvLocation.Sort = "LocationName"
 
                     For Each rowLocation In dvLocation
-                        tvLocationMenu.Nodes(0).Nodes(rowRegion.Item("RegionName")).Nodes(rowZone.Item("ZoneName")).Nodes(rowSite.Item("SiteName")).Nodes.Add(rowLocation.Item("LocationName"), rowLocation.Item("LocationName"))
+                        tnSite.Nodes.Add(rowLocation.Item("LocationName"), rowLocation.Item("LocationName"))
                     Next
                 Next
             Next

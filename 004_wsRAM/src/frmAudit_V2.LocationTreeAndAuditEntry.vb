@@ -76,7 +76,7 @@ Partial Public Class frmAudit_V2
 
         For Each drv1 As DataRowView In dvRegions
             ' populate the top nodes with regions
-            tvLocationMenu.Nodes.Item(0).Nodes.Add(drv1.Item("RegionName"), drv1.Item("RegionName"))
+            Dim tnRegion As TreeNode = tvLocationMenu.Nodes.Item(0).Nodes.Add(drv1.Item("RegionName"), drv1.Item("RegionName"))
 
             ' One DataView per level is re-filtered for each parent, so only that parent's active
             ' children are listed. This keeps the four queries to one round trip each instead of
@@ -86,19 +86,19 @@ Partial Public Class frmAudit_V2
             For Each drv2 As DataRowView In dvZones
 
                 'now populate the nodes
-                tvLocationMenu.Nodes.Item(0).Nodes(drv1.Item("RegionName")).Nodes.Add(drv2.Item("ZoneName"), drv2.Item("ZoneName"))
+                Dim tnZone As TreeNode = tnRegion.Nodes.Add(drv2.Item("ZoneName"), drv2.Item("ZoneName"))
 
                 dvSites.RowFilter = "ZoneID = " & drv2.Item("ZoneID")
                 dvSites.Sort = "SiteName"
                 For Each drv3 As DataRowView In dvSites
 
-                    tvLocationMenu.Nodes.Item(0).Nodes(drv1.Item("RegionName")).Nodes(drv2.Item("ZoneName")).Nodes.Add(drv3.Item("SiteName"), drv3.Item("SiteName"))
+                    Dim tnSite As TreeNode = tnZone.Nodes.Add(drv3.Item("SiteName"), drv3.Item("SiteName"))
 
 
                     dvLocations.RowFilter = "SiteID = " & drv3.Item("SiteID")
                     dvLocations.Sort = "LocationName"
                     For Each drv4 As DataRowView In dvLocations
-                        tvLocationMenu.Nodes.Item(0).Nodes(drv1.Item("RegionName")).Nodes(drv2.Item("ZoneName")).Nodes(drv3.Item("SiteName")).Nodes.Add(drv4.Item("LocationName"), drv4.Item("LocationName"))
+                        tnSite.Nodes.Add(drv4.Item("LocationName"), drv4.Item("LocationName"))
                     Next
                 Next
             Next

@@ -131,10 +131,9 @@ Public Class frmCheckIn_V2
 
         For Each drvRegion As DataRowView In dvwCurrentRegions
 
-            ' Child nodes are added with their name as key and looked up by that key one level
-            ' down. Names must be unique among siblings, because a keyed lookup returns the first
-            ' match and later children would be attached under it.
-            tvLocationMenu.Nodes(0).Nodes.Add(drvRegion("RegionName"), drvRegion("RegionName"))
+            ' Child nodes are added with their name as key, through the node just created, so
+            ' siblings of the same name each keep their own children.
+            Dim tnRegion As TreeNode = tvLocationMenu.Nodes(0).Nodes.Add(drvRegion("RegionName"), drvRegion("RegionName"))
 
             ' The same DataView is re-filtered for each parent row, so only the zones of the
             ' current region are visited. The ID is concatenated into a RowFilter expression,
@@ -143,19 +142,19 @@ Public Class frmCheckIn_V2
             dvwCurrentZones.Sort = "ZoneName"
 
             For Each drvZone As DataRowView In dvwCurrentZones
-                tvLocationMenu.Nodes(0).Nodes(drvRegion("RegionName")).Nodes.Add(drvZone("ZoneName"), drvZone("ZoneName"))
+                Dim tnZone As TreeNode = tnRegion.Nodes.Add(drvZone("ZoneName"), drvZone("ZoneName"))
 
                 dvwCurrentSites.RowFilter = "ZoneID = " & drvZone("ZoneID")
                 dvwCurrentSites.Sort = "SiteName"
 
                 For Each drvSite As DataRowView In dvwCurrentSites
-                    tvLocationMenu.Nodes(0).Nodes(drvRegion("RegionName")).Nodes(drvZone("ZoneName")).Nodes.Add(drvSite("SiteName"), drvSite("SiteName"))
+                    Dim tnSite As TreeNode = tnZone.Nodes.Add(drvSite("SiteName"), drvSite("SiteName"))
 
                     dvwCurrentLocations.RowFilter = "SiteID = " & drvSite("SiteID")
                     dvwCurrentLocations.Sort = "LocationName"
 
                     For Each drvLocation As DataRowView In dvwCurrentLocations
-                        tvLocationMenu.Nodes(0).Nodes(drvRegion("RegionName")).Nodes(drvZone("ZoneName")).Nodes(drvSite("SiteName")).Nodes.Add(drvLocation("LocationName"), drvLocation("LocationName"))
+                        tnSite.Nodes.Add(drvLocation("LocationName"), drvLocation("LocationName"))
                     Next
                 Next
             Next

@@ -55,9 +55,9 @@ Partial Public Class frmCheckOut_V2
 
         For Each iRegion As DataRowView In tblRegion
 
-            ' Node keys are the names, so the lookups below find a parent by its name, not by its
-            ' ID.
-            tvLocationMenu.Nodes(0).Nodes.Add(iRegion("RegionName"), iRegion("RegionName"))
+            ' Node keys are the names; children are added through the node just created, not
+            ' looked up by key.
+            Dim tnRegion As TreeNode = tvLocationMenu.Nodes(0).Nodes.Add(iRegion("RegionName"), iRegion("RegionName"))
 
             ' The filter is reset for each parent, so a zone appears only under the region whose
             ' RegionID it carries.
@@ -66,17 +66,17 @@ Partial Public Class frmCheckOut_V2
 
             For Each iZone As DataRowView In tblZone
 
-                tvLocationMenu.Nodes(0).Nodes(iRegion("RegionName")).Nodes.Add(iZone("ZoneName"), iZone("ZoneName"))
+                Dim tnZone As TreeNode = tnRegion.Nodes.Add(iZone("ZoneName"), iZone("ZoneName"))
                 tblSite.RowFilter = "ZoneID = " & iZone("ZoneID")
                 tblSite.Sort = "SiteName"
 
                 For Each iSite As DataRowView In tblSite
-                    tvLocationMenu.Nodes(0).Nodes(iRegion("RegionName")).Nodes(iZone("ZoneName")).Nodes.Add(iSite("SiteName"), iSite("SiteName"))
+                    Dim tnSite As TreeNode = tnZone.Nodes.Add(iSite("SiteName"), iSite("SiteName"))
                     tblLocation.RowFilter = "SiteID = " & iSite("SiteID")
                     tblLocation.Sort = "LocationName"
 
                     For Each iLocation As DataRowView In tblLocation
-                        tvLocationMenu.Nodes(0).Nodes(iRegion("RegionName")).Nodes(iZone("ZoneName")).Nodes(iSite("SiteName")).Nodes.Add(iLocation("LocationName"), iLocation("LocationName"))
+                        tnSite.Nodes.Add(iLocation("LocationName"), iLocation("LocationName"))
                     Next
 
                 Next

@@ -252,9 +252,8 @@ Public Class frmDispose_V2
 
     ''' <summary>
     ''' Builds the tree from active rows only, as root header, region, zone, site, location, each
-    ''' level sorted by name. Nodes are keyed by name and children are attached by looking up the
-    ''' parent's key. Names therefore need to be unique among siblings, or later children land under
-    ''' the first match.
+    ''' level sorted by name. Nodes are keyed by name and children are attached to the parent node
+    ''' just created, so siblings of the same name each keep their own children.
     ''' </summary>
     Private Sub populate_tvLocationMenu()
         Dim strSQLQueryString As String
@@ -306,25 +305,25 @@ Public Class frmDispose_V2
         tvLocationMenu.Nodes.Add(tnChild)
 
         For Each theRegion As DataRowView In myViewRegion
-            tvLocationMenu.Nodes(0).Nodes.Add(theRegion("RegionName"), theRegion("RegionName"))
+            Dim tnRegion As TreeNode = tvLocationMenu.Nodes(0).Nodes.Add(theRegion("RegionName"), theRegion("RegionName"))
 
             myViewZone.RowFilter = "RegionID = " & theRegion("RegionID")
             myViewZone.Sort = "ZoneName"
 
             For Each theZone As DataRowView In myViewZone
-                tvLocationMenu.Nodes(0).Nodes(theRegion("RegionName")).Nodes.Add(theZone("ZoneName"), theZone("ZoneName"))
+                Dim tnZone As TreeNode = tnRegion.Nodes.Add(theZone("ZoneName"), theZone("ZoneName"))
 
                 myViewSite.RowFilter = "ZoneID = " & theZone("ZoneID")
                 myViewSite.Sort = "SiteName"
 
                 For Each theSite As DataRowView In myViewSite
-                    tvLocationMenu.Nodes(0).Nodes(theRegion("RegionName")).Nodes(theZone("ZoneName")).Nodes.Add(theSite("SiteName"), theSite("SiteName"))
+                    Dim tnSite As TreeNode = tnZone.Nodes.Add(theSite("SiteName"), theSite("SiteName"))
 
                     myViewLocation.RowFilter = "SiteID = " & theSite("SiteID")
                     myViewLocation.Sort = "LocationName"
 
                     For Each theLocation As DataRowView In myViewLocation
-                        tvLocationMenu.Nodes(0).Nodes(theRegion("RegionName")).Nodes(theZone("ZoneName")).Nodes(theSite("SiteName")).Nodes.Add(theLocation("LocationName"), theLocation("LocationName"))
+                        tnSite.Nodes.Add(theLocation("LocationName"), theLocation("LocationName"))
                     Next theLocation
                 Next theSite
             Next theZone

@@ -651,8 +651,8 @@ Public Class frmMaintenanceEntry_V2
     End Sub
     ''' <summary>
     ''' Builds root &gt; region &gt; zone &gt; site &gt; location from active rows only. Each node's
-    ''' key is its name, and children are found again by that key. Two siblings with the same name
-    ''' therefore share the first one's children.
+    ''' key is its name, and children are added through the node just created, so two siblings with
+    ''' the same name each keep their own children.
     ''' </summary>
     Private Sub populate_tvLocationMenu()
         Dim strSQL As String 'Temp SQL variable
@@ -706,24 +706,24 @@ Public Class frmMaintenanceEntry_V2
         ' The RowFilter on each child view is reset for every parent. The IDs are numeric, so the
         ' filter is built without quotes.
         For Each drRegion As DataRowView In dsRegion
-            tvLocationMenu.Nodes(0).Nodes.Add(drRegion.Item("RegionName"), drRegion.Item("RegionName"))
+            Dim tnRegion As TreeNode = tvLocationMenu.Nodes(0).Nodes.Add(drRegion.Item("RegionName"), drRegion.Item("RegionName"))
 
             dsZone.RowFilter = "RegionID = " & drRegion.Item("RegionID")
             dsZone.Sort = "ZoneName"
 
             For Each drZone As DataRowView In dsZone
-                tvLocationMenu.Nodes(0).Nodes(drRegion.Item("RegionName")).Nodes.Add(drZone.Item("ZoneName"), drZone.Item("ZoneName"))
+                Dim tnZone As TreeNode = tnRegion.Nodes.Add(drZone.Item("ZoneName"), drZone.Item("ZoneName"))
                 dsSite.RowFilter = "ZoneID = " & drZone.Item("ZoneID")
                 dsSite.Sort = "SiteName"
 
                 For Each drSite As DataRowView In dsSite
-                    tvLocationMenu.Nodes(0).Nodes(drRegion.Item("RegionName")).Nodes(drZone.Item("ZoneName")).Nodes.Add(drSite.Item("SiteName"), drSite.Item("SiteName"))
+                    Dim tnSite As TreeNode = tnZone.Nodes.Add(drSite.Item("SiteName"), drSite.Item("SiteName"))
 
                     dsLocation.RowFilter = "SiteID = " & drSite.Item("SiteID")
                     dsLocation.Sort = "LocationName"
 
                     For Each drLocation As DataRowView In dsLocation
-                        tvLocationMenu.Nodes(0).Nodes(drRegion.Item("RegionName")).Nodes(drZone.Item("ZoneName")).Nodes(drSite.Item("SiteName")).Nodes.Add(drLocation.Item("LocationName"), drLocation.Item("LocationName"))
+                        tnSite.Nodes.Add(drLocation.Item("LocationName"), drLocation.Item("LocationName"))
                     Next
                 Next
             Next

@@ -863,16 +863,14 @@ Public Class frmMaintenanceEntry_V2_Brarinor
 
         For Each rowView In dv
 
-            tvLocationMenu.Nodes(0).Nodes.Add(rowView("RegionName"), rowView("RegionName"))
+            Dim tnRegion As TreeNode = tvLocationMenu.Nodes(0).Nodes.Add(rowView("RegionName"), rowView("RegionName"))
 
             dvZone.RowFilter = "RegionID = " & rowView("RegionID")
             dvZone.Sort = "ZoneName"
 
             For Each rowViewZone In dvZone
 
-                ' Nodes(name) returns the first child with that key. Two regions, zones or sites
-                ' with the same name under one parent therefore share the first node's children.
-                tvLocationMenu.Nodes(0).Nodes(rowView("RegionName")).Nodes.Add(rowViewZone("ZoneName"), rowViewZone("ZoneName"))
+                Dim tnZone As TreeNode = tnRegion.Nodes.Add(rowViewZone("ZoneName"), rowViewZone("ZoneName"))
 
 
                 dvSite.RowFilter = "ZoneID = " & rowViewZone("ZoneID")
@@ -881,7 +879,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
 
                 For Each rowViewSite In dvSite
 
-                    tvLocationMenu.Nodes(0).Nodes(rowView("RegionName")).Nodes(rowViewZone("ZoneName")).Nodes.Add(rowViewSite("SiteName"), rowViewSite("SiteName"))
+                    Dim tnSite As TreeNode = tnZone.Nodes.Add(rowViewSite("SiteName"), rowViewSite("SiteName"))
 
 
                     dvLocation.RowFilter = "SiteID = " & rowViewSite("SiteID")
@@ -889,7 +887,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
 
                     For Each rowViewLocation In dvLocation
 
-                        tvLocationMenu.Nodes(0).Nodes(rowView("RegionName")).Nodes(rowViewZone("ZoneName")).Nodes(rowViewSite("SiteName")).Nodes.Add(rowViewLocation("LocationName"), rowViewLocation("LocationName"))
+                        tnSite.Nodes.Add(rowViewLocation("LocationName"), rowViewLocation("LocationName"))
 
                     Next
 

@@ -259,9 +259,9 @@ Partial Public Class frmMove_V2
         tvLocationMenu.Nodes.Add(tvNode)
 
         For Each drv1 As DataRowView In dv1
-            ' Each node's key is its name, and later lines find parents again by that key. Names
-            ' are therefore used as keys within their parent node.
-            tvLocationMenu.Nodes(0).Nodes.Add(drv1("RegionName"), drv1("RegionName"))
+            ' Each node's key is its name. Children are added through the node just created, not
+            ' looked up by key.
+            Dim tnRegion As TreeNode = tvLocationMenu.Nodes(0).Nodes.Add(drv1("RegionName"), drv1("RegionName"))
 
             ' RowFilter is reset on every outer pass, so each view only holds the children of the
             ' current parent.
@@ -269,20 +269,20 @@ Partial Public Class frmMove_V2
             dv2.Sort = "ZoneName"
 
             For Each drv2 As DataRowView In dv2
-                tvLocationMenu.Nodes(0).Nodes(drv1("RegionName")).Nodes.Add(drv2("ZoneName"), drv2("ZoneName"))
+                Dim tnZone As TreeNode = tnRegion.Nodes.Add(drv2("ZoneName"), drv2("ZoneName"))
 
                 dv3.RowFilter = "ZoneID = " & drv2("ZoneID")
                 dv3.Sort = "SiteName"
 
                 For Each drv3 As DataRowView In dv3
 
-                    tvLocationMenu.Nodes(0).Nodes(drv1("RegionName")).Nodes(drv2("ZoneName")).Nodes.Add(drv3("SiteName"), drv3("SiteName"))
+                    Dim tnSite As TreeNode = tnZone.Nodes.Add(drv3("SiteName"), drv3("SiteName"))
 
                     dv4.RowFilter = "SiteID = " & drv3("SiteID")
                     dv4.Sort = "LocationName"
 
                     For Each drv4 As DataRowView In dv4
-                        tvLocationMenu.Nodes(0).Nodes(drv1("RegionName")).Nodes(drv2("ZoneName")).Nodes(drv3("SiteName")).Nodes.Add(drv4("LocationName"), drv4("LocationName"))
+                        tnSite.Nodes.Add(drv4("LocationName"), drv4("LocationName"))
 
                     Next
                 Next

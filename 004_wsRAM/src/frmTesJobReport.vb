@@ -83,17 +83,16 @@ Public Class frmTesJobReport
 
         For Each drCic As DataRowView In dvREG
 
-            ' The node key and text are both the name. The nested loops below find parents again
-            ' by that key, so names must be unique among siblings.
-            tvLocationMenu.Nodes(0).Nodes.Add(drCic("RegionName"), drCic("RegionName"))
+            ' The node key and text are both the name. The nested loops below add children
+            ' through the node just created, not by looking it up by key.
+            Dim tnRegion As TreeNode = tvLocationMenu.Nodes(0).Nodes.Add(drCic("RegionName"), drCic("RegionName"))
 
             ' One DataView per level is reused, with its RowFilter reset for each parent row.
             dvZONE.RowFilter = "RegionID = " & drCic("RegionID")
             dvZONE.Sort = "ZoneName"
             For Each drContract As DataRowView In dvZONE
 
-                tvLocationMenu.Nodes(0).Nodes.
-                    Item(drCic("RegionName")).Nodes.Add(drContract("ZoneName"), drContract("ZoneName"))
+                Dim tnZone As TreeNode = tnRegion.Nodes.Add(drContract("ZoneName"), drContract("ZoneName"))
 
 
                 dvSITE.RowFilter = "ZoneID = " & drContract("ZoneID")
@@ -101,20 +100,14 @@ Public Class frmTesJobReport
 
                 For Each drJob As DataRowView In dvSITE
 
-                    tvLocationMenu.Nodes(0).Nodes.
-                    Item(drCic("RegionName")).
-                    Nodes.Item(drContract("ZoneName")).
-                    Nodes.Add(drJob("SiteName"), drJob("SiteName"))
+                    Dim tnSite As TreeNode = tnZone.Nodes.Add(drJob("SiteName"), drJob("SiteName"))
 
                     dvLOCN.RowFilter = "SiteID = " & drJob("SiteID")
                     dvLOCN.Sort = "LocationName"
 
                     For Each drLocation As DataRowView In dvLOCN
 
-                        tvLocationMenu.Nodes(0).Nodes.
-                        Item(drCic("RegionName")).
-                        Nodes.Item(drContract("ZoneName")).
-                        Nodes.Item(drJob("SiteName")).Nodes.Add(drLocation("LocationName"), drLocation("LocationName"))
+                        tnSite.Nodes.Add(drLocation("LocationName"), drLocation("LocationName"))
 
                     Next
 
