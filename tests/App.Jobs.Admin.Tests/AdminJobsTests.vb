@@ -71,6 +71,22 @@ Public Class AdminJobsTests
     End Sub
 
     ''' <summary>
+    ''' Application Setup > Site, Edit: a site stored without notes keeps its GUID when it is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub Site_EditOfASiteWithoutNotesKeepsItsGuid()
+        SeedParents()
+        Dim spGuid As New SqlParameter("@Guid", New Guid("0B6F5D8E-1C2A-4E3B-9F70-5A6B7C8D9E01"))
+        m_db.Execute("INSERT INTO eaSite (SiteName, SiteDescription, SiteIsActive, ZoneID, SiteGUID) SELECT N'Quay', N'Quay', 1, ZoneID, @Guid FROM eaZone WHERE ZoneName = N'W1'", spGuid)
+
+        ' The list shows the zone's sites once Add has saved one
+        m_db.RunJob("lookup", "Application Setup", "Site", "btnSaveExit", "cmbRegion=West;cmbZone=W1", "txtName=Dock;txtDescription=Dock", "Quay", "txtDescription=Quay side", "")
+
+        Assert.Equal(1, CInt(m_db.Scalar("SELECT COUNT(*) FROM eaSite WHERE SiteName = N'Quay' AND SiteDescription = N'Quay side' AND SiteGUID = @Guid",
+                                         New SqlParameter("@Guid", spGuid.Value))))
+    End Sub
+
+    ''' <summary>
     ''' The rows the look-ups pick from: regions and a zone, a category, and the companies an
     ''' asset type names (the company types the program names: Supplier, Manufacturer, ...).
     ''' </summary>
