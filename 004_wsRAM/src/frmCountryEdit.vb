@@ -14,9 +14,8 @@ Public Class frmCountryEdit
             End If
 
         Catch ex As Exception
-            ' A failed lookup counts as not found, so an insert is attempted with no message
-            ' shown.
-            Return False
+            ' A failed lookup is passed on, so no insert is attempted.
+            Throw
         End Try
 
     End Function
