@@ -118,6 +118,7 @@ Public Class frmSupplierSelect
                             ApplicationVariables.gCompanyType = "Supplier"
                             Dim CompanyEdit As New frmCompanyEdit
                             CompanyEdit.ShowDialog()
+                            CompanyEdit.Dispose()
                             ' Reloads with the current filter, so a newly added supplier appears
                             ' only if it matches that filter.
                             PopulateDG(txtSupplierCode.Text, txtSupplierName.Text)
