@@ -113,6 +113,10 @@ Public Class frmZoneSelect
                         Case "Select"
                             ' Cells(0) depends on the column order of the data set. A value of 0
                             ' counts as no zone chosen, and the form stays open.
+                            If dg.ActiveRow Is Nothing Then
+                                MessageBox.Show("Select a Zone")
+                                Exit Sub
+                            End If
                             gZoneID = dg.ActiveRow.Cells(0).Value
                             If gZoneID = 0 Then
                                 MessageBox.Show("Select a Zone")
