@@ -31,12 +31,12 @@ Public Class frmAddressTypeEdit
     ''' Enter also runs this, as this button is the form's AcceptButton. Errors are not caught here.
     ''' </summary>
     Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
-        If String.IsNullOrEmpty(txtAddressType.Text) = True Then
+        If String.IsNullOrEmpty(txtAddressType.Text.Trim) = True Then
             MsgBox("Address type is empty.", MsgBoxStyle.OkOnly, "Data Error")
             Exit Sub
         End If
-        If Not ValidateData(txtAddressType.Text) Then
-            clsxAddressTypes.Insert(txtAddressType.Text, True)
+        If Not ValidateData(txtAddressType.Text.Trim) Then
+            clsxAddressTypes.Insert(txtAddressType.Text.Trim, True)
         End If
         ' A duplicate closes without saving or any message.
         Me.Close()

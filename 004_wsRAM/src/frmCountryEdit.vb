@@ -24,10 +24,10 @@ Public Class frmCountryEdit
         Try
             ' Only the country name is checked; the code may be empty and is never compared for
             ' duplicates.
-            If String.IsNullOrEmpty(Me.txtCountry.Text) Then
+            If String.IsNullOrEmpty(Me.txtCountry.Text.Trim()) Then
                 MsgBox("Country is empty.", vbOKOnly, "Data Error")
             Else
-                If ValidateData(Me.txtCountry.Text) = False Then clsxCountries.Insert(Me.txtCountry.Text, Me.txtCode.Text)
+                If ValidateData(Me.txtCountry.Text.Trim()) = False Then clsxCountries.Insert(Me.txtCountry.Text.Trim(), Me.txtCode.Text)
                 Me.Close()
             End If
         Catch ex As Exception

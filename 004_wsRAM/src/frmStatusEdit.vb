@@ -26,7 +26,7 @@ Public Class frmStatusEdit
 
     Private Sub btnSaveExit_Click(sender As System.Object, e As System.EventArgs) Handles btnSaveExit.Click
         Try
-            If String.IsNullOrEmpty(txtStatus.Text) = True Then
+            If String.IsNullOrEmpty(txtStatus.Text.Trim) = True Then
                 MsgBox("Status is empty", MsgBoxStyle.OkOnly, "Data Error")
             Else
                 If (ValidateData(txtStatus.Text.Trim) = 0) Then

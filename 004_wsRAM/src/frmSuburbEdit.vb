@@ -30,13 +30,13 @@ Public Class frmSuburbEdit
 
     Private Sub btnSaveExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveExit.Click
         Try
-            ' Only null or empty text is rejected; text of spaces alone passes.
-            If String.IsNullOrEmpty(txtSuburb.Text) = True Then
+            ' The text is trimmed before this check, so text of spaces alone is rejected.
+            If String.IsNullOrEmpty(txtSuburb.Text.Trim) = True Then
                 MsgBox("Suburb is empty.", MsgBoxStyle.OkOnly, "Data Error")
                 Exit Sub
             End If
-            If Not ValidateData(txtSuburb.Text) Then
-                clsxSuburbs.Insert(txtSuburb.Text)
+            If Not ValidateData(txtSuburb.Text.Trim) Then
+                clsxSuburbs.Insert(txtSuburb.Text.Trim)
             End If
             ' Closes even when nothing was inserted. An exception skips this, so the dialog stays
             ' open.
