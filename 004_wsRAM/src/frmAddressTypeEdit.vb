@@ -7,8 +7,8 @@ Public Class frmAddressTypeEdit
     End Sub
 
     ''' <summary>
-    ''' Any returned row counts as existing. An exception reads as not found, so an insert is still
-    ''' tried.
+    ''' Any returned row counts as existing. An exception is shown and reads as existing, so no
+    ''' insert is tried.
     ''' </summary>
     Private Function ValidateData(ByVal strData As String) As Boolean
         Try
@@ -23,7 +23,8 @@ Public Class frmAddressTypeEdit
 
 
         Catch ex As Exception
-            Return False
+            MessageBox.Show("Error Validate Data " & ex.Message)
+            Return True
         End Try
     End Function
 

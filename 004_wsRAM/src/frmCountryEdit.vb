@@ -14,7 +14,8 @@ Public Class frmCountryEdit
             End If
 
         Catch ex As Exception
-            ' A failed lookup is passed on, so no insert is attempted.
+            ' After this message the error is raised again, so the caller does not insert.
+            MessageBox.Show("Error Validate Data " & ex.Message)
             Throw
         End Try
 
