@@ -130,6 +130,7 @@ Public Class frmUserEdit
         Try
             Dim frmEdit As New frmPrivilegeEdit
             frmEdit.ShowDialog()
+            frmEdit.Dispose()
 
             PopulatePrivilegeCombo()
         Catch ex As Exception

@@ -42,6 +42,7 @@ Public Class frmUsersView
         End Try
         Dim frm As New frmUserEdit
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub dg_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dg.InitializeLayout
@@ -124,6 +125,7 @@ Public Class frmUsersView
                     gUserID = 0
                     Dim frm As New frmUserEdit
                     frm.ShowDialog()
+                    frm.Dispose()
 
                 Case "Edit"
                     Dim lngHeaderID As Object = dg.ActiveRow.Cells(0).Value
@@ -134,6 +136,7 @@ Public Class frmUsersView
                     End Try
                     Dim frm As New frmUserEdit
                     frm.ShowDialog()
+                    frm.Dispose()
 
                 Case "Delete"
                     If MsgBox("Are you sure you want to make user inactive?", MsgBoxStyle.OkCancel, "Inactive") = MsgBoxResult.Ok Then

@@ -128,6 +128,7 @@ Public Class frmZoneSelect
                             gZoneID = 0
                             Dim frm As New frmZoneEdit
                             frm.ShowDialog()
+                            frm.Dispose()
                             ' Uses gZoneName, as it stands after the editor closes, as the new
                             ' filter.
                             txtName.Text = gZoneName

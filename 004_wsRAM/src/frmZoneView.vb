@@ -51,6 +51,7 @@ Public Class frmZoneView
 
         Dim frm As New frmZoneEdit()
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -134,6 +135,7 @@ Public Class frmZoneView
                     gZoneID = 0
                     Dim frmAdd As New frmZoneEdit()
                     frmAdd.ShowDialog()
+                    frmAdd.Dispose()
                 Case "Edit"
                     If gRegionID = 0 Then
                         MessageBox.Show("Please Select an Region")
@@ -153,6 +155,7 @@ Public Class frmZoneView
 
                     Dim frm As New frmZoneEdit()
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Delete"
                     Dim str As Object = Nothing
                     If dg.ActiveRow IsNot Nothing Then str = dg.ActiveRow.Cells(0).Value
