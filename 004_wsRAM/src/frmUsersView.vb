@@ -32,6 +32,7 @@ Public Class frmUsersView
     ' DATA GRID CONTROL
     ' ==========================================  
     Private Sub dg_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dg.MouseDoubleClick
+        If dg.ActiveRow Is Nothing Then Exit Sub
         Dim lngHeaderID As Object = dg.ActiveRow.Cells(0).Value
         Try
             ' If the cell value cannot be cast to Long, gUserID falls back to 0, the same value
@@ -128,6 +129,10 @@ Public Class frmUsersView
                     frm.Dispose()
 
                 Case "Edit"
+                    If dg.ActiveRow Is Nothing Then
+                        MessageBox.Show("Must Select a User to Edit")
+                        Exit Select
+                    End If
                     Dim lngHeaderID As Object = dg.ActiveRow.Cells(0).Value
                     Try
                         gUserID = CType(lngHeaderID, Long)
@@ -139,6 +144,10 @@ Public Class frmUsersView
                     frm.Dispose()
 
                 Case "Delete"
+                    If dg.ActiveRow Is Nothing Then
+                        MessageBox.Show("Must Select a User to Delete")
+                        Exit Select
+                    End If
                     If MsgBox("Are you sure you want to make user inactive?", MsgBoxStyle.OkCancel, "Inactive") = MsgBoxResult.Ok Then
                         Dim lngHeaderID As Object = dg.ActiveRow.Cells(0).Value
                         ' Only clears UserIsActive; the row stays in the data and is hidden only
