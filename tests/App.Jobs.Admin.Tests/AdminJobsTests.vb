@@ -143,6 +143,19 @@ Public Class AdminJobsTests
         Assert.Contains("LOGIN kim refused", m_db.RunJob("login", "kim", "wrong"))
     End Sub
 
+    ''' <summary>
+    ''' Administration > Users, Add: a name holding an underscore is a new user; the user it would
+    ''' match as a pattern keeps its name and password.
+    ''' </summary>
+    <Fact>
+    Public Sub Users_AddedNameWithAnUnderscoreLeavesTheUserItWouldMatch()
+        m_db.Execute("INSERT INTO xUsers (UserName, UserPassword, UserIsActive, PrivilegeID, DomainUser) SELECT N'lee1', N'old', 1, PrivilegeID, N'' FROM xPrivileges WHERE PrivilegeLevel = 2")
+        m_db.RunJob("user", "le_1", "new", "User")
+
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM xUsers WHERE UserName = 'lee1' AND UserPassword = 'old'"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM xUsers WHERE UserName = 'le_1' AND UserPassword = 'new'"))
+    End Sub
+
     <Fact>
     Public Sub Configurations_AddAndEditAKey()
         m_db.RunJob("lookup", "Administration", "Configurations", "btnSaveExit", "", "txtKey=OverDueDayWarning;txtValue=3", "OverDueDayWarning", "txtValue=5", "")
