@@ -156,7 +156,7 @@ Public Class frmReportAsset
     ''' gSiteID feeds PopulateLocation, the last level of the cascade.
     ''' </summary>
     Private Sub cbSite_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSite.ValueChanged
-        gSiteID = Me.cbSite.Value
+        gSiteID = If(IsNumeric(Me.cbSite.Value), CLng(Me.cbSite.Value), 0)
         PopulateLocation()
         Me.cbLocation.Text = ""
         Me.cbLocation.Enabled = True
@@ -278,7 +278,7 @@ Public Class frmReportAsset
     End Sub
 
     Private Sub btnLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLocation.Click
-        gSiteID = Me.cbSite.Value
+        gSiteID = If(IsNumeric(Me.cbSite.Value), CLng(Me.cbSite.Value), 0)
         ' A value of 0 means no site is selected, and the location picker needs one.
         If gSiteID = 0 Then
             MessageBox.Show("Select a Site.")

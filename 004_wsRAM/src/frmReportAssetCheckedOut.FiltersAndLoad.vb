@@ -319,7 +319,7 @@ Partial Public Class frmReportAssetCheckedOut
 
     Private Sub btnLocation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLocation.Click
         ' Zero means no site was chosen; the location picker is not opened without one.
-        gSiteID = cmbSite.Value
+        gSiteID = If(IsNumeric(cmbSite.Value), CLng(cmbSite.Value), 0)
         If gSiteID = 0 Then
             MessageBox.Show("Select a Site.")
             Exit Sub

@@ -116,7 +116,7 @@ Public Class frmReportAudit
     Private Sub cbSite_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSite.ValueChanged
         ' Reloads the locations for the new site first, then clears the choice, so a location from
         ' the previous site is never left selected.
-        PopulateLocation(cbSite.Value)
+        PopulateLocation(If(IsNumeric(cbSite.Value), CLng(cbSite.Value), 0))
         cbLocation.Value = ""
     End Sub
 
@@ -145,7 +145,7 @@ Public Class frmReportAudit
 
     Private Sub btnLocation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLocation.Click
         ' A site must be chosen before locations can be picked, and 0 means none.
-        gSiteID = cbSite.Value
+        gSiteID = If(IsNumeric(cbSite.Value), CLng(cbSite.Value), 0)
         If gSiteID = 0 Then
             MessageBox.Show("Select a Site.")
         Else

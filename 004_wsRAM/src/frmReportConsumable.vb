@@ -163,7 +163,7 @@ Public Class frmReportConsumable
 
     Private Sub btnLocation_Click(sender As Object, e As EventArgs) Handles btnLocation.Click
         ' A site id of 0 counts as no site chosen, and the picker is not opened.
-        ApplicationVariables.gSiteID = CLng(cbSite.Value)
+        ApplicationVariables.gSiteID = If(IsNumeric(cbSite.Value), CLng(cbSite.Value), 0)
         If ApplicationVariables.gSiteID = 0 Then
             MessageBox.Show("Select a Site.")
             Exit Sub

@@ -124,13 +124,15 @@ Public Class frmReportConsumableTransactions
     End Sub
 
     Private Sub cmbSites_ValueChanged(sender As Object, e As EventArgs) Handles cmbSites.ValueChanged
-        ' Value is late-bound here, so a cleared site (Nothing) also equals 0 and clears the
-        ' location. Nothing then becomes 0 as the Long argument below.
-        If cmbSites.Value = 0 Then
+        ' A cleared site (Nothing) or typed text that is not a number counts as 0 and clears the
+        ' location.
+        Dim lngSiteID As Long = 0
+        If IsNumeric(cmbSites.Value) Then lngSiteID = CLng(cmbSites.Value)
+        If lngSiteID = 0 Then
             cmbLocation.Value = Nothing
         End If
 
-        PopulateLocations(cmbSites.Value)
+        PopulateLocations(lngSiteID)
     End Sub
 
 
