@@ -249,6 +249,7 @@ Public Class frmReportAsset
     Private Sub btnRegion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegion.Click
         Dim frm As New frmRegionSelect
         frm.ShowDialog()
+        frm.Dispose()
         Me.cmbRegion.Value = gRegionID
     End Sub
 
@@ -262,6 +263,7 @@ Public Class frmReportAsset
         End If
         Dim frm As New frmZoneSelect
         frm.ShowDialog()
+        frm.Dispose()
         Me.cmbZone.Value = gZoneID
     End Sub
 
@@ -274,6 +276,7 @@ Public Class frmReportAsset
         End If
         Dim frm As New frmSiteSelect
         frm.ShowDialog()
+        frm.Dispose()
         Me.cbSite.Value = gSiteID
     End Sub
 
@@ -286,6 +289,7 @@ Public Class frmReportAsset
         End If
         Dim frm As New frmLocationSelect
         frm.ShowDialog()
+        frm.Dispose()
         Me.cbLocation.Value = gLocationID
     End Sub
 
@@ -296,6 +300,7 @@ Public Class frmReportAsset
         gDepartmentID = 0
         Dim frm As New frmDepartmentSelect
         frm.ShowDialog()
+        frm.Dispose()
         If gDepartmentID <> 0 Then Me.cmbDepartment.Value = gDepartmentID
     End Sub
 
@@ -346,6 +351,7 @@ Public Class frmReportAsset
                 Case "Open"
                     Dim frm As New frmReportsViewer("")
                     frm.ShowDialog()
+                    frm.Dispose()
 
                 Case "Export Excel"
                     Dim SaveFileDialog1 As SaveFileDialog = New SaveFileDialog()

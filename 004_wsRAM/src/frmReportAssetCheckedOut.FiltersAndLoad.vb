@@ -313,6 +313,7 @@ Partial Public Class frmReportAssetCheckedOut
     Private Sub btnSite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSite.Click
         Dim osite As New frmSiteSelect
         osite.ShowDialog()
+        osite.Dispose()
         ' cmbSite takes whatever gSiteID holds once the dialog closes.
         cmbSite.Value = gSiteID
     End Sub
@@ -327,6 +328,7 @@ Partial Public Class frmReportAssetCheckedOut
 
         Dim oLocation As New frmLocationSelect
         oLocation.ShowDialog()
+        oLocation.Dispose()
         cmbLocation.Value = gLocationID
     End Sub
 
@@ -463,6 +465,7 @@ Partial Public Class frmReportAssetCheckedOut
                     ' shown.
                     oFrmReports = New frmReportsViewer("")
                     oFrmReports.ShowDialog()
+                    oFrmReports.Dispose()
                 Case "Excel"
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"
                     SaveFileDialog1.FilterIndex = 0

@@ -127,6 +127,7 @@ Public Class frmReportAudit
             gAssetID = 0
             Dim s As New frmAssetSelect
             s.ShowDialog()
+            s.Dispose()
             If gAssetID <> 0 Then
                 cbAsset.Value = gAssetID
             End If
@@ -140,6 +141,7 @@ Public Class frmReportAudit
     Private Sub btnSite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSite.Click
         Dim s As New frmSiteSelect
         s.ShowDialog()
+        s.Dispose()
         cbSite.Value = gSiteID
     End Sub
 
@@ -151,6 +153,7 @@ Public Class frmReportAudit
         Else
             Dim s As New frmLocationSelect
             s.ShowDialog()
+            s.Dispose()
             cbLocation.Value = gLocationID
         End If
     End Sub
@@ -227,6 +230,7 @@ Public Class frmReportAudit
 
                     Dim frmView As New frmReportsViewer("")
                     frmView.ShowDialog()
+                    frmView.Dispose()
             End Select
 
         Catch ex As Exception

@@ -88,6 +88,7 @@ Public Class frmReportBooking
             gAssetID = 0
             Dim frmAsset As New frmAssetSelect
             frmAsset.ShowDialog()
+            frmAsset.Dispose()
             If gAssetID <> 0 Then
                 cbAsset.Value = gAssetID
             End If
@@ -100,6 +101,7 @@ Public Class frmReportBooking
     Private Sub btnSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSite.Click
         Dim frmSite As New frmSiteSelect
         frmSite.ShowDialog()
+        frmSite.Dispose()
         cmbContacts.Value = gSiteID
     End Sub
     Private Sub btnLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -144,6 +146,7 @@ Public Class frmReportBooking
                     gBookingTo = calTo.Value
                     Dim frmRV As New frmReportsViewer("")
                     frmRV.ShowDialog()
+                    frmRV.Dispose()
             End Select
 
         Catch ex As Exception

@@ -86,6 +86,7 @@ Public Class frmReportCheckOutEmployee
         gEmployeeID = 0
         Dim frm As New frmEmployeeSelect
         frm.ShowDialog()
+        frm.Dispose()
         If gEmployeeID <> 0 Then
             Me.cbEmployee.Value = gEmployeeID
         End If
@@ -125,6 +126,7 @@ Public Class frmReportCheckOutEmployee
 
                     Dim frm As New frmReportsViewer("")
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Excel"
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"
                     SaveFileDialog1.FilterIndex = 0

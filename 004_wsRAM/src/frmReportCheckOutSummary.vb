@@ -159,6 +159,7 @@ Public Class frmReportCheckOutSummary
         gEmployeeID = 0
         Dim frm As New frmEmployeeSelect
         frm.ShowDialog()
+        frm.Dispose()
 
         If gEmployeeID <> 0 Then
             Me.cmbEmployee.Value = gEmployeeID

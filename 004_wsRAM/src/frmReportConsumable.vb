@@ -157,6 +157,7 @@ Public Class frmReportConsumable
     Private Sub btnSite_Click(sender As Object, e As EventArgs) Handles btnSite.Click
         Dim myfrm As New frmSiteSelect
         myfrm.ShowDialog()
+        myfrm.Dispose()
         ' Setting Value raises ValueChanged, which reloads the locations for the picked site.
         cbSite.Value = ApplicationVariables.gSiteID
     End Sub
@@ -171,6 +172,7 @@ Public Class frmReportConsumable
 
         Dim myfrm As New frmLocationSelect
         myfrm.ShowDialog()
+        myfrm.Dispose()
         cbLocation.Value = ApplicationVariables.gLocationID
     End Sub
     Private Sub frmReportConsumable_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -207,6 +209,7 @@ Public Class frmReportConsumable
 
                     Dim myfrm As New frmReportsViewer("")
                     myfrm.ShowDialog()
+                    myfrm.Dispose()
                 Case "Excel"
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"
                     SaveFileDialog1.FilterIndex = 0

@@ -431,6 +431,7 @@ Public Class frmReportConsumableUsage
                     frm = New frmReportsViewer("")
                     ' Modal, so the globals stay as set until the viewer closes.
                     frm.ShowDialog()
+                    frm.Dispose()
 
                 Case "Excel"
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"

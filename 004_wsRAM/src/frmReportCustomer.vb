@@ -53,6 +53,7 @@ Public Class frmReportCustomer
 
         Dim frm As New frmCompanyCustomerSelect
         frm.ShowDialog()
+        frm.Dispose()
         If gCompanyID <> 0 Then
             Me.cbCustomer.Value = gCompanyID
         End If
@@ -82,6 +83,7 @@ Public Class frmReportCustomer
                     gCompanyString = Me.cbCustomer.Text
                     Dim frm As New frmReportsViewer("")
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case Else
                     ' Do Nothing
             End Select

@@ -108,6 +108,7 @@ Public Class frmReportDailySummary
                     gContactCode = CStr(cbCheckedOutTo.Value)
                     rptForm = New frmReportsViewer("")
                     rptForm.ShowDialog()
+                    rptForm.Dispose()
 
                 Case "Excel"
 
