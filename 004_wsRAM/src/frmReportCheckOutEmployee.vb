@@ -131,15 +131,15 @@ Public Class frmReportCheckOutEmployee
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"
                     SaveFileDialog1.FilterIndex = 0
                     SaveFileDialog1.Title = "Save Excel File"
-                    SaveFileDialog1.ShowDialog()
+                    Dim dlgResult As DialogResult = SaveFileDialog1.ShowDialog()
                     gEmployeeString = cbEmployee.Text
                     gEmployeeID = cbEmployee.Value
                     gdtFrom = dtFrom.Value
                     gdtTo = dtTo.Value
 
-                    ' The globals above are already updated even when no file name was picked. An
-                    ' empty name ends the export here.
-                    If SaveFileDialog1.FileName = "" Then Exit Sub
+                    ' The globals above are already updated even when the dialog was cancelled. A
+                    ' cancel or an empty name ends the export here.
+                    If dlgResult <> DialogResult.OK OrElse SaveFileDialog1.FileName = "" Then Exit Sub
                     CreateReport(SaveFileDialog1.FileName)
             End Select
 
