@@ -60,6 +60,15 @@ Public Class ReportItemsTests
     End Sub
 
     ''' <summary>
+    ''' Part of a site name typed into the site box, no entry picked: the screen takes it and the report
+    ''' lists the consumables of the sites it begins.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsumableReport_PartOfASiteNameTypedListsItsConsumables()
+        Assert.Equal({"TITLE Consumables", "ROW C-500|40", "COMPANY Head Office"}, m_run.Lines("Consumable Report cbSite:Dep"))
+    End Sub
+
+    ''' <summary>
     ''' A department picked (by its name; the query takes its code): only its employees are listed.
     ''' </summary>
     <Fact>
@@ -130,7 +139,8 @@ Public Class ReportItemsRun
         "Bookings Report=ContactLastName,AssetNo",
         "Temp Asset=TemporyAssetCode,TemporyAssetDescription",
         "Consumable Usage=Department,AssetNo,Qty=Open=cmbDepartment:Operations",
-        "None Usage Report=AssetNo=Excel=cmbSalute:3 Months"}
+        "None Usage Report=AssetNo=Excel=cmbSalute:3 Months",
+        "Consumable Report=AssetNo,InventoryInStockQty=Open=cbSite:Dep"}
 
     Public Sub New()
         ExcelFile = Path.Combine(WorkFolder, "none-usage.xlsx")
