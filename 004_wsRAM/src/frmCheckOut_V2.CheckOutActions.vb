@@ -467,6 +467,7 @@ Partial Public Class frmCheckOut_V2
 
                         Dim __frmReportsViewer As New frmReportsViewer("")
                         __frmReportsViewer.ShowDialog()
+                        __frmReportsViewer.Dispose()
                     End If
 
                 Case "Check Out"

@@ -94,6 +94,7 @@ Public Class frmReportDisposal
 
                 Dim Report As New frmReportsViewer
                 Report.ShowDialog()
+                Report.Dispose()
 
             End If
         Catch ex As Exception

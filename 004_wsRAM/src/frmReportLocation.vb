@@ -273,6 +273,7 @@ Public Class frmReportLocation
                     gLocationName = cbLocation.Text
                     Dim frmR As New frmReportsViewer("")
                     frmR.ShowDialog()
+                    frmR.Dispose()
             End Select
         Catch ex As Exception
             MessageBox.Show("Error Action Bar " & ex.Message)

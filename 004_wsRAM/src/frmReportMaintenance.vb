@@ -190,6 +190,7 @@ Public Class frmReportMaintenance
                     Dim frm As New frmReportsViewer("")
 
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Excel"
                     ' The grid is filled before the save dialog, so the query runs even if the
                     ' user cancels.

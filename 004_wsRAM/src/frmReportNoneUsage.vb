@@ -152,6 +152,7 @@ Public Class frmReportNoneUsage
                     End If
                     Dim frm As New frmReportsViewer("")
                     frm.ShowDialog()
+                    frm.Dispose()
                 Case "Excel"
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"
                     SaveFileDialog1.FilterIndex = 0

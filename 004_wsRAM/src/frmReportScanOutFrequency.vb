@@ -126,6 +126,7 @@ Public Class frmReportScanOutFrequency
 
                     Dim Report As New frmReportsViewer("")
                     Report.ShowDialog()
+                    Report.Dispose()
 
                 Case "Excel"
                     SaveFileDialog1.Filter = "Excel File|*.xls|All Files|*.*"
