@@ -135,8 +135,10 @@ Public Class frmReportDisposal
         cbSite.DisplayLayout.Bands(0).Columns(3).Hidden = True
     End Sub
     Private Sub cbSite_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSite.ValueChanged
-        ' A Nothing site value converts to 0 when passed as Long.
-        PopulateLocation(cbSite.Value)
+        ' A Nothing or typed site value that is no ID loads the locations of site 0.
+        Dim lngSiteID As Long = 0
+        Long.TryParse(Convert.ToString(cbSite.Value), lngSiteID)
+        PopulateLocation(lngSiteID)
         ' The location is cleared after the reload so a location from the previous site is not
         ' kept.
         cbLocation.Value = "" 'clear location
