@@ -219,6 +219,7 @@ Public Class frmReportFuelConsumableTransactions
         gEmployeeID = 0
         Dim frm As New frmEmployeeSelect()
         frm.ShowDialog()
+        frm.Dispose()
         If gEmployeeID <> 0 Then
             cbEmployee.Value = gEmployeeID
         End If

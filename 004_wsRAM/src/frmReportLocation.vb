@@ -180,6 +180,7 @@ Public Class frmReportLocation
     Private Sub btnRegion_Click(sender As Object, e As EventArgs) Handles btnRegion.Click
         Dim frmR As New frmRegionSelect
         frmR.ShowDialog()
+        frmR.Dispose()
         ' The dialog leaves its choice in gRegionID. Setting Value raises ValueChanged, which
         ' reloads the zone list as a manual pick would.
         cmbRegion.Value = gRegionID
@@ -194,6 +195,7 @@ Public Class frmReportLocation
         End If
         Dim frmZ As New frmZoneSelect()
         frmZ.ShowDialog()
+        frmZ.Dispose()
         cmbZone.Value = gZoneID
     End Sub
     Private Sub btnSite_Click(sender As Object, e As EventArgs) Handles btnSite.Click
@@ -204,6 +206,7 @@ Public Class frmReportLocation
         End If
         Dim frmS As New frmSiteSelect()
         frmS.ShowDialog()
+        frmS.Dispose()
         cbSite.Value = gSiteID
     End Sub
     Private Sub btnLocation_Click(sender As Object, e As EventArgs) Handles btnLocation.Click
@@ -214,6 +217,7 @@ Public Class frmReportLocation
         End If
         Dim frmL As New frmLocationSelect()
         frmL.ShowDialog()
+        frmL.Dispose()
         cbLocation.Value = gLocationID
     End Sub
 #End Region
