@@ -183,7 +183,7 @@ Public Class frmTesJobReport
             PopulateDatagrid()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         Finally
             Cursor.Current = Cursors.Default
 
@@ -416,6 +416,7 @@ Public Class frmTesJobReport
             Cursor.Current = Cursors.WaitCursor
             PopulateDatagrid()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             Cursor.Current = Cursors.Default
         End Try
@@ -432,7 +433,7 @@ Public Class frmTesJobReport
         End If
 
         ' The start date is the first day of the current month at midnight.
-        dtFrom.Value = Format(Now(), "01/MM/yyyy 00:00:00")
+        dtFrom.Value = New Date(Now.Year, Now.Month, 1)
         dtTo.Value = Now
 
         populate_tvLocationMenu()
