@@ -77,6 +77,15 @@ Public Class ReportItemsTests
     End Sub
 
     ''' <summary>
+    ''' Disposal with the dates off (a From after To left in the disabled pickers), opened after the
+    ''' consumable transaction reports have set their filter: the disposals are listed.
+    ''' </summary>
+    <Fact>
+    Public Sub DisposalReport_DatesOffAfterAConsumableReport_ListsTheDisposals()
+        Assert.Equal({"TITLE Disposal", "ROW A-300|Smith, Jane", "COMPANY Head Office"}, m_run.Lines("Disposal Report calFrom:2099-01-01"))
+    End Sub
+
+    ''' <summary>
     ''' Consumable usage by department: the quantities at the head of the check-out comments
     ''' ("n Item(s)") of one consumable are summed, today's only (the screen's dates).
     ''' </summary>
@@ -115,8 +124,6 @@ Public Class ReportItemsRun
     Private ReadOnly m_dicLines As New Dictionary(Of String, List(Of String))
     Public ReadOnly Property ExcelFile As String
 
-    ' Disposal runs first: the viewer's disposal branch refills its rows with consumable transactions
-    ' once an earlier report (the consumable transaction ones) has left gReportFilter set.
     Private Shared ReadOnly s_astrItems() As String = {
         "Disposal Report=AssetNo,Name",
         "Asset Checked Out=AssetNo,ContactLastName,AssetCategoryDescription",
@@ -132,6 +139,7 @@ Public Class ReportItemsRun
         "Consumable Report=AssetNo,InventoryInStockQty",
         "Transaction Consumable Report=AssetNo,TransactionTypeDescription",
         "Transaction Consumable Summary Report=AssetNo,TransactionTypeDescription",
+        "Disposal Report=AssetNo,Name=Open=calFrom:2099-01-01",
         "Check Out Customer Report=AssetNo,TransactionComments",
         "Check Out Employee Report=AssetNo,ContactLastName",
         "Asset Checked In=AssetNo,TransactionTypeDescription",
