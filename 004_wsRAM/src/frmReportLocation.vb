@@ -135,7 +135,7 @@ Public Class frmReportLocation
     End Sub
 
     Private Sub cbSite_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSite.ValueChanged
-        gSiteID = cbSite.Value
+        gSiteID = If(IsNumeric(cbSite.Value), CLng(cbSite.Value), 0)
         PopulateLocation()
         cbLocation.Text = ""
         cbLocation.Enabled = True
@@ -210,7 +210,7 @@ Public Class frmReportLocation
         cbSite.Value = gSiteID
     End Sub
     Private Sub btnLocation_Click(sender As Object, e As EventArgs) Handles btnLocation.Click
-        gSiteID = cbSite.Value
+        gSiteID = If(IsNumeric(cbSite.Value), CLng(cbSite.Value), 0)
         If gSiteID = 0 Then
             MessageBox.Show("Select a Site.")
             Exit Sub
