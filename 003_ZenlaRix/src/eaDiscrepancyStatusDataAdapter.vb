@@ -534,7 +534,7 @@ Public Class eaDiscrepancyStatusDataAdapter
 		If cmDiscrepancyStatusDelete.IDbCommand.Parameters.Count = 0 Then
 			cmDiscrepancyStatusDelete.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@DiscrepancyStatusID", DbType.Int64))
 		End If
-		cmDiscrepancyStatusDelete.ErrorMask = cmDiscrepancyStatusDelete.ErrorMask Or ErrorMask.CheckIntegrity
+		cmDiscrepancyStatusDelete.ErrorMask = cmDiscrepancyStatusDelete.ErrorMask Or ErrorMask.ForeignKey
 		cmDiscrepancyStatusDelete.SetParameter(0, rowDiscrepancyStatus("DiscrepancyStatusID"))
 		cmDiscrepancyStatusDelete.ExecuteStmt()
 		' A foreign key error only throws here if an eaDiscrepancy row still refers to this

@@ -430,7 +430,7 @@ Private Sub Delete()
 	End If
 	' The foreign-key bit in the error mask pairs with the ForeignKeyError check below. That check
 	' turns a refused delete into the lookup on eaMaintenance.
-	cmeaMaintenanceOccursDelete1.ErrorMask = cmeaMaintenanceOccursDelete1.ErrorMask Or ErrorMask.ForeignKeyError 
+	cmeaMaintenanceOccursDelete1.ErrorMask = cmeaMaintenanceOccursDelete1.ErrorMask Or ErrorMask.ForeignKey 
 	cmeaMaintenanceOccursDelete1.SetParameter( 0, roweaMaintenanceOccurs("MaintenanceOccursID") )
 	cmeaMaintenanceOccursDelete1.ExecuteStmt()
 	If cmeaMaintenanceOccursDelete1.ForeignKeyError Then

@@ -570,8 +570,8 @@ Public Class eaMissingStockDataAdapter
         If cmd.IDbCommand.Parameters.Count = 0 Then
             cmd.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@MissingStockID", DbType.Int64))
         End If
-        ' The DeleteCascade flag is set on this statement.
-        cmd.ErrorMask = cmd.ErrorMask Or Deklarit.Data.ErrorMask.DeleteCascade
+        ' The ForeignKey flag is set on this statement.
+        cmd.ErrorMask = cmd.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKey
         cmd.SetParameter(0, roweaMissingStock("MissingStockID"))
 
         cmd.ExecuteStmt()

@@ -467,7 +467,7 @@ Public Class eaMobileAuditDataAdapter
                 "@MobileAuditLocationCode", System.Data.DbType.String, 50))
           End If
 
-    cmInsert.ErrorMask = cmInsert.ErrorMask Or Deklarit.Data.ErrorMask.DuplicatePrimaryKey
+    cmInsert.ErrorMask = cmInsert.ErrorMask Or Deklarit.Data.ErrorMask.DuplicateKey
     cmInsert.SetParameter(0, roweaMobileAudit("MobileAuditAssetNo"))
     cmInsert.SetParameter(1, roweaMobileAudit("MobileAuditTypeID"))
     cmInsert.SetParameter(2, roweaMobileAudit("MobileAuditSiteCode"))
@@ -537,7 +537,7 @@ Public Class eaMobileAuditDataAdapter
               cmDelete.IDbCommand.Parameters.Add(dsDefault.GetDbParameter( _
                 "@MobileAuditID", System.Data.DbType.Int64))
           End If
-    cmDelete.ErrorMask = cmDelete.ErrorMask Or ErrorMask.ForeignKey1Parent
+    cmDelete.ErrorMask = cmDelete.ErrorMask Or ErrorMask.ForeignKey
     cmDelete.SetParameter(0, roweaMobileAudit("MobileAuditID"))
 
 

@@ -535,8 +535,8 @@ Public Class eaMobileCheckOutDataAdapter
     	End If
     	' These flags make a foreign key or duplicate key violation show up as ForeignKeyError or
     	' DupKey on the command, rather than as an exception from FetchData.
-    	cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.FK
-    	cmd.ErrorMask  = cmd.ErrorMask Or ErrorMask.DK
+    	cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ForeignKey
+    	cmd.ErrorMask  = cmd.ErrorMask Or ErrorMask.DuplicateKey
     	cmd.SetParameter(0, roweaMobileCheckOut("MobileCheckOutAssetNo"))
     	cmd.SetParameterDateObject(1, roweaMobileCheckOut("MobileCheckOutDueDate"))
     	cmd.SetParameterDateTimeObject(2, roweaMobileCheckOut("MobileCheckOutScannedDate"))
@@ -572,7 +572,7 @@ Public Class eaMobileCheckOutDataAdapter
     		cmd.IDbCommand.Parameters.Add( dsDefault.GetDbParameter("@ContactID", DbType.Int64))
     		cmd.IDbCommand.Parameters.Add( dsDefault.GetDbParameter("@MobileCheckOutID", DbType.Int64))
     	End If
-    	cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.FK
+    	cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ForeignKey
     	cmd.SetParameter(0, roweaMobileCheckOut("MobileCheckOutAssetNo"))
     	cmd.SetParameterDateObject(1, roweaMobileCheckOut("MobileCheckOutDueDate"))
     	cmd.SetParameterDateTimeObject(2, roweaMobileCheckOut("MobileCheckOutScannedDate"))
@@ -597,7 +597,7 @@ Public Class eaMobileCheckOutDataAdapter
     	If cmd.IDbCommand.Parameters.Count = 0 Then
     		cmd.IDbCommand.Parameters.Add( dsDefault.GetDbParameter("@MobileCheckOutID", DbType.Int64))
     	End If
-    	cmd.ErrorMask  = cmd.ErrorMask Or ErrorMask.FK
+    	cmd.ErrorMask  = cmd.ErrorMask Or ErrorMask.ForeignKey
     	cmd.SetParameter(0, roweaMobileCheckOut("MobileCheckOutID"))
         cmd.ExecuteStmt()
         OneaMobileCheckOutUpdated(New eaMobileCheckOutEventArgs(roweaMobileCheckOut, StatementType.Delete))		

@@ -496,8 +496,8 @@ Public Class eaMobileDisposeDataAdapter
         End If
         ' With these bits set, foreign key and duplicate key failures are reported through
         ' ForeignKeyError and DupKey, which are checked below.
-        cmdInsert.ErrorMask = cmdInsert.ErrorMask Or Deklarit.Data.ErrorMask.DK_FOREIGNKEY_INTEGRITY
-        cmdInsert.ErrorMask = cmdInsert.ErrorMask Or Deklarit.Data.ErrorMask.DK_DUPLICATE_KEY
+        cmdInsert.ErrorMask = cmdInsert.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKey
+        cmdInsert.ErrorMask = cmdInsert.ErrorMask Or Deklarit.Data.ErrorMask.DuplicateKey
         cmdInsert.SetParameter(0, Me.roweaMobileDispose.Item("MobileDisposeAssetNo"))
         cmdInsert.SetParameter(1, Me.roweaMobileDispose.Item("ReasonID"))
         dataInsert = cmdInsert.FetchData
@@ -534,7 +534,7 @@ Public Class eaMobileDisposeDataAdapter
             cmd.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@MobileDisposeID", DbType.Int64))
         End If
         ' Only foreign key failures are masked for an update. No DupKey check follows.
-        cmd.ErrorMask = cmd.ErrorMask Or Deklarit.Data.ErrorMask.DK_FOREIGNKEY_INTEGRITY
+        cmd.ErrorMask = cmd.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKey
         cmd.SetParameter(0, Me.roweaMobileDispose.Item("MobileDisposeAssetNo"))
         cmd.SetParameter(1, Me.roweaMobileDispose.Item("ReasonID"))
         cmd.SetParameter(2, Me.roweaMobileDispose.Item("MobileDisposeID"))
@@ -559,7 +559,7 @@ Public Class eaMobileDisposeDataAdapter
         If cmd.IDbCommand.Parameters.Count = 0 Then
             cmd.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@MobileDisposeID", DbType.Int64))
         End If
-        cmd.ErrorMask = cmd.ErrorMask Or Deklarit.Data.ErrorMask.DK_FOREIGNKEY_INTEGRITY
+        cmd.ErrorMask = cmd.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKey
         cmd.SetParameter(0, roweaMobileDispose.Item("MobileDisposeID"))
         cmd.ExecuteStmt()
         ' The event carries the clone of the original values, because the deleted row itself

@@ -649,8 +649,8 @@ Public Class eaMobileMaintenanceDataAdapter
 		End If
 		' Adds the foreign-key and duplicate-key error kinds to the command's mask. Both are
 		' then examined through the ForeignKeyError and DupKey flags below.
-		cmeaMobileMaintenanceInsert1.ErrorMask = cmeaMobileMaintenanceInsert1.ErrorMask Or ErrorMask.ForeignKeyError
-		cmeaMobileMaintenanceInsert1.ErrorMask = cmeaMobileMaintenanceInsert1.ErrorMask Or ErrorMask.DupKey
+		cmeaMobileMaintenanceInsert1.ErrorMask = cmeaMobileMaintenanceInsert1.ErrorMask Or ErrorMask.ForeignKey
+		cmeaMobileMaintenanceInsert1.ErrorMask = cmeaMobileMaintenanceInsert1.ErrorMask Or ErrorMask.DuplicateKey
 		cmeaMobileMaintenanceInsert1.SetParameter(0, roweaMobileMaintenance("MobileMaintenanceAssetNo"))
 		cmeaMobileMaintenanceInsert1.SetParameter(1, roweaMobileMaintenance("MobileMaintenanceNotes"))
 		cmeaMobileMaintenanceInsert1.SetParameterDateObject(2, roweaMobileMaintenance("MobileMaintenanceCompletionDate"))
@@ -695,7 +695,7 @@ Public Class eaMobileMaintenanceDataAdapter
 			cmeaMobileMaintenanceUpdateByMobileMaintenanceID1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ContactID", DbType.Int64))
 			cmeaMobileMaintenanceUpdateByMobileMaintenanceID1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@MobileMaintenanceID", DbType.Int64))
 		End If
-		cmeaMobileMaintenanceUpdateByMobileMaintenanceID1.ErrorMask = cmeaMobileMaintenanceUpdateByMobileMaintenanceID1.ErrorMask Or ErrorMask.ForeignKeyError
+		cmeaMobileMaintenanceUpdateByMobileMaintenanceID1.ErrorMask = cmeaMobileMaintenanceUpdateByMobileMaintenanceID1.ErrorMask Or ErrorMask.ForeignKey
 		cmeaMobileMaintenanceUpdateByMobileMaintenanceID1.SetParameter(0, roweaMobileMaintenance("MobileMaintenanceAssetNo"))
 		cmeaMobileMaintenanceUpdateByMobileMaintenanceID1.SetParameter(1, roweaMobileMaintenance("MobileMaintenanceNotes"))
 		cmeaMobileMaintenanceUpdateByMobileMaintenanceID1.SetParameterDateObject(2, roweaMobileMaintenance("MobileMaintenanceCompletionDate"))
@@ -725,7 +725,7 @@ Public Class eaMobileMaintenanceDataAdapter
 		If cmeaMobileMaintenanceDeleteByMobileMaintenanceID1.IDbCommand.Parameters.Count = 0 Then
 			cmeaMobileMaintenanceDeleteByMobileMaintenanceID1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@MobileMaintenanceID", DbType.Int64))
 		End If
-		cmeaMobileMaintenanceDeleteByMobileMaintenanceID1.ErrorMask = cmeaMobileMaintenanceDeleteByMobileMaintenanceID1.ErrorMask Or ErrorMask.ForeignKeyError
+		cmeaMobileMaintenanceDeleteByMobileMaintenanceID1.ErrorMask = cmeaMobileMaintenanceDeleteByMobileMaintenanceID1.ErrorMask Or ErrorMask.ForeignKey
 		cmeaMobileMaintenanceDeleteByMobileMaintenanceID1.SetParameter(0, roweaMobileMaintenance("MobileMaintenanceID"))
 		cmeaMobileMaintenanceDeleteByMobileMaintenanceID1.ExecuteStmt()
 		' Subscribers are told of the delete before the in-memory row itself is marked

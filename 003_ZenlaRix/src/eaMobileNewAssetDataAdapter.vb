@@ -388,7 +388,7 @@ Public Class eaMobileNewAssetDataAdapter
             cmd.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@NewAssetSerialNo", DbType.String, 50))
             cmd.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@NewAssetDepartmentCode", DbType.String, 50))
         End If
-        cmd.ErrorMask = cmd.ErrorMask Or eal.ErrorMask.MASK_PRIMARYKEY
+        cmd.ErrorMask = cmd.ErrorMask Or eal.ErrorMask.DuplicateKey
         cmd.SetParameter(0, roweaMobileNewAsset.Item("NewAssetNo"))
         cmd.SetParameter(1, roweaMobileNewAsset.Item("NewAssetTypeCode"))
         cmd.SetParameter(2, roweaMobileNewAsset.Item("NewAssetSiteBarcode"))
@@ -452,7 +452,7 @@ Public Class eaMobileNewAssetDataAdapter
             If cmd.IDbCommand.Parameters.Count = 0 Then
                 cmd.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@MobileNewAssetID", DbType.Int64))
             End If
-            cmd.ErrorMask = cmd.ErrorMask Or eal.ErrorMask.MASK_LOOPDELETE
+            cmd.ErrorMask = cmd.ErrorMask Or eal.ErrorMask.ForeignKey
             cmd.SetParameter(0, roweaMobileNewAsset.Item("MobileNewAssetID"))
             cmd.ExecuteStmt()
             OneaMobileNewAssetUpdated(New eaMobileNewAssetEventArgs(roweaMobileNewAsset, StatementType.Delete))

@@ -490,10 +490,10 @@ Public Class eaMobileNewLocationsDataAdapter
 			cmeaMobileNewLocationsInsert.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@SiteID", DbType.Int64))
 		End If
 
-		' FkError and DupKey are added to the mask because the ForeignKeyError and DupKey flags on
+		' ForeignKey and DuplicateKey are added to the mask because the ForeignKeyError and DupKey flags on
 		' this command are read after the statement runs.
-		cmeaMobileNewLocationsInsert.ErrorMask = cmeaMobileNewLocationsInsert.ErrorMask Or ErrorMask.FkError
-		cmeaMobileNewLocationsInsert.ErrorMask = cmeaMobileNewLocationsInsert.ErrorMask Or ErrorMask.DupKey
+		cmeaMobileNewLocationsInsert.ErrorMask = cmeaMobileNewLocationsInsert.ErrorMask Or ErrorMask.ForeignKey
+		cmeaMobileNewLocationsInsert.ErrorMask = cmeaMobileNewLocationsInsert.ErrorMask Or ErrorMask.DuplicateKey
 
 		cmeaMobileNewLocationsInsert.SetParameter(0, roweaMobileNewLocations("MobileNewLocationCode"))
 		cmeaMobileNewLocationsInsert.SetParameter(1, roweaMobileNewLocations("SiteID"))
@@ -535,7 +535,7 @@ Public Class eaMobileNewLocationsDataAdapter
 			cmeaMobileNewLocationsUpdate.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@SiteID", DbType.Int64))
 			cmeaMobileNewLocationsUpdate.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@MobileNewLocationID", DbType.Int64))
 		End If
-		cmeaMobileNewLocationsUpdate.ErrorMask = cmeaMobileNewLocationsUpdate.ErrorMask Or ErrorMask.FkError
+		cmeaMobileNewLocationsUpdate.ErrorMask = cmeaMobileNewLocationsUpdate.ErrorMask Or ErrorMask.ForeignKey
 		cmeaMobileNewLocationsUpdate.SetParameter(0, roweaMobileNewLocations("MobileNewLocationCode"))
 		cmeaMobileNewLocationsUpdate.SetParameter(1, roweaMobileNewLocations("SiteID"))
 		cmeaMobileNewLocationsUpdate.SetParameter(2, roweaMobileNewLocations("MobileNewLocationID"))
@@ -563,7 +563,7 @@ Public Class eaMobileNewLocationsDataAdapter
 		If cmeaMobileNewLocationsDelete.IDbCommand.Parameters.Count = 0 Then
 			cmeaMobileNewLocationsDelete.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@MobileNewLocationID", DbType.Int64))
 		End If
-		cmeaMobileNewLocationsDelete.ErrorMask = cmeaMobileNewLocationsDelete.ErrorMask Or ErrorMask.FkError
+		cmeaMobileNewLocationsDelete.ErrorMask = cmeaMobileNewLocationsDelete.ErrorMask Or ErrorMask.ForeignKey
 		cmeaMobileNewLocationsDelete.SetParameter(0, roweaMobileNewLocations("MobileNewLocationID"))
 		cmeaMobileNewLocationsDelete.ExecuteStmt()
 		If cmeaMobileNewLocationsDelete.ForeignKeyError Then

@@ -428,7 +428,7 @@ Public Class sAssetViewDataAdapter
         cmeaAssetSelect1.SetParameter(5, lV12strDep)
         cmeaAssetSelect1.SetParameter(6, lV13strCat)
         cmeaAssetSelect1.SetParameter(7, boolIsDisposed)
-        cmeaAssetSelect1.ErrorMask = (cmeaAssetSelect1.ErrorMask Or ErrorMask.KeepCursorOnNoDataFound)
+        cmeaAssetSelect1.ErrorMask = (cmeaAssetSelect1.ErrorMask Or ErrorMask.NotFound)
         eaAssetSelect1 = cmeaAssetSelect1.FetchData
         ' A database null in the single result column is read as 0.
         If eaAssetSelect1.IsDBNull(0) Then
@@ -573,7 +573,7 @@ Public Class sAssetViewDataAdapter
         cmeaAssetSelect2.SetParameter(5, lV12strDep)
         cmeaAssetSelect2.SetParameter(6, lV13strCat)
         cmeaAssetSelect2.SetParameter(7, AV15boolIs)
-        cmeaAssetSelect2.ErrorMask = (cmeaAssetSelect2.ErrorMask Or ErrorMask.KeepCursorOnNoDataFound)
+        cmeaAssetSelect2.ErrorMask = (cmeaAssetSelect2.ErrorMask Or ErrorMask.NotFound)
         eaAssetSelect2 = cmeaAssetSelect2.FetchData
 
         ' rowIndex limits the rows read to maxRows. It cannot equal a negative maxRows, so those

@@ -275,7 +275,7 @@ Public Class sAttachmentDataAdapter
 		' *******  FROM Clause  *******
 		scmdbuf = "SELECT " + "COUNT(*) FROM ([xAttachment] T1 INNER JOIN [xAttachmentType] T2 ON T2.[AttachmentTypeID] = T1.[AttachmentTypeID])" + scountbuf + "  "
 		cmxAttachmentSelect1 = connDefault.GetCommand(scmdbuf, false)
-		cmxAttachmentSelect1.ErrorMask = cmxAttachmentSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NoMoreDataMask
+		cmxAttachmentSelect1.ErrorMask = cmxAttachmentSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 		xAttachmentSelect1 = cmxAttachmentSelect1.FetchData()
 		' A NULL count is treated as 0.
 		If (xAttachmentSelect1.IsDBNull(0)) Then
@@ -336,7 +336,7 @@ Public Class sAttachmentDataAdapter
 
 
 		cmxAttachmentSelect2 = connDefault.GetCommand(scmdbuf, false)
-		cmxAttachmentSelect2.ErrorMask = cmxAttachmentSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NoMoreDataMask
+		cmxAttachmentSelect2.ErrorMask = cmxAttachmentSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 		xAttachmentSelect2 = cmxAttachmentSelect2.FetchData()
 
 		nrowsRetrieved = 0

@@ -92,7 +92,7 @@ Public Class sAttachmentDataReader
 
 		' Create a Command object using the Connection object
 		cmxAttachmentSelect3 = connDefault.GetCommand(scmdbuf, False)
-		cmxAttachmentSelect3.ErrorMask = cmxAttachmentSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NoMoreDataMask
+		cmxAttachmentSelect3.ErrorMask = cmxAttachmentSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 
 		' Execute the query
 		xAttachmentSelect3 = cmxAttachmentSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

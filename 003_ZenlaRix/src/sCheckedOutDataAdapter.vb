@@ -434,7 +434,7 @@ Public Class sCheckedOutDataAdapter
         cmeaAssetSelect1.SetParameter(6, lV14strAss)
         cmeaAssetSelect1.SetParameter(7, boolIsCheckedOut)
         cmeaAssetSelect1.SetParameter(8, boolIsDisposed)
-        cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or Deklarit.Data.ErrorMask.RecordNotFound
+        cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         eaAssetSelect1 = cmeaAssetSelect1.FetchData
         ' COUNT(*) gives 0 rather than NULL when nothing matches, and DBNull is mapped to 0 as
         ' well.
@@ -583,7 +583,7 @@ Public Class sCheckedOutDataAdapter
         Me.cmeaAssetSelect2.SetParameter(6, Me.lV14strAss)
         Me.cmeaAssetSelect2.SetParameter(7, Me.AV15boolIs)
         Me.cmeaAssetSelect2.SetParameter(8, Me.AV16boolIs)
-        Me.cmeaAssetSelect2.ErrorMask = Me.cmeaAssetSelect2.ErrorMask Or Deklarit.Data.ErrorMask.RecordNotFound
+        Me.cmeaAssetSelect2.ErrorMask = Me.cmeaAssetSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         Me.eaAssetSelect2 = Me.cmeaAssetSelect2.FetchData
         Dim counter As Integer = 0
         ' Stops after maxRows rows even if the reader has more. The body reads the current row

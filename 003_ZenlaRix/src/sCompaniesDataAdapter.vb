@@ -267,7 +267,7 @@ Public Class sCompaniesDataAdapter
 		cmxCompaniesSelect1.SetParameter(1, strName)
 
 		' Set up error handling
-		cmxCompaniesSelect1.ErrorMask = cmxCompaniesSelect1.ErrorMask Or Deklarit.Data.ErrorMask.DataReaderEnded
+		cmxCompaniesSelect1.ErrorMask = cmxCompaniesSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 		' Using cmxCompaniesSelect1,Org = xCompanies
 		xCompaniesSelect1 = cmxCompaniesSelect1.FetchData()
 
@@ -405,7 +405,7 @@ Public Class sCompaniesDataAdapter
 		cmxCompaniesSelect2.SetParameter(1, AV9strName)
 
 		' Set up error handling
-		cmxCompaniesSelect2.ErrorMask = cmxCompaniesSelect2.ErrorMask Or Deklarit.Data.ErrorMask.DataReaderEnded
+		cmxCompaniesSelect2.ErrorMask = cmxCompaniesSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 		xCompaniesSelect2 = cmxCompaniesSelect2.FetchData()
 		curRow = 0
 		' A maxRows of -1 is never reached, so the loop runs until the rows run out.

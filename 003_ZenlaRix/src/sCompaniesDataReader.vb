@@ -107,7 +107,7 @@ Public Class sCompaniesDataReader
 		cmxCompaniesSelect3.SetParameter(1, strName)
 
 		' Set up error handling
-		cmxCompaniesSelect3.ErrorMask = cmxCompaniesSelect3.ErrorMask Or Deklarit.Data.ErrorMask.DataReaderEnded
+		cmxCompaniesSelect3.ErrorMask = cmxCompaniesSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 		' Outside a transaction the reader uses Configuration.ReaderCommandBehavior. Inside one it
 		' uses the default behavior.
 		xCompaniesSelect3 = cmxCompaniesSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

@@ -252,8 +252,8 @@ Public Class sMaintenanceDataAdapter
 
         ' A parameter is added only to a command that has none, so index 0 is always @intOccursID.
         cmeaMaintenanceSelect1.SetParameter(0, intOccursID)
-        ' The OR adds the IgnoreNoRecord flag and keeps any bits already set on the command.
-        cmeaMaintenanceSelect1.ErrorMask = cmeaMaintenanceSelect1.ErrorMask Or ErrorMask.IgnoreNoRecord
+        ' The OR adds the NotFound flag and keeps any bits already set on the command.
+        cmeaMaintenanceSelect1.ErrorMask = cmeaMaintenanceSelect1.ErrorMask Or ErrorMask.NotFound
  
         ' Execute the SQL command and obtain a resultset object
         eaMaintenanceSelect1 = cmeaMaintenanceSelect1.FetchData()
@@ -378,7 +378,7 @@ Public Class sMaintenanceDataAdapter
 
         cmeaMaintenanceSelect2.SetParameter(0, AV8intOccu)
 
-        cmeaMaintenanceSelect2.ErrorMask = cmeaMaintenanceSelect2.ErrorMask Or ErrorMask.IgnoreNoRecord
+        cmeaMaintenanceSelect2.ErrorMask = cmeaMaintenanceSelect2.ErrorMask Or ErrorMask.NotFound
 
 
         'Execute the SQL command and obtain a resultset object

@@ -108,10 +108,10 @@ Public Class sMaintenanceDataReader
 
         cmeaMaintenanceSelect3.SetParameter(0, intOccursID)
 
-        ' IgnoreNoRecord is OR-ed into the existing mask. In the ExecuteReader call below, the
+        ' NotFound is OR-ed into the existing mask. In the ExecuteReader call below, the
         ' configured reader behavior applies only when there is no transaction; inside one, the
         ' default behavior is used.
-        cmeaMaintenanceSelect3.ErrorMask = cmeaMaintenanceSelect3.ErrorMask Or ErrorMask.IgnoreNoRecord
+        cmeaMaintenanceSelect3.ErrorMask = cmeaMaintenanceSelect3.ErrorMask Or ErrorMask.NotFound
 
         'Execute the SQL command and obtain the resultset
         eaMaintenanceSelect3 = cmeaMaintenanceSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, System.Data.CommandBehavior.Default))

@@ -112,7 +112,7 @@ Public Class sMaintenanceEntryDataReader
         cmeaAssetSelect3.SetParameter(6, lV14strAss)
         cmeaAssetSelect3.SetParameter(7, boolIsCheckedOut)
         ' The flag is ORed in so the mask bits already set are kept.
-        cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or ErrorMask.IgnoreMissingRow
+        cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or ErrorMask.NotFound
         ' The configured reader behavior is used only when no transaction is in play. Inside a
         ' transaction the reader gets CommandBehavior.Default.
         eaAssetSelect3 = cmeaAssetSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

@@ -127,7 +127,7 @@ Public Class sMoveDataReader
         cmeaAssetSelect3.SetParameter(6, lV14strAss)
         cmeaAssetSelect3.SetParameter(7, boolIsDisposed)
 
-        cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or ErrorMask.DoNotReportDeadlocks
+        cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or ErrorMask.Lock
         ' Without a transaction, the configured reader behavior is used. Inside a transaction,
         ' Default is used instead.
         eaAssetSelect3 = cmeaAssetSelect3.ExecuteReader(CType(IIf((daCurrentTransaction Is Nothing), Configuration.ReaderCommandBehavior, CommandBehavior.Default), CommandBehavior))

@@ -325,7 +325,7 @@ Public Class vwAssetCategoryDataAdapter
         lV8strAsse = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(strAssetCategoryDescription), 50, "%")
         cmeaAssetCategorySelect1.SetParameter(0, lV8strAsse)
         cmeaAssetCategorySelect1.SetParameter(1, boolIsActive)
-        cmeaAssetCategorySelect1.ErrorMask = cmeaAssetCategorySelect1.ErrorMask Or Deklarit.Data.ErrorMask.IgnoreNoRows
+        cmeaAssetCategorySelect1.ErrorMask = cmeaAssetCategorySelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 
         eaAssetCategorySelect1 = cmeaAssetCategorySelect1.FetchData()
         If eaAssetCategorySelect1.IsDBNull(0) Then
@@ -482,7 +482,7 @@ Public Class vwAssetCategoryDataAdapter
         lV8strAsse = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(AV8strAsse), 50, "%")
         cmeaAssetCategorySelect2.SetParameter(0, lV8strAsse)
         cmeaAssetCategorySelect2.SetParameter(1, AV9boolIsA)
-        cmeaAssetCategorySelect2.ErrorMask = cmeaAssetCategorySelect2.ErrorMask Or Deklarit.Data.ErrorMask.IgnoreNoRows
+        cmeaAssetCategorySelect2.ErrorMask = cmeaAssetCategorySelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 
         eaAssetCategorySelect2 = cmeaAssetCategorySelect2.FetchData()
         rowsAffected = 0

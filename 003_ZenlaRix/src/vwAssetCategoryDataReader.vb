@@ -112,7 +112,7 @@ Public Class vwAssetCategoryDataReader
 
         cmeaAssetCategorySelect3.SetParameter(1, boolIsActive)
 
-        cmeaAssetCategorySelect3.ErrorMask = cmeaAssetCategorySelect3.ErrorMask Or Deklarit.Data.ErrorMask.IgnoreNoRows
+        cmeaAssetCategorySelect3.ErrorMask = cmeaAssetCategorySelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 
         ' Inside a transaction the Default behavior is used, so closing the reader leaves the
         ' transaction's connection open.

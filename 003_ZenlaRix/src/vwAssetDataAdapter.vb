@@ -290,7 +290,7 @@ Public Class vwAssetDataAdapter
 
         Me.cmeaAssetSelect1.SetParameter(1, boolIsDisposed)
 
-		Me.cmeaAssetSelect1.ErrorMask = Me.cmeaAssetSelect1.ErrorMask Or ErrorMask.IgnoreEndOfData
+		Me.cmeaAssetSelect1.ErrorMask = Me.cmeaAssetSelect1.ErrorMask Or ErrorMask.NotFound
 		Me.eaAssetSelect1 = Me.cmeaAssetSelect1.FetchData()
 		' Assign output parameters
         If eaAssetSelect1.IsDBNull(0) Then
@@ -438,7 +438,7 @@ Public Class vwAssetDataAdapter
 
         Me.cmeaAssetSelect2.SetParameter(1, AV9boolIsD)
 
-        Me.cmeaAssetSelect2.ErrorMask = Me.cmeaAssetSelect2.ErrorMask Or ErrorMask.IgnoreEndOfData
+        Me.cmeaAssetSelect2.ErrorMask = Me.cmeaAssetSelect2.ErrorMask Or ErrorMask.NotFound
         Me.eaAssetSelect2 = Me.cmeaAssetSelect2.FetchData()
 
         Dim recordCount As Integer = 0

@@ -133,7 +133,7 @@ Public Class vwAssetDataReader
         lV8strAsse = StringUtil.PadRight(StringUtil.RTrim(strAssetNo), 50, "%")
         cmeaAssetSelect3.SetParameter(0, lV8strAsse)
         cmeaAssetSelect3.SetParameter(1, boolIsDisposed)
-        cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or ErrorMask.RecordNotFound
+        cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or ErrorMask.NotFound
         ' The configured reader behavior applies only when there is no transaction. Inside a
         ' transaction, CommandBehavior.Default is used.
         eaAssetSelect3 = cmeaAssetSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

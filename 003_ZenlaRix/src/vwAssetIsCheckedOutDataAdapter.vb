@@ -320,7 +320,7 @@ End Function 'Fill
 		cmeaAssetSelect1.SetParameter(7, boolIsDisposed)
 		cmeaAssetSelect1.SetParameter(8, boolIsCheckedOut)
 
-		 cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or ErrorMask.IgnoreMissingRows
+		 cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or ErrorMask.NotFound
 		 eaAssetSelect1 = cmeaAssetSelect1.FetchData()
 
 		' A DBNull count reads as zero.
@@ -461,7 +461,7 @@ End Function 'Fill
 		cmeaAssetSelect2.SetParameter(7, Me.AV16boolIs)
 		cmeaAssetSelect2.SetParameter(8, Me.AV8boolIsC)
 
-		 cmeaAssetSelect2.ErrorMask = cmeaAssetSelect2.ErrorMask Or ErrorMask.IgnoreMissingRows
+		 cmeaAssetSelect2.ErrorMask = cmeaAssetSelect2.ErrorMask Or ErrorMask.NotFound
 		 eaAssetSelect2 = cmeaAssetSelect2.FetchData()
 
                 Dim index = 0

@@ -140,7 +140,7 @@ Public Class vwAssetIsCheckedOutDataReader
         cmeaAssetSelect3.SetParameter(6, lV15strCat)
         cmeaAssetSelect3.SetParameter(7, boolIsDisposed)
         cmeaAssetSelect3.SetParameter(8, boolIsCheckedOut)
-        cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or Deklarit.Data.ErrorMask.Row_Not_Found
+        cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         ' The configured reader behavior is used only when there is no transaction. Inside a
         ' transaction the reader runs with the default behavior.
         eaAssetSelect3 = cmeaAssetSelect3.ExecuteReader(CType(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.[Default]), CommandBehavior))

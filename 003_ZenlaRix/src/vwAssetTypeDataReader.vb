@@ -136,7 +136,7 @@ Public Class vwAssetTypeDataReader
         lV9strAsse = StringUtil.PadRight(StringUtil.RTrim(strAssetTypeDescription), 250, "%")
         cmeaAssetTypeSelect3.SetParameter(0, lV8strAsse)
         cmeaAssetTypeSelect3.SetParameter(1, lV9strAsse)
-        cmeaAssetTypeSelect3.ErrorMask = cmeaAssetTypeSelect3.ErrorMask Or ErrorMask.RecordNotFound
+        cmeaAssetTypeSelect3.ErrorMask = cmeaAssetTypeSelect3.ErrorMask Or ErrorMask.NotFound
 
         ' Inside a transaction the default behaviour is used, so the behaviour from Configuration
         ' applies only to readers opened outside one.

@@ -76,7 +76,7 @@ Public Class vwAssetTypeMobileDataReader
         lV9strAsse = StringUtil.PadRight(StringUtil.RTrim(strAssetTypeDescription), 250, "%")
         cmeaMobileNewAssetTypeSelect3.SetParameter(0, lV8strAsse)
         cmeaMobileNewAssetTypeSelect3.SetParameter(1, lV9strAsse)
-        cmeaMobileNewAssetTypeSelect3.ErrorMask = cmeaMobileNewAssetTypeSelect3.ErrorMask Or ErrorMask.NoRowError
+        cmeaMobileNewAssetTypeSelect3.ErrorMask = cmeaMobileNewAssetTypeSelect3.ErrorMask Or ErrorMask.NotFound
         ' Inside a transaction the reader uses CommandBehavior.Default. Otherwise it uses the
         ' configured reader behavior.
         eaMobileNewAssetTypeSelect3 = cmeaMobileNewAssetTypeSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

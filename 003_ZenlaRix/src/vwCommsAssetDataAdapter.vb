@@ -380,7 +380,7 @@ Public Class vwCommsAssetDataAdapter
                             cmeaAssetSelect1.SetParameter(3, lV11strAss)
                             cmeaAssetSelect1.SetParameter(4, boolIsDisposed)
 
-                        cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or ErrorMask.ZeroRowsAffectedIgnore
+                        cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or ErrorMask.NotFound
 
                         eaAssetSelect1 = cmeaAssetSelect1.FetchData
         ' A NULL count is treated as zero matches.
@@ -534,7 +534,7 @@ Public Class vwCommsAssetDataAdapter
                             cmeaAssetSelect2.SetParameter(3, lV11strAss)
                             cmeaAssetSelect2.SetParameter(4, AV12boolIs)
 
-                        cmeaAssetSelect2.ErrorMask = cmeaAssetSelect2.ErrorMask Or ErrorMask.ZeroRowsAffectedIgnore
+                        cmeaAssetSelect2.ErrorMask = cmeaAssetSelect2.ErrorMask Or ErrorMask.NotFound
 
                         eaAssetSelect2 = cmeaAssetSelect2.FetchData
         Dim reccount As Integer = 0

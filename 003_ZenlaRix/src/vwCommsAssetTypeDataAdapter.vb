@@ -219,7 +219,7 @@ Public Class vwCommsAssetTypeDataAdapter
         scmdbuf = "SELECT COUNT(*) FROM [eaAssetType] TM1" & sJoin & filterString & "  "
 
         cmeaAssetTypeSelect1 = connDefault.GetCommand(scmdbuf, False)
-        cmeaAssetTypeSelect1.ErrorMask = cmeaAssetTypeSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NoData
+        cmeaAssetTypeSelect1.ErrorMask = cmeaAssetTypeSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         eaAssetTypeSelect1 = cmeaAssetTypeSelect1.FetchData()
         ' A null count is read as zero.
         If eaAssetTypeSelect1.IsDBNull(0) Then
@@ -329,7 +329,7 @@ Public Class vwCommsAssetTypeDataAdapter
         End If
 
         cmeaAssetTypeSelect2 = connDefault.GetCommand(scmdbuf, False)
-        cmeaAssetTypeSelect2.ErrorMask = cmeaAssetTypeSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NoData
+        cmeaAssetTypeSelect2.ErrorMask = cmeaAssetTypeSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         eaAssetTypeSelect2 = cmeaAssetTypeSelect2.FetchData()
 
         Dim RowNumber As Integer = 0

@@ -178,7 +178,7 @@ Implements IDisposable
          & " " & orderString & "  "
 
         cmeaAssetTypeSelect3 = connDefault.GetCommand(scmdbuf, False)
-        cmeaAssetTypeSelect3.ErrorMask = cmeaAssetTypeSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NoData
+        cmeaAssetTypeSelect3.ErrorMask = cmeaAssetTypeSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         ' Inside a transaction the default command behavior is used; otherwise the configured
         ' reader behavior applies.
         eaAssetTypeSelect3 = cmeaAssetTypeSelect3.ExecuteReader(CType(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default), CommandBehavior))

@@ -381,7 +381,7 @@ Public Class vwCommsLocationDataAdapter
             "INNER JOIN [eaSite] T2 ON T2.[SiteID] = T1.[SiteID]" & _
             ")" & sFromTable & "  "
         cmeaLocationSelect1 = connDefault.GetCommand(scmdbuf, False)
-        cmeaLocationSelect1.ErrorMask = cmeaLocationSelect1.ErrorMask Or ErrorMask.RecordNotFound
+        cmeaLocationSelect1.ErrorMask = cmeaLocationSelect1.ErrorMask Or ErrorMask.NotFound
         eaLocationSelect1 = cmeaLocationSelect1.FetchData()
 
         ' A null result is reported as a count of 0.
@@ -472,7 +472,7 @@ Public Class vwCommsLocationDataAdapter
             
 
         cmeaLocationSelect2 = connDefault.GetCommand(scmdbuf, False)
-        cmeaLocationSelect2.ErrorMask = cmeaLocationSelect2.ErrorMask Or ErrorMask.RecordNotFound
+        cmeaLocationSelect2.ErrorMask = cmeaLocationSelect2.ErrorMask Or ErrorMask.NotFound
         ' The loop reads the current row before it calls Read, so the first row must already be
         ' positioned when FetchData returns.
         eaLocationSelect2 = cmeaLocationSelect2.FetchData()

@@ -134,7 +134,7 @@ Public Class vwCommsLocationDataReader
             m_WhereString & " " & orderString & "  "
 
         cmeaLocationSelect3 = connDefault.GetCommand(Me.scmdbuf, False)
-        cmeaLocationSelect3.ErrorMask = cmeaLocationSelect3.ErrorMask Or ErrorMask.RecordNotFound
+        cmeaLocationSelect3.ErrorMask = cmeaLocationSelect3.ErrorMask Or ErrorMask.NotFound
         ' Default is used whenever a transaction is set, and the configured behavior otherwise.
         ' IIf returns Object, hence CInt and then CType back to CommandBehavior.
         eaLocationSelect3 = cmeaLocationSelect3.ExecuteReader(CType(CInt(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default)), CommandBehavior))

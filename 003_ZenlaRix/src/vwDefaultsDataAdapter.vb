@@ -261,7 +261,7 @@ End Sub
         cmxDefaultsSelect1.SetParameter(0, lV8strKey)
 
         cmxDefaultsSelect1.ErrorMask = cmxDefaultsSelect1.ErrorMask Or _
-            Deklarit.Data.ErrorMask.NO_DATA_FOUND
+            Deklarit.Data.ErrorMask.NotFound
 
 
         ' A single row with one COUNT(*) column is expected.
@@ -411,7 +411,7 @@ End Sub
         cmxDefaultsSelect2.SetParameter(0, lV8strKey)
 
         cmxDefaultsSelect2.ErrorMask = cmxDefaultsSelect2.ErrorMask Or _
-            Deklarit.Data.ErrorMask.NO_DATA_FOUND
+            Deklarit.Data.ErrorMask.NotFound
 
 
         xDefaultsSelect2 = cmxDefaultsSelect2.FetchData()

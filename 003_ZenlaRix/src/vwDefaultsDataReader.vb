@@ -80,7 +80,7 @@ Public Class vwDefaultsDataReader
         cmxDefaultsSelect3.SetParameter(0, lV8strKey)
 
         cmxDefaultsSelect3.ErrorMask = cmxDefaultsSelect3.ErrorMask Or _
-            Deklarit.Data.ErrorMask.NO_DATA_FOUND
+            Deklarit.Data.ErrorMask.NotFound
 
 
         ' Inside a transaction the connection has to stay open after the reader closes, so

@@ -404,7 +404,7 @@ Public Class vwLicensesDataAdapter
       lV9strValu = StringUtil.PadRight(StringUtil.RTrim(strValue),50,"%")
       cmxLicensesSelect1.SetParameter(0, lV8strKey)
       cmxLicensesSelect1.SetParameter(1, lV9strValu)
-      cmxLicensesSelect1.ErrorMask = cmxLicensesSelect1.ErrorMask Or ErrorMask.GX_NOMASK
+      cmxLicensesSelect1.ErrorMask = cmxLicensesSelect1.ErrorMask Or ErrorMask.NotFound
       xLicensesSelect1 = cmxLicensesSelect1.FetchData()
         
       ' COUNT(*) never yields NULL, but the check maps a NULL result to 0.
@@ -540,7 +540,7 @@ Public Class vwLicensesDataAdapter
       lV9strValu = StringUtil.PadRight(StringUtil.RTrim(AV9strValu),50,"%")
       cmxLicensesSelect2.SetParameter(0, lV8strKey)
       cmxLicensesSelect2.SetParameter(1, lV9strValu)
-      cmxLicensesSelect2.ErrorMask = cmxLicensesSelect2.ErrorMask Or ErrorMask.GX_NOMASK
+      cmxLicensesSelect2.ErrorMask = cmxLicensesSelect2.ErrorMask Or ErrorMask.NotFound
 
       xLicensesSelect2 = cmxLicensesSelect2.FetchData()
 

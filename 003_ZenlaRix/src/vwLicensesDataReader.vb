@@ -147,7 +147,7 @@ Public Class vwLicensesDataReader
       lV9strValu = StringUtil.PadRight(StringUtil.RTrim(strValue),50,"%")
       cmxLicensesSelect3.SetParameter(0, lV8strKey)
       cmxLicensesSelect3.SetParameter(1, lV9strValu)
-      cmxLicensesSelect3.ErrorMask = cmxLicensesSelect3.ErrorMask Or ErrorMask.GX_NOMASK
+      cmxLicensesSelect3.ErrorMask = cmxLicensesSelect3.ErrorMask Or ErrorMask.NotFound
       ' Uses CommandBehavior.Default inside a transaction; otherwise it uses the configured reader
       ' behavior.
       xLicensesSelect3 = cmxLicensesSelect3.ExecuteReader(CType(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default), CommandBehavior))

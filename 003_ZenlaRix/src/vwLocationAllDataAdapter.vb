@@ -311,7 +311,7 @@ Public Class vwLocationAllDataAdapter
 
         ' Execute query 
 
-        cmeaLocationSelect1.ErrorMask = cmeaLocationSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NO_DATA_IS_OK
+        cmeaLocationSelect1.ErrorMask = cmeaLocationSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 
         eaLocationSelect1 = cmeaLocationSelect1.FetchData()
 
@@ -450,7 +450,7 @@ Public Class vwLocationAllDataAdapter
 
         ' Execute query 
 
-        cmeaLocationSelect2.ErrorMask = cmeaLocationSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NO_DATA_IS_OK
+        cmeaLocationSelect2.ErrorMask = cmeaLocationSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 
         eaLocationSelect2 = cmeaLocationSelect2.FetchData()
 

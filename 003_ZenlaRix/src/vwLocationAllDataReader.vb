@@ -113,7 +113,7 @@ Public Class vwLocationAllDataReader
 
         ' Execute query 
 
-        cmeaLocationSelect3.ErrorMask = cmeaLocationSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NO_DATA_IS_OK
+        cmeaLocationSelect3.ErrorMask = cmeaLocationSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 
         ' With an explicit transaction CommandBehavior.Default is used; without one the
         ' configured reader behavior applies.

@@ -300,7 +300,7 @@ Public Class vwMaintenanceDataAdapter
         '****************************************************************************
         ' Fetch data from the database
         '****************************************************************************
-        cmeaMaintenanceSelect1.ErrorMask = cmeaMaintenanceSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NoRowsMask
+        cmeaMaintenanceSelect1.ErrorMask = cmeaMaintenanceSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         Me.eaMaintenanceSelect1 = cmeaMaintenanceSelect1.FetchData
         ' A NULL count is reported as 0.
         If Me.eaMaintenanceSelect1.IsDBNull( 0) Then
@@ -443,7 +443,7 @@ Public Class vwMaintenanceDataAdapter
         '****************************************************************************
         ' Fetch data from the database
         '****************************************************************************
-        cmeaMaintenanceSelect2.ErrorMask = cmeaMaintenanceSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NoRowsMask
+        cmeaMaintenanceSelect2.ErrorMask = cmeaMaintenanceSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         Me.eaMaintenanceSelect2 = cmeaMaintenanceSelect2.FetchData
 
         Dim rowCount As Integer = 0

@@ -249,7 +249,7 @@ Public Class vwMaintenanceOccursDataAdapter
 		' wildcards.
 		lV8strDesc = StringUtil.PadRight(StringUtil.RTrim(strDescription), 50, "%")
 		cmeaMaintenanceOccursSelect1.SetParameter(0, lV8strDesc )
-		cmeaMaintenanceOccursSelect1.ErrorMask = cmeaMaintenanceOccursSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NoDataFound
+		cmeaMaintenanceOccursSelect1.ErrorMask = cmeaMaintenanceOccursSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 		eaMaintenanceOccursSelect1 = cmeaMaintenanceOccursSelect1.FetchData()
 		If (eaMaintenanceOccursSelect1.IsDBNull(0)) Then
 			m_RecordCount = 0
@@ -357,7 +357,7 @@ Public Class vwMaintenanceOccursDataAdapter
 		End If
 		lV8strDesc = StringUtil.PadRight(StringUtil.RTrim(AV8strDesc), 50, "%")
 		cmeaMaintenanceOccursSelect2.SetParameter(0, lV8strDesc )
-		cmeaMaintenanceOccursSelect2.ErrorMask = cmeaMaintenanceOccursSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NoDataFound
+		cmeaMaintenanceOccursSelect2.ErrorMask = cmeaMaintenanceOccursSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 		eaMaintenanceOccursSelect2 = cmeaMaintenanceOccursSelect2.FetchData()
 		Dim rowCount As Integer = 0
 		' With maxRows = -1, rowCount never equals it, so every row is read.

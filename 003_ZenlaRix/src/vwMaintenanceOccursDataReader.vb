@@ -76,7 +76,7 @@ Public Class vwMaintenanceOccursDataReader
 		' 50-character parameter size.
 		lV8strDesc = StringUtil.PadRight(StringUtil.RTrim(strDescription), 50, "%")
 		cmeaMaintenanceOccursSelect3.SetParameter(0, lV8strDesc )
-		cmeaMaintenanceOccursSelect3.ErrorMask = cmeaMaintenanceOccursSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NoDataFound
+		cmeaMaintenanceOccursSelect3.ErrorMask = cmeaMaintenanceOccursSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 		' Outside a transaction the configured behavior applies. Inside one,
 		' CommandBehavior.Default is used.
 		eaMaintenanceOccursSelect3 = cmeaMaintenanceOccursSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

@@ -64,7 +64,7 @@ Public Function Open() As IDataReader
               "INNER JOIN [eaAssetCategory] T7 ON T7.[AssetCategoryID] = T6.[AssetCategoryID])" & m_WhereString _
             & " " & orderString & "  "
     cmeaAssetSelect3 = connDefault.GetCommand(scmdbuf, False)
-    cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or ErrorMask.DB_ERROR_ZERO_OR_NEGATIVE_ROWCOUNT
+    cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or ErrorMask.NotFound
     eaAssetSelect3 =
         cmeaAssetSelect3.ExecuteReader _
             (CType(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default),

@@ -234,7 +234,7 @@ Public Class vwMaintenanceReportDataAdapter
 		strWhere = " WHERE " + (Me.filterString + "  (TM1.[AssetIsMaintained] = 1) AND (TM1.[AssetIsDisposed] = 0)")
 		Me.scmdbuf = "SELECT COUNT(*) FROM (([eaAsset] TM1 INNER JOIN [eaCondition] T2 ON T2.[ConditionID] = TM1.[ConditionID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = TM1.[AssetTypeID])" + (strWhere + "  ")
 		Me.cmeaAssetSelect1 = connDefault.GetCommand(Me.scmdbuf, False)
-		Me.cmeaAssetSelect1.ErrorMask = (Me.cmeaAssetSelect1.ErrorMask Or ErrorMask.SuppressKeyNotFound)
+		Me.cmeaAssetSelect1.ErrorMask = (Me.cmeaAssetSelect1.ErrorMask Or ErrorMask.NotFound)
 		Me.eaAssetSelect1 = Me.cmeaAssetSelect1.FetchData
 		If Me.eaAssetSelect1.IsDBNull(0) Then
 			Me.m_RecordCount = 0
@@ -275,7 +275,7 @@ Public Class vwMaintenanceReportDataAdapter
 			Me.scmdbuf = "SELECT TM1.[AssetID], TM1.[AssetNo], T3.[AssetTypeDescription], TM1.[AssetSerialNo], TM1.[AssetNextMaintenance], T2.[ConditionDescription], TM1.[AssetIsMaintained], TM1.[AssetIsDisposed], TM1.[ConditionID], TM1.[AssetTypeID] FROM (([eaAsset] TM1 INNER JOIN [eaCondition] T2 ON T2.[ConditionID] = TM1.[ConditionID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = TM1.[AssetTypeID])" + Me.m_WhereString & orderString & " "
 		End If
 		Me.cmeaAssetSelect2 = connDefault.GetCommand(Me.scmdbuf, False)
-		Me.cmeaAssetSelect2.ErrorMask = (Me.cmeaAssetSelect2.ErrorMask Or ErrorMask.SuppressKeyNotFound)
+		Me.cmeaAssetSelect2.ErrorMask = (Me.cmeaAssetSelect2.ErrorMask Or ErrorMask.NotFound)
 		Me.eaAssetSelect2 = Me.cmeaAssetSelect2.FetchData
 		iCpt = 0
 		While (Me.cmeaAssetSelect2.HasMoreRows AndAlso (iCpt <> maxRows))

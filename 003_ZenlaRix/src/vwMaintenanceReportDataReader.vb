@@ -61,7 +61,7 @@ Public Class vwMaintenanceReportDataReader
 		Me.m_WhereString = " WHERE " + (Me.filterString + "  (TM1.[AssetIsMaintained] = 1) AND (TM1.[AssetIsDisposed] = 0)")
 		Me.scmdbuf = "SELECT TM1.[AssetID], TM1.[AssetNo], T3.[AssetTypeDescription], TM1.[AssetSerialNo], TM1.[AssetNextMaintenance], T2.[ConditionDescription], TM1.[AssetIsMaintained], TM1.[AssetIsDisposed], TM1.[ConditionID], TM1.[AssetTypeID] FROM (([eaAsset] TM1 INNER JOIN [eaCondition] T2 ON T2.[ConditionID] = TM1.[ConditionID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = TM1.[AssetTypeID])" & Me.m_WhereString & " " & Me.orderString & "  "
 		Me.cmeaAssetSelect3 = connDefault.GetCommand(Me.scmdbuf, False)
-		Me.cmeaAssetSelect3.ErrorMask = (Me.cmeaAssetSelect3.ErrorMask Or ErrorMask.SuppressKeyNotFound)
+		Me.cmeaAssetSelect3.ErrorMask = (Me.cmeaAssetSelect3.ErrorMask Or ErrorMask.NotFound)
 		Me.eaAssetSelect3 = Me.cmeaAssetSelect3.ExecuteReader(CType(IIf((Me.daCurrentTransaction Is Nothing), Configuration.ReaderCommandBehavior, CommandBehavior.Default), CommandBehavior))
 		Return Me.eaAssetSelect3
 	End Function

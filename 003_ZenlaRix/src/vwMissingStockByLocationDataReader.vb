@@ -112,7 +112,7 @@ Public Class vwMissingStockByLocationDataReader
 				cmeaMissingStockSelect3.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@intLocationID", DbType.Int32))
 			End If
 			cmeaMissingStockSelect3.SetParameter(0, intLocationID)
-			cmeaMissingStockSelect3.ErrorMask = cmeaMissingStockSelect3.ErrorMask Or Deklarit.Data.ErrorMask.AllowNodatafound
+			cmeaMissingStockSelect3.ErrorMask = cmeaMissingStockSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 			' Configuration.ReaderCommandBehavior applies only outside a transaction; inside one
 			' the default behaviour is used.
 			eaMissingStockSelect3 = cmeaMissingStockSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

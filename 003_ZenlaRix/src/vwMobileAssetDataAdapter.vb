@@ -298,7 +298,7 @@ Public Class vwMobileAssetDataAdapter
         ' @strAssetNo + '%' the extra wildcards still match any NewAssetNo containing "AB".
         lV8strAsse = StringUtil.PadRight(StringUtil.RTrim(strAssetNo), 50, "%")
         cmeaMobileNewAssetSelect1.SetParameter(0, lV8strAsse)
-        cmeaMobileNewAssetSelect1.ErrorMask = cmeaMobileNewAssetSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NoRecord
+        cmeaMobileNewAssetSelect1.ErrorMask = cmeaMobileNewAssetSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         eaMobileNewAssetSelect1 = cmeaMobileNewAssetSelect1.FetchData()
 
         ' A null count is treated as zero.
@@ -437,7 +437,7 @@ Public Class vwMobileAssetDataAdapter
         ' Same trimming and "%" padding to 50 characters as the count query.
         lV8strAsse = StringUtil.PadRight(StringUtil.RTrim(AV8strAsse), 50, "%")
         cmeaMobileNewAssetSelect2.SetParameter(0, lV8strAsse)
-        cmeaMobileNewAssetSelect2.ErrorMask = cmeaMobileNewAssetSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NoRecord
+        cmeaMobileNewAssetSelect2.ErrorMask = cmeaMobileNewAssetSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         eaMobileNewAssetSelect2 = cmeaMobileNewAssetSelect2.FetchData()
 
         Dim rowCount As Integer = 0

@@ -129,7 +129,7 @@ Public Class vwMobileAssetDataReader
         ' of 50.
         lV8strAsse = StringUtil.PadRight(StringUtil.RTrim(strAssetNo), 50, "%")
         cmeaMobileNewAssetSelect3.SetParameter(0, lV8strAsse)
-        cmeaMobileNewAssetSelect3.ErrorMask = cmeaMobileNewAssetSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NoRecord
+        cmeaMobileNewAssetSelect3.ErrorMask = cmeaMobileNewAssetSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         ' The configured reader behaviour applies only outside a transaction. Within one, the
         ' command runs with CommandBehavior.Default.
         eaMobileNewAssetSelect3 = cmeaMobileNewAssetSelect3.ExecuteReader(CType(IIf(daCurrentTransaction Is Nothing, _

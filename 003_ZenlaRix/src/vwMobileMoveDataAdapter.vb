@@ -264,7 +264,7 @@ Public Class vwMobileMoveDataAdapter
         cmeaMobileMoveSelect1.SetParameter(0, lV8strAsse)
 
 
-        cmeaMobileMoveSelect1.ErrorMask = cmeaMobileMoveSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NO_DATA_FOUND
+        cmeaMobileMoveSelect1.ErrorMask = cmeaMobileMoveSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         eaMobileMoveSelect1 = cmeaMobileMoveSelect1.FetchData
 
         If eaMobileMoveSelect1.IsDBNull(0) Then
@@ -430,7 +430,7 @@ Public Class vwMobileMoveDataAdapter
         cmeaMobileMoveSelect2.SetParameter(0, lV8strAsse)
 
 
-        cmeaMobileMoveSelect2.ErrorMask = cmeaMobileMoveSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NO_DATA_FOUND
+        cmeaMobileMoveSelect2.ErrorMask = cmeaMobileMoveSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         eaMobileMoveSelect2 = cmeaMobileMoveSelect2.FetchData
 
         Dim index As Integer = 0

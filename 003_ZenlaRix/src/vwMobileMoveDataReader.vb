@@ -111,7 +111,7 @@ Public Class vwMobileMoveDataReader
         cmeaMobileMoveSelect3.SetParameter(0, lV8strAsse)
 
 
-        cmeaMobileMoveSelect3.ErrorMask = cmeaMobileMoveSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NO_DATA_FOUND
+        cmeaMobileMoveSelect3.ErrorMask = cmeaMobileMoveSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         ' The configured command behavior is used only outside a transaction. Inside one, the
         ' reader runs with CommandBehavior.Default.
         eaMobileMoveSelect3 = cmeaMobileMoveSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

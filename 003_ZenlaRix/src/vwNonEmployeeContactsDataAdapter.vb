@@ -233,7 +233,7 @@ Public Class vwNonEmployeeContactsDataAdapter
             cmxContactsSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@intCompanyID", DbType.Int32))
         End If
         cmxContactsSelect1.SetParameter(0, intCompanyID)
-        cmxContactsSelect1.ErrorMask = (cmxContactsSelect1.ErrorMask Or Deklarit.Data.ErrorMask.EOFRow)
+        cmxContactsSelect1.ErrorMask = (cmxContactsSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound)
         xContactsSelect1 = cmxContactsSelect1.FetchData
         If (xContactsSelect1.IsDBNull(0)) Then
             m_RecordCount = 0
@@ -312,7 +312,7 @@ Public Class vwNonEmployeeContactsDataAdapter
             Me.cmxContactsSelect2.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@intCompanyID", System.Data.DbType.Int32))
         End If
         Me.cmxContactsSelect2.SetParameter(0, AV8intComp)
-        Me.cmxContactsSelect2.ErrorMask = (Me.cmxContactsSelect2.ErrorMask Or Deklarit.Data.ErrorMask.EOFRow)
+        Me.cmxContactsSelect2.ErrorMask = (Me.cmxContactsSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound)
         Me.xContactsSelect2 = Me.cmxContactsSelect2.FetchData
         Dim rowCount As Integer = 0
         Do While (Me.cmxContactsSelect2.HasMoreRows AndAlso (rowCount <> maxRows))

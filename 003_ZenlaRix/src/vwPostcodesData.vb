@@ -280,7 +280,7 @@ Public Class vwPostcodesDataAdapter
         Me.lV12Postco = StringUtil.PadRight(StringUtil.RTrim(Me.AV12Postco), 50, "%")
 
         Me.cmxPostcodesSelect1.SetParameter(0, Me.lV12Postco)
-        Me.cmxPostcodesSelect1.ErrorMask = Me.cmxPostcodesSelect1.ErrorMask Or ErrorMask.ErrorNotFound
+        Me.cmxPostcodesSelect1.ErrorMask = Me.cmxPostcodesSelect1.ErrorMask Or ErrorMask.NotFound
 
         Me.xPostcodesSelect1 = Me.cmxPostcodesSelect1.FetchData()
         ' A DBNull count is reported as 0.
@@ -388,7 +388,7 @@ Public Class vwPostcodesDataAdapter
         Me.lV12Postco = StringUtil.PadRight(StringUtil.RTrim(Me.AV12Postco), 50, "%")
 
         Me.cmxPostcodesSelect2.SetParameter(0, Me.lV12Postco)
-        Me.cmxPostcodesSelect2.ErrorMask = Me.cmxPostcodesSelect2.ErrorMask Or ErrorMask.ErrorNotFound
+        Me.cmxPostcodesSelect2.ErrorMask = Me.cmxPostcodesSelect2.ErrorMask Or ErrorMask.NotFound
 
         Me.xPostcodesSelect2 = Me.cmxPostcodesSelect2.FetchData()
         Dim currentRecord As Integer = 0
@@ -561,7 +561,7 @@ Public Class vwPostcodesDataReader
         Me.lV12Postco = StringUtil.PadRight(StringUtil.RTrim(Me.AV12Postco), 50, "%")
 
         Me.cmxPostcodesSelect3.SetParameter(0, Me.lV12Postco)
-        Me.cmxPostcodesSelect3.ErrorMask = Me.cmxPostcodesSelect3.ErrorMask Or ErrorMask.ErrorNotFound
+        Me.cmxPostcodesSelect3.ErrorMask = Me.cmxPostcodesSelect3.ErrorMask Or ErrorMask.NotFound
 
         ' The configured reader behavior applies only when there is no transaction. Inside a
         ' transaction, CommandBehavior.Default is used.

@@ -240,7 +240,7 @@ Public Class vwReasonDataAdapter
     cmeaReasonSelect1.SetParameter(0, lV8strReas)
     ' Suppressing the no-row error and treating DBNull as 0 makes a missing result count as
     ' zero.
-    cmeaReasonSelect1.ErrorMask = cmeaReasonSelect1.ErrorMask Or Deklarit.Data.ErrorMask.SuppressNoRowException
+    cmeaReasonSelect1.ErrorMask = cmeaReasonSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
     eaReasonSelect1 = cmeaReasonSelect1.FetchData
     If eaReasonSelect1.IsDBNull(0) Then
       m_RecordCount = 0
@@ -338,7 +338,7 @@ Public Class vwReasonDataAdapter
     End If
     lV8strReas = StringUtil.PadRight(StringUtil.RTrim(AV8strReas), 50, "%")
     cmeaReasonSelect2.SetParameter(0, lV8strReas)
-    cmeaReasonSelect2.ErrorMask = cmeaReasonSelect2.ErrorMask Or Deklarit.Data.ErrorMask.SuppressNoRowException
+    cmeaReasonSelect2.ErrorMask = cmeaReasonSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
     eaReasonSelect2 = cmeaReasonSelect2.FetchData
     rowCount = 0
     ' With maxRows = -1, rowCount never equals it, so every row is read.

@@ -83,7 +83,7 @@ Public Class vwReasonDataReader
       ' every non-null description.
       lV8strReas = StringUtil.PadRight(StringUtil.RTrim(strReasonDescription), 50, "%")
       cmeaReasonSelect3.SetParameter(0, lV8strReas)
-      cmeaReasonSelect3.ErrorMask = cmeaReasonSelect3.ErrorMask Or Deklarit.Data.ErrorMask.SuppressNoRowException
+      cmeaReasonSelect3.ErrorMask = cmeaReasonSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
       ' Inside a transaction CommandBehavior.Default is used, which leaves the connection open
       ' when the reader closes.
       eaReasonSelect3 = cmeaReasonSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

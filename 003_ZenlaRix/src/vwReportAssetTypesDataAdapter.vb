@@ -242,7 +242,7 @@ Public Class vwReportAssetTypesDataAdapter
         lV8strSupp = StringUtil.PadRight(StringUtil.RTrim(strSupplierName), 50, "%")
         cmeaAssetTypeSelect1.SetParameter(0, lV8strSupp)
 
-        cmeaAssetTypeSelect1.ErrorMask = cmeaAssetTypeSelect1.ErrorMask Or ErrorMask.NoPrimaryKey
+        cmeaAssetTypeSelect1.ErrorMask = cmeaAssetTypeSelect1.ErrorMask Or ErrorMask.DuplicateKey
 
         ' FetchData is treated as already positioned on the first row. Column 0 is read with no
         ' Read call first, and the fill loop tests HasMoreRows before reading.
@@ -387,7 +387,7 @@ Public Class vwReportAssetTypesDataAdapter
         cmeaAssetTypeSelect2.SetParameter(0, lV8strSupp)
 
 
-        cmeaAssetTypeSelect2.ErrorMask = cmeaAssetTypeSelect2.ErrorMask Or ErrorMask.NoPrimaryKey
+        cmeaAssetTypeSelect2.ErrorMask = cmeaAssetTypeSelect2.ErrorMask Or ErrorMask.DuplicateKey
 
 
         eaAssetTypeSelect2 = cmeaAssetTypeSelect2.FetchData

@@ -83,7 +83,7 @@ Public Class vwReportAssetTypesDataReader
         lV8strSupp = StringUtil.PadRight(StringUtil.RTrim(strSupplierName), 50, "%")
         cmeaAssetTypeSelect3.SetParameter(0, lV8strSupp)
 
-        cmeaAssetTypeSelect3.ErrorMask = cmeaAssetTypeSelect3.ErrorMask Or ErrorMask.NoPrimaryKey
+        cmeaAssetTypeSelect3.ErrorMask = cmeaAssetTypeSelect3.ErrorMask Or ErrorMask.DuplicateKey
 
         ' Inside a transaction Default is always used, so the configured behaviour applies only
         ' outside one.

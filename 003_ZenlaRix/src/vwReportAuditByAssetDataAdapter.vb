@@ -276,7 +276,7 @@ Public Class vwReportAuditByAssetDataAdapter
 		' trailing '%' only repeats the wildcard that the LIKE pattern already adds.
 		lV8strAsse = StringUtil.PadRight(StringUtil.RTrim(strAssetNo), 50, "%")
 		cmeaTransactionSelect1.SetParameter(0, lV8strAsse)
-		cmeaTransactionSelect1.ErrorMask = cmeaTransactionSelect1.ErrorMask or ErrorMask.IgnoreNoDataFound
+		cmeaTransactionSelect1.ErrorMask = cmeaTransactionSelect1.ErrorMask or ErrorMask.NotFound
 		eaTransactionSelect1 = cmeaTransactionSelect1.FetchData()
 		' A null result is counted as 0.
 		If eaTransactionSelect1.IsDBNull(0) Then
@@ -371,7 +371,7 @@ Public Class vwReportAuditByAssetDataAdapter
 		End If
 		lV8strAsse = StringUtil.PadRight(StringUtil.RTrim(AV8strAsse), 50, "%")
 		cmeaTransactionSelect2.SetParameter(0, lV8strAsse)
-		cmeaTransactionSelect2.ErrorMask = cmeaTransactionSelect2.ErrorMask or ErrorMask.IgnoreNoDataFound
+		cmeaTransactionSelect2.ErrorMask = cmeaTransactionSelect2.ErrorMask or ErrorMask.NotFound
 		eaTransactionSelect2 = cmeaTransactionSelect2.FetchData()
 		Dim foundRows as Integer = 0
 		' The current row is copied before Read moves on, and HasMoreRows takes the result of

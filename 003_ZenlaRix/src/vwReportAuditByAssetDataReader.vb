@@ -89,7 +89,7 @@ Public Class vwReportAuditByAssetDataReader: Implements IDisposable
 		' Same padding as the adapter: trailing spaces trimmed, then '%' up to 50 characters.
 		lV8strAsse = StringUtil.PadRight(StringUtil.RTrim(strAssetNo), 50, "%")
 		cmeaTransactionSelect3.SetParameter(0, lV8strAsse)
-		cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask or ErrorMask.IgnoreNoDataFound
+		cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask or ErrorMask.NotFound
 		' With no transaction the configured reader behavior applies; inside a transaction
 		' CommandBehavior.Default is used.
 		eaTransactionSelect3 = cmeaTransactionSelect3.ExecuteReader( IIf(daCurrentTransaction is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default) )

@@ -164,9 +164,9 @@ Public Class vwReportAuditBySiteAndLocationDataReader
 		cmeaTransactionSelect3.SetParameter(3, lV11strTra)
 		cmeaTransactionSelect3.SetParameter(4, lV10strAss)
 		cmeaTransactionSelect3.SetParameterDateObject(5, dateStart)
-		' NoDataFound is masked so that no matching rows gives an empty reader rather than an
+		' NotFound is masked so that no matching rows gives an empty reader rather than an
 		' error.
-		cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask Or ErrorMask.NoDataFound
+		cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask Or ErrorMask.NotFound
 		' Outside a transaction the configured reader behavior applies. Inside one, Default is
 		' used.
 		eaTransactionSelect3 = cmeaTransactionSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

@@ -276,7 +276,7 @@ Public Class vwReportCheckOutEmployeeDataAdapter
         scmdbuf = "SELECT COUNT(*) FROM ((([eaTransaction] T1 INNER JOIN [eaAsset] T2 ON T2.[AssetID] = T1.[AssetID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = T2.[AssetTypeID]) INNER JOIN [eaTransactionTypes] T4 ON T4.[TransactionTypeID] = T1.[TransactionTypeID])" & cmdWhere & "  "
 
         Me.cmeaTransactionSelect1 = Me.connDefault.GetCommand(Me.scmdbuf, False)
-        Me.cmeaTransactionSelect1.ErrorMask = Me.cmeaTransactionSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NoDataAccessError
+        Me.cmeaTransactionSelect1.ErrorMask = Me.cmeaTransactionSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         Me.eaTransactionSelect1 = Me.cmeaTransactionSelect1.FetchData()
         ' COUNT(*) is read from the first column. A null result is treated as zero rows.
         If Me.eaTransactionSelect1.IsDBNull(0) Then
@@ -334,7 +334,7 @@ Public Class vwReportCheckOutEmployeeDataAdapter
             scmdbuf = "SELECT TM1.[TransactionID], T2.[AssetNo], T3.[AssetTypeDescription], TM1.[TransactionDate], T2.[AssetDueBackDate], TM1.[TransactionComments], TM1.[AssetID], T2.[AssetTypeID], TM1.[TransactionTypeID], TM1.[TransactionAssignedType], T4.[TransactionTypeNo], T2.[AssetIsCheckedOut] FROM ((([eaTransaction] TM1 INNER JOIN [eaAsset] T2 ON T2.[AssetID] = TM1.[AssetID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = T2.[AssetTypeID]) INNER JOIN [eaTransactionTypes] T4 ON T4.[TransactionTypeID] = TM1.[TransactionTypeID])" & m_WhereString & orderString & " "
         End If
         Me.cmeaTransactionSelect2 = Me.connDefault.GetCommand(Me.scmdbuf, False)
-        Me.cmeaTransactionSelect2.ErrorMask = Me.cmeaTransactionSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NoDataAccessError
+        Me.cmeaTransactionSelect2.ErrorMask = Me.cmeaTransactionSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         Me.eaTransactionSelect2 = Me.cmeaTransactionSelect2.FetchData()
         Dim iCount As Integer = 0
 

@@ -84,7 +84,7 @@ Public Class vwReportCheckOutEmployeeDataReader
         scmdbuf = "SELECT TM1.[TransactionID], T2.[AssetNo], T3.[AssetTypeDescription], TM1.[TransactionDate], T2.[AssetDueBackDate], TM1.[TransactionComments], TM1.[AssetID], T2.[AssetTypeID], TM1.[TransactionTypeID], TM1.[TransactionAssignedType], T4.[TransactionTypeNo], T2.[AssetIsCheckedOut] FROM ((([eaTransaction] TM1 INNER JOIN [eaAsset] T2 ON T2.[AssetID] = TM1.[AssetID]) INNER JOIN [eaAssetType] T3 ON T3.[AssetTypeID] = T2.[AssetTypeID]) INNER JOIN [eaTransactionTypes] T4 ON T4.[TransactionTypeID] = TM1.[TransactionTypeID])" & m_WhereString & " " & orderString & "  "
 
         cmeaTransactionSelect3 = Me.connDefault.GetCommand(Me.scmdbuf, False)
-        cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NoDataAccessError
+        cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         ' With a transaction, CommandBehavior.Default is used, so closing the reader does not
         ' close the connection the transaction runs on.
         Me.eaTransactionSelect3 = Me.cmeaTransactionSelect3.ExecuteReader(IIf(Me.daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

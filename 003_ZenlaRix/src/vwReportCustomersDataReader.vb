@@ -167,7 +167,7 @@ Public Class vwReportCustomersDataReader
 
         cmxAddressesSelect3.SetParameter(0, lV8strComp)
 
-        cmxAddressesSelect3.ErrorMask = cmxAddressesSelect3.ErrorMask Or ErrorMask.NoRecord
+        cmxAddressesSelect3.ErrorMask = cmxAddressesSelect3.ErrorMask Or ErrorMask.NotFound
 
         ' The command behavior depends on whether a transaction is present. With one,
         ' CommandBehavior.Default is used; without one, the configured behavior is used.

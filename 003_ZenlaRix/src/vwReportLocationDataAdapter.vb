@@ -335,7 +335,7 @@ Public Class vwReportLocationDataAdapter
         lV8strSite = StringUtil.PadRight(StringUtil.RTrim(strSiteDescription),50,"%")
         
         cmeaLocationSelect1.SetParameter(0,lV8strSite)
-        cmeaLocationSelect1.ErrorMask = cmeaLocationSelect1.ErrorMask Or ErrorMask.IgnoreCommandEndOfData
+        cmeaLocationSelect1.ErrorMask = cmeaLocationSelect1.ErrorMask Or ErrorMask.NotFound
         
         eaLocationSelect1 = cmeaLocationSelect1.FetchData
         
@@ -452,7 +452,7 @@ Public Class vwReportLocationDataAdapter
         lV8strSite = StringUtil.PadRight(StringUtil.RTrim(AV8strSite),50,"%")
         
         cmeaLocationSelect2.SetParameter(0,lV8strSite)
-        cmeaLocationSelect2.ErrorMask = cmeaLocationSelect2.ErrorMask Or ErrorMask.IgnoreCommandEndOfData
+        cmeaLocationSelect2.ErrorMask = cmeaLocationSelect2.ErrorMask Or ErrorMask.NotFound
         
         eaLocationSelect2 = cmeaLocationSelect2.FetchData
         Dim i As Integer = 0

@@ -127,7 +127,7 @@ Public Class vwReportLocationDataReader
         lV8strSite = StringUtil.PadRight(StringUtil.RTrim(strSiteDescription),50,"%")
 
         cmeaLocationSelect3.SetParameter(0,lV8strSite)
-        cmeaLocationSelect3.ErrorMask = cmeaLocationSelect3.ErrorMask Or ErrorMask.IgnoreCommandEndOfData
+        cmeaLocationSelect3.ErrorMask = cmeaLocationSelect3.ErrorMask Or ErrorMask.NotFound
         
         ' Without a transaction the configured reader behavior is used. Inside one,
         ' CommandBehavior.Default is used.

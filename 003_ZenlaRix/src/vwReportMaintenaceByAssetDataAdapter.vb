@@ -222,7 +222,7 @@ implements IvwReportMaintenaceByAssetDataAdapter, System.Data.IDataAdapter
         End If
         Me.lV8strAsse = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(strAssetNo), 50, "%")
         cmeaTransactionSelect1.SetParameter(0, Me.lV8strAsse)
-        cmeaTransactionSelect1.ErrorMask = cmeaTransactionSelect1.ErrorMask Or Deklarit.Data.ErrorMask.IgnoreNoMoreRows
+        cmeaTransactionSelect1.ErrorMask = cmeaTransactionSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         eaTransactionSelect1 = cmeaTransactionSelect1.FetchData() 
         If eaTransactionSelect1.IsDBNull(0) Then
             Me.m_RecordCount = 0
@@ -301,7 +301,7 @@ implements IvwReportMaintenaceByAssetDataAdapter, System.Data.IDataAdapter
         End If
         Me.lV8strAsse = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Me.AV8strAsse), 50, "%")
         cmeaTransactionSelect2.SetParameter(0, Me.lV8strAsse)
-        cmeaTransactionSelect2.ErrorMask = cmeaTransactionSelect2.ErrorMask Or Deklarit.Data.ErrorMask.IgnoreNoMoreRows
+        cmeaTransactionSelect2.ErrorMask = cmeaTransactionSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         eaTransactionSelect2 = cmeaTransactionSelect2.FetchData() 
         Dim recordCount As Integer = 0
         While cmeaTransactionSelect2.HasMoreRows AndAlso recordCount <> maxRows

@@ -218,7 +218,7 @@ Public Class vwReportsEmployeeDataAdapter
 
 
         ' Open the data reader.
-        cmxContactsSelect1.ErrorMask = cmxContactsSelect1.ErrorMask Or ErrorMask.RowNotFound
+        cmxContactsSelect1.ErrorMask = cmxContactsSelect1.ErrorMask Or ErrorMask.NotFound
 
         xContactsSelect1 = cmxContactsSelect1.FetchData()
         ' Read data from the data reader until all have been read.
@@ -333,7 +333,7 @@ Public Class vwReportsEmployeeDataAdapter
 		'Execute the fill SQL command.
 
 		' Open the data reader.
-		cmxContactsSelect2.ErrorMask = cmxContactsSelect2.ErrorMask Or ErrorMask.RowNotFound
+		cmxContactsSelect2.ErrorMask = cmxContactsSelect2.ErrorMask Or ErrorMask.NotFound
 		xContactsSelect2 = cmxContactsSelect2.FetchData()
 
 		' Read data from the data reader until all have been read.

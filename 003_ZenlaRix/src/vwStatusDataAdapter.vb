@@ -278,7 +278,7 @@ Public Class vwStatusDataAdapter
         lV8strStat = StringUtil.PadRight(StringUtil.RTrim(strStatus), 50, "%")
 
         cmxStatusSelect1.SetParameter(0, lV8strStat)
-        cmxStatusSelect1.ErrorMask = cmxStatusSelect1.ErrorMask Or ErrorMask.NoWarnOnNoRowPrimaryError
+        cmxStatusSelect1.ErrorMask = cmxStatusSelect1.ErrorMask Or ErrorMask.NotFound
 
         xStatusSelect1 = cmxStatusSelect1.FetchData
 
@@ -402,7 +402,7 @@ Public Class vwStatusDataAdapter
         lV8strStat = StringUtil.PadRight(StringUtil.RTrim(AV8strStat), 50, "%")
 
         cmxStatusSelect2.SetParameter(0, lV8strStat)
-        cmxStatusSelect2.ErrorMask = cmxStatusSelect2.ErrorMask Or ErrorMask.NoWarnOnNoRowPrimaryError
+        cmxStatusSelect2.ErrorMask = cmxStatusSelect2.ErrorMask Or ErrorMask.NotFound
 
         xStatusSelect2 = cmxStatusSelect2.FetchData
 

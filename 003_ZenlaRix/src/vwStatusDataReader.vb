@@ -100,7 +100,7 @@ Public Class vwStatusDataReader
         lV8strStat = StringUtil.PadRight(StringUtil.RTrim(strStatus), 50, "%")
 
         cmxStatusSelect3.SetParameter(0, lV8strStat)
-        cmxStatusSelect3.ErrorMask = cmxStatusSelect3.ErrorMask Or ErrorMask.NoWarnOnNoRowPrimaryError
+        cmxStatusSelect3.ErrorMask = cmxStatusSelect3.ErrorMask Or ErrorMask.NotFound
 
 
         ' The configured reader behavior applies only when there is no transaction. Inside a

@@ -308,7 +308,7 @@ Public Class vwTransactionAllTypesDataAdapter
   cmeaTransactionSelect1.SetParameter(0, intAssetID)
   
     
-  cmeaTransactionSelect1.ErrorMask = cmeaTransactionSelect1.ErrorMask Or Deklarit.Data.ErrorMask.ERROR_ON_NO_DATA_FOUND
+  cmeaTransactionSelect1.ErrorMask = cmeaTransactionSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
   eaTransactionSelect1 = cmeaTransactionSelect1.FetchData
   ' A null count is reported as zero.
   If eaTransactionSelect1.IsDBNull(0) Then
@@ -428,7 +428,7 @@ Public Class vwTransactionAllTypesDataAdapter
   cmeaTransactionSelect2.SetParameter(0, AV8intAsse)
   
        
-    cmeaTransactionSelect2.ErrorMask = cmeaTransactionSelect2.ErrorMask Or Deklarit.Data.ErrorMask.ERROR_ON_NO_DATA_FOUND
+    cmeaTransactionSelect2.ErrorMask = cmeaTransactionSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
     ' The loop reads columns before its first Read, so it relies on the reader being on a row
     ' whenever HasMoreRows is true.
     eaTransactionSelect2 = cmeaTransactionSelect2.FetchData

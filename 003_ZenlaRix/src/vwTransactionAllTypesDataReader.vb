@@ -108,7 +108,7 @@ Public Class vwTransactionAllTypesDataReader
   cmeaTransactionSelect3.SetParameter(0, intAssetID)
   
     
-  cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask Or Deklarit.Data.ErrorMask.ERROR_ON_NO_DATA_FOUND
+  cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
     ' CommandBehavior.Default does not close the connection when the reader closes, which keeps
     ' a transaction's connection available. Configuration.ReaderCommandBehavior applies only
     ' when no transaction is set.

@@ -119,7 +119,7 @@ Public Class vwTransactionByTypeDataReader
 		cmeaTransactionSelect3.SetParameter(0, intTransactionTypeID)
 		cmeaTransactionSelect3.SetParameter(1, intAssetID)
 
-		cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask Or ErrorMask.NoRecordAffected
+		cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask Or ErrorMask.NotFound
 
 		' Inside a transaction CommandBehavior.Default is used, which leaves the connection
 		' open when the reader closes. The transaction still needs that connection.
@@ -605,7 +605,7 @@ Public Class vwTransactionByTypeDataAdapter
 		cmeaTransactionSelect1.SetParameter(0, intTransactionTypeID)
 		cmeaTransactionSelect1.SetParameter(1, intAssetID)
 
-		cmeaTransactionSelect1.ErrorMask = cmeaTransactionSelect1.ErrorMask Or ErrorMask.NoRecordAffected
+		cmeaTransactionSelect1.ErrorMask = cmeaTransactionSelect1.ErrorMask Or ErrorMask.NotFound
 
 		eaTransactionSelect1 = cmeaTransactionSelect1.FetchData()
 
@@ -746,7 +746,7 @@ Public Class vwTransactionByTypeDataAdapter
 		cmeaTransactionSelect2.SetParameter(0, AV8intTran)
 		cmeaTransactionSelect2.SetParameter(1, AV9intAsse)
 
-		cmeaTransactionSelect2.ErrorMask = cmeaTransactionSelect2.ErrorMask Or ErrorMask.NoRecordAffected
+		cmeaTransactionSelect2.ErrorMask = cmeaTransactionSelect2.ErrorMask Or ErrorMask.NotFound
 
 		eaTransactionSelect2 = cmeaTransactionSelect2.FetchData()
 

@@ -405,7 +405,7 @@ Public Class xAddressTypesDataAdapter
         If cmDelete.IDbCommand.Parameters.Count = 0 Then
             cmDelete.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@AddressTypeID", System.Data.DbType.Int64))
         End If
-        cmDelete.ErrorMask = cmDelete.ErrorMask Or ErrorMask.ForeignKeyError
+        cmDelete.ErrorMask = cmDelete.ErrorMask Or ErrorMask.ForeignKey
         cmDelete.SetParameter(0, rowxAddressTypes("AddressTypeID"))
         cmDelete.ExecuteStmt()
         ' A foreign key failure is turned into xAddressesInvalidDeleteException only when at least

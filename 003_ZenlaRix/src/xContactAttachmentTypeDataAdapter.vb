@@ -324,7 +324,7 @@ Public Class xContactAttachmentTypeDataAdapter
         If command.IDbCommand.Parameters.Count = 0 Then
             command.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@AttachmentTypeDescription", DbType.String, 50))
         End If
-        command.ErrorMask = command.ErrorMask Or Deklarit.Data.ErrorMask.IgnoreCICViolation
+        command.ErrorMask = command.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKey
         command.SetParameter(0, rowxAttachmentType("AttachmentTypeDescription"))
         rcdReader = command.FetchData()
         ' SCOPE_IDENTITY() returns numeric(38,0), which arrives as Decimal and is narrowed to
@@ -361,7 +361,7 @@ Public Class xContactAttachmentTypeDataAdapter
         End If
         ' Foreign key violations do not throw here. They are only flagged, so that the referencing
         ' tables can be probed and a specific exception raised.
-        command.ErrorMask = command.ErrorMask Or Deklarit.Data.ErrorMask.IgnoreFKViolation
+        command.ErrorMask = command.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKey
         command.SetParameter(0, rowxAttachmentType("AttachmentTypeID"))
         command.ExecuteStmt()
         If command.ForeignKeyError Then
