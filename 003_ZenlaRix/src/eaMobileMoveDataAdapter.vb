@@ -392,7 +392,7 @@ Public Class eaMobileMoveDataAdapter
 			localCommand.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@eaMobileMoveLocationCode", System.Data.DbType.String, 50))
 			localCommand.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@eaMobileMoveSiteCode", System.Data.DbType.String, 50))
 		End If
-		localCommand.ErrorMask = localCommand.ErrorMask Or CType(16, Deklarit.Data.ErrorMask)
+		localCommand.ErrorMask = localCommand.ErrorMask Or Deklarit.Data.ErrorMask.DuplicateKey
 		localCommand.SetParameter(0, roweaMobileMove("eaMobileMoveAssetNo"))
 		localCommand.SetParameter(1, roweaMobileMove("eaMobileMoveLocationCode"))
 		localCommand.SetParameter(2, roweaMobileMove("eaMobileMoveSiteCode"))
@@ -443,7 +443,7 @@ Public Class eaMobileMoveDataAdapter
 		If localCommand.IDbCommand.Parameters.Count = 0 Then
 			localCommand.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@eaMobileMoveID", System.Data.DbType.Int64))
 		End If
-		localCommand.ErrorMask = localCommand.ErrorMask Or CType(2, Deklarit.Data.ErrorMask)
+		localCommand.ErrorMask = localCommand.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKey
 		localCommand.SetParameter(0, roweaMobileMove("eaMobileMoveID"))
 		localCommand.ExecuteStmt()
 		OneaMobileMoveUpdated(New eaMobileMoveEventArgs(roweaMobileMove,StatementType.Delete))

@@ -105,7 +105,7 @@ cmeaAssetSelect3.SetParameter(4, lV11strSer)
 cmeaAssetSelect3.SetParameter(5, lV12strDep)
 cmeaAssetSelect3.SetParameter(6, lV13strCat)
 cmeaAssetSelect3.SetParameter(7, boolIsDisposed)
-cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or CType(1, Deklarit.Data.ErrorMask)
+cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 ' Inside a transaction the default behavior is used, so the configured reader behavior applies
 ' only to reads without one.
 eaAssetSelect3 = cmeaAssetSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, System.Data.CommandBehavior.Default))

@@ -95,7 +95,7 @@ Public Class sCheckedOutDataReader
     cmeaAssetSelect3.SetParameter(6, lV14strAss)
     cmeaAssetSelect3.SetParameter(7, boolIsCheckedOut)
     cmeaAssetSelect3.SetParameter(8, boolIsDisposed)
-    cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or CType(1, Deklarit.Data.ErrorMask)
+    cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
     ' Configuration.ReaderCommandBehavior is used only when there is no transaction. Inside a
     ' transaction the default behavior is used, so closing the reader leaves the shared connection
     ' open.

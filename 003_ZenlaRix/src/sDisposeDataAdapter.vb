@@ -457,7 +457,7 @@ Public Class sDisposeDataAdapter
       cmeaAssetSelect1.SetParameter(5, lV12strDep)
       cmeaAssetSelect1.SetParameter(6, lV13strCat)
       cmeaAssetSelect1.SetParameter(7, boolIsDisposed)
-      cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or CType(1, Deklarit.Data.ErrorMask)
+      cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
       eaAssetSelect1 = cmeaAssetSelect1.FetchData()
 
       ' A NULL count is treated as zero.
@@ -617,7 +617,7 @@ Public Class sDisposeDataAdapter
       cmeaAssetSelect2.SetParameter(5, lV12strDep)
       cmeaAssetSelect2.SetParameter(6, lV13strCat)
       cmeaAssetSelect2.SetParameter(7, AV15boolIs)
-      cmeaAssetSelect2.ErrorMask = cmeaAssetSelect2.ErrorMask Or CType(1, Deklarit.Data.ErrorMask)
+      cmeaAssetSelect2.ErrorMask = cmeaAssetSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
       eaAssetSelect2 = cmeaAssetSelect2.FetchData()
 
       Dim fillCount As Integer = 0

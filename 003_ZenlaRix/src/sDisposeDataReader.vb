@@ -207,7 +207,7 @@ Public Class sDisposeDataReader
         cmeaAssetSelect3.SetParameter(5, lV12strDep)
         cmeaAssetSelect3.SetParameter(6, lV13strCat)
         cmeaAssetSelect3.SetParameter(7, boolIsDisposed)
-        cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or CType(1, ErrorMask)
+        cmeaAssetSelect3.ErrorMask = cmeaAssetSelect3.ErrorMask Or ErrorMask.NotFound
 
         eaAssetSelect3 = cmeaAssetSelect3.ExecuteReader(  _
         CType(IIf(daCurrentTransaction Is Nothing, _

@@ -435,7 +435,7 @@ Public Class sMaintenanceEntryDataAdapter
     cmeaAssetSelect1.SetParameter(5, lV12strCat)
     cmeaAssetSelect1.SetParameter(6, lV14strAss)
     cmeaAssetSelect1.SetParameter(7, boolIsCheckedOut)
-    cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or CType(1, ErrorMask)
+    cmeaAssetSelect1.ErrorMask = cmeaAssetSelect1.ErrorMask Or ErrorMask.NotFound
 
     'FETCH DATA FROM THE DATABASE
     eaAssetSelect1 = cmeaAssetSelect1.FetchData()
@@ -646,7 +646,7 @@ Public Class sMaintenanceEntryDataAdapter
     cmeaAssetSelect2.SetParameter(5, lV12strCat)
     cmeaAssetSelect2.SetParameter(6, lV14strAss)
     cmeaAssetSelect2.SetParameter(7, AV15boolIs)
-    cmeaAssetSelect2.ErrorMask = cmeaAssetSelect2.ErrorMask Or CType(1, ErrorMask)
+    cmeaAssetSelect2.ErrorMask = cmeaAssetSelect2.ErrorMask Or ErrorMask.NotFound
 
     'FETCH DATA FROM THE DATABASE
     eaAssetSelect2 = cmeaAssetSelect2.FetchData()

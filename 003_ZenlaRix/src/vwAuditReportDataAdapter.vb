@@ -365,7 +365,7 @@ Public Class vwAuditReportDataAdapter
                   "  "
         ' RecordCount command initialization.
         cmeaTransactionSelect1 = connDefault.GetCommand(scmdbuf, False)
-        cmeaTransactionSelect1.ErrorMask = cmeaTransactionSelect1.ErrorMask Or CType(1, ErrorMask)
+        cmeaTransactionSelect1.ErrorMask = cmeaTransactionSelect1.ErrorMask Or ErrorMask.NotFound
 
         ' RecordCount command execution and fetch.
         eaTransactionSelect1 = cmeaTransactionSelect1.FetchData()
@@ -432,7 +432,7 @@ Public Class vwAuditReportDataAdapter
 
         ' Select command initialization.
         cmeaTransactionSelect2 = connDefault.GetCommand(scmdbuf, False)
-        cmeaTransactionSelect2.ErrorMask = cmeaTransactionSelect2.ErrorMask Or CType(1, ErrorMask)
+        cmeaTransactionSelect2.ErrorMask = cmeaTransactionSelect2.ErrorMask Or ErrorMask.NotFound
 
         ' Select command execution and fetch.
         eaTransactionSelect2 = cmeaTransactionSelect2.FetchData()

@@ -121,7 +121,7 @@ Public Class vwAuditReportDataReader
 
         ' Select command initialization.
         cmeaTransactionSelect3 = connDefault.GetCommand(scmdbuf, False)
-        cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask Or CType(1, ErrorMask)
+        cmeaTransactionSelect3.ErrorMask = cmeaTransactionSelect3.ErrorMask Or ErrorMask.NotFound
 
         ' Select command execution and fetch.
         eaTransactionSelect3 = cmeaTransactionSelect3.ExecuteReader(IIf(Me.daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

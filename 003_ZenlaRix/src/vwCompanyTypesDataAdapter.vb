@@ -209,7 +209,7 @@ Public Class vwCompanyTypesDataAdapter
 		lV8strComp = StringUtil.PadRight(StringUtil.RTrim(strCompanyType), 50, "%")
 		cmxCompanyTypesSelect1.SetParameter(0, lV8strComp)
 		cmxCompanyTypesSelect1.SetParameter(1, blnShow)
-		cmxCompanyTypesSelect1.ErrorMask = cmxCompanyTypesSelect1.ErrorMask Or CType(1, DeKlarit.Data.ErrorMask)
+		cmxCompanyTypesSelect1.ErrorMask = cmxCompanyTypesSelect1.ErrorMask Or DeKlarit.Data.ErrorMask.NotFound
 		xCompanyTypesSelect1 = cmxCompanyTypesSelect1.FetchData()
 		If xCompanyTypesSelect1.IsDBNull(0) Then
 			m_RecordCount = 0
@@ -311,7 +311,7 @@ Public Class vwCompanyTypesDataAdapter
 		lV8strComp = StringUtil.PadRight(StringUtil.RTrim(AV8strComp), 50, "%")
 		cmxCompanyTypesSelect2.SetParameter(0, lV8strComp)
 		cmxCompanyTypesSelect2.SetParameter(1, AV9blnShow)
-		cmxCompanyTypesSelect2.ErrorMask = cmxCompanyTypesSelect2.ErrorMask Or CType(1, DeKlarit.Data.ErrorMask)
+		cmxCompanyTypesSelect2.ErrorMask = cmxCompanyTypesSelect2.ErrorMask Or DeKlarit.Data.ErrorMask.NotFound
 		xCompanyTypesSelect2 = cmxCompanyTypesSelect2.FetchData()
 
 		Dim iRowCount As Integer = 0

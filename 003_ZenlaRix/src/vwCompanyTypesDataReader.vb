@@ -70,7 +70,7 @@ Public Class vwCompanyTypesDataReader
 		lV8strComp = StringUtil.PadRight(StringUtil.RTrim(strCompanyType), 50, "%")
 		cmxCompanyTypesSelect3.SetParameter(0, lV8strComp)
 		cmxCompanyTypesSelect3.SetParameter(1, blnShow)
-		cmxCompanyTypesSelect3.ErrorMask = cmxCompanyTypesSelect3.ErrorMask Or CType(1, DeKlarit.Data.ErrorMask)
+		cmxCompanyTypesSelect3.ErrorMask = cmxCompanyTypesSelect3.ErrorMask Or DeKlarit.Data.ErrorMask.NotFound
 		' Outside a transaction, the configured reader behaviour applies. Inside one, Default is
 		' used, which leaves the connection open when the reader is closed.
 		xCompanyTypesSelect3 = cmxCompanyTypesSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

@@ -241,7 +241,7 @@ Public Class vwContactAttachmentTypeDataAdapter
         ' value becomes 50 wildcards and matches every non-null description.
         lV8strAtta = StringUtil.PadRight(StringUtil.RTrim(strAttachmentTypeDescription), 50, "%")
         cmxAttachmentTypeSelect1.SetParameter(0, lV8strAtta)
-        cmxAttachmentTypeSelect1.ErrorMask = cmxAttachmentTypeSelect1.ErrorMask Or CType(1, ErrorMask)
+        cmxAttachmentTypeSelect1.ErrorMask = cmxAttachmentTypeSelect1.ErrorMask Or ErrorMask.NotFound
         xAttachmentTypeSelect1 = cmxAttachmentTypeSelect1.FetchData()
         ' A null count is read as zero rows.
         If xAttachmentTypeSelect1.IsDBNull(0) Then
@@ -358,7 +358,7 @@ Public Class vwContactAttachmentTypeDataAdapter
         End If
         lV8strAtta = StringUtil.PadRight(StringUtil.RTrim(AV8strAtta), 50, "%")
         cmxAttachmentTypeSelect2.SetParameter(0, lV8strAtta)
-        cmxAttachmentTypeSelect2.ErrorMask = cmxAttachmentTypeSelect2.ErrorMask Or CType(1, ErrorMask)
+        cmxAttachmentTypeSelect2.ErrorMask = cmxAttachmentTypeSelect2.ErrorMask Or ErrorMask.NotFound
         xAttachmentTypeSelect2 = cmxAttachmentTypeSelect2.FetchData()
         Dim fillCount As Integer = 0
 
@@ -554,7 +554,7 @@ Public Class vwContactAttachmentTypeDataReader
         End If
         lV8strAtta = StringUtil.PadRight(StringUtil.RTrim(strAttachmentTypeDescription), 50, "%")
         cmxAttachmentTypeSelect3.SetParameter(0, lV8strAtta)
-        cmxAttachmentTypeSelect3.ErrorMask = cmxAttachmentTypeSelect3.ErrorMask Or CType(1, ErrorMask)
+        cmxAttachmentTypeSelect3.ErrorMask = cmxAttachmentTypeSelect3.ErrorMask Or ErrorMask.NotFound
         ' The configured reader behavior is used only when no transaction is set. Inside a
         ' transaction the default behavior is used.
         xAttachmentTypeSelect3 = cmxAttachmentTypeSelect3.ExecuteReader(IIf(Me.daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

@@ -110,7 +110,7 @@ Public Class vwCustomerContactsDataReader
 		cmxContactsSelect3.SetParameter(2, lV10strCom) ' strCompanyName
 		cmxContactsSelect3.SetParameter(3, lV11strCom) ' strCompanyType
 
-		cmxContactsSelect3.ErrorMask = cmxContactsSelect3.ErrorMask Or CType(1, Deklarit.Data.ErrorMask)
+		cmxContactsSelect3.ErrorMask = cmxContactsSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 		' The configured reader behavior applies only without a transaction. Inside a transaction,
 		' Default is used.
 		xContactsSelect3 = cmxContactsSelect3.ExecuteReader(CType(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default), CommandBehavior))

@@ -245,7 +245,7 @@ Public Class vwDiscrepancyDataAdapter
 		cmeaDiscrepancySelect1.SetParameter(0, intLocationID)
 		cmeaDiscrepancySelect1.SetParameter(1, lV9strDisc)
 		cmeaDiscrepancySelect1.SetParameter(2, lV10strSta)
-		cmeaDiscrepancySelect1.ErrorMask = (cmeaDiscrepancySelect1.ErrorMask Or CType(1, Deklarit.Data.ErrorMask))
+		cmeaDiscrepancySelect1.ErrorMask = (cmeaDiscrepancySelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound)
 		eaDiscrepancySelect1 = cmeaDiscrepancySelect1.FetchData()
 		' A NULL count is treated as 0.
 		If eaDiscrepancySelect1.IsDBNull(0) Then
@@ -366,7 +366,7 @@ Public Class vwDiscrepancyDataAdapter
 		cmeaDiscrepancySelect2.SetParameter(0, AV8intLoca)
 		cmeaDiscrepancySelect2.SetParameter(1, lV9strDisc)
 		cmeaDiscrepancySelect2.SetParameter(2, lV10strSta)
-		cmeaDiscrepancySelect2.ErrorMask = (cmeaDiscrepancySelect2.ErrorMask Or CType(1, Deklarit.Data.ErrorMask))
+		cmeaDiscrepancySelect2.ErrorMask = (cmeaDiscrepancySelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound)
 		eaDiscrepancySelect2 = cmeaDiscrepancySelect2.FetchData()
 		Dim i As Integer = 0
 		' i starts at 0 and counts up, so with maxRows = -1 it never equals maxRows and every

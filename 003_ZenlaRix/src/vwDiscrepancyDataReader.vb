@@ -85,7 +85,7 @@ Public Class vwDiscrepancyDataReader
         cmeaDiscrepancySelect3.SetParameter(0, intLocationID)
         cmeaDiscrepancySelect3.SetParameter(1, lV9strDisc)
         cmeaDiscrepancySelect3.SetParameter(2, lV10strSta)
-        cmeaDiscrepancySelect3.ErrorMask = cmeaDiscrepancySelect3.ErrorMask Or CType(1, ErrorMask)
+        cmeaDiscrepancySelect3.ErrorMask = cmeaDiscrepancySelect3.ErrorMask Or ErrorMask.NotFound
         ' Outside a transaction the configured reader behavior is used; inside one, Default is
         ' used.
         eaDiscrepancySelect3 = cmeaDiscrepancySelect3.ExecuteReader(CType(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default), CommandBehavior))

@@ -343,7 +343,7 @@ Public Class vwReportAuditBySiteAndLocationDataAdapter : Implements System.Data.
         CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).SetParameter(3, lV11strTra)
         CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).SetParameter(4, lV10strAss)
         CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).SetParameterDateObject(5, dateStart)
-        CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).ErrorMask = CType((CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).ErrorMask Or CType(1, Deklarit.Data.ErrorMask)), Deklarit.Data.ErrorMask)
+        CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).ErrorMask = CType((CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).ErrorMask Or Deklarit.Data.ErrorMask.NotFound), Deklarit.Data.ErrorMask)
         Me.eaTransactionSelect1 = Me.cmeaTransactionSelect1.FetchData
         ' Any null count is read as 0.
         If Me.eaTransactionSelect1.IsDBNull(0) Then
@@ -474,7 +474,7 @@ Public Class vwReportAuditBySiteAndLocationDataAdapter : Implements System.Data.
         CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).SetParameter(3, lV11strTra)
         CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).SetParameter(4, lV10strAss)
         CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).SetParameterDateObject(5, Me.AV12dateSt)
-        CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).ErrorMask = CType((CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).ErrorMask Or CType(1, Deklarit.Data.ErrorMask)), Deklarit.Data.ErrorMask)
+        CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).ErrorMask = CType((CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).ErrorMask Or Deklarit.Data.ErrorMask.NotFound), Deklarit.Data.ErrorMask)
         Me.eaTransactionSelect2 = Me.cmeaTransactionSelect2.FetchData
         Dim iRecOut As Integer = 0
         ' Columns are read before the first Read call. The loop relies on FetchData to leave

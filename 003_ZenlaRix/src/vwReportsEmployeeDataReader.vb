@@ -70,7 +70,7 @@ Partial Public Class vwReportsEmployeeDataReader
         ' which matches every department.
         lV8strDepa = StringUtil.PadRight(StringUtil.RTrim(strDepartmentCode), 50, "%")
         cmxContactsSelect3.SetParameter(0, lV8strDepa)
-        cmxContactsSelect3.ErrorMask = cmxContactsSelect3.ErrorMask Or CType(1, ErrorMask)
+        cmxContactsSelect3.ErrorMask = cmxContactsSelect3.ErrorMask Or ErrorMask.NotFound
 
         ' With a caller transaction the default behaviour is used, so closing the reader does not
         ' close the caller's connection.
