@@ -355,7 +355,7 @@ Public Class eaMobileCheckInDataAdapter
 			cm60.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@MobileCheckInAssetNo", DbType.String, 50))
 			cm60.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@MobileCheckInScannedDate", DbType.DateTime))
 		End If
-		cm60.ErrorMask = CType((cm60.ErrorMask Or Deklarit.Data.ErrorMask.DuplicateKey), Deklarit.Data.ErrorMask)
+		cm60.ErrorMask = cm60.ErrorMask Or Deklarit.Data.ErrorMask.DuplicateKey
 		cm60.SetParameter(0, Me.roweaMobileCheckIn("MobileCheckInAssetNo"))
 		cm60.SetParameterDateTimeObject(1, Me.roweaMobileCheckIn("MobileCheckInScannedDate"))
 		_dr60 = cm60.FetchData
@@ -393,7 +393,7 @@ Public Class eaMobileCheckInDataAdapter
 		If cm60.IDbCommand.Parameters.Count = 0 Then
 			cm60.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@MobileCheckInID", DbType.Int64))
 		End If
-		cm60.ErrorMask = CType((cm60.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKey), Deklarit.Data.ErrorMask)
+		cm60.ErrorMask = cm60.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKey
 		cm60.SetParameter(0, Me.roweaMobileCheckIn("MobileCheckInID"))
 		cm60.ExecuteStmt()
 		' Handlers receive the copy built from the original values, not the row in the caller's

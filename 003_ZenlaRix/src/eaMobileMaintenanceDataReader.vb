@@ -80,7 +80,7 @@ Public Class eaMobileMaintenanceDataReader
         If cmeaMobileMaintenanceSelect7.IDbCommand.Parameters.Count = 0 Then
             cmeaMobileMaintenanceSelect7.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@MobileMaintenanceID", DbType.Int64))
         End If
-        CType(cmeaMobileMaintenanceSelect7, Deklarit.Data.Command).SetParameter(0, mobileMaintenanceID)
+        cmeaMobileMaintenanceSelect7.SetParameter(0, mobileMaintenanceID)
         eaMobileMaintenanceSelect7 = cmeaMobileMaintenanceSelect7.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))
         Return eaMobileMaintenanceSelect7
     End Function
@@ -95,7 +95,7 @@ Public Class eaMobileMaintenanceDataReader
         If cmeaMobileMaintenanceSelect7.IDbCommand.Parameters.Count = 0 Then
             cmeaMobileMaintenanceSelect7.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ContactID", DbType.Int64))
         End If
-        CType(cmeaMobileMaintenanceSelect7, Deklarit.Data.Command).SetParameter(0, contactID)
+        cmeaMobileMaintenanceSelect7.SetParameter(0, contactID)
         eaMobileMaintenanceSelect7 = cmeaMobileMaintenanceSelect7.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))
         Return eaMobileMaintenanceSelect7
     End Function
@@ -110,7 +110,7 @@ Public Class eaMobileMaintenanceDataReader
         If cmeaMobileMaintenanceSelect7.IDbCommand.Parameters.Count = 0 Then
             cmeaMobileMaintenanceSelect7.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ConditionID", DbType.Int64))
         End If
-        CType(cmeaMobileMaintenanceSelect7, Deklarit.Data.Command).SetParameter(0, conditionID)
+        cmeaMobileMaintenanceSelect7.SetParameter(0, conditionID)
         eaMobileMaintenanceSelect7 = cmeaMobileMaintenanceSelect7.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))
         Return eaMobileMaintenanceSelect7
     End Function
@@ -126,7 +126,7 @@ Public Class eaMobileMaintenanceDataReader
         If cmeaMobileMaintenanceDelete2.IDbCommand.Parameters.Count = 0 Then
             cmeaMobileMaintenanceDelete2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ConditionID", DbType.Int64))
         End If
-        CType(cmeaMobileMaintenanceDelete2, Deklarit.Data.Command).SetParameter(0, conditionID)
+        cmeaMobileMaintenanceDelete2.SetParameter(0, conditionID)
         DeleteByConditionID = cmeaMobileMaintenanceDelete2.ExecuteStmt()
     End Function
 
@@ -139,7 +139,7 @@ Public Class eaMobileMaintenanceDataReader
         If cmeaMobileMaintenanceDelete3.IDbCommand.Parameters.Count = 0 Then
             cmeaMobileMaintenanceDelete3.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ContactID", DbType.Int64))
         End If
-        CType(cmeaMobileMaintenanceDelete3, Deklarit.Data.Command).SetParameter(0, contactID)
+        cmeaMobileMaintenanceDelete3.SetParameter(0, contactID)
         DeleteByContactID = cmeaMobileMaintenanceDelete3.ExecuteStmt()
     End Function
 

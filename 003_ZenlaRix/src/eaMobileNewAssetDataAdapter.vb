@@ -136,7 +136,7 @@ Public Class eaMobileNewAssetDataAdapter
         Else
             ' The first parameter's Value must be set before Fill is called. Its text is parsed as
             ' a Long key.
-            Fill(dataSet, CLng(Long.Parse(fillDataParameters(0).Value.ToString)))
+            Fill(dataSet, Long.Parse(fillDataParameters(0).Value.ToString))
         End If
         Return 0
     End Function

@@ -670,14 +670,14 @@ Public Class eaMobileNewAssetTypeDataAdapter
 	Private Sub ScanNextEamobilenewassettype()
 		' HasMoreRows is refreshed from Read, so ScanLoad stops filling once the reader is
 		' exhausted.
-		CType(cmeaMobileNewAssetTypeSelect5, Command).HasMoreRows = eaMobileNewAssetTypeSelect5.Read()
+		cmeaMobileNewAssetTypeSelect5.HasMoreRows = eaMobileNewAssetTypeSelect5.Read()
 		RcdFound56 = 0
 		ScanLoadEamobilenewassettype()
 	End Sub
 	Private Sub ScanLoadEamobilenewassettype()
 		' Rows are marked as Select while loading, so no write logic applies to them.
 		Gx_mode = System.Data.StatementType.Select
-		If CType(cmeaMobileNewAssetTypeSelect5, Command).HasMoreRows Then
+		If cmeaMobileNewAssetTypeSelect5.HasMoreRows Then
 			RcdFound56 = 1
 			Me.roweaMobileNewAssetType.Item("MobileNewAssetTypeID") = dsDefault.Db.GetInt64(eaMobileNewAssetTypeSelect5, 0)
 			Me.roweaMobileNewAssetType.Item("NewAssetTypeBarcode") = dsDefault.Db.GetString(eaMobileNewAssetTypeSelect5, 1)

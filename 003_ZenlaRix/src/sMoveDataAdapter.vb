@@ -549,12 +549,12 @@ Public Class sMoveDataAdapter
         sMoveSet = TryCast(dataSet, sMoveDataSet)
         If sMoveSet Is Nothing Then
             sMoveSet = New sMoveDataSet()
-            Fill(CType(sMoveSet, sMoveDataSet))
+            Fill(sMoveSet)
 
             dataSet.Merge(sMoveSet)
             Return 0
         Else
-            Return Fill(CType(sMoveSet, sMoveDataSet))
+            Return Fill(sMoveSet)
         End If
     End Function
 
@@ -562,12 +562,12 @@ Public Class sMoveDataAdapter
         sMoveSet = TryCast(dataSet, sMoveDataSet)
         If sMoveSet Is Nothing Then
             sMoveSet = New sMoveDataSet()
-            FillPage(CType(sMoveSet, sMoveDataSet), startRow, maxRows)
+            FillPage(sMoveSet, startRow, maxRows)
 
             dataSet.Merge(sMoveSet)
             Return 0
         Else
-            Return FillPage(CType(sMoveSet, sMoveDataSet), startRow, maxRows)
+            Return FillPage(sMoveSet, startRow, maxRows)
         End If
     End Function
 

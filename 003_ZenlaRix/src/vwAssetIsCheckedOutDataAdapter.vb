@@ -369,7 +369,7 @@ End Function 'Fill
 		' round-trip through "True"/"False" text. Without an earlier parameterized fill or count,
 		' it throws ArgumentException.
 		If (fillDataParameters IsNot Nothing) Then
-			Fill(dataSet, Boolean.Parse(fillDataParameters(0).Value.ToString), CType(fillDataParameters(1).Value.ToString, String), CType(fillDataParameters(2).Value.ToString, String), CType(fillDataParameters(3).Value.ToString, String), CType(fillDataParameters(4).Value.ToString, String), CType(fillDataParameters(5).Value.ToString, String), CType(fillDataParameters(6).Value.ToString, String), CType(fillDataParameters(7).Value.ToString, String), Boolean.Parse(fillDataParameters(8).Value.ToString))
+			Fill(dataSet, Boolean.Parse(fillDataParameters(0).Value.ToString), fillDataParameters(1).Value.ToString, fillDataParameters(2).Value.ToString, fillDataParameters(3).Value.ToString, fillDataParameters(4).Value.ToString, fillDataParameters(5).Value.ToString, fillDataParameters(6).Value.ToString, fillDataParameters(7).Value.ToString, Boolean.Parse(fillDataParameters(8).Value.ToString))
 		Else
 			Throw New ArgumentException()
 		End If
@@ -380,7 +380,7 @@ End Function 'Fill
 	''' <summary>Fill the DataSet by the results of the stored query with parameters.</summary>
 	Public Overridable Function FillPage(ByVal dataSet As vwAssetIsCheckedOutDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwAssetIsCheckedOutDataAdapter.FillPage
 		If (fillDataParameters IsNot Nothing) Then
-			FillPage(dataSet, Boolean.Parse(fillDataParameters(0).Value.ToString), CType(fillDataParameters(1).Value.ToString, String), CType(fillDataParameters(2).Value.ToString, String), CType(fillDataParameters(3).Value.ToString, String), CType(fillDataParameters(4).Value.ToString, String), CType(fillDataParameters(5).Value.ToString, String), CType(fillDataParameters(6).Value.ToString, String), CType(fillDataParameters(7).Value.ToString, String), Boolean.Parse(fillDataParameters(8).Value.ToString), startRow, maxRows)
+			FillPage(dataSet, Boolean.Parse(fillDataParameters(0).Value.ToString), fillDataParameters(1).Value.ToString, fillDataParameters(2).Value.ToString, fillDataParameters(3).Value.ToString, fillDataParameters(4).Value.ToString, fillDataParameters(5).Value.ToString, fillDataParameters(6).Value.ToString, fillDataParameters(7).Value.ToString, Boolean.Parse(fillDataParameters(8).Value.ToString), startRow, maxRows)
 		Else
 			Throw New ArgumentException()
 		End If
@@ -509,25 +509,25 @@ End Function 'Fill
 
 			' IIf evaluates both branches. DBNull is cast to Object so that both branches share a
 			' type, and a null flag from the reader becomes DBNull in the row.
-			roweaAsset("AssetID") = IIf(m__AssetIDIsNull, CType(Convert.DBNull, Object), m_AssetID)
+			roweaAsset("AssetID") = IIf(m__AssetIDIsNull, Convert.DBNull, m_AssetID)
 
-			roweaAsset("LocationName") = IIf(m__LocationNameIsNull, CType(Convert.DBNull, Object), m_LocationName)
+			roweaAsset("LocationName") = IIf(m__LocationNameIsNull, Convert.DBNull, m_LocationName)
 
-			roweaAsset("SiteName") = IIf(m__SiteNameIsNull, CType(Convert.DBNull, Object), m_SiteName)
+			roweaAsset("SiteName") = IIf(m__SiteNameIsNull, Convert.DBNull, m_SiteName)
 
-			roweaAsset("ConditionDescription") = IIf(m__ConditionDescriptionIsNull, CType(Convert.DBNull, Object), m_ConditionDescription)
+			roweaAsset("ConditionDescription") = IIf(m__ConditionDescriptionIsNull, Convert.DBNull, m_ConditionDescription)
 
-			roweaAsset("AssetSerialNo") = IIf(m__AssetSerialNoIsNull, CType(Convert.DBNull, Object), m_AssetSerialNo)
+			roweaAsset("AssetSerialNo") = IIf(m__AssetSerialNoIsNull, Convert.DBNull, m_AssetSerialNo)
 
-			roweaAsset("DepartmentName") = IIf(m__DepartmentNameIsNull, CType(Convert.DBNull, Object), m_DepartmentName)
+			roweaAsset("DepartmentName") = IIf(m__DepartmentNameIsNull, Convert.DBNull, m_DepartmentName)
 
-			roweaAsset("AssetCategoryDescription") = IIf(m__AssetCategoryDescriptionIsNull, CType(Convert.DBNull, Object), m_AssetCategoryDescription)
+			roweaAsset("AssetCategoryDescription") = IIf(m__AssetCategoryDescriptionIsNull, Convert.DBNull, m_AssetCategoryDescription)
 
-			roweaAsset("AssetNo") = IIf(m__AssetNoIsNull, CType(Convert.DBNull, Object), m_AssetNo)
+			roweaAsset("AssetNo") = IIf(m__AssetNoIsNull, Convert.DBNull, m_AssetNo)
 
-			roweaAsset("AssetIsDisposed") = IIf(m__AssetIsDisposedIsNull, CType(Convert.DBNull, Object), m_AssetIsDisposed)
+			roweaAsset("AssetIsDisposed") = IIf(m__AssetIsDisposedIsNull, Convert.DBNull, m_AssetIsDisposed)
 
-			roweaAsset("AssetIsCheckedOut") = IIf(m__AssetIsCheckedOutIsNull, CType(Convert.DBNull, Object), m_AssetIsCheckedOut)
+			roweaAsset("AssetIsCheckedOut") = IIf(m__AssetIsCheckedOutIsNull, Convert.DBNull, m_AssetIsCheckedOut)
 
 			AddRowEaasset()
 

@@ -366,7 +366,7 @@ Public Class vwCommsContactsDataAdapter
 
         scmdbuf = "SELECT COUNT(*) FROM ([xContacts] TM1 INNER JOIN [xSalutation] T2 ON T2.[SalutationID] = TM1.[SalutationID])" & lc_WhereString & "  "
         cmxContactsSelect1 = connDefault.GetCommand(scmdbuf, False)
-        cmxContactsSelect1.ErrorMask = CType((cmxContactsSelect1.ErrorMask Or ErrorMask.NotFound), ErrorMask)
+        cmxContactsSelect1.ErrorMask = cmxContactsSelect1.ErrorMask Or ErrorMask.NotFound
         xContactsSelect1 = cmxContactsSelect1.FetchData
         If xContactsSelect1.IsDBNull(0) Then
             m_RecordCount = 0
@@ -407,7 +407,7 @@ Public Class vwCommsContactsDataAdapter
             scmdbuf = "SELECT TM1.[ContactID], TM1.[ContactCode], TM1.[ContactPosition], TM1.[ContactFirstName], TM1.[ContactLastName], TM1.[ContactInitials], TM1.[ContactPhone1], TM1.[ContactPhone2], TM1.[ContactMobile], TM1.[ContactFax], TM1.[ContactEmail], TM1.[ContactNote], TM1.[ContactIsActive], T2.[SalutationName], TM1.[CompanyID], TM1.[DepartmentID], TM1.[SalutationID] FROM ([xContacts] TM1 INNER JOIN [xSalutation] T2 ON T2.[SalutationID] = TM1.[SalutationID])" & m_WhereString & Me.orderString & " "
         End If
         cmxContactsSelect2 = connDefault.GetCommand(scmdbuf, False)
-        cmxContactsSelect2.ErrorMask = CType((cmxContactsSelect2.ErrorMask Or ErrorMask.NotFound), ErrorMask)
+        cmxContactsSelect2.ErrorMask = cmxContactsSelect2.ErrorMask Or ErrorMask.NotFound
         xContactsSelect2 = cmxContactsSelect2.FetchData
         lRowCount = 0
         Do While (cmxContactsSelect2.HasMoreRows AndAlso (lRowCount <> maxRows))

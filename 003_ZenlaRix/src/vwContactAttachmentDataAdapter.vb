@@ -239,7 +239,7 @@ Public Class vwContactAttachmentDataAdapter
             cmxAttachmentSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@intContactAttachmentID", DbType.Int32))
         End If
         cmxAttachmentSelect1.SetParameter(0, intContactAttachmentID)
-        cmxAttachmentSelect1.ErrorMask = cmxAttachmentSelect1.ErrorMask Or CType(ErrorMask.NotFound, ErrorMask)
+        cmxAttachmentSelect1.ErrorMask = cmxAttachmentSelect1.ErrorMask Or ErrorMask.NotFound
         xAttachmentSelect1 = cmxAttachmentSelect1.FetchData()
         ' A NULL result is counted as zero.
         If xAttachmentSelect1.IsDBNull(0) Then
@@ -398,7 +398,7 @@ Public Class vwContactAttachmentDataAdapter
             cmxAttachmentSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@intContactAttachmentID", DbType.Int32))
         End If
         cmxAttachmentSelect2.SetParameter(0, AV8intCont)
-        cmxAttachmentSelect2.ErrorMask = cmxAttachmentSelect2.ErrorMask Or CType(ErrorMask.NotFound, ErrorMask)
+        cmxAttachmentSelect2.ErrorMask = cmxAttachmentSelect2.ErrorMask Or ErrorMask.NotFound
         xAttachmentSelect2 = cmxAttachmentSelect2.FetchData()
         Dim rowsFetched As Integer = 0
         ' The loop stops when rowsFetched equals maxRows. With maxRows -1 that never happens, so
@@ -621,7 +621,7 @@ Public Class vwContactAttachmentDataReader
             cmxAttachmentSelect3.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@intContactAttachmentID", DbType.Int32))
         End If
         cmxAttachmentSelect3.SetParameter(0, intContactAttachmentID)
-        cmxAttachmentSelect3.ErrorMask = cmxAttachmentSelect3.ErrorMask Or CType(ErrorMask.NotFound, ErrorMask)
+        cmxAttachmentSelect3.ErrorMask = cmxAttachmentSelect3.ErrorMask Or ErrorMask.NotFound
         ' The configured reader behavior applies only without a transaction. Inside a transaction
         ' the default behavior is used.
         xAttachmentSelect3 = cmxAttachmentSelect3.ExecuteReader(IIf(daCurrentTransaction Is Nothing, Configuration.ReaderCommandBehavior, CommandBehavior.Default))

@@ -287,7 +287,7 @@ Public Class vwContactAttachmentTypeDataAdapter
         ' parameters exist throws ArgumentException.
         Dim strAttachmentTypeDescription As String
         If Not Me.fillDataParameters Is Nothing Then
-            strAttachmentTypeDescription = CType(Me.fillDataParameters(0).Value.ToString(), String)
+            strAttachmentTypeDescription = Me.fillDataParameters(0).Value.ToString()
             Me.Fill(dataSet, strAttachmentTypeDescription)
         Else
             Throw New ArgumentException()
@@ -298,7 +298,7 @@ Public Class vwContactAttachmentTypeDataAdapter
     Public Overridable Function FillPage(dataSet As vwContactAttachmentTypeDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IvwContactAttachmentTypeDataAdapter.FillPage
         Dim strAttachmentTypeDescription As String
         If Not Me.fillDataParameters Is Nothing Then
-            strAttachmentTypeDescription = CType(Me.fillDataParameters(0).Value.ToString(), String)
+            strAttachmentTypeDescription = Me.fillDataParameters(0).Value.ToString()
             Me.FillPage(dataSet, strAttachmentTypeDescription, startRow, maxRows)
         Else
             Throw New ArgumentException()

@@ -259,7 +259,7 @@ Public Class vwDepreciationByAssetNoDataAdapter
 					 	    cmeaDepreciationSelect1.IDbCommand.Parameters.Add (dsDefault.GetDbParameter("@intAssetID", System.Data.DbType.Int32))
 					End If
 		cmeaDepreciationSelect1.SetParameter(0, intAssetID)
-		cmeaDepreciationSelect1.ErrorMask = DirectCast(cmeaDepreciationSelect1.ErrorMask,Deklarit.Data.ErrorMask) Or Deklarit.Data.ErrorMask.NotFound
+		cmeaDepreciationSelect1.ErrorMask = cmeaDepreciationSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 
 		   eaDepreciationSelect1 = cmeaDepreciationSelect1.FetchData()
 
@@ -373,7 +373,7 @@ Public Class vwDepreciationByAssetNoDataAdapter
                  	    cmeaDepreciationSelect2.IDbCommand.Parameters.Add (dsDefault.GetDbParameter("@intAssetID", System.Data.DbType.Int32))
             End If
             cmeaDepreciationSelect2.SetParameter(0, AV8intAsse)
-      cmeaDepreciationSelect2.ErrorMask = DirectCast(cmeaDepreciationSelect2.ErrorMask,Deklarit.Data.ErrorMask) Or Deklarit.Data.ErrorMask.NotFound
+      cmeaDepreciationSelect2.ErrorMask = cmeaDepreciationSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 
       eaDepreciationSelect2 = cmeaDepreciationSelect2.FetchData() 
  

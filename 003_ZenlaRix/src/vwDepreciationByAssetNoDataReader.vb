@@ -84,7 +84,7 @@ Public Class vwDepreciationByAssetNoDataReader
 
 					cmeaDepreciationSelect3.SetParameter(0, intAssetID)
 		
-		   cmeaDepreciationSelect3.ErrorMask = DirectCast(cmeaDepreciationSelect3.ErrorMask,Deklarit.Data.ErrorMask) Or Deklarit.Data.ErrorMask.NotFound
+		   cmeaDepreciationSelect3.ErrorMask = cmeaDepreciationSelect3.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
 
 		   ' Outside a transaction the configured reader behavior is used. Inside one,
 		   ' CommandBehavior.Default is used instead.

@@ -383,12 +383,12 @@ Public Class vwDiscrepancyDataAdapter
 					m_SiteID = dsDefault.Db.GetInt64(eaDiscrepancySelect2, 2, m__SiteIDIsNull)
 					m_DiscrepancyStatusDescription = dsDefault.Db.GetString(eaDiscrepancySelect2, 5, m__DiscrepancyStatusDescriptionIsNull)
 				roweaDiscrepancy = vwDiscrepancySet.eaDiscrepancy.NeweaDiscrepancyRow()
-				roweaDiscrepancy("DiscrepancyID") = IIf(m__DiscrepancyIDIsNull, CType(System.Convert.DBNull, Object), m_DiscrepancyID)
-				roweaDiscrepancy("LocationID") = IIf(m__LocationIDIsNull, CType(System.Convert.DBNull, Object), m_LocationID)
-				roweaDiscrepancy("SiteID") = IIf(m__SiteIDIsNull, CType(System.Convert.DBNull, Object), m_SiteID)
-				roweaDiscrepancy("DiscrepancyStatusID") = IIf(m__DiscrepancyStatusIDIsNull, CType(System.Convert.DBNull, Object), m_DiscrepancyStatusID)
-				roweaDiscrepancy("DiscrepancyAssetNo") = IIf(m__DiscrepancyAssetNoIsNull, CType(System.Convert.DBNull, Object), m_DiscrepancyAssetNo)
-				roweaDiscrepancy("DiscrepancyStatusDescription") = IIf(m__DiscrepancyStatusDescriptionIsNull, CType(System.Convert.DBNull, Object), m_DiscrepancyStatusDescription)
+				roweaDiscrepancy("DiscrepancyID") = IIf(m__DiscrepancyIDIsNull, System.Convert.DBNull, m_DiscrepancyID)
+				roweaDiscrepancy("LocationID") = IIf(m__LocationIDIsNull, System.Convert.DBNull, m_LocationID)
+				roweaDiscrepancy("SiteID") = IIf(m__SiteIDIsNull, System.Convert.DBNull, m_SiteID)
+				roweaDiscrepancy("DiscrepancyStatusID") = IIf(m__DiscrepancyStatusIDIsNull, System.Convert.DBNull, m_DiscrepancyStatusID)
+				roweaDiscrepancy("DiscrepancyAssetNo") = IIf(m__DiscrepancyAssetNoIsNull, System.Convert.DBNull, m_DiscrepancyAssetNo)
+				roweaDiscrepancy("DiscrepancyStatusDescription") = IIf(m__DiscrepancyStatusDescriptionIsNull, System.Convert.DBNull, m_DiscrepancyStatusDescription)
 				AddRowEadiscrepancy()
 				i = i + 1
 			' The current row is read before the reader advances, so the reader must already be on

@@ -265,7 +265,7 @@ Public Class vwEmployeeFilterByNameDataAdapter
 		If xContactsSelect1.IsDBNull(0) Then
 			m_RecordCount = 0
 		Else
-			m_RecordCount = CType(xContactsSelect1.GetInt32(0), Integer)
+			m_RecordCount = xContactsSelect1.GetInt32(0)
 		End If
 		xContactsSelect1.Close()
 		Return m_RecordCount

@@ -251,7 +251,7 @@ Public Class vwLocationMobileDataAdapter
 				' The filter text carries trailing spaces, so it is trimmed before the test. A
 				' blank filter starts the skip condition with WHERE, and an existing filter is
 				' extended with AND.
-				If CStr(m_WhereString).TrimEnd(New [Char]() {" "c}) = "".TrimEnd(New [Char]() {" "c}) Then
+				If m_WhereString.TrimEnd(New [Char]() {" "c}) = "".TrimEnd(New [Char]() {" "c}) Then
 					sWhereSep = " WHERE "
 				Else
 					sWhereSep = " AND "
@@ -308,13 +308,13 @@ Public Class vwLocationMobileDataAdapter
 			roweaMobileNewLocations = vwLocationMobileSet.eaMobileNewLocations.NeweaMobileNewLocationsRow
 			
 			'col eltData
-			roweaMobileNewLocations.Item("MobileNewLocationCode") = IIf(m__MobileNewLocationCodeIsNull, Convert.DBNull, CType(m_MobileNewLocationCode, [String]))
+			roweaMobileNewLocations.Item("MobileNewLocationCode") = IIf(m__MobileNewLocationCodeIsNull, Convert.DBNull, m_MobileNewLocationCode)
 			
 			'col eltData
-			roweaMobileNewLocations.Item("SiteName") = IIf(m__SiteNameIsNull, Convert.DBNull, CType(m_SiteName, [String]))
+			roweaMobileNewLocations.Item("SiteName") = IIf(m__SiteNameIsNull, Convert.DBNull, m_SiteName)
 			
 			'col eltData
-			roweaMobileNewLocations.Item("MobileNewLocationID") = IIf(m__MobileNewLocationIDIsNull, Convert.DBNull, CType(m_MobileNewLocationID, Int64))
+			roweaMobileNewLocations.Item("MobileNewLocationID") = IIf(m__MobileNewLocationIDIsNull, Convert.DBNull, m_MobileNewLocationID)
 			Me.AddRoweaMobileNewLocations()
 			interalIndex += 1
 			cmeaMobileNewLocationsSelect2.HasMoreRows = eaMobileNewLocationsSelect2.Read

@@ -168,7 +168,7 @@ Public Class vwReportAssetTypesDataAdapter
         If fillDataParameters Is Nothing Then
             GetFillParameters()
         End If
-        fillDataParameters(0).Value = CType(strSupplierName, String)
+        fillDataParameters(0).Value = strSupplierName
     End Sub
 
     ''' <summary>

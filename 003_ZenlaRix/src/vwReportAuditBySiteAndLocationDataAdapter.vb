@@ -321,13 +321,13 @@ Public Class vwReportAuditBySiteAndLocationDataAdapter : Implements System.Data.
         ' GetCommand may hand back a command that already has its parameters. They are added
         ' only when the collection is empty, so they never double up. The positions here are
         ' the indexes 0 to 5 used by SetParameter below.
-        If (CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0) Then
-            CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@dateEnd", DbType.Date))
-            CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strLocationName", DbType.String, 50))
-            CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strSiteName", DbType.String, 50))
-            CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strTransactionTypeNo", DbType.String, 50))
-            CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strAssetNo", DbType.String, 50))
-            CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@dateStart", DbType.Date))
+        If (Me.cmeaTransactionSelect1.IDbCommand.Parameters.Count = 0) Then
+            Me.cmeaTransactionSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@dateEnd", DbType.Date))
+            Me.cmeaTransactionSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strLocationName", DbType.String, 50))
+            Me.cmeaTransactionSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strSiteName", DbType.String, 50))
+            Me.cmeaTransactionSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strTransactionTypeNo", DbType.String, 50))
+            Me.cmeaTransactionSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strAssetNo", DbType.String, 50))
+            Me.cmeaTransactionSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@dateStart", DbType.Date))
         End If
         ' RTrim and then right-pad with '%' to the 50-character parameter size. For example,
         ' "Main" becomes "Main" followed by 46 '%' characters. Inside the LIKE '%' + @p + '%'
@@ -337,13 +337,13 @@ Public Class vwReportAuditBySiteAndLocationDataAdapter : Implements System.Data.
         Me.lV9strSite = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(strSiteName), 50, "%")
         Me.lV11strTra = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(strTransactionTypeNo), 50, "%")
         Me.lV10strAss = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(strAssetNo), 50, "%")
-        CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).SetParameterDateObject(0, dateEnd)
-        CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).SetParameter(1, lV8strLoca)
-        CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).SetParameter(2, lV9strSite)
-        CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).SetParameter(3, lV11strTra)
-        CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).SetParameter(4, lV10strAss)
-        CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).SetParameterDateObject(5, dateStart)
-        CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).ErrorMask = CType((CType(Me.cmeaTransactionSelect1, Deklarit.Data.Command).ErrorMask Or Deklarit.Data.ErrorMask.NotFound), Deklarit.Data.ErrorMask)
+        Me.cmeaTransactionSelect1.SetParameterDateObject(0, dateEnd)
+        Me.cmeaTransactionSelect1.SetParameter(1, lV8strLoca)
+        Me.cmeaTransactionSelect1.SetParameter(2, lV9strSite)
+        Me.cmeaTransactionSelect1.SetParameter(3, lV11strTra)
+        Me.cmeaTransactionSelect1.SetParameter(4, lV10strAss)
+        Me.cmeaTransactionSelect1.SetParameterDateObject(5, dateStart)
+        Me.cmeaTransactionSelect1.ErrorMask = Me.cmeaTransactionSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         Me.eaTransactionSelect1 = Me.cmeaTransactionSelect1.FetchData
         ' Any null count is read as 0.
         If Me.eaTransactionSelect1.IsDBNull(0) Then
@@ -454,33 +454,33 @@ Public Class vwReportAuditBySiteAndLocationDataAdapter : Implements System.Data.
                             "OIN [eaTransactionTypes] T7 ON T7.[TransactionTypeID] = TM1.[TransactionTypeID])" & m_WhereString) & orderString & " "
         End If
         Me.cmeaTransactionSelect2 = connDefault.GetCommand(Me.scmdbuf, False)
-        If (CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).IDbCommand.Parameters.Count = 0) Then
+        If (Me.cmeaTransactionSelect2.IDbCommand.Parameters.Count = 0) Then
             ' Positional order must match the SetParameter indexes below: 0 dateEnd, 1
             ' location, 2 site, 3 transaction type, 4 asset, 5 dateStart.
-            CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@dateEnd", DbType.Date))
-            CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strLocationName", DbType.String, 50))
-            CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strSiteName", DbType.String, 50))
-            CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strTransactionTypeNo", DbType.String, 50))
-            CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strAssetNo", DbType.String, 50))
-            CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@dateStart", DbType.Date))
+            Me.cmeaTransactionSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@dateEnd", DbType.Date))
+            Me.cmeaTransactionSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strLocationName", DbType.String, 50))
+            Me.cmeaTransactionSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strSiteName", DbType.String, 50))
+            Me.cmeaTransactionSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strTransactionTypeNo", DbType.String, 50))
+            Me.cmeaTransactionSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@strAssetNo", DbType.String, 50))
+            Me.cmeaTransactionSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@dateStart", DbType.Date))
         End If
         Me.lV8strLoca = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Me.AV8strLoca), 50, "%")
         Me.lV9strSite = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Me.AV9strSite), 50, "%")
         Me.lV11strTra = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Me.AV11strTra), 50, "%")
         Me.lV10strAss = Deklarit.Utils.StringUtil.PadRight(Deklarit.Utils.StringUtil.RTrim(Me.AV10strAss), 50, "%")
-        CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).SetParameterDateObject(0, Me.AV13dateEn)
-        CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).SetParameter(1, lV8strLoca)
-        CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).SetParameter(2, lV9strSite)
-        CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).SetParameter(3, lV11strTra)
-        CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).SetParameter(4, lV10strAss)
-        CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).SetParameterDateObject(5, Me.AV12dateSt)
-        CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).ErrorMask = CType((CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).ErrorMask Or Deklarit.Data.ErrorMask.NotFound), Deklarit.Data.ErrorMask)
+        Me.cmeaTransactionSelect2.SetParameterDateObject(0, Me.AV13dateEn)
+        Me.cmeaTransactionSelect2.SetParameter(1, lV8strLoca)
+        Me.cmeaTransactionSelect2.SetParameter(2, lV9strSite)
+        Me.cmeaTransactionSelect2.SetParameter(3, lV11strTra)
+        Me.cmeaTransactionSelect2.SetParameter(4, lV10strAss)
+        Me.cmeaTransactionSelect2.SetParameterDateObject(5, Me.AV12dateSt)
+        Me.cmeaTransactionSelect2.ErrorMask = Me.cmeaTransactionSelect2.ErrorMask Or Deklarit.Data.ErrorMask.NotFound
         Me.eaTransactionSelect2 = Me.cmeaTransactionSelect2.FetchData
         Dim iRecOut As Integer = 0
         ' Columns are read before the first Read call. The loop relies on FetchData to leave
         ' the reader on the first row and set HasMoreRows. Afterwards each pass advances with
         ' Read.
-        While CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).HasMoreRows AndAlso iRecOut <> maxRows
+        While Me.cmeaTransactionSelect2.HasMoreRows AndAlso iRecOut <> maxRows
             ' Ordinals follow the select list, 0 = TransactionID through 14 = LocationName.
             ' Ordinal 0 is never read, and only five of the values go into the output row.
             m_AssetNo = dsDefault.Db.GetString(eaTransactionSelect2, 1, m__AssetNoIsNull)
@@ -517,7 +517,7 @@ Public Class vwReportAuditBySiteAndLocationDataAdapter : Implements System.Data.
             AddRoweaTransaction()
             ' Counts rows added, for the maxRows stop in the loop condition.
             iRecOut = iRecOut + 1
-            CType(Me.cmeaTransactionSelect2, Deklarit.Data.Command).HasMoreRows = Me.eaTransactionSelect2.Read
+            Me.cmeaTransactionSelect2.HasMoreRows = Me.eaTransactionSelect2.Read
         End While
         ' The reader is closed before the data store is disposed.
         Me.eaTransactionSelect2.Close()

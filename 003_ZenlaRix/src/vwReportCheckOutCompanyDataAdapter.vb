@@ -366,9 +366,9 @@ Public Class vwReportCheckOutCompanyDataAdapter
             roweaTransaction = vwReportCheckOutCompanySet.eaTransaction.NeweaTransactionRow()
             ' Only the date, comments and contact are copied into the row. A column whose null
             ' flag is set is stored as DBNull.
-            roweaTransaction.Item("TransactionDate") = IIf(m__TransactionDateIsNull, CType(System.Convert.DBNull, Object), m_TransactionDate)
-            roweaTransaction.Item("TransactionComments") = IIf(m__TransactionCommentsIsNull, CType(System.Convert.DBNull, Object), m_TransactionComments)
-            roweaTransaction.Item("ContactID") = IIf(m__ContactIDIsNull, CType(System.Convert.DBNull, Object), m_ContactID)
+            roweaTransaction.Item("TransactionDate") = IIf(m__TransactionDateIsNull, System.Convert.DBNull, m_TransactionDate)
+            roweaTransaction.Item("TransactionComments") = IIf(m__TransactionCommentsIsNull, System.Convert.DBNull, m_TransactionComments)
+            roweaTransaction.Item("ContactID") = IIf(m__ContactIDIsNull, System.Convert.DBNull, m_ContactID)
             AddRowEatransaction()
 
             _row = _row + 1

@@ -124,7 +124,7 @@ Public Class vwReportsEmployeeDataAdapter
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
 		End If
-		fillDataParameters(0).Value = CType(strDepartmentCode, String)
+		fillDataParameters(0).Value = strDepartmentCode
 	End Sub 'SetFillParameters
 
 	Public Overridable Function Fill(ByVal dataSet As vwReportsEmployeeDataSet, ByVal strDepartmentCode As String) As Integer Implements IvwReportsEmployeeDataAdapter.Fill
@@ -263,7 +263,7 @@ Public Class vwReportsEmployeeDataAdapter
 
 	Public Overridable Function Fill(ByVal dataSet As vwReportsEmployeeDataSet) As Integer Implements IvwReportsEmployeeDataAdapter.Fill
 		If Not fillDataParameters Is Nothing Then
-			Return Me.Fill(dataSet, CType(fillDataParameters(0).Value.ToString, String))
+			Return Me.Fill(dataSet, fillDataParameters(0).Value.ToString)
 		Else
 			'Fill parameters not available.
 			'IDataAdapter.Fill must be used instead.
@@ -276,7 +276,7 @@ Public Class vwReportsEmployeeDataAdapter
 
 	Public Overridable Function FillPage(ByVal dataSet As vwReportsEmployeeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwReportsEmployeeDataAdapter.FillPage
 		If Not fillDataParameters Is Nothing Then
-			Me.FillPage(dataSet, CType(fillDataParameters(0).Value.ToString, String), startRow, maxRows)
+			Me.FillPage(dataSet, fillDataParameters(0).Value.ToString, startRow, maxRows)
 		Else
 			'Fill parameters not available.
 			'IDataAdapter.Fill must be used instead.

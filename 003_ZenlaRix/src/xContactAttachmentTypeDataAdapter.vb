@@ -187,7 +187,7 @@ Public Class xContactAttachmentTypeDataAdapter
         If xAttachmentTypeSelect1.IsDBNull(0) Then
             recordCount = CInt(0)
         Else
-            recordCount = CInt(xAttachmentTypeSelect1.GetInt32(0))
+            recordCount = xAttachmentTypeSelect1.GetInt32(0)
         End If
         xAttachmentTypeSelect1.Close()
         Return recordCount
