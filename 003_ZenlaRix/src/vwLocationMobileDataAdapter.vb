@@ -238,7 +238,7 @@ Public Class vwLocationMobileDataAdapter
 	End Function
 	
 	Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
-		Dim interalIndex As Integer
+		Dim rowsRead As Integer
 		m_WhereString = Me.filterString & "  "
 		
 		' A first page uses TOP alone. A later page needs the count and a nested query.
@@ -288,7 +288,7 @@ Public Class vwLocationMobileDataAdapter
 		
 		' Each pass copies the current row, then advances with Read. The counter caps the rows
 		' added at maxRows.
-		While cmeaMobileNewLocationsSelect2.HasMoreRows AndAlso interalIndex <> maxRows
+		While cmeaMobileNewLocationsSelect2.HasMoreRows AndAlso rowsRead <> maxRows
 			'col eltData
 			m_MobileNewLocationCode = dsDefault.Db.GetString(eaMobileNewLocationsSelect2, 0, m__MobileNewLocationCodeIsNull)
 			
@@ -316,7 +316,7 @@ Public Class vwLocationMobileDataAdapter
 			'col eltData
 			roweaMobileNewLocations.Item("MobileNewLocationID") = IIf(m__MobileNewLocationIDIsNull, Convert.DBNull, m_MobileNewLocationID)
 			Me.AddRoweaMobileNewLocations()
-			interalIndex += 1
+			rowsRead += 1
 			cmeaMobileNewLocationsSelect2.HasMoreRows = eaMobileNewLocationsSelect2.Read
 		End While
 		

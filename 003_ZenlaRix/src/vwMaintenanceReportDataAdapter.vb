@@ -248,7 +248,7 @@ Public Class vwMaintenanceReportDataAdapter
 	''' Fill the DataSet from the database
 	Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
 		Me.m_WhereString = " WHERE " + (Me.filterString + "  (TM1.[AssetIsMaintained] = 1) AND (TM1.[AssetIsDisposed] = 0)")
-		Dim iCpt As Integer
+		Dim rowsRead As Integer
 		If (maxRows >= 0) Then
 			If (orderString = "") Then
 				orderString = " ORDER BY TM1.[AssetID]"
@@ -277,8 +277,8 @@ Public Class vwMaintenanceReportDataAdapter
 		Me.cmeaAssetSelect2 = connDefault.GetCommand(Me.scmdbuf, False)
 		Me.cmeaAssetSelect2.ErrorMask = (Me.cmeaAssetSelect2.ErrorMask Or ErrorMask.NotFound)
 		Me.eaAssetSelect2 = Me.cmeaAssetSelect2.FetchData
-		iCpt = 0
-		While (Me.cmeaAssetSelect2.HasMoreRows AndAlso (iCpt <> maxRows))
+		rowsRead = 0
+		While (Me.cmeaAssetSelect2.HasMoreRows AndAlso (rowsRead <> maxRows))
 			Me.m_AssetNo = Me.dsDefault.Db.GetString(Me.eaAssetSelect2, 1, Me.m__AssetNoIsNull)
 			Me.m_AssetTypeDescription = Me.dsDefault.Db.GetString(Me.eaAssetSelect2, 2, Me.m__AssetTypeDescriptionIsNull)
 			Me.m_AssetSerialNo = Me.dsDefault.Db.GetString(Me.eaAssetSelect2, 3, Me.m__AssetSerialNoIsNull)
@@ -299,7 +299,7 @@ Public Class vwMaintenanceReportDataAdapter
 			Me.roweaAsset.Item("AssetIsMaintained") = IIf(Me.m__AssetIsMaintainedIsNull, Convert.DBNull, Me.m_AssetIsMaintained)
 			Me.roweaAsset.Item("AssetIsDisposed") = IIf(Me.m__AssetIsDisposedIsNull, Convert.DBNull, Me.m_AssetIsDisposed)
 			Me.AddRowEaasset()
-			iCpt = (iCpt + 1)
+			rowsRead = (rowsRead + 1)
 			Me.cmeaAssetSelect2.HasMoreRows = Me.eaAssetSelect2.Read
 		End While
 		Me.eaAssetSelect2.Close()

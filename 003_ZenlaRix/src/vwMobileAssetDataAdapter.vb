@@ -273,14 +273,14 @@ Public Class vwMobileAssetDataAdapter
     ''' Also records strAssetNo for the parameterless Fill and FillPage overloads.
     ''' </summary>
     Public Overridable Function GetRecordCount(ByVal strAssetNo As String) As Integer Implements IvwMobileAssetDataAdapter.GetRecordCount
-        Dim inInt As Integer
+        Dim recordCount As Integer
         Try
             SetFillParameters(strAssetNo)
-            inInt = GetInternalRecordCount(strAssetNo)
+            recordCount = GetInternalRecordCount(strAssetNo)
         Finally
             Cleanup()
         End Try
-        Return inInt
+        Return recordCount
     End Function 'getRecordCount
 
     Private Function GetInternalRecordCount(ByVal strAssetNo As String) As Integer

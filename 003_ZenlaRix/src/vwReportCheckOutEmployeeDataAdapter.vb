@@ -290,7 +290,7 @@ Public Class vwReportCheckOutEmployeeDataAdapter
 
     'Fill the dataset with the information from database
     Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
-        Dim equalFlag As Integer
+        Dim compareResult As Integer
         ' The filter text is placed directly in front of the fixed conditions and no separator is
         ' added here. So the text from QueryHelper.AddFilterString has to read as valid SQL when
         ' followed by them.
@@ -307,8 +307,8 @@ Public Class vwReportCheckOutEmployeeDataAdapter
             Else
                 ' m_WhereString was just built starting with " WHERE ". It is therefore not empty
                 ' here, and the extra condition is joined with " AND ".
-                equalFlag = String.Compare(m_WhereString.TrimEnd(" "), "".TrimEnd(" "), False, System.Globalization.CultureInfo.CurrentCulture)
-                If equalFlag = 0 Then
+                compareResult = String.Compare(m_WhereString.TrimEnd(" "), "".TrimEnd(" "), False, System.Globalization.CultureInfo.CurrentCulture)
+                If compareResult = 0 Then
                     sWhereSep = " WHERE "
                 Else
                     sWhereSep = " AND "
