@@ -376,9 +376,7 @@ Public Class vwCustomerContactsDataAdapter
         cmxContactsSelect1.SetParameter(1, lV9strLast)
         cmxContactsSelect1.SetParameter(2, lV10strCom)
         cmxContactsSelect1.SetParameter(3, lV11strCom)
-        Dim cmdErrorMask As ErrorMask = cmxContactsSelect1.ErrorMask Or ErrorMask.DuplicateKey
-
-        cmxContactsSelect1.ErrorMask = cmdErrorMask
+        cmxContactsSelect1.ErrorMask = cmxContactsSelect1.ErrorMask Or ErrorMask.DuplicateKey
 
         Me.xContactsSelect1 = cmxContactsSelect1.FetchData()
         If Me.xContactsSelect1.IsDBNull(0) Then
@@ -504,9 +502,7 @@ Public Class vwCustomerContactsDataAdapter
         cmxContactsSelect2.SetParameter(1, lV9strLast)
         cmxContactsSelect2.SetParameter(2, lV10strCom)
         cmxContactsSelect2.SetParameter(3, lV11strCom)
-        Dim cmdErrorMask As ErrorMask = cmxContactsSelect2.ErrorMask Or ErrorMask.DuplicateKey
-
-        cmxContactsSelect2.ErrorMask = cmdErrorMask
+        cmxContactsSelect2.ErrorMask = cmxContactsSelect2.ErrorMask Or ErrorMask.DuplicateKey
 
         Me.xContactsSelect2 = cmxContactsSelect2.FetchData()
 
