@@ -108,16 +108,16 @@ namespace Dallerex.DesktopSqlCe
 		/// </summary>
 		bool MatchPassword(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexPassword;
+			regexPassword = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(pwd|password|database[\\s]password|ssce:[\\s]*database[\\s]+password)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexPassword.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexPassword.Split(strProp);
 				// The password is stored after quote trimming, so a password that starts or ends
 				// with a space or quote loses those characters.
 				db.Password = StripQuotes(arrParts[2]);
@@ -127,16 +127,16 @@ namespace Dallerex.DesktopSqlCe
 		}
 		bool MatchTempPath(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexTempPath;
+			regexTempPath = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(temp[\\s]+path|temp[\\s]+file[\\s]+directory|ssce:[\\s]*temp[\\s]+file[\\s]+directory)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexTempPath.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexTempPath.Split(strProp);
 				db.TempPath = StripQuotes(arrParts[2]);
 				return true;
 			}
@@ -144,16 +144,16 @@ namespace Dallerex.DesktopSqlCe
 		}
 		bool MatchMaxBuffer(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexMaxBuffer;
+			regexMaxBuffer = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(max[\\s]+buffer[\\s]+size|ssce:[\\s]*max[\\s]+buffer[\\s]+size)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexMaxBuffer.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexMaxBuffer.Split(strProp);
 				int nValue;
 				// The number is parsed without trimming. int.TryParse accepts leading and trailing
 				// spaces but not a quoted value, and a failed parse makes the whole property count
@@ -168,16 +168,16 @@ namespace Dallerex.DesktopSqlCe
 		}
 		bool MatchMaxDatabase(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexMaxDatabase;
+			regexMaxDatabase = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(max[\\s]+database[\\s]+size|ssce:[\\s]*max[\\s]+database[\\s]+size)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexMaxDatabase.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexMaxDatabase.Split(strProp);
 				int nValue;
 				if (int.TryParse(arrParts[2], out nValue))
 				{
@@ -189,16 +189,16 @@ namespace Dallerex.DesktopSqlCe
 		}
 		bool MatchMaxTemp(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexMaxTemp;
+			regexMaxTemp = new System.Text.RegularExpressions.Regex(
 				"[\\s]*temp[\\s]+file[\\s]+max[\\s]+size[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexMaxTemp.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexMaxTemp.Split(strProp);
 				int nValue;
 				// This pattern has no capture group, so the value is at index 1, unlike the other
 				// numeric matchers.
@@ -212,16 +212,16 @@ namespace Dallerex.DesktopSqlCe
 		}
 		bool MatchLockTimeout(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexLockTimeout;
+			regexLockTimeout = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(ssce:[\\s]*default[\\s]+lock[\\s]+timeout|default[\\s]+lock[\\s]+timeout)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexLockTimeout.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexLockTimeout.Split(strProp);
 				int nValue;
 				if (int.TryParse(arrParts[2], out nValue))
 				{
@@ -233,16 +233,16 @@ namespace Dallerex.DesktopSqlCe
 		}
 		bool MatchLockEscalation(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexLockEscalation;
+			regexLockEscalation = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(ssce:[\\s]*default[\\s]+lock[\\s]+escalation|default[\\s]+lock[\\s]+escalation)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexLockEscalation.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexLockEscalation.Split(strProp);
 				int nValue;
 				if (int.TryParse(arrParts[2], out nValue))
 				{
@@ -258,16 +258,16 @@ namespace Dallerex.DesktopSqlCe
 		/// </summary>
 		bool MatchLocale(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexLocale;
+			regexLocale = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(locale[\\s]+identifier|lcid|initial[\\s]+lcid)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexLocale.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexLocale.Split(strProp);
 				int nValue;
 				if (int.TryParse(arrParts[2], out nValue))
 				{
@@ -279,16 +279,16 @@ namespace Dallerex.DesktopSqlCe
 		}
 		bool MatchFlushInterval(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexFlushInterval;
+			regexFlushInterval = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(ssce:[\\s]*flush[\\s]+interval|flush[\\s]+interval)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexFlushInterval.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexFlushInterval.Split(strProp);
 				int nValue;
 				if (int.TryParse(arrParts[2], out nValue))
 				{
@@ -300,16 +300,16 @@ namespace Dallerex.DesktopSqlCe
 		}
 		bool MatchAutoShrink(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexAutoShrink;
+			regexAutoShrink = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(ssce:[\\s]*autoshrink[\\s]+threshold|autoshrink[\\s]+threshold)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexAutoShrink.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexAutoShrink.Split(strProp);
 				int nValue;
 				if (int.TryParse(arrParts[2], out nValue))
 				{
@@ -321,16 +321,16 @@ namespace Dallerex.DesktopSqlCe
 		}
 		bool MatchEncryptionMode(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexEncryptionMode;
+			regexEncryptionMode = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(ssce:[\\s]*encryption[\\s]+mode|encryption[\\s]+mode)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexEncryptionMode.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexEncryptionMode.Split(strProp);
 
 				System.Text.RegularExpressions.Regex regPd = new System.Text.RegularExpressions.Regex(
 					"platform[\\s]+default",
@@ -370,19 +370,19 @@ namespace Dallerex.DesktopSqlCe
 		}
 		bool MatchFileMode(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
+			System.Text.RegularExpressions.Regex regexFileMode;
 			// The bare alternative "mode" also matches inside "encryption mode=...". That is why
 			// TryParse runs MatchFileMode before MatchEncryptionMode, and an encryption value then
 			// finds no file-mode name and falls through.
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			regexFileMode = new System.Text.RegularExpressions.Regex(
 				"[\\s]*(ssce:[\\s]*mode|mode|file[\\s]+mode)[\\s]*=[\\s]*",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexFileMode.Match(strProp);
 			if (m.Success)
 			{
-				string[] arrParts = regexDataSource.Split(strProp);
+				string[] arrParts = regexFileMode.Split(strProp);
 
 				System.Text.RegularExpressions.Regex regRO = new System.Text.RegularExpressions.Regex(
 					"read[\\s]+only",
@@ -435,13 +435,13 @@ namespace Dallerex.DesktopSqlCe
 		/// </summary>
 		bool MatchSecurityInfo(string strProp, SqlCeDatabase db)
 		{
-			System.Text.RegularExpressions.Regex regexDataSource;
-			regexDataSource = new System.Text.RegularExpressions.Regex(
+			System.Text.RegularExpressions.Regex regexSecurityInfo;
+			regexSecurityInfo = new System.Text.RegularExpressions.Regex(
 				"[\\s]*persist[\\s]+security[\\s]+info[\\s]*=[\\s]*(true|false)",
 				System.Text.RegularExpressions.RegexOptions.Multiline
 				| System.Text.RegularExpressions.RegexOptions.IgnoreCase);
 
-			System.Text.RegularExpressions.Match m = regexDataSource.Match(strProp);
+			System.Text.RegularExpressions.Match m = regexSecurityInfo.Match(strProp);
 			return m.Success;
 		}
 		/// <summary>
