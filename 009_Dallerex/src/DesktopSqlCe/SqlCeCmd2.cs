@@ -355,7 +355,6 @@ namespace Dallerex.DesktopSqlCe
 		/// </returns>
 		public int  TryExecute()
 		{
-			IntPtr pRowset = IntPtr.Zero;
 			Pipe pipe = m_db.GetPipe();
 			m_exception = null;
 			if (!pipe.IsOpen)
@@ -374,9 +373,7 @@ namespace Dallerex.DesktopSqlCe
 			int res = SqlCeApi.SqlCeCmdExec(pipe.PipePtr, m_iCommand, ref m_nRows);
 			if (res < 0)
 			{
-				HResult hr;
-				hr = new HResult(res);
-				m_exception = SqlCeException.FromDevice(hr, pipe);
+				m_exception = SqlCeException.FromDevice(new HResult(res), pipe);
 				return -1;
 			}
 
@@ -392,7 +389,6 @@ namespace Dallerex.DesktopSqlCe
 		/// </returns>
 		public int  Execute()
 		{
-			IntPtr pRowset = IntPtr.Zero;
 			Pipe pipe = m_db.GetPipe();
 			if (!pipe.IsOpen)
 				throw new PipeException("Pipe not open.");
@@ -403,9 +399,7 @@ namespace Dallerex.DesktopSqlCe
 			int res = SqlCeApi.SqlCeCmdExec(pipe.PipePtr, m_iCommand, ref m_nRows);
 			if (res < 0)
 			{
-				HResult hr;
-				hr = new HResult(res);
-				throw SqlCeException.FromDevice(hr, pipe);
+				throw SqlCeException.FromDevice(new HResult(res), pipe);
 			}
 
 			return m_nRows;

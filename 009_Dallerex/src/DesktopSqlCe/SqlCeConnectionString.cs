@@ -481,8 +481,7 @@ namespace Dallerex.DesktopSqlCe
 		/// </summary>
 		public void Parse(string strConn, SqlCeDatabase db)
 		{
-			bool bParseOk = TryParse(strConn, db);
-			if (!bParseOk)
+			if (!TryParse(strConn, db))
 			{
 				System.Text.StringBuilder sb = new System.Text.StringBuilder();
 				sb.Append("Invalid connection string property: ").Append(m_strErrorProp);
