@@ -445,8 +445,8 @@ namespace Dallerex.DesktopSqlCe
 					bool bIsNullable = ((iFlags & (int)ColumnFlags.IsNullable) != 0);
 					// Cast through ushort so type codes above 32767 are not sign-extended.
 					SqlCeColumnType sqlType = new SqlCeColumnType((OleDbType)(ushort)wType, bLong, bIsNullable);
-					SqlCeParameter param2 = new SqlCeParameter(colName, sqlType, iColumnSize);
-					m_params.Add(param2);
+					SqlCeParameter parameter = new SqlCeParameter(colName, sqlType, iColumnSize);
+					m_params.Add(parameter);
 				}
 			}
 			else
