@@ -67,7 +67,7 @@ namespace Dallerex.DesktopSqlCe
             m_dbProps.nLockTimeout = 2000;
             m_dbProps.nTempFileMax = 128;
             m_dbProps.nVersion = 0;
-            m_dbProps.nInitMode = 3;
+            m_dbProps.nInitMode = (int)SqlCeDatabaseInitMode.ReadWrite;
             m_dbProps.strFileName = "";
             m_dbProps.strPassword = "";
             m_dbProps.strTempPath = "";
@@ -702,7 +702,7 @@ namespace Dallerex.DesktopSqlCe
 			if (Locale != 0)
 				conn.Append("locale identifier = ").Append(Locale).Append(";");
 			
-			if((int)EncryptionMode != 0)
+			if(EncryptionMode != SqlCeEncryptionMode.None)
 			{
 				conn.Append("encryption mode = ");
 				switch (EncryptionMode)
