@@ -1,6 +1,5 @@
 // Stand-in for 32feet.NET's BluetoothClient (InTheHand.Net.Sockets): one accepted connection, carried over loopback TCP.
 using System;
-using System.Net;
 using System.Net.Sockets;
 
 namespace InTheHand.Net.Sockets
@@ -16,7 +15,7 @@ namespace InTheHand.Net.Sockets
         }
 
         /// <summary>The remote device's name; over the loopback carrier, its endpoint.</summary>
-        public string RemoteMachineName => ((IPEndPoint)_client.Client.RemoteEndPoint).ToString();
+        public string RemoteMachineName => _client.Client.RemoteEndPoint.ToString();
 
         public NetworkStream GetStream() => _client.GetStream();
 
