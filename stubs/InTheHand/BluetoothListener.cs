@@ -22,8 +22,7 @@ namespace InTheHand.Net.Sockets
         public void Start()
         {
             if (_listener != null) return;
-            int port = LoopbackRadio.Port;
-            var listener = new TcpListener(IPAddress.Loopback, port);
+            var listener = new TcpListener(IPAddress.Loopback, LoopbackRadio.Port);
             listener.Start();
             _listener = listener;
         }

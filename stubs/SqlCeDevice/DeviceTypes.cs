@@ -132,9 +132,8 @@ namespace SqlCeDevice
                     return dt.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture);
                 case Codes.NUMERIC:
                     // precision, scale, sign (1 positive), then the magnitude as four little-endian UInt32
-                    decimal d = new decimal(BitConverter.ToInt32(data, 3), BitConverter.ToInt32(data, 7),
+                    return new decimal(BitConverter.ToInt32(data, 3), BitConverter.ToInt32(data, 7),
                         BitConverter.ToInt32(data, 11), data[2] == 0, data[1]);
-                    return d;
                 case Codes.BYTES:
                     byte[] b = new byte[nLength];
                     Array.Copy(data, b, nLength);
