@@ -232,8 +232,7 @@ namespace Dallerex.DesktopSqlCe
 			//			
 			if(rowset.HResult < 0)
 			{
-				HResult result = new HResult(rowset.HResult);				
-				throw SqlCeException.FromDevice(result, pipe);
+				throw SqlCeException.FromDevice(new HResult(rowset.HResult), pipe);
 			}
 
 			//
@@ -287,8 +286,7 @@ namespace Dallerex.DesktopSqlCe
 
 			if(nResult < 0)
 			{
-				HResult result = new HResult(nResult);
-				throw SqlCeException.FromDevice(result, pipe);
+				throw SqlCeException.FromDevice(new HResult(nResult), pipe);
 			}
 
 			RowsetInfo info;

@@ -301,8 +301,7 @@ namespace Dallerex.DesktopSqlCe
 			m_nRows = 0;
 			if (rowset.HResult < 0)
 			{
-				HResult hr = new HResult(rowset.HResult);
-				m_exception = SqlCeException.FromDevice(hr, pipe);
+				m_exception = SqlCeException.FromDevice(new HResult(rowset.HResult), pipe);
 				rowset.Dispose();
 				return null;
 			}
@@ -339,8 +338,7 @@ namespace Dallerex.DesktopSqlCe
 			m_nRows = 0;
 			if (rowset.HResult < 0)
 			{
-				HResult hr = new HResult(rowset.HResult);
-				throw SqlCeException.FromDevice(hr, pipe);
+				throw SqlCeException.FromDevice(new HResult(rowset.HResult), pipe);
 			}
 
 			return rowset;
