@@ -261,7 +261,7 @@ sealed partial class Session
     void Plain(List<Tok> st, TdsWriter w, bool rpc, int curCmd, List<Hint> hints)
     {
         string sql = Render(Rewrite(st, this));
-        RefreshSysDatabases(sql);
+        RefreshCatalogViews(sql);
         var ch = new List<long>();
         var rs = Run(sql, hints, null, ch);
         if (rs != null) Result(w, rpc, rs);
@@ -271,7 +271,7 @@ sealed partial class Session
     object Eval(List<Tok> expr)
     {
         string sql = "SELECT " + Render(Rewrite(expr, this));
-        RefreshSysDatabases(sql);
+        RefreshCatalogViews(sql);
         var rs = Run(sql, null, null);
         return rs?.Rows.Count > 0 ? rs.Rows[0][0] : null;
     }
@@ -310,7 +310,7 @@ sealed partial class Session
     }
 
     /// <summary>The catalog views a statement names (sysdatabases, sys.objects, INFORMATION_SCHEMA...), filled as temp tables before it runs.</summary>
-    void RefreshSysDatabases(string sql)
+    void RefreshCatalogViews(string sql)
     {
         if (!sql.Contains("\"__sys") && !sql.Contains("\"__is_")) return;
         var saveFmt = fmtOnly; fmtOnly = false;
@@ -414,7 +414,7 @@ sealed partial class Session
             }
         }
         sql ??= Render(t);
-        RefreshSysDatabases(sql);
+        RefreshCatalogViews(sql);
         var ch = new List<long>();
         Run(sql, null, null, ch);
         long count = ch.Count > 0 ? ch[^1] : 0;
@@ -991,7 +991,7 @@ sealed partial class Session
         if (body < 0) throw new SqlError(102, "Incorrect syntax near the IF condition.", 15);
         var cond = st.GetRange(ifAt + 1, body - ifAt - 1);
         string csql = $"SELECT CASE WHEN {Render(Rewrite(cond, this))} THEN 1 ELSE 0 END";
-        RefreshSysDatabases(csql);
+        RefreshCatalogViews(csql);
         var rs = Run(csql, null, null);
         if (Conv.ToLong(rs.Rows[0][0]) != 1) return;
         var b = st.GetRange(body, st.Count - body);
