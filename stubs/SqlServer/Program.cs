@@ -36,8 +36,7 @@ static class Program
         {
             var sock = listener.AcceptSocket();
             sock.NoDelay = true;
-            var t = new Thread(() => new Session(srv, sock).Run()) { IsBackground = true, Name = "tds" };
-            t.Start();
+            new Thread(() => new Session(srv, sock).Run()) { IsBackground = true, Name = "tds" }.Start();
         }
     }
 }

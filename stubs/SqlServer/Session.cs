@@ -277,7 +277,7 @@ sealed partial class Session : IContext
                     if (rc != raw.SQLITE_DONE) throw Error(sql);
                 }
                 if (n > 0) last = Describe(stmt, n, rows, hints, System.Text.RegularExpressions.Regex.IsMatch(sql, @"\b(LEFT|RIGHT|FULL)\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase));
-                if (!readOnly) { long ch = raw.sqlite3_changes(db); changes?.Add(ch); }
+                if (!readOnly) changes?.Add(raw.sqlite3_changes(db));
             }
         }
         return last;

@@ -822,8 +822,7 @@ sealed partial class Session
                     var d = Sig(def);
                     if (d.Count == 0 || d[0].Is("CONSTRAINT")) continue;
                     // build a one-column CREATE to reuse the type translation, then add that column
-                    var tmp = Tokenize($"CREATE TABLE [__alter] ({Render(def)})");
-                    CreateTable(Sig(tmp), 2, "#__alter");
+                    CreateTable(Sig(Tokenize($"CREATE TABLE [__alter] ({Render(def)})")), 2, "#__alter");
                     var colSql = Run("SELECT sql FROM temp.sqlite_master WHERE name = '#__alter'", null, null).Rows[0][0] as string;
                     Exec("DROP TABLE temp.\"#__alter\""); tempIdent.Remove("#__alter");
                     string c = colSql[(colSql.IndexOf('(') + 1)..colSql.LastIndexOf(')')];

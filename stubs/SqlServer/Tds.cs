@@ -432,8 +432,7 @@ sealed class TdsReader
     TimeSpan Time(int len, int scale) { long v = 0; for (int i = 0; i < len; i++) v |= (long)b[Pos + i] << (8 * i); Pos += len; return TimeSpan.FromTicks(v * (long)Math.Pow(10, 7 - scale)); }
     object Money(int len)
     {
-        decimal d = len == 4 ? Int() / 10000m : ((long)Int() << 32 | UInt()) / 10000m;
-        return Conv.Store(d);
+        return Conv.Store(len == 4 ? Int() / 10000m : ((long)Int() << 32 | UInt()) / 10000m);
     }
     object DateTimeVal(int len)
     {
