@@ -74,13 +74,11 @@ namespace WebService
                             string.Join(", ", HeadOffice.Operations) + "</p></body></html>"));
                     return;
                 }
-                byte[] body;
                 try
                 {
                     var request = new XmlDocument();
                     request.Load(context.Request.InputStream);
-                    body = Answer(request);
-                    Send(context.Response, 200, "text/xml; charset=utf-8", body);
+                    Send(context.Response, 200, "text/xml; charset=utf-8", Answer(request));
                 }
                 catch (SoapFaultException ex)
                 {
