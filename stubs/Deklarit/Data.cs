@@ -119,7 +119,7 @@ namespace Deklarit.Data
             return isNull ? default(T) : convert(reader.GetValue(i));
         }
 
-        public string GetString(IDataReader reader, int i, ref bool isNull) { string s = Read(reader, i, ref isNull, v => Convert.ToString(v)); return s ?? ""; }
+        public string GetString(IDataReader reader, int i, ref bool isNull) { return Read(reader, i, ref isNull, v => Convert.ToString(v)) ?? ""; }
         public int GetInt32(IDataReader reader, int i, ref bool isNull) { return Read(reader, i, ref isNull, v => Convert.ToInt32(v)); }
         public long GetInt64(IDataReader reader, int i, ref bool isNull) { return Read(reader, i, ref isNull, v => Convert.ToInt64(v)); }
         public bool GetBoolean(IDataReader reader, int i, ref bool isNull) { return Read(reader, i, ref isNull, v => Convert.ToBoolean(v)); }
