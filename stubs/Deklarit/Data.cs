@@ -110,7 +110,7 @@ namespace Deklarit.Data
         public object GetInt64(IDataReader reader, int i) { return Read(reader, i, v => Convert.ToInt64(v)); }
         public object GetBoolean(IDataReader reader, int i) { return Read(reader, i, v => Convert.ToBoolean(v)); }
         public object GetDateTime(IDataReader reader, int i) { return Read(reader, i, v => Convert.ToDateTime(v)); }
-        public object GetBinary(IDataReader reader, int i) { return Read(reader, i, v => v is byte[] ? v : (object)DBNull.Value); }
+        public object GetBinary(IDataReader reader, int i) { return Read(reader, i, v => v is byte[] ? v : DBNull.Value); }
 
         // The same reads typed: a NULL column gives the type's empty value and sets isNull.
         private static T Read<T>(IDataReader reader, int i, ref bool isNull, Func<object, T> convert)

@@ -45,12 +45,12 @@ namespace Deklarit.Utils
 
         public static object ResetTimeObject(object d)
         {
-            return d is DateTime ? (object)((DateTime)d).Date : d;
+            return d is DateTime ? ((DateTime)d).Date : d;
         }
 
         public static object ResetMillisecondsObject(object d)
         {
-            return d is DateTime ? (object)ResetMilliseconds((DateTime)d) : d;
+            return d is DateTime ? ResetMilliseconds((DateTime)d) : d;
         }
 
         private static bool BothNull(object a, object b, out bool equal)
