@@ -53,7 +53,7 @@ namespace Infragistics.Win.UltraWinSchedule
 
 		public new object Value
 		{
-			get { return isEmpty ? emptyValue : (object)base.Value; }
+			get { return isEmpty ? emptyValue : base.Value; }
 			set
 			{
 				setting = true;
