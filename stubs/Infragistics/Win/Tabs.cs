@@ -269,7 +269,6 @@ namespace Infragistics.Win.UltraWinTabControl
 			UltraTab active = ActiveTab;
 			if (active == lastActive)
 				return;
-			UltraTab previous = lastActive;
 			lastActive = active;
 			if (active != null && !initializing && ActiveTabChanged != null)
 				ActiveTabChanged(this, new ActiveTabChangedEventArgs());
