@@ -392,8 +392,6 @@ namespace Infragistics.Win.UltraWinGrid
 		{
 			Key = key;
 			header = new ColumnHeader(this);
-			CellButtonAppearance = new Appearance();
-			CellAppearance = new Appearance();
 		}
 
 		// The designer writes a bound column with index -1 (or none), an unbound one of the layout with its index.
