@@ -191,7 +191,6 @@ sealed partial class Session : IContext
         Exec("PRAGMA journal_mode=WAL; PRAGMA synchronous=NORMAL; PRAGMA trusted_schema=ON;");
         Server.Prepare(conn);
         RegisterFunctions();
-        catalog = cat;
         schemaVersion = -1;
         tempIdent.Clear();
     }

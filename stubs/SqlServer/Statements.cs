@@ -404,7 +404,7 @@ sealed partial class Session
             if (s.Count > k + 1 && s[k + 1].Is("FROM"))
             {
                 int iDel = Top(t, x => x.Is("DELETE"));
-                int iFrom = Top(t, x => x.Is("FROM"), NextSig(t, NextSig(t, iDel)) + 0);
+                int iFrom = Top(t, x => x.Is("FROM"), NextSig(t, NextSig(t, iDel)));
                 if (s[1].Is("FROM")) iFrom = Top(t, x => x.Is("FROM"), Top(t, x => x.Is("FROM")) + 1);
                 string tgt = s[k].S;
                 int iWhere = Top(t, x => x.Is("WHERE"), iFrom + 1);
