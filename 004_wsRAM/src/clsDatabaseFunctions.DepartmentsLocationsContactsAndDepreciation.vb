@@ -1,7 +1,8 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' Members of clsDatabaseFunctions that its other parts and the report code call and no part held.
+''' Departments, sites and locations, contacts, depreciation classes and the SRM inventory insert,
+''' with the check-in, dispose/recall and mobile-location sets.
 ''' </summary>
 Partial Public Class clsDatabaseFunctions
 
