@@ -48,7 +48,6 @@ Public Class mdlGeneralBartender
                 End With
             End If
         Catch ex As Exception
-            Dim ErrorBox_Renamed As Integer = Err.Number
             MessageBox.Show("Exception Number: " + Err.Number.ToString() + Microsoft.VisualBasic.ControlChars.CrLf + Microsoft.VisualBasic.ControlChars.CrLf + "Exception Information :" + ex.ToString(), "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return strReturnPath
@@ -93,7 +92,6 @@ Public Class mdlGeneralBartender
             End If
 
         Catch ex As Exception
-            Dim ErrorBox_Renamed As Integer = Err.Number
             MessageBox.Show("Exception Number: " + Err.Number.ToString() + Microsoft.VisualBasic.ControlChars.CrLf + Microsoft.VisualBasic.ControlChars.CrLf + "Exception Information :" + ex.ToString(), "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return strReturnPath
@@ -120,7 +118,6 @@ Public Class mdlGeneralBartender
             wshShell.Run(strCmd, AppWinStyle.MinimizedNoFocus)
 
         Catch ex As Exception
-            Dim ErrorBox_Renamed As Integer = Err.Number
             MessageBox.Show("Exception Number: " + Err.Number.ToString() + Microsoft.VisualBasic.ControlChars.CrLf + Microsoft.VisualBasic.ControlChars.CrLf + "Exception Information :" + ex.ToString(), "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -133,7 +130,6 @@ Public Class mdlGeneralBartender
         Try
             SendCommandsToBartender("")
         Catch ex As Exception
-            Dim ErrorBox_Renamed As Integer = Err.Number
             MessageBox.Show("Exception Number: " + Err.Number.ToString() + Microsoft.VisualBasic.ControlChars.CrLf + Microsoft.VisualBasic.ControlChars.CrLf + "Exception Information :" + ex.ToString(), "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
@@ -152,7 +148,6 @@ Public Class mdlGeneralBartender
             ' to close. Close and Dispose free this program's handles and do not end the process.
             CloseRunningProcess("bartend")
         Catch ex As Exception
-            Dim ErrorBox_Renamed As Integer = Err.Number
             MessageBox.Show("Exception Number: " + Err.Number.ToString() + Microsoft.VisualBasic.ControlChars.CrLf + Microsoft.VisualBasic.ControlChars.CrLf + "Exception Information :" + ex.ToString(), "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
@@ -167,7 +162,6 @@ Public Class mdlGeneralBartender
             Dim strSwitchPath As String = "/F=""" & Replace(strLabelPath, """", "") & """ /P" & strPrintCopies
             SendCommandsToBartender(strSwitchPath)
         Catch ex As Exception
-            Dim ErrorBox_Renamed As Integer = Err.Number
             MessageBox.Show("Exception Number: " + Err.Number.ToString() + Microsoft.VisualBasic.ControlChars.CrLf + Microsoft.VisualBasic.ControlChars.CrLf + "Exception Information :" + ex.ToString(), "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
@@ -185,7 +179,6 @@ Public Class mdlGeneralBartender
                 End If
             Next
         Catch ex As Exception
-            Dim ErrorBox_Renamed As Integer = Err.Number
             MessageBox.Show("Exception Number: " + Err.Number.ToString() + Microsoft.VisualBasic.ControlChars.CrLf + Microsoft.VisualBasic.ControlChars.CrLf + "Exception Information :" + ex.ToString(), "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
@@ -200,7 +193,6 @@ Public Class mdlGeneralBartender
                 Processlist(i).Dispose()
             Next
         Catch ex As Exception
-            Dim ErrorBox_Renamed As Integer = Err.Number
             MessageBox.Show("Exception Number: " + Err.Number.ToString() + Microsoft.VisualBasic.ControlChars.CrLf + Microsoft.VisualBasic.ControlChars.CrLf + "Exception Information :" + ex.ToString(), "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -239,7 +231,6 @@ Public Class mdlGeneralBartender
                 Console.Write(dr(0) & "," & dr(1) & "," & dr(2) & ControlChars.NewLine)
             Next
         Catch ex As Exception
-            Dim ErrorBox_Renamed As Integer = Err.Number
             MessageBox.Show("Exception Number: " + Err.Number.ToString() + Microsoft.VisualBasic.ControlChars.CrLf + Microsoft.VisualBasic.ControlChars.CrLf + "Exception Information :" + ex.ToString(), "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' If the table setup fails, the empty table created at the start is returned.
@@ -265,7 +256,6 @@ Public Class mdlGeneralBartender
             dt.Rows.Add(dr)
             Return True
         Catch ex As Exception
-            Dim ErrorBox_Renamed As Integer = Err.Number
             MessageBox.Show("Exception Number: " + Err.Number.ToString() + Microsoft.VisualBasic.ControlChars.CrLf + Microsoft.VisualBasic.ControlChars.CrLf + "Exception Information :" + ex.ToString(), "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
