@@ -243,15 +243,15 @@ Public Class mdlGeneralBartender
     Private Function FillActiveProcessDataTable(ByVal hWnd As Integer, ByVal lParam As Integer) As Boolean
         Try
             Dim sb As StringBuilder = New StringBuilder(255)
-            Dim sb1 As StringBuilder = New StringBuilder(255)
+            Dim sbClassName As StringBuilder = New StringBuilder(255)
             ' A 255-character buffer is enough for the 9-character caption check, even when long
             ' captions are cut.
             Win32API.GetWindowText(hWnd, sb, 255)
-            Win32API.GetClassName(hWnd, sb1, 255)
+            Win32API.GetClassName(hWnd, sbClassName, 255)
 
             Dim dr As DataRow = dt.NewRow
             dr("WindowCaption") = sb.ToString
-            dr("ClassName") = sb1.ToString
+            dr("ClassName") = sbClassName.ToString
             dr("WindowHandle") = hWnd.ToString
             dt.Rows.Add(dr)
             Return True
