@@ -303,11 +303,11 @@ Public Class DbDepartment
 		' The create step stays outside Try, so a failed CREATE TABLE does not also attempt a DROP
 		' of a table that was never made.
 		Await CreateMergeSourceTempTableAsync(scConnection, stTransaction)
-		Dim t As Changes
+		Dim chgResult As Changes
 		Try
 			UploadMergeRecordsToTemp(atRecords, scConnection, stTransaction)
 			Using scMerge As SqlCommand = CreateBulkMerge(blnInsert, blnUpdate, blnDelete, Nothing, scConnection, stTransaction)
-				t = Await ProcessMergeAsync(atRecords, scMerge, scConnection, stTransaction)
+				chgResult = Await ProcessMergeAsync(atRecords, scMerge, scConnection, stTransaction)
 			End Using
 		Finally
 			' #Source lives for the whole session. If it were left behind, the next CREATE TABLE
@@ -321,16 +321,16 @@ Public Class DbDepartment
 			drRecord.m_blnIsNew = False
 			drRecord.m_blnIsDirty = False
 		Next
-		Return t
+		Return chgResult
 	End Function
 
 	Private Shared Function BulkMerge(ByVal atRecords() As DbDepartment, ByVal blnInsert As Boolean, ByVal blnUpdate As Boolean, ByVal blnDelete As Boolean, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As Changes
 		CreateMergeSourceTempTable(scConnection, stTransaction)
-		Dim t As Changes
+		Dim chgResult As Changes
 		Try
 			UploadMergeRecordsToTemp(atRecords, scConnection, stTransaction)
 			Using scMerge As SqlCommand = CreateBulkMerge(blnInsert, blnUpdate, blnDelete, Nothing, scConnection, stTransaction)
-				t = ProcessMerge(atRecords, scMerge, scConnection, stTransaction)
+				chgResult = ProcessMerge(atRecords, scMerge, scConnection, stTransaction)
 			End Using
 		Finally
 			DropSourceTempTable(scConnection, stTransaction)
@@ -339,7 +339,7 @@ Public Class DbDepartment
 			drRecord.m_blnIsNew = False
 			drRecord.m_blnIsDirty = False
 		Next
-		Return t
+		Return chgResult
 	End Function
 
 	Private Shared Async Function BulkDeleteAsync(ByVal atRecords() As DbDepartment, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As Task(Of Integer)
