@@ -829,9 +829,7 @@ Public Class DbJob
         For Each dbtRecord As DbJob In lstRecords
             If dbtRecord.m_blnIsNew OrElse dbtRecord.m_blnIsDirty Then llstRecords.AddLast(dbtRecord)
         Next
-        Dim objChanges As Changes = Await BulkMergeAsync(llstRecords.ToArray, True, True, False, scConnection, stTransaction)
-
-        Return objChanges
+        Return Await BulkMergeAsync(llstRecords.ToArray, True, True, False, scConnection, stTransaction)
     End Function
 
     Public Shared Async Function SyncAsync(lstRecords As List(Of DbJob), scConnection As SqlConnection, Optional stTransaction As SqlTransaction = Nothing) As Task(Of Changes)

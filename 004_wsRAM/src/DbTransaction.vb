@@ -1346,8 +1346,7 @@ Public Class DbTransaction
             "WHERE [RowNum] = 1"
 
         Using scCmd As SqlCommand = New SqlCommand(strCommand, scConnection, stTransaction)
-            Dim xz = LoadFromCommandList(scCmd)
-            Return xz
+            Return LoadFromCommandList(scCmd)
         End Using
     End Function
 
