@@ -1,7 +1,7 @@
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 
-' The schedule, picker-button and action-bar members this version lacks, as its version frmAssetEdit_V2_Org has them (.MaintenancePeriodsAndDays/.ScheduleHandlersAndActionBar.vb).
+' The schedule, picker-button and action-bar members, the same as frmAssetEdit_V2_Org's (.MaintenancePeriodsAndDays/.ScheduleHandlersAndActionBar.vb).
 Partial Public Class frmAssetEdit
     Inherits System.Windows.Forms.Form
 

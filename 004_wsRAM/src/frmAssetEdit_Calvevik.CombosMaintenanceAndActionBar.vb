@@ -1,7 +1,7 @@
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 
-' The members this version calls and lacks: the pickers' fillers and tab switches as its nearest version frmAssetEdit has them
+' The pickers' fillers and tab switches, the same as those of its nearest version frmAssetEdit
 ' (frmAssetEdit.ComboBoxesAndPicture.vb), CheckDepreciation as frmAssetEdit_V2_Org.ScheduleHandlersAndActionBar.vb, and the schedule load/save for this version's own schedule tabs.
 Partial Public Class frmAssetEdit_Calvevik
     Inherits System.Windows.Forms.Form

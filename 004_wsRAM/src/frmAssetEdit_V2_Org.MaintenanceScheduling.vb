@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinTabControl
 Imports ZenlaRix
 
-' The maintenance members this version lacks, as its version frmAssetEdit_V2 has them (frmAssetEdit_V2.MaintenanceScheduling.vb).
+' The maintenance members, the same as frmAssetEdit_V2's (frmAssetEdit_V2.MaintenanceScheduling.vb).
 Partial Public Class frmAssetEdit_V2_Org
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports Infragistics.Win.UltraWinGrid
 
-' The action bar, tab, timer, label and print preview handlers, which no part of this form holds: the
+' The action bar, tab, timer, label and print preview handlers: the
 ' asset and consumable items open the editors as the grids' double-click does (frmAssetView_V2.ConstructorsAndAssetGrid.vb,
 ' .ConsumablesGrid.vb); its older version frmAssetView has Add, Edit and Calculate Depreciation; the other items
 ' call this form's own exports, label printing and deletes.

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 
 ' The kiosk's Load and FormClosing, the employee/customer switch, and the handling of a scanned or
-' typed code (ReceivedData, doCheckIn): the form calls them and no part of it holds them.
+' typed code (ReceivedData, doCheckIn).
 Partial Public Class frmAutoCheckInOut
     Inherits System.Windows.Forms.Form
 

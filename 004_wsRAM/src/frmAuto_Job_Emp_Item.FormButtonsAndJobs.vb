@@ -3,9 +3,9 @@ Imports System.Threading
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 
-' The kiosk's handlers, which no part of this form holds: this form is a designer copy of
+' The kiosk's handlers: this form is a designer copy of
 ' frmAutoCheckInOut (.ScannersAndSaveWorker, .Grids, .ButtonsAndKeyboard and .LoadAndCheckInOut.vb) with a job chooser (cmbJobs, btnJobs) added, and its
-' handlers are those of that form, adapted to the controls this one has.
+' handlers are those of that form, on the controls this one has.
 Partial Public Class frmAuto_Job_Emp_Item
     Inherits System.Windows.Forms.Form
 

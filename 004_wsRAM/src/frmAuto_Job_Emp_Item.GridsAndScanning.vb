@@ -5,7 +5,7 @@ Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 
 ' The kiosk's grids, its mode switch and the handling of a scanned or typed code, which the
-' handlers call and no part of this form holds: frmAutoCheckInOut's (.Grids, .ButtonsAndKeyboard and .LoadAndCheckInOut.vb), adapted to
+' handlers call: those of frmAutoCheckInOut (.Grids, .ButtonsAndKeyboard and .LoadAndCheckInOut.vb), on
 ' this form (no overdue label; the check-in is saved at once, not on a worker).
 Partial Public Class frmAuto_Job_Emp_Item
     Inherits System.Windows.Forms.Form

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Imports Infragistics.Win.UltraWinGrid
 
-' The form's Load, FormClosing and PopulateForm, which this version calls and lacks, as its version frmAssetEdit_V2_Org has them (.PopulateAndLoad.vb).
+' The form's Load, FormClosing and PopulateForm, the same as frmAssetEdit_V2_Org's (.PopulateAndLoad.vb).
 Partial Public Class frmInventoryEdit
     Inherits System.Windows.Forms.Form
 
