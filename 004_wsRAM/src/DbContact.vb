@@ -686,7 +686,7 @@ Public Class DbContact
 	''' apply only when the MERGE writes to xContacts.
 	''' </summary>
 	Protected Shared Sub CreateMergeSourceTempTable(scConnection As SqlConnection, stTransaction As SqlTransaction)
-		Const strSql_1 As String = "CREATE TABLE [#Source] " &
+		Const strSql As String = "CREATE TABLE [#Source] " &
 			"([ContactID] BIGINT, " &
 			"[ContactCode] NVARCHAR(MAX), " &
 			"[ContactPosition] NVARCHAR(MAX), " &
@@ -710,7 +710,7 @@ Public Class DbContact
 			"[ContactRFID] NVARCHAR(MAX), " &
 			"[__RecordIndex__] BIGINT IDENTITY(0, 1))"
 
-		Using scCommand As New SqlCommand(strSql_1, scConnection, stTransaction)
+		Using scCommand As New SqlCommand(strSql, scConnection, stTransaction)
 			scCommand.CommandTimeout = SQLTIMEOUT
 			scCommand.ExecuteNonQuery()
 		End Using
@@ -720,9 +720,9 @@ Public Class DbContact
 	''' Only ContactID is needed because the bulk delete joins on the key alone.
 	''' </summary>
 	Protected Shared Sub CreateDeleteSourceTempTable(scConnection As SqlConnection, stTransaction As SqlTransaction)
-		Const strSql_1 As String = "CREATE TABLE [#Source] ([ContactID] BIGINT)"
+		Const strSql As String = "CREATE TABLE [#Source] ([ContactID] BIGINT)"
 
-		Using scCommand As New SqlCommand(strSql_1, scConnection, stTransaction)
+		Using scCommand As New SqlCommand(strSql, scConnection, stTransaction)
 			scCommand.CommandTimeout = SQLTIMEOUT
 			scCommand.ExecuteNonQuery()
 		End Using
@@ -1197,7 +1197,7 @@ Public Class DbContact
 	End Function
 
 	Protected Shared Async Function CreateMergeSourceTempTableAsync(scConnection As SqlConnection, stTransaction As SqlTransaction) As Task
-		Const strSql_1 As String = "CREATE TABLE [#Source] " &
+		Const strSql As String = "CREATE TABLE [#Source] " &
 			"([ContactID] BIGINT, " &
 			"[ContactCode] NVARCHAR(MAX), " &
 			"[ContactPosition] NVARCHAR(MAX), " &
@@ -1221,16 +1221,16 @@ Public Class DbContact
 			"[ContactRFID] NVARCHAR(MAX), " &
 			"[__RecordIndex__] BIGINT IDENTITY(0, 1))"
 
-		Using scCommand As New SqlCommand(strSql_1, scConnection, stTransaction)
+		Using scCommand As New SqlCommand(strSql, scConnection, stTransaction)
 			scCommand.CommandTimeout = SQLTIMEOUT
 			Await scCommand.ExecuteNonQueryAsync()
 		End Using
 	End Function
 
 	Protected Shared Async Function CreateDeleteSourceTempTableAsync(scConnection As SqlConnection, stTransaction As SqlTransaction) As Task
-		Const strSql_1 As String = "CREATE TABLE [#Source] ([ContactID] BIGINT)"
+		Const strSql As String = "CREATE TABLE [#Source] ([ContactID] BIGINT)"
 
-		Using scCommand As New SqlCommand(strSql_1, scConnection, stTransaction)
+		Using scCommand As New SqlCommand(strSql, scConnection, stTransaction)
 			scCommand.CommandTimeout = SQLTIMEOUT
 			Await scCommand.ExecuteNonQueryAsync()
 		End Using
