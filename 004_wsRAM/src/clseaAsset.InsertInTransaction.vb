@@ -268,7 +268,7 @@ Partial Friend NotInheritable Class clseaAsset
                 lngAssetID = CLng(scCommand.ExecuteScalar())
             End Using
 
-        Catch scex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             ' A thread abort is rethrown unchanged so the handler below does not wrap it as an
             ' ApplicationException.
             Throw
@@ -525,7 +525,7 @@ Partial Friend NotInheritable Class clseaAsset
 
             End Using
 
-        Catch scex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             ' A thread abort passes through unwrapped, as in the function above.
             Throw
         Catch ex As Exception

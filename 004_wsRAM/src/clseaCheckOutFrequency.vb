@@ -61,13 +61,13 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThread As System.Threading.ThreadAbortException
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -110,13 +110,13 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThread As System.Threading.ThreadAbortException
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -176,9 +176,9 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -228,13 +228,13 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThread As System.Threading.ThreadAbortException
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -264,13 +264,13 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThread As System.Threading.ThreadAbortException
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -312,9 +312,9 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -363,13 +363,13 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThread As System.Threading.ThreadAbortException
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -399,13 +399,13 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThread As System.Threading.ThreadAbortException
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -447,9 +447,9 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.Update: Error updating record in table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -493,13 +493,13 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThread As System.Threading.ThreadAbortException
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.GetDataRow: Error retrieving data from table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.GetDataRow: Error retrieving data from table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -570,9 +570,9 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.GetDataRow: Error retrieving data from table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.GetDataRow: Error retrieving data from table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -645,9 +645,9 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.GetDataRow: Error retrieving data from table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.GetDataRow: Error retrieving data from table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -695,13 +695,13 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThread As System.Threading.ThreadAbortException
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.GetDataRow: Error retrieving data from table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.GetDataRow: Error retrieving data from table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -746,13 +746,13 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThread As System.Threading.ThreadAbortException
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.GetDataTable: Error retrieving data from table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.GetDataTable: Error retrieving data from table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 
@@ -801,13 +801,13 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
 
             End Using
 
-        Catch exSQL As System.Threading.ThreadAbortException
+        Catch exThread As System.Threading.ThreadAbortException
 
             Throw
 
-        Catch exSQL As Exception
+        Catch ex As Exception
 
-            Throw New ApplicationException("clseaCheckOutFrequency.GetDataTable: Error retrieving data from table ""eaCheckOutFrequency"": " & exSQL.Message, exSQL)
+            Throw New ApplicationException("clseaCheckOutFrequency.GetDataTable: Error retrieving data from table ""eaCheckOutFrequency"": " & ex.Message, ex)
 
         End Try
 

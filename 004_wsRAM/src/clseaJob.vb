@@ -86,7 +86,7 @@ Friend NotInheritable Class clseaJob
             ' This line is reached only after ExecuteNonQuery succeeds, and the insert commits on
             ' its own connection, so a returned ID always has a row behind it.
             Return mJobID
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             ' Listed before the general handler so an abort is rethrown as is and never wrapped.
             Throw
         Catch ex As Exception
@@ -159,7 +159,7 @@ Friend NotInheritable Class clseaJob
                 End Using
                 scConnection.Close()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Insert: Error inserting record to table ""eaJob"": " & ex.Message, ex)
@@ -226,7 +226,7 @@ Friend NotInheritable Class clseaJob
             End Using
             ' Returned only after the INSERT has run on the caller's connection.
             Return mJobID
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Insert: Error inserting record to table ""eaJob"": " & ex.Message, ex)
@@ -292,7 +292,7 @@ Friend NotInheritable Class clseaJob
                 ' overloads.
                 scCommand.ExecuteNonQuery()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Insert: Error inserting record to table ""eaJob"": " & ex.Message, ex)
@@ -361,7 +361,7 @@ Friend NotInheritable Class clseaJob
             End Using
             ' The ID is returned before any commit. After a rollback it refers to no row.
             Return mJobID
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Insert: Error inserting record to table ""eaJob"": " & ex.Message, ex)
@@ -429,7 +429,7 @@ Friend NotInheritable Class clseaJob
                 ' A failure leaves stTransaction for the caller to roll back.
                 scCommand.ExecuteNonQuery()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Insert: Error inserting record to table ""eaJob"": " & ex.Message, ex)
@@ -507,7 +507,7 @@ Friend NotInheritable Class clseaJob
                 ' An explicit close. Leaving the Using block would close the connection too.
                 scConnection.Close()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             ' The ThreadAbortException clause comes first, so an abort is rethrown unchanged and
             ' never wrapped by the general handler. Swapping the two clauses would change that.
             Throw
@@ -559,7 +559,7 @@ Friend NotInheritable Class clseaJob
                 End Using
                 scConnection.Close()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Update: Error updating record in table ""eaJob"": " & ex.Message, ex)
@@ -625,7 +625,7 @@ Friend NotInheritable Class clseaJob
                 ' The row count is not checked, so an unknown ID passes without error.
                 scCommand.ExecuteNonQuery()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Update: Error updating record in table ""eaJob"": " & ex.Message, ex)
@@ -665,7 +665,7 @@ Friend NotInheritable Class clseaJob
                 scCommand.Parameters.AddRange(aspParams)
                 scCommand.ExecuteNonQuery()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Update: Error updating record in table ""eaJob"": " & ex.Message, ex)
@@ -735,7 +735,7 @@ Friend NotInheritable Class clseaJob
 
                 scCommand.ExecuteNonQuery()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Update: Error updating record in table ""eaJob"": " & ex.Message, ex)
@@ -777,7 +777,7 @@ Friend NotInheritable Class clseaJob
                 ' no error.
                 scCommand.ExecuteNonQuery()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Update: Error updating record in table ""eaJob"": " & ex.Message, ex)
@@ -816,7 +816,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -872,7 +872,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -928,7 +928,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -966,7 +966,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1001,7 +1001,7 @@ Friend NotInheritable Class clseaJob
             End Using
 
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1051,7 +1051,7 @@ Friend NotInheritable Class clseaJob
             End Using
 
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1103,7 +1103,7 @@ Friend NotInheritable Class clseaJob
             End Using
 
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1137,7 +1137,7 @@ Friend NotInheritable Class clseaJob
             End Using
 
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1173,7 +1173,7 @@ Friend NotInheritable Class clseaJob
             End Using
 
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1222,7 +1222,7 @@ Friend NotInheritable Class clseaJob
             End Using
 
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1275,7 +1275,7 @@ Friend NotInheritable Class clseaJob
             End Using
 
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1310,7 +1310,7 @@ Friend NotInheritable Class clseaJob
             End Using
 
             Return drReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataRow: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1341,7 +1341,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1371,7 +1371,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1415,7 +1415,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1459,7 +1459,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1508,7 +1508,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1556,7 +1556,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1585,7 +1585,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1615,7 +1615,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1640,7 +1640,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1665,7 +1665,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1704,7 +1704,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1744,7 +1744,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1786,7 +1786,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1829,7 +1829,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1855,7 +1855,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1881,7 +1881,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1908,7 +1908,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1933,7 +1933,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -1972,7 +1972,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2013,7 +2013,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2056,7 +2056,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2100,7 +2100,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2127,7 +2127,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2154,7 +2154,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dtReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataTable: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2185,7 +2185,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2212,7 +2212,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2253,7 +2253,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2296,7 +2296,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2341,7 +2341,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2387,7 +2387,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2416,7 +2416,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2445,7 +2445,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2475,7 +2475,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetRecord: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2516,7 +2516,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetRecord: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2561,7 +2561,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetRecord: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2585,7 +2585,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2609,7 +2609,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2647,7 +2647,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2686,7 +2686,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2728,7 +2728,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2771,7 +2771,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2797,7 +2797,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2823,7 +2823,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2849,7 +2849,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetRecord: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2887,7 +2887,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetRecord: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2929,7 +2929,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetRecord: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2954,7 +2954,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -2979,7 +2979,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -3018,7 +3018,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -3058,7 +3058,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -3101,7 +3101,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -3145,7 +3145,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -3172,7 +3172,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetDataSet: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -3199,7 +3199,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetRecord: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -3238,7 +3238,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetRecord: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -3281,7 +3281,7 @@ Friend NotInheritable Class clseaJob
                 End Using
             End Using
             Return dsReturn
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.GetRecord: Error retrieving data from table ""eaJob"": " & ex.Message, ex)
@@ -3315,7 +3315,7 @@ Friend NotInheritable Class clseaJob
                 scConnection.Close()
             End Using
 
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Delete: Error deleting data from table ""eaJob"": " & ex.Message, ex)
@@ -3339,7 +3339,7 @@ Friend NotInheritable Class clseaJob
 
                 scCommand.ExecuteNonQuery()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Delete: Error deleting data from table ""eaJob"": " & ex.Message, ex)
@@ -3364,7 +3364,7 @@ Friend NotInheritable Class clseaJob
 
                 scCommand.ExecuteNonQuery()
             End Using
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.Delete: Error deleting data from table ""eaJob"": " & ex.Message, ex)
@@ -3440,7 +3440,7 @@ Friend NotInheritable Class clseaJob
             End If
             ' When several rows match, the first one in the order Select returns them is used.
             drReturn = drSelect(0)
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.LookupDataRowFromTable: Error filtering data in table ""eaJob"": " & ex.Message, ex)
@@ -3505,7 +3505,7 @@ Friend NotInheritable Class clseaJob
                 Next
             End If
 
-        Catch sqlex As System.Threading.ThreadAbortException
+        Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New System.ApplicationException("clseaJob.LookupDataTableFromTable: Error filtering data in table ""eaJob"": " & ex.Message, ex)

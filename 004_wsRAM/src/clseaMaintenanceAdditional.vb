@@ -77,7 +77,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
             ' The new key is available only here, so a caller that ignores the return value cannot
             ' find the new row by its key.
             Return guidMaintenanceAdditionalID
-        Catch ex1 As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Rethrown unchanged so a thread abort is not wrapped in the ApplicationException
             ' below.
             Throw
@@ -140,7 +140,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
                 End Using
                 scConnection.Close()
             End Using
-        Catch ex1 As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New ApplicationException("clseaMaintenanceAdditional.Insert: Error inserting record to table ""eaMaintenanceAdditional"": " & ex.Message, ex)
@@ -180,7 +180,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
                 End Using
                 scConnection.Close()
             End Using
-        Catch ex1 As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New ApplicationException("clseaMaintenanceAdditional.InsertAutoKeys: Error inserting record to table ""eaMaintenanceAdditional"": " & ex.Message, ex)
@@ -211,7 +211,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
                 End Using
                 scConnection.Close()
             End Using
-        Catch ex1 As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New ApplicationException("clseaMaintenanceAdditional.Insert: Error inserting record to table ""eaMaintenanceAdditional"": " & ex.Message, ex)
@@ -276,7 +276,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
                 scCommand.ExecuteNonQuery()
             End Using
             Return guidMaintenanceAdditionalID
-        Catch ex1 As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             ' Rethrown unchanged so a thread abort is not wrapped in the ApplicationException
             ' below.
             Throw
@@ -332,7 +332,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
                 End If
                 scCommand.ExecuteNonQuery()
             End Using
-        Catch ex1 As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New ApplicationException("clseaMaintenanceAdditional.Insert: Error inserting record to table ""eaMaintenanceAdditional"": " & ex.Message, ex)
@@ -365,7 +365,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
                 ' connection.
                 drRow.Item("MaintenanceAdditionalID") = guidMaintenanceAdditionalID
             End Using
-        Catch ex1 As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New ApplicationException("clseaMaintenanceAdditional.InsertAutoKeys: Error inserting record to table ""eaMaintenanceAdditional"": " & ex.Message, ex)
@@ -392,7 +392,7 @@ Partial Friend NotInheritable Class clseaMaintenanceAdditional
                 scCommand.Parameters.Add("@AdditionalAssignTo", SqlDbType.NVarChar).Value = drRow.Item("AdditionalAssignTo")
                 scCommand.ExecuteNonQuery()
             End Using
-        Catch ex1 As Threading.ThreadAbortException
+        Catch exThreadAbort As Threading.ThreadAbortException
             Throw
         Catch ex As Exception
             Throw New ApplicationException("clseaMaintenanceAdditional.Insert: Error inserting record to table ""eaMaintenanceAdditional"": " & ex.Message, ex)

@@ -30,14 +30,14 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                 End Using
                 dbc.Close()
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             ' A thread abort is rethrown as it is rather than wrapped, so callers still see a
             ' ThreadAbortException.
             Throw
-        Catch ex2 As Exception
+        Catch ex As Exception
             ' Any other failure is wrapped with the method and table name. The original exception
             ' stays available as InnerException.
-            Throw New ApplicationException("clseaMobileMaintenance.GetRecord: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+            Throw New ApplicationException("clseaMobileMaintenance.GetRecord: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -82,10 +82,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                 End Using
                 dbc.Close()
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetRecord: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetRecord: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -125,10 +125,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                 End Using
                 dbc.Close()
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetRecord: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetRecord: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -159,10 +159,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                     End Using
                 End Using
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetDataRow: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetDataRow: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -195,10 +195,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                     End Using
                 End Using
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetDataRow: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetDataRow: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -236,10 +236,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                     End Using
                 End Using
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetDataRow: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetDataRow: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -263,10 +263,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                     End Using
                 End Using
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetDataRow: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetDataRow: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -284,10 +284,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                     da.Fill(GetDataTable)
                 End Using
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetDataTable: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetDataTable: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -306,10 +306,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                     da.Fill(GetDataTableSort)
                 End Using
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetDataTable: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetDataTable: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -338,10 +338,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                     da.Fill(GetDataTable)
                 End Using
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetDataTable: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetDataTable: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -372,10 +372,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                     da.Fill(GetDataTableSort)
                 End Using
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetDataTable: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetDataTable: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
@@ -408,10 +408,10 @@ Partial Friend NotInheritable Class clseaMobileMaintenance
                     da.Fill(GetDataTableLike)
                 End Using
             End Using
-        Catch ex1 As ThreadAbortException
+        Catch exThreadAbort As ThreadAbortException
             Throw
-        Catch ex2 As Exception
-            Throw New ApplicationException("clseaMobileMaintenance.GetDataTable: Error retrieving data from table ""eaMobileMaintenance"": " & ex2.Message, ex2)
+        Catch ex As Exception
+            Throw New ApplicationException("clseaMobileMaintenance.GetDataTable: Error retrieving data from table ""eaMobileMaintenance"": " & ex.Message, ex)
         End Try
     End Function
 
