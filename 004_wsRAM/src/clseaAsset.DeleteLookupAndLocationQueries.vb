@@ -766,7 +766,7 @@ Partial Friend NotInheritable Class clseaAsset
 
 	Friend Shared Function GetNextAssetNumberByPrefix(strPrefix As String) As String
 		Dim dsData As New DataSet()
-		Dim maxno As String
+		Dim strRowDigits As String
 		Dim newno As String
 		Dim dtRow As System.Data.DataRow
 		Dim i As Char
@@ -803,16 +803,16 @@ Partial Friend NotInheritable Class clseaAsset
 			' Every row is read and newno keeps the highest number found. With no rows newno stays
 			' "0" and the result is "001".
 			For Each dtRow In dsData.Tables(0).Rows
-				maxno = ""
+				strRowDigits = ""
 				' Only the digits after the prefix are kept.
 				' Prefix "PC" with top number "PC012" gives 12 + 1 = "013". Prefix "A1" with
 				' "A1005" gives 5 + 1 = "006".
 				For Each i In Mid(CStr(dtRow("AssetNo")), strPrefix.Length + 1).ToCharArray()
 					If IsNumeric(i) Then
-						maxno = maxno & i
+						strRowDigits = strRowDigits & i
 					End If
 				Next
-				If CInt(maxno) > CInt(newno) Then newno = maxno
+				If CInt(strRowDigits) > CInt(newno) Then newno = strRowDigits
 			Next
 			newno = CType(CInt(newno) + 1, String)
 			' Results under three digits are left-padded with zeros, so 7 becomes "007". Longer

@@ -689,7 +689,7 @@ Partial Friend NotInheritable Class clseaAsset
         ' an ORDER BY, the server decides which of several rows sharing the number comes first.
         Dim strSQL As String
         Dim dr As SqlClient.SqlDataReader
-        Dim blnResult As Long = 0
+        Dim lngAssetID As Long = 0
         Dim cmd As SqlCommand
 
 
@@ -704,13 +704,13 @@ Partial Friend NotInheritable Class clseaAsset
         '       Data Reader
         dr = cmd.ExecuteReader
         While dr.Read
-            blnResult = dr(0)
+            lngAssetID = dr(0)
             Exit While
         End While
         '   Close dataReader
         dr.Close()
 
-        Return blnResult
+        Return lngAssetID
 
     End Function
 
@@ -725,7 +725,7 @@ Partial Friend NotInheritable Class clseaAsset
         ' Same lookup as the overload above, on its own connection.
         Dim strSQL As String
         Dim dr As SqlClient.SqlDataReader
-        Dim blnResult As Long = 0
+        Dim lngAssetID As Long = 0
         Dim cmd As SqlCommand
 
 
@@ -742,7 +742,7 @@ Partial Friend NotInheritable Class clseaAsset
             '       Data Reader
             dr = cmd.ExecuteReader
             While dr.Read
-                blnResult = dr(0)
+                lngAssetID = dr(0)
                 Exit While
             End While
             '   Close dataReader
@@ -752,7 +752,7 @@ Partial Friend NotInheritable Class clseaAsset
             cnn.Close()
         End Using
 
-        Return blnResult
+        Return lngAssetID
 
     End Function
 
@@ -768,7 +768,7 @@ Partial Friend NotInheritable Class clseaAsset
         ' matches.
         Dim strSQL As String
         Dim dr As SqlClient.SqlDataReader
-        Dim blnResult As Long = 0
+        Dim lngAssetID As Long = 0
         Dim cmd As SqlCommand
 
 
@@ -786,7 +786,7 @@ Partial Friend NotInheritable Class clseaAsset
             '       Data Reader
             dr = cmd.ExecuteReader
             While dr.Read
-                blnResult = dr(0)
+                lngAssetID = dr(0)
                 Exit While
             End While
             '   Close dataReader
@@ -796,7 +796,7 @@ Partial Friend NotInheritable Class clseaAsset
             cnn.Close()
         End Using
 
-        Return blnResult
+        Return lngAssetID
 
     End Function
 

@@ -4556,7 +4556,7 @@ Friend NotInheritable Class clseaCondition
     Friend Overloads Shared Function GetID(cnn As SqlConnection, strConditionDescription As String) As Long
 
         Dim sql As String
-        Dim strID As Long = 0
+        Dim lngConditionID As Long = 0
 
         sql = "SELECT ConditionID FROM eaCondition WHERE (ConditionDescription = @ConditionDescription)"
 
@@ -4574,7 +4574,7 @@ Friend NotInheritable Class clseaCondition
             ' The query has no ORDER BY, so the server decides which row is last.
             While (dr.Read())
 
-                strID = CLng(dr(0))
+                lngConditionID = CLng(dr(0))
 
             End While
 
@@ -4588,15 +4588,15 @@ Friend NotInheritable Class clseaCondition
         ' Not found means the description is inserted as a new active record and its identity is
         ' returned, so the caller always gets an ID. An existing row whose ConditionID is 0 would
         ' also count as not found here.
-        If strID = 0 Then
+        If lngConditionID = 0 Then
 
             ' Insert runs on cnn without a transaction, so the new ID is the @@Identity of this
             ' session.
-            strID = Insert(cnn, strConditionDescription, True)
+            lngConditionID = Insert(cnn, strConditionDescription, True)
 
         End If
 
-        Return strID
+        Return lngConditionID
 
     End Function
 
@@ -4604,7 +4604,7 @@ Friend NotInheritable Class clseaCondition
 
         Dim sql As String
         ' -1 marks not found here, while the overload that takes a connection uses 0.
-        Dim strID As Long = -1
+        Dim lngConditionID As Long = -1
 
         sql = "SELECT ConditionID FROM eaCondition WHERE (ConditionDescription = @ConditionDescription)"
 
@@ -4619,7 +4619,7 @@ Friend NotInheritable Class clseaCondition
 
                 While (dr.Read())
 
-                    strID = CLng(dr(0))
+                    lngConditionID = CLng(dr(0))
 
                 End While
 
@@ -4630,9 +4630,9 @@ Friend NotInheritable Class clseaCondition
 
             ' Only when the description was not found is a new active record added on the same
             ' open connection.
-            If strID = -1 Then
+            If lngConditionID = -1 Then
 
-                strID = Insert(cn, strConditionDescription, True)
+                lngConditionID = Insert(cn, strConditionDescription, True)
 
             End If
 
@@ -4640,7 +4640,7 @@ Friend NotInheritable Class clseaCondition
 
         End Using
 
-        Return strID
+        Return lngConditionID
 
     End Function
 

@@ -33,11 +33,11 @@ Friend NotInheritable Class clseaJob
             Const strSQL As String = "INSERT INTO [eaJob] ([JobID], [JobDate], [JobCode], [JobNumber], [JobDescription], [JobIsActive]) VALUES (@JobID, @JobDate, @JobCode, @JobNumber, @JobDescription, @JobIsActive)"
             ' The key is made here, not by the database, so the ID is known before the INSERT
             ' runs.
-            Dim mJobID As Guid = System.Guid.NewGuid()
+            Dim guidJobID As Guid = System.Guid.NewGuid()
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
-                    scCommand.Parameters.Add("@JobID", SqlDbType.UniqueIdentifier).Value = mJobID
+                    scCommand.Parameters.Add("@JobID", SqlDbType.UniqueIdentifier).Value = guidJobID
 
                     ' SqlDbType.DateTime holds 1753-01-01 through 9999-12-31 and rounds times to
                     ' steps of about 3 ms. DateTime.MinValue therefore fails when the command
@@ -85,7 +85,7 @@ Friend NotInheritable Class clseaJob
             End Using
             ' This line is reached only after ExecuteNonQuery succeeds, and the insert commits on
             ' its own connection, so a returned ID always has a row behind it.
-            Return mJobID
+            Return guidJobID
         Catch exThreadAbort As System.Threading.ThreadAbortException
             ' Listed before the general handler so an abort is rethrown as is and never wrapped.
             Throw
@@ -188,9 +188,9 @@ Friend NotInheritable Class clseaJob
         Try
             Const strSQL As String = "INSERT INTO [eaJob] ([JobID], [JobDate], [JobCode], [JobNumber], [JobDescription], [JobIsActive]) VALUES (@JobID, @JobDate, @JobCode, @JobNumber, @JobDescription, @JobIsActive)"
             ' The new key is made before the command so it can be returned afterwards.
-            Dim mJobID As Guid = System.Guid.NewGuid()
+            Dim guidJobID As Guid = System.Guid.NewGuid()
             Using scCommand As New SqlCommand(strSQL, scConnection)
-                scCommand.Parameters.Add("@JobID", SqlDbType.UniqueIdentifier).Value = mJobID
+                scCommand.Parameters.Add("@JobID", SqlDbType.UniqueIdentifier).Value = guidJobID
 
                 If Not dtJobDate.HasValue Then
                     scCommand.Parameters.Add("@JobDate", SqlDbType.DateTime).Value = DBNull.Value
@@ -225,7 +225,7 @@ Friend NotInheritable Class clseaJob
                 scCommand.ExecuteNonQuery()
             End Using
             ' Returned only after the INSERT has run on the caller's connection.
-            Return mJobID
+            Return guidJobID
         Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception
@@ -321,11 +321,11 @@ Friend NotInheritable Class clseaJob
         ' if the caller commits.
         Try
             Const strSQL As String = "INSERT INTO [eaJob] ([JobID], [JobDate], [JobCode], [JobNumber], [JobDescription], [JobIsActive]) VALUES (@JobID, @JobDate, @JobCode, @JobNumber, @JobDescription, @JobIsActive)"
-            Dim mJobID As Guid = System.Guid.NewGuid()
+            Dim guidJobID As Guid = System.Guid.NewGuid()
             ' Passing the transaction to the command is required while scConnection has a pending
             ' transaction.
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
-                scCommand.Parameters.Add("@JobID", SqlDbType.UniqueIdentifier).Value = mJobID
+                scCommand.Parameters.Add("@JobID", SqlDbType.UniqueIdentifier).Value = guidJobID
 
                 If Not dtJobDate.HasValue Then
                     scCommand.Parameters.Add("@JobDate", SqlDbType.DateTime).Value = DBNull.Value
@@ -360,7 +360,7 @@ Friend NotInheritable Class clseaJob
                 scCommand.ExecuteNonQuery()
             End Using
             ' The ID is returned before any commit. After a rollback it refers to no row.
-            Return mJobID
+            Return guidJobID
         Catch exThreadAbort As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception

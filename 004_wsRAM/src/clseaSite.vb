@@ -4301,7 +4301,7 @@ Friend NotInheritable Class clseaSite
     ''' <summary>
     ''' Returns Nothing when no row is read or the query fails. Any exception is swallowed here.
     ''' </summary>
-    Public Shared Function GetSiteName(ByVal intSiteID As Long) As String
+    Public Shared Function GetSiteName(ByVal lngSiteID As Long) As String
 
         Dim strSql As String
         Dim sn As String
@@ -4313,7 +4313,7 @@ Friend NotInheritable Class clseaSite
             Using cn As New SqlClient.SqlConnection(gConnectionString)
                 Dim myCommand As New SqlClient.SqlCommand(strSql, cn)
                 cn.Open()
-                myCommand.Parameters.AddWithValue("@SiteID", intSiteID).Value = intSiteID
+                myCommand.Parameters.AddWithValue("@SiteID", lngSiteID).Value = lngSiteID
                 Dim myReader As SqlClient.SqlDataReader = myCommand.ExecuteReader()
                 ' If several rows come back, the last one read is kept.
                 While myReader.Read()
@@ -4570,7 +4570,7 @@ Friend NotInheritable Class clseaSite
 
         Dim strSql As String
         Dim ds As New DataSet
-        Dim strGUID As Guid
+        Dim guidSite As Guid
 
 
         ' The IDs of rows without a GUID are loaded into memory first. The updates then run one by
@@ -4591,7 +4591,7 @@ Friend NotInheritable Class clseaSite
             ' With no NULL rows the loop runs zero times and nothing is written.
             For i = 0 To ds.Tables(0).Rows.Count - 1
                 ' A fresh GUID per row, so every site gets its own value.
-                strGUID = Guid.NewGuid
+                guidSite = Guid.NewGuid
 
 
                 strSql = "UPDATE eaSite SET SiteGUID = @SiteGUID WHERE (SiteID = @SiteID)"
@@ -4600,7 +4600,7 @@ Friend NotInheritable Class clseaSite
                 ' their new GUIDs, and a later run picks up only the rows still NULL.
                 Using comm As New SqlClient.SqlCommand(strSql, conn)
                     comm.Parameters.AddWithValue("@SiteID", ds.Tables(0).Rows(i).Item("SiteID"))
-                    comm.Parameters.AddWithValue("@SiteGUID", strGUID)
+                    comm.Parameters.AddWithValue("@SiteGUID", guidSite)
                     comm.ExecuteNonQuery()
                 End Using
             Next
