@@ -780,9 +780,9 @@ Partial Friend NotInheritable Class clseaAsset
 			' themselves, so the text order of ORDER BY does not decide the result.
 			strSQL = "SELECT AssetNo FROM eaAsset WHERE (AssetNo Like @AssetNo0) Or (AssetNo Like @AssetNo1) Or (AssetNo Like @AssetNo2) Or (AssetNo Like @AssetNo3) Or (AssetNo Like @AssetNo4) Or (AssetNo Like @AssetNo5) Or (AssetNo Like @AssetNo6) Or (AssetNo Like @AssetNo7) Or (AssetNo Like @AssetNo8) Or (AssetNo Like @AssetNo9) ORDER BY AssetNo DESC"
 
-			Using dbconn1 As New SqlConnection(gConnectionString)
-				Dim sqlCmd As New SqlCommand(strSQL, dbconn1)
-				dbconn1.Open()
+			Using cnnDB As New SqlConnection(gConnectionString)
+				Dim sqlCmd As New SqlCommand(strSQL, cnnDB)
+				cnnDB.Open()
 				With sqlCmd
 					.Parameters.AddWithValue("@AssetNo0", strPrefix & "0%").Value = strPrefix & "0%"
 					.Parameters.AddWithValue("@AssetNo1", strPrefix & "1%").Value = strPrefix & "1%"
@@ -797,7 +797,7 @@ Partial Friend NotInheritable Class clseaAsset
 				End With
 				Dim sdpAdapter As New SqlDataAdapter(sqlCmd)
 				sdpAdapter.Fill(dsData, "eaAsset")
-				dbconn1.Close()
+				cnnDB.Close()
 			End Using
 			newno = "0"
 			' Every row is read and newno keeps the highest number found. With no rows newno stays

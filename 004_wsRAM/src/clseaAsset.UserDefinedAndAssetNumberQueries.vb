@@ -851,7 +851,7 @@ Partial Friend NotInheritable Class clseaAsset
         Dim dr As SqlClient.SqlDataReader
         Dim strAssetCategoryCode As String
         Dim strAssetNumber As String
-        Dim i As Double = 0
+        Dim dblNumber As Double = 0
         Dim strResult As String
 
         Try
@@ -918,8 +918,8 @@ Partial Friend NotInheritable Class clseaAsset
                     If IsNumeric(strAssetNumber) Then
                         ' The string is converted to a number for this comparison, so "012" counts
                         ' as 12 and suffixes are ranked numerically, not as text.
-                        If i < strAssetNumber Then
-                            i = strAssetNumber
+                        If dblNumber < strAssetNumber Then
+                            dblNumber = strAssetNumber
                         End If
                     End If
                 End While
@@ -938,13 +938,13 @@ Partial Friend NotInheritable Class clseaAsset
             End Try
 
             ' Increase the number by 1
-            i = i + 1
+            dblNumber = dblNumber + 1
             ' Suffixes are padded to three digits until they outgrow them. A highest of PC012
             ' gives PC013, no match gives PC001, and PC999 gives PC1000.
-            If CStr(i).Length <= 3 Then
-                strAssetNumber = Right("000" & CStr(i), 3)
+            If CStr(dblNumber).Length <= 3 Then
+                strAssetNumber = Right("000" & CStr(dblNumber), 3)
             Else
-                strAssetNumber = CStr(i)
+                strAssetNumber = CStr(dblNumber)
             End If
 
 

@@ -2650,7 +2650,7 @@ Friend NotInheritable Class clseaMaintenance
         Try
             ' Clone copies the columns and constraints but no rows. This gives an empty table of
             ' the same shape to receive the matches.
-            Dim ddt As DataTable = dtTable.Clone()
+            Dim dtMatches As DataTable = dtTable.Clone()
             For Each sp As SqlParameter In aspParams
                 If Not sp.ParameterName.StartsWith("@") Then Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & sp.ParameterName)
                 If TypeOf sp.Value Is String Then
@@ -2669,13 +2669,13 @@ Friend NotInheritable Class clseaMaintenance
             Dim adrs As System.Data.DataRow() = dtTable.Select(String.Join(" AND ", liFields.ToArray))
             If adrs IsNot Nothing Then
                 For Each dr As System.Data.DataRow In adrs
-                    ' ImportRow copies the values and the row state into ddt. Edits to the
+                    ' ImportRow copies the values and the row state into dtMatches. Edits to the
                     ' returned table do not reach dtTable, and edits to dtTable do not reach the
                     ' returned table.
-                    ddt.ImportRow(dr)
+                    dtMatches.ImportRow(dr)
                 Next
             End If
-            Return ddt
+            Return dtMatches
         Catch ex As System.Threading.ThreadAbortException
             Throw
         Catch ex As Exception

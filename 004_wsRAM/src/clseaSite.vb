@@ -4304,7 +4304,7 @@ Friend NotInheritable Class clseaSite
     Public Shared Function GetSiteName(ByVal lngSiteID As Long) As String
 
         Dim strSql As String
-        Dim sn As String
+        Dim strSiteName As String
 
         Try
 
@@ -4317,14 +4317,14 @@ Friend NotInheritable Class clseaSite
                 Dim myReader As SqlClient.SqlDataReader = myCommand.ExecuteReader()
                 ' If several rows come back, the last one read is kept.
                 While myReader.Read()
-                    sn = CType(myReader(0), String)
+                    strSiteName = CType(myReader(0), String)
                 End While
                 myReader.Close()
             End Using
         Catch ex As Exception
         End Try
 
-        Return sn
+        Return strSiteName
 
     End Function
 

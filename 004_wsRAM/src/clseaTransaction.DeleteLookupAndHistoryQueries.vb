@@ -407,13 +407,13 @@ Partial Friend NotInheritable Class clseaTransaction
 
     sqlCommandDR.Parameters.AddWithValue("@ContactCode", strContactCode).Value = strContactCode
 
-    Dim dsDataSet1 As New DataSet
+    Dim dsTransactions As New DataSet
 
-    Dim SqlDataAdapter2 As New SqlDataAdapter(sqlCommandDR)
+    Dim daTransactions As New SqlDataAdapter(sqlCommandDR)
 
-    SqlDataAdapter2.Fill(dsDataSet1, "eaTransaction")
+    daTransactions.Fill(dsTransactions, "eaTransaction")
 
-    For Each drRow As DataRow In dsDataSet1.Tables(0).Rows
+    For Each drRow As DataRow In dsTransactions.Tables(0).Rows
       Dim dsRowValue As Date = CType(drRow("TransactionDate"), Date)
     Next
 
