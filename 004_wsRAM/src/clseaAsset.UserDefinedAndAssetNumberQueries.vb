@@ -932,7 +932,7 @@ Partial Friend NotInheritable Class clseaAsset
                 ' Runs even when the scan throws, so the connection is released before the outer
                 ' Catch takes over.
                 If cn IsNot Nothing Then
-                    DirectCast(cn, IDisposable).Dispose()
+                    cn.Dispose()
                 End If
 
             End Try
