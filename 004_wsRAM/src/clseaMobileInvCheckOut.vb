@@ -4895,7 +4895,6 @@ Friend NotInheritable Class clseaMobileInvCheckOut
 		' Created:			16/01/2023
 		' **********************************************************************************
 		Dim aList As New List(Of String)
-		Dim drData As DataRow
 		Dim drResults() As DataRow
 
 		Try
@@ -4944,9 +4943,7 @@ Friend NotInheritable Class clseaMobileInvCheckOut
 
 			' When several rows match, this is the first in dtTable's row order. No sort is
 			' applied.
-			drData = drResults(0)
-
-			Return drData
+			Return drResults(0)
 
 		Catch ex As System.Threading.ThreadAbortException
 			Throw
