@@ -726,7 +726,6 @@ Friend NotInheritable Class clseaMobileCheckIn
         Try
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -749,10 +748,9 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
             ' A parameter whose value is DBNull.Value matches no row, because "= NULL" is never
             ' true under the default ANSI_NULLS setting.
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -807,7 +805,6 @@ Friend NotInheritable Class clseaMobileCheckIn
         Try
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -838,8 +835,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -1018,7 +1014,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -1041,10 +1036,9 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
             ' A DBNull.Value parameter matches no row, because "= NULL" is never true under the
             ' default ANSI_NULLS setting.
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -1092,7 +1086,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -1113,8 +1106,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -1164,7 +1156,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -1191,8 +1182,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -1240,7 +1230,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -1267,8 +1256,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -1478,7 +1466,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -1500,10 +1487,9 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
             ' DBNull.Value parameters match no row, because "= NULL" is never true under the
             ' default ANSI_NULLS setting.
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -1551,7 +1537,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -1572,8 +1557,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -1622,7 +1606,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -1649,8 +1632,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -1698,7 +1680,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -1725,8 +1706,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -1897,7 +1877,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -1919,8 +1898,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -1966,7 +1944,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -1992,8 +1969,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -2089,7 +2065,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -2111,8 +2086,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -2165,7 +2139,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -2192,8 +2165,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -2361,7 +2333,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -2383,10 +2354,9 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
             ' A DBNull.Value parameter matches no row, because "= NULL" is never true under the
             ' default ANSI_NULLS setting.
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -2430,7 +2400,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -2451,8 +2420,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -2498,7 +2466,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -2525,8 +2492,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -2570,7 +2536,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -2595,8 +2560,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -2791,7 +2755,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -2813,8 +2776,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -2858,7 +2820,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -2879,8 +2840,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -2924,7 +2884,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -2951,8 +2910,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -2996,7 +2954,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -3021,8 +2978,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -3182,7 +3138,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -3204,8 +3159,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -3248,7 +3202,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -3274,8 +3227,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -3371,7 +3323,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -3393,8 +3344,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -3447,7 +3397,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -3473,8 +3422,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -3647,7 +3595,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -3669,8 +3616,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -3716,7 +3662,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -3737,8 +3682,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -3784,7 +3728,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -3810,8 +3753,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -3856,7 +3798,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -3881,8 +3822,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -4084,7 +4024,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -4106,8 +4045,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -4153,7 +4091,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -4174,8 +4111,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -4220,7 +4156,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -4245,8 +4180,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -4291,7 +4225,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -4316,8 +4249,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -4442,7 +4374,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -4463,8 +4394,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
@@ -4508,7 +4438,6 @@ Friend NotInheritable Class clseaMobileCheckIn
 
             Dim strSql As String
             Dim strParamName As String
-            Dim liLen As Integer
             Dim lstrParams As New List(Of String)
 
             strSql = _
@@ -4533,8 +4462,7 @@ Friend NotInheritable Class clseaMobileCheckIn
             Next
 
             ' ** If You passed any params, make with the where clause.
-            liLen = lstrParams.Count
-            If liLen > 0 Then
+            If lstrParams.Count > 0 Then
 
                 ' ** Build the where clause from the string array.
                 strSql = strSql & " WHERE " & Join(lstrParams.ToArray, " AND ")
