@@ -18,7 +18,7 @@ Partial Friend NotInheritable Class clseaAsset
         Try
             Dim dt As DataTable
             Dim strSelect As String
-            Dim aspSelectParam As SqlParameter
+            Dim spSelectParam As SqlParameter
             Dim lstWhereClause As New List(Of String)
 
             ' Columns arrive in the result in this list's order, with AssetUserDefined3 ahead of
@@ -30,17 +30,17 @@ Partial Friend NotInheritable Class clseaAsset
                         " [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode]" & _
                         " FROM [eaAsset]"
 
-            For Each aspSelectParam In aspParams
+            For Each spSelectParam In aspParams
                 ' The name serves as both the column and the placeholder. Without the "@",
                 ' "AssetNo" would give "[AssetNo] = AssetNo", which compares the column with
                 ' itself instead of with the value.
-                If Not aspSelectParam.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspSelectParam.ParameterName)
+                If Not spSelectParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spSelectParam.ParameterName)
                 End If
                 ' Trim strips "@" from both ends of the name, so "@LocationID" becomes
                 ' "[LocationID]". The name is spliced into the SQL text; only the value travels as
                 ' a parameter.
-                lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] = " & aspSelectParam.ParameterName)
+                lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] = " & spSelectParam.ParameterName)
             Next
 
             If lstWhereClause.Count > 0 Then
@@ -90,7 +90,7 @@ Partial Friend NotInheritable Class clseaAsset
         Try
             Dim dt As DataTable
             Dim strSelect As String
-            Dim aspSelectParam As SqlParameter
+            Dim spSelectParam As SqlParameter
             Dim lstWhereClause As New List(Of String)
 
             strSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID]," & _
@@ -100,11 +100,11 @@ Partial Friend NotInheritable Class clseaAsset
                         " [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode]" & _
                         " FROM [eaAsset]"
 
-            For Each aspSelectParam In aspParams
-                If Not aspSelectParam.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspSelectParam.ParameterName)
+            For Each spSelectParam In aspParams
+                If Not spSelectParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spSelectParam.ParameterName)
                 End If
-                lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] = " & aspSelectParam.ParameterName)
+                lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] = " & spSelectParam.ParameterName)
             Next
 
             If lstWhereClause.Count > 0 Then
@@ -149,7 +149,7 @@ Partial Friend NotInheritable Class clseaAsset
         Try
             Dim dt As DataTable
             Dim strSelect As String
-            Dim aspSelectParam As SqlParameter
+            Dim spSelectParam As SqlParameter
             Dim lstWhereClause As New List(Of String)
 
             strSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID]," & _
@@ -159,21 +159,21 @@ Partial Friend NotInheritable Class clseaAsset
                         " [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode]" & _
                         " FROM [eaAsset]"
 
-            For Each aspSelectParam In aspParams
-                If Not aspSelectParam.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspSelectParam.ParameterName)
+            For Each spSelectParam In aspParams
+                If Not spSelectParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spSelectParam.ParameterName)
                 End If
 
                 ' The test is on the runtime type of Value, not on DbType. A parameter declared
                 ' with a string type but holding a non-String value is compared with "=". A DBNull
                 ' value also takes the "=" branch and, under the default ANSI_NULLS setting,
                 ' matches no rows.
-                If TypeOf aspSelectParam.Value Is String Then
+                If TypeOf spSelectParam.Value Is String Then
                     ' Without wildcards, LIKE matches only the given text, so "LAP01" finds only
                     ' "LAP01". A % or _ inside the value always acts as a wildcard.
-                    lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] LIKE " & aspSelectParam.ParameterName)
+                    lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] LIKE " & spSelectParam.ParameterName)
                 Else
-                    lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] = " & aspSelectParam.ParameterName)
+                    lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] = " & spSelectParam.ParameterName)
                 End If
             Next
 
@@ -208,7 +208,7 @@ Partial Friend NotInheritable Class clseaAsset
         Try
             Dim dt As DataTable
             Dim strSelect As String
-            Dim aspSelectParam As SqlParameter
+            Dim spSelectParam As SqlParameter
             Dim lstWhereClause As New List(Of String)
 
             strSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID]," & _
@@ -218,15 +218,15 @@ Partial Friend NotInheritable Class clseaAsset
                         " [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode]" & _
                         " FROM [eaAsset]"
 
-            For Each aspSelectParam In aspParams
-                If Not aspSelectParam.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspSelectParam.ParameterName)
+            For Each spSelectParam In aspParams
+                If Not spSelectParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spSelectParam.ParameterName)
                 End If
 
-                If TypeOf aspSelectParam.Value Is String Then
-                    lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] LIKE " & aspSelectParam.ParameterName)
+                If TypeOf spSelectParam.Value Is String Then
+                    lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] LIKE " & spSelectParam.ParameterName)
                 Else
-                    lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] = " & aspSelectParam.ParameterName)
+                    lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] = " & spSelectParam.ParameterName)
                 End If
             Next
 
@@ -418,7 +418,7 @@ Partial Friend NotInheritable Class clseaAsset
         Try
             Dim ds As DataSet
             Dim strSelect As String
-            Dim aspSelectParam As SqlParameter
+            Dim spSelectParam As SqlParameter
             Dim lstWhereClause As New List(Of String)
 
             strSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID]," & _
@@ -428,13 +428,13 @@ Partial Friend NotInheritable Class clseaAsset
                         " [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode]" & _
                         " FROM [eaAsset]"
 
-            For Each aspSelectParam In aspParams
+            For Each spSelectParam In aspParams
                 ' The name must start with "@" because it is used both as the column and as the
                 ' placeholder.
-                If Not aspSelectParam.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspSelectParam.ParameterName)
+                If Not spSelectParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spSelectParam.ParameterName)
                 End If
-                lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] = " & aspSelectParam.ParameterName)
+                lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] = " & spSelectParam.ParameterName)
             Next
 
             If lstWhereClause.Count > 0 Then
@@ -470,7 +470,7 @@ Partial Friend NotInheritable Class clseaAsset
         Try
             Dim ds As DataSet
             Dim strSelect As String
-            Dim aspSelectParam As SqlParameter
+            Dim spSelectParam As SqlParameter
             Dim lstWhereClause As New List(Of String)
 
             strSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID]," & _
@@ -480,11 +480,11 @@ Partial Friend NotInheritable Class clseaAsset
                         " [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode]" & _
                         " FROM [eaAsset]"
 
-            For Each aspSelectParam In aspParams
-                If Not aspSelectParam.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspSelectParam.ParameterName)
+            For Each spSelectParam In aspParams
+                If Not spSelectParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spSelectParam.ParameterName)
                 End If
-                lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] = " & aspSelectParam.ParameterName)
+                lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] = " & spSelectParam.ParameterName)
             Next
 
             If lstWhereClause.Count > 0 Then
@@ -527,7 +527,7 @@ Partial Friend NotInheritable Class clseaAsset
         Try
             Dim ds As DataSet
             Dim strSelect As String
-            Dim aspSelectParam As SqlParameter
+            Dim spSelectParam As SqlParameter
             Dim lstWhereClause As New List(Of String)
 
             strSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID]," & _
@@ -537,17 +537,17 @@ Partial Friend NotInheritable Class clseaAsset
                         " [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode]" & _
                         " FROM [eaAsset]"
 
-            For Each aspSelectParam In aspParams
-                If Not aspSelectParam.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspSelectParam.ParameterName)
+            For Each spSelectParam In aspParams
+                If Not spSelectParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spSelectParam.ParameterName)
                 End If
 
                 ' The branch is chosen by the runtime type of Value. DBNull and non-String values
                 ' always use "=".
-                If TypeOf aspSelectParam.Value Is String Then
-                    lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] LIKE " & aspSelectParam.ParameterName)
+                If TypeOf spSelectParam.Value Is String Then
+                    lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] LIKE " & spSelectParam.ParameterName)
                 Else
-                    lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] = " & aspSelectParam.ParameterName)
+                    lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] = " & spSelectParam.ParameterName)
                 End If
             Next
 
@@ -583,7 +583,7 @@ Partial Friend NotInheritable Class clseaAsset
         Try
             Dim ds As DataSet
             Dim strSelect As String
-            Dim aspSelectParam As SqlParameter
+            Dim spSelectParam As SqlParameter
             Dim lstWhereClause As New List(Of String)
 
             strSelect = "SELECT [AssetID], [LocationID], [DepartmentID], [AssetSerialNo], [ConditionID]," & _
@@ -593,15 +593,15 @@ Partial Friend NotInheritable Class clseaAsset
                         " [AssetCategoryCode], [AssetItemCode], [AssetItemBarCode]" & _
                         " FROM [eaAsset]"
 
-            For Each aspSelectParam In aspParams
-                If Not aspSelectParam.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspSelectParam.ParameterName)
+            For Each spSelectParam In aspParams
+                If Not spSelectParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spSelectParam.ParameterName)
                 End If
 
-                If TypeOf aspSelectParam.Value Is String Then
-                    lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] LIKE " & aspSelectParam.ParameterName)
+                If TypeOf spSelectParam.Value Is String Then
+                    lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] LIKE " & spSelectParam.ParameterName)
                 Else
-                    lstWhereClause.Add("[" & aspSelectParam.ParameterName.Trim("@"c) & "] = " & aspSelectParam.ParameterName)
+                    lstWhereClause.Add("[" & spSelectParam.ParameterName.Trim("@"c) & "] = " & spSelectParam.ParameterName)
                 End If
             Next
 

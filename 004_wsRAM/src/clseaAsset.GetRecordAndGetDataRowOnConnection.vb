@@ -17,8 +17,8 @@ Partial Friend NotInheritable Class clseaAsset
             ' Columns come back in the order listed, with AssetUserDefined3 ahead of
             ' AssetUserDefined2, so code reading columns by position must allow for that.
             Dim strSQL As String
-            Dim asp As SqlParameter
-            Dim aspWhere As New List(Of String)
+            Dim spParam As SqlParameter
+            Dim lstWhere As New List(Of String)
 
 
             'Create SQL select command
@@ -60,32 +60,32 @@ Partial Friend NotInheritable Class clseaAsset
              & "FROM [eaAsset]"
 
             'Append parameters to the WHERE clauses
-            For Each asp In aspParams
+            For Each spParam In aspParams
                 ' The name is used twice, once as the placeholder in the SQL and once, with '@'
                 ' removed, as the column name, so a name without the leading '@' would not be a
                 ' placeholder at all.
-                If Not asp.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & asp.ParameterName)
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
 
-                If TypeOf asp.Value Is String Then
+                If TypeOf spParam.Value Is String Then
                     ' The column name is the parameter name with the '@' trimmed, so parameter
                     ' names must match eaAsset column names exactly. No wildcards are added to
                     ' string values: "@AssetSerialNo" = "SN-1%" gives "[AssetSerialNo] LIKE
                     ' @AssetSerialNo" and matches every serial starting with SN-1, while "SN-1"
                     ' alone matches only that serial.
-                    aspWhere.Add("[" & asp.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & asp.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
                     ' Every non-string value, DBNull.Value and Nothing included, is compared with
                     ' =, and in SQL "= NULL" matches no row, so NULL columns cannot be selected
                     ' this way.
-                    aspWhere.Add("[" & asp.ParameterName.Trim(New Char() {"@"c}) & "] = " & asp.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aspWhere.Count > 0 Then
+            If lstWhere.Count > 0 Then
                 ' Conditions are joined with AND, so two parameters return only rows matching
                 ' both. With no parameters no WHERE is added and every row in eaAsset is returned.
-                strSQL &= " WHERE " & Join(aspWhere.ToArray, " AND ")
+                strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
 
             'Only column names, brackets, commas and sort directions are allowed in the sort order
@@ -369,8 +369,8 @@ Partial Friend NotInheritable Class clseaAsset
         Try
             Dim strSQL As String
             ' Each parameter in the array becomes one WHERE condition, in the order passed.
-            Dim asp As SqlParameter
-            Dim aspWhere As New List(Of String)
+            Dim spParam As SqlParameter
+            Dim lstWhere As New List(Of String)
 
 
             'Create SQL select command
@@ -412,17 +412,17 @@ Partial Friend NotInheritable Class clseaAsset
              & "FROM [eaAsset]"
 
             'Append parameters to the WHERE clauses
-            For Each asp In aspParams
-                If Not asp.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & asp.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
 
                 ' Every value is compared with = whatever its type, so a string containing % is
                 ' matched literally rather than as a pattern, and DBNull.Value matches no row.
-                aspWhere.Add("[" & asp.ParameterName.Trim(New Char() {"@"c}) & "] = " & asp.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aspWhere.Count > 0 Then
-                strSQL &= " WHERE " & Join(aspWhere.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
 
             Using conNorthwind As New SqlConnection(gConnectionString)
@@ -457,8 +457,8 @@ Partial Friend NotInheritable Class clseaAsset
     Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Try
             Dim strSQL As String
-            Dim asp As SqlParameter
-            Dim aspWhere As New List(Of String)
+            Dim spParam As SqlParameter
+            Dim lstWhere As New List(Of String)
 
 
             'Create SQL select command
@@ -500,19 +500,19 @@ Partial Friend NotInheritable Class clseaAsset
              & "FROM [eaAsset]"
 
             'Append parameters to the WHERE clauses
-            For Each asp In aspParams
-                If Not asp.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & asp.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
 
-                If TypeOf asp.Value Is String Then
-                    aspWhere.Add("[" & asp.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & asp.ParameterName)
+                If TypeOf spParam.Value Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aspWhere.Add("[" & asp.ParameterName.Trim(New Char() {"@"c}) & "] = " & asp.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aspWhere.Count > 0 Then
-                strSQL &= " WHERE " & Join(aspWhere.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
 
             Using conNorthwind As New SqlConnection(gConnectionString)
@@ -624,8 +624,8 @@ Partial Friend NotInheritable Class clseaAsset
 
         Try
             Dim strSQL As String
-            Dim asp As SqlParameter
-            Dim aspWhere As New List(Of String)
+            Dim spParam As SqlParameter
+            Dim lstWhere As New List(Of String)
 
 
             'Create SQL select command
@@ -667,16 +667,16 @@ Partial Friend NotInheritable Class clseaAsset
              & "FROM [eaAsset]"
 
             'Append parameters to the WHERE clauses
-            For Each asp In aspParams
-                If Not asp.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & asp.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
 
                 ' Values are compared with = regardless of type, so DBNull.Value matches no row.
-                aspWhere.Add("[" & asp.ParameterName.Trim(New Char() {"@"c}) & "] = " & asp.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aspWhere.Count > 0 Then
-                strSQL &= " WHERE " & Join(aspWhere.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
 
             Using cmdSelect As New SqlCommand(strSQL, scConnection)
@@ -713,8 +713,8 @@ Partial Friend NotInheritable Class clseaAsset
 
         Try
             Dim strSQL As String
-            Dim asp As SqlParameter
-            Dim aspWhere As New List(Of String)
+            Dim spParam As SqlParameter
+            Dim lstWhere As New List(Of String)
 
 
             'Create SQL select command
@@ -756,21 +756,21 @@ Partial Friend NotInheritable Class clseaAsset
              & "FROM [eaAsset]"
 
             'Append parameters to the WHERE clauses
-            For Each asp In aspParams
-                If Not asp.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & asp.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
 
-                If TypeOf asp.Value Is String Then
+                If TypeOf spParam.Value Is String Then
                     ' The caller supplies any wildcards, because the value is passed to LIKE
                     ' unchanged.
-                    aspWhere.Add("[" & asp.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & asp.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aspWhere.Add("[" & asp.ParameterName.Trim(New Char() {"@"c}) & "] = " & asp.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aspWhere.Count > 0 Then
-                strSQL &= " WHERE " & Join(aspWhere.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
 
             Using cmdSelect As New SqlCommand(strSQL, scConnection)

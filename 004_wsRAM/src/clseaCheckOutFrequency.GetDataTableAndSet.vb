@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     Friend Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataTable
         Try
             Dim strSQL As String
-            Dim aspParam As SqlClient.SqlParameter
+            Dim spParam As SqlClient.SqlParameter
             Dim strWhereClauseParams As New List(Of String)()
 
             ' Every method here selects these same four columns. A column added to the table
@@ -22,15 +22,15 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
                      " FROM [eaCheckOutFrequency]"
 
             'Parameters
-            For Each aspParam In aspParams
+            For Each spParam In aspParams
                 ' Checked before any SQL is built, because the name without its '@' is what gets
                 ' written into the WHERE clause.
-                If Not aspParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
+                If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 ' The parameter name doubles as the column name, so "@ContactID" becomes
                 ' "[ContactID] = @ContactID". Renaming a parameter changes which column is
                 ' filtered, and a name with no matching column fails on the server.
-                strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & aspParam.ParameterName)
-            Next aspParam
+                strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+            Next spParam
 
             'Add where clause
             If strWhereClauseParams.Count > 0 Then
@@ -79,17 +79,17 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     Friend Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataTable
         Try
             Dim strSQL As String
-            Dim aspParam As SqlClient.SqlParameter
+            Dim spParam As SqlClient.SqlParameter
             Dim strWhereClauseParams As New List(Of String)()
 
             strSQL = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning]" &
                      " FROM [eaCheckOutFrequency]"
 
             'Parameters
-            For Each aspParam In aspParams
-                If Not aspParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
-                strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & aspParam.ParameterName)
-            Next aspParam
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+            Next spParam
 
             'Add where clause
             If strWhereClauseParams.Count > 0 Then
@@ -127,25 +127,25 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataTable
         Try
             Dim strSQL As String
-            Dim aspParam As SqlClient.SqlParameter
+            Dim spParam As SqlClient.SqlParameter
             Dim strWhereClauseParams As New List(Of String)()
 
             strSQL = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning]" &
                      " FROM [eaCheckOutFrequency]"
 
             'Parameters
-            For Each aspParam In aspParams
-                If Not aspParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 ' Only String values are matched with LIKE, so the caller puts wildcards such as %
                 ' into the value itself. Guid, date and Boolean values keep an exact = comparison.
                 ' A DBNull value is not a String and goes to =, which in SQL never matches a NULL
                 ' column.
-                If TypeOf aspParam.Value Is String Then
-                    strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & aspParam.ParameterName)
+                If TypeOf spParam.Value Is String Then
+                    strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & aspParam.ParameterName)
+                    strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
-            Next aspParam
+            Next spParam
 
             'Add where clause
             If strWhereClauseParams.Count > 0 Then
@@ -177,21 +177,21 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataTable
         Try
             Dim strSQL As String
-            Dim aspParam As SqlClient.SqlParameter
+            Dim spParam As SqlClient.SqlParameter
             Dim strWhereClauseParams As New List(Of String)()
 
             strSQL = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning]" &
                      " FROM [eaCheckOutFrequency]"
 
             'Parameters
-            For Each aspParam In aspParams
-                If Not aspParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
-                If TypeOf aspParam.Value Is String Then
-                    strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & aspParam.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                If TypeOf spParam.Value Is String Then
+                    strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & aspParam.ParameterName)
+                    strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
-            Next aspParam
+            Next spParam
 
             'Add where clause
             If strWhereClauseParams.Count > 0 Then
@@ -353,17 +353,17 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Try
             Dim strSQL As String
-            Dim aspParam As SqlClient.SqlParameter
+            Dim spParam As SqlClient.SqlParameter
             Dim strWhereClauseParams As New List(Of String)()
 
             strSQL = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning]" &
                      " FROM [eaCheckOutFrequency]"
 
             'Parameters
-            For Each aspParam In aspParams
-                If Not aspParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
-                strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & aspParam.ParameterName)
-            Next aspParam
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+            Next spParam
 
             'Add where clause
             If strWhereClauseParams.Count > 0 Then
@@ -395,17 +395,17 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Try
             Dim strSQL As String
-            Dim aspParam As SqlClient.SqlParameter
+            Dim spParam As SqlClient.SqlParameter
             Dim strWhereClauseParams As New List(Of String)()
 
             strSQL = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning]" &
                      " FROM [eaCheckOutFrequency]"
 
             'Parameters
-            For Each aspParam In aspParams
-                If Not aspParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
-                strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & aspParam.ParameterName)
-            Next aspParam
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+            Next spParam
 
             'Add where clause
             If strWhereClauseParams.Count > 0 Then
@@ -439,21 +439,21 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Try
             Dim strSQL As String
-            Dim aspParam As SqlClient.SqlParameter
+            Dim spParam As SqlClient.SqlParameter
             Dim strWhereClauseParams As New List(Of String)()
 
             strSQL = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning]" &
                      " FROM [eaCheckOutFrequency]"
 
             'Parameters
-            For Each aspParam In aspParams
-                If Not aspParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
-                If TypeOf aspParam.Value Is String Then
-                    strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & aspParam.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                If TypeOf spParam.Value Is String Then
+                    strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & aspParam.ParameterName)
+                    strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
-            Next aspParam
+            Next spParam
 
             'Add where clause
             If strWhereClauseParams.Count > 0 Then
@@ -485,21 +485,21 @@ Partial Friend NotInheritable Class clseaCheckOutFrequency
     Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Try
             Dim strSQL As String
-            Dim aspParam As SqlClient.SqlParameter
+            Dim spParam As SqlClient.SqlParameter
             Dim strWhereClauseParams As New List(Of String)()
 
             strSQL = "SELECT [CheckOutFrequencyID], [ContactID], [CheckOutFrequencyDateTime], [CheckOutFrequencyIsMorning]" &
                      " FROM [eaCheckOutFrequency]"
 
             'Parameters
-            For Each aspParam In aspParams
-                If Not aspParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
-                If TypeOf aspParam.Value Is String Then
-                    strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & aspParam.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                If TypeOf spParam.Value Is String Then
+                    strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    strWhereClauseParams.Add("[" & aspParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & aspParam.ParameterName)
+                    strWhereClauseParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
-            Next aspParam
+            Next spParam
 
             'Add where clause
             If strWhereClauseParams.Count > 0 Then
