@@ -740,7 +740,7 @@ Partial Friend NotInheritable Class clsxFormGrid
             ' With no parameters the filter is empty and Select returns every row, so this gives
             ' the first row of the table. When several rows match, only the first one Select
             ' yields is returned.
-            Return DirectCast(fndRows(0), DataRow) ' just return first one, ignore any subsequent matches...
+            Return fndRows(0) ' just return first one, ignore any subsequent matches...
 
         Catch exThreadAbort As System.Threading.ThreadAbortException
             ' special exception that we don't need to log

@@ -1049,7 +1049,7 @@ Partial Friend NotInheritable Class clsxForms
                             ' rows leave the result as Nothing. The caller's connection is not
                             ' opened here: Fill opens a closed connection and closes it again, and
                             ' leaves an already open one open.
-                            GetDataRow = CType(CType(dtxForms.Rows(0), DataRow), clsDrxForms)
+                            GetDataRow = CType(dtxForms.Rows(0), clsDrxForms)
                         End If
                     End Using
                 End Using
@@ -1134,7 +1134,7 @@ Partial Friend NotInheritable Class clsxForms
                         If dtxForms.Rows.Count > 0 Then
                             ' Without ORDER BY the row chosen among several matches is not
                             ' defined. Zero matches leave the result as Nothing.
-                            GetDataRow = CType(CType(dtxForms.Rows(0), DataRow), clsDrxForms)
+                            GetDataRow = CType(dtxForms.Rows(0), clsDrxForms)
                         End If
                     End Using
                 End Using
