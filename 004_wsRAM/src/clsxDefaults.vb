@@ -522,8 +522,8 @@ Friend NotInheritable Class clsxDefaults
     ''' -----------------------------------------------------------------------------
     Friend Shared Function GetDataRow(ByVal ParamArray aspParams As SqlParameter()) As DataRow
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Returns the first row whose columns equal every parameter value, with the conditions
         ' joined by AND, or Nothing when no row matches. With no parameters there is no WHERE
@@ -531,20 +531,20 @@ Friend NotInheritable Class clsxDefaults
         ' comes first is not defined.
         GetDataRow = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
                 ' Trim removes '@' from both ends of the name to get the column; for example,
                 ' "@DefaultKey" gives "[DefaultKey] = @DefaultKey". A Value of DBNull.Value makes
                 ' the test "= NULL", which matches no row under the default ANSI_NULLS ON setting.
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 objConnection.Open()
@@ -579,34 +579,34 @@ Friend NotInheritable Class clsxDefaults
     ''' -----------------------------------------------------------------------------
     Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams As SqlParameter()) As DataRow
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Returns the first row matching all parameters, using LIKE for string values; it returns
         ' Nothing when no row matches. With no parameters there is no WHERE clause, and the first
         ' row of the whole table is returned.
         GetDataRowLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
                 ' Whether a column uses LIKE or = depends on the .NET type of Value, not on
                 ' SqlDbType. A String value uses LIKE and everything else uses =. The caller
                 ' supplies the wildcards: Value "Print%" matches every DefaultKey that starts with
                 ' "Print". A string without % or _ acts as a plain comparison of the text, and a
                 ' literal % or _ has to be written as [%] or [_].
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 objConnection.Open()
@@ -741,27 +741,27 @@ Friend NotInheritable Class clsxDefaults
     ''' -----------------------------------------------------------------------------
     Friend Shared Function GetDataTable(ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Returns all rows whose columns equal every parameter value, with the conditions joined
         ' by AND. No parameters returns the whole table. No match gives an empty table, not
         ' Nothing.
         GetDataTable = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
                 ' Example: "@DefaultKey" and "@DefaultValue" together give "WHERE [DefaultKey] =
                 ' @DefaultKey AND [DefaultValue] = @DefaultValue".
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 objConnection.Open()
@@ -792,25 +792,25 @@ Friend NotInheritable Class clsxDefaults
     ''' -----------------------------------------------------------------------------
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         GetDataTableSort = Nothing
         Try
             ' The sort is checked first, so a bad strOrderBy is rejected before the filter loop
             ' and before any connection is opened.
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             ' ORDER BY must come after WHERE, so it is appended only once the filter has been
             ' added.
@@ -842,31 +842,31 @@ Friend NotInheritable Class clsxDefaults
     ''' -----------------------------------------------------------------------------
     Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' This is the exact-match table query, except that string values use LIKE with
         ' caller-supplied wildcards and other values use =.
         GetDataTableLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
                 ' The LIKE-or-= decision is made per parameter from the runtime type of Value. An
                 ' Integer value for DefaultID compares with =, while a string value compares with
                 ' LIKE.
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 objConnection.Open()
@@ -895,31 +895,31 @@ Friend NotInheritable Class clsxDefaults
     ''' -----------------------------------------------------------------------------
     Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         GetDataTableLikeSort = Nothing
         Try
             ' The sort expression is rebuilt before the LIKE filter is built, so an invalid sort
             ' is reported before any connection is opened.
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
                 ' String values use LIKE, so "%" and "_" in them act as wildcards; other values
                 ' use =.
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             ' The ORDER BY is appended after the WHERE clause, which SQL requires.
             cmdText &= " ORDER BY " & strOrderBy
@@ -1079,26 +1079,26 @@ Friend NotInheritable Class clsxDefaults
     ''' -----------------------------------------------------------------------------
     Friend Shared Function GetDataSet(ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Returns a DataSet holding the exact-match rows in table "xDefaults", with the conditions
         ' joined by AND. With no parameters the table holds every row.
         GetDataSet = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
                 ' The column name is the parameter name with its '@' removed; the value itself
                 ' stays a parameter.
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 objConnection.Open()
@@ -1128,25 +1128,25 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' This is the exact-match filter plus a validated ORDER BY, which is appended after the
         ' WHERE clause.
         GetDataSetSort = Nothing
         Try
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             cmdText &= " ORDER BY " & strOrderBy
             Using objConnection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -1176,30 +1176,30 @@ Friend NotInheritable Class clsxDefaults
     ''' -----------------------------------------------------------------------------
     Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Returns a DataSet of rows matching all parameters. String values use LIKE, so the
         ' caller's % and _ act as wildcards, and other values use =.
         GetDataSetLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
                 ' The runtime type of Value decides between LIKE and =, so a number passed as a
                 ' String is compared with LIKE.
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 objConnection.Open()
@@ -1229,29 +1229,29 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' This is the LIKE filter plus a validated ORDER BY; the sort is checked before anything
         ' else.
         GetDataSetLikeSort = Nothing
         Try
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             ' ORDER BY is added last because it must follow WHERE.
             cmdText &= " ORDER BY " & strOrderBy
@@ -1380,24 +1380,24 @@ Friend NotInheritable Class clsxDefaults
     ''' -----------------------------------------------------------------------------
     Friend Shared Function GetRecord(ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Same result as GetDataSet with parameters: equality on every parameter, joined with AND,
         ' and the whole table when none are given.
         GetRecord = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 objConnection.Open()
@@ -1427,28 +1427,28 @@ Friend NotInheritable Class clsxDefaults
     ''' -----------------------------------------------------------------------------
     Friend Shared Function GetRecordLike(ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Same result as GetDataSetLike: string values use LIKE with the caller's wildcards, and
         ' other values use =.
         GetRecordLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                 objConnection.Open()
@@ -1512,24 +1512,24 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As DataRow
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' This is the exact-match first-row query on the caller's connection. It returns Nothing
         ' when nothing matches, and the first row of the whole table when no parameters are given.
         GetDataRow = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection)
                 objCmd.Parameters.AddRange(aspParams)
@@ -1560,28 +1560,28 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As DataRow
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' This is the first-row query on the caller's connection, with LIKE for string values and
         ' = for the rest; it returns Nothing when nothing matches.
         GetDataRowLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection)
                 objCmd.Parameters.AddRange(aspParams)
@@ -1701,23 +1701,23 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Exact-match rows read over the caller's connection, with the conditions joined by AND.
         GetDataTable = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection)
                 objCmd.Parameters.AddRange(aspParams)
@@ -1744,25 +1744,25 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
      ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Exact-match rows with a validated sort on the caller's connection. The ORDER BY follows
         ' the WHERE clause.
         GetDataTableSort = Nothing
         Try
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
 
             cmdText &= " ORDER BY " & strOrderBy
@@ -1791,28 +1791,28 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Rows matching with LIKE for string values and = for the rest, read over the caller's
         ' connection.
         GetDataTableLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection)
                 objCmd.Parameters.AddRange(aspParams)
@@ -1839,29 +1839,29 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
      ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' LIKE filter plus a validated sort on the caller's connection. The sort is checked before
         ' the filter is built.
         GetDataTableLikeSort = Nothing
         Try
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             cmdText &= " ORDER BY " & strOrderBy
             Using objCmd As New SqlCommand(cmdText, scConnection)
@@ -2005,24 +2005,24 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' DataSet of exact-match rows read over the caller's connection. No parameters returns
         ' every row.
         GetDataSet = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection)
                 objCmd.Parameters.AddRange(aspParams)
@@ -2049,24 +2049,24 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
      ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' DataSet of exact-match rows with a validated sort, read over the caller's connection.
         GetDataSetSort = Nothing
         Try
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             cmdText &= " ORDER BY " & strOrderBy
             Using objCmd As New SqlCommand(cmdText, scConnection)
@@ -2094,27 +2094,27 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' DataSet of rows matching with LIKE for string values, read over the caller's connection.
         GetDataSetLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection)
                 objCmd.Parameters.AddRange(aspParams)
@@ -2141,28 +2141,28 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
      ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' DataSet of LIKE-filtered rows with a validated sort, read over the caller's connection.
         GetDataSetLikeSort = Nothing
         Try
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             cmdText &= " ORDER BY " & strOrderBy
             Using objCmd As New SqlCommand(cmdText, scConnection)
@@ -2282,24 +2282,24 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Same as GetDataSet(scConnection, aspParams): exact matches joined with AND, or every row
         ' when no parameters are given.
         GetRecord = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection)
                 objCmd.Parameters.AddRange(aspParams)
@@ -2327,28 +2327,28 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Same as GetDataSetLike on the caller's connection: LIKE for string values, = for the
         ' rest.
         GetRecordLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection)
                 objCmd.Parameters.AddRange(aspParams)
@@ -2409,24 +2409,24 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataRow
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Exact-match first-row query inside the caller's transaction. It returns Nothing when
         ' nothing matches.
         GetDataRow = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
                 objCmd.Parameters.AddRange(aspParams)
@@ -2458,28 +2458,28 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataRow
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' First-row query inside the caller's transaction, with LIKE for string values and = for
         ' the rest.
         GetDataRowLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
                 objCmd.Parameters.AddRange(aspParams)
@@ -2604,24 +2604,24 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Exact-match rows read inside the caller's transaction, with the conditions joined by
         ' AND.
         GetDataTable = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
                 objCmd.Parameters.AddRange(aspParams)
@@ -2650,25 +2650,25 @@ Friend NotInheritable Class clsxDefaults
      ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Exact-match rows with a validated sort inside the caller's transaction. ORDER BY follows
         ' the WHERE clause.
         GetDataTableSort = Nothing
         Try
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
 
             cmdText &= " ORDER BY " & strOrderBy
@@ -2698,28 +2698,28 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' LIKE-filtered rows read inside the caller's transaction; string values carry the
         ' caller's wildcards.
         GetDataTableLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
                 objCmd.Parameters.AddRange(aspParams)
@@ -2748,28 +2748,28 @@ Friend NotInheritable Class clsxDefaults
      ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataTable
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' LIKE filter plus a validated sort inside the caller's transaction.
         GetDataTableLikeSort = Nothing
         Try
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             cmdText &= " ORDER BY " & strOrderBy
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
@@ -2919,23 +2919,23 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' DataSet of exact-match rows read inside the caller's transaction.
         GetDataSet = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
                 objCmd.Parameters.AddRange(aspParams)
@@ -2964,24 +2964,24 @@ Friend NotInheritable Class clsxDefaults
      ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' DataSet of exact-match rows with a validated sort, read inside the caller's transaction.
         GetDataSetSort = Nothing
         Try
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             cmdText &= " ORDER BY " & strOrderBy
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
@@ -3010,27 +3010,27 @@ Friend NotInheritable Class clsxDefaults
     Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' DataSet of LIKE-filtered rows read inside the caller's transaction.
         GetDataSetLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
                 objCmd.Parameters.AddRange(aspParams)
@@ -3059,29 +3059,29 @@ Friend NotInheritable Class clsxDefaults
      ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' DataSet of LIKE-filtered rows with a validated sort, read inside the caller's
         ' transaction.
         GetDataSetLikeSort = Nothing
         Try
             strOrderBy = OrderByClause(strOrderBy)
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             cmdText &= " ORDER BY " & strOrderBy
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
@@ -3175,24 +3175,24 @@ Friend NotInheritable Class clsxDefaults
      ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Same as GetDataSet with parameters inside the caller's transaction: exact matches joined
         ' with AND.
         GetRecord = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
                 objCmd.Parameters.AddRange(aspParams)
@@ -3222,28 +3222,28 @@ Friend NotInheritable Class clsxDefaults
      ByVal stTransaction As SqlTransaction, _
      ByVal ParamArray aspParams As SqlParameter()) As DataSet
         Dim cmdText As String
-        Dim clsPar As SqlParameter
-        Dim colFi As List(Of String)
+        Dim spParam As SqlParameter
+        Dim lstWhere As List(Of String)
 
         ' Same as GetDataSetLike inside the caller's transaction: LIKE for string values, = for
         ' the rest.
         GetRecordLike = Nothing
         Try
-            colFi = New List(Of String)
+            lstWhere = New List(Of String)
             cmdText = "SELECT [DefaultID], [DefaultKey], [DefaultValue] FROM [xDefaults]"
 
-            For Each clsPar In aspParams
-                If Not clsPar.ParameterName.StartsWith("@") Then
-                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & clsPar.ParameterName)
+            For Each spParam In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
                 End If
-                If TypeOf (clsPar.Value) Is String Then
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] LIKE " & clsPar.ParameterName)
+                If TypeOf (spParam.Value) Is String Then
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                 Else
-                    colFi.Add("[" & clsPar.ParameterName.Trim("@"c) & "] = " & clsPar.ParameterName)
+                    lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If colFi.Count > 0 Then
-                cmdText &= " WHERE " & Join(colFi.ToArray, " AND ")
+            If lstWhere.Count > 0 Then
+                cmdText &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             Using objCmd As New SqlCommand(cmdText, scConnection, stTransaction)
                 objCmd.Parameters.AddRange(aspParams)
