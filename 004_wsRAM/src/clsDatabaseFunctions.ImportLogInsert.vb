@@ -13,7 +13,7 @@ Partial Public Class clsDatabaseFunctions
     ''' </summary>
     Public Shared Function ImportLogInsert(ByVal strAssetNo As String, ByVal strDescription As String, ByVal dtdate As Date) As Long
         Dim sqlConn As New SqlConnection(ApplicationVariables.gConnectionString)
-        Dim lngReturnCode As Boolean = True
+        Dim blnSuccess As Boolean = True
         Try
             Dim sqlInsert2 As New SqlDataAdapter
             Dim cmdInsert2 As SqlCommand
@@ -34,7 +34,7 @@ Partial Public Class clsDatabaseFunctions
             sqlInsert2.InsertCommand.ExecuteNonQuery()
 
         Catch ex As Exception
-            lngReturnCode = False
+            blnSuccess = False
             Throw
         Finally
             'Remember to close the connection
@@ -42,7 +42,7 @@ Partial Public Class clsDatabaseFunctions
         End Try
 
         ' CInt(True) is -1 in Visual Basic, so success returns -1.
-        Return CInt(lngReturnCode)
+        Return CInt(blnSuccess)
 
     End Function
 
