@@ -15,35 +15,29 @@ Public Class clsDBBox
     ''' Returns the number of rows deleted; 0 if the id does not exist.
     ''' </summary>
     Public Shared Function DeleteBox(ByVal id_box As Integer) As Integer
-        Dim i As Integer = 0
         Dim sql As String = "DELETE FROM box WHERE id_box=" & id_box &
                             ""
-        i = clsDBHelpers.ExecuteNonQuery(sql)
-        Return i
+        Return clsDBHelpers.ExecuteNonQuery(sql)
     End Function
     ''' <summary>
     ''' The RETURNING clause makes the scalar result the new id_box.
     ''' </summary>
     Public Shared Function AddBox(ByVal id_lc As Integer, ByVal id_good As Integer, ByVal number_goods As Decimal) As Integer
-        Dim result As Integer = 0
         Dim sql As String
         sql = "INSERT INTO box (id_lc, id_good, number_goods) VALUES (" & _
             id_lc & ", " & id_good & ", " & _
             number_goods.ToString(System.Globalization.CultureInfo.InvariantCulture) & ") returning id_box"
-        result = clsDBHelpers.ExecuteScarlar(sql)
-        Return result
+        Return clsDBHelpers.ExecuteScarlar(sql)
     End Function
     ''' <summary>
     ''' Also rewrites id_good, so a box can be reassigned to a different good.
     ''' </summary>
     Public Shared Function UpdateBoxQty(ByVal id_box As Integer, ByVal id_good As Integer, ByVal number_goods As Decimal) As Integer
-        Dim result As Integer = 0
         Dim sql As String
         sql = "Update box "
         sql += " SET id_good = " & id_good
         sql += " , number_goods = " & number_goods.ToString(System.Globalization.CultureInfo.InvariantCulture)
         sql += " WHERE id_box=" & id_box
-        result = clsDBHelpers.ExecuteNonQuery(sql)
-        Return result
+        Return clsDBHelpers.ExecuteNonQuery(sql)
     End Function
 End Class

@@ -107,10 +107,8 @@ Public Class clsDBGoods
     ''' matching item number.
     ''' </summary>
     Public Shared Function GetGoodsID(ByVal strItemNr As String) As Integer
-        Dim i As Integer = 0
         Dim sql As String = "Select id_good From v_goods Where itemnr=? limit 1"
-        i = clsDBHelpers.ExecuteScarlar(sql, New OdbcParameter() {New OdbcParameter("@itemnr", strItemNr & "")}) + 0
-        Return i
+        Return clsDBHelpers.ExecuteScarlar(sql, New OdbcParameter() {New OdbcParameter("@itemnr", strItemNr & "")}) + 0
     End Function
     Public Shared Function CheckGoodsExisting(ByVal intLcId As Integer, ByVal intGoodsID As Integer) As DataTable
         ' One row per box of this good on this carrier; callers rely on the row count.

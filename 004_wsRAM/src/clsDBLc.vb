@@ -4,42 +4,32 @@ Public Class clsDBLc
   ''' Carriers with an empty lc_code are left out. The result is ordered by id_lc.
   ''' </summary>
   Public Shared Function GetLC() As DataTable
-    Dim ret_data As DataTable
     Dim q As String = "SELECT id_lc, description, lc_code, areanr, xko, yko, zko, side FROM v_lc_in_stock WHERE lc_code <> '' ORDER BY id_lc"
-    ret_data = clsDBHelpers.ExecuteCommand(q, CommandType.Text)
-    Return ret_data
+    Return clsDBHelpers.ExecuteCommand(q, CommandType.Text)
   End Function
 
   Public Shared Function GetLCInStock() As DataTable
-    Dim ret_data As DataTable
     ' Side 0 is shown as left and 1 as right. Any other value, including NULL, becomes an empty
     ' string.
     Dim q As String = "SELECT id_lc, description, lc_code, xko, yko, zko, CASE WHEN side = 0 THEN 'left' WHEN side = 1 THEN 'right' ELSE '' END AS Side FROM v_lc_in_stock WHERE lc_code <> '' ORDER BY id_lc"
-    ret_data = clsDBHelpers.ExecuteCommand(q, CommandType.Text)
-    Return ret_data
+    Return clsDBHelpers.ExecuteCommand(q, CommandType.Text)
   End Function
 
   Public Shared Function GenLcToDp(ByVal id_lc, ByVal xko, ByVal yko, ByVal side, ByVal id_good, ByVal destconveyor) As Integer
-    Dim ret_data As Integer = 0
     ' The arguments are untyped and joined into the SQL text as they are, so each one must already
     ' be a valid SQL literal.
     Dim q As String = "SELECT genLcToDp(" & id_lc & "," & xko & "," & yko & "," & side & "," & id_good & "," & destconveyor & ")"
-    ret_data = clsDBHelpers.ExecuteNonQuery(q, CommandType.Text)
-    Return ret_data
+    Return clsDBHelpers.ExecuteNonQuery(q, CommandType.Text)
   End Function
 
   Public Shared Function GenLcToStock(ByVal id_lc As Integer) As Integer
-    Dim ret_data As Integer = 0
     Dim q As String = "SELECT genLcToStock(" & id_lc & ")"
-    ret_data = clsDBHelpers.ExecuteNonQuery(q, CommandType.Text)
-    Return ret_data
+    Return clsDBHelpers.ExecuteNonQuery(q, CommandType.Text)
   End Function
 
   Public Shared Function UnlockLcForNewTarget(ByVal id_lc As Integer) As Integer
-    Dim ret_data As Integer = 0
     Dim q As String = "UPDATE lc SET lock_new_target=false WHERE id_lc=" & id_lc
-    ret_data = clsDBHelpers.ExecuteNonQuery(q, CommandType.Text)
-    Return ret_data
+    Return clsDBHelpers.ExecuteNonQuery(q, CommandType.Text)
   End Function
 
   Public Shared Function DelLc(ByVal id_lc As Integer, ByVal id_conveyor As Integer) As Integer
@@ -56,12 +46,10 @@ Public Class clsDBLc
   End Function
 
   Public Shared Function DelLcFromSRM(ByVal id_lc As Integer, ByVal areanr As Integer) As Integer
-    Dim ret_data As Integer = 0
     ' The scalar subquery must return at most one stock position. Only a sub position that still
     ' holds this carrier is cleared.
     Dim q As String = "UPDATE stock_sub_pos set id_lc=NULL WHERE id_stock_pos=(select id_stock_pos from stock_pos where xko=0 and areanr=" & areanr & ") and id_lc=" & id_lc
-    ret_data = clsDBHelpers.ExecuteNonQuery(q, CommandType.Text)
-    Return ret_data
+    Return clsDBHelpers.ExecuteNonQuery(q, CommandType.Text)
   End Function
 
 
