@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                "FROM [aTransactionInfo]"
 
             '' Formatted list of [FieldName] = @FieldName pairs
-            Dim listFE As New List(Of String)
+            Dim lstWhere As New List(Of String)
             ' With no parameters no condition is added, the whole table is read, and the first
             ' returned row comes back.
             For Each param As SqlClient.SqlParameter In aspParams
@@ -219,11 +219,11 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                 ' Only the column name is looked up. The SQL uses the parameter's own name so it
                 ' binds to the same SqlParameter added to the command below. Conditions are joined
                 ' with AND, so each parameter narrows the result.
-                listFE.Add("[" & GetParameterColumn(param.ParameterName) & "] = " & param.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
+                lstWhere.Add("[" & GetParameterColumn(param.ParameterName) & "] = " & param.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
             Next
 
             '' Add WHERE clause if applicable to SQL string
-            If listFE.Count > 0 Then strSQL &= " WHERE " & Join(listFE.ToArray, " AND ")
+            If lstWhere.Count > 0 Then strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 
             Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 sqlConn.Open()
@@ -295,7 +295,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                "FROM [aTransactionInfo]"
 
             '' Formatted list of conditionals
-            Dim listFE As New List(Of String)
+            Dim lstWhere As New List(Of String)
             ' An empty argument list adds no condition, so the first row of the whole table comes
             ' back.
             For Each oParam As SqlClient.SqlParameter In aspParams
@@ -308,15 +308,15 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                     ' A String value is compared with LIKE, so any %, _ or [ ] in it act as
                     ' wildcards. A value without them behaves like an equality test. Only the
                     ' Value's runtime type decides this branch, not SqlDbType.
-                    listFE.Add("[" & GetParameterColumn(oParam.ParameterName) & "] LIKE " & oParam.ParameterName) '' Builds a string in the form "[FieldName] LIKE @FieldName"
+                    lstWhere.Add("[" & GetParameterColumn(oParam.ParameterName) & "] LIKE " & oParam.ParameterName) '' Builds a string in the form "[FieldName] LIKE @FieldName"
                 Else
                     ' Every non-String value takes this branch, including Nothing and DBNull.
-                    listFE.Add("[" & GetParameterColumn(oParam.ParameterName) & "] = " & oParam.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
+                    lstWhere.Add("[" & GetParameterColumn(oParam.ParameterName) & "] = " & oParam.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
                 End If
             Next
 
             '' Add WHERE clause if applicable to SQL string
-            If listFE.Count > 0 Then strSQL &= " WHERE " & Join(listFE.ToArray, " AND ")
+            If lstWhere.Count > 0 Then strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 
             Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 sqlConn.Open()
@@ -568,16 +568,16 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                "FROM [aTransactionInfo]"
 
             '' Formatted list of [FieldName] = @FieldName pairs
-            Dim listFE As New List(Of String)
+            Dim lstWhere As New List(Of String)
             For Each param As SqlClient.SqlParameter In aspParams
                 ' Same "@" check as the row version, needed for the same reason.
                 If Not param.ParameterName.StartsWith("@") Then Throw New ApplicationException( _
                      "Parameter name missing leading '@'. Parameter: " & param.ParameterName)
-                listFE.Add("[" & GetParameterColumn(param.ParameterName) & "] = " & param.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
+                lstWhere.Add("[" & GetParameterColumn(param.ParameterName) & "] = " & param.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
             Next
 
             '' Add WHERE clause if applicable to SQL string
-            If listFE.Count > 0 Then strSQL &= " WHERE " & Join(listFE.ToArray, " AND ")
+            If lstWhere.Count > 0 Then strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 
             Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 sqlConn.Open()
@@ -638,15 +638,15 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                "FROM [aTransactionInfo]"
 
             '' Formatted list of [FieldName] = @FieldName pairs
-            Dim listFE As New List(Of String)
+            Dim lstWhere As New List(Of String)
             For Each param As SqlClient.SqlParameter In aspParams
                 If Not param.ParameterName.StartsWith("@") Then Throw New ApplicationException( _
                      "Parameter name missing leading '@'. Parameter: " & param.ParameterName)
-                listFE.Add("[" & GetParameterColumn(param.ParameterName) & "] = " & param.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
+                lstWhere.Add("[" & GetParameterColumn(param.ParameterName) & "] = " & param.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
             Next
 
             '' Add WHERE clause if applicable to SQL string
-            If listFE.Count > 0 Then strSQL &= " WHERE " & Join(listFE.ToArray, " AND ")
+            If lstWhere.Count > 0 Then strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             ' ORDER BY goes after the WHERE clause, as SQL requires. Moving this line above the
             ' WHERE append breaks the query.
             strSQL &= " ORDER BY " & GetOrderByClause(strOrderBy)
@@ -712,7 +712,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                "FROM [aTransactionInfo]"
 
             '' Formatted list of conditionals
-            Dim listFE As New List(Of String)
+            Dim lstWhere As New List(Of String)
             ' String values get LIKE and all other values get "=", as in GetDataRowLike.
             For Each oParam As SqlClient.SqlParameter In aspParams
                 If Not oParam.ParameterName.StartsWith("@") Then Throw New ApplicationException( _
@@ -721,14 +721,14 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                 '' All string parameters use a SQL Like
                 '' Other data types like numerical types use an equal comparison
                 If TypeOf oParam.Value Is String Then
-                    listFE.Add("[" & GetParameterColumn(oParam.ParameterName) & "] LIKE " & oParam.ParameterName) '' Builds a string in the form "[FieldName] LIKE @FieldName"
+                    lstWhere.Add("[" & GetParameterColumn(oParam.ParameterName) & "] LIKE " & oParam.ParameterName) '' Builds a string in the form "[FieldName] LIKE @FieldName"
                 Else
-                    listFE.Add("[" & GetParameterColumn(oParam.ParameterName) & "] = " & oParam.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
+                    lstWhere.Add("[" & GetParameterColumn(oParam.ParameterName) & "] = " & oParam.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
                 End If
             Next
 
             '' Add WHERE clause if applicable to SQL string
-            If listFE.Count > 0 Then strSQL &= " WHERE " & Join(listFE.ToArray, " AND ")
+            If lstWhere.Count > 0 Then strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 
             Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)
                 sqlConn.Open()
@@ -791,7 +791,7 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                "FROM [aTransactionInfo]"
 
             '' Formatted list of conditionals
-            Dim listFE As New List(Of String)
+            Dim lstWhere As New List(Of String)
             For Each oParam As SqlClient.SqlParameter In aspParams
                 If Not oParam.ParameterName.StartsWith("@") Then Throw New ApplicationException( _
                      "Parameter name missing leading '@'. Parameter: " & oParam.ParameterName)
@@ -800,14 +800,14 @@ Partial Friend NotInheritable Class clsaTransactionInfo
                 '' Other data types like numerical types use an equal comparison
                 If TypeOf oParam.Value Is String Then
                     ' Wildcards in a String value apply here, as in GetDataTableLike.
-                    listFE.Add("[" & GetParameterColumn(oParam.ParameterName) & "] LIKE " & oParam.ParameterName) '' Builds a string in the form "[FieldName] LIKE @FieldName"
+                    lstWhere.Add("[" & GetParameterColumn(oParam.ParameterName) & "] LIKE " & oParam.ParameterName) '' Builds a string in the form "[FieldName] LIKE @FieldName"
                 Else
-                    listFE.Add("[" & GetParameterColumn(oParam.ParameterName) & "] = " & oParam.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
+                    lstWhere.Add("[" & GetParameterColumn(oParam.ParameterName) & "] = " & oParam.ParameterName) '' Builds a string in the form "[FieldName] = @FieldName"
                 End If
             Next
 
             '' Add WHERE clause if applicable to SQL string
-            If listFE.Count > 0 Then strSQL &= " WHERE " & Join(listFE.ToArray, " AND ")
+            If lstWhere.Count > 0 Then strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             ' Appended after the optional WHERE, as SQL requires.
             strSQL &= " ORDER BY " & GetOrderByClause(strOrderBy)
             Using sqlConn As New SqlClient.SqlConnection(ApplicationVariables.gConnectionString)

@@ -19,7 +19,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 		Try
 			Dim strSQL As String
 			Dim aspParam As SqlParameter
-			Dim aclsWhere As New List(Of String)
+			Dim lstWhere As New List(Of String)
 
 
 			'Build the SQL query string:
@@ -38,17 +38,17 @@ Partial Friend NotInheritable Class clsxErrorLogging
 				' with ANSI_NULLS on, matches no rows.
 				If TypeOf aspParam.Value Is String Then
 					'If string parameter, defaults like operator for user-convenience
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
 				Else
 					' Trim strips '@' from both ends, so "@UserID" gives "[UserID] = @UserID". The
 					' parameter name must therefore equal the column name.
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
 				End If
 			Next
 			' With no parameters the WHERE clause is left off and the whole table is read.
-			If aclsWhere.Count > 0 Then
+			If lstWhere.Count > 0 Then
 				' Conditions are joined with AND, so each extra parameter narrows the result.
-				strSQL &= " WHERE " & Join(aclsWhere.ToArray, " AND ")
+				strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
 			Using scmdSelect As New SqlCommand(strSQL, scConnection)
@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 		Try
 			Dim strSQL As String
 			Dim aspParam As SqlParameter
-			Dim aclsWhere As New List(Of String)
+			Dim lstWhere As New List(Of String)
 
 
 			'Build the SQL query string:
@@ -107,13 +107,13 @@ Partial Friend NotInheritable Class clsxErrorLogging
 				End If
 				If TypeOf aspParam.Value Is String Then
 					'If string parameter, defaults like operator for user-convenience
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
 				Else
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
 				End If
 			Next
-			If aclsWhere.Count > 0 Then
-				strSQL &= " WHERE " & Join(aclsWhere.ToArray, " AND ")
+			If lstWhere.Count > 0 Then
+				strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 			' The sort text is appended to the SQL rather than sent as a parameter, so it is
 			' checked first. A bad value throws before any command is built.
@@ -302,7 +302,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 		Try
 			Dim strSQL As String
 			Dim aspParam As SqlParameter
-			Dim aclsWhere As New List(Of String)
+			Dim lstWhere As New List(Of String)
 
 
 			'Build the SQL query string:
@@ -315,10 +315,10 @@ Partial Friend NotInheritable Class clsxErrorLogging
 					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
 				End If
 				' Here % and _ in a string value are matched literally, not as wildcards.
-				aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
+				lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
 			Next
-			If aclsWhere.Count > 0 Then
-				strSQL &= " WHERE " & Join(aclsWhere.ToArray, " AND ")
+			If lstWhere.Count > 0 Then
+				strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
 			Using scmdSelect As New SqlCommand(strSQL, scConnection)
@@ -355,7 +355,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 		Try
 			Dim strSQL As String
 			Dim aspParam As SqlParameter
-			Dim aclsWhere As New List(Of String)
+			Dim lstWhere As New List(Of String)
 
 
 			'Build the SQL query string:
@@ -367,10 +367,10 @@ Partial Friend NotInheritable Class clsxErrorLogging
 				If (aspParam.ParameterName.StartsWith("@") = False) Then
 					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
 				End If
-				aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
+				lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
 			Next
-			If aclsWhere.Count > 0 Then
-				strSQL &= " WHERE " & Join(aclsWhere.ToArray, " AND ")
+			If lstWhere.Count > 0 Then
+				strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 			' Checked after the WHERE clause is built but before ORDER BY is appended. A failure
 			' throws before the command exists.
@@ -409,7 +409,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 		Try
 			Dim strSQL As String
 			Dim aspParam As SqlParameter
-			Dim aclsWhere As New List(Of String)
+			Dim lstWhere As New List(Of String)
 
 
 			'Build the SQL query string:
@@ -423,13 +423,13 @@ Partial Friend NotInheritable Class clsxErrorLogging
 				End If
 				If TypeOf aspParam.Value Is String Then
 					'If string parameter, defaults like operator for user-convenience
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
 				Else
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
 				End If
 			Next
-			If aclsWhere.Count > 0 Then
-				strSQL &= " WHERE " & Join(aclsWhere.ToArray, " AND ")
+			If lstWhere.Count > 0 Then
+				strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
 			Using scmdSelect As New SqlCommand(strSQL, scConnection)
@@ -465,7 +465,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 		Try
 			Dim strSQL As String
 			Dim aspParam As SqlParameter
-			Dim aclsWhere As New List(Of String)
+			Dim lstWhere As New List(Of String)
 
 
 			'Build the SQL query string:
@@ -479,13 +479,13 @@ Partial Friend NotInheritable Class clsxErrorLogging
 				End If
 				If TypeOf aspParam.Value Is String Then
 					'If string parameter, defaults like operator for user-convenience
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
 				Else
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
 				End If
 			Next
-			If aclsWhere.Count > 0 Then
-				strSQL &= " WHERE " & Join(aclsWhere.ToArray, " AND ")
+			If lstWhere.Count > 0 Then
+				strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 			' The sort text is appended as it stands, so it must pass the check first.
 			ValidateOrderBy(strOrderBy)
@@ -633,7 +633,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 		Try
 			Dim strSQL As String
 			Dim aspParam As SqlParameter
-			Dim aclsWhere As New List(Of String)
+			Dim lstWhere As New List(Of String)
 
 
 			'Build the SQL query string:
@@ -645,10 +645,10 @@ Partial Friend NotInheritable Class clsxErrorLogging
 				If (aspParam.ParameterName.StartsWith("@") = False) Then
 					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
 				End If
-				aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
+				lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
 			Next
-			If aclsWhere.Count > 0 Then
-				strSQL &= " WHERE " & Join(aclsWhere.ToArray, " AND ")
+			If lstWhere.Count > 0 Then
+				strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
 			Using scmdSelect As New SqlCommand(strSQL, scConnection)
@@ -681,7 +681,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 		Try
 			Dim strSQL As String
 			Dim aspParam As SqlParameter
-			Dim aclsWhere As New List(Of String)
+			Dim lstWhere As New List(Of String)
 
 
 			'Build the SQL query string:
@@ -695,13 +695,13 @@ Partial Friend NotInheritable Class clsxErrorLogging
 				End If
 				If TypeOf aspParam.Value Is String Then
 					'If string parameter, defaults like operator for user-convenience
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
 				Else
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
 				End If
 			Next
-			If aclsWhere.Count > 0 Then
-				strSQL &= " WHERE " & Join(aclsWhere.ToArray, " AND ")
+			If lstWhere.Count > 0 Then
+				strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
 			Using scmdSelect As New SqlCommand(strSQL, scConnection)
@@ -784,7 +784,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 		Try
 			Dim strSQL As String
 			Dim aspParam As SqlParameter
-			Dim aclsWhere As New List(Of String)
+			Dim lstWhere As New List(Of String)
 
 
 			'Build the SQL query string:
@@ -796,10 +796,10 @@ Partial Friend NotInheritable Class clsxErrorLogging
 				If (aspParam.ParameterName.StartsWith("@") = False) Then
 					Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & aspParam.ParameterName)
 				End If
-				aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
+				lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
 			Next
-			If aclsWhere.Count > 0 Then
-				strSQL &= " WHERE " & Join(aclsWhere.ToArray, " AND ")
+			If lstWhere.Count > 0 Then
+				strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
 			Using scmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -840,7 +840,7 @@ Partial Friend NotInheritable Class clsxErrorLogging
 		Try
 			Dim strSQL As String
 			Dim aspParam As SqlParameter
-			Dim aclsWhere As New List(Of String)
+			Dim lstWhere As New List(Of String)
 
 
 			'Build the SQL query string:
@@ -854,13 +854,13 @@ Partial Friend NotInheritable Class clsxErrorLogging
 				End If
 				If TypeOf aspParam.Value Is String Then
 					'If string parameter, defaults like operator for user-convenience
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] LIKE " & aspParam.ParameterName)
 				Else
-					aclsWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
+					lstWhere.Add("[" & aspParam.ParameterName.Trim("@"c) & "] = " & aspParam.ParameterName)
 				End If
 			Next
-			If aclsWhere.Count > 0 Then
-				strSQL &= " WHERE " & Join(aclsWhere.ToArray, " AND ")
+			If lstWhere.Count > 0 Then
+				strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
 			End If
 
 			' The transaction must be passed for the same reason as in the unfiltered GetDataRow.
