@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class clsaMaintenance
         ' ------------------------------------------------------------------
 
         Dim strSQL As String
-        Dim aspComponents As New List(Of String)
+        Dim lstSetClauses As New List(Of String)
 
         Try
             For Each spThisParam As SqlParameter In aspParams
@@ -25,13 +25,13 @@ Partial Friend NotInheritable Class clsaMaintenance
                 ' The column name is the parameter name without its '@'. For example,
                 ' "@MaintenanceIsActive" yields "[MaintenanceIsActive] = @MaintenanceIsActive", so
                 ' every parameter name must match an aMaintenance column exactly.
-                aspComponents.Add("[" & spThisParam.ParameterName.TrimStart("@"c) & "] = " & spThisParam.ParameterName)
+                lstSetClauses.Add("[" & spThisParam.ParameterName.TrimStart("@"c) & "] = " & spThisParam.ParameterName)
             Next
 
             ' With no parameters the SET list is empty and the server rejects the statement. That
             ' error reaches the caller wrapped in an ApplicationException.
             strSQL = "UPDATE [aMaintenance] " & _
-                     "SET " & String.Join(", ", aspComponents.ToArray()) & " " & _
+                     "SET " & String.Join(", ", lstSetClauses.ToArray()) & " " & _
                      "WHERE [MaintenanceID] = @MaintenanceID"
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -202,7 +202,7 @@ Partial Friend NotInheritable Class clsaMaintenance
         ' ------------------------------------------------------------------
 
         Dim strSQL As String
-        Dim aspComponents As New List(Of String)
+        Dim lstSetClauses As New List(Of String)
 
         Try
             For Each spThisParam As SqlParameter In aspParams
@@ -211,11 +211,11 @@ Partial Friend NotInheritable Class clsaMaintenance
                 End If
                 ' Each parameter names its own column. For example, "@MaintenanceNextDate" becomes
                 ' "[MaintenanceNextDate] = @MaintenanceNextDate".
-                aspComponents.Add("[" & spThisParam.ParameterName.TrimStart("@"c) & "] = " & spThisParam.ParameterName)
+                lstSetClauses.Add("[" & spThisParam.ParameterName.TrimStart("@"c) & "] = " & spThisParam.ParameterName)
             Next
 
             strSQL = "UPDATE [aMaintenance] " & _
-                     "SET " & String.Join(", ", aspComponents.ToArray()) & " " & _
+                     "SET " & String.Join(", ", lstSetClauses.ToArray()) & " " & _
                      "WHERE [MaintenanceID] = @MaintenanceID"
 
             ' The command is enlisted in the caller's transaction. SqlClient refuses to run a
@@ -292,7 +292,7 @@ Partial Friend NotInheritable Class clsaMaintenance
     ''' </summary>
     Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As DataRow
         Dim strSQL As String
-        Dim aspComponents As New List(Of String)
+        Dim lstSetClauses As New List(Of String)
         Dim drwMaintenance As DataRow = Nothing
 
         Try
@@ -307,12 +307,12 @@ Partial Friend NotInheritable Class clsaMaintenance
                 If Not spThisParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spThisParam.ParameterName)
                 End If
-                aspComponents.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] = " & spThisParam.ParameterName)
+                lstSetClauses.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] = " & spThisParam.ParameterName)
             Next
-            If aspComponents.Count > 0 Then
+            If lstSetClauses.Count > 0 Then
                 ' Conditions are joined with AND, so a row must match every parameter. With no
                 ' parameters, no WHERE clause is added and the query reads the whole table.
-                strSQL = strSQL & " WHERE " & Join(aspComponents.ToArray, " AND ")
+                strSQL = strSQL & " WHERE " & Join(lstSetClauses.ToArray, " AND ")
             End If
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -353,7 +353,7 @@ Partial Friend NotInheritable Class clsaMaintenance
     ''' </summary>
     Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As DataRow
         Dim strSQL As String
-        Dim aspComponents As New List(Of String)
+        Dim lstSetClauses As New List(Of String)
         Dim drwMaintenance As DataRow = Nothing
 
         Try
@@ -373,14 +373,14 @@ Partial Friend NotInheritable Class clsaMaintenance
                 ' the value itself, e.g. "%pump%". All other value types, including DBNull, use
                 ' equality.
                 If TypeOf (spThisParam.Value) Is String Then
-                    aspComponents.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] LIKE " & spThisParam.ParameterName)
+                    lstSetClauses.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] LIKE " & spThisParam.ParameterName)
                 Else
-                    aspComponents.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] = " & spThisParam.ParameterName)
+                    lstSetClauses.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] = " & spThisParam.ParameterName)
                 End If
             Next
 
-            If aspComponents.Count > 0 Then
-                strSQL = strSQL & " WHERE " & Join(aspComponents.ToArray, " AND ")
+            If lstSetClauses.Count > 0 Then
+                strSQL = strSQL & " WHERE " & Join(lstSetClauses.ToArray, " AND ")
             End If
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -542,7 +542,7 @@ Partial Friend NotInheritable Class clsaMaintenance
     ''' </summary>
     Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Dim strSQL As String
-        Dim aspComponents As New List(Of String)
+        Dim lstSetClauses As New List(Of String)
         Dim dtaMaintenance As DataTable
 
         Try
@@ -555,10 +555,10 @@ Partial Friend NotInheritable Class clsaMaintenance
                 If Not spThisParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spThisParam.ParameterName)
                 End If
-                aspComponents.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] = " & spThisParam.ParameterName)
+                lstSetClauses.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] = " & spThisParam.ParameterName)
             Next
-            If aspComponents.Count > 0 Then
-                strSQL = strSQL & " WHERE " & Join(aspComponents.ToArray, " AND ")
+            If lstSetClauses.Count > 0 Then
+                strSQL = strSQL & " WHERE " & Join(lstSetClauses.ToArray, " AND ")
             End If
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
@@ -593,7 +593,7 @@ Partial Friend NotInheritable Class clsaMaintenance
     ''' </summary>
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Dim strSQL As String
-        Dim aspComponents As New List(Of String)
+        Dim lstSetClauses As New List(Of String)
         Dim dtaMaintenance As DataTable
 
         Try
@@ -606,10 +606,10 @@ Partial Friend NotInheritable Class clsaMaintenance
                 If Not spThisParam.ParameterName.StartsWith("@") Then
                     Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spThisParam.ParameterName)
                 End If
-                aspComponents.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] = " & spThisParam.ParameterName)
+                lstSetClauses.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] = " & spThisParam.ParameterName)
             Next
-            If aspComponents.Count > 0 Then
-                strSQL = strSQL & " WHERE " & Join(aspComponents.ToArray, " AND ")
+            If lstSetClauses.Count > 0 Then
+                strSQL = strSQL & " WHERE " & Join(lstSetClauses.ToArray, " AND ")
             End If
             ' ORDER BY has to follow the WHERE clause, so it is appended only after all filter
             ' conditions are in place. The same rule as above applies to the text of strOrderBy.
@@ -647,7 +647,7 @@ Partial Friend NotInheritable Class clsaMaintenance
     ''' </summary>
     Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As DataTable
         Dim strSQL As String
-        Dim aspComponents As New List(Of String)
+        Dim lstSetClauses As New List(Of String)
         Dim dtaMaintenance As DataTable
 
         Try
@@ -664,15 +664,15 @@ Partial Friend NotInheritable Class clsaMaintenance
                 ' String values become LIKE patterns with caller-supplied wildcards; every other
                 ' value type is compared with equality.
                 If TypeOf (spThisParam.Value) Is String Then
-                    aspComponents.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] LIKE " & spThisParam.ParameterName)
+                    lstSetClauses.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] LIKE " & spThisParam.ParameterName)
                 Else
-                    aspComponents.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] = " & spThisParam.ParameterName)
+                    lstSetClauses.Add("[" & spThisParam.ParameterName.Trim("@"c) & "] = " & spThisParam.ParameterName)
                 End If
             Next
 
             ' With no parameters, no WHERE clause is added and every row is read.
-            If aspComponents.Count > 0 Then
-                strSQL = strSQL & " WHERE " & Join(aspComponents.ToArray, " AND ")
+            If lstSetClauses.Count > 0 Then
+                strSQL = strSQL & " WHERE " & Join(lstSetClauses.ToArray, " AND ")
             End If
 
             Using scConnection As New SqlConnection(ApplicationVariables.gConnectionString)
