@@ -52,10 +52,10 @@ Public Class clsNetwork
         Dim aHosts() As String
         Dim xTable As DataTable = New DataTable
 
-        Dim strColName As DataColumn = New DataColumn
-        strColName.DataType = System.Type.GetType("System.String")
-        strColName.ColumnName = "IP Address"
-        xTable.Columns.Add(strColName)
+        Dim colIPAddress As DataColumn = New DataColumn
+        colIPAddress.DataType = System.Type.GetType("System.String")
+        colIPAddress.ColumnName = "IP Address"
+        xTable.Columns.Add(colIPAddress)
 
         Dim ipHost As IPAddress = Array.Find(System.Net.Dns.GetHostAddresses(strServerName), Function(a As IPAddress) a.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork)
         If ipHost Is Nothing Then Return Nothing

@@ -4000,7 +4000,7 @@ Friend NotInheritable Class clsxStates
         ' criteria therefore become a DataColumn filter expression, not SQL, and every value is
         ' written into that expression as text.
         Dim lstWhere As New List(Of String)
-        Dim dsFound As DataRow()
+        Dim adrFound As DataRow()
 
         ' With no parameters the filter is empty and Select returns every row, so the first row of
         ' dtTable comes back. When nothing matches, the result is Nothing.
@@ -4039,14 +4039,14 @@ Friend NotInheritable Class clsxStates
             Next
 
             ' Find rows
-            dsFound = dtTable.Select(String.Join(" AND ", lstWhere.ToArray()))
+            adrFound = dtTable.Select(String.Join(" AND ", lstWhere.ToArray()))
             ' Found?
-            If dsFound Is Nothing OrElse dsFound.Length = 0 Then
+            If adrFound Is Nothing OrElse adrFound.Length = 0 Then
                 ' No
                 LookupDataRowFromTable = Nothing
             Else
                 ' Get datarow
-                LookupDataRowFromTable = dsFound(0)
+                LookupDataRowFromTable = adrFound(0)
             End If
 
             ' CATCH - Wrap exception with procedure identifier
@@ -4072,7 +4072,7 @@ Friend NotInheritable Class clsxStates
         ' Builds the same filter expression as LookupDataRowFromTable and reads dtTable only; it
         ' makes no database call.
         Dim lstWhere As New List(Of String)
-        Dim dsFound As DataRow()
+        Dim adrFound As DataRow()
         Dim drRow As DataRow
 
         ' The result table is created before filtering, so the function never returns Nothing.
@@ -4105,11 +4105,11 @@ Friend NotInheritable Class clsxStates
             Next
 
             ' Find rows
-            dsFound = dtTable.Select(String.Join(" AND ", lstWhere.ToArray()))
+            adrFound = dtTable.Select(String.Join(" AND ", lstWhere.ToArray()))
             ' Found anything?
-            If dsFound IsNot Nothing Then
+            If adrFound IsNot Nothing Then
                 ' Import
-                For Each drRow In dsFound
+                For Each drRow In adrFound
                     LookupDataTableFromTable.ImportRow(drRow)
                 Next
             End If
