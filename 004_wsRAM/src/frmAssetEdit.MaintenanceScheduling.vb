@@ -10,7 +10,6 @@ Partial Public Class frmAssetEdit
 
         Dim lngAssignedID As Long = 0
 
-        'Ticket #1409
         Dim lngNoOfWeeks As Long
 
         Try
@@ -66,7 +65,7 @@ Partial Public Class frmAssetEdit
             ElseIf dsMaintenance.Tables(0).Rows(0).Item("MaintenanceOccursTabSelected") = 2 Then
                 tcMaintainancePeriod.Tabs("Monthly").Selected = True
 
-                calMonthlyStart.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceStartDate") 'Ticket #129
+                calMonthlyStart.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceStartDate")
 
                 If dsMaintenance.Tables(0).Rows(0).Item("MaintenanceOccursUseMonthMethod1") = True Then
                     osMonthType1.Value = 1
@@ -80,7 +79,7 @@ Partial Public Class frmAssetEdit
                 End If
             ElseIf dsMaintenance.Tables(0).Rows(0).Item("MaintenanceOccursTabSelected") = 3 Then
                 tcMaintainancePeriod.Tabs("Annually").Selected = True
-                calAnuallyStart.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceStartDate") 'Ticket #129
+                calAnuallyStart.Value = dsMaintenance.Tables(0).Rows(0).Item("MaintenanceStartDate")
             ElseIf dsMaintenance.Tables(0).Rows(0).Item("MaintenanceOccursTabSelected") = 4 Then
                 ' Mileage and hours schedules have no calendar next date, so the label and box are
                 ' hidden.

@@ -5,7 +5,7 @@ Partial Public Class frmAssetView_V2
 
     Private Sub dgTempAsset_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dgTempAsset.InitializeLayout
 
-        'Configure the AddNewBox. This will appear at the bottom of the grid #59417
+        'Configure the AddNewBox. This will appear at the bottom of the grid
         dgTempAsset.DisplayLayout.AddNewBox.Prompt = ""
         ' The add-new box sits at the bottom of the grid in compact style, and its prompt above is
         ' left blank.
