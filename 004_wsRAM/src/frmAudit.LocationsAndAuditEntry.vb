@@ -164,13 +164,13 @@ Partial Public Class frmAudit
             Call clseaAsset.Update(intAssetID, New SqlParameter("@LocationID", intNewLocationID))
 
             strNotes = "Move from " & clseaSite.GetSiteName(intPreviousSiteID) & " at " & clseaLocation.GetLocationName(intPreviousLocationID)
-            Call TransactionInsert(getTransactionTypeID(2), Now, intNewLocationID, intPreviousLocationID, intAssetID, intUserID, intReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+            Call TransactionInsert(getTransactionTypeID(TransactionTypes.ttMove), Now, intNewLocationID, intPreviousLocationID, intAssetID, intUserID, intReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
 
             strNotes = "Move To " & clseaSite.GetSiteName(intNewSiteID) & " at " & clseaLocation.GetLocationName(intNewLocationID)
-            Call TransactionInsert(getTransactionTypeID(2), Now, intNewLocationID, intPreviousLocationID, intAssetID, intUserID, intReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+            Call TransactionInsert(getTransactionTypeID(TransactionTypes.ttMove), Now, intNewLocationID, intPreviousLocationID, intAssetID, intUserID, intReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
 
             ' The type 10 transaction reuses the "Move To" note built just above.
-            Call TransactionInsert(getTransactionTypeID(10), Now, intNewLocationID, intPreviousLocationID, intAssetID, intUserID, intReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+            Call TransactionInsert(getTransactionTypeID(ITransactionTypeEnum.AssetLocationChange), Now, intNewLocationID, intPreviousLocationID, intAssetID, intUserID, intReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
         Catch ex As Exception
             MessageBox.Show("Error doMovement " & ex.Message)
         End Try
@@ -185,8 +185,8 @@ Partial Public Class frmAudit
         Try
             intAssetID = getAssetID(strAssetNo)
             strNotes = "Asset Found on " & Now & " by UserID " & gUserID
-            Call TransactionInsert(getTransactionTypeID(5), Now, intLocationID, intLocationID, intAssetID, gUserID, 1, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
-            Call TransactionInsert(getTransactionTypeID(9), Now, intLocationID, intLocationID, intAssetID, gUserID, 1, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+            Call TransactionInsert(getTransactionTypeID(ITransactionTypeEnum.Adjustment), Now, intLocationID, intLocationID, intAssetID, gUserID, 1, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+            Call TransactionInsert(getTransactionTypeID(ITransactionTypeEnum.FoundLocation), Now, intLocationID, intLocationID, intAssetID, gUserID, 1, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
             Call clseaDiscrepancy.DiscrepancyDeleteByAssetNo(strAssetNo, intLocationID)
         Catch ex As Exception
             MessageBox.Show("MarkAssetAsFound " & ex.Message)
@@ -202,8 +202,8 @@ Partial Public Class frmAudit
         Dim strNotes As String = ""
         strNotes = "Asset Is Missing -" & Now
         Try
-            Call TransactionInsert(getTransactionTypeID(5), Now, intLocationID, intLocationID, intAssetID, gUserID, intReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
-            Call TransactionInsert(getTransactionTypeID(8), Now, intLocationID, intLocationID, intAssetID, gUserID, intReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+            Call TransactionInsert(getTransactionTypeID(ITransactionTypeEnum.Adjustment), Now, intLocationID, intLocationID, intAssetID, gUserID, intReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+            Call TransactionInsert(getTransactionTypeID(ITransactionTypeEnum.MissingLocation), Now, intLocationID, intLocationID, intAssetID, gUserID, intReasonID, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
             Call clseaDiscrepancy.DiscrepancyDeleteByAssetNo(strAssetNo, intLocationID)
         Catch ex As Exception
             MessageBox.Show("MarkAssetAsMissing " & ex.Message)
@@ -295,7 +295,7 @@ Partial Public Class frmAudit
                     intAssetID = getAssetID(strAssetNo)
                     strNotes = "Asset Audited on " & Now
                     ' Location IDs are 0 here, because the asset is already where it was expected.
-                    Call TransactionInsert(getTransactionTypeID(5), Now, 0, 0, intAssetID, gUserID, 1, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+                    Call TransactionInsert(getTransactionTypeID(ITransactionTypeEnum.Adjustment), Now, 0, 0, intAssetID, gUserID, 1, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
                     Call MissingStockDeleteByAssetID(intAssetID, intAssetLocationID)
                 End If
 
@@ -324,7 +324,7 @@ Partial Public Class frmAudit
 
                     ' The chosen location goes in the previous-location slot, and the new-location
                     ' slot is 0.
-                    Call TransactionInsert(getTransactionTypeID(5), Now, 0, cbLocation.Value, lngAssetID, gUserID, 1, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
+                    Call TransactionInsert(getTransactionTypeID(ITransactionTypeEnum.Adjustment), Now, 0, cbLocation.Value, lngAssetID, gUserID, 1, strNotes, 0, 0, "", "", "", gDefaultContactID, Nothing)
                     txtAsset.SelectAll()
                     Me.txtAsset.Focus()
                 End If

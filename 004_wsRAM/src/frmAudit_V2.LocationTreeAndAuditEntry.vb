@@ -297,12 +297,12 @@ Partial Public Class frmAudit_V2
 
             ' Three transactions are written per move: two of type 2 with from and to text, then
             ' an asset location change. All use the same reason, user and locations.
-            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(2), DateTime.Now, _
+            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(TransactionTypes.ttMove), DateTime.Now, _
                                          selectedLocation, gOldLocationMove, gAssetID, gUserIDMove, _
                                          gReasonMove, strTransactionComment, 0, 0, "", "", "", ApplicationVariables.gDefaultContactID, Nothing)
 
             strTransactionComment = "Move To " & clseaSite.GetSiteName(selectedSite) & " at " & clseaLocation.GetLocationName(selectedLocation)
-            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(2), DateTime.Now, _
+            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(TransactionTypes.ttMove), DateTime.Now, _
                                          selectedLocation, gOldLocationMove, gAssetID, gUserIDMove, _
                                          gReasonMove, strTransactionComment, 0, 0, "", "", "", ApplicationVariables.gDefaultContactID, Nothing)
 

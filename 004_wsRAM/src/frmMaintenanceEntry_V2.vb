@@ -925,7 +925,7 @@ Public Class frmMaintenanceEntry_V2
                                 If txtCost.Text = "" Then
                                     txtCost.Text = 0
                                 End If
-                                clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(1), calCompletionDate.Value, 0, 0, lngAssetID, lngUserID, lngTransactionTypeID, strDetails, txtCost.Text, cbAssignedTo.Value, txtPO.Text, "", osCheckedOutTo.Value, lngPersonID, Nothing)
+                                clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(enumTransactionTypes.AssetToMaintenance), calCompletionDate.Value, 0, 0, lngAssetID, lngUserID, lngTransactionTypeID, strDetails, txtCost.Text, cbAssignedTo.Value, txtPO.Text, "", osCheckedOutTo.Value, lngPersonID, Nothing)
                                 ' Only assets with a maintenance schedule get a new due date. The
                                 ' start date is written before the recalculation because the
                                 ' customer-specific calculation adds its interval to

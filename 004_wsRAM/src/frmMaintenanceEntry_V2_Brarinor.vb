@@ -1167,7 +1167,7 @@ Public Class frmMaintenanceEntry_V2_Brarinor
                                 End If
 
                                 '' insert into eaTransaction
-                                clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(1), calCompletionDate.Value, 0, 0, lngAssetID, lngUserID, lngTransactionTypeID, strNewLocationDescription, CLng(txtCost.Text), cbAssignedTo.Value, txtPO.Text, "", osCheckedOutTo.Value, lngNewContact, Nothing)
+                                clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(enumTransactionTypes.AssetToMaintenance), calCompletionDate.Value, 0, 0, lngAssetID, lngUserID, lngTransactionTypeID, strNewLocationDescription, CLng(txtCost.Text), cbAssignedTo.Value, txtPO.Text, "", osCheckedOutTo.Value, lngNewContact, Nothing)
 
                                 '' update maintenance next occurence
 

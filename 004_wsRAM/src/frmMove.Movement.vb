@@ -30,12 +30,12 @@ Partial Public Class frmMove
 
             ' Both transactions use the same type, the same from and to locations, and the same
             ' asset. Only the description tells the move-from row from the move-to row.
-            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(2), Date.Now, _
+            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(TransactionTypes.ttMove), Date.Now, _
                                                      NewLocationID, PreviousLocationID, assetId, userId, moveReasonId, moveDescription, 0, 0, "", "", "", gDefaultContactID, Nothing)
 
             moveDescription = "Move To " & clseaSite.GetSiteName(NewSiteID) & " at " & clseaLocation.GetLocationName(NewLocationID) & " -" & txtNotes.Text
 
-            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(2), Date.Now, _
+            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(TransactionTypes.ttMove), Date.Now, _
                                                      NewLocationID, PreviousLocationID, assetId, userId, moveReasonId, moveDescription, 0, 0, "", "", "", gDefaultContactID, Nothing)
 
             ' Reached only when every step succeeded, since any exception jumps to the Catch.
@@ -133,11 +133,11 @@ Partial Public Class frmMove
             moveDescription = "Move from " & clseaSite.GetSiteName(PreviousSiteID) & " at " & clseaLocation.GetLocationName(PreviousLocationID) & " Qty: " & intItemQty & " -" & txtNotes.Text
 
             ' The catalogue AssetID is logged here, not the inventory row ID.
-            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(2), Date.Now, NewLocationID, PreviousLocationID, lngItemCatalogue, userId, moveReasonId, moveDescription, 0, 0, "", "", "", gDefaultContactID, Nothing)
+            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(TransactionTypes.ttMove), Date.Now, NewLocationID, PreviousLocationID, lngItemCatalogue, userId, moveReasonId, moveDescription, 0, 0, "", "", "", gDefaultContactID, Nothing)
 
             moveDescription = "Move To " & clseaSite.GetSiteName(NewSiteID) & " at " & clseaLocation.GetLocationName(NewLocationID) & " Qty: " & intItemQty & " -" & txtNotes.Text
 
-            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(2), Date.Now, NewLocationID, PreviousLocationID, lngItemCatalogue, userId, moveReasonId, moveDescription, 0, 0, "", "", "", gDefaultContactID, Nothing)
+            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(TransactionTypes.ttMove), Date.Now, NewLocationID, PreviousLocationID, lngItemCatalogue, userId, moveReasonId, moveDescription, 0, 0, "", "", "", gDefaultContactID, Nothing)
 
             lblStatus.Visible = True
 
