@@ -49,8 +49,7 @@ Partial Public Class frmAssetEdit_Calvevik
 
     Function WaitForRFiDData(ByVal strRFiDData As String, worker As System.ComponentModel.BackgroundWorker, e As System.ComponentModel.DoWorkEventArgs) As String
         Dim objReadRFiD As New clsReadRFiD
-        Dim strAssetNo As String = objReadRFiD.MonitorSerialPort()
-        Return strAssetNo
+        Return objReadRFiD.MonitorSerialPort()
     End Function
 
 #End Region

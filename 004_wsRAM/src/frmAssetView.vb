@@ -125,10 +125,8 @@ Public Class frmAssetView
     Public Function WaitForRFiDData(ByVal strRFiDData As String, ByVal Worker As System.ComponentModel.BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs) As String
 
         Dim objRead As New clsReadRFiD
-        Dim strEPC As String
-        strEPC = objRead.MonitorSerialPort()
 
-        Return strEPC
+        Return objRead.MonitorSerialPort()
 
     End Function
 

@@ -62,7 +62,6 @@ Public Class frmBookingCheckIn
     '------------------------------------------------------------------------------------------------------------------------------------------
     Private Function SearchAsset(ByVal strLocationName As String, ByVal strSiteName As String, ByVal strConditionDescription As String, ByVal strSerialNo As String, ByVal strDepartmentName As String, ByVal strCategoryDescription As String, ByVal strAssetNo As String) As DataSet
         Dim sSQL As String
-        Dim DS As DataSet
         Try
             sSQL = "SELECT eaAsset.AssetID, eaAsset.AssetNo, eaAsset.AssetSerialNo, eaAssetType.AssetTypeDescription, eaSite.SiteDescription, eaLocation.LocationDescription, eaCondition.ConditionDescription, xDepartment.DepartmentName, eaAssetCategory.AssetCategoryDescription, eaAsset.AssetIsDisposed, eaAsset.AssetIsCheckedOut " &
                    "FROM eaAsset INNER JOIN " &
@@ -73,8 +72,7 @@ Public Class frmBookingCheckIn
                    "xDepartment ON eaAsset.DepartmentID = xDepartment.DepartmentID INNER JOIN " &
                    "eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID " &
                    "WHERE (eaSite.SiteDescription LIKE '" & Replace(strSiteName, "'", "''") & "%') AND (eaLocation.LocationDescription LIKE '" & Replace(strLocationName, "'", "''") & "%') AND (eaAsset.AssetNo LIKE '" & Replace(strAssetNo, "'", "''") & "%') AND (eaCondition.ConditionDescription LIKE '" & Replace(strConditionDescription, "'", "''") & "%') AND (eaAsset.AssetIsConsumable = 0) AND (eaAsset.AssetSerialNo LIKE '" & Replace(strSerialNo, "'", "''") & "%')"
-            DS = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, sSQL, Nothing)
-            Return DS
+            Return SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, sSQL, Nothing)
         Catch ex As Exception
             mdlLogging.LogError("frmBookingAddEdit - PopulateDG:" & ex.Message)
         End Try
@@ -157,7 +155,6 @@ Public Class frmBookingCheckIn
     End Sub
     Private Function SearchConsumables(ByVal strLocationName As String, ByVal strSiteName As String, ByVal strConditionDescription As String, ByVal strSerialNo As String, ByVal strDepartmentName As String, ByVal strCategoryDescription As String, ByVal strAssetNo As String) As DataSet
         Dim sSQL As String
-        Dim DS As DataSet
         Try
             sSQL = "SELECT iInventory.InventoryID, eaAsset.AssetID, eaAsset.AssetNo, eaAssetType.AssetTypeDescription, eaSite.SiteDescription, eaLocation.LocationDescription, " &
                 "xDepartment.DepartmentName, eaAssetCategory.AssetCategoryDescription, iInventory.InventoryInStockQty " &
@@ -170,8 +167,7 @@ Public Class frmBookingCheckIn
                 "xDepartment ON iInventory.DepartmentID = xDepartment.DepartmentID " &
                 "WHERE (eaSite.SiteDescription LIKE '" & Replace(strSiteName, "'", "''") & "%') AND (eaLocation.LocationDescription LIKE '" & Replace(strLocationName, "'", "''") & "%') AND (eaAsset.AssetNo LIKE '" & Replace(strAssetNo, "'", "''") & "%') AND (eaAsset.AssetIsConsumable = 1) " &
                 "ORDER BY eaAsset.AssetNo"
-            DS = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, sSQL, Nothing)
-            Return DS
+            Return SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, sSQL, Nothing)
         Catch ex As Exception
             mdlLogging.LogError("frmBookingAddEdit - PopulatedgConsumables:" & ex.Message)
         End Try
@@ -304,15 +300,13 @@ Public Class frmBookingCheckIn
     Private Function ContactGetName(ByVal lngContactID As Long) As String
         Dim sSQL As String
         Dim DS As DataSet
-        Dim strContactName As String
         Try
             sSQL = "SELECT ContactLastName + N', ' + ContactFirstName AS Name FROM xContacts WHERE(ContactID = " & CStr(lngContactID) & ")"
 
             DS = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, sSQL, Nothing)
             ' Returns the first match as "Last, First". When no contact matches, the exception is
             ' caught and Nothing is returned.
-            strContactName = DS.Tables(0).Rows(0)("Name")
-            Return strContactName
+            Return DS.Tables(0).Rows(0)("Name")
         Catch ex As Exception
         End Try
     End Function

@@ -68,13 +68,10 @@ Partial Public Class frmCheckIn
     ''' </summary>
     Public Function WaitForSerialData(ByVal strRFiDData As String, ByVal Worker As BackgroundWorker, ByVal e As DoWorkEventArgs) As String
         Dim objSR As clsScannerSerialPort
-        Dim strData As String
         objSR = New clsScannerSerialPort()
 
 
-        strData = objSR.MonitorSerialPort
-
-        Return strData
+        Return objSR.MonitorSerialPort
     End Function
 
     'Data Grid

@@ -69,8 +69,7 @@ Public Class frmCheckIn_V2
     ''' </summary>
     Public Function WaitForSerialData(ByVal strRFiDData As String, ByVal Worker As System.ComponentModel.BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs) As String
         Dim SerialPort As New clsScannerSerialPort
-        Dim result As String = SerialPort.MonitorSerialPort
-        Return result
+        Return SerialPort.MonitorSerialPort
     End Function
 #End Region
 

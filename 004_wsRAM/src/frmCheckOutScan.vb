@@ -85,9 +85,7 @@ Public Class frmCheckOutScan
     ''' </summary>
     Public Function WaitForRFiDData(ByVal strRFiDData As String, ByVal Worker As BackgroundWorker, ByVal e As DoWorkEventArgs) As String
         Dim rfid As New clsReadRFiD
-        Dim strData As String
-        strData = rfid.MonitorSerialPort()
-        Return strData
+        Return rfid.MonitorSerialPort()
     End Function
 
 #End Region

@@ -68,9 +68,7 @@ Partial Public Class frmMove
     ''' </summary>
     Public Function WaitForRFiDData(strRFiDData As String, Worker As System.ComponentModel.BackgroundWorker, e As System.ComponentModel.DoWorkEventArgs) As String
         Dim objclsReadRFiD As New clsReadRFiD()
-        Dim strResult As String
-        strResult = objclsReadRFiD.MonitorSerialPort()
-        Return strResult
+        Return objclsReadRFiD.MonitorSerialPort()
     End Function
     ''' <summary>
     ''' Doubles single quotes so a value stays inside its quoted SQL literal. For example, O'Brien
