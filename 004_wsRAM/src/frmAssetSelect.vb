@@ -49,8 +49,8 @@ Public Class frmAssetSelect
     End Sub
 
     Public Function WaitForRFiDData(ByVal strRFiDData As String, ByVal Worker As System.ComponentModel.BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs) As String
-        Dim x As New clsReadRFiD
-        Return x.MonitorSerialPort
+        Dim objReadRFiD As New clsReadRFiD
+        Return objReadRFiD.MonitorSerialPort
     End Function
 
     Private Sub PopulateDG(ByVal strLocationName As String, ByVal strSiteName As String, ByVal strConditionDescription As String,

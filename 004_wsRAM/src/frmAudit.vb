@@ -80,8 +80,8 @@ Partial Public Class frmAudit
     ''' DoWork.
     ''' </summary>
     Public Function WaitForRFiDData(ByVal strRFiDData As String, ByVal Worker As System.ComponentModel.BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs) As String
-        Dim cls As New clsReadRFiD
-        Return cls.MonitorSerialPort
+        Dim objReadRFiD As New clsReadRFiD
+        Return objReadRFiD.MonitorSerialPort
     End Function
     Private Sub PopulateInventory(ByVal strLocationName As String, ByVal strSiteName As String, ByVal strConditionDescription As String, _
                                   ByVal strSerialNo As String, ByVal strDepartmentName As String, ByVal strCategoryDescription As String, _
@@ -238,12 +238,12 @@ Partial Public Class frmAudit
 
         Try
 
-            Dim md As Boolean = boolIsSelected
+            Dim blnSelected As Boolean = boolIsSelected
             ' The Selected column must be added before binding so the grid builds it as a column.
             ' Every row starts with the same value, boolIsSelected.
-            ds.Tables(0).Columns.Add("Selected", md.GetType)
+            ds.Tables(0).Columns.Add("Selected", blnSelected.GetType)
             For Each dr As DataRow In ds.Tables(0).Rows
-                dr("Selected") = md
+                dr("Selected") = blnSelected
             Next
 
             dgEnteredItems.DataSource = ds.Tables(0)

@@ -136,7 +136,7 @@ Public Class frmBookingCheckOut
 
     Private Sub PopulatedgAsset(ByVal lngBookingID As Long)
 
-        Dim dsomrList As System.Data.DataSet
+        Dim dsAssets As System.Data.DataSet
         Dim strSql As String
         Dim blnCheckOut As Boolean = True
         Try
@@ -145,14 +145,14 @@ Public Class frmBookingCheckOut
             ' it by index.
             strSql = "SELECT eaAsset.AssetID, eaAsset.AssetNo, eaAsset.AssetSerialNo, eaAssetCategory.AssetCategoryDescription, eaAssetType.AssetTypeDescription, eaSite.SiteDescription, eaLocation.LocationDescription, ilnkBookingAsset.lnkBookingAssetQty, ilnkBookingAsset.BookingID, eaAsset.AssetIsCheckedOut FROM eaAsset INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID INNER JOIN eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID INNER JOIN ilnkBookingAsset INNER JOIN eaSite INNER JOIN eaLocation ON eaSite.SiteID = eaLocation.SiteID ON ilnkBookingAsset.LocationID = eaLocation.LocationID ON eaAsset.AssetID = ilnkBookingAsset.AssetInventoryID WHERE (ilnkBookingAsset.lnkBookingAssetISConsumable = 0) AND (ilnkBookingAsset.BookingID = " & lngBookingID & ") AND (ilnkBookingAsset.lnkBookingIsCheckedOut = 0)"
 
-            dsomrList = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSql, Nothing)
+            dsAssets = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSql, Nothing)
             ' Adds an unbound Selected column set to True, so every listed asset is checked out
             ' unless staff untick it.
-            dsomrList.Tables(0).Columns.Add("Selected", blnCheckOut.GetType)
-            For Each r As DataRow In dsomrList.Tables(0).Rows
+            dsAssets.Tables(0).Columns.Add("Selected", blnCheckOut.GetType)
+            For Each r As DataRow In dsAssets.Tables(0).Rows
                 r("Selected") = blnCheckOut
             Next
-            If Not dsomrList Is Nothing Then dg.DataSource = dsomrList
+            If Not dsAssets Is Nothing Then dg.DataSource = dsAssets
 
         Catch ex As Exception
 
@@ -237,7 +237,7 @@ Public Class frmBookingCheckOut
 
     Private Sub PopulatedgConsumables(ByVal lngBookingID As Long)
 
-        Dim dsomrList As System.Data.DataSet
+        Dim dsConsumables As System.Data.DataSet
         Dim strSql As String
         Dim intCheckQty As Integer = 0
 
@@ -250,16 +250,16 @@ Public Class frmBookingCheckOut
             ' the check-out button.
             strSql = "SELECT iInventory.InventoryID, eaAsset.AssetID, eaAsset.AssetNo, eaAssetCategory.AssetCategoryDescription, eaAssetType.AssetTypeDescription, eaSite.SiteDescription, eaLocation.LocationDescription, ilnkBookingAsset.lnkBookingAssetQty, ilnkBookingAsset.BookingID, ilnkBookingAsset.lnkBookingReturnQty, ilnkBookingAsset.lnkBookingCheckedOutQty, ilnkBookingAsset.lnkBookingAssetQty - ilnkBookingAsset.lnkBookingCheckedOutQty AS OutstandingQty FROM eaSite INNER JOIN eaLocation ON eaSite.SiteID = eaLocation.SiteID INNER JOIN ilnkBookingAsset INNER JOIN iInventory ON ilnkBookingAsset.AssetInventoryID = iInventory.InventoryID INNER JOIN eaAsset ON iInventory.AssetID = eaAsset.AssetID ON eaLocation.LocationID = ilnkBookingAsset.LocationID INNER JOIN eaAssetType ON eaAsset.AssetTypeID = eaAssetType.AssetTypeID INNER JOIN eaAssetCategory ON eaAssetType.AssetCategoryID = eaAssetCategory.AssetCategoryID WHERE (ilnkBookingAsset.BookingID = " & lngBookingID & ") AND (ilnkBookingAsset.lnkBookingAssetIsConsumable = 1) AND (ilnkBookingAsset.lnkBookingAssetQty - ilnkBookingAsset.lnkBookingCheckedOutQty > 0)"
 
-            dsomrList = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSql, Nothing)
+            dsConsumables = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSql, Nothing)
 
             ' Check Qty starts at the full outstanding amount. For example, booked 10 and already
             ' out 4 gives 6, which is sent unless staff change it.
-            dsomrList.Tables(0).Columns.Add("Check Qty", intCheckQty.GetType)
-            For Each r As DataRow In dsomrList.Tables(0).Rows
+            dsConsumables.Tables(0).Columns.Add("Check Qty", intCheckQty.GetType)
+            For Each r As DataRow In dsConsumables.Tables(0).Rows
                 r("Check Qty") = r("OutstandingQty")
             Next
 
-            If Not dsomrList Is Nothing Then dgConsumables.DataSource = dsomrList
+            If Not dsConsumables Is Nothing Then dgConsumables.DataSource = dsConsumables
 
         Catch ex As Exception
 
@@ -328,7 +328,7 @@ Public Class frmBookingCheckOut
 
         Dim lngCheckedOutByContactID, lngAssetID, lngEnteredByID, lngReasonID, lngCheckedOutToSiteID, lngCheckedOutToLocationID As Long
         Dim strFrom, strDescription As String
-        Dim s2 As String
+        Dim strContactName As String
         Dim dateCheckedOutTill As Date
         Dim dateTransactionTime As Date
         Try
@@ -338,12 +338,12 @@ Public Class frmBookingCheckOut
             strDescription = "Booking Check out"
             lngCheckedOutToLocationID = 0
             lngCheckedOutToSiteID = 0
-            s2 = ContactGetName(lngCheckOutToContactID)
+            strContactName = ContactGetName(lngCheckOutToContactID)
             dateCheckedOutTill = Me.dtCheckOutTo
             lngAssetID = clsiInventory.GetAssetID(lngCurrentInventoryId)
             ' Produces text such as "3 Item(s) was Checked Out To <contact name> - On <now>
             ' -Booking Check out".
-            strDescription = CStr(intQty) & " Item(s) was Checked Out To " & s2 & " - On " & Format(Now, "dd/MM/yyyy HH:mm:ss") & " -" & clsGeneralMethods.CleanInput(strDescription)
+            strDescription = CStr(intQty) & " Item(s) was Checked Out To " & strContactName & " - On " & Format(Now, "dd/MM/yyyy HH:mm:ss") & " -" & clsGeneralMethods.CleanInput(strDescription)
 
             'INV-093 Check inventory qty is sufficient
             If CheckIfHaveEnoughQty(lngCurrentInventoryId, intQty) = True Then
@@ -379,14 +379,14 @@ Public Class frmBookingCheckOut
     ''' </summary>
     Private Function CheckIfHaveEnoughQty(lngInventoryID As Long, intQty As Integer) As Boolean
         Dim strSql As String
-        Dim dsomrList As DataSet
+        Dim dsStock As DataSet
         Dim bln As Boolean = False
         Try
             strSql = "SELECT InventoryInStockQty FROM iInventory WHERE (InventoryID = " & lngInventoryID & ")"
-            dsomrList = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSql, Nothing)
+            dsStock = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSql, Nothing)
 
-            If dsomrList.Tables(0).Rows.Count > 0 Then
-                If dsomrList.Tables(0).Rows(0).Item("InventoryInStockQty") >= intQty Then
+            If dsStock.Tables(0).Rows.Count > 0 Then
+                If dsStock.Tables(0).Rows(0).Item("InventoryInStockQty") >= intQty Then
                     bln = True
                 End If
             End If
@@ -403,14 +403,14 @@ Public Class frmBookingCheckOut
     Private Function ContactGetName(lngContactID As Long) As String
 
         Dim strSql As String
-        Dim dsomrList As DataSet
+        Dim dsContact As DataSet
 
         Try
 
             strSql = "SELECT ContactLastName + N', ' + ContactFirstName AS Name FROM xContacts WHERE(ContactID = " & lngContactID & ")"
-            dsomrList = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSql, Nothing)
+            dsContact = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSql, Nothing)
 
-            ContactGetName = dsomrList.Tables(0).Rows(0).Item("Name")
+            ContactGetName = dsContact.Tables(0).Rows(0).Item("Name")
 
         Catch ex As Exception
 
@@ -462,14 +462,14 @@ Public Class frmBookingCheckOut
     Private Sub BookingCheckIfComplete(lngBookingId As Long)
 
         Dim strSQL As String
-        Dim dsomrList As DataSet
+        Dim dsOutstanding As DataSet
 
         Try
 
             strSQL = "SELECT lnkBookingAssetID FROM ilnkBookingAsset WHERE (BookingID = " & lngBookingId & ") AND (((lnkBookingIsCheckedOut = 0) AND (lnkBookingAssetIsConsumable = 0)) OR ((lnkBookingAssetQty - lnkBookingCheckedOutQty > 0) AND (lnkBookingAssetIsConsumable = 1)))"
-            dsomrList = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSQL, Nothing)
+            dsOutstanding = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSQL, Nothing)
 
-            If dsomrList.Tables(0).Rows.Count = 0 Then
+            If dsOutstanding.Tables(0).Rows.Count = 0 Then
                 strSQL = "UPDATE iBookingSchedule SET BookingIsComplete = 1 WHERE(BookingID = " & lngBookingId & ")"
                 SQLHelper.ExecuteNonQuery(ApplicationVariables.gConnectionString, CommandType.Text, strSQL)
             End If
@@ -490,7 +490,7 @@ Public Class frmBookingCheckOut
         Dim intAssetID As Long
         Dim lngCheckedOutByContactID, lngEnteredByID, lngReasonID, lngCheckedOutToSiteID, lngCheckedOutToLocationID As Long
         Dim strFrom, strDescription As String
-        Dim s2 As String
+        Dim strContactName As String
         Dim dateCheckedOutTill As Date
         Dim dateTransactionTime As Date
         Try
@@ -503,13 +503,13 @@ Public Class frmBookingCheckOut
 
             lngCheckedOutToLocationID = 0
             lngCheckedOutToSiteID = 0
-            s2 = ContactGetName(lngCheckOutToContactID)
+            strContactName = ContactGetName(lngCheckOutToContactID)
 
 
             dateCheckedOutTill = Me.dtCheckOutTo
             ' Text is built from the contact name and the due date, such as "Item was Checked Out
             ' To <contact name>-Until <return date> -Booking Check out".
-            strDescription = "Item was Checked Out To " & s2 & "-Until " & dateCheckedOutTill & " -" & clsGeneralMethods.CleanInput(strDescription)
+            strDescription = "Item was Checked Out To " & strContactName & "-Until " & dateCheckedOutTill & " -" & clsGeneralMethods.CleanInput(strDescription)
 
             If CheckIfAmountOfDaysAllowed(intAssetID, dateCheckedOutTill) = True Then
                 clsGeneralMethods.SaveDateCheckedOut(intAssetID, dateCheckedOutTill)
@@ -574,21 +574,21 @@ Public Class frmBookingCheckOut
     Private Sub PopulateForm(ByVal lngBookingID As Long)
 
         Dim strSql As String
-        Dim dsomrList As System.Data.DataSet
+        Dim dsBooking As System.Data.DataSet
         Dim omrRow As System.Data.DataRow
 
         Try
 
             strSql = "SELECT BookingID, BookingDateTime, ContactID, BookingReturnDate, BookingIsReturn, BookingEnteredBy, BookingIsCancelled, JobID FROM iBookingSchedule WHERE(BookingID = " & lngBookingID & ")"
-            dsomrList = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSql, Nothing)
+            dsBooking = SQLHelper.ExecuteDataSet(ApplicationVariables.gConnectionString, CommandType.Text, strSql, Nothing)
 
-            If dsomrList.Tables(0).Rows.Count > 0 Then
+            If dsBooking.Tables(0).Rows.Count > 0 Then
 
                 ' dtCheckOutTo and lngCheckOutToContactID must be set before any check-out.
                 ' Without them, the due date and the contact in each transaction keep their
                 ' default values.
-                Me.dtCheckOutTo = CDate(dsomrList.Tables(0).Rows(0).Item("BookingReturnDate"))
-                Me.lngCheckOutToContactID = CLng(dsomrList.Tables(0).Rows(0).Item("ContactID"))
+                Me.dtCheckOutTo = CDate(dsBooking.Tables(0).Rows(0).Item("BookingReturnDate"))
+                Me.lngCheckOutToContactID = CLng(dsBooking.Tables(0).Rows(0).Item("ContactID"))
                 Call PopulatedgAsset(lngBookingID)
                 Call PopulatedgConsumables(lngBookingID)
 

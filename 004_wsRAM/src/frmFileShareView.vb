@@ -55,12 +55,12 @@ Public Class frmFileShareView
 
     Private Sub dg_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dg.MouseDoubleClick
         If dg.ActiveRow Is Nothing Then Return
-        Dim tmp As Object = dg.ActiveRow.Cells(0).Value
+        Dim objKey As Object = dg.ActiveRow.Cells(0).Value
 
         Try
             ' A DBNull key cell fails the cast, leaving the key empty, the same value the Add item
             ' sets.
-            gFileShareKey = CType(tmp, String)
+            gFileShareKey = CType(objKey, String)
         Catch ex As Exception
             gFileShareKey = ""
         End Try
@@ -85,10 +85,10 @@ Public Class frmFileShareView
                 Case "Edit"
                     ' With no active row this throws; the outer handler shows the message and the
                     ' refresh is skipped.
-                    Dim tmp As Object = dg.ActiveRow.Cells(0).Value
+                    Dim objKey As Object = dg.ActiveRow.Cells(0).Value
 
                     Try
-                        gFileShareKey = CType(tmp, String)
+                        gFileShareKey = CType(objKey, String)
                     Catch ex As Exception
                         gFileShareKey = ""
                     End Try

@@ -810,9 +810,9 @@ Public Class frmMaintenanceEntry_V2_Brarinor
 
         Using conn As New SqlConnection(gConnectionString)
             Dim cmd As SqlCommand
-            Dim dr As SqlCommand
-            Dim ds As SqlCommand
-            Dim dl As SqlCommand
+            Dim cmdZone As SqlCommand
+            Dim cmdSite As SqlCommand
+            Dim cmdLocation As SqlCommand
 
             conn.Open()
 
@@ -826,23 +826,23 @@ Public Class frmMaintenanceEntry_V2_Brarinor
             strSQL = "SELECT ZoneID, ZoneName, ZoneIsActive, RegionID FROM eaZone WHERE(ZoneIsActive = 1)ORDER BY ZoneName"
 
 
-            dr = New SqlCommand(strSQL, conn)
-            Dim dz1 As SqlDataAdapter = New SqlDataAdapter(dr)
-            dz1.Fill(dsZone, "eaZone")
+            cmdZone = New SqlCommand(strSQL, conn)
+            Dim daZone As SqlDataAdapter = New SqlDataAdapter(cmdZone)
+            daZone.Fill(dsZone, "eaZone")
 
             strSQL = "SELECT SiteID, SiteName, SiteIsActive, ZoneID FROM eaSite WHERE(SiteIsActive = 1)ORDER BY SiteName"
 
 
-            ds = New SqlCommand(strSQL, conn)
-            Dim ds1 As SqlDataAdapter = New SqlDataAdapter(ds)
-            ds1.Fill(dsSite, "eaSite")
+            cmdSite = New SqlCommand(strSQL, conn)
+            Dim daSite As SqlDataAdapter = New SqlDataAdapter(cmdSite)
+            daSite.Fill(dsSite, "eaSite")
 
             strSQL = "SELECT LocationID, LocationName, LocationIsActive, SiteID FROM eaLocation WHERE(LocationIsActive = 1)ORDER BY LocationName"
 
 
-            dl = New SqlCommand(strSQL, conn)
-            Dim dl1 As SqlDataAdapter = New SqlDataAdapter(dl)
-            dl1.Fill(dsLocation, "eaLocation")
+            cmdLocation = New SqlCommand(strSQL, conn)
+            Dim daLocation As SqlDataAdapter = New SqlDataAdapter(cmdLocation)
+            daLocation.Fill(dsLocation, "eaLocation")
 
             conn.Close()
 

@@ -117,9 +117,9 @@ Partial Public Class frmMove_V2
 
     Public Function WaitForRFiDData(ByVal strRFiDData As String, ByVal Worker As System.ComponentModel.BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs) As String
 
-        Dim clsTmp As New clsReadRFiD
+        Dim objReadRFiD As New clsReadRFiD
 
-        Return clsTmp.MonitorSerialPort()
+        Return objReadRFiD.MonitorSerialPort()
 
 
     End Function

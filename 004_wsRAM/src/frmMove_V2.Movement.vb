@@ -207,13 +207,13 @@ Partial Public Class frmMove_V2
                 ' zero or less after the move.
                 If intqtyInStock - Quantity <= 0 Then
 
-                    Dim strPrevLocation As DialogResult = MessageBox.Show("Do you want to remove old location?", _
+                    Dim dlgRemoveOldLocation As DialogResult = MessageBox.Show("Do you want to remove old location?", _
                                    "Delete Previous Location", _
                                    MessageBoxButtons.YesNo, _
                                   MessageBoxIcon.Question, _
                                    MessageBoxDefaultButton.Button1)
 
-                    If strPrevLocation = DialogResult.Yes Then
+                    If dlgRemoveOldLocation = DialogResult.Yes Then
 
                         ' The old row is looked up again by asset, old location and department,
                         ' reusing this variable.
