@@ -12,7 +12,7 @@ Partial Public Class frmAssetEdit_V2
     Private Sub PopulateAssetType()
         Dim SqlCommandText As String
 
-        Dim objDSTest As New DataSet
+        Dim dtsAssetType As New DataSet
 
         Try
 
@@ -25,11 +25,11 @@ Partial Public Class frmAssetEdit_V2
                 Dim sqlCommand1 As SqlCommand = New SqlCommand(SqlCommandText, sqlConnection1)
                 sqlConnection1.Open()
                 Dim da As SqlDataAdapter = New SqlDataAdapter(sqlCommand1)
-                da.Fill(objDSTest, "eaAssetType")
+                da.Fill(dtsAssetType, "eaAssetType")
                 sqlConnection1.Close()
             End Using
 
-            cbType.DataSource = objDSTest
+            cbType.DataSource = dtsAssetType
             cbType.ValueMember = "AssetTypeID"
             cbType.DisplayMember = "AssetTypeName"
 

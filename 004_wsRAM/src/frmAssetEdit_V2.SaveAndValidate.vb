@@ -411,7 +411,7 @@ Partial Public Class frmAssetEdit_V2
 
             ' A value above -1 means the number is already taken. The duplicate check below relies
             ' on this.
-            Dim lngTestAssetID As Long = clsDatabaseFunctions.getAssetID(Me.txtAssetNo.Text)
+            Dim lngExistingAssetID As Long = clsDatabaseFunctions.getAssetID(Me.txtAssetNo.Text)
 
             ' Each lookup is scoped by the ID found before it. An unknown region therefore also
             ' makes the zone, site and location lookups come back negative, and each one adds its
@@ -438,8 +438,8 @@ Partial Public Class frmAssetEdit_V2
 
             ' The duplicate-number check skips the asset's own record. An existing asset may keep
             ' its own number.
-            If gAssetID = 0 OrElse lngTestAssetID <> gAssetID Then
-                If lngTestAssetID > -1 Then
+            If gAssetID = 0 OrElse lngExistingAssetID <> gAssetID Then
+                If lngExistingAssetID > -1 Then
                     ValidateForm = False
                     lstValidation.Add(String.Format("This {0} No already exists", ApplicationVariables.g_strAssetLabelText))
                 End If

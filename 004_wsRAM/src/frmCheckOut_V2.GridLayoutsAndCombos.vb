@@ -123,7 +123,7 @@ Partial Public Class frmCheckOut_V2
             ' region, department, condition or category is left out. AssetSerialNo LIKE '%' keeps
             ' only rows whose serial number is not NULL. Only consumable, non-disposed assets are
             ' returned.
-            Dim dstempStock1 As DataSet = SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, strStatement, Nothing)
+            Dim dsStock As DataSet = SQLHelper.ExecuteDataSet(gConnectionString, CommandType.Text, strStatement, Nothing)
 
 
             Dim datColumnSelected As DataColumn
@@ -131,8 +131,8 @@ Partial Public Class frmCheckOut_V2
             ' dgConsumables_InitializeLayout, which sets the width of "Selected" by name and would
             ' fail if the column did not exist yet. Every row starts with the same boolSelected
             ' value, and the column's type is Boolean, taken from that value.
-            datColumnSelected = dstempStock1.Tables(0).Columns.Add("Selected", boolSelectedState.GetType)
-            For Each dtRow As DataRow In dstempStock1.Tables(0).Rows
+            datColumnSelected = dsStock.Tables(0).Columns.Add("Selected", boolSelectedState.GetType)
+            For Each dtRow As DataRow In dsStock.Tables(0).Rows
                 dtRow("Selected") = boolSelectedState
             Next
 
@@ -140,10 +140,10 @@ Partial Public Class frmCheckOut_V2
             ' Binding runs dgConsumables_InitializeLayout, which looks up every column by name, so
             ' the SELECT list above and that handler must keep the same column names. If the query
             ' throws first, this line is never reached and the grid keeps its previous rows.
-            dgConsumables.DataSource = dstempStock1.Tables(0)
+            dgConsumables.DataSource = dsStock.Tables(0)
 
             ' forces the first row to be selected - after data population
-            If dstempStock1.Tables(0).Rows.Count <> 0 Then
+            If dsStock.Tables(0).Rows.Count <> 0 Then
                 dgConsumables.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.FirstRowInGrid)
                 ' DoEvents processes pending window messages, so other event handlers on this form
                 ' can run before the position text is set.

@@ -354,7 +354,7 @@ Public Class frmImportManual
         Dim sSQL As String
         Dim lngAssetID As Integer
         Dim strAsset As String
-        Dim intTest As Integer
+        Dim intAssetNoLength As Integer
 
         Try
             sSQL = "SELECT AssetID, AssetNo FROM eaAsset"
@@ -376,9 +376,9 @@ Public Class frmImportManual
                 lngAssetID = ds.Tables(0).Rows(i).Item("AssetID")
                 strAsset = ds.Tables(0).Rows(i).Item("AssetNo")
 
-                intTest = strAsset.Length
+                intAssetNoLength = strAsset.Length
 
-                Select Case (intTest)
+                Select Case (intAssetNoLength)
                     Case 1
                         strAsset = "000" & strAsset
                     Case 2

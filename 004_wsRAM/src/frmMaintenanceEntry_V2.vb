@@ -1185,7 +1185,7 @@ Public Class frmMaintenanceEntry_V2
         Dim intDays As Integer
         Dim intdayoftheweek As Integer
         Dim intAdd As Integer
-        Dim intTempDays As Integer
+        Dim intDaysToGoBack As Integer
         Dim intSelectedAssetSetting As Integer = -1
         Dim intSelectedCustomerAssetSetting As Integer = -1
         Try
@@ -1239,15 +1239,15 @@ Public Class frmMaintenanceEntry_V2
                         ' day 5: 20 − 5 = 15, so the result is the 5th, three months ahead.
                         If intdayoftheweek = 0 Then
                             'Get Number of Days then subtract 
-                            intTempDays = Now.Day - intDays
-                            MyDate = Now.AddDays(-intTempDays).AddMonths(intMonths)
+                            intDaysToGoBack = Now.Day - intDays
+                            MyDate = Now.AddDays(-intDaysToGoBack).AddMonths(intMonths)
                         Else
                             ' Otherwise the date starts from the 1st of the month that many months
                             ' ahead, steps to the following Monday (2 to 8 days), then adds
                             ' NoOfDays × 7. If the 1st is a Wednesday and NoOfDays is 1: 5 + 7 =
                             ' 12 days, landing on the 13th.
-                            intTempDays = Now.Day - 1
-                            MyDate = Now.AddDays(-intTempDays).AddMonths(intMonths)
+                            intDaysToGoBack = Now.Day - 1
+                            MyDate = Now.AddDays(-intDaysToGoBack).AddMonths(intMonths)
 
                             Select Case MyDate.DayOfWeek
                                 Case DayOfWeek.Sunday

@@ -998,7 +998,7 @@ Public Class frmMaintenanceView
         Dim intDaysForMonth As Integer
         Dim nextMonth As Integer
         Dim DaysToBeAdded As Integer
-        Dim DaysToBeAdded1 As Integer
+        Dim DaysToGoBack As Integer
         Dim intDayOfTheWeek As Integer
 
         Try
@@ -1064,14 +1064,14 @@ Public Class frmMaintenanceView
                         ' NoOfDays 5, the 5th plus one month gives next month's 5th.
                         If intDayOfTheWeek = 0 Then 'Using the number of days on the month
 
-                            DaysToBeAdded1 = CInt(Now.Day - intDaysForMonth)
-                            NextMaintenance = Now.AddDays(-DaysToBeAdded1).AddMonths(nextMonth)
+                            DaysToGoBack = CInt(Now.Day - intDaysForMonth)
+                            NextMaintenance = Now.AddDays(-DaysToGoBack).AddMonths(nextMonth)
 
                         Else 'Using the day of the week
 
                             ' Moves to the 1st of the target month before a weekday is picked.
-                            DaysToBeAdded1 = Now.Day - 1
-                            NextMaintenance = Now.AddDays(-DaysToBeAdded1).AddMonths(nextMonth)
+                            DaysToGoBack = Now.Day - 1
+                            NextMaintenance = Now.AddDays(-DaysToGoBack).AddMonths(nextMonth)
 
                             ' Then jumps to the first Monday after the 1st (a Monday 1st goes to
                             ' the 8th), plus NoOfDays weeks from nextWeek. Example: a Wednesday

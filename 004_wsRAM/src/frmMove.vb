@@ -79,7 +79,7 @@ Partial Public Class frmMove
     End Function
     Private Sub PopulateDG(ByVal strRegion As String, ByVal strZone As String, ByVal strLocationName As String, ByVal strSiteName As String, ByVal strSerialNo As String, ByVal strDepartmentName As String, ByVal strCategoryDescription As String, ByVal strAssetNo As String, ByVal strAssetTypeDescription As String, ByVal boolChecked As Boolean)
         Me.dg.Visible = True
-        Dim boolTestBooleanChecked As Boolean = boolChecked
+        Dim boolValue As Boolean = boolChecked
         Dim strLeftSQL As String = ""
 
         ' An empty filter becomes LIKE '%%', which matches every non-null value. A NULL in that
@@ -118,10 +118,10 @@ Partial Public Class frmMove
     strLeftSQL & " AND (eaAsset.AssetIsConsumable = 0)", "Move")
             ' Adds a Boolean column that is not in the database. Every row starts with the same
             ' tick state, so the list opens all ticked or all clear.
-            ds.Tables(0).Columns.Add("Selected", boolTestBooleanChecked.GetType)
+            ds.Tables(0).Columns.Add("Selected", boolValue.GetType)
 
             For Each row As DataRow In ds.Tables(0).Rows
-                row("Selected") = boolTestBooleanChecked
+                row("Selected") = boolValue
             Next
             ' If the query throws, this is skipped and the grid keeps the rows it showed before.
             Me.dg.DataSource = ds.Tables(0)
@@ -202,7 +202,7 @@ Partial Public Class frmMove
         Me.txtAsset.Focus()
     End Sub
     Private Sub PopulateDGConsumables(ByVal strRegion As String, ByVal strZone As String, ByVal strLocationName As String, ByVal strSiteName As String, ByVal strSerialNo As String, ByVal strDepartmentName As String, ByVal strCategoryDescription As String, ByVal strAssetNo As String, ByVal strAssetTypeDescription As String, ByVal boolChecked As Boolean)
-        Dim boolTestBooleanChecked As Boolean = boolChecked
+        Dim boolValue As Boolean = boolChecked
         Dim strLeftSQL As String = ""
         ' Unlike PopulateDG, location and site are filtered on their name columns rather than
         ' their description columns.
@@ -240,10 +240,10 @@ Partial Public Class frmMove
                                                                                   "iInventory.LocationID = eaLocation.LocationID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON " &
                                                                                   "eaZone.RegionID = eaRegion.RegionID " & strLeftSQL & " AND (eaAsset.AssetIsConsumable = 1) ORDER BY eaAsset.AssetNo", "Move")
             ' Same unbound tick column as the asset grid, with every row set to boolChecked.
-            ds.Tables(0).Columns.Add("Selected", boolTestBooleanChecked.GetType)
+            ds.Tables(0).Columns.Add("Selected", boolValue.GetType)
 
             For Each row As DataRow In ds.Tables(0).Rows
-                row("Selected") = boolTestBooleanChecked
+                row("Selected") = boolValue
             Next
             Me.dgConsumables.DataSource = ds.Tables(0)
 
