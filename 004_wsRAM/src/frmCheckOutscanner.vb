@@ -563,7 +563,7 @@ Public Class frmCheckOutscanner
             Dim intDestinationLocationId As Long = 0
             Dim strContactName As String = clsxContacts.GetName(CLng(Me.cbCheckedOutTo.Value))
             Dim dteDueDate As Date = CDate(Me.calDateDue.Value)
-            strDescription = CStr("Item was Checked Out To " & strContactName & "-Until " & dteDueDate & " -" & clsGeneralMethods.CleanInput(Me.txtNotes.Text))
+            strDescription = "Item was Checked Out To " & strContactName & "-Until " & dteDueDate & " -" & clsGeneralMethods.CleanInput(Me.txtNotes.Text)
             If CheckIfAmountOfDaysAllowed(intAssetId, dteDueDate) = True Then
                 clsGeneralMethods.SaveDateCheckedOut(intAssetId, dteDueDate)
                 clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), DateTime.Now, intDestinationLocationId, intSourceLocationId, intAssetId, intUserId, intReasonId, strDescription, 0, 0, "", "", osCheckedOutTo.Value, cbCheckedOutTo.Value, Nothing)
