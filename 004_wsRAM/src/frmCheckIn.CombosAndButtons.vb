@@ -290,16 +290,16 @@ Partial Public Class frmCheckIn
 
         Try
             If String.IsNullOrEmpty(txtAsset.Text) = False Then
-                Dim strX As String
+                Dim strAssetNo As String
                 ' Only the "RFiD GST3300" value converts the text and writes it back into the box.
                 ' "Barcode Scanner" and any other value leave the typed text as it is.
                 Select Case g_strHardware
                     Case "Barcode Scanner"
                     Case "RFiD GST3300"
-                        strX = Me.txtAsset.Text
+                        strAssetNo = Me.txtAsset.Text
                         System.Windows.Forms.Application.DoEvents()
-                        strX = clsRFiDGST330.ConvertData(strX)
-                        Me.txtAsset.Text = strX
+                        strAssetNo = clsRFiDGST330.ConvertData(strAssetNo)
+                        Me.txtAsset.Text = strAssetNo
                         Me.txtAsset.SelectAll()
                         System.Windows.Forms.Application.DoEvents()
                 End Select

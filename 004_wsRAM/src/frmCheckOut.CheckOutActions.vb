@@ -136,11 +136,11 @@ Partial Public Class frmCheckOut
                 ' clsRFiDGST330.ConvertData before the lookup.
                 Case "RFiD GST3300"
                     If InStr(txtAsset.Text, "U") = 0 Then
-                        Dim strTempString As String
-                        strTempString = txtAsset.Text
+                        Dim strAssetNo As String
+                        strAssetNo = txtAsset.Text
                         System.Windows.Forms.Application.DoEvents()
-                        strTempString = clsRFiDGST330.ConvertData(strTempString)
-                        txtAsset.Text = strTempString
+                        strAssetNo = clsRFiDGST330.ConvertData(strAssetNo)
+                        txtAsset.Text = strAssetNo
                         txtAsset.SelectAll()
                         System.Windows.Forms.Application.DoEvents()
                     End If
@@ -394,10 +394,10 @@ Partial Public Class frmCheckOut
     ''' </summary>
     Private Sub PopulateAfterAssetSelect()
         Try
-            Dim strTemp As String = ""
+            Dim strAssetNo As String = ""
 
-            strTemp = clseaAsset.GetDataSet(gAssetID).Tables(0).Rows(0).Item("AssetNo")
-            txtAsset.Text = strTemp
+            strAssetNo = clseaAsset.GetDataSet(gAssetID).Tables(0).Rows(0).Item("AssetNo")
+            txtAsset.Text = strAssetNo
             'Bind the grid
             PopulateDG("", "", "", "", "", txtAsset.Text, "", chkIsCheckedOut.Checked, False)
         Catch ex As Exception

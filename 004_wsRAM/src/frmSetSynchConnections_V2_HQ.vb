@@ -136,7 +136,7 @@ Public Class frmSetSynchConnections_V2_HQ
     ''' </summary>
     Private Sub btnSetHQConnectionString_Click(sender As Object, e As EventArgs) Handles btnSetHQConnectionString.Click
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         ' The handler runs on the UI thread until the dialog closes. DoEvents lets "Please
         ' wait..." paint before the editor form is built.
         Me.lblInstruction.Text = "Please wait..."
@@ -145,13 +145,13 @@ Public Class frmSetSynchConnections_V2_HQ
         strConnectionString = clsxConfigurations.GetValue("HQConnectionString")
         ' The key name goes to the editor together with the current value, so the editor is tied
         ' to this one key.
-        frmTemp = New frmDatabaseConnectionRemote("HQConnectionString", strConnectionString, True)
+        frmDatabase = New frmDatabaseConnectionRemote("HQConnectionString", strConnectionString, True)
 
         ' ShowDialog blocks here until the editor closes. A form shown this way is not disposed
         ' when it closes, hence the explicit Dispose.
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         ' Re-read from configuration rather than taken from the dialog, so the label shows
         ' whatever is stored under the key after the editor closes.
@@ -173,7 +173,7 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnRemote1_Click(sender As Object, e As EventArgs) Handles btnRemote1.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
@@ -181,11 +181,11 @@ Public Class frmSetSynchConnections_V2_HQ
         ' below.
         strConnectionStringName = "ConnectionString" & 1
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         ' Uses the same key name as the editor, so a value saved under that key is picked up here.
         Me.lblRemote1.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
@@ -197,17 +197,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnRemote2_Click(sender As Object, e As EventArgs) Handles btnRemote2.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "ConnectionString" & 2
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblRemote2.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -217,17 +217,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnRemote3_Click(sender As Object, e As EventArgs) Handles btnRemote3.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "ConnectionString" & 3
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblRemote3.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -237,17 +237,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnRemote4_Click(sender As Object, e As EventArgs) Handles btnRemote4.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "ConnectionString" & 4
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblRemote4.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -257,17 +257,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnRemote5_Click(sender As Object, e As EventArgs) Handles btnRemote5.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "ConnectionString" & 5
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblRemote5.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -277,17 +277,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnRemote6_Click(sender As Object, e As EventArgs) Handles btnRemote6.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "ConnectionString" & 6
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblRemote6.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -297,17 +297,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnRemote7_Click(sender As Object, e As EventArgs) Handles btnRemote7.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "ConnectionString" & 7
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblRemote7.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -317,17 +317,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnRemote8_Click(sender As Object, e As EventArgs) Handles btnRemote8.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "ConnectionString" & 8
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblRemote8.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -345,7 +345,7 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnLocal1_Click(sender As Object, e As EventArgs) Handles btnLocal1.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
@@ -353,11 +353,11 @@ Public Class frmSetSynchConnections_V2_HQ
         ' the wrong row's value.
         strConnectionStringName = "LocalConnectionString" & 1
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblLocal1.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -368,17 +368,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnLocal2_Click(sender As Object, e As EventArgs) Handles btnLocal2.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "LocalConnectionString" & 2
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblLocal2.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -388,17 +388,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnLocal3_Click(sender As Object, e As EventArgs) Handles btnLocal3.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "LocalConnectionString" & 3
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblLocal3.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -408,17 +408,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnLocal4_Click(sender As Object, e As EventArgs) Handles btnLocal4.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "LocalConnectionString" & 4
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblLocal4.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -428,17 +428,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnLocal5_Click(sender As Object, e As EventArgs) Handles btnLocal5.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "LocalConnectionString" & 5
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblLocal5.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -448,17 +448,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnLocal6_Click(sender As Object, e As EventArgs) Handles btnLocal6.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "LocalConnectionString" & 6
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblLocal6.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -468,17 +468,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnLocal7_Click(sender As Object, e As EventArgs) Handles btnLocal7.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "LocalConnectionString" & 7
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblLocal7.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
@@ -488,17 +488,17 @@ Public Class frmSetSynchConnections_V2_HQ
     Private Sub btnLocal8_Click(sender As Object, e As EventArgs) Handles btnLocal8.Click
         Dim strConnectionStringName As String
         Dim strConnectionString As String
-        Dim frmTemp As frmDatabaseConnectionRemote
+        Dim frmDatabase As frmDatabaseConnectionRemote
         Me.lblInstruction.Text = "Please wait..."
         System.Windows.Forms.Application.DoEvents()
 
         strConnectionStringName = "LocalConnectionString" & 8
         strConnectionString = clsxConfigurations.GetValue(strConnectionStringName)
-        frmTemp = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
+        frmDatabase = New frmDatabaseConnectionRemote(strConnectionStringName, strConnectionString, False)
 
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
-        frmTemp = Nothing
+        frmDatabase.ShowDialog()
+        frmDatabase.Dispose()
+        frmDatabase = Nothing
 
         Me.lblLocal8.Text = ExtractConnectionString(clsxConfigurations.GetValue(strConnectionStringName))
         Me.lblInstruction.Text = "... "
