@@ -38,10 +38,10 @@ Partial Public Class frmAssetEdit_V2_Org
         Else
             ShowAssetTabs()
             Try
-                Dim dsTemp As DataSet = clsDatabaseFunctions.AssetGetDatasetByID(CStr(intID))
+                Dim dsAsset As DataSet = clsDatabaseFunctions.AssetGetDatasetByID(CStr(intID))
                 ' Row 0 must exist. If it does not, the Catch shows the message and the fields
                 ' keep what clearAllControls left. gAssetID is replaced by the stored AssetID.
-                gAssetID = CLng(dsTemp.Tables(0).Rows(0).Item("AssetID"))
+                gAssetID = CLng(dsAsset.Tables(0).Rows(0).Item("AssetID"))
                 cmbRegion.Value = clsDatabaseFunctions.AssetGetRegionID(gAssetID)
                 cmbZone.Value = clsDatabaseFunctions.AssetGetZoneID(gAssetID)
                 ' In a mobile update, site, location, department, serial, type and mileage come
@@ -55,17 +55,17 @@ Partial Public Class frmAssetEdit_V2_Org
                     txtUserDefined10.Text = gAssetMileage
                 Else
                     cbSite.Value = clsDatabaseFunctions.AssetGetSiteID(gAssetID)
-                    cbLocation.Value = dsTemp.Tables(0).Rows(0).Item("LocationID")
-                    cmbDeptCode.Value = dsTemp.Tables(0).Rows(0).Item("DepartmentID")
+                    cbLocation.Value = dsAsset.Tables(0).Rows(0).Item("LocationID")
+                    cmbDeptCode.Value = dsAsset.Tables(0).Rows(0).Item("DepartmentID")
                     ' CStr of a DBNull column throws. Every field after that point then stays
                     ' cleared, and only the error message appears.
-                    txtSerialNo.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetSerialNo"))
-                    cbType.Value = dsTemp.Tables(0).Rows(0).Item("AssetTypeID")
-                    txtUserDefined10.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetUserDefined10"))
+                    txtSerialNo.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetSerialNo"))
+                    cbType.Value = dsAsset.Tables(0).Rows(0).Item("AssetTypeID")
+                    txtUserDefined10.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetUserDefined10"))
                 End If
-                cbCondition.Value = dsTemp.Tables(0).Rows(0).Item("ConditionID")
-                txtAdditionalInfo.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetAdditionalInfo"))
-                If dsTemp.Tables(0).Rows(0).Item("AssetIsMaintained") = True Then
+                cbCondition.Value = dsAsset.Tables(0).Rows(0).Item("ConditionID")
+                txtAdditionalInfo.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetAdditionalInfo"))
+                If dsAsset.Tables(0).Rows(0).Item("AssetIsMaintained") = True Then
                     chkMaintainAsset.Checked = True
                 Else
                     chkMaintainAsset.Checked = False
@@ -73,36 +73,36 @@ Partial Public Class frmAssetEdit_V2_Org
 
                 ' A null MaintenanceID gives gMaintenanceID 0. gOccursID is set only when an ID
                 ' exists, otherwise it keeps its earlier value.
-                If dsTemp.Tables(0).Rows(0).Item("MaintenanceID") Is DBNull.Value Then
+                If dsAsset.Tables(0).Rows(0).Item("MaintenanceID") Is DBNull.Value Then
                     gMaintenanceID = 0
                 Else
-                    gMaintenanceID = CLng(dsTemp.Tables(0).Rows(0).Item("MaintenanceID"))
+                    gMaintenanceID = CLng(dsAsset.Tables(0).Rows(0).Item("MaintenanceID"))
                     gOccursID = clsDatabaseFunctions.getOccursID(gMaintenanceID)
                 End If
 
-                txtUserDefined1.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetUserDefined1"))
-                txtUserDefined2.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetUserDefined2"))
-                txtUserDefined3.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetUserDefined3"))
-                txtUserDefined4.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetUserDefined4"))
-                txtUserDefined5.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetUserDefined5"))
-                txtUserDefined6.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetUserDefined6"))
-                txtUserDefined7.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetUserDefined7"))
-                txtUserDefined8.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetUserDefined8"))
-                txtUserDefined9.Text = CStr(dsTemp.Tables(0).Rows(0).Item("AssetUserDefined9"))
-                calUserDefined11.Value = dsTemp.Tables(0).Rows(0).Item("AssetUserDefined11")
-                calUserDefined12.Value = dsTemp.Tables(0).Rows(0).Item("AssetUserDefined12")
-                calUserDefined13.Value = dsTemp.Tables(0).Rows(0).Item("AssetUserDefined13")
-                calUserDefined14.Value = dsTemp.Tables(0).Rows(0).Item("AssetUserDefined14")
-                calUserDefined15.Value = dsTemp.Tables(0).Rows(0).Item("AssetUserDefined15")
+                txtUserDefined1.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetUserDefined1"))
+                txtUserDefined2.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetUserDefined2"))
+                txtUserDefined3.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetUserDefined3"))
+                txtUserDefined4.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetUserDefined4"))
+                txtUserDefined5.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetUserDefined5"))
+                txtUserDefined6.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetUserDefined6"))
+                txtUserDefined7.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetUserDefined7"))
+                txtUserDefined8.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetUserDefined8"))
+                txtUserDefined9.Text = CStr(dsAsset.Tables(0).Rows(0).Item("AssetUserDefined9"))
+                calUserDefined11.Value = dsAsset.Tables(0).Rows(0).Item("AssetUserDefined11")
+                calUserDefined12.Value = dsAsset.Tables(0).Rows(0).Item("AssetUserDefined12")
+                calUserDefined13.Value = dsAsset.Tables(0).Rows(0).Item("AssetUserDefined13")
+                calUserDefined14.Value = dsAsset.Tables(0).Rows(0).Item("AssetUserDefined14")
+                calUserDefined15.Value = dsAsset.Tables(0).Rows(0).Item("AssetUserDefined15")
 
                 ' gAssetNo is refreshed from the record. The Load handler copies it to the asset
                 ' number box.
-                gAssetNo = CStr(dsTemp.Tables(0).Rows(0).Item("AssetNo"))
+                gAssetNo = CStr(dsAsset.Tables(0).Rows(0).Item("AssetNo"))
                 txtAssetNo.Text = gAssetNo
                 ' A null picture leaves m_objAssetPicture and the picture box as they were. The
                 ' bytes are kept alongside the image.
-                If dsTemp.Tables(0).Rows(0).Item("AssetPicture") IsNot DBNull.Value Then
-                    m_objAssetPicture = CType(dsTemp.Tables(0).Rows(0).Item("AssetPicture"), Byte())
+                If dsAsset.Tables(0).Rows(0).Item("AssetPicture") IsNot DBNull.Value Then
+                    m_objAssetPicture = CType(dsAsset.Tables(0).Rows(0).Item("AssetPicture"), Byte())
                     pbAssetPicture.Image = clsGeneralMethods.GetImageFromByteArray(m_objAssetPicture)
                 End If
                 txtBarcode.Text = clseaAsset.GetBarcode(intID)
@@ -128,18 +128,18 @@ Partial Public Class frmAssetEdit_V2_Org
     ''' date stays enabled.
     ''' </summary>
     Private Sub PopulateDepreciation(ByVal intAssetID As Long)
-        Dim dsTemp As DataSet = New DataSet()
+        Dim dsDepreciation As DataSet = New DataSet()
         Try
 
-            dsTemp = clsDatabaseFunctions.DepreciationGetDataset(intAssetID)
-            If dsTemp.Tables(0).Rows.Count > 0 Then
-                txtDepreciationPO.Text = CStr(dsTemp.Tables(0).Rows(0).Item("DepreciationPurchaseOrder"))
-                cePurchaseCost.Text = CStr(dsTemp.Tables(0).Rows(0).Item("DepreciationPurchaseCost"))
-                ceSalvageValue.Text = CStr(dsTemp.Tables(0).Rows(0).Item("DepreciationSalvageValue"))
-                calPurchaseDate.Text = CStr(dsTemp.Tables(0).Rows(0).Item("DepreciationPurchaseDate"))
-                txtPeriod.Text = CStr(dsTemp.Tables(0).Rows(0).Item("DepreciationPeriod"))
-                ceCurrentValue.Value = CDec(dsTemp.Tables(0).Rows(0).Item("DepreciationCurrentValue"))
-                calDepreciationEndDate.Value = dsTemp.Tables(0).Rows(0).Item("DepreciationLastDepreciationDate")
+            dsDepreciation = clsDatabaseFunctions.DepreciationGetDataset(intAssetID)
+            If dsDepreciation.Tables(0).Rows.Count > 0 Then
+                txtDepreciationPO.Text = CStr(dsDepreciation.Tables(0).Rows(0).Item("DepreciationPurchaseOrder"))
+                cePurchaseCost.Text = CStr(dsDepreciation.Tables(0).Rows(0).Item("DepreciationPurchaseCost"))
+                ceSalvageValue.Text = CStr(dsDepreciation.Tables(0).Rows(0).Item("DepreciationSalvageValue"))
+                calPurchaseDate.Text = CStr(dsDepreciation.Tables(0).Rows(0).Item("DepreciationPurchaseDate"))
+                txtPeriod.Text = CStr(dsDepreciation.Tables(0).Rows(0).Item("DepreciationPeriod"))
+                ceCurrentValue.Value = CDec(dsDepreciation.Tables(0).Rows(0).Item("DepreciationCurrentValue"))
+                calDepreciationEndDate.Value = dsDepreciation.Tables(0).Rows(0).Item("DepreciationLastDepreciationDate")
                 ' A loaded end date becomes read-only.
                 calDepreciationEndDate.Enabled = False
             End If
@@ -150,12 +150,12 @@ Partial Public Class frmAssetEdit_V2_Org
 
     End Sub
     Private Sub PopulateLabels()
-        Dim dsTemp As DataSet
+        Dim dsUserDefined As DataSet
         Try
             ' The LIKE pattern returns every key starting with "UserDefined". Keys without a Case,
             ' such as UserDefined10, are ignored. If a key repeats, the last row wins.
-            dsTemp = clsxConfigurations.GetDataSetLike(New SqlParameter() {New SqlParameter("@ConfigurationKey", "UserDefined%")})
-            For Each r As DataRow In dsTemp.Tables(0).Rows
+            dsUserDefined = clsxConfigurations.GetDataSetLike(New SqlParameter() {New SqlParameter("@ConfigurationKey", "UserDefined%")})
+            For Each r As DataRow In dsUserDefined.Tables(0).Rows
                 Select Case r("ConfigurationKey")
                     Case "UserDefined1"
                         lblUserDefined1.Text = CStr(r("ConfigurationValue"))

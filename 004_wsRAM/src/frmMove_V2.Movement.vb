@@ -107,7 +107,7 @@ Partial Public Class frmMove_V2
     ''' </summary>
     Private Sub doMovementConsumables(ByVal lngCurrentInventoryId As Long)
 
-        Dim dsTemp As DataSet = Nothing
+        Dim dsCurrentStockLevels As DataSet = Nothing
         Dim intNewInventoryID As Long
         Dim lngUserId As Long
         Dim lngReasonId As Long = FindReasonID("No Reason")
@@ -140,33 +140,33 @@ Partial Public Class frmMove_V2
             lngSiteToId = cbSiteTo.Value
             lngLocationTo = cbLocationTo.Value
 
-            dsTemp = clsDatabaseFunctions.InventoryGetDatasetLinkwithAsset(lngCurrentInventoryId)
+            dsCurrentStockLevels = clsDatabaseFunctions.InventoryGetDatasetLinkwithAsset(lngCurrentInventoryId)
 
             ' With no stock row found the method returns without a message.
-            If dsTemp.Tables(0).Rows.Count <= 0 Then
+            If dsCurrentStockLevels.Tables(0).Rows.Count <= 0 Then
                 Exit Sub
             End If
 
-            Dim intMinStockCount As Integer = CInt(dsTemp.Tables(0).Rows(0)("InventoryMinStockQty"))
-            Dim intMaxStockCount As Integer = CInt(dsTemp.Tables(0).Rows(0)("InventoryMaxStockQty"))
-            Dim intReorderStockLevel As Integer = CInt(dsTemp.Tables(0).Rows(0)("InventoryReorderStockQty"))
-            Dim intqtyPacked As Integer = CInt(dsTemp.Tables(0).Rows(0)("InventoryPackedQty"))
-            Dim intqtyInStock As Integer = CInt(dsTemp.Tables(0).Rows(0)("InventoryInStockQty"))
+            Dim intMinStockCount As Integer = CInt(dsCurrentStockLevels.Tables(0).Rows(0)("InventoryMinStockQty"))
+            Dim intMaxStockCount As Integer = CInt(dsCurrentStockLevels.Tables(0).Rows(0)("InventoryMaxStockQty"))
+            Dim intReorderStockLevel As Integer = CInt(dsCurrentStockLevels.Tables(0).Rows(0)("InventoryReorderStockQty"))
+            Dim intqtyPacked As Integer = CInt(dsCurrentStockLevels.Tables(0).Rows(0)("InventoryPackedQty"))
+            Dim intqtyInStock As Integer = CInt(dsCurrentStockLevels.Tables(0).Rows(0)("InventoryInStockQty"))
             If Quantity <= 0 Then
                 MessageBox.Show("Quantity to move must be greater than zero.", "Incorrect Data Quantity Value", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
             ' As at a check-out, a quantity above the stock is moved only when the user agrees.
             If Quantity > intqtyInStock AndAlso MsgBox("The quantity value entered exceeds the value in stock. Proceed?", MsgBoxStyle.OkCancel, "Moving Asset") <> MsgBoxResult.Ok Then Exit Sub
-            Dim lngAssetID As Long = CLng(dsTemp.Tables(0).Rows(0)("AssetID"))
+            Dim lngAssetID As Long = CLng(dsCurrentStockLevels.Tables(0).Rows(0)("AssetID"))
             Dim lngDepartmentID As Long
-            Dim strUnit As String = CStr(dsTemp.Tables(0).Rows(0)("InventoryUnit"))
-            Dim dblPrice As Double = CDbl(dsTemp.Tables(0).Rows(0)("InventoryCost"))
+            Dim strUnit As String = CStr(dsCurrentStockLevels.Tables(0).Rows(0)("InventoryUnit"))
+            Dim dblPrice As Double = CDbl(dsCurrentStockLevels.Tables(0).Rows(0)("InventoryCost"))
 
             ' Code to check if there is already an entry for the AssetID you are moving to, in the Location.
-            lngDepartmentID = CLng(dsTemp.Tables(0).Rows(0)("DepartmentID"))
-            lngOldSiteId = CLng(dsTemp.Tables(0).Rows(0)("SiteID"))
-            lngOldLocationId = CLng(dsTemp.Tables(0).Rows(0)("LocationID"))
+            lngDepartmentID = CLng(dsCurrentStockLevels.Tables(0).Rows(0)("DepartmentID"))
+            lngOldSiteId = CLng(dsCurrentStockLevels.Tables(0).Rows(0)("SiteID"))
+            lngOldLocationId = CLng(dsCurrentStockLevels.Tables(0).Rows(0)("LocationID"))
 
             ' A destination row is matched on asset, location and department together.
             intNewInventoryID = clsDatabaseFunctions.InventoryGetID(lngAssetID, lngLocationTo, lngDepartmentID)
@@ -233,7 +233,7 @@ Partial Public Class frmMove_V2
             MessageBox.Show("Error doMovementConsumables " + ex.Message)
         Finally
             ' The dataset is disposed on every path, including early exits and errors.
-            If dsTemp IsNot Nothing Then dsTemp.Dispose()
+            If dsCurrentStockLevels IsNot Nothing Then dsCurrentStockLevels.Dispose()
         End Try
 
 
