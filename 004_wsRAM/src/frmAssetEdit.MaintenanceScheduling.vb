@@ -149,15 +149,15 @@ Partial Public Class frmAssetEdit
 
         Try
 
-            Dim intTab As String = ""
+            Dim strSelectedTab As String = ""
 
             ' When unchecked, nothing is saved and any stored schedule is left as it was.
             If chkMaintainAsset.Checked = True Then
                 ' Dispatch keys on the tab caption, while loading selects tabs by key. A caption
                 ' that matches no Case is not saved and raises no error.
-                intTab = tcMaintainancePeriod.SelectedTab.Text
+                strSelectedTab = tcMaintainancePeriod.SelectedTab.Text
 
-                Select Case intTab
+                Select Case strSelectedTab
                     Case "Date"
                         MaintenanceDate()
                     Case "Weekly"

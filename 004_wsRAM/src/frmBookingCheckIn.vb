@@ -266,14 +266,14 @@ Public Class frmBookingCheckIn
         Dim intNewStockQty As Integer
         Dim lngCurrentAssetID As Long
         Dim lngCurrentUserID As Long
-        Dim lngTransactionNote As String
+        Dim strTransactionNote As String
         Dim lngReasonID As Long
         Dim lngWorkingMaintenanceID As Long
         Try
             lngCurrentUserID = ApplicationVariables.gUserID
             ' The reason is looked up by its name, "No Reason".
             lngReasonID = mdlGeneralFunctions.FindReasonID("No Reason")
-            lngTransactionNote = "Booking Return"
+            strTransactionNote = "Booking Return"
 
             'Update Stock
             intNewStockQty = intCheckInQty
@@ -281,13 +281,13 @@ Public Class frmBookingCheckIn
             lngCurrentAssetID = clsiInventory.GetAssetID(lngCurrentInventoryID)
             ' The note reads, for example, "3 Item(s) was Checked In at <current date and time>
             ' -Booking Return". The date text follows the current culture.
-            lngTransactionNote = CStr(intNewStockQty) & " Item(s) was Checked In at " & CStr(Date.Now) & " -" & clsGeneralMethods.CleanInput(lngTransactionNote)
+            strTransactionNote = CStr(intNewStockQty) & " Item(s) was Checked In at " & CStr(Date.Now) & " -" & clsGeneralMethods.CleanInput(strTransactionNote)
 
             ' intNewStockQty holds only the quantity entered for this check-in, not the stock on
             ' hand.
             clsDatabaseFunctions.InventoryUpdateQuantity(lngCurrentInventoryID, intNewStockQty, True)
 
-            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(4), Date.Now, lngWorkingMaintenanceID, 0, lngCurrentAssetID, lngCurrentUserID, lngReasonID, lngTransactionNote, 0, 0, "", "", "", ApplicationVariables.gDefaultContactID, Nothing)
+            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(4), Date.Now, lngWorkingMaintenanceID, 0, lngCurrentAssetID, lngCurrentUserID, lngReasonID, strTransactionNote, 0, 0, "", "", "", ApplicationVariables.gDefaultContactID, Nothing)
 
         Catch ex As Exception
             MessageBox.Show("Error doCheckInConsumables " & ex.Message)
@@ -367,7 +367,7 @@ Public Class frmBookingCheckIn
 
             Dim lngCurrentAssetID As Long
             Dim lngCurrentUserID As Long
-            Dim lngTransactionNote As String
+            Dim strTransactionNote As String
             Dim lngReasonID As Long
             Dim lngNewLocationID As Long
             Dim lngNewSiteID As Long
@@ -375,18 +375,18 @@ Public Class frmBookingCheckIn
             lngCurrentAssetID = intCurrentAssetID
             lngCurrentUserID = ApplicationVariables.gUserID
             lngReasonID = mdlGeneralFunctions.FindReasonID("No Reason")
-            lngTransactionNote = "Booking Check in"
+            strTransactionNote = "Booking Check in"
             lngNewLocationID = 0
             lngNewSiteID = 0
 
             'Update Asset and insert Transaction
-            lngTransactionNote = "Item was Checked In at " & CStr(Date.Now) & " -" & clsGeneralMethods.CleanInput(lngTransactionNote)
+            strTransactionNote = "Item was Checked In at " & CStr(Date.Now) & " -" & clsGeneralMethods.CleanInput(strTransactionNote)
             ' The transaction below records lngNewLocationID. It is 0 unless this call sets it.
             clseaAsset.GetPreviousLocation(lngCurrentAssetID, lngNewSiteID, lngNewLocationID)
 
             ' Only the AssetIsCheckedOut flag is passed to the asset update.
             clseaAsset.Update(lngCurrentAssetID, New SqlParameter("@AssetIsCheckedOut", False))
-            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(4), Date.Now, lngNewLocationID, 0, lngCurrentAssetID, lngCurrentUserID, lngReasonID, lngTransactionNote, 0, 0, "", "", "", ApplicationVariables.gDefaultContactID, Nothing)
+            clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(4), Date.Now, lngNewLocationID, 0, lngCurrentAssetID, lngCurrentUserID, lngReasonID, strTransactionNote, 0, 0, "", "", "", ApplicationVariables.gDefaultContactID, Nothing)
 
         Catch ex As Exception
             MessageBox.Show("Error doCheckIn " & ex.Message)

@@ -54,12 +54,12 @@ Partial Public Class frmMainParent
 
             Dim datTransactionNextDateAdjustment As DateTime = CDate(strTransactionNextDateAdjustment)
             Dim tsDateDifference As TimeSpan = Now - datTransactionNextDateAdjustment
-            Dim strDaysDifference As Integer = tsDateDifference.Days
+            Dim intDaysDifference As Integer = tsDateDifference.Days
 
             ' Days counts whole elapsed days only, so the job runs when at least two full days
             ' have passed since the stored stamp. For example, 1 day 23 hours gives 1 and exits.
             ' Exit Sub still runs the Finally block, so the connection is closed.
-            If strDaysDifference <= 1 Then
+            If intDaysDifference <= 1 Then
                 Exit Sub
             End If
 
@@ -323,7 +323,7 @@ Partial Public Class frmMainParent
         Dim dstTransactions As DataSet
         Dim tAssetID As Integer = 0
 
-        Dim intCheckInOut As Boolean = False
+        Dim blnCheckInOut As Boolean = False
 
         Try
 
@@ -387,7 +387,7 @@ Partial Public Class frmMainParent
                     ' if an earlier check-in lies before the window. Only a check-in that directly
                     ' follows another check-in is deleted. For the sequence out, in, in, out, in,
                     ' the second "in" is removed.
-                    intCheckInOut = True
+                    blnCheckInOut = True
                     For drTrans As Integer = 0 To dstTransactions.Tables(0).Rows.Count - 1
                         ' Rows deleted before cancellation stay deleted. Each Delete runs
                         ' immediately, not as part of one batch.
@@ -401,12 +401,12 @@ Partial Public Class frmMainParent
                             ' re-arms the next check-in.
                             Select Case LCase(.Item("TransactionTypeDescription"))
                                 Case "check in"
-                                    If intCheckInOut = False Then
+                                    If blnCheckInOut = False Then
                                         clseaTransaction.Delete(m_SqlConnection, dstTransactions.Tables(0).Rows(drTrans)("TransactionID"))
                                     End If
-                                    intCheckInOut = False
+                                    blnCheckInOut = False
                                 Case Else
-                                    intCheckInOut = True
+                                    blnCheckInOut = True
 
                             End Select
                         End With

@@ -135,10 +135,10 @@ Partial Public Class frmMainParent
                 Dim myDataSet1 As DataSet
                 myDataSet = New DataSet
                 mySqlAdapter.Fill(myDataSet, "tTransactions")
-                Dim strAssetID As Long
+                Dim lngAssetID As Long
                 Dim dtCostStartDate As Date
                 For x0 As Integer = 0 To myDataSet.Tables(0).Rows.Count - 1
-                    strAssetID = myDataSet.Tables(0).Rows(x0).Item("AssetID")
+                    lngAssetID = myDataSet.Tables(0).Rows(x0).Item("AssetID")
                     dtCostStartDate = myDataSet.Tables(0).Rows(x0).Item("CostStartDate")
 
 
@@ -154,7 +154,7 @@ Partial Public Class frmMainParent
                     ' BETWEEN with the same value at both ends is an exact match on the start
                     ' time. The parameter is formatted to whole seconds.
                     mySqlCommand = New SqlClient.SqlCommand(SQLString, mySqlConnection)
-                    mySqlCommand.Parameters.AddWithValue("@AssetID", strAssetID).Value = strAssetID
+                    mySqlCommand.Parameters.AddWithValue("@AssetID", lngAssetID).Value = lngAssetID
                     mySqlCommand.Parameters.AddWithValue("@CostStartDate", Format(dtCostStartDate, "yyyy-MM-dd HH:mm:ss"))
                     mySqlAdapter = New SqlClient.SqlDataAdapter(mySqlCommand)
                     myDataSet1 = New DataSet
@@ -514,13 +514,13 @@ Partial Public Class frmMainParent
                 Dim mySqlCommand = New SqlClient.SqlCommand(SQLString, mySqlConnection)
                 Dim mySqlAdapter As New SqlClient.SqlDataAdapter(mySqlCommand)
                 mySqlAdapter.Fill(myDataSet, "aCost")
-                Dim strAssetID As Long
+                Dim lngAssetID As Long
                 Dim myDataSet1 As DataSet
                 Dim dtCostStartDate As Date
                 Dim intLocationID As Integer
                 Dim strCostID As Guid
                 For x As Integer = 0 To myDataSet.Tables(0).Rows.Count - 1
-                    strAssetID = myDataSet.Tables(0).Rows(x).Item("AssetID")
+                    lngAssetID = myDataSet.Tables(0).Rows(x).Item("AssetID")
 
                     SQLString = "SELECT CostID, CostStartDate, CostEndDate, LocationID, AssetID, CostRate, " &
                                         "CostIsActive, CostTotal " &
@@ -531,7 +531,7 @@ Partial Public Class frmMainParent
 
 
                     mySqlCommand = New SqlClient.SqlCommand(SQLString, mySqlConnection)
-                    mySqlCommand.Parameters.AddWithValue("@AssetID", strAssetID).Value = strAssetID
+                    mySqlCommand.Parameters.AddWithValue("@AssetID", lngAssetID).Value = lngAssetID
                     mySqlAdapter = New SqlClient.SqlDataAdapter(mySqlCommand)
                     myDataSet1 = New DataSet
                     mySqlAdapter.Fill(myDataSet1, "tTransactions")
@@ -554,7 +554,7 @@ Partial Public Class frmMainParent
                                 "ORDER BY TransactionDate"
 
                         mySqlCommand = New SqlClient.SqlCommand(SQLString, mySqlConnection)
-                        mySqlCommand.Parameters.AddWithValue("@AssetID", strAssetID).Value = strAssetID
+                        mySqlCommand.Parameters.AddWithValue("@AssetID", lngAssetID).Value = lngAssetID
                         ' The window opens ten minutes before the cost start, so a move logged
                         ' shortly before the cost row is still read; the loop below passes over
                         ' it. A cost starting at 09:05 reads transactions from 08:55 up to now.

@@ -165,7 +165,7 @@ Partial Public Class frmMaintenanceEntry
                            ByVal boolDoDate As Boolean,
                            ByVal strZoneName As String,
                            ByVal strRegionName As String)
-        Dim strSelected As Boolean = boolSelected
+        Dim blnSelected As Boolean = boolSelected
         Dim dsAsset As New DataSet
         Dim strQRY As String
         Dim iStart As Integer = 0
@@ -222,9 +222,9 @@ Partial Public Class frmMaintenanceEntry
 
             ' Adds a Boolean column so that every row starts checked or unchecked according to
             ' boolSelected.
-            dsAsset.Tables(0).Columns.Add("Selected", strSelected.GetType)
+            dsAsset.Tables(0).Columns.Add("Selected", blnSelected.GetType)
             For Each dr As DataRow In dsAsset.Tables(0).Rows
-                dr("Selected") = strSelected
+                dr("Selected") = blnSelected
             Next
 
             If dsAsset.Tables(0).Rows.Count > 0 Then

@@ -405,9 +405,9 @@ Public Class frmMaintenanceEntry_V2
     ''' Checked-out rows show red on silver, and their Selected cell cannot be ticked.
     ''' </summary>
     Private Sub dg_InitializeRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles dg.InitializeRow
-        Dim intChkOut As Boolean
-        intChkOut = e.Row.Cells("AssetIsCheckedOut").Value
-        If intChkOut = True Then
+        Dim blnCheckedOut As Boolean
+        blnCheckedOut = e.Row.Cells("AssetIsCheckedOut").Value
+        If blnCheckedOut = True Then
             e.Row.CellAppearance.ForeColor = Color.Red
             e.Row.CellAppearance.BackColor = Color.Silver
             e.Row.Cells("Selected").Activation = Activation.NoEdit
@@ -971,7 +971,7 @@ Public Class frmMaintenanceEntry_V2
 
                     Dim blnCancel As Boolean = False
                     Dim intResult As Integer
-                    Dim lngMaintenanceID1 As String
+                    Dim strAssetID As String
                     Dim strAssetNo As String
                     Dim strDescription As String
                     Dim p_guidMaintenanceNotesGroupID As Guid
@@ -983,10 +983,10 @@ Public Class frmMaintenanceEntry_V2
 
                     For x As Integer = 0 To dg.Rows.Count - 1
                         If dg.Rows(x).Cells("Selected").Value Then
-                            lngMaintenanceID1 = dg.Rows(x).Cells("AssetID").Value
+                            strAssetID = dg.Rows(x).Cells("AssetID").Value
                             strAssetNo = dg.Rows(x).Cells("AssetNo").Value
                             strDescription = dg.Rows(x).Cells("AssetTypeDescription").Value
-                            Dim frmNote As frmMaintenanceNote = New frmMaintenanceNote(lngMaintenanceID1, strAssetNo, strDescription, p_guidMaintenanceNotesGroupID)
+                            Dim frmNote As frmMaintenanceNote = New frmMaintenanceNote(strAssetID, strAssetNo, strDescription, p_guidMaintenanceNotesGroupID)
                             frmNote.TopMost = True
                             intResult = frmNote.ShowDialog()
                             ' Cancel on any note stops the loop and skips the report.

@@ -152,7 +152,7 @@ Public Class frmReportDailySummary
         Dim strAssetType As String
         Dim strFirstName As String = gFirstName
         Dim strLastName As String = gLastName
-        Dim dtFromDate As String
+        Dim strFromDate As String
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -161,9 +161,9 @@ Public Class frmReportDailySummary
             ' a hundred years ahead, which takes in every checked-out asset. Any other status cuts
             ' off at the end of yesterday, so a run on day D lists items due up to D-1 at
             ' 23:59:59.
-            dtFromDate = CStr(Now.AddYears(100))
+            strFromDate = CStr(Now.AddYears(100))
         Else
-            dtFromDate = CStr(Now.AddDays(-1))
+            strFromDate = CStr(Now.AddDays(-1))
         End If
 
         Dim lngTransactionTypeID As Long
@@ -191,7 +191,7 @@ Public Class frmReportDailySummary
                                           "xContacts ON eaTransaction.ContactID = xContacts.ContactID " & _
                         "WHERE (eaAsset.AssetIsCheckedOut = 1) AND (eaAsset.AssetIsDisposed = 0) AND (eaLocation.LocationDescription LIKE @LocationName + '%') AND (eaSite.SiteDescription LIKE @Site + '%') AND (eaAsset.AssetSerialNo LIKE @SerialNumber + '%') AND (xDepartment.DepartmentName LIKE @Department + '%') AND (eaAssetCategory.AssetCategoryDescription LIKE @AssetCategory + '%') AND (eaAsset.AssetNo LIKE @AssetNo + '%') AND " & _
                                           "(eaAssetType.AssetTypeDescription LIKE @AssetType + '%') AND (xContacts.ContactFirstName LIKE @FirstName + '%') AND (xContacts.ContactLastName LIKE @LastName + '%') AND (xContacts.ContactCode LIKE @ContactCode + '%')  " & _
-                                          "AND (eaAsset.AssetDueBackDate BETWEEN CONVERT(DATETIME, '2000-01-01 00:00:00', 102) AND CONVERT(DATETIME,'" & Format(CDate(dtFromDate), "yyyy-MM-dd") & " 23:59:59', 102)) AND (eaTransaction.TransactionIsCurrent = 1) AND (eaTransaction.TransactionTypeID = " & lngTransactionTypeID & ") " & _
+                                          "AND (eaAsset.AssetDueBackDate BETWEEN CONVERT(DATETIME, '2000-01-01 00:00:00', 102) AND CONVERT(DATETIME,'" & Format(CDate(strFromDate), "yyyy-MM-dd") & " 23:59:59', 102)) AND (eaTransaction.TransactionIsCurrent = 1) AND (eaTransaction.TransactionTypeID = " & lngTransactionTypeID & ") " & _
                         "ORDER BY eaAsset.AssetDueBackDate"
 
             Using sqlConn = New SqlConnection(gConnectionString)
