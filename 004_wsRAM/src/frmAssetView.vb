@@ -536,10 +536,10 @@ Public Class frmAssetView
                     End If
                 ' This item is hidden in the designer.
                 Case "Calculate Depreciation"
-                    Dim x As DialogResult
-                    x = MessageBox.Show("You are about to update the depreciation values for all assets... Are you sure you want to proceed?", "Depreciation Level Adjustment", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+                    Dim dlgResult As DialogResult
+                    dlgResult = MessageBox.Show("You are about to update the depreciation values for all assets... Are you sure you want to proceed?", "Depreciation Level Adjustment", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 
-                    If x = Windows.Forms.DialogResult.Yes Then
+                    If dlgResult = Windows.Forms.DialogResult.Yes Then
 
                         lblInfo.Text = "Please wait adjusting depreciation values...."
                         Call Application.DoEvents()

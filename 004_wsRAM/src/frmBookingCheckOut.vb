@@ -677,13 +677,13 @@ Public Class frmBookingCheckOut
         Dim lngAssetID As Long = 0
         Dim lngInventoryID As Long
         Dim intQty, intAlreadyCheckedOutQty, intCheckQty As Integer
-        Dim x As Infragistics.Win.UltraWinGrid.UltraGridRow
-        For Each x In Me.dg.Rows
+        Dim assetRow As Infragistics.Win.UltraWinGrid.UltraGridRow
+        For Each assetRow In Me.dg.Rows
             ' The Boolean cell's text is compared with "True". Unticked rows show "False" and are
             ' skipped.
-            If x.Cells("Selected").Text = "True" Then
+            If assetRow.Cells("Selected").Text = "True" Then
                 ' Cells(0) is AssetID because of the column order in the asset query.
-                lngAssetID = x.Cells(0).Value
+                lngAssetID = assetRow.Cells(0).Value
                 Call doCheckOut(lngAssetID)
                 If blnItemCheckedOut Then Call BookingMarkAssetCheckedOut(ApplicationVariables.gBookingID, lngAssetID)
             End If
@@ -691,14 +691,14 @@ Public Class frmBookingCheckOut
 
         lngInventoryID = 0
         intQty = 0
-        Dim y As Infragistics.Win.UltraWinGrid.UltraGridRow
-        For Each y In Me.dgConsumables.Rows
+        Dim consumableRow As Infragistics.Win.UltraWinGrid.UltraGridRow
+        For Each consumableRow In Me.dgConsumables.Rows
             ' The cell text must convert to an integer. Rows of zero or below are skipped.
-            If Integer.TryParse(y.Cells("Check Qty").Text, intCheckQty) AndAlso intCheckQty > 0 Then
+            If Integer.TryParse(consumableRow.Cells("Check Qty").Text, intCheckQty) AndAlso intCheckQty > 0 Then
                 ' Cells(0) is InventoryID because of the column order in the consumables query.
-                lngInventoryID = y.Cells(0).Value
+                lngInventoryID = consumableRow.Cells(0).Value
                 intQty = intCheckQty
-                intAlreadyCheckedOutQty = y.Cells("lnkBookingCheckedOutQty").Value
+                intAlreadyCheckedOutQty = consumableRow.Cells("lnkBookingCheckedOutQty").Value
                 Call doCheckOutConsumables(lngInventoryID, intQty)
                 ' Adds the earlier total, because the link row stores a running total. For
                 ' example, 4 already out plus 3 now stores 7.

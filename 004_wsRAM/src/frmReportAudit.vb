@@ -125,9 +125,9 @@ Public Class frmReportAudit
             ' Reset to 0 so that a dialog closed without a choice leaves the current asset
             ' unchanged.
             gAssetID = 0
-            Dim s As New frmAssetSelect
-            s.ShowDialog()
-            s.Dispose()
+            Dim frm As New frmAssetSelect
+            frm.ShowDialog()
+            frm.Dispose()
             If gAssetID <> 0 Then
                 cbAsset.Value = gAssetID
             End If
@@ -139,9 +139,9 @@ Public Class frmReportAudit
     End Sub
 
     Private Sub btnSite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSite.Click
-        Dim s As New frmSiteSelect
-        s.ShowDialog()
-        s.Dispose()
+        Dim frm As New frmSiteSelect
+        frm.ShowDialog()
+        frm.Dispose()
         cbSite.Value = gSiteID
     End Sub
 
@@ -151,9 +151,9 @@ Public Class frmReportAudit
         If gSiteID = 0 Then
             MessageBox.Show("Select a Site.")
         Else
-            Dim s As New frmLocationSelect
-            s.ShowDialog()
-            s.Dispose()
+            Dim frm As New frmLocationSelect
+            frm.ShowDialog()
+            frm.Dispose()
             cbLocation.Value = gLocationID
         End If
     End Sub
