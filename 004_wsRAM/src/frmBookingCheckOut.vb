@@ -635,9 +635,7 @@ Public Class frmBookingCheckOut
         Try
             ' The keys must match the Tab keys set in the designer, "Assets" and "Consumables", or
             ' no message is shown.
-            Dim s As String = tabControl.ActiveTab.Key
-
-            Select Case s
+            Select Case tabControl.ActiveTab.Key
 
                 Case "Assets"
 
