@@ -320,7 +320,7 @@ Partial Public Class frmCheckOut_V2
                 indicator = MsgBox("The quantity value entered exceeds the value in stock. Proceed?", MsgBoxStyle.OkCancel, "Checking Out Asset")
                 ' MsgBox returns 1 for OK and 2 for Cancel. The status text is set only on this
                 ' path; the in-stock path leaves it as it was.
-                If indicator = 1 Then
+                If indicator = MsgBoxResult.Ok Then
                     qty = CInt(txtQty.Text)
                     clsDatabaseFunctions.InventoryUpdateQuantity(lngCurrentInventoryId, -qty, True)
 
@@ -328,7 +328,7 @@ Partial Public Class frmCheckOut_V2
                                                            lngLocationID, lngAssetId, lngUserId, lngReasonId, strNotes,
                                                            0, 0, String.Empty, String.Empty, osCheckedOutTo.Value, cbCheckedOutTo.Value, Nothing)
                     lblStatus.Text = txtQty.Text & " Item(s) Checked Out"
-                ElseIf indicator = 2 Then
+                ElseIf indicator = MsgBoxResult.Cancel Then
                     lblStatus.Text = "Checkout Cancelled"
                 End If
             End If

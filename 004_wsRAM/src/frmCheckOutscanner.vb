@@ -536,14 +536,14 @@ Public Class frmCheckOutscanner
                 ' MsgBox returns 1 for OK and 2 for Cancel. Only OK deducts stock and records the
                 ' transaction.
                 Dim intResult As Integer = MsgBox("The quantity value entered exceeds the value in stock. Proceed?", MsgBoxStyle.OkCancel, "Checking Out Asset")
-                If intResult = 1 Then
+                If intResult = MsgBoxResult.Ok Then
                     Dim lngQty As Integer = CInt(Me.txtQty.Text)
                     ' CHECK THERE ARE ENOUGHT HERE AND DEDUCE OR ASK QUESTION 
                     clsDatabaseFunctions.InventoryUpdateQuantity(lngCurrentInventoryId, -lngQty, True)
                     clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), DateTime.Now, intDestinationLocationId, intSourceLocationId, intAssetId, intUserId, intReasonId, strDescription, 0, 0, "", "", osCheckedOutTo.Value, cbCheckedOutTo.Value, Nothing)
                     lblStatus.Text = Me.txtQty.Text & " Item(s) Checked Out"
 
-                ElseIf intResult = 2 Then
+                ElseIf intResult = MsgBoxResult.Cancel Then
                     lblStatus.Text = "Checkout Cancelled"
                 End If
             End If
@@ -572,7 +572,7 @@ Public Class frmCheckOutscanner
                 ' Only OK (1) saves the due date and records the transaction. Cancel leaves the
                 ' asset unchanged.
                 Dim lngResult As Long = MsgBox("This exceeds the normal Checkout for this Asset. Proceed?", MsgBoxStyle.OkCancel, "Checking Out Asset")
-                If lngResult = 1 Then
+                If lngResult = MsgBoxResult.Ok Then
                     clsGeneralMethods.SaveDateCheckedOut(intAssetId, dteDueDate)
                     clsDatabaseFunctions.TransactionInsert(clsDatabaseFunctions.getTransactionTypeID(3), DateTime.Now, intDestinationLocationId, intSourceLocationId, intAssetId, intUserId, intReasonId, strDescription, 0, 0, "", "", osCheckedOutTo.Value, cbCheckedOutTo.Value, Nothing)
                     blnCheckedOut = True

@@ -76,7 +76,7 @@ Partial Public Class frmInventoryEdit
                             ' MsgBox returns MsgBoxResult, where OK is 1, so only the OK button
                             ' goes on to delete.
                             Dim s As Long = MsgBox("Are you sure you want to delete Attachment?", MsgBoxStyle.OkCancel, "Deleting Attachment")
-                            If s = 1 Then
+                            If s = MsgBoxResult.Ok Then
                                 Try
                                     ' The record is removed before its file, so if File.Delete
                                     ' fails the record is already gone and the grid is refreshed

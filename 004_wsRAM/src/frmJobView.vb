@@ -103,7 +103,7 @@ Public Class frmJobView
                 Case "Delete"
                     Dim i As Integer = MsgBox("Are you sure you want to set as inactive?", MsgBoxStyle.OkCancel, "Inactive")
                     ' MsgBox returns 1 (MsgBoxResult.Ok) for OK and 2 for Cancel.
-                    If i = 1 Then
+                    If i = MsgBoxResult.Ok Then
                         Dim params(0) As SqlParameter
                         ' The "Delete" item sends only JobIsActive = False, so the row is kept and
                         ' marked inactive.

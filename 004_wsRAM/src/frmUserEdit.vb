@@ -103,7 +103,7 @@ Public Class frmUserEdit
                         clsxUsers.AddDomainUser(clsxUsers.Insert(Me.txtUserName.Text, Me.txtUserPassword.Text, Me.chkIsActive.Checked, CLng(Me.cmbUserPrivilege.Value)), Me.txtDomainUser.Text)
                     Else
                         Dim result As Long = MsgBox("User already exist, do you want to update user details?", MsgBoxStyle.OkCancel, "User Details")
-                        If result = 1 Then
+                        If result = MsgBoxResult.Ok Then
                             clsxUsers.Update(UserID, Me.txtUserName.Text, Me.txtUserPassword.Text, Me.chkIsActive.Checked, CLng(Me.cmbUserPrivilege.Value))
                             clsxUsers.AddDomainUser(UserID, Me.txtDomainUser.Text)
                         End If
