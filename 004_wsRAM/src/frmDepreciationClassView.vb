@@ -89,10 +89,8 @@ Public Class frmDepreciationClassView
                     frmEdits.Dispose()
                 Case "Delete"
                     Dim oDialog As Object
-                    Dim oResult As Object
                     oDialog = MsgBox("Are you sure you want to delete Depreciation Class?", MsgBoxStyle.OkCancel, "Deleting Depreciation Class")
-                    oResult = oDialog
-                    If oResult = MsgBoxResult.Ok Then
+                    If oDialog = MsgBoxResult.Ok Then
                         Try
                             Dim oT As Object = Me.dg.ActiveRow.Cells(0).Value
                             ' A class that is in use is never deleted. A failed delete or an
