@@ -79,8 +79,8 @@ Public Class frmDepreciationClassView
                     frmEdits.Dispose()
                 Case "Update"
                     Try
-                        Dim oT As Object = Me.dg.ActiveRow.Cells(0).Value
-                        ApplicationVariables.gDepreciationClassID = oT
+                        Dim objClassID As Object = Me.dg.ActiveRow.Cells(0).Value
+                        ApplicationVariables.gDepreciationClassID = objClassID
                     Catch ex As Exception
                         ApplicationVariables.gDepreciationClassID = 0
                     End Try
@@ -92,12 +92,12 @@ Public Class frmDepreciationClassView
                     oDialog = MsgBox("Are you sure you want to delete Depreciation Class?", MsgBoxStyle.OkCancel, "Deleting Depreciation Class")
                     If oDialog = MsgBoxResult.Ok Then
                         Try
-                            Dim oT As Object = Me.dg.ActiveRow.Cells(0).Value
+                            Dim objClassID As Object = Me.dg.ActiveRow.Cells(0).Value
                             ' A class that is in use is never deleted. A failed delete or an
                             ' error exits before the reload below; every other outcome falls
                             ' through to it.
-                            If Not clsDatabaseFunctions.DepreciationClassInUse(oT) Then
-                                If Not clsDatabaseFunctions.DepreciationClassDelete(oT) Then
+                            If Not clsDatabaseFunctions.DepreciationClassInUse(objClassID) Then
+                                If Not clsDatabaseFunctions.DepreciationClassDelete(objClassID) Then
                                     MsgBox("Can not Delete !" & vbCrLf & "Data might be in use.", MsgBoxStyle.Information, "Delete Data")
                                     Exit Sub
                                 End If

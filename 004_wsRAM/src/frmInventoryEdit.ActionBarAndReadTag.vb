@@ -75,8 +75,8 @@ Partial Public Class frmInventoryEdit
                         Case "Delete"
                             ' MsgBox returns MsgBoxResult, where OK is 1, so only the OK button
                             ' goes on to delete.
-                            Dim s As Long = MsgBox("Are you sure you want to delete Attachment?", MsgBoxStyle.OkCancel, "Deleting Attachment")
-                            If s = MsgBoxResult.Ok Then
+                            Dim lngAnswer As Long = MsgBox("Are you sure you want to delete Attachment?", MsgBoxStyle.OkCancel, "Deleting Attachment")
+                            If lngAnswer = MsgBoxResult.Ok Then
                                 Try
                                     ' The record is removed before its file, so if File.Delete
                                     ' fails the record is already gone and the grid is refreshed

@@ -101,9 +101,9 @@ Public Class frmJobView
                     Dim frmJobDetailAddEdit As New frmJobAddEdit()
                     frmJobDetailAddEdit.ShowDialog()
                 Case "Delete"
-                    Dim i As Integer = MsgBox("Are you sure you want to set as inactive?", MsgBoxStyle.OkCancel, "Inactive")
+                    Dim intAnswer As Integer = MsgBox("Are you sure you want to set as inactive?", MsgBoxStyle.OkCancel, "Inactive")
                     ' MsgBox returns 1 (MsgBoxResult.Ok) for OK and 2 for Cancel.
-                    If i = MsgBoxResult.Ok Then
+                    If intAnswer = MsgBoxResult.Ok Then
                         Dim params(0) As SqlParameter
                         ' The "Delete" item sends only JobIsActive = False, so the row is kept and
                         ' marked inactive.
