@@ -17,7 +17,7 @@ Public Class frmConfigurationMachineEdit
             End If
 
             txtKey.Text = strKey
-            txtValue.Text = ValidateData1(strKey)
+            txtValue.Text = GetConfigurationValue(strKey)
             'disable so cant be edited
             txtKey.Enabled = False
 
@@ -31,7 +31,7 @@ Public Class frmConfigurationMachineEdit
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function ValidateData1(ByVal strKey As String) As String
+    Private Function GetConfigurationValue(ByVal strKey As String) As String
 
         Dim objDataSet As DataSet
         Dim strValue As String
