@@ -336,9 +336,9 @@ Partial Public Class frmAssetEdit_V2
             Case LCase("Independant Parts"), LCase("BRAMEZA"), LCase("NORDEVEX")
 
                 ' Rename Asset to Tool
-                Dim lab As New Dictionary(Of String, String)()
-                lab.Add("Asset", "Tool")
-                SetCustomLabels(Me.Controls, lab)
+                Dim controlDictionary As New Dictionary(Of String, String)()
+                controlDictionary.Add("Asset", "Tool")
+                SetCustomLabels(Me.Controls, controlDictionary)
 
                 Text = Text.Replace("Asset", "Tool")
                 m_blnToolCaption = True

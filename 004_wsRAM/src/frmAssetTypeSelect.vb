@@ -186,10 +186,10 @@ Public Class frmAssetTypeSelect
     End Sub
 
     Private Sub CustomerCustomise()
-        Dim Var As String = LCase(g_strCustomer)
+        Dim strCustomer As String = LCase(g_strCustomer)
 
         ' The customer name is lower-cased first, so the comparison ignores case.
-        If Var = "independant parts" OrElse Var = "mrl" Then
+        If strCustomer = "independant parts" OrElse strCustomer = "mrl" Then
             Dim controlDictionary As New Dictionary(Of String, String) From
                     {
                         {"Asset Type", "Type"}

@@ -496,8 +496,8 @@ Partial Public Class frmAudit_V2
                 ' The inventory ID is stored in the global before the dialog opens. The same
                 ' global is then used for the update and the comment.
                 ApplicationVariables.gInventoryID = clsDatabaseFunctions.InventoryGetID(intCurrentAssetId, m_intLocationID, 0)
-                Dim fmp As New frmAuditQuantity
-                fmp.ShowDialog()
+                Dim frm As New frmAuditQuantity
+                frm.ShowDialog()
                 ' The quantity dialog leaves gQty at -999999 when nothing should change. In that
                 ' case no inventory update and no transaction is written.
                 If ApplicationVariables.gQty <> -999999 Then

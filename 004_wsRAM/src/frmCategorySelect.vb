@@ -34,8 +34,8 @@ Public Class frmCategorySelect
                     Try
                         ' Takes the first cell by position, so column order in the dataset decides
                         ' which value is returned.
-                        Dim gc As Object = dg.ActiveRow.Cells(0).Value
-                        gCategoryID = CLng(gc)
+                        Dim objCategoryID As Object = dg.ActiveRow.Cells(0).Value
+                        gCategoryID = CLng(objCategoryID)
                         Me.Close()
                     Catch ex As Exception
                         ' A value that won't convert leaves zero and keeps the window open.
@@ -43,8 +43,8 @@ Public Class frmCategorySelect
                     End Try
                 Case "Insert"
                     gCategoryID = 0
-                    Dim F As New frmCategoryEdit
-                    F.ShowDialog()
+                    Dim frm As New frmCategoryEdit
+                    frm.ShowDialog()
                 Case Else
             End Select
 

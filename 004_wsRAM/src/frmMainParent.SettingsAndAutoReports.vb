@@ -331,14 +331,14 @@ Partial Public Class frmMainParent
             End If
 
 
-            m_intExportReport = clsxConfigurations.GetValue("ExportReportInterval")
-            If IsNumeric(m_intExportReport) Then
+            m_strExportReport = clsxConfigurations.GetValue("ExportReportInterval")
+            If IsNumeric(m_strExportReport) Then
                 ' Zero, negative and non-numeric values leave the export-report timer off.
-                If m_intExportReport > 0 Then
-                    ' m_intExportReport is still the raw config string, converted implicitly here.
+                If m_strExportReport > 0 Then
+                    ' m_strExportReport is still the raw config string, converted implicitly here.
                     ' For example, "30" gives 1800000 ms. A fractional value such as "2.5" becomes
                     ' 150000 ms.
-                    Me.m_tmrCalvevikReport.Interval = 60000 * m_intExportReport
+                    Me.m_tmrCalvevikReport.Interval = 60000 * m_strExportReport
                     Me.m_tmrCalvevikReport.Enabled = True
                 End If
             End If

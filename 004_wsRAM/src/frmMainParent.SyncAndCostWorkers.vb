@@ -83,7 +83,7 @@ Partial Public Class frmMainParent
                 Dim mySqlCommand As SqlCommand
                 Dim mySqlAdapter As SqlDataAdapter
                 Dim myDataSet As DataSet
-                Dim strCostID As Guid
+                Dim guidCostID As Guid
                 Dim dtCostDate As Date
 
                 mySqlConnection.Open()
@@ -106,7 +106,7 @@ Partial Public Class frmMainParent
                 mySqlAdapter.Fill(myDataSet, "aCost")
                 For x = 0 To myDataSet.Tables(0).Rows.Count - 1
 
-                    strCostID = If(myDataSet.Tables(0).Rows(x).Item("CostID") Is Nothing, New Guid, DirectCast(myDataSet.Tables(0).Rows(x).Item("CostID"), Guid))
+                    guidCostID = If(myDataSet.Tables(0).Rows(x).Item("CostID") Is Nothing, New Guid, DirectCast(myDataSet.Tables(0).Rows(x).Item("CostID"), Guid))
                     ' A null start date fails this conversion. The outer Catch then ends the whole
                     ' job without running the duplicate pass.
                     dtCostDate = myDataSet.Tables(0).Rows(x).Item("CostStartDate")
@@ -117,7 +117,7 @@ Partial Public Class frmMainParent
                                    "CostIsActive = 0 WHERE (CostID = @CostID)"
                     Using mySqlCommandUpdate As New SqlClient.SqlCommand(SQLString, mySqlConnection)
                         mySqlCommandUpdate.Parameters.AddWithValue("@CostEndDate", Format(dtCostDate, "yyyy-MM-dd HH:mm:ss"))
-                        mySqlCommandUpdate.Parameters.AddWithValue("@CostID", strCostID)
+                        mySqlCommandUpdate.Parameters.AddWithValue("@CostID", guidCostID)
                         mySqlCommandUpdate.ExecuteNonQuery()
                     End Using
                 Next
@@ -165,8 +165,8 @@ Partial Public Class frmMainParent
                     ' deletes nothing. The query returns open rows last, so an open row survives
                     ' when there is one.
                     For x1 As Integer = 0 To myDataSet1.Tables(0).Rows.Count - 2 'keep the last record
-                        strCostID = If(myDataSet1.Tables(0).Rows(x1).Item("CostID") Is Nothing, New Guid, DirectCast(myDataSet1.Tables(0).Rows(x1).Item("CostID"), Guid))
-                        Call clsaCost.Delete(mySqlConnection, strCostID)
+                        guidCostID = If(myDataSet1.Tables(0).Rows(x1).Item("CostID") Is Nothing, New Guid, DirectCast(myDataSet1.Tables(0).Rows(x1).Item("CostID"), Guid))
+                        Call clsaCost.Delete(mySqlConnection, guidCostID)
                     Next
                 Next
                 myDataSet.Dispose()
@@ -374,7 +374,7 @@ Partial Public Class frmMainParent
                 End If
 
                 'add costs to tables
-                Dim strCostID As Guid
+                Dim guidCostID As Guid
                 Dim x As Integer
                 Using mySqlConnection As New SqlConnection(ApplicationVariables.gConnectionString)
                     mySqlConnection.Open()
@@ -384,15 +384,15 @@ Partial Public Class frmMainParent
                         Try
                             Application.DoEvents()
                             If clseaLocation.GetStatus(mySqlConnection, myDataSet.Tables(0).Rows(x).Item("TransactionLocationToID")) = True Then
-                                strCostID = clsaCost.CheckRecord(mySqlConnection, myDataSet.Tables(0).Rows(x).Item("AssetID"), myDataSet.Tables(0).Rows(x).Item("TransactionLocationToID"), True)
+                                guidCostID = clsaCost.CheckRecord(mySqlConnection, myDataSet.Tables(0).Rows(x).Item("AssetID"), myDataSet.Tables(0).Rows(x).Item("TransactionLocationToID"), True)
                                 ' For a Guid, Nothing is Guid.Empty. An empty result means no
                                 ' matching cost row was found, so a new open row is inserted
                                 ' starting at the transaction date.
-                                If strCostID = Nothing Then
+                                If guidCostID = Nothing Then
                                     Call clsaCost.Insert(mySqlConnection, myDataSet.Tables(0).Rows(x).Item("TransactionDate"), Nothing, myDataSet.Tables(0).Rows(x).Item("TransactionLocationToID"), myDataSet.Tables(0).Rows(x).Item("AssetID"), myDataSet.Tables(0).Rows(x).Item("AssetUserDefined6"), True, Nothing)
                                 Else
                                     'update location
-                                    Call clsaCost.UpdateLocation(mySqlConnection, strCostID)
+                                    Call clsaCost.UpdateLocation(mySqlConnection, guidCostID)
                                 End If
                             End If
                             Application.DoEvents()
@@ -442,8 +442,8 @@ Partial Public Class frmMainParent
                     For x = 0 To myDataSet.Tables(0).Rows.Count - 1
                         Application.DoEvents()
                         'need to check new and old location status
-                        strCostID = If(myDataSet.Tables(0).Rows(x).Item("CostID") Is Nothing, New Guid, DirectCast(myDataSet.Tables(0).Rows(x).Item("CostID"), Guid))
-                        Call clsaCost.UpdateLocation(mySqlConnection1, strCostID)
+                        guidCostID = If(myDataSet.Tables(0).Rows(x).Item("CostID") Is Nothing, New Guid, DirectCast(myDataSet.Tables(0).Rows(x).Item("CostID"), Guid))
+                        Call clsaCost.UpdateLocation(mySqlConnection1, guidCostID)
                         Application.DoEvents()
                         If bgSynchCost.CancellationPending Then
                             Exit For
@@ -518,7 +518,7 @@ Partial Public Class frmMainParent
                 Dim myDataSet1 As DataSet
                 Dim dtCostStartDate As Date
                 Dim intLocationID As Integer
-                Dim strCostID As Guid
+                Dim guidCostID As Guid
                 For x As Integer = 0 To myDataSet.Tables(0).Rows.Count - 1
                     lngAssetID = myDataSet.Tables(0).Rows(x).Item("AssetID")
 
@@ -541,7 +541,7 @@ Partial Public Class frmMainParent
                     For x1 As Integer = 0 To myDataSet1.Tables(0).Rows.Count - 1
                         dtCostStartDate = myDataSet1.Tables(0).Rows(x1).Item("CostStartDate")
                         intLocationID = myDataSet1.Tables(0).Rows(x1).Item("LocationID")
-                        strCostID = If(myDataSet1.Tables(0).Rows(x1).Item("CostID") Is Nothing, New Guid, DirectCast(myDataSet1.Tables(0).Rows(x1).Item("CostID"), Guid))
+                        guidCostID = If(myDataSet1.Tables(0).Rows(x1).Item("CostID") Is Nothing, New Guid, DirectCast(myDataSet1.Tables(0).Rows(x1).Item("CostID"), Guid))
 
 
                         SQLString = "SELECT TransactionID, TransactionDate, TransactionLocationToID, TransactionLocationFromID, AssetID, UserID, ReasonID, TransactionComments, " &
@@ -570,7 +570,7 @@ Partial Public Class frmMainParent
                             ' Later transactions are not looked at.
                             If intLocationID <> myDataSet2.Tables(0).Rows(x2).Item("TransactionLocationToID") AndAlso CDate(myDataSet2.Tables(0).Rows(x2).Item("TransactionDate")) >= dtCostStartDate Then
                                 Dim dtCostEndDate As Date = myDataSet2.Tables(0).Rows(x2).Item("TransactionDate")
-                                Call clsaCost.Update(mySqlConnection, strCostID, New SqlClient.SqlParameter("@CostEndDate", dtCostEndDate))
+                                Call clsaCost.Update(mySqlConnection, guidCostID, New SqlClient.SqlParameter("@CostEndDate", dtCostEndDate))
                                 Exit For
                             End If
                         Next

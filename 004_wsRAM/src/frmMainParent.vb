@@ -140,7 +140,7 @@ Partial Class frmMainParent
     ''' </summary>
     Dim frm As System.Windows.Forms.Form
 
-    Private m_intExportReport As String
+    Private m_strExportReport As String
     Friend WithEvents m_ssMobileSyncServer As MobileSync
     Friend WithEvents m_bgAutomateReport As System.ComponentModel.BackgroundWorker
     ''' <summary>

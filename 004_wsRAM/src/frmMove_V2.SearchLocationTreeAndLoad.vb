@@ -203,7 +203,7 @@ Partial Public Class frmMove_V2
         Dim dv1, dv2, dv3, dv4 As DataView
 
         Dim strQuery As String
-        Dim ce As SqlConnection = New SqlConnection(gConnectionString)
+        Dim conn As SqlConnection = New SqlConnection(gConnectionString)
         Dim cmd1, cmd2, cmd3, cmd4 As SqlCommand
         Dim datAdapter1, datAdapter2, datAdapter3, datAdapter4 As SqlDataAdapter
 
@@ -212,37 +212,37 @@ Partial Public Class frmMove_V2
             ' All four tables are read before the tree is built. There is no Catch, so a failed
             ' query leaves the tree empty and the exception goes to the caller. Finally still
             ' disposes the connection.
-            ce.Open()
+            conn.Open()
 
             strQuery = "SELECT RegionID, RegionName, RegionIsActive FROM eaRegion WHERE(RegionIsActive = 1) ORDER BY RegionName"
-            cmd1 = New SqlCommand(strQuery, ce)
+            cmd1 = New SqlCommand(strQuery, conn)
             datAdapter1 = New SqlDataAdapter(cmd1)
 
             datAdapter1.Fill(ds1, "eaRegion")
 
             strQuery = "SELECT ZoneID, ZoneName, ZoneIsActive, RegionID FROM eaZone WHERE(ZoneIsActive = 1)ORDER BY ZoneName"
-            cmd2 = New SqlCommand(strQuery, ce)
+            cmd2 = New SqlCommand(strQuery, conn)
             datAdapter2 = New SqlDataAdapter(cmd2)
 
             datAdapter2.Fill(ds2, "eaZone")
 
             strQuery = "SELECT SiteID, SiteName, SiteIsActive, ZoneID FROM eaSite WHERE(SiteIsActive = 1)ORDER BY SiteName"
-            cmd3 = New SqlCommand(strQuery, ce)
+            cmd3 = New SqlCommand(strQuery, conn)
             datAdapter3 = New SqlDataAdapter(cmd3)
 
             datAdapter3.Fill(ds3, "eaSite")
 
             strQuery = "SELECT LocationID, LocationName, LocationIsActive, SiteID FROM eaLocation WHERE(LocationIsActive = 1)ORDER BY LocationName"
-            cmd4 = New SqlCommand(strQuery, ce)
+            cmd4 = New SqlCommand(strQuery, conn)
             datAdapter4 = New SqlDataAdapter(cmd4)
 
             datAdapter4.Fill(ds4, "eaLocation")
 
-            ce.Close()
+            conn.Close()
 
         Finally
-            If Not ce Is Nothing Then
-                CType(ce, IDisposable).Dispose()
+            If Not conn Is Nothing Then
+                CType(conn, IDisposable).Dispose()
             End If
         End Try
 

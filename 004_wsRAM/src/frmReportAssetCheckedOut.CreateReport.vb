@@ -65,10 +65,10 @@ Partial Public Class frmReportAssetCheckedOut
                 clsxConfigurations.Insert("ReportAssetExportFormat", exportFormat, "Format 2 include position.")
             End If
 
-            Dim rpt As String = LCase(clsxConfigurations.GetValue("Customer"))
+            Dim strCustomer As String = LCase(clsxConfigurations.GetValue("Customer"))
             ' This query and the Format2 one share columns, joins and filters. They differ only in
             ' Crew, which comes from the salutation here and from the contact's position there.
-            If rpt = LCase("ZALVITIA_Christmas Creek") Then
+            If strCustomer = LCase("ZALVITIA_Christmas Creek") Then
                 strCommandText = "SELECT xCompanies.CompanyID, xCompanies.CompanyName AS Company, xSalutation.SalutationName AS Crew, xDepartment.DepartmentName, eaAsset.AssetNo AS [Asset No], " &
                "eaAssetType.AssetTypeDescription AS Description, eaAsset.AssetSerialNo AS Serial, xContacts.ContactCode, xContacts.ContactLastName + ', ' + xContacts.ContactFirstName AS Name, " &
                "eaCondition.ConditionDescription AS Condition, eaTransaction.TransactionDate AS [Checkout Date], eaLocation.LocationName AS [Location]" &

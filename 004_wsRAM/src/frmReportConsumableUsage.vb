@@ -482,13 +482,13 @@ Public Class frmReportConsumableUsage
             End If
 
 
-            Dim lg As DataView = dsReport.Tables(0).DefaultView
+            Dim dvExport As DataView = dsReport.Tables(0).DefaultView
             ' Every name in this sort must be a column of the returned table, or the catch shows
             ' an error.
-            lg.Sort = "Department,Crew,FirstName,LastName,Category,AssetNo"
+            dvExport.Sort = "Department,Crew,FirstName,LastName,Category,AssetNo"
 
             ' dgExport is hidden and serves only as the source for the Excel exporter.
-            dgExport.DataSource = lg
+            dgExport.DataSource = dvExport
             dgExport.DataBind()
             ' Blocks the UI thread for one second before exporting.
             Threading.Thread.Sleep(1000)

@@ -106,9 +106,9 @@ Public Class frmSRMCheckOut
 
                 ' Doubling apostrophes keeps the DataTable filter valid. Text typed through the
                 ' Enter button is not stripped by the regex, so it can contain them.
-                Dim dw As DataRow() = m_dtData.Select("itemnr ='" + strBarcode.Replace("'", "''") + "'")
-                If dw.Length > 0 Then
-                    Dim row As DataRow = dw(0)
+                Dim drMatches As DataRow() = m_dtData.Select("itemnr ='" + strBarcode.Replace("'", "''") + "'")
+                If drMatches.Length > 0 Then
+                    Dim row As DataRow = drMatches(0)
                     intGoodId = CType(row("id_good"), Integer)
                     intBoxId = CType(row("id_box"), Integer)
                     strGoodDesc = CType(row("good_name"), String)
