@@ -62,36 +62,36 @@ Public Class frmCompanySelect
     End Sub
 
     Private Sub btnGridStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGridStart.Click
-        Dim intTemp As Integer
+        Dim intRowNumber As Integer
         dg.PerformAction(UltraGridAction.FirstRowInGrid)
         If dg.ActiveRow Is Nothing Then Exit Sub
         ' Index is zero-based, so the third row (Index 2) shows "3 of N".
-        intTemp = dg.ActiveRow.Index + 1
-        txtGridLocation.Text = intTemp & " of " & dg.Rows.Count
+        intRowNumber = dg.ActiveRow.Index + 1
+        txtGridLocation.Text = intRowNumber & " of " & dg.Rows.Count
     End Sub
 
     Private Sub btnGridPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGridPrevious.Click
-        Dim intTemp As Integer
+        Dim intRowNumber As Integer
         dg.PerformAction(UltraGridAction.AboveRow)
         If dg.ActiveRow Is Nothing Then Exit Sub
-        intTemp = dg.ActiveRow.Index + 1
-        txtGridLocation.Text = intTemp & " of " & dg.Rows.Count
+        intRowNumber = dg.ActiveRow.Index + 1
+        txtGridLocation.Text = intRowNumber & " of " & dg.Rows.Count
     End Sub
 
     Private Sub btnGridNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGridNext.Click
-        Dim intTemp As Integer
+        Dim intRowNumber As Integer
         dg.PerformAction(UltraGridAction.BelowRow)
         If dg.ActiveRow Is Nothing Then Exit Sub
-        intTemp = dg.ActiveRow.Index + 1
-        txtGridLocation.Text = intTemp & " of " & dg.Rows.Count
+        intRowNumber = dg.ActiveRow.Index + 1
+        txtGridLocation.Text = intRowNumber & " of " & dg.Rows.Count
     End Sub
 
     Private Sub btnGridFinalRecord_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGridFinalRecord.Click
-        Dim intTemp As Integer
+        Dim intRowNumber As Integer
         dg.PerformAction(UltraGridAction.LastRowInGrid)
         If dg.ActiveRow Is Nothing Then Exit Sub
-        intTemp = dg.ActiveRow.Index + 1
-        txtGridLocation.Text = intTemp & " of " & dg.Rows.Count
+        intRowNumber = dg.ActiveRow.Index + 1
+        txtGridLocation.Text = intRowNumber & " of " & dg.Rows.Count
     End Sub
 
     Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click

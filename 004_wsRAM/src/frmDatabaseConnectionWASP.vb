@@ -117,28 +117,28 @@ Public Class frmDatabaseConnectionWASP
                     End If
                 Next
 
-                Dim strTemp As String()
+                Dim arrKeyValue As String()
 
-                ' Each of the four keys must be present with an "=", or strTemp(1) throws; the
+                ' Each of the four keys must be present with an "=", or arrKeyValue(1) throws; the
                 ' catch then shows the message and GetSQLInstances is skipped for this load.
-                strTemp = Split(strServer, "=")
+                arrKeyValue = Split(strServer, "=")
                 Dim strServerName As String
-                strServerName = strTemp(1)
+                strServerName = arrKeyValue(1)
 
-                strTemp = Split(strDatabase, "=")
+                arrKeyValue = Split(strDatabase, "=")
                 Dim strDatabaseName As String
 
-                strDatabaseName = strTemp(1)
+                strDatabaseName = arrKeyValue(1)
 
-                strTemp = Split(strUserID, "=")
+                arrKeyValue = Split(strUserID, "=")
                 Dim strUser As String
 
-                strUser = strTemp(1)
+                strUser = arrKeyValue(1)
 
-                strTemp = Split(strPassword, "=", 2)
+                arrKeyValue = Split(strPassword, "=", 2)
                 Dim strPWD As String
 
-                strPWD = strTemp(1)
+                strPWD = arrKeyValue(1)
 
                 Me.cmbServerNames.Text = strServerName
                 Me.cmbDatabaseNames.Text = strDatabaseName

@@ -340,7 +340,7 @@ Public Class frmSQLBackupRestore_Auto
 
     Private Sub m_tmr_Tick(sender As Object, e As EventArgs) Handles m_tmr.Tick
         Dim strBackupName As String = clsxConfigurations.GetValue("SQLBackupFileName")
-        Dim strTemp As String
+        Dim strZipFile As String
         Dim blnIsZipped As Boolean = False
 
         ' The timer is stopped before the long work starts. InfoMessage calls
@@ -371,9 +371,9 @@ Public Class frmSQLBackupRestore_Auto
             ' A zipped backup is expected to unpack to a .bak with the same base name in the same
             ' folder. Replace swaps every ".zip" in the path, not only the extension.
             If InStr(m_strBackupFile, ".zip") > 0 Then
-                strTemp = Me.m_strBackupFile
-                m_strBackupFile = Replace(strTemp, ".zip", ".bak")
-                clsChilkatZip.UnZipFile(strTemp, Path.GetDirectoryName(strTemp))
+                strZipFile = Me.m_strBackupFile
+                m_strBackupFile = Replace(strZipFile, ".zip", ".bak")
+                clsChilkatZip.UnZipFile(strZipFile, Path.GetDirectoryName(strZipFile))
                 blnIsZipped = True
             End If
             RestoreDatabase(cmbdatabase.Text, Me.m_strBackupFile)
@@ -381,7 +381,7 @@ Public Class frmSQLBackupRestore_Auto
             ' Both the zip and the unpacked .bak are removed only when the input was zipped. A
             ' plain .bak that was chosen or passed in is kept.
             If blnIsZipped Then
-                File.Delete(strTemp)
+                File.Delete(strZipFile)
                 File.Delete(Me.m_strBackupFile)
             End If
             Me.Close()
@@ -402,21 +402,21 @@ Public Class frmSQLBackupRestore_Auto
                 System.Threading.Thread.Sleep(1000)
                 ' Every "bak" in the path is replaced, so the folder and base name must not
                 ' contain it.
-                strTemp = Replace(strBackupName, "bak", "zip")
-                clsChilkatZip.ZipFile(strBackupName, strTemp)
+                strZipFile = Replace(strBackupName, "bak", "zip")
+                clsChilkatZip.ZipFile(strBackupName, strZipFile)
                 File.Delete(strBackupName)
                 ' The shared folder is joined without a separator, so GetSharedFolder must return
                 ' a path ending in one.
-                folderpath = folderpath & System.IO.Path.GetFileName(strTemp)
-                System.IO.File.Move(strTemp, folderpath)
+                folderpath = folderpath & System.IO.Path.GetFileName(strZipFile)
+                System.IO.File.Move(strZipFile, folderpath)
             Else
                 ' In this branch the .bak is not deleted and the zip stays beside it rather than
                 ' being moved.
                 strBackupName = clsxDatabase.GetSharedFolder(Me.m_guidDatabaseID) & "\" & clsxDatabase.GetDatabaseName(Me.m_guidDatabaseID) & " " & Format(Now(), "yyMMddHHmmss") & ".bak"
                 BackupDatabase(cmbdatabase.Text, strBackupName)
                 System.Threading.Thread.Sleep(1000)
-                strTemp = Replace(strBackupName, "bak", "zip")
-                clsChilkatZip.ZipFile(strBackupName, strTemp)
+                strZipFile = Replace(strBackupName, "bak", "zip")
+                clsChilkatZip.ZipFile(strBackupName, strZipFile)
             End If
             Me.Close()
         Else

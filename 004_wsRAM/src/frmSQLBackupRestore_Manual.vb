@@ -174,7 +174,7 @@ Public Class frmSQLBackupRestore_Manual
             If String.IsNullOrEmpty(strConnection) Then
                 Return ""
             End If
-            Dim v As String
+            Dim strValue As String
             Dim line() As String = Split(strConnection, ";")
             Dim intCount As Integer
 
@@ -201,12 +201,12 @@ Public Class frmSQLBackupRestore_Manual
             Dim PwdLine As String() = Split(strPassword, "=")
 
             If blnserver = True Then
-                v = strLineData(1)
+                strValue = strLineData(1)
             Else
-                v = strLineCatalog(1)
+                strValue = strLineCatalog(1)
             End If
 
-            Return v
+            Return strValue
         Catch ex As Exception
 
         End Try
