@@ -575,7 +575,6 @@ Public Class frmBookingCheckOut
 
         Dim strSql As String
         Dim dsBooking As System.Data.DataSet
-        Dim omrRow As System.Data.DataRow
 
         Try
 
