@@ -1489,7 +1489,7 @@ Public Class frmImportExport
 		Dim intMax As Integer
 		Dim intReorderLevel As Integer
 		Dim intPacket As Integer
-		Dim ds1 As DataSet
+		Dim dsInventory As DataSet
 		Dim decDailyRate As Decimal
 
 		Dim dateStart As DateTime = Now
@@ -1862,9 +1862,9 @@ Public Class frmImportExport
 
 								' Inventory is held per asset and location. With no row at this
 								' location a new one is added; with one, it is updated.
-								ds1 = clsDatabaseFunctions.InventoryGetDataset(lngAssetID, lngLocationID, 0)
+								dsInventory = clsDatabaseFunctions.InventoryGetDataset(lngAssetID, lngLocationID, 0)
 
-								If ds1.Tables(0).Rows.Count <= 0 Then
+								If dsInventory.Tables(0).Rows.Count <= 0 Then
 
 									clsDatabaseFunctions.InventoryInsert(intMin, intMax, intReorderLevel, intPacket, intQuantity, lngAssetID, strUnit, dblCost, lngLocationID, lngDepartmentID)
 
@@ -1873,7 +1873,7 @@ Public Class frmImportExport
 
 									' The existing inventory row is overwritten with the file
 									' values, yet the row is still logged and counted as failed.
-									clsDatabaseFunctions.InventoryUpdate(CLng(ds1.Tables(0).Rows(0).Item("InventoryID")), intMin, intMax, intReorderLevel, intPacket, intQuantity, strUnit, dblCost)
+									clsDatabaseFunctions.InventoryUpdate(CLng(dsInventory.Tables(0).Rows(0).Item("InventoryID")), intMin, intMax, intReorderLevel, intPacket, intQuantity, strUnit, dblCost)
 
 									clsDatabaseFunctions.ImportLogInsert(strAssetNumber, "Consumable already exist in location.", Now)
 

@@ -285,16 +285,16 @@ Public Class frmSync
 
                         strSQL = "SELECT TransactionID, TransactionDate, TransactionLocationToID, TransactionLocationFromID, AssetID, UserID, ReasonID, TransactionComments, TransactionTypeID, TransactionPO, TransactionInvoice, TransactionAssignedTo, TransactionCost, TransactionAssignedType, ContactID, TransactionIsCurrent, TransactionIsCost, TransactionIsUpdated, TransactionDue FROM eaTransaction WHERE (AssetID = @AssetID)"
 
-                        Dim ds2 As DataSet
+                        Dim dsTrans As DataSet
                         Using SQLCommand As New SqlClient.SqlCommand(strSQL, SQLConnection)
                             SQLCommand.Parameters.AddWithValue("@AssetID", drAsset.Item("AssetID"))
                             Dim SQLDataAdapter = New SqlClient.SqlDataAdapter(SQLCommand)
-                            ds2 = New DataSet
-                            SQLDataAdapter.Fill(ds2, "tTransactions")
+                            dsTrans = New DataSet
+                            SQLDataAdapter.Fill(dsTrans, "tTransactions")
                         End Using
 
 
-                        For Each drTransaction As DataRow In ds2.Tables(0).Rows
+                        For Each drTransaction As DataRow In dsTrans.Tables(0).Rows
                             'Move the ContactID To PO
                             drTransaction.Item("TransactionPO") = clsxContacts.GetName(SQLConnection, CLng(drTransaction.Item("ContactID")))
                             drTransaction.Item("ContactID") = lngAssetID
@@ -306,9 +306,9 @@ Public Class frmSync
                             clseaTransaction.Delete(SQLConnection, CLng(drTransaction.Item("TransactionID")))
                         Next
 
-                        If ds2.Tables(0).Rows.Count > 0 Then
+                        If dsTrans.Tables(0).Rows.Count > 0 Then
                             Dim lngResult As Integer
-                            lngResult = ws.TransactionsTransfer(ds2, strEncrypted)
+                            lngResult = ws.TransactionsTransfer(dsTrans, strEncrypted)
                         End If
 
                         clseaAsset.Delete(SQLConnection, CLng(drAsset.Item("AssetID")))
