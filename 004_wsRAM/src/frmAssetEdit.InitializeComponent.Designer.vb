@@ -740,9 +740,9 @@ Partial Class frmAssetEdit
         'UltraLabel36
         '
         Me.UltraLabel36.Location = New System.Drawing.Point(236, 83)
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
+        InitializeScheduleAndDetailsLayout()
+        InitializeAssetTypeAndFinancialsLayout()
+        InitializeMaintenanceTabLayout()
+        InitializeUserDefinedAndTabsLayout()
     End Sub
 End Class

@@ -789,8 +789,8 @@ Partial Class frmAssetEdit_Calvevik
         '
         Me.txtSerialNo.Location = New System.Drawing.Point(132, 19)
         Me.txtSerialNo.Name = "txtSerialNo"
-        Me.InitializeComponentPart2()
-        Me.InitializeComponentPart3()
-        Me.InitializeComponentPart4()
+        Me.InitializeAssetTypeAndFinancialsLayout()
+        Me.InitializeMaintenanceTabLayout()
+        Me.InitializeUserDefinedAndTabsLayout()
     End Sub
 End Class

@@ -5,7 +5,7 @@ Partial Class frmAssetEdit_Calvevik
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart4()
+    Private Sub InitializeUserDefinedAndTabsLayout()
         Dim Appearance24 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance25 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Tab20 As Infragistics.Win.UltraWinTabControl.UltraTab = New Infragistics.Win.UltraWinTabControl.UltraTab

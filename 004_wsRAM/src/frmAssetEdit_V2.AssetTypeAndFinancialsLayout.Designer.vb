@@ -5,7 +5,7 @@ Partial Class frmAssetEdit_V2
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart3()
+    Private Sub InitializeAssetTypeAndFinancialsLayout()
         Dim Appearance126 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance127 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance128 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance

@@ -5,7 +5,7 @@ Partial Class frmAssetEdit_V2
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart4()
+    Private Sub InitializeMaintenanceTabLayout()
         Dim Appearance41 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance42 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance43 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance

@@ -2,7 +2,7 @@ Partial Class frmAssetEdit_V2
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart6()
+    Private Sub InitializePrintPreviewLayout()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmAssetEdit_V2))
         Me.UltraLabel26.Name = "UltraLabel26"
         Me.UltraLabel26.Size = New System.Drawing.Size(121, 23)

@@ -8,7 +8,7 @@ Partial Class frmAssetEdit_V2
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart2()
+    Private Sub InitializeScheduleAndDetailsLayout()
         Dim Appearance43 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance44 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance45 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance

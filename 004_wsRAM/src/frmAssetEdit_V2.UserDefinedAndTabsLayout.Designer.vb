@@ -3,7 +3,7 @@ Partial Class frmAssetEdit_V2
 
 #Region " Windows Form Designer generated code "
 
-    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart5()
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeUserDefinedAndTabsLayout()
         Dim Appearance37 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
         Dim Appearance38 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
         Dim Appearance39 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()

@@ -739,11 +739,11 @@ Partial Class frmAssetEdit_V2
         Me.cbMonthlyDay2.DisplayLayout.Override.HeaderAppearance = Appearance76
         Me.cbMonthlyDay2.DisplayLayout.Override.HeaderClickAction = Infragistics.Win.UltraWinGrid.HeaderClickAction.SortMulti
         Me.cbMonthlyDay2.DisplayLayout.Override.HeaderStyle = Infragistics.Win.HeaderStyle.WindowsXPCommand
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
-        InitializeComponentPart6()
+        InitializeScheduleAndDetailsLayout()
+        InitializeAssetTypeAndFinancialsLayout()
+        InitializeMaintenanceTabLayout()
+        InitializeUserDefinedAndTabsLayout()
+        InitializePrintPreviewLayout()
     End Sub
 
 End Class

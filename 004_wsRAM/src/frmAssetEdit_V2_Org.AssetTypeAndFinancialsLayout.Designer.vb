@@ -6,7 +6,7 @@ Partial Class frmAssetEdit_V2_Org
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart3()
+    Private Sub InitializeAssetTypeAndFinancialsLayout()
         Dim Appearance137 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance138 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance139 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance

@@ -2,7 +2,7 @@ Partial Class frmAssetEdit_V2_Org
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart2()
+    Private Sub InitializeScheduleAndDetailsLayout()
         Dim Appearance113 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance114 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance115 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance

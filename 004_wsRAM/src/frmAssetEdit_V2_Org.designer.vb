@@ -738,10 +738,10 @@ Partial Class frmAssetEdit_V2_Org
         Appearance35.BorderColor = System.Drawing.Color.Silver
         Me.cbMonthlyDay2.DisplayLayout.Override.RowAppearance = Appearance35
         Me.cbMonthlyDay2.DisplayLayout.Override.RowSelectors = Infragistics.Win.DefaultableBoolean.[False]
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
+        InitializeScheduleAndDetailsLayout()
+        InitializeAssetTypeAndFinancialsLayout()
+        InitializeMaintenanceTabLayout()
+        InitializeUserDefinedAndTabsLayout()
     End Sub
 
 End Class

@@ -743,10 +743,10 @@ Partial Class frmInventoryEdit
         Appearance35.BackColor = System.Drawing.SystemColors.Window
         Appearance35.BorderColor = System.Drawing.Color.Silver
         Me.cbMonthlyDay2.DisplayLayout.Override.RowAppearance = Appearance35
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
+        InitializeScheduleAndDetailsLayout()
+        InitializeTypeInfoAndFinancialsLayout()
+        InitializeMaintenanceTabLayout()
+        InitializeUserDefinedAndTabsLayout()
     End Sub
 #End Region
 

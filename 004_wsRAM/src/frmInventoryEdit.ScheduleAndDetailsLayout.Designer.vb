@@ -5,7 +5,7 @@ Partial Class frmInventoryEdit
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart2()
+    Private Sub InitializeScheduleAndDetailsLayout()
         Dim Appearance136 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance137 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance138 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance

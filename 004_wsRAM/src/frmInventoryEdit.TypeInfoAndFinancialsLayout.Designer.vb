@@ -5,7 +5,7 @@ Partial Class frmInventoryEdit
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart3()
+    Private Sub InitializeTypeInfoAndFinancialsLayout()
 
         Dim Appearance71 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance72 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
