@@ -1,7 +1,6 @@
 ''' <summary>
-''' Transaction type numbers (eaTransactionTypes.TransactionTypeNo) under the names the V2 screens
-''' use; the older screens pass the same numbers to getTransactionTypeID directly (frmAudit.LocationsAndAuditEntry.vb,
-''' frmMove.Movement.vb, frmMaintenanceEntry_V2.vb).
+''' Transaction type numbers (eaTransactionTypes.TransactionTypeNo) under the names the screens pass to
+''' getTransactionTypeID.
 ''' </summary>
 Public Enum ITransactionTypeEnum As Integer
     Adjustment = 5
