@@ -668,11 +668,11 @@ Partial Public Class frmMainParent
     End Sub
 
     Private Sub bg_EmailReports_Start()
-        Me.m_trmReportEmailing.Enabled = False
+        Me.m_tmrReportEmailing.Enabled = False
         If Not Me.bg_EmailReports.IsBusy Then Me.bg_EmailReports.RunWorkerAsync(m_lstEmailReports.ToArray())
     End Sub
 
-    Private Sub m_trmReportEmailing_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_trmReportEmailing.Tick
+    Private Sub m_tmrReportEmailing_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_tmrReportEmailing.Tick
         bg_EmailReports_Start()
     End Sub
 
@@ -703,8 +703,8 @@ Partial Public Class frmMainParent
             Me.lblStatus.Text = "Emailed: " & Path.GetFileName(strFile)
         Next
         If m_lstEmailReports.Count > 0 Then
-            Me.m_trmReportEmailing.Interval = 60000
-            Me.m_trmReportEmailing.Enabled = True
+            Me.m_tmrReportEmailing.Interval = 60000
+            Me.m_tmrReportEmailing.Enabled = True
         End If
     End Sub
 #End Region

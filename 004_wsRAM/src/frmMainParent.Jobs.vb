@@ -29,7 +29,7 @@ Partial Public Class frmMainParent
         m_tmrSync = New System.Windows.Forms.Timer(Me.components)
         m_tmrCalvevikReport = New System.Windows.Forms.Timer(Me.components)
         m_tmrImportFile = New System.Windows.Forms.Timer(Me.components)
-        m_trmReportEmailing = New System.Windows.Forms.Timer(Me.components)
+        m_tmrReportEmailing = New System.Windows.Forms.Timer(Me.components)
         m_tmrExoInterface = New System.Windows.Forms.Timer(Me.components)
 
         bgMaintenance = New BackgroundWorker

@@ -165,7 +165,7 @@ Partial Class frmMainParent
     ''' </summary>
     Private m_blnWrongLocation As Boolean
 
-    Friend WithEvents m_trmReportEmailing As System.Windows.Forms.Timer
+    Friend WithEvents m_tmrReportEmailing As System.Windows.Forms.Timer
 
 #End Region
 
