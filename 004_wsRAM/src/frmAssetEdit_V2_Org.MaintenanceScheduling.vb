@@ -256,14 +256,14 @@ Partial Public Class frmAssetEdit_V2_Org
 
             '070425 - Calibration change here
 
-            Dim [cType] As Long = 0
-            Dim No As Long = 0
+            Dim intDayOfWeek As Long = 0
+            Dim lngNoOfWeeks As Long = 0
 
-            No = cbNoOfWeeks.Value
-            [cType] = GetDayOfWeekLong()
+            lngNoOfWeeks = cbNoOfWeeks.Value
+            intDayOfWeek = GetDayOfWeekLong()
             ' GetDayOfWeekLong returns 10 when no day is chosen, and nothing is saved in that
             ' case.
-            If [cType] = 10 Then
+            If intDayOfWeek = 10 Then
                 MessageBox.Show("You must select a day of the week")
                 Exit Sub
             End If
@@ -277,7 +277,7 @@ Partial Public Class frmAssetEdit_V2_Org
                     ' Per the parameter order noted in MaintenanceMonthly, this passes the day in
                     ' @DayOfWeek and the week count in @NoOfWeeks. Tab index 1 is what
                     ' PopulateGeneralMaintenance reads back as Weekly.
-                    clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, calWeekStart.Value.ToString(), 0, 0, [cType], No, True, 1, True)
+                    clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, calWeekStart.Value.ToString(), 0, 0, intDayOfWeek, lngNoOfWeeks, True, 1, True)
                     clsDatabaseFunctions.MaintenanceUpdate(gMaintenanceID, gOccursID, txtInstructions.Text, cbAssignedTo.Value, calWeekStart.Value, calWarrantyEnds.Value, calWarrantyBegins.Value, txtProvider.Text, True)
                 End If
 
@@ -297,9 +297,9 @@ Partial Public Class frmAssetEdit_V2_Org
                         ' "Week" is the key the loader matches. The next date is read back from
                         ' the text box with CDate, so text that is not a date throws and is
                         ' reported by the outer catch.
-                        clsaMaintenance.Insert(conn, gAssetID, "Calibration", "Week", Nothing, 0, No, [cType], 0, calWeekStart.Value, CDate(txtNextDate.Text), True, AssignedTo, txtInstructions.Text)
+                        clsaMaintenance.Insert(conn, gAssetID, "Calibration", "Week", Nothing, 0, lngNoOfWeeks, intDayOfWeek, 0, calWeekStart.Value, CDate(txtNextDate.Text), True, AssignedTo, txtInstructions.Text)
                     Else
-                        clsaMaintenance.Update(conn, calID, gAssetID, "Calibration", "Week", Nothing, 0, No, [cType], 0, calWeekStart.Value, CDate(txtNextDate.Text), True, AssignedTo, txtInstructions.Text)
+                        clsaMaintenance.Update(conn, calID, gAssetID, "Calibration", "Week", Nothing, 0, lngNoOfWeeks, intDayOfWeek, 0, calWeekStart.Value, CDate(txtNextDate.Text), True, AssignedTo, txtInstructions.Text)
                     End If
                     conn.Close()
                 Finally
@@ -314,9 +314,9 @@ Partial Public Class frmAssetEdit_V2_Org
 
     Private Sub MaintenanceMonthly()
         Try
-            Dim [cType] As Long = 0
+            Dim intDayNumber As Long = 0
             Dim cNoOfMonths As Long = 0
-            [cType] = ConvertDaysToLong()
+            intDayNumber = ConvertDaysToLong()
             ' The value from GetDayOfWeek goes into the @DayOfWeek position for option 2.
             cNoOfMonths = GetDayOfWeek()
             If chkCalibration.Checked = False Then
@@ -329,21 +329,21 @@ Partial Public Class frmAssetEdit_V2_Org
                     If osMonthType1.Value = 1 Then 'Day X of every X months
                         ' UseMonthMethod1 True with tab 2 is read back at load as Monthly option
                         ' 1; False selects option 2.
-                        clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, txtNextDate.Text, [cType], cbMonthlyMonth1.Value, 0, 0, True, 2, True)
+                        clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, txtNextDate.Text, intDayNumber, cbMonthlyMonth1.Value, 0, 0, True, 2, True)
                     Else
                         '(@id,@date,@NoOfDays          ,@NoOfMonths          ,@DayOfWeek    ,@NoOfWeeks,@UseMonthMethod1,@TabSelected)
-                        clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, txtNextDate.Text, [cType], cbMonthlyMonth2.Value, cNoOfMonths, 0, False, 2, True)
+                        clsDatabaseFunctions.MaintenanceOccursUpdate(gOccursID, txtNextDate.Text, intDayNumber, cbMonthlyMonth2.Value, cNoOfMonths, 0, False, 2, True)
                     End If
 
                     clsDatabaseFunctions.MaintenanceUpdate(gMaintenanceID, gOccursID, txtInstructions.Text, cbAssignedTo.Value, calMonthlyStart.Value, calWarrantyEnds.Value, calWarrantyBegins.Value, txtProvider.Text, True)
                 End If
 
             Else
-                Dim i As DateTime
+                Dim dateNext As DateTime
                 Dim calID As Guid
                 ' Only the date part is kept, so a next date at 15:20 is stored as 00:00 on the
                 ' same day.
-                i = CDate(txtNextDate.Text).Date
+                dateNext = CDate(txtNextDate.Text).Date
 
                 Dim conn As New SqlConnection(gConnectionString)
                 Try
@@ -354,15 +354,15 @@ Partial Public Class frmAssetEdit_V2_Org
                             ' "Month(1)" and "Month(2)" must match the cases in
                             ' PopulateMaintenanceSchedule, or a saved schedule will not select a
                             ' tab on load.
-                            clsaMaintenance.Insert(conn, gAssetID, "Calibration", "Month(1)", Nothing, [cType], 0, cNoOfMonths, CInt(cbMonthlyMonth1.Value), CDate(calMonthlyStart.Value), i, True, CLng(cbAssignedTo.Value), txtInstructions.Text)
+                            clsaMaintenance.Insert(conn, gAssetID, "Calibration", "Month(1)", Nothing, intDayNumber, 0, cNoOfMonths, CInt(cbMonthlyMonth1.Value), CDate(calMonthlyStart.Value), dateNext, True, CLng(cbAssignedTo.Value), txtInstructions.Text)
                         Else
-                            clsaMaintenance.Update(conn, calID, gAssetID, "Calibration", "Month(1)", Nothing, [cType], 0, cNoOfMonths, CInt(cbMonthlyMonth1.Value), CDate(calMonthlyStart.Value), i, True, CLng(cbAssignedTo.Value), txtInstructions.Text)
+                            clsaMaintenance.Update(conn, calID, gAssetID, "Calibration", "Month(1)", Nothing, intDayNumber, 0, cNoOfMonths, CInt(cbMonthlyMonth1.Value), CDate(calMonthlyStart.Value), dateNext, True, CLng(cbAssignedTo.Value), txtInstructions.Text)
                         End If
                     Else
                         If calID = Nothing Then
-                            clsaMaintenance.Insert(conn, gAssetID, "Calibration", "Month(2)", Nothing, [cType], 0, cNoOfMonths, CInt(cbMonthlyMonth2.Value), CDate(calMonthlyStart.Value), i, True, CLng(cbAssignedTo.Value), txtInstructions.Text)
+                            clsaMaintenance.Insert(conn, gAssetID, "Calibration", "Month(2)", Nothing, intDayNumber, 0, cNoOfMonths, CInt(cbMonthlyMonth2.Value), CDate(calMonthlyStart.Value), dateNext, True, CLng(cbAssignedTo.Value), txtInstructions.Text)
                         Else
-                            clsaMaintenance.Update(conn, calID, gAssetID, "Calibration", "Month(2)", Nothing, [cType], 0, cNoOfMonths, CInt(cbMonthlyMonth2.Value), CDate(calMonthlyStart.Value), i, True, CLng(cbAssignedTo.Value), txtInstructions.Text)
+                            clsaMaintenance.Update(conn, calID, gAssetID, "Calibration", "Month(2)", Nothing, intDayNumber, 0, cNoOfMonths, CInt(cbMonthlyMonth2.Value), CDate(calMonthlyStart.Value), dateNext, True, CLng(cbAssignedTo.Value), txtInstructions.Text)
                         End If
                     End If
                     conn.Close()
