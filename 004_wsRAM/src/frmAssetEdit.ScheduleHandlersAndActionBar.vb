@@ -231,23 +231,23 @@ Partial Public Class frmAssetEdit
     ''' the controls can be edited in any order.
     ''' </summary>
     Private Sub MonthlyValueChange()
-        Dim strNextDate As Date
+        Dim dateNext As Date
         Dim intDaySelected As Long = 0
         Dim lngDayOfWeek As Long = 0
 
         Try
-            strNextDate = calMonthlyStart.Value
+            dateNext = calMonthlyStart.Value
 
             If osMonthType1.Value = 1 Then
-                strNextDate = GetMonthlyType1Value(cbMonthlyDay1.Value, cbMonthlyMonth1.Value, strNextDate)
+                dateNext = GetMonthlyType1Value(cbMonthlyDay1.Value, cbMonthlyMonth1.Value, dateNext)
             Else
                 intDaySelected = ConvertDaysToLong()
                 lngDayOfWeek = GetDayOfWeek()
-                strNextDate = clsDatabaseFunctions.GetMonthlyType2Value(strNextDate, intDaySelected, lngDayOfWeek, cbMonthlyMonth2.Value)
+                dateNext = clsDatabaseFunctions.GetMonthlyType2Value(dateNext, intDaySelected, lngDayOfWeek, cbMonthlyMonth2.Value)
             End If
             ' The Date is turned into text using the current culture, so the shown format follows
             ' the machine's regional settings.
-            txtNextDate.Text = strNextDate
+            txtNextDate.Text = dateNext
         Catch ex As Exception
             ' This message names calMonthlyStart whichever control triggered the recalculation.
             MessageBox.Show("Error calMonthlyStart_ValueChanged " & ex.Message)
