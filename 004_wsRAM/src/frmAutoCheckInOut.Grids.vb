@@ -253,17 +253,17 @@ Partial Public Class frmAutoCheckInOut
 
     '##########################################################################################################################################################################################################################
     Private Sub dgAssets_InitializeRow(ByVal sender As Object, ByVal e As InitializeRowEventArgs) Handles dgAssets.InitializeRow
-        Dim strDueBackDate As Date
+        Dim dateDueBack As Date
         ' This is today at midnight, so the difference counts whole days. For example, if an item
         ' was due back on the 1st and today is the 4th, Days is 3. With the default warning of 1,
         ' 3 > 1 marks it red. An item one day late is not marked.
-        Dim strToday As Date = Now.Date
+        Dim dateToday As Date = Now.Date
         Dim tsDiff As TimeSpan
         Try
             ' Rows from PopulateDGAssets have no AssetDueBackDate column, and a null due date
             ' cannot convert. In both cases the catch leaves the row uncoloured.
-            strDueBackDate = CDate(e.Row.Cells("AssetDueBackDate").Value)
-            tsDiff = strToday - strDueBackDate
+            dateDueBack = CDate(e.Row.Cells("AssetDueBackDate").Value)
+            tsDiff = dateToday - dateDueBack
             'change row color if outstanding > X days
             Dim strOverdueDayWarning As String = clsxConfigurations.GetValue("OverDueDayWarning")
             ' If the setting is missing, it is created with a default of 1, so later rows and
@@ -291,11 +291,11 @@ Partial Public Class frmAutoCheckInOut
         Dim strQuery As String
         Dim SelectCMD As SqlCommand
         Dim da As SqlDataAdapter
-        Dim strContact As Long
+        Dim lngContactID As Long
         Dim lngTransactionType As Long = clseaTransactionTypes.GetID(SQLConnection, "Check In")
         Try
             If blnIsCheckIn Then
-                strContact = 0
+                lngContactID = 0
                 ' In check-in mode the contact is 0 and the test below is ContactID >= 0, so
                 ' today's Check In consumables for every contact are shown.
                 strQuery = "SELECT eaAsset.AssetID, eaAsset.AssetNo, eaAssetType.AssetTypeDescription, eaSite.SiteDescription, " & _
@@ -318,9 +318,9 @@ Partial Public Class frmAutoCheckInOut
                 "ORDER BY eaTransaction.TransactionDate DESC"
             Else
                 If cbCheckedOutTo.Value Is Nothing Then
-                    strContact = 0
+                    lngContactID = 0
                 End If
-                strContact = cbCheckedOutTo.Value
+                lngContactID = cbCheckedOutTo.Value
                 ' This branch filters by the chosen contact only, with no transaction type. The
                 ' @TransactionTypeID parameter added below is not referenced by this text.
                 strQuery = "SELECT eaAsset.AssetID, eaAsset.AssetNo, eaAssetType.AssetTypeDescription, eaSite.SiteDescription, " & _
@@ -346,7 +346,7 @@ Partial Public Class frmAutoCheckInOut
             With SelectCMD
                 .Parameters.AddWithValue("@AssetIsDisposed", False).Value = False
                 .Parameters.AddWithValue("@AssetIsConsumable", True).Value = True
-                .Parameters.AddWithValue("@ContactID", strContact).Value = strContact
+                .Parameters.AddWithValue("@ContactID", lngContactID).Value = lngContactID
                 .Parameters.AddWithValue("@TransactionTypeID", lngTransactionType).Value = lngTransactionType
             End With
             da = New SqlDataAdapter(SelectCMD)
