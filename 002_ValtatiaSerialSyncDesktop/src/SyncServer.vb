@@ -11,15 +11,6 @@ Public Enum ServerState
     UploadRequestReceiving
     UploadRequestProcessing
     UploadRequestSending
-    ' The names the program's status display reads: downloads send data to the device, uploads receive it.
-    DataSubmitional = DownloadRequestStarting
-    DataRequestional = DownloadRequestReceiving
-    AcknowledgeDataReceived = DownloadRequestProcessing
-    AcknowledgeDataSent = DownloadRequestSending
-    Identifying = UploadRequestStarting
-    ReceivingData = UploadRequestReceiving
-    SendingDataReceipt = UploadRequestProcessing
-    RefreshAsset = UploadRequestSending
 End Enum
 
 Public Class SyncServer

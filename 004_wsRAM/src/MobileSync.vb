@@ -204,21 +204,21 @@ Public Class MobileSync
             Select Case e.ServerState
                 Case ServerState.Idle
                     Status = "Idle (" & Me.m_strComPort & ")"
-                Case ServerState.DataSubmitional
+                Case ServerState.DownloadRequestStarting
                     Status = "Sending data (" & Me.m_strComPort & ")"
-                Case ServerState.DataRequestional
+                Case ServerState.DownloadRequestReceiving
                     Status = "Sending data (" & Me.m_strComPort & ")"
-                Case ServerState.AcknowledgeDataReceived
+                Case ServerState.DownloadRequestProcessing
                     Status = "Sending data (" & Me.m_strComPort & ")"
-                Case ServerState.AcknowledgeDataSent
+                Case ServerState.DownloadRequestSending
                     Status = "Sending data (" & Me.m_strComPort & ")"
-                Case ServerState.Identifying
+                Case ServerState.UploadRequestStarting
                     Status = "Receiving data (" & Me.m_strComPort & ")"
-                Case ServerState.ReceivingData
+                Case ServerState.UploadRequestReceiving
                     Status = "Receiving data (" & Me.m_strComPort & ")"
-                Case ServerState.SendingDataReceipt
+                Case ServerState.UploadRequestProcessing
                     Status = "Receiving data (" & Me.m_strComPort & ")"
-                Case ServerState.RefreshAsset
+                Case ServerState.UploadRequestSending
                     Status = "Receiving data (" & Me.m_strComPort & ")"
             End Select
         End Sub
