@@ -163,8 +163,6 @@ static class Translator
         }
     }
 
-    public static string FirstWord(List<Tok> st) => Sig(st).FirstOrDefault(t => t.T == TT.Word)?.S.ToUpperInvariant() ?? "";
-
     // ---------------- expressions ----------------
     static readonly HashSet<string> Hints = new(StringComparer.OrdinalIgnoreCase) {
         "NOLOCK", "UPDLOCK", "ROWLOCK", "READPAST", "HOLDLOCK", "TABLOCK", "TABLOCKX", "NOWAIT", "PAGLOCK", "XLOCK", "READUNCOMMITTED",
