@@ -2031,7 +2031,7 @@ Public Class frmSync
 
         Try
             Dim SQL As String = "SELECT TransactionID FROM eaTransaction"
-            Using objConnection As New SqlClient.SqlConnection("Data Source=203.0.113.11\SQLEXPRESS12;Initial Catalog=CyrofenAssetConsumableManager_CC;User ID=<user id>;Password=<password>")
+            Using objConnection As New SqlClient.SqlConnection(gConnectionString)
                 objConnection.Open()
                 Dim objCommand As New SqlClient.SqlCommand(SQL, objConnection)
                 lngFrom = Convert.ToInt32(objCommand.ExecuteScalar())

@@ -1869,7 +1869,7 @@ Public Class frmSync_V2
 
             strSQL = "SELECT COUNT(*) FROM eaTransaction"
 
-            Using Connection As New SqlClient.SqlConnection("Data Source=192.168.32.111\SQLEXPRESS12;Initial Catalog=CyrofenAssetConsumableManager_CC;User ID=sa;Password=<password>")
+            Using Connection As New SqlClient.SqlConnection(gConnectionString)
                 Connection.Open()
 
                 'Set up your DB Commands 
