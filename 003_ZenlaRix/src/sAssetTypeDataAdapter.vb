@@ -251,15 +251,15 @@ Public Overridable Function GetFillParameters() As System.Data.IDataParameter() 
 End Function
 
 ''' <summary>
-''' Values are written only in the call that first creates the parameter array.
+''' Creates the parameter array on first use and writes the values on every call.
 ''' </summary>
 Private Overloads Sub SetFillParameters(ByVal strSupplierName As String, ByVal strCategoryDescription As String, ByVal strTypeName As String)
     If fillDataParameters Is Nothing Then
         GetFillParameters()
-        fillDataParameters(0).Value = strSupplierName
-        fillDataParameters(1).Value = strCategoryDescription
-        fillDataParameters(2).Value = strTypeName
     End If
+    fillDataParameters(0).Value = strSupplierName
+    fillDataParameters(1).Value = strCategoryDescription
+    fillDataParameters(2).Value = strTypeName
 
 
 End Sub

@@ -163,13 +163,12 @@ Public Class vwMobileMoveDataAdapter
 
 
     Private Sub SetFillParameters(ByVal strAssetNo As String)
-        ' Only the first call creates the parameter and stores strAssetNo. Later calls leave the
-        ' stored value as it is.
+        ' The first call creates the parameter; every call stores strAssetNo in it.
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-
-            fillDataParameters(0).Value = strAssetNo
         End If
+
+        fillDataParameters(0).Value = strAssetNo
     End Sub
 #End Region
 
@@ -229,7 +228,7 @@ Public Class vwMobileMoveDataAdapter
 
     ''' <summary>
     ''' Counts the matches for strAssetNo. It also stores strAssetNo for the parameterless fill
-    ''' overloads if no value is stored yet.
+    ''' overloads.
     ''' </summary>
     Public Overridable Function GetRecordCount(ByVal strAssetNo As String) As Integer Implements IvwMobileMoveDataAdapter.GetRecordCount
         Try

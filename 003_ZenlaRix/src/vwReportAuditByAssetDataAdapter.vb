@@ -190,14 +190,14 @@ Public Class vwReportAuditByAssetDataAdapter
        End Function
 
 	''' <summary>
-	''' Stores the value only when the parameter array does not exist yet. Later calls leave the
-	''' first stored value in place.
+	''' Creates the parameter array when it does not exist yet and stores the value on every
+	''' call.
 	''' </summary>
 	Private Sub SetFillParameters(strAssetNo As String)
 		If (fillDataParameters Is Nothing) Then
 			GetFillParameters()
-			fillDataParameters(0).Value = strAssetNo
 		End If
+		fillDataParameters(0).Value = strAssetNo
 	End Sub
 
 
@@ -211,8 +211,6 @@ Public Class vwReportAuditByAssetDataAdapter
 		Initialize()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		vwReportAuditByAssetSet = dataSet
-		' The query uses AV8strAsse, so the asset number of this call applies even when an
-		' earlier call already stored another value in the fill parameter.
 		SetFillParameters(strAssetNo)
 		AV8strAsse = strAssetNo
 		' Set-up Order parameters

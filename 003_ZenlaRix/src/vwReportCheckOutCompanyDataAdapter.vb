@@ -163,14 +163,13 @@ Public Class vwReportCheckOutCompanyDataAdapter
         Return fillDataParameters
     End Function
     ''' <summary>
-    ''' The value is set only when the parameter array is first created. Later calls keep the first
-    ''' strName in the parameter.
+    ''' Creates the parameter array when it is first needed and sets the value on every call.
     ''' </summary>
     Private Sub SetFillParameters(ByVal strName As String)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = strName
         End If
+        fillDataParameters(0).Value = strName
     End Sub
 
     ''' <summary>

@@ -184,6 +184,30 @@ Public Class AdapterTests
         Assert.Equal(dsBolt.xCompanies(0).CompanyID, dsAgain.xCompanies.Cast(Of sCompaniesDataSet.xCompaniesRow).Single().CompanyID)
     End Sub
 
+    ' Asset type search and the defaults list: the Fill without filter values repeats the latest
+    ' filtered Fill, not the first.
+    <Fact>
+    Public Sub AssetTypeAndDefaultsFill_WithoutFilters_UsesTheLatestOnes()
+        m_fxDatabase.Execute("INSERT INTO [xCompanies] ([CompanyName]) VALUES (N'Acme')",
+                             "INSERT INTO [eaAssetCategory] ([AssetCategoryDescription], [AssetCategoryIsActive]) VALUES (N'Tools', 1)",
+                             "INSERT INTO [eaAssetType] ([AssetTypeName], [AssetCategoryID], [CompanyID]) SELECT N'Laptop', [AssetCategoryID], [CompanyID] FROM [eaAssetCategory], [xCompanies]",
+                             "INSERT INTO [eaAssetType] ([AssetTypeName], [AssetCategoryID], [CompanyID]) SELECT N'Desk', [AssetCategoryID], [CompanyID] FROM [eaAssetCategory], [xCompanies]",
+                             "INSERT INTO [xDefaults] ([DefaultKey], [DefaultValue]) VALUES (N'TestColour', N'Red'), (N'TestSize', N'Large')")
+        Dim daTypes As New sAssetTypeDataAdapter
+        daTypes.Fill(New sAssetTypeDataSet, "Acme", "Tools", "Laptop")
+        daTypes.Fill(New sAssetTypeDataSet, "Acme", "Tools", "Desk")
+        Dim dsTypes As New sAssetTypeDataSet
+        daTypes.Fill(dsTypes)
+        Assert.Equal({"Desk"}, dsTypes.eaAssetType.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("AssetTypeName"))))
+
+        Dim daDefaults As New vwDefaultsDataAdapter
+        daDefaults.Fill(New vwDefaultsDataSet, "TestColour")
+        daDefaults.Fill(New vwDefaultsDataSet, "TestSize")
+        Dim dsDefaults As New vwDefaultsDataSet
+        daDefaults.Fill(dsDefaults)
+        Assert.Equal({"Large"}, dsDefaults.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("DefaultValue"))))
+    End Sub
+
     ' clsDatabaseFunctions' pattern: adapters used while a DeklaritTransaction is open run in it,
     ' so their work is kept by Commit and undone by Dispose without Commit.
     <Fact>
