@@ -440,11 +440,11 @@ Public Class sAssetViewDataAdapter
         Return m_RecordCount
     End Function
     ''' <summary>
-    ''' CType throws InvalidCastException for any other DataSet type, so callers must pass an
-    ''' sAssetViewDataSet. The call then replays the stored fill parameters.
+    ''' Any other DataSet gets a new sAssetViewDataSet, filled and then merged into it. The call
+    ''' replays the stored fill parameters.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IsAssetViewDataAdapter.Fill
-	    sAssetViewSet = CType(dataSet, sAssetViewDataSet)
+	    sAssetViewSet = TryCast(dataSet, sAssetViewDataSet)
 	    If sAssetViewSet IsNot Nothing Then
 	       Return Fill(sAssetViewSet)
 	    Else
@@ -459,7 +459,7 @@ Public Class sAssetViewDataAdapter
     ''' Same casting rule as Fill(DataSet). Paging follows FillPage(sAssetViewDataSet, ...).
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IsAssetViewDataAdapter.FillPage
-	    sAssetViewSet = CType(dataSet, sAssetViewDataSet)
+	    sAssetViewSet = TryCast(dataSet, sAssetViewDataSet)
 	    If sAssetViewSet IsNot Nothing Then
 	       Return FillPage(sAssetViewSet, startRow, maxRows)
 	    Else

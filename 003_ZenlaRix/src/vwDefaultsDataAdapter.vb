@@ -136,8 +136,8 @@ Public Class vwDefaultsDataAdapter
 
    Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
-      Dim schemas(dataSet.Tables.Count) As DataTable
-      dataSet.Tables.CopyTo(schemas, dataSet.Tables.Count)
+      Dim schemas(dataSet.Tables.Count - 1) As DataTable
+      dataSet.Tables.CopyTo(schemas, 0)
       Return schemas
 
     End Function
@@ -281,7 +281,7 @@ End Sub
 
     'Non strongly typed implementations
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, IvwDefaultsDataAdapter.Fill
-        Me.vwDefaultsSet = CType(dataSet, vwDefaultsDataSet)
+        Me.vwDefaultsSet = TryCast(dataSet, vwDefaultsDataSet)
         If Not (Me.vwDefaultsSet Is Nothing) Then
             Return (Fill(vwDefaultsSet))
         Else
@@ -295,7 +295,7 @@ End Sub
 
     'Command implementations
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwDefaultsDataAdapter.FillPage
-        Me.vwDefaultsSet = CType(dataSet, vwDefaultsDataSet)
+        Me.vwDefaultsSet = TryCast(dataSet, vwDefaultsDataSet)
         If Not (Me.vwDefaultsSet Is Nothing) Then
             Return (FillPage(vwDefaultsSet, startRow, maxRows))
         Else

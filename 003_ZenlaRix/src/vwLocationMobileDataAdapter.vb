@@ -109,8 +109,8 @@ Public Class vwLocationMobileDataAdapter
 	End Property
 	
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim FillSchemaError As DataTable() = New DataTable(dataSet.Tables.Count) {}
-		dataSet.Tables.CopyTo(FillSchemaError, dataSet.Tables.Count)
+		Dim FillSchemaError As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+		dataSet.Tables.CopyTo(FillSchemaError, 0)
 		Return FillSchemaError
 	End Function
 	

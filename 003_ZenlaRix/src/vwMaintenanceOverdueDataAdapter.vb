@@ -267,10 +267,10 @@ Public Class vwMaintenanceOverdueDataAdapter
 	End Function
 
 	''' <summary>
-	''' CType throws InvalidCastException when the dataset is of another type.
+	''' A dataset of another type gets a new typed set, filled and then merged into it.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwMaintenanceOverdueDataAdapter.Fill
-		vwMaintenanceOverdueSet = CType(dataSet, vwMaintenanceOverdueDataSet)
+		vwMaintenanceOverdueSet = TryCast(dataSet, vwMaintenanceOverdueDataSet)
 
 		If Not (vwMaintenanceOverdueSet Is Nothing) Then
 			Return Fill(vwMaintenanceOverdueSet)
@@ -290,7 +290,7 @@ Public Class vwMaintenanceOverdueDataAdapter
     ''' This has the same casting rules as Fill(DataSet).
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwMaintenanceOverdueDataAdapter.FillPage
-		vwMaintenanceOverdueSet = CType(dataSet, vwMaintenanceOverdueDataSet)
+		vwMaintenanceOverdueSet = TryCast(dataSet, vwMaintenanceOverdueDataSet)
 
 		If Not (vwMaintenanceOverdueSet Is Nothing) Then
 			Return FillPage(vwMaintenanceOverdueSet, startRow, maxRows)

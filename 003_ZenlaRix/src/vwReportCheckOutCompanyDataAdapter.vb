@@ -137,8 +137,8 @@ Public Class vwReportCheckOutCompanyDataAdapter
         End Get
     End Property
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim da(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(da, dataSet.Tables.Count)
+        Dim da(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(da, 0)
         Return da
     End Function
     ''' <summary>
@@ -243,9 +243,7 @@ Public Class vwReportCheckOutCompanyDataAdapter
 
     End Function
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IvwReportCheckOutCompanyDataAdapter.Fill
-        ' CType throws InvalidCastException for a DataSet that is not a
-        ' vwReportCheckOutCompanyDataSet.
-        Me.vwReportCheckOutCompanySet = CType(dataSet, vwReportCheckOutCompanyDataSet)
+        Me.vwReportCheckOutCompanySet = TryCast(dataSet, vwReportCheckOutCompanyDataSet)
         If (Not Me.vwReportCheckOutCompanySet Is Nothing) Then
             Return Fill(Me.vwReportCheckOutCompanySet)
         Else
@@ -257,7 +255,7 @@ Public Class vwReportCheckOutCompanyDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IvwReportCheckOutCompanyDataAdapter.FillPage
-        Me.vwReportCheckOutCompanySet = CType(dataSet, vwReportCheckOutCompanyDataSet)
+        Me.vwReportCheckOutCompanySet = TryCast(dataSet, vwReportCheckOutCompanyDataSet)
         If (Not Me.vwReportCheckOutCompanySet Is Nothing) Then
             Return FillPage(Me.vwReportCheckOutCompanySet, startRow, maxRows)
         Else

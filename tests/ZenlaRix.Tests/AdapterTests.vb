@@ -315,6 +315,40 @@ Public Class AdapterTests
         Assert.Equal(1, daAssets.GetRecordCount(False, "", "", "", "", "", "", "", False))
     End Sub
 
+    ' Through the plain IDataAdapter interface: FillSchema hands back the data set's own tables, and
+    ' Fill of an untyped DataSet fills a typed set with the last search and merges its rows in.
+    <Fact>
+    Public Sub IDataAdapter_FillSchemaReturnsTheTables_AndFillMergesIntoAPlainDataSet()
+        For Each daAny As IDataAdapter In {New vwDefaultsDataAdapter, New vwReportCheckOutCompanyDataAdapter, New sAttachmentDataAdapter, New vwLocationMobileDataAdapter}
+            Dim dsTwo As New DataSet
+            dsTwo.Tables.Add("First")
+            dsTwo.Tables.Add("Second")
+            Assert.Equal(dsTwo.Tables.Cast(Of DataTable), daAny.FillSchema(dsTwo, SchemaType.Source))
+        Next
+
+        AddAssetLookups()
+        AddAsset("A-1", "N'S1', 0, 0, 0")
+        m_fxDatabase.Execute("INSERT INTO [xDefaults] ([DefaultKey], [DefaultValue]) VALUES (N'TestShape', N'Round')")
+        Dim daDefaults As New vwDefaultsDataAdapter
+        daDefaults.Fill(New vwDefaultsDataSet, "TestShape")
+        Dim dsDefaults As New DataSet
+        DirectCast(daDefaults, IDataAdapter).Fill(dsDefaults)
+        Assert.Equal({"Round"}, dsDefaults.Tables("xDefaults").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("DefaultValue"))))
+        Dim daAssets As New sAssetViewDataAdapter
+        daAssets.Fill(New sAssetViewDataSet, "", "", "", "", "", "", "A-1", False)
+        Dim dsAssets As New DataSet
+        DirectCast(daAssets, IDataAdapter).Fill(dsAssets)
+        Assert.Equal({"A-1"}, dsAssets.Tables("eaAsset").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("AssetNo"))))
+        Dim daCompany As New vwReportCheckOutCompanyDataAdapter
+        daCompany.Fill(New vwReportCheckOutCompanyDataSet, "")
+        Dim dsCompany As New DataSet
+        daCompany.FillPage(dsCompany, 0, 10)
+        Assert.NotNull(dsCompany.Tables("eaTransaction"))
+        Dim dsOverdue As New DataSet
+        DirectCast(New vwMaintenanceOverdueDataAdapter, IDataAdapter).Fill(dsOverdue)
+        Assert.NotNull(dsOverdue.Tables("eaAsset"))
+    End Sub
+
     ' Maintenance report: the record count used for paging counts only the rows the Filter lets
     ' through, as the fill does; a later page follows the AssetID order.
     <Fact>
