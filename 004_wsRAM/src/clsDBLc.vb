@@ -1,3 +1,5 @@
+Imports System.Data.Odbc
+
 Public Class clsDBLc
 
   ''' <summary>
@@ -16,10 +18,9 @@ Public Class clsDBLc
   End Function
 
   Public Shared Function GenLcToDp(ByVal id_lc, ByVal xko, ByVal yko, ByVal side, ByVal id_good, ByVal destconveyor) As Integer
-    ' The arguments are untyped and joined into the SQL text as they are, so each one must already
-    ' be a valid SQL literal.
-    Dim q As String = "SELECT genLcToDp(" & id_lc & "," & xko & "," & yko & "," & side & "," & id_good & "," & destconveyor & ")"
-    Return clsDBHelpers.ExecuteNonQuery(q, CommandType.Text)
+    ' The arguments are passed as parameters, bound in order to the ? placeholders.
+    Dim q As String = "SELECT genLcToDp(?,?,?,?,?,?)"
+    Return clsDBHelpers.ExecuteNonQuery(q, New OdbcParameter() {New OdbcParameter("@id_lc", id_lc), New OdbcParameter("@xko", xko), New OdbcParameter("@yko", yko), New OdbcParameter("@side", side), New OdbcParameter("@id_good", id_good), New OdbcParameter("@destconveyor", destconveyor)})
   End Function
 
   Public Shared Function GenLcToStock(ByVal id_lc As Integer) As Integer
