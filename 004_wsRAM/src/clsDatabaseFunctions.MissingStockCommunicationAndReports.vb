@@ -399,8 +399,8 @@ Partial Public Class clsDatabaseFunctions
 
         Try
 
-            dsReport = GetCheckOutEmployee(strContactCode)
-            GetNewestDateSubSet(dsReport)
+            generalDataSet = GetCheckOutEmployee(strContactCode)
+            dsReport = GetNewestDateSubSet(generalDataSet)
 
         Catch ex As Exception
             LogError("Error ReportCheckOutEmployee" & ex.Message)

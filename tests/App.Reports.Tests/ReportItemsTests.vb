@@ -31,7 +31,7 @@ Public Class ReportItemsTests
     <InlineData("Transaction Consumable Report", "Consumable Transaction", "C-500|Check Out", "C-500|Check Out")>
     <InlineData("Transaction Consumable Summary Report", "Consumable Transaction All", "C-500|Check Out", "C-500|Check Out")>
     <InlineData("Check Out Customer Report", "Check Out Company", "A-200|out to Acme")>
-    <InlineData("Check Out Employee Report", "Check Out Employee", "A-200|Client", "A-100|Smith", "C-500|Smith", "C-500|Smith")>
+    <InlineData("Check Out Employee Report", "Check Out Employee", "A-200|Cordless drill", "A-100|Cordless drill", "C-500|Work gloves")>
     <InlineData("Asset Checked In", "Asset Checked In", "A-200|Check In")>
     <InlineData("Maintenance Report", "Maintenance By Asset", "A-200|Smith")>
     <InlineData("Bookings Report", "Booking", "Smith|A-200")>
@@ -141,7 +141,7 @@ Public Class ReportItemsRun
         "Transaction Consumable Summary Report=AssetNo,TransactionTypeDescription",
         "Disposal Report=AssetNo,Name=Open=calFrom:2099-01-01",
         "Check Out Customer Report=AssetNo,TransactionComments",
-        "Check Out Employee Report=AssetNo,ContactLastName",
+        "Check Out Employee Report=AssetNo,AssetTypeDescription",
         "Asset Checked In=AssetNo,TransactionTypeDescription",
         "Maintenance Report=AssetNo,ContactLastName",
         "Bookings Report=ContactLastName,AssetNo",

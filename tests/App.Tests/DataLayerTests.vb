@@ -224,6 +224,30 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    ' Check Out Employee report: two check-outs of one asset to the employee give one row, the newer.
+    <Fact>
+    Public Sub ReportCheckOutEmployee_KeepsTheNewestCheckOutPerAsset()
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            For Each strSql As String In {
+                "INSERT INTO [eaAssetType] ([AssetTypeName], [AssetTypeDescription]) VALUES (N'RC ladder', N'Ladder')",
+                "INSERT INTO [eaAsset] ([AssetNo], [AssetTypeID]) SELECT N'RC-1', [AssetTypeID] FROM [eaAssetType] WHERE [AssetTypeName] = N'RC ladder'",
+                "INSERT INTO [xContacts] ([ContactCode], [ContactFirstName], [ContactLastName]) VALUES (N'RCE1', N'Ann', N'Lee')",
+                "INSERT INTO [eaTransaction] ([TransactionDate], [AssetID], [ContactID], [TransactionTypeID], [TransactionComments]) SELECT @First, [AssetID], [ContactID], 3, N'first' FROM [eaAsset], [xContacts] WHERE [AssetNo] = N'RC-1' AND [ContactCode] = N'RCE1'",
+                "INSERT INTO [eaTransaction] ([TransactionDate], [AssetID], [ContactID], [TransactionTypeID], [TransactionComments]) SELECT @Second, [AssetID], [ContactID], 3, N'second' FROM [eaAsset], [xContacts] WHERE [AssetNo] = N'RC-1' AND [ContactCode] = N'RCE1'"}
+                Using scCommand As New SqlCommand(strSql, scConnection)
+                    scCommand.Parameters.AddWithValue("@First", New Date(2024, 5, 2))
+                    scCommand.Parameters.AddWithValue("@Second", New Date(2024, 5, 9))
+                    scCommand.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        ApplicationVariables.gdtFrom = New Date(2024, 5, 1)
+        ApplicationVariables.gdtTo = New Date(2024, 5, 31)
+        Dim drReport As DataRow = clsDatabaseFunctions.ReportCheckOutEmployee("RCE1").Tables(0).Rows.Cast(Of DataRow).Single()
+        Assert.Equal("second", drReport("TransactionComments"))
+    End Sub
+
     Private Shared Function CountRows(ByVal scConnection As SqlConnection, ByVal strSql As String, ByVal gGuid As Guid) As Integer
         Using scCommand As New SqlCommand(strSql, scConnection)
             scCommand.Parameters.AddWithValue("@Guid", gGuid)
