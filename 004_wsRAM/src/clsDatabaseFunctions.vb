@@ -744,12 +744,12 @@ Partial Public Class clsDatabaseFunctions
 
 
     ''' <summary>
-    ''' Steps back one day at a time until the day is 1. It always takes at least one step before
-    ''' checking the day.
+    ''' Steps back one day at a time until the day is 1. A date already on the 1st comes back
+    ''' unchanged.
     ''' </summary>
     Public Shared Function SetDayToStartOfMonth(ByVal dateCurrentDate As DateTime) As DateTime
         Dim CompareDate As Date = dateCurrentDate
-        Dim day As Long = 31
+        Dim day As Long = CompareDate.Day
         Try
             Do While day > 1
                 CompareDate = DateAdd(DateInterval.Day, -1, CompareDate)

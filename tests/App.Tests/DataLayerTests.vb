@@ -248,6 +248,14 @@ Public Class DataLayerTests
         Assert.Equal("second", drReport("TransactionComments"))
     End Sub
 
+    ' Monthly maintenance on a weekday ("first Monday of every 1 month") from a date on the 1st: the
+    ' month start is that day, so the Monday is the next month's.
+    <Fact>
+    Public Sub MonthlyWeekdaySchedule_FromTheFirstOfAMonth_StaysInTheNextMonth()
+        Assert.Equal(New Date(2024, 5, 1), clsDatabaseFunctions.SetDayToStartOfMonth(New Date(2024, 5, 1)))
+        Assert.Equal(New Date(2024, 5, 6), clsDatabaseFunctions.GetMonthlyType2Value(New Date(2024, 4, 1), 0, DayOfWeek.Monday, 1))
+    End Sub
+
     Private Shared Function CountRows(ByVal scConnection As SqlConnection, ByVal strSql As String, ByVal gGuid As Guid) As Integer
         Using scCommand As New SqlCommand(strSql, scConnection)
             scCommand.Parameters.AddWithValue("@Guid", gGuid)
