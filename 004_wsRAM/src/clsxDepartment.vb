@@ -3482,7 +3482,7 @@ Friend NotInheritable Class clsxDepartment
         Dim _lngDepartmentID As Long
 
         Try
-            Dim strSQL As String = "INSERT INTO [xDepartment] ([DepartmentCode], [DepartmentName]) VALUES (@DepartmentCode, @DepartmentName)"
+            Dim strSQL As String = "INSERT INTO [xDepartment] ([DepartmentCode], [DepartmentName], [DepartmentGuid]) VALUES (@DepartmentCode, @DepartmentName, @DepartmentGuid)"
 
             Using cnn As New SqlConnection(gConnectionString)
                 cnn.Open()

@@ -256,6 +256,17 @@ Public Class DataLayerTests
         Assert.Equal(New Date(2024, 5, 6), clsDatabaseFunctions.GetMonthlyType2Value(New Date(2024, 4, 1), 0, DayOfWeek.Monday, 1))
     End Sub
 
+    ' Import of assets with a new department: the department is stored with the GUID it was given.
+    <Fact>
+    Public Sub DepartmentInsertWithGuid_StoresTheGuid()
+        Dim gDepartment As Guid = Guid.NewGuid()
+        clsxDepartment.Insert("QA", "Quality", gDepartment)
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Assert.Equal(1, CountRows(scConnection, "SELECT COUNT(*) FROM [xDepartment] WHERE [DepartmentGuid] = @Guid AND [DepartmentName] = N'Quality'", gDepartment))
+        End Using
+    End Sub
+
     Private Shared Function CountRows(ByVal scConnection As SqlConnection, ByVal strSql As String, ByVal gGuid As Guid) As Integer
         Using scCommand As New SqlCommand(strSql, scConnection)
             scCommand.Parameters.AddWithValue("@Guid", gGuid)
