@@ -121,18 +121,19 @@ Partial Public Class frmAudit
         myDataTable9.Columns.Add(myColAssetDescription)
         myDataTable9.Columns.Add(myColID)
 
-        ' The type/asset inner join is nested inside the outer join, so every discrepancy row is
-        ' kept. A discrepancy whose asset number matches no asset comes back with a null
-        ' description.
+        ' The type/asset inner join is nested inside the outer join, so every discrepancy row of
+        ' this location is kept. A discrepancy whose asset number matches no asset comes back with
+        ' a null description.
         strSQL = "SELECT eaDiscrepancy.DiscrepancyAssetNo AS AssetNo, eaAssetType.AssetTypeDescription AS AssetDescription, " _
                 & "eaDiscrepancy.DiscrepancyStatusID " _
                 & "FROM eaDiscrepancy LEFT OUTER JOIN eaAssetType INNER JOIN eaAsset " _
                 & "ON eaAssetType.AssetTypeID = eaAsset.AssetTypeID ON eaDiscrepancy.DiscrepancyAssetNo = " _
-                & "eaAsset.AssetNo ORDER BY eaDiscrepancy.DiscrepancyStatusID"
+                & "eaAsset.AssetNo WHERE (eaDiscrepancy.LocationID = @LocationID) ORDER BY eaDiscrepancy.DiscrepancyStatusID"
 
         Using conn As New SqlConnection(ApplicationVariables.gConnectionString)
             Dim comm As New SqlClient.SqlCommand(strSQL, conn)
             conn.Open()
+            comm.Parameters.AddWithValue("@LocationID", cbLocation.Value)
             Dim da As New SqlClient.SqlDataAdapter(comm)
             da.Fill(myInventorysObjects, "eaAsset")
             conn.Close()
@@ -148,8 +149,8 @@ Partial Public Class frmAudit
         Next
 
         ' The right join keeps every asset, and "DiscrepancyStatusID Is NULL" then keeps only
-        ' assets at this location with no discrepancy row. Disposed and consumable assets are left
-        ' out.
+        ' assets at this location with no discrepancy row at this location. Disposed and consumable
+        ' assets are left out.
         strSQL = "SELECT " _
                 & "eaAsset.AssetNo, " _
                 & "eaAssetType.AssetTypeDescription AS AssetDescription, " _
@@ -157,7 +158,7 @@ Partial Public Class frmAudit
                 & "eaAsset.AssetIsConsumable " _
                 & "FROM eaDiscrepancy RIGHT OUTER JOIN eaAssetType INNER JOIN eaAsset " _
                 & "ON eaAssetType.AssetTypeID = eaAsset.AssetTypeID " _
-                & "ON eaDiscrepancy.DiscrepancyAssetNo = eaAsset.AssetNo " _
+                & "ON eaDiscrepancy.DiscrepancyAssetNo = eaAsset.AssetNo AND eaDiscrepancy.LocationID = @LocationID " _
                 & "WHERE(eaAsset.LocationID = @LocationID) " _
                 & "And (eaDiscrepancy.DiscrepancyStatusID Is NULL) " _
                 & "And (eaAsset.AssetIsDisposed = 0) And (eaAsset.AssetIsConsumable = 0) " _

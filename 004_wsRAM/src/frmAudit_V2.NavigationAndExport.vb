@@ -252,8 +252,8 @@ Partial Public Class frmAudit_V2
         dtTable.Columns.Add(dcColumn2)
         dtTable.Columns.Add(dcColumn3)
 
-        ' Lists discrepancy rows with their status IDs. The LEFT join keeps discrepancies with no
-        ' matching asset, and their description comes back as DBNull.
+        ' Lists this location's discrepancy rows with their status IDs. The LEFT join keeps
+        ' discrepancies with no matching asset, and their description comes back as DBNull.
         strSelect = "SELECT " _
       & "eaDiscrepancy.DiscrepancyAssetNo AS AssetNo, " _
       & "eaAssetType.AssetTypeDescription AS AssetDescription, " _
@@ -263,11 +263,13 @@ Partial Public Class frmAudit_V2
       & "eaAssetType INNER JOIN " _
       & "eaAsset ON eaAssetType.AssetTypeID = eaAsset.AssetTypeID " _
       & "ON eaDiscrepancy.DiscrepancyAssetNo = eaAsset.AssetNo " _
+      & "WHERE (eaDiscrepancy.LocationID = @LocationID) " _
       & "ORDER BY eaDiscrepancy.DiscrepancyStatusID"
 
         Using cnADO As New SqlConnection(ApplicationVariables.gConnectionString)
             Dim sqlComm As New SqlCommand(strSelect, cnADO)
             cnADO.Open()
+            sqlComm.Parameters.AddWithValue("@LocationID", m_intLocationID)
             Dim sqldaADO As New SqlDataAdapter(sqlComm)
             sqldaADO.Fill(dsLookup, "eaAsset")
             cnADO.Close()
@@ -282,7 +284,7 @@ Partial Public Class frmAudit_V2
         Next
 
         ' The RIGHT join combined with the IS NULL test keeps only assets at this location that
-        ' have no discrepancy row. Disposed and consumable assets are also left out.
+        ' have no discrepancy row at this location. Disposed and consumable assets are also left out.
         strSelect = "SELECT " _
         & "eaAsset.AssetNo, " _
         & "eaAssetType.AssetTypeDescription AS AssetDescription, " _
@@ -294,7 +296,7 @@ Partial Public Class frmAudit_V2
         & "RIGHT OUTER JOIN " _
         & "eaAssetType INNER JOIN " _
         & "eaAsset ON eaAssetType.AssetTypeID = eaAsset.AssetTypeID " _
-        & "ON eaDiscrepancy.DiscrepancyAssetNo = eaAsset.AssetNo " _
+        & "ON eaDiscrepancy.DiscrepancyAssetNo = eaAsset.AssetNo AND eaDiscrepancy.LocationID = @LocationID " _
         & "WHERE(eaAsset.LocationID = @LocationID) " _
         & "And (eaDiscrepancy.DiscrepancyStatusID Is NULL) " _
         & "And (eaAsset.AssetIsDisposed = 0) " _

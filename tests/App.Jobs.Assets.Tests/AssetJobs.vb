@@ -73,6 +73,7 @@ Module AssetJobs
                     Case "Dispose" : Dispose(frmMain, astrValues)
                     Case "Maintenance" : Maintenance(frmMain, astrValues)
                     Case "Audit" : Audit(frmMain, astrValues)
+                    Case "AuditExport" : AuditExport(frmMain, astrValues)
                     Case "AuditMove" : AuditMove(frmMain, astrValues)
                     Case "Booking" : Booking(frmMain, "Schedule Booking", astrValues)
                     Case "Return" : Booking(frmMain, "Return", astrValues)
@@ -497,6 +498,18 @@ Module AssetJobs
         Next
         Application.DoEvents()
         frmAudit.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Audit as in Audit, its completion's export saved to the workbook. Values: workbook, location,
+    ''' asset numbers.
+    ''' </summary>
+    Private Sub AuditExport(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        m_dicDialogWork("Save Excel File") = Sub(frmSave As Form)
+                                                 frmSave.Controls.OfType(Of ComboBox)().First(Function(cb) cb.DropDownStyle = ComboBoxStyle.DropDown).Text = astrValues(0)
+                                                 FindButton(frmSave, "Save").PerformClick()
+                                             End Sub
+        Audit(frmMain, astrValues.Skip(1).ToArray())
     End Sub
 
     ''' <summary>

@@ -368,6 +368,24 @@ Public Class AssetJobsTests
     End Sub
 
     ''' <summary>
+    ''' The export of a completed audit at Yard lists Yard's discrepancies and the asset found there,
+    ''' which has a discrepancy at Store, and not Store's discrepancies.
+    ''' </summary>
+    <Fact>
+    Public Sub Audit_ExportListsOnlyTheLocationsDiscrepancies()
+        m_db.AddAsset("U-8", "Yard")
+        m_db.Execute("INSERT INTO eaDiscrepancy (LocationID, DiscrepancyStatusID, DiscrepancyAssetNo) SELECT LocationID, 2, N'U-8' FROM eaLocation WHERE LocationName = N'Store'")
+        m_db.Execute("INSERT INTO eaDiscrepancy (LocationID, DiscrepancyStatusID, DiscrepancyAssetNo) SELECT LocationID, 1, N'X-408' FROM eaLocation WHERE LocationName = N'Store'")
+        Dim strBook As String = Path.Combine(Path.GetTempPath(), "audit-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim lngLog As Long = LastLogId()
+        Dim astrLines() As String = m_db.RunJob("AuditExport", strBook, "Yard", "U-8", "X-409")
+        Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+        Dim strBookText As String = ReadWorkbook(strBook)
+        Assert.True(strBookText.Contains("X-409") AndAlso strBookText.Contains("U-8"), strWhy)
+        Assert.False(strBookText.Contains("X-408"), strWhy)
+    End Sub
+
+    ''' <summary>
     ''' An asset kept at Store, scanned at Yard and moved there with Move Here: the move is logged from Store.
     ''' </summary>
     <Fact>
