@@ -196,7 +196,8 @@ Public Class AssetJobsTests
 
     ''' <summary>
     ''' A schedule every 2 weeks on Friday from Monday 18/01/2027 reopens, in both editors, with its
-    ''' own next date, Friday 05/02/2027, and a Save keeps it as the asset's next maintenance.
+    ''' own next date, Friday 05/02/2027, and a Save keeps it as the asset's next maintenance. The
+    ''' first save, of an asset with no maintenance yet, makes one maintenance record for it.
     ''' </summary>
     <Fact>
     Public Sub ListAssets_ReopenedWeeklyScheduleKeepsItsNextDate()
@@ -214,6 +215,8 @@ Public Class AssetJobsTests
             Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
             Assert.True(astrLines.Contains("SHOWN " & CStr(New Date(2027, 2, 5))), strWhy)
             Assert.True(New Date(2027, 2, 5) = CDate(AssetValue("AssetNextMaintenance", strAssetNo)), strWhy)
+            Assert.True(1 = CInt(m_db.Scalar("SELECT COUNT(*) FROM eaMaintenance WHERE MaintenanceOccursID = (SELECT MaintenanceOccursID FROM eaMaintenance WHERE MaintenanceID = " &
+                                             "(SELECT MaintenanceID FROM eaAsset WHERE AssetNo = @AssetNo))", New SqlParameter("@AssetNo", strAssetNo))), strWhy)
         Next
     End Sub
 
