@@ -286,6 +286,7 @@ namespace Dallerex.DesktopSqlCe
 
 			if(nResult < 0)
 			{
+				SqlCeApi.RowsetDelete(pRsql);
 				throw SqlCeException.FromDevice(new HResult(nResult), pipe);
 			}
 
@@ -297,6 +298,7 @@ namespace Dallerex.DesktopSqlCe
 
 			// For Execute this is the affected row count, also kept for RecordsAffected.
 			m_nRows = SqlCeApi.GetRowCount(pRsql);
+			SqlCeApi.RowsetDelete(pRsql);
 
 			SqlCeApi.SqlCmdDelete(m_pSqlCmd);
 			m_pSqlCmd = IntPtr.Zero;
