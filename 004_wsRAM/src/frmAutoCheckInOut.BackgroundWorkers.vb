@@ -91,7 +91,7 @@ Partial Public Class frmAutoCheckInOut
         m_blnCreateReport = False
 
         Try
-            Dim dtmSchedule As DateTime = CDate(Format(Now(), "dd/MM/yyyy") & " " & Format(m_strReportSchedule1, "HH:mm:00"))
+            Dim dtmSchedule As DateTime = CDate(Format(Now(), "dd/MM/yyyy") & " " & Format(CDate(m_strReportSchedule1), "HH:mm:00"))
 
             Do
 
