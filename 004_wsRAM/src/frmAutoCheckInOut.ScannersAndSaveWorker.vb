@@ -24,7 +24,7 @@ Partial Public Class frmAutoCheckInOut
             objSQLConn = New SqlClient.SqlConnection(gConnectionString)
             objSQLConn.Open()
 
-            Dim lngAccessID As Integer
+            Dim lngAccessID As Integer = gUserID
             Dim strObjectName As String
             Dim strObjectProperty As String
             Dim strObjectValue As String

@@ -68,6 +68,7 @@ Module AssetJobs
                     Case "CheckOut" : CheckOut(frmMain, astrValues)
                     Case "CheckIn" : CheckIn(frmMain, astrValues)
                     Case "ScanScreenLabels" : ScanScreenLabels(frmMain)
+                    Case "ScanScreenLayout" : ScanScreenLayout(frmMain)
                     Case "Move" : Move(frmMain, astrValues)
                     Case "MoveConsumable" : MoveConsumable(frmMain, astrValues)
                     Case "Dispose" : Dispose(frmMain, astrValues)
@@ -368,6 +369,20 @@ Module AssetJobs
                                                 frmLabels.Close()
                                             End Sub
         m_dicDialogWork("frmQuantity") = Sub(frmQty As Form) CType(FindControl(frmQty, "btnOK"), Button).PerformClick()
+        CType(FindControl(frmIn, "btnScanCheckIn"), Button).PerformClick()
+        frmIn.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Check In, "Scan Check In": prints the scan screen's "SCAN" line (the caption of its Print Label
+    ''' button, which the form layouts can set) and closes both screens.
+    ''' </summary>
+    Private Sub ScanScreenLayout(ByVal frmMain As frmMainParent)
+        Dim frmIn As Form = OpenJob(frmMain, "Check In")
+        m_dicDialogWork("frmAutoCheckInOut") = Sub(frmScan As Form)
+                                                   Add("SCAN " & FindControl(frmScan, "btnPrintLabel").Text)
+                                                   frmScan.Close()
+                                               End Sub
         CType(FindControl(frmIn, "btnScanCheckIn"), Button).PerformClick()
         frmIn.Close()
     End Sub

@@ -288,6 +288,22 @@ Public Class AssetJobsTests
         Assert.Contains(astrLines, Function(s) s.StartsWith("DIALOG") AndAlso s.Contains("Missing asset label format"))
     End Sub
 
+    ''' <summary>
+    ''' The scan screen's layout rows: the logged-in user's own row wins over the row for all machines.
+    ''' </summary>
+    <Fact>
+    Public Sub CheckIn_ScanScreenAppliesTheUsersOwnLayout()
+        m_db.Execute("INSERT INTO xForms (FormsID, FormsName, FormsObjectName, FormsObjectProperty, FormsObjectValue, FormsMachineName, AccessID) " &
+                     "VALUES (NEWID(), N'frmAutoCheckInOut', N'btnPrintLabel', N'text', N'All Label', N'All', NULL)")
+        m_db.Execute("INSERT INTO xForms (FormsID, FormsName, FormsObjectName, FormsObjectProperty, FormsObjectValue, FormsMachineName, AccessID) " &
+                     "SELECT NEWID(), N'frmAutoCheckInOut', N'btnPrintLabel', N'text', N'Admin Label', NULL, CAST(UserID AS NVARCHAR(20)) FROM xUsers WHERE UserName = N'admin'")
+        Try
+            Assert.Contains("SCAN Admin Label", m_db.RunJob("ScanScreenLayout"))
+        Finally
+            m_db.Execute("DELETE FROM xForms WHERE FormsName = N'frmAutoCheckInOut'")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Move_ChangesTheAssetsLocation()
         m_db.AddAsset("M-1", "Store")
