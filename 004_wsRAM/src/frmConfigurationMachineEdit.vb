@@ -69,10 +69,11 @@ Public Class frmConfigurationMachineEdit
 
         Try
 
-            ' The restart notice appears only when both the value and gConfigurationKey are
-            ' non-empty.
+            ' The value is saved, and the restart notice shown, only when both the value and
+            ' gConfigurationKey are non-empty.
             If Not String.IsNullOrEmpty(txtValue.Text) AndAlso Not String.IsNullOrEmpty(gConfigurationKey) Then
 
+                clsxConfigurations.Update(gConfigurationKey, New SqlClient.SqlParameter("@ConfigurationValue", txtValue.Text))
                 MessageBox.Show("You must restart application for changes to take effect.")
             End If
 

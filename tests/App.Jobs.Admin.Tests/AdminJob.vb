@@ -102,6 +102,14 @@ Module AdminJob
                                            Next
                                        End Sub)
                                 ClickMenu("Options>Configurations>Integration>WASP")
+                            Case "machine"
+                                ' The machine configuration's edit window on the key astrArgs(1) (its list, a hidden menu
+                                ' item, shows no rows to open it from): astrArgs(2) filled, saved
+                                ApplicationVariables.gConfigurationKey = astrArgs(1)
+                                Expect(Sub(f) FillAndSave(f, astrArgs(2), "btnSaveExit"))
+                                Using frmEdit As New frmConfigurationMachineEdit
+                                    frmEdit.ShowDialog()
+                                End Using
                             Case "act" : Act(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7))
                             Case "click" : Click(astrArgs(1), astrArgs(2), astrArgs(3))
                             Case "await" : Await(astrArgs(1), astrArgs(2))

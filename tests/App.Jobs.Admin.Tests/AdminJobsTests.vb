@@ -163,6 +163,17 @@ Public Class AdminJobsTests
         Assert.Equal("5", CStr(m_db.Scalar("SELECT ConfigurationValue FROM xConfigurations WHERE ConfigurationKey = 'OverDueDayWarning'")))
     End Sub
 
+    ''' <summary>
+    ''' The machine configuration's edit window saves the value it tells the user to restart for.
+    ''' </summary>
+    <Fact>
+    Public Sub MachineConfiguration_EditSavesTheValue()
+        m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MachineShift', N'Day', N'Shift')")
+
+        Assert.Contains("DIALOG : You must restart application for changes to take effect.", m_db.RunJob("machine", "MachineShift", "txtValue=Night"))
+        Assert.Equal("Night|Shift", CStr(m_db.Scalar("SELECT ConfigurationValue + '|' + ConfigurationPC FROM xConfigurations WHERE ConfigurationKey = 'MachineShift'")))
+    End Sub
+
     <Fact>
     Public Sub MachineMenu_ReportLogoSetMasterSetAsHQ()
         ' Options > Configurations > Report Logo lists the defaults; "Add" saves one
