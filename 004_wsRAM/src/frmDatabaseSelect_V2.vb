@@ -116,14 +116,13 @@ Public Class frmDatabaseSelect_V2
                 Exit Sub
             End If
 
-            ' An empty hidden ID marks a row added through the template. A new Guid is written
-            ' into the row and its proxy before the insert.
+            ' An empty hidden ID marks a row added through the template. The insert gives the
+            ' new Guid, which is written into the row and its proxy.
             If String.IsNullOrEmpty(ugcpDatabaseID.Text) Then
-                gID = Guid.NewGuid
+                'IMPORTANT: This record is not update dirty record
+                gID = clsxDatabase.Insert(DatabaseSiteName, DatabaseName, DatabaseLocalConnectionString, DatabaseRemoteConnectionString, DatabaseSharedFolder)
                 dg.ActiveRow.Cells("DatabaseID").Value = gID
                 ugcpDatabaseID.Update()
-                'IMPORTANT: This record is not update dirty record
-                clsxDatabase.Insert(DatabaseSiteName, DatabaseName, DatabaseLocalConnectionString, DatabaseRemoteConnectionString, DatabaseSharedFolder)
 
             Else
                 gID = New Guid(ugcpDatabaseID.Text)

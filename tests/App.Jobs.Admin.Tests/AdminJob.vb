@@ -102,6 +102,7 @@ Module AdminJob
                                            Next
                                        End Sub)
                                 ClickMenu("Options>Configurations>Integration>WASP")
+                            Case "databases" : Databases(astrArgs(1), astrArgs(2))
                             Case "machine"
                                 ' The machine configuration's edit window on the key astrArgs(1) (its list, a hidden menu
                                 ' item, shows no rows to open it from): astrArgs(2) filled, saved
@@ -285,6 +286,32 @@ Module AdminJob
             Add("LABELS " & mdlStartUp.Settings.LabelActivate & " " & m_frmMain.lblLabelPrinting.Text & " " & m_frmMain.lblLabelPrinting.Available & " paths " & m_frmMain.SetLabelPathToolStripMenuItem.Available)
             Add("MAIN " & m_frmMain.tstlUserName.Text & " children " & m_frmMain.MdiChildren.Length)
         Next
+    End Sub
+
+    ''' <summary>
+    ''' File > Database > Configuration: the add row double-clicked, its template filled with strAdd and
+    ''' OK; then that row double-clicked again, strEdit and OK. Prints the grid.
+    ''' </summary>
+    Private Sub Databases(ByVal strAdd As String, ByVal strEdit As String)
+        Expect(Sub(f)
+                   Dim dg As UltraGrid = Grid(f)
+                   Dim dgvView As DataGridView = dg
+                   Dim intRow As Integer = dgvView.NewRowIndex
+                   For Each strFields As String In {strAdd, strEdit}
+                       ' A double-click on the row's first shown cell, as the grid gets it: its first click (on the
+                       ' add row it adds the new row), then its second
+                       For intClick As Integer = 1 To 2
+                           dgvView.CurrentCell = dgvView.Rows(intRow).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+                       Next
+                       GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                           Invoke(dg, {New DataGridViewCellEventArgs(dgvView.CurrentCell.ColumnIndex, intRow)})
+                       Fill(f, strFields)
+                       CType(FindControl(f, "btnTemplateOk"), Button).PerformClick()
+                   Next
+                   PrintGrid("DATABASES", dg)
+                   f.Close()
+               End Sub)
+        ClickMenu("File>Database>Configuration")
     End Sub
 
     Private Sub Wait()

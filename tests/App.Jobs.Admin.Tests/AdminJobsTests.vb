@@ -174,6 +174,19 @@ Public Class AdminJobsTests
         Assert.Equal("Night|Shift", CStr(m_db.Scalar("SELECT ConfigurationValue + '|' + ConfigurationPC FROM xConfigurations WHERE ConfigurationKey = 'MachineShift'")))
     End Sub
 
+    ''' <summary>
+    ''' File > Database > Configuration: a remote site added through the template and edited again in
+    ''' the same window keeps the edit.
+    ''' </summary>
+    <Fact>
+    Public Sub DatabaseConfiguration_NewSiteEditedAgainKeepsTheEdit()
+        Dim astrLines() As String = m_db.RunJob("databases", "ugcpDatabaseSiteName=Perth;ugcpDatabaseName=PerthDB;ugcpDatabaseLocalConnectionString=Data Source=x;" &
+                                                "ugcpDatabaseRemoteConnectionString=Data Source=y;ugcpDatabaseSharedFolder=share", "ugcpDatabaseName=PerthBak")
+
+        Assert.Contains(astrLines, Function(s) s.StartsWith("GRID DATABASES: Perth|PerthBak|"))
+        Assert.Equal("PerthBak", CStr(m_db.Scalar("SELECT DatabaseName FROM xDatabase WHERE DatabaseSiteName = 'Perth'")))
+    End Sub
+
     <Fact>
     Public Sub MachineMenu_ReportLogoSetMasterSetAsHQ()
         ' Options > Configurations > Report Logo lists the defaults; "Add" saves one
