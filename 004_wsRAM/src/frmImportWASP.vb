@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Imports ZenlaRixBusinessFramework
 
 ''' <summary>
-''' Reads assets, inventory items and employees from two WASP databases and writes them into the
+''' Reads assets, inventory items and customers from two WASP databases and writes them into the
 ''' asset register. Each kind runs on its own BackgroundWorker with its own progress group.
 ''' </summary>
 Public Class frmImportWASP
@@ -347,10 +347,9 @@ Public Class frmImportWASP
             SQLConnection_ZenlaRix.Open()
 
             strSQL = "SELECT customer_id, customer_number AS Code, name AS Name, company_name AS Company, email AS Email, department AS Department, record_status FROM customer WHERE (customer_number <> '') AND (record_status = 1) ORDER BY customer_id"
-            strSQL = "SELECT customer_id, customer_number AS Code, name AS Name, company_name AS Company, email AS Email, department AS Department, record_status FROM customer WHERE (customer_number <> '') ORDER BY customer_id"
-            ' Only this last assignment is sent to the database; the two queries above it are
+            ' Only this second assignment is sent to the database; the query above it is
             ' overwritten before use.
-            strSQL = "SELECT employee_id, employee_number, last_name, first_name, title, department_id, manager_id, email, date_added, usrdefdate1, usrdefdate2, usrdefdate3, usrdefdate4, usrdefdate5, usrdefnumber1, usrdefnumber2, usrdefnumber3, usrdefnumber4, usrdefnumber5, usrdeftext1, usrdeftext2, usrdeftext3, usrdeftext4, usrdeftext5, usrdeftext6, usrdeftext7, usrdeftext8, usrdeftext9, usrdeftext10, company_id, record_status, date_updated FROM employees WHERE (record_status = 1) AND (employee_number <> '')"
+            strSQL = "SELECT customer_id, customer_number AS Code, name AS Name, company_name AS Company, email AS Email, department AS Department, record_status FROM customer WHERE (customer_number <> '') ORDER BY customer_id"
 
             Dim sqlCmd As New SqlCommand(strSQL, SQLConnection_WASP_Asset)
             Dim SQLAdapter As New SqlDataAdapter(sqlCmd)

@@ -43,6 +43,28 @@ Public Class WorkerJobsTests
     End Sub
 
     ''' <summary>
+    ''' The same on a WASP database with customers (and employees): the customer import makes each
+    ''' customer a contact of its company, the name split into first and last name.
+    ''' </summary>
+    <Fact>
+    Public Sub Wasp_ImportsTheCustomersAsContacts()
+        Dim strWasp As String = m_db.CreateCatalog("WaspCustomers")
+        Dim strEmployeeColumns As String = "employee_id employee_number last_name first_name title department_id manager_id email date_added usrdefdate1 usrdefdate2 usrdefdate3 usrdefdate4 usrdefdate5 usrdefnumber1 usrdefnumber2 usrdefnumber3 usrdefnumber4 usrdefnumber5 " &
+                                           "usrdeftext1 usrdeftext2 usrdeftext3 usrdeftext4 usrdeftext5 usrdeftext6 usrdeftext7 usrdeftext8 usrdeftext9 usrdeftext10 company_id record_status date_updated"
+        For Each strSql As String In {
+            "CREATE TABLE customer (customer_id int, customer_number nvarchar(20), name nvarchar(60), company_name nvarchar(60), email nvarchar(60), department nvarchar(40), record_status int)",
+            "INSERT INTO customer VALUES (1, N'WC1', N'Mary Ann Smith', N'Harbour Works', N'mary@harbour.test', NULL, 1)",
+            "CREATE TABLE employees (" & String.Join(", ", strEmployeeColumns.Split(" "c).Select(Function(s) s & " nvarchar(40)")) & ")",
+            "INSERT INTO employees (employee_id, employee_number, last_name, first_name, record_status) VALUES (N'1', N'E1', N'Lee', N'Pat', N'1')"}
+            ExecuteSql(strWasp, strSql)
+        Next
+
+        Assert.Equal("STATUS Task Completed!", m_db.RunJob("wasp", strWasp).Last(Function(s) s.StartsWith("STATUS ")))
+        Assert.Equal(1, CInt(m_db.Scalar("SELECT COUNT(*) FROM xContacts k JOIN xCompanies c ON c.CompanyID = k.CompanyID WHERE k.ContactCode = N'WC1' AND k.ContactFirstName = N'Mary' " &
+                                         "AND k.ContactLastName = N'Ann Smith' AND k.ContactEmail = N'mary@harbour.test' AND c.CompanyName = N'Harbour Works'")))
+    End Sub
+
+    ''' <summary>
     ''' Options > Configurations > Integration > Exo saved with an outside Exo database; at the next
     ''' start the Exo worker imports its location (a site under Aus / WA), stock and job.
     ''' </summary>
