@@ -208,6 +208,7 @@ Public Class frmIntegrationOptions
             vSupplierID = clsxCompanies.CompanyGetID("Unassigned", "Supplier")
             vDepartmentID = clsxDepartment.GetID(oApplicationConn, "DEFAULT")
             vConditionID = clseaCondition.GetID(oApplicationConn, "Good")
+            oStockTable = oExoInterface.DownloadStockData(oExoConn)
             oSiteTable = clseaSite.GetDataSet(oApplicationConn)
             ' Every site in the application gets every stock row, not only the sites imported
             ' above.

@@ -111,6 +111,16 @@ Module AdminJob
                                 Using frmEdit As New frmConfigurationMachineEdit
                                     frmEdit.ShowDialog()
                                 End Using
+                            Case "exooptions"
+                                ' frmIntegrationOptions (no item opens it): Synch Data with Exo (hidden in the designer, nothing
+                                ' shows it) handed to its click handler, then Cancel \ Exit
+                                Using frmOptions As New frmIntegrationOptions
+                                    Expect(Sub(f)
+                                               f.GetType().GetMethod("btnSynchData_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
+                                               FillAndSave(f, "", "btnExit")
+                                           End Sub)
+                                    frmOptions.ShowDialog()
+                                End Using
                             Case "act" : Act(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs(5), astrArgs(6), astrArgs(7))
                             Case "click" : Click(astrArgs(1), astrArgs(2), astrArgs(3))
                             Case "await" : Await(astrArgs(1), astrArgs(2))

@@ -118,6 +118,33 @@ Public Class WorkerJobsTests
     End Sub
 
     ''' <summary>
+    ''' Synch Data with Exo of the integration options (frmIntegrationOptions) with a site in the
+    ''' program and no active stock in Exo: the stock step passes, and the job in progress is
+    ''' imported as a contact.
+    ''' </summary>
+    <Fact>
+    Public Sub ExoOptions_SynchDataImportsTheJobs()
+        Dim strExo As String = m_db.CreateCatalog("ExoOptions")
+        For Each strSql As String In {
+            "CREATE TABLE STOCK_LOCATIONS (LOCNO int, LCODE nvarchar(10), LNAME nvarchar(40), ISACTIVE char(1))",
+            "CREATE TABLE STOCK_ITEMS (STOCKCODE nvarchar(20), DESCRIPTION nvarchar(40), STOCK_CLASSIFICATION int, BINCODE nvarchar(10), ISACTIVE char(1))",
+            "CREATE TABLE JOBCOST_HDR (JOBCODE nvarchar(20), TITLE nvarchar(40), STATUS int)",
+            "CREATE TABLE JOB_STATUS (STATUSKEY int, STATUSDESC nvarchar(20))",
+            "INSERT INTO STOCK_LOCATIONS VALUES (7, N'MAINST', N'Main store', 'Y')",
+            "INSERT INTO JOBCOST_HDR VALUES (N'J-78', N'Valve refit', 1)",
+            "INSERT INTO JOB_STATUS VALUES (1, N'IN PROGRESS')"}
+            ExecuteSql(strExo, strSql)
+        Next
+        Configure("IntegrationConnectionString", strExo)
+        Try
+            Assert.DoesNotContain(m_db.RunJob("exooptions"), Function(s) s.StartsWith("DIALOG "))
+            Assert.Equal(1, CInt(m_db.Scalar("SELECT COUNT(*) FROM xContacts WHERE ContactCode = N'J-78'")))
+        Finally
+            Configure("IntegrationConnectionString", Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' "tes electrical" on its master machine: the Job Cost report, never run before, is written
     ''' into the report folder at once, and its run is kept.
     ''' </summary>
