@@ -196,8 +196,8 @@ Public Class DataLayerTests
         Assert.Equal(120, CInt(drTransaction("TransactionCost")))
     End Sub
 
-    ' Consumable stock: insert, quantity change, update and delete report success; a check-in adds
-    ' to the stored stock.
+    ' Consumable stock: insert (also on the caller's connection), quantity change, update and delete
+    ' report success; a check-in adds to the stored stock.
     <Fact>
     Public Sub InventoryFunctions_ReturnTrue_AndCheckInAddsToStock()
         Assert.True(clsDatabaseFunctions.InventoryInsert(1, 50, 5, 1, 10, 901, "box", 2.5, 1, 1))
@@ -208,6 +208,10 @@ Public Class DataLayerTests
         Assert.Equal(8, clsDatabaseFunctions.InventoryGetCurrentQty(lngInventoryID))
         Assert.True(clsDatabaseFunctions.InventoryUpdate(lngInventoryID, 1, 50, 5, 1, 12, "box", 2.5))
         Assert.True(clsDatabaseFunctions.InventoryDelete(CInt(lngInventoryID)))
+        Using scConnection As New SqlConnection(m_fxServer.ConnectionString)
+            scConnection.Open()
+            Assert.True(clsDatabaseFunctions.InventoryInsert(scConnection, 1, 50, 5, 1, 4, 902, "box", 2.5, 1, 1))
+        End Using
     End Sub
 
     ' Grid layouts: a Sort method given no sort order returns the matching rows unsorted.
