@@ -214,6 +214,16 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    ' Maintenance entry: a completed job's date becomes the schedule's start, and the update reports
+    ' success.
+    <Fact>
+    Public Sub MaintenanceUpdateStartDate_ReturnsTrue_AndStoresTheDate()
+        Dim lngOccursID As Long = clseaMaintenanceOccurs.Insert("7", 0, 0, False, 0, 1, True, 1)
+        Dim lngMaintenanceID As Long = clseaMaintenance.Insert("", lngOccursID, New Date(2024, 1, 1), 0, Now, Now, "", True)
+        Assert.True(clsDatabaseFunctions.MaintenanceUpdateStartDate(lngMaintenanceID, New Date(2024, 7, 15)))
+        Assert.Equal(New Date(2024, 7, 15), CDate(clsDatabaseFunctions.MaintenanceGetDataset(lngMaintenanceID).Tables(0).Rows(0)("MaintenanceStartDate")))
+    End Sub
+
     ' Grid layouts: a Sort method given no sort order returns the matching rows unsorted.
     <Fact>
     Public Sub FormGridSort_WithoutSortOrder_ReturnsTheRows()
