@@ -4,7 +4,7 @@ Public Class frmLocationSelect
   Private Sub PopulateDG(ByVal strLocationName As String)
     Dim ds As DataSet
     Try
-      ds = clseaLocation.GetDataSet(gSiteID, "", "", True)
+      ds = clseaLocation.GetDataSet(gSiteID, strLocationName, True)
       dg.DataSource = ds.Tables(0)
       ' An empty result sets the counter text to "0 of 0".
       If ds.Tables(0).Rows.Count = 0 Then

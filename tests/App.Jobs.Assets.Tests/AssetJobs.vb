@@ -62,6 +62,7 @@ Module AssetJobs
                     Case "EditSchedule" : EditSchedule(frmMain, astrValues)
                     Case "ReopenSchedule" : ReopenSchedule(frmMain, astrValues)
                     Case "AddLocations" : OpenReport(frmMain, "Asset Checked Out") : AddLocations(frmMain, astrValues)
+                    Case "SearchLocation" : SearchLocation(frmMain, astrValues)
                     Case "AddAfterEmployeeReport" : OpenReport(frmMain, "Employee Report") : AddAsset(frmMain, astrValues)
                     Case "AddThroughAssetPicker" : AddThroughAssetPicker(frmMain, astrValues)
                     Case "EditConsumable" : EditConsumable(frmMain, astrValues)
@@ -282,6 +283,35 @@ Module AssetJobs
                         For Each strLocation As String In astrValues
                             PickThrough(frmEdit, "btnLocation", "frmLocationSelect", strLocation)
                         Next
+                        frmEdit.Close()
+                    End Sub
+        ClickItem(frmView, "UltraExplorerBar1", Nothing, "Add")
+    End Sub
+
+    ''' <summary>
+    ''' List Assets, "Add": after region, zone and site, the location picker's name box is given the
+    ''' text and its search pressed; prints each location it then lists ("LISTED name").
+    ''' Values: search text.
+    ''' </summary>
+    Private Sub SearchLocation(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmView As Form = OpenJob(frmMain, "List Assets")
+        m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
+        m_subWork = Sub(frmEdit As Form)
+                        PickThrough(frmEdit, "btnRegion", "frmRegionSelect", "North")
+                        PickThrough(frmEdit, "btnZone", "frmZoneSelect", "Z1")
+                        PickThrough(frmEdit, "btnSite", "frmSiteSelect", "Depot")
+                        m_strPicker = "frmLocationSelect"
+                        m_subPicker = Sub(frmPicker As Form)
+                                          Dim dgPick As UltraGrid = CType(FindControl(frmPicker, "dg"), UltraGrid)
+                                          WaitFor(Function() dgPick.Rows.Count > 0)
+                                          FindControl(frmPicker, "txtName").Text = astrValues(0)
+                                          CType(FindControl(frmPicker, "btnSearch"), Button).PerformClick()
+                                          For Each drRow As UltraGridRow In dgPick.Rows
+                                              Add("LISTED " & CStr(drRow.Cells("LocationName").Value))
+                                          Next
+                                          frmPicker.Close()
+                                      End Sub
+                        CType(FindControl(frmEdit, "btnLocation"), Button).PerformClick()
                         frmEdit.Close()
                     End Sub
         ClickItem(frmView, "UltraExplorerBar1", Nothing, "Add")

@@ -234,6 +234,17 @@ Public Class AssetJobsTests
     End Sub
 
     ''' <summary>
+    ''' The location picker's search lists the site's locations whose name holds the text typed.
+    ''' </summary>
+    <Fact>
+    Public Sub ListAssets_LocationPickerSearchListsTheMatchingLocations()
+        Dim astrLines() As String = m_db.RunJob("SearchLocation", "Yar")
+        Dim strWhy As String = String.Join(vbLf, astrLines)
+        Assert.True(astrLines.Contains("LISTED Yard"), strWhy)
+        Assert.False(astrLines.Contains("LISTED Store"), strWhy)
+    End Sub
+
+    ''' <summary>
     ''' After Reports > Employee Report with no department chosen, List Assets > Add opens the asset
     ''' editor and the asset is saved.
     ''' </summary>
