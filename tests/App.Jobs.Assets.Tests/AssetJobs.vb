@@ -72,6 +72,7 @@ Module AssetJobs
                     Case "ScanScreenLayout" : ScanScreenLayout(frmMain)
                     Case "Move" : Move(frmMain, astrValues)
                     Case "MoveConsumable" : MoveConsumable(frmMain, astrValues)
+                    Case "MoveSearch" : MoveSearch(frmMain, astrValues)
                     Case "Dispose" : Dispose(frmMain, astrValues)
                     Case "Maintenance" : Maintenance(frmMain, astrValues)
                     Case "Audit" : Audit(frmMain, astrValues)
@@ -454,6 +455,22 @@ Module AssetJobs
         TickRow(dgMove, "Selected", astrValues(0))
         FindControl(frmMove, "txtQty").Text = astrValues(2)
         ClickItem(frmMove, "UltraExplorerBar1", Nothing, "MoveConsumables")
+        frmMove.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Move: each asset number typed in the asset box and searched in turn (the screen gathers them
+    ''' as "A::B"); prints each asset the asset grid then lists ("LISTED number"). Values: numbers.
+    ''' </summary>
+    Private Sub MoveSearch(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmMove As Form = OpenJob(frmMain, "Move")
+        For Each strAssetNo As String In astrValues
+            FindControl(frmMove, "txtAsset").Text = strAssetNo
+            CType(FindControl(frmMove, "btnSearch"), Button).PerformClick()
+        Next
+        For Each drRow As UltraGridRow In CType(FindControl(frmMove, "dg"), UltraGrid).Rows
+            Add("LISTED " & CStr(drRow.Cells("AssetNo").Value))
+        Next
         frmMove.Close()
     End Sub
 

@@ -351,6 +351,17 @@ Public Class AssetJobsTests
         Assert.True(5 = CInt(StockAt("CM-2", "Yard")), strWhy)
     End Sub
 
+    ''' <summary>
+    ''' A consumable's number searched before an asset's: the asset grid lists the asset alone.
+    ''' </summary>
+    <Fact>
+    Public Sub Move_SearchOfSeveralNumbersListsNoConsumableAmongTheAssets()
+        AddConsumableStock("CM-4", "Store", 5)
+        m_db.AddAsset("M-4", "Store")
+        Dim astrLines() As String = m_db.RunJob("MoveSearch", "CM-4", "M-4")
+        Assert.Equal({"OPENED frmMove_V2", "LISTED M-4"}, astrLines)
+    End Sub
+
     <Fact>
     Public Sub Dispose_MarksTheAssetDisposed()
         m_db.AddAsset("D-1", "Store")
