@@ -352,6 +352,19 @@ Public Class AssetJobsTests
     End Sub
 
     ''' <summary>
+    ''' A consumable move of less than one is refused; both locations keep their stock.
+    ''' </summary>
+    <Fact>
+    Public Sub Move_ConsumableOfLessThanOneIsRefused()
+        AddConsumableStock("CM-3", "Store", 5)
+        Dim astrLines() As String = m_db.RunJob("MoveConsumable", "CM-3", "Yard", "-3")
+        Dim strWhy As String = String.Join(vbLf, astrLines)
+        Assert.Contains(astrLines, Function(s) s.StartsWith("DIALOG Incorrect Data Quantity Value"))
+        Assert.True(5 = CInt(StockAt("CM-3", "Store")), strWhy)
+        Assert.True(StockAt("CM-3", "Yard") Is Nothing, strWhy)
+    End Sub
+
+    ''' <summary>
     ''' A consumable's number searched before an asset's: the asset grid lists the asset alone.
     ''' </summary>
     <Fact>
