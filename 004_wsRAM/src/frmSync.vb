@@ -255,7 +255,7 @@ Public Class frmSync
                 SQLConnection.Close()
             End Using
 
-            strSQL = "SELECT eaAsset.AssetID, eaAsset.LocationID FROM eaAsset INNER JOIN eaLocation ON eaAsset.LocationID = eaLocation.LocationID INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON eaZone.RegionID = eaRegion.RegionID WHERE (eaRegion.RegionName <> @RegionName) Or (eaZone.ZoneName <> @ZoneName) Or (eaSite.SiteName <> @SiteName)"
+            strSQL = "SELECT eaAsset.AssetID, eaAsset.LocationID FROM eaAsset INNER JOIN eaLocation ON eaAsset.LocationID = eaLocation.LocationID INNER JOIN eaSite ON eaLocation.SiteID = eaSite.SiteID INNER JOIN eaZone ON eaSite.ZoneID = eaZone.ZoneID INNER JOIN eaRegion ON eaZone.RegionID = eaRegion.RegionID WHERE (eaRegion.RegionName NOT LIKE @RegionName) Or (eaZone.ZoneName NOT LIKE @ZoneName) Or (eaSite.SiteName NOT LIKE @SiteName)"
 
             Using SQLConnection As New SqlClient.SqlConnection(gConnectionString)
                 SQLConnection.Open()

@@ -83,9 +83,41 @@ Public Class WebServiceSyncTests
         Assert.Equal(1, CInt(m_servers.Scalar(m_servers.HQConnectionString, "SELECT COUNT(*) FROM eaRegion WHERE RegionName = N'West'")))
     End Sub
 
-    ' Mobility > Device Connect until the sync form closes itself; the messages of the message boxes it
-    ' raised (which are closed, so that a failing sync ends).
-    Private Function DeviceConnect() As String
+    ''' <summary>
+    ''' A client whose default site alone is set (DefaultSite; region and zone open): the sync keeps the
+    ''' head office's assets of that site on the client. The older sync forms, which no item opens, alike.
+    ''' </summary>
+    <Theory>
+    <InlineData(GetType(frmSync_V2))>
+    <InlineData(GetType(frmSync))>
+    <InlineData(GetType(frmSync_Mon))>
+    Public Sub DeviceConnect_DefaultSiteOnly_KeepsTheSitesAssets(ByVal tyForm As Type)
+        Dim strHQ As String = m_servers.HQConnectionString
+        ' The head office: HQ-7 in the Boatshed at site Jetty; the client has none of it yet.
+        m_servers.Execute(strHQ, "INSERT INTO eaRegion (RegionName, RegionDescription, RegionNote, RegionIsActive) SELECT N'Tasman', N'', N'', 1 WHERE NOT EXISTS (SELECT * FROM eaRegion WHERE RegionName = N'Tasman')")
+        m_servers.Execute(strHQ, "INSERT INTO eaZone (RegionID, ZoneName, ZoneDescription, ZoneNote, ZoneIsActive) SELECT RegionID, N'Reef', N'', N'', 1 FROM eaRegion WHERE RegionName = N'Tasman' AND NOT EXISTS (SELECT * FROM eaZone WHERE ZoneName = N'Reef')")
+        m_servers.Execute(strHQ, "INSERT INTO eaSite (SiteName, SiteDescription, SiteNotes, SiteIsActive, ZoneID) SELECT N'Jetty', N'', N'', 1, ZoneID FROM eaZone WHERE ZoneName = N'Reef' AND NOT EXISTS (SELECT * FROM eaSite WHERE SiteName = N'Jetty')")
+        m_servers.Execute(strHQ, "INSERT INTO eaLocation (SiteID, LocationName, LocationDescription, LocationNotes, LocationIsActive) SELECT SiteID, N'Boatshed', N'', N'', 1 FROM eaSite WHERE SiteName = N'Jetty' AND NOT EXISTS (SELECT * FROM eaLocation WHERE LocationName = N'Boatshed')")
+        m_servers.Execute(strHQ, "DELETE FROM eaAsset WHERE AssetNo = N'HQ-7'")
+        ' Under a key of its own, far from the keys of the client's own assets (the sync inserts it under its key)
+        m_servers.Execute(strHQ, "SET IDENTITY_INSERT eaAsset ON; INSERT INTO eaAsset (AssetID, AssetNo, LocationID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, AssetIsMaintained) " &
+                          "SELECT 9007, N'HQ-7', LocationID, 0, 0, 0, 0 FROM eaLocation WHERE LocationName = N'Boatshed'; SET IDENTITY_INSERT eaAsset OFF;")
+        m_servers.Execute(m_servers.ConnectionString, "DELETE FROM eaAsset WHERE AssetNo = N'HQ-7'")
+        EnableSyncToHQ()
+        m_servers.Execute(m_servers.ConnectionString, "INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'DefaultSite', N'Jetty', N'')")
+        ApplicationVariables.gSyncMethod = "0"
+        Try
+            Assert.Equal("", DeviceConnect(tyForm))
+            Assert.Equal(1, CInt(m_servers.Scalar(m_servers.ConnectionString, "SELECT COUNT(*) FROM eaAsset WHERE AssetNo = N'HQ-7'")))
+        Finally
+            m_servers.Execute(m_servers.ConnectionString, "DELETE FROM xConfigurations WHERE ConfigurationKey = N'DefaultSite'")
+        End Try
+    End Sub
+
+    ' Mobility > Device Connect (or the older sync form given, opened as it opens frmSync_V2) until the
+    ' sync form closes itself; the messages of the message boxes it raised (which are closed, so that a
+    ' failing sync ends).
+    Private Function DeviceConnect(Optional ByVal tyForm As Type = Nothing) As String
         Dim strMessages As String = ""
         Using frmMain As frmMainParent = MainWindow.Open(), tmrDialogs As New Timer With {.Interval = 200}
             AddHandler tmrDialogs.Tick, Sub()
@@ -95,8 +127,14 @@ Public Class WebServiceSyncTests
                                             Next
                                         End Sub
             tmrDialogs.Start()
-            ClickExplorerItem(frmMain.UltraExplorerBar1, "Mobility", "Device Connect")
-            Dim frmSync As frmSync_V2 = frmMain.MdiChildren.OfType(Of frmSync_V2)().Single()
+            If tyForm Is Nothing OrElse tyForm Is GetType(frmSync_V2) Then
+                ClickExplorerItem(frmMain.UltraExplorerBar1, "Mobility", "Device Connect")
+            Else
+                Dim frmOlder As Form = CType(Activator.CreateInstance(tyForm), Form)
+                frmOlder.MdiParent = frmMain
+                frmOlder.Show()
+            End If
+            Dim frmSync As Form = frmMain.MdiChildren.Single(Function(f) TypeOf f Is frmSync_V2 OrElse f.GetType() Is tyForm)
             Assert.True(WaitFor(Function() frmSync.IsDisposed, 90), "the sync did not finish" & strMessages)
             frmMain.Close()
         End Using
