@@ -301,14 +301,17 @@ Public Class frmSync
                             If drTransaction.Item("TransactionIsCost") Is DBNull.Value Then drTransaction.Item("TransactionIsCost") = False
                             If drTransaction.Item("TransactionIsUpdated") Is DBNull.Value Then drTransaction.Item("TransactionIsUpdated") = False
                             If drTransaction.Item("TransactionDue") Is DBNull.Value Then drTransaction.Item("TransactionDue") = Now()
-
-                            'Move to archive
-                            clseaTransaction.Delete(SQLConnection, CLng(drTransaction.Item("TransactionID")))
                         Next
 
                         If dsTrans.Tables(0).Rows.Count > 0 Then
                             Dim lngResult As Integer
                             lngResult = ws.TransactionsTransfer(dsTrans, strEncrypted)
+                            'HQ has not taken them all: the asset and its transactions stay.
+                            If lngResult <> dsTrans.Tables(0).Rows.Count Then Continue For
+                            For Each drTransaction As DataRow In dsTrans.Tables(0).Rows
+                                'Move to archive
+                                clseaTransaction.Delete(SQLConnection, CLng(drTransaction.Item("TransactionID")))
+                            Next
                         End If
 
                         clseaAsset.Delete(SQLConnection, CLng(drAsset.Item("AssetID")))

@@ -405,8 +405,6 @@ Public Class frmSync_Mon
                                     r("TransactionDue") = Now()
                                 End If
 
-                                clseaTransaction.Delete(cn, r("TransactionID"))
-
                             Next
 
                             Dim intResults As Integer
@@ -414,6 +412,12 @@ Public Class frmSync_Mon
                             If ds.Tables(0).Rows.Count > 0 Then
 
                                 intResults = ws.TransactionsTransfer(ds, strEndPoint)
+
+                                'HQ has not taken them all: the asset and its transactions stay.
+                                If intResults <> ds.Tables(0).Rows.Count Then Continue For
+                                For Each r In ds.Tables(0).Rows
+                                    clseaTransaction.Delete(cn, r("TransactionID"))
+                                Next
 
                             End If
 

@@ -295,15 +295,19 @@ Public Class frmSync_V2
                             If rowtrans.Item("TransactionIsCost") Is DBNull.Value Then rowtrans.Item("TransactionIsCost") = False
                             If rowtrans.Item("TransactionIsUpdated") Is DBNull.Value Then rowtrans.Item("TransactionIsUpdated") = False
                             If rowtrans.Item("TransactionDue") Is DBNull.Value Then rowtrans.Item("TransactionDue") = Now()
-
-                            clseaTransaction.Delete(oConnect, rowtrans.Item("TransactionID"))
                         Next
 
                         'Upload Data to HQ.
                         If dsTrans.Tables(0).Rows.Count > 0 Then
                             Dim iRecords As Integer = ws.TransactionsTransfer(dsTrans, strKeyEncrypted)
-                            If iRecords = ds.Tables.Count Then
-                                'Transaction have been send to HQ
+                            If iRecords = dsTrans.Tables(0).Rows.Count Then
+                                'Transaction have been send to HQ: delete them from tablet.
+                                For Each rowtrans As DataRow In dsTrans.Tables(0).Rows
+                                    clseaTransaction.Delete(oConnect, rowtrans.Item("TransactionID"))
+                                Next
+                            Else
+                                'HQ has not taken them all: the asset and its transactions stay on the tablet.
+                                Continue For
                             End If
                         End If
 

@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
 Imports Xunit
 
@@ -85,23 +86,29 @@ Public Class WebServiceSyncTests
 
     ''' <summary>
     ''' A client whose default site alone is set (DefaultSite; region and zone open): the sync keeps the
-    ''' head office's assets of that site on the client. The older sync forms, which no item opens, alike.
+    ''' head office's assets of that site on the client. One of them then moved on the client to another
+    ''' site goes back to the head office with its transactions at the next sync; when the head office
+    ''' refuses them (its transaction table gone), the client keeps them. The older sync forms, which no
+    ''' item opens, alike.
     ''' </summary>
     <Theory>
     <InlineData(GetType(frmSync_V2))>
     <InlineData(GetType(frmSync))>
     <InlineData(GetType(frmSync_Mon))>
-    Public Sub DeviceConnect_DefaultSiteOnly_KeepsTheSitesAssets(ByVal tyForm As Type)
+    Public Sub DeviceConnect_DefaultSiteOnly_KeepsTheSitesAssets_AndTheTransactionsTheHeadOfficeRefuses(ByVal tyForm As Type)
         Dim strHQ As String = m_servers.HQConnectionString
-        ' The head office: HQ-7 in the Boatshed at site Jetty; the client has none of it yet.
+        ' The head office: HQ-7 in the Boatshed at site Jetty, the Mooring at site Slipway; the client has none of it yet.
         m_servers.Execute(strHQ, "INSERT INTO eaRegion (RegionName, RegionDescription, RegionNote, RegionIsActive) SELECT N'Tasman', N'', N'', 1 WHERE NOT EXISTS (SELECT * FROM eaRegion WHERE RegionName = N'Tasman')")
         m_servers.Execute(strHQ, "INSERT INTO eaZone (RegionID, ZoneName, ZoneDescription, ZoneNote, ZoneIsActive) SELECT RegionID, N'Reef', N'', N'', 1 FROM eaRegion WHERE RegionName = N'Tasman' AND NOT EXISTS (SELECT * FROM eaZone WHERE ZoneName = N'Reef')")
         m_servers.Execute(strHQ, "INSERT INTO eaSite (SiteName, SiteDescription, SiteNotes, SiteIsActive, ZoneID) SELECT N'Jetty', N'', N'', 1, ZoneID FROM eaZone WHERE ZoneName = N'Reef' AND NOT EXISTS (SELECT * FROM eaSite WHERE SiteName = N'Jetty')")
+        m_servers.Execute(strHQ, "INSERT INTO eaSite (SiteName, SiteDescription, SiteNotes, SiteIsActive, ZoneID) SELECT N'Slipway', N'', N'', 1, ZoneID FROM eaZone WHERE ZoneName = N'Reef' AND NOT EXISTS (SELECT * FROM eaSite WHERE SiteName = N'Slipway')")
+        m_servers.Execute(strHQ, "INSERT INTO eaLocation (SiteID, LocationName, LocationDescription, LocationNotes, LocationIsActive) SELECT SiteID, N'Mooring', N'', N'', 1 FROM eaSite WHERE SiteName = N'Slipway' AND NOT EXISTS (SELECT * FROM eaLocation WHERE LocationName = N'Mooring')")
         m_servers.Execute(strHQ, "INSERT INTO eaLocation (SiteID, LocationName, LocationDescription, LocationNotes, LocationIsActive) SELECT SiteID, N'Boatshed', N'', N'', 1 FROM eaSite WHERE SiteName = N'Jetty' AND NOT EXISTS (SELECT * FROM eaLocation WHERE LocationName = N'Boatshed')")
         m_servers.Execute(strHQ, "DELETE FROM eaAsset WHERE AssetNo = N'HQ-7'")
         ' Under a key of its own, far from the keys of the client's own assets (the sync inserts it under its key)
         m_servers.Execute(strHQ, "SET IDENTITY_INSERT eaAsset ON; INSERT INTO eaAsset (AssetID, AssetNo, LocationID, AssetIsConsumable, AssetIsDisposed, AssetIsCheckedOut, AssetIsMaintained) " &
                           "SELECT 9007, N'HQ-7', LocationID, 0, 0, 0, 0 FROM eaLocation WHERE LocationName = N'Boatshed'; SET IDENTITY_INSERT eaAsset OFF;")
+        m_servers.Execute(m_servers.ConnectionString, "DELETE FROM eaTransaction WHERE AssetID = 9007")
         m_servers.Execute(m_servers.ConnectionString, "DELETE FROM eaAsset WHERE AssetNo = N'HQ-7'")
         EnableSyncToHQ()
         m_servers.Execute(m_servers.ConnectionString, "INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'DefaultSite', N'Jetty', N'')")
@@ -109,6 +116,18 @@ Public Class WebServiceSyncTests
         Try
             Assert.Equal("", DeviceConnect(tyForm))
             Assert.Equal(1, CInt(m_servers.Scalar(m_servers.ConnectionString, "SELECT COUNT(*) FROM eaAsset WHERE AssetNo = N'HQ-7'")))
+
+            ' Moved on the client to the Mooring, as the Move job writes it
+            m_servers.Execute(m_servers.ConnectionString, "UPDATE eaAsset SET LocationID = (SELECT LocationID FROM eaLocation WHERE LocationName = N'Mooring') WHERE AssetNo = N'HQ-7'")
+            m_servers.Execute(m_servers.ConnectionString, "INSERT INTO eaTransaction (TransactionDate, AssetID, UserID, TransactionComments, TransactionTypeID, ContactID, TransactionLocationFromID, TransactionLocationToID, TransactionAssignedType, TransactionIsCurrent) " &
+                              "SELECT GETDATE(), 9007, 1, N'to the mooring', 2, 0, NULL, LocationID, N'', 1 FROM eaLocation WHERE LocationName = N'Mooring'")
+            m_servers.Execute(strHQ, "DROP TABLE eaTransaction")
+            Try
+                Assert.Contains("eaTransaction", DeviceConnect(tyForm))
+            Finally
+                m_servers.Execute(strHQ, Regex.Match(ReadSqlScript("FensaFen_CreateTables.sql"), "CREATE TABLE \[eaTransaction\] \(.*?\n\);", RegexOptions.Singleline).Value)
+            End Try
+            Assert.Equal(1, CInt(m_servers.Scalar(m_servers.ConnectionString, "SELECT COUNT(*) FROM eaTransaction WHERE AssetID = 9007 AND TransactionComments = N'to the mooring'")))
         Finally
             m_servers.Execute(m_servers.ConnectionString, "DELETE FROM xConfigurations WHERE ConfigurationKey = N'DefaultSite'")
         End Try
