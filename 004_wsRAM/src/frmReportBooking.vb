@@ -99,10 +99,15 @@ Public Class frmReportBooking
     End Sub
 
     Private Sub btnSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSite.Click
-        Dim frmSite As New frmSiteSelect
+        ' The button beside Name picks the contact. Reset first so that closing the picker
+        ' without a choice leaves the combo as it was.
+        gEmployeeID = 0
+        Dim frmSite As New frmEmployeeSelect
         frmSite.ShowDialog()
         frmSite.Dispose()
-        cmbContacts.Value = gSiteID
+        If gEmployeeID <> 0 Then
+            cmbContacts.Value = gEmployeeID
+        End If
     End Sub
     Private Sub btnLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 

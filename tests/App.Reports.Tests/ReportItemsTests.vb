@@ -77,6 +77,14 @@ Public Class ReportItemsTests
     End Sub
 
     ''' <summary>
+    ''' Bookings: the "..." beside Name picks the employee (Tom, who has no booking): only his bookings.
+    ''' </summary>
+    <Fact>
+    Public Sub BookingsReport_NamePickedThroughItsButton_ListsThatContactsBookingsOnly()
+        Assert.Equal({"TITLE Booking", "COMPANY Head Office"}, m_run.Lines("Bookings Report btnSite:Tom"))
+    End Sub
+
+    ''' <summary>
     ''' Disposal with the dates off (a From after To left in the disabled pickers), opened after the
     ''' consumable transaction reports have set their filter: the disposals are listed.
     ''' </summary>
@@ -145,6 +153,7 @@ Public Class ReportItemsRun
         "Asset Checked In=AssetNo,TransactionTypeDescription",
         "Maintenance Report=AssetNo,ContactLastName",
         "Bookings Report=ContactLastName,AssetNo",
+        "Bookings Report=ContactLastName,AssetNo=Open=btnSite:Tom",
         "Temp Asset=TemporyAssetCode,TemporyAssetDescription",
         "Consumable Usage=Department,AssetNo,Qty=Open=cmbDepartment:Operations",
         "None Usage Report=AssetNo=Excel=cmbSalute:3 Months",

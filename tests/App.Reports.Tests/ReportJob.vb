@@ -2,13 +2,15 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Windows.Forms
+Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>
 ''' Runs report items as a person does, in a process of its own so that Application.StartupPath is
 ''' this folder, where the program's report layouts are copied: logs in as admin, shows the main
 ''' window, clicks each item of its "Reports" group, then the action ("Open" unless given) on the
 ''' report screen that opened, and reads frmReportsViewer's report.
-''' Arguments: the connection string, then one "Item=Column,Column[=Action[=control:value;...]]" per item.
+''' Arguments: the connection string, then one "Item=Column,Column[=Action[=control:value;...]]" per item
+''' (a button given is pressed, and the picker it opens answered with the row showing the value).
 ''' Prints "ITEM item" (and its input, if any) before each item's lines, then the viewer's "TITLE title", "ROW value|value" per report row (the named
 ''' columns), "COMPANY name", "SAVED file" for a file the action saved, and "DIALOG text" for any other window.
 ''' </summary>
@@ -103,6 +105,7 @@ Module ReportJob
                 End Try
                 frmOpen.Close()
             ElseIf TypeOf frmOpen Is frmMainParent OrElse frmOpen.IsMdiChild Then
+            ElseIf m_strPick IsNot Nothing AndAlso PickRow(frmOpen) Then
             ElseIf m_strSaveAs IsNot Nothing AndAlso AnswerSaveDialog(frmOpen) Then
                 Add(lstOut, "SAVED " & IO.Path.GetFileName(m_strSaveAs))
             Else
@@ -140,10 +143,35 @@ Module ReportJob
     End Function
 
     ''' <summary>
-    ''' Picks the combo's entry showing the text, else sets the control's Value (its most derived one:
-    ''' combos and calendars), as picking it does.
+    ''' The row a picker opened by a button of the screen is answered with (the text one of its cells shows).
+    ''' </summary>
+    Private m_strPick As String
+
+    ''' <summary>
+    ''' A picker (its grid dg) listing the row to pick: that row chosen and its "Select" pressed.
+    ''' </summary>
+    Private Function PickRow(ByVal frmPicker As Form) As Boolean
+        Dim actlGrid() As Control = frmPicker.Controls.Find("dg", True)
+        If actlGrid.Length = 0 Then Return False
+        Dim dgPick As UltraGrid = CType(actlGrid(0), UltraGrid)
+        Dim drPick As UltraGridRow = dgPick.Rows.Cast(Of UltraGridRow)().FirstOrDefault(Function(r) r.Cells.Cast(Of UltraGridCell)().Any(Function(c) c.Text = m_strPick))
+        If drPick Is Nothing Then Return False
+        m_strPick = Nothing
+        dgPick.ActiveRow = drPick
+        FindButton(frmPicker, "Select").PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Presses a button (its picker answered by Watch), picks the combo's entry showing the text, else
+    ''' sets the control's Value (its most derived one: combos and calendars), as picking it does.
     ''' </summary>
     Private Sub SetValue(ByVal ctlInput As Control, ByVal strValue As String)
+        If TypeOf ctlInput Is Button Then
+            m_strPick = strValue
+            CType(ctlInput, Button).PerformClick()
+            Return
+        End If
         Dim cbInput As ComboBox = TryCast(ctlInput, ComboBox)
         If cbInput IsNot Nothing AndAlso cbInput.FindStringExact(strValue) >= 0 Then
             cbInput.SelectedIndex = cbInput.FindStringExact(strValue)
