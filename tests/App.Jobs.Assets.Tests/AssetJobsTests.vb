@@ -326,17 +326,24 @@ Public Class AssetJobsTests
     End Sub
 
     ''' <summary>
-    ''' A consumable move of more than the stock asks first, as a check-out does; cancelled, both
-    ''' locations keep their stock.
+    ''' A consumable move above its stock is cancelled at the question, and one of less than one is
+    ''' refused; in both, the locations keep their stock.
     ''' </summary>
     <Fact>
-    Public Sub Move_ConsumableAboveItsStockIsCancelledAtTheQuestion()
+    Public Sub Move_ConsumableAboveItsStockOrBelowOneIsNotMoved()
         AddConsumableStock("CM-1", "Store", 5)
         Dim astrLines() As String = m_db.RunJob("MoveConsumable", "CM-1", "Yard", "8")
         Dim strWhy As String = String.Join(vbLf, astrLines)
         Assert.Contains("DIALOG Moving Asset The quantity value entered exceeds the value in stock. Proceed?", astrLines)
         Assert.True(5 = CInt(StockAt("CM-1", "Store")), strWhy)
         Assert.True(StockAt("CM-1", "Yard") Is Nothing, strWhy)
+
+        AddConsumableStock("CM-3", "Store", 5)
+        astrLines = m_db.RunJob("MoveConsumable", "CM-3", "Yard", "-3")
+        strWhy = String.Join(vbLf, astrLines)
+        Assert.Contains(astrLines, Function(s) s.StartsWith("DIALOG Incorrect Data Quantity Value"))
+        Assert.True(5 = CInt(StockAt("CM-3", "Store")), strWhy)
+        Assert.True(StockAt("CM-3", "Yard") Is Nothing, strWhy)
     End Sub
 
     ''' <summary>
@@ -349,19 +356,6 @@ Public Class AssetJobsTests
         Dim strWhy As String = String.Join(vbLf, astrLines)
         Assert.Contains(astrLines, Function(s) s.StartsWith("DIALOG Delete Previous Location"))
         Assert.True(5 = CInt(StockAt("CM-2", "Yard")), strWhy)
-    End Sub
-
-    ''' <summary>
-    ''' A consumable move of less than one is refused; both locations keep their stock.
-    ''' </summary>
-    <Fact>
-    Public Sub Move_ConsumableOfLessThanOneIsRefused()
-        AddConsumableStock("CM-3", "Store", 5)
-        Dim astrLines() As String = m_db.RunJob("MoveConsumable", "CM-3", "Yard", "-3")
-        Dim strWhy As String = String.Join(vbLf, astrLines)
-        Assert.Contains(astrLines, Function(s) s.StartsWith("DIALOG Incorrect Data Quantity Value"))
-        Assert.True(5 = CInt(StockAt("CM-3", "Store")), strWhy)
-        Assert.True(StockAt("CM-3", "Yard") Is Nothing, strWhy)
     End Sub
 
     ''' <summary>
