@@ -15,12 +15,12 @@ Public Class frmAssetAttachmentEdit
                 Exit Sub
             End If
             Dim dsdata As New DataSet
-            dsdata = clsDatabaseFunctions.ContactAttachmentGetDataset(intID)
+            dsdata = clseaAssetAttachment.GetDataSet(intID)
 
             With dsdata
                 If .Tables(0).Rows.Count > 0 Then
                     Me.txtFileName.Text = CStr(dsdata.Tables(0).Rows(0).Item("AssetAttachmentFileName"))
-                    cmdType.Value = dsdata.Tables(0).Rows(0).Item("AssetAttachmentTypeID")
+                    cmdType.Value = dsdata.Tables(0).Rows(0).Item("AttachmentTypeID")
                 End If
             End With
         Catch ex As Exception

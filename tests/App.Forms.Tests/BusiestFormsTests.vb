@@ -5,6 +5,7 @@ Imports Xunit
 ''' The three busiest screens as the main window opens them, each with one of its joined events
 ''' fired: the asset list's "Select All" item, the asset editor's weekly schedule boxes (opened from
 ''' the list's "Edit" item), and check-out's "Select" button.
+''' Beside them, the asset editor's attachment dialog.
 ''' </summary>
 Public Class BusiestFormsTests
     Implements IClassFixture(Of FormsDatabase)
@@ -35,16 +36,7 @@ Public Class BusiestFormsTests
         ' The list opens the editor of this version (MaintenanceMultiple False, one schedule per asset, comes with the schema).
         m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceVersion', N'2', N'')")
 
-        Dim strExe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.Forms.Tests.exe")
-        Dim psiJob As New ProcessStartInfo("mono", """" & strExe & """ """ & m_db.ConnectionString & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
-            .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
-        psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
-        Dim strOut As String = Nothing, strErr As String = Nothing
-        Dim intExitCode As Integer? = RunScreensProcess(psiJob, 120000, strOut, strErr)
-        If intExitCode Is Nothing Then Assert.Fail("the screens did not close")
-        Dim astrLines() As String = strOut.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2).TrimEnd(ChrW(13))).ToArray()
-        Assert.True(intExitCode = 0, strOut & strErr)
+        Dim astrLines() As String = RunScreens()
 
         ' Message boxes the screens raise on the way ("DIALOG" lines) are not the events' effects.
         Assert.Equal({"VIEW before A-100=False|A-200=False",
@@ -53,5 +45,33 @@ Public Class BusiestFormsTests
                       "CHECKOUT before A-100=False|A-200=False",
                       "CHECKOUT after A-100=True|A-200=True"}, astrLines.Where(Function(s) Not s.StartsWith("DIALOG ")))
     End Sub
+
+    ''' <summary>
+    ''' The asset attachment editor opened on a saved attachment shows its file and its type.
+    ''' </summary>
+    <Fact>
+    Public Sub AssetAttachmentEditor_ShowsTheSavedAttachment()
+        m_db.Execute("INSERT INTO xAttachmentType (AttachmentTypeDescription) VALUES (N'Manual')")
+        m_db.Execute("INSERT INTO eaAssetAttachment (AssetID, AssetAttachmentFileName, AttachmentTypeID) SELECT 7, N'/share/7/drill.pdf', AttachmentTypeID FROM xAttachmentType WHERE AttachmentTypeDescription = N'Manual'")
+        ' (The catalog's first attachment: ID 1.)
+        Assert.Contains("ATTACHMENT /share/7/drill.pdf|Manual", RunScreens("1"))
+    End Sub
+
+    ''' <summary>
+    ''' Runs FormsJob (with its arguments after the connection string) in a process started from this
+    ''' folder and returns its "> " lines.
+    ''' </summary>
+    Private Function RunScreens(ByVal ParamArray astrArgs() As String) As String()
+        Dim strExe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.Forms.Tests.exe")
+        Dim psiJob As New ProcessStartInfo("mono", """" & strExe & """ """ & m_db.ConnectionString & """ " & String.Join(" ", astrArgs)) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
+            .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        psiJob.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim strOut As String = Nothing, strErr As String = Nothing
+        Dim intExitCode As Integer? = RunScreensProcess(psiJob, 120000, strOut, strErr)
+        If intExitCode Is Nothing Then Assert.Fail("the screens did not close")
+        Assert.True(intExitCode = 0, strOut & strErr)
+        Return strOut.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(s) s.StartsWith("> ")).Select(Function(s) s.Substring(2).TrimEnd(ChrW(13))).ToArray()
+    End Function
 
 End Class

@@ -6,7 +6,8 @@ Imports Infragistics.Win.UltraWinGrid
 ''' Application.StartupPath is this folder: frmAssetView_V2(frm) and frmCheckOut_V2(frm) as MDI
 ''' children, frmAssetEdit_V2 from the asset list's "Edit" item. Fires one event on each and prints
 ''' what it changed: "> VIEW", "> EDIT", "> CHECKOUT" lines, and "> DIALOG text" for any other window
-''' (the program's own log lines go to the same output).
+''' (the program's own log lines go to the same output). Given an attachment ID after the
+''' connection string, opens the asset attachment editor on it instead (ShowAttachment).
 ''' </summary>
 Module FormsJob
 
@@ -15,7 +16,7 @@ Module FormsJob
 
         Dim lstOut As New List(Of String)
         Dim exUi As Exception = Nothing
-        Dim blnDone As Boolean = RunOnUiThread(Function() RunScreens(lstOut), 90, exUi)
+        Dim blnDone As Boolean = RunOnUiThread(Function() If(astrArgs.Length > 1, ShowAttachment(lstOut, astrArgs), RunScreens(lstOut)), 90, exUi)
         Return PrintJob(lstOut, "> ", blnDone, exUi)
     End Function
 
@@ -57,6 +58,27 @@ Module FormsJob
 
                 tmrWatch.Stop()
                 frmMain.Close()
+            End Using
+            Return Nothing
+        Catch ex As Exception
+            Return ex
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The asset attachment editor opened on the saved attachment of this ID (gAssetAttachmentID):
+    ''' prints "> ATTACHMENT file|type" as its Load shows them. Arguments: connection string, ID.
+    ''' </summary>
+    Private Function ShowAttachment(ByVal lstOut As List(Of String), ByVal astrArgs() As String) As Exception
+        Try
+            ' The type list's data adapter reads the connection string from the program's settings file.
+            Dim objSettings As Object = GetType(frmAssetView_V2).Assembly.GetType("mdlStartUp", True).GetProperty("Settings").GetValue(Nothing)
+            objSettings.ConnectionString = astrArgs(0)
+            objSettings.SaveSettings()
+            SetGlobal("gAssetAttachmentID", CLng(astrArgs(1)))
+            Using frmEdit As New frmAssetAttachmentEdit
+                frmEdit.Show()
+                Add(lstOut, "ATTACHMENT " & FindControl(frmEdit, "txtFileName").Text & "|" & FindControl(frmEdit, "cmdType").Text)
             End Using
             Return Nothing
         Catch ex As Exception
