@@ -49,8 +49,8 @@ Partial Public Class frmInventoryEdit
                 dtmUser15 = calUserDefined15.Value
             End If
 
-            ' gAssetID of 0 marks a new asset. The number is looked up first, so saving a number
-            ' that is already stored reuses that asset's ID and does not insert a second row.
+            ' gAssetID of 0 marks a new asset. ValidateForm has refused a number that is already
+            ' stored, so the lookup finds none and the asset is inserted.
             If gAssetID = 0 Then
                 gAssetID = clseaAsset.GetID(txtAssetNo.Text)
                 If gAssetID = 0 Then

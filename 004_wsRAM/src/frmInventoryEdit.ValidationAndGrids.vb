@@ -63,6 +63,10 @@ Partial Public Class frmInventoryEdit
             ' These checks run only for a new item (gAssetID = 0). The location check uses the
             ' combo's Value, while the location check further down uses its text.
             If ApplicationVariables.gAssetID = 0 Then
+                If lngAssetID > -1 Then
+                    blnValid = False
+                    arrErrors.Add($"This {ApplicationVariables.g_strPartLabelText} No already exists")
+                End If
                 If clseaAsset.IsDisposed(txtAssetNo.Text) Then
                     blnValid = False
                     arrErrors.Add("Consumable with this number has been disposed, you may recall this consumable in the Dispose Tab.")

@@ -150,10 +150,11 @@ Public Class AssetJobsTests
 
     ''' <summary>
     ''' The consumable editor opens without a message and empty; the pickers' choices are shown by
-    ''' name and the stock is saved at the location picked.
+    ''' name and the stock is saved at the location picked. A new consumable under another asset's
+    ''' number is refused, and that asset gets no stock.
     ''' </summary>
     <Fact>
-    Public Sub ListAssets_AddConsumableSavesItsStockAtTheLocation()
+    Public Sub ListAssets_AddConsumableSavesItsStockAtTheLocationButNotUnderAnotherAssetsNumber()
         Dim lngLog As Long = LastLogId()
         Dim astrLines() As String = m_db.RunJob("AddConsumable", "C-1", "Store", "12")
         Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
@@ -161,6 +162,12 @@ Public Class AssetJobsTests
                                              "INNER JOIN eaLocation ON iInventory.LocationID = eaLocation.LocationID WHERE AssetNo = N'C-1' AND LocationName = N'Store'"), 0)), strWhy)
         Assert.DoesNotContain(astrLines, Function(s) s.StartsWith("DIALOG"))
         Assert.Equal({"SHOWN ", "SHOWN Drill|North|Z1|Depot|Store|Cordless drill|D1|Tools"}, astrLines.Where(Function(s) s.StartsWith("SHOWN")).ToArray())
+
+        m_db.AddAsset("A-C1", "Store")
+        astrLines = m_db.RunJob("AddConsumable", "A-C1", "Store", "7")
+        strWhy = String.Join(vbLf, astrLines)
+        Assert.True(astrLines.Any(Function(s) s.StartsWith("DIALOG Form Validation Error(s)") AndAlso s.Contains("No already exists")), strWhy)
+        Assert.True(0 = CInt(m_db.Scalar("SELECT COUNT(*) FROM iInventory INNER JOIN eaAsset ON iInventory.AssetID = eaAsset.AssetID WHERE AssetNo = N'A-C1'")), strWhy)
     End Sub
 
     ''' <summary>
