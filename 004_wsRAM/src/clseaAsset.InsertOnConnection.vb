@@ -162,9 +162,9 @@ Partial Friend NotInheritable Class clseaAsset
                           ByVal blnAssetIsDisposed As Boolean, _
                           ByVal abytAssetPicture As Byte(), _
                           ByVal blnAssetIsMaintained As Boolean, _
-                          ByVal dtAssetDueBackDate As Date, _
+                          ByVal dtAssetDueBackDate As Date?, _
                           ByVal blnAssetIsCheckedOut As Boolean, _
-                          ByVal dtAssetNextMaintenance As Date, _
+                          ByVal dtAssetNextMaintenance As Date?, _
                           ByVal blnAssetIsConsumable As Boolean?, _
                           ByVal strAssetCategoryCode As String, _
                           ByVal decAssetItemCode As Decimal?, _
@@ -216,11 +216,11 @@ Partial Friend NotInheritable Class clseaAsset
         ' A zero-length array is stored as an empty picture, not as NULL.
         If abytAssetPicture Is Nothing Then secCommand.Parameters.Add("@AssetPicture", SqlDbType.Image).Value = DBNull.Value Else secCommand.Parameters.Add("@AssetPicture", SqlDbType.Image).Value = abytAssetPicture
         secCommand.Parameters.Add("@AssetIsMaintained", SqlDbType.Bit).Value = blnAssetIsMaintained
-        ' Not nullable: this must lie between 1753-01-01 and 9999-12-31, like AssetNextMaintenance
-        ' below, even when the asset is not checked out.
-        secCommand.Parameters.Add("@AssetDueBackDate", SqlDbType.DateTime).Value = dtAssetDueBackDate
+        ' Nothing gives NULL, as for an asset that is not checked out. A date must lie between
+        ' 1753-01-01 and 9999-12-31, and so must AssetNextMaintenance below.
+        If dtAssetDueBackDate Is Nothing Then secCommand.Parameters.Add("@AssetDueBackDate", SqlDbType.DateTime).Value = DBNull.Value Else secCommand.Parameters.Add("@AssetDueBackDate", SqlDbType.DateTime).Value = dtAssetDueBackDate
         secCommand.Parameters.Add("@AssetIsCheckedOut", SqlDbType.Bit).Value = blnAssetIsCheckedOut
-        secCommand.Parameters.Add("@AssetNextMaintenance", SqlDbType.DateTime).Value = dtAssetNextMaintenance
+        If dtAssetNextMaintenance Is Nothing Then secCommand.Parameters.Add("@AssetNextMaintenance", SqlDbType.DateTime).Value = DBNull.Value Else secCommand.Parameters.Add("@AssetNextMaintenance", SqlDbType.DateTime).Value = dtAssetNextMaintenance
         If blnAssetIsConsumable Is Nothing Then secCommand.Parameters.Add("@AssetIsConsumable", SqlDbType.Bit).Value = DBNull.Value Else secCommand.Parameters.Add("@AssetIsConsumable", SqlDbType.Bit).Value = blnAssetIsConsumable
         If strAssetCategoryCode Is Nothing Then secCommand.Parameters.Add("@AssetCategoryCode", SqlDbType.NVarChar).Value = DBNull.Value Else secCommand.Parameters.Add("@AssetCategoryCode", SqlDbType.NVarChar).Value = strAssetCategoryCode
         ' Precision and scale are inferred from the value passed, since none are set on the

@@ -217,9 +217,9 @@ Public Class frmSiteCodeUpdateID
         Dim bitAssetIsDisposed As Boolean
         Dim imgAssetPicture As Object = Nothing
         Dim bitAssetIsMaintained As Boolean
-        Dim dtmAssetDueBackDate As DateTime
+        Dim dtmAssetDueBackDate As Object = Nothing
         Dim bitAssetIsCheckedOut As Boolean
-        Dim dtmAssetNextMaintenance As DateTime
+        Dim dtmAssetNextMaintenance As Object = Nothing
         Dim bitAssetIsConsumable As Boolean
         Dim strAssetCategoryCode As String
         Dim lngAssetItemCode As Long
@@ -246,8 +246,8 @@ Public Class frmSiteCodeUpdateID
                 For intCount = 0 To ds.Tables(0).Rows.Count - 1
                     Me.bgUpdateTableID.ReportProgress((100 * intCount) / Math.Max(1, ds.Tables(0).Rows.Count - 1), "Please Wait... Asset ID update... ")
                     lngCurrentAssetID = ds.Tables(0).Rows(intCount).Item("AssetID")
-                    ' Columns read directly into String, Long, Integer, Boolean or DateTime
-                    ' variables must hold a value. DBNull in any of them throws, and the asset
+                    ' Columns read directly into String, Long, Integer or Boolean variables
+                    ' must hold a value. DBNull in any of them throws, and the asset
                     ' step stops at that row.
                     lngLocationID = ds.Tables(0).Rows(intCount).Item("LocationID")
                     lngDepartmentID = ds.Tables(0).Rows(intCount).Item("DepartmentID")
@@ -313,9 +313,17 @@ Public Class frmSiteCodeUpdateID
                     End If
 
                     bitAssetIsMaintained = ds.Tables(0).Rows(intCount).Item("AssetIsMaintained")
-                    dtmAssetDueBackDate = ds.Tables(0).Rows(intCount).Item("AssetDueBackDate")
+                    If ds.Tables(0).Rows(intCount).Item("AssetDueBackDate") Is System.DBNull.Value = True Then
+                        dtmAssetDueBackDate = Nothing
+                    Else
+                        dtmAssetDueBackDate = ds.Tables(0).Rows(intCount).Item("AssetDueBackDate")
+                    End If
                     bitAssetIsCheckedOut = ds.Tables(0).Rows(intCount).Item("AssetIsCheckedOut")
-                    dtmAssetNextMaintenance = ds.Tables(0).Rows(intCount).Item("AssetNextMaintenance")
+                    If ds.Tables(0).Rows(intCount).Item("AssetNextMaintenance") Is System.DBNull.Value = True Then
+                        dtmAssetNextMaintenance = Nothing
+                    Else
+                        dtmAssetNextMaintenance = ds.Tables(0).Rows(intCount).Item("AssetNextMaintenance")
+                    End If
                     bitAssetIsConsumable = ds.Tables(0).Rows(intCount).Item("AssetIsConsumable")
 
                     If ds.Tables(0).Rows(intCount).Item("AssetCategoryCode") Is System.DBNull.Value = True Then

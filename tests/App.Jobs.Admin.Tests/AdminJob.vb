@@ -52,6 +52,14 @@ Module AdminJob
                 Select Case astrArgs(0)
                     Case "sql" : SQLHelper.ExecuteNonQuery(ApplicationVariables.gConnectionString, CommandType.Text, astrArgs(1))
                     Case "login" : Login(astrArgs(1), astrArgs(2))
+                    Case "sitecode"
+                        ' frmSiteCodeUpdateID (no item opens it) with the site code astrArgs(1): its Load starts the
+                        ' renumbering, and the window closes itself when the run ends
+                        ApplicationVariables.g_strSiteCode = astrArgs(1)
+                        Expect(Sub(f) Add("FORM " & f.Name))
+                        Using frmUpdate As New frmSiteCodeUpdateID
+                            frmUpdate.ShowDialog()
+                        End Using
                     Case Else
                         If Not Login("admin", "admin") Then Throw New InvalidOperationException("admin could not log in")
                         Global.My.MyApplication.LoadLookups()

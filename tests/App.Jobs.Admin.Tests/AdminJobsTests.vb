@@ -390,4 +390,26 @@ Public Class AdminJobsTests
         Assert.Contains(m_db.RunJob("restore", strFile), Function(s) s.StartsWith("DIALOG Restore: Restore failed - "))
     End Sub
 
+    ''' <summary>
+    ''' The site code update (frmSiteCodeUpdateID, which no item opens) on a catalog of its own: an
+    ''' asset that is not checked out, with no due-back or next-maintenance date, is renumbered to
+    ''' the site code plus its ID and keeps both dates empty.
+    ''' </summary>
+    <Fact>
+    Public Sub SiteCodeUpdate_RenumbersAnAssetWithoutDueBackOrMaintenanceDate()
+        Dim strCatalog As String = m_db.CreateCatalog("SiteCodeUpdate")
+        ExecuteSql(strCatalog, ReadSqlScript("FensaFen_CreateTables.sql"))
+        ExecuteSql(strCatalog, "INSERT INTO eaAsset (LocationID, DepartmentID, AssetSerialNo, ConditionID, AssetAdditionalInfo, AssetUserDefined1, AssetUserDefined2, AssetUserDefined3, " &
+                   "AssetUserDefined4, AssetUserDefined5, AssetUserDefined6, AssetUserDefined7, AssetUserDefined8, AssetUserDefined9, AssetUserDefined10, AssetTypeID, AssetNo, " &
+                   "AssetIsDisposed, AssetIsMaintained, AssetIsCheckedOut, AssetIsConsumable) VALUES (1, 1, N'S1', 1, N'', N'', N'', N'', N'', N'', N'', 0, 0, 0, 0, 1, N'SC-1', 0, 0, 0, 0)")
+
+        Dim astrLines() As String = m_db.RunJob("--ConnectionString=" & strCatalog, "sitecode", "1000")
+
+        Using scConnection As New SqlConnection(strCatalog)
+            scConnection.Open()
+            Assert.True(1 = CInt(New SqlCommand("SELECT COUNT(*) FROM eaAsset WHERE AssetID = 1001 AND AssetNo = N'SC-1' AND AssetDueBackDate IS NULL AND AssetNextMaintenance IS NULL",
+                                                scConnection).ExecuteScalar()), String.Join(vbLf, astrLines))
+        End Using
+    End Sub
+
 End Class
