@@ -90,16 +90,13 @@ Public Class frmSAPExport
                 Next
 
                 strSQL = "SELECT SAPExportCode AS Code, SAPExportDescription AS Description, SUM(SAPExportQuantity) AS Qty FROM rptSAPExport " + _
-                         "WHERE (SAPExportCtreated BETWEEN CONVERT(DATETIME, @CreatedFrom, 102) " + _
-                         "AND CONVERT(DATETIME, @CreatedTo, 102)) " + _
+                         "WHERE (SAPExportCtreated = @Created) " + _
                          "GROUP BY SAPExportCode, SAPExportDescription ORDER BY Code"
 
                 Using oCmd As New SqlClient.SqlCommand(strSQL, oConn)
-                    ' Rows are read back by created time within a minute either side of nowTime,
-                    ' widened to whole minutes. For example, nowTime 10:15:30 gives 10:14:00 to
-                    ' 10:16:59.
-                    oCmd.Parameters.AddWithValue("@CreatedFrom", Format(nowTime.AddMinutes(-1), "yyyy-MM-dd HH:mm:00"))
-                    oCmd.Parameters.AddWithValue("@CreatedTo", Format(nowTime.AddMinutes(+1), "yyyy-MM-dd HH:mm:59"))
+                    ' Only this run's rows are read back: each was inserted with nowTime as its
+                    ' created time.
+                    oCmd.Parameters.AddWithValue("@Created", nowTime)
                     Dim oDA As New SqlClient.SqlDataAdapter(oCmd)
                     ds = New DataSet
                     oDA.Fill(ds, "tTransactions")

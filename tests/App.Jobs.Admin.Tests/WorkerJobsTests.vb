@@ -246,7 +246,8 @@ Public Class WorkerJobsTests
 
     ''' <summary>
     ''' A consumable checked out today ("3 Item(s)"): every ExportReportInterval minutes the SAP
-    ''' order is written into the report folder; "calvevik" sees Options > Export Report (frmSAPExport).
+    ''' order is written into the report folder, each run's with its own quantity 3, also when two
+    ''' runs follow within two minutes; "calvevik" sees Options > Export Report (frmSAPExport).
     ''' </summary>
     <Fact>
     Public Sub CalvevikExport_WritesTheSapOrderIntoTheFolder()
@@ -255,10 +256,14 @@ Public Class WorkerJobsTests
         Try
             Assert.Contains("FORM frmSAPExport", m_db.RunJob("click", "Options>Export Report", "", ""))
 
-            Dim astrLines() As String = m_db.RunJob("await", m_strFolder, "SAP Export *.xls")
-            Assert.Contains(astrLines, Function(s) s.StartsWith("FILE SAP Export "))
-            Dim strSheet As String = SheetText(Directory.GetFiles(m_strFolder, "SAP Export *.xls")(0))
-            Assert.Contains("SAP77", strSheet)
+            For intRun As Integer = 1 To 2
+                Dim astrLines() As String = m_db.RunJob("await", m_strFolder, "SAP Export *.xls")
+                Assert.Contains(astrLines, Function(s) s.StartsWith("FILE SAP Export "))
+                Dim strFile As String = Directory.GetFiles(m_strFolder, "SAP Export *.xls")(0)
+                Assert.Contains("SAP77", SheetText(strFile))
+                Assert.Equal("3", Text.RegularExpressions.Regex.Match(SheetText(strFile, "xl/worksheets/sheet1.xml"), "<c r=""C2""[^>]*><v>(\d+)</v>").Groups(1).Value)
+                File.Delete(strFile)
+            Next
         Finally
             Configure("Customer", Nothing, "ExportReportInterval", Nothing)
         End Try
@@ -316,11 +321,11 @@ Public Class WorkerJobsTests
     End Sub
 
     ''' <summary>
-    ''' The text of the workbook's shared strings (the Excel export writes an xlsx).
+    ''' The text of the workbook's shared strings, or of the part named (the Excel export writes an xlsx).
     ''' </summary>
-    Private Function SheetText(ByVal strFile As String) As String
+    Private Function SheetText(ByVal strFile As String, Optional ByVal strPart As String = "xl/sharedStrings.xml") As String
         Using zaBook As Compression.ZipArchive = Compression.ZipFile.OpenRead(strFile)
-            Using srStrings As New StreamReader(zaBook.GetEntry("xl/sharedStrings.xml").Open())
+            Using srStrings As New StreamReader(zaBook.GetEntry(strPart).Open())
                 Return srStrings.ReadToEnd()
             End Using
         End Using
