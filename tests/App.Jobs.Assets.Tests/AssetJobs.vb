@@ -460,7 +460,8 @@ Module AssetJobs
 
     ''' <summary>
     ''' Move: each asset number typed in the asset box and searched in turn (the screen gathers them
-    ''' as "A::B"); prints each asset the asset grid then lists ("LISTED number"). Values: numbers.
+    ''' as "A::B"); prints each asset the asset grid then lists ("LISTED number"), then each the
+    ''' Consumables tab lists for the same numbers ("STOCKED number"). Values: numbers.
     ''' </summary>
     Private Sub MoveSearch(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
         Dim frmMove As Form = OpenJob(frmMain, "Move")
@@ -470,6 +471,10 @@ Module AssetJobs
         Next
         For Each drRow As UltraGridRow In CType(FindControl(frmMove, "dg"), UltraGrid).Rows
             Add("LISTED " & CStr(drRow.Cells("AssetNo").Value))
+        Next
+        CObj(FindControl(frmMove, "tabControl")).Tabs("Consumables").Selected = True
+        For Each drRow As UltraGridRow In CType(FindControl(frmMove, "dgConsumables"), UltraGrid).Rows
+            Add("STOCKED " & CStr(drRow.Cells("AssetNo").Value))
         Next
         frmMove.Close()
     End Sub

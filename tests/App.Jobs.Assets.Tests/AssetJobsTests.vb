@@ -366,14 +366,17 @@ Public Class AssetJobsTests
     End Sub
 
     ''' <summary>
-    ''' A consumable's number searched before an asset's: the asset grid lists the asset alone.
+    ''' A consumable's number searched before two assets': the asset grid lists the assets alone, and
+    ''' the Consumables tab the consumable alone, not M-4, which was a consumable and keeps a stock row.
     ''' </summary>
     <Fact>
     Public Sub Move_SearchOfSeveralNumbersListsNoConsumableAmongTheAssets()
         AddConsumableStock("CM-4", "Store", 5)
-        m_db.AddAsset("M-4", "Store")
-        Dim astrLines() As String = m_db.RunJob("MoveSearch", "CM-4", "M-4")
-        Assert.Equal({"OPENED frmMove_V2", "LISTED M-4"}, astrLines)
+        AddConsumableStock("M-4", "Store", 1)
+        m_db.Execute("UPDATE eaAsset SET AssetIsConsumable = 0 WHERE AssetNo = N'M-4'")
+        m_db.AddAsset("M-5", "Store")
+        Dim astrLines() As String = m_db.RunJob("MoveSearch", "CM-4", "M-4", "M-5")
+        Assert.Equal({"OPENED frmMove_V2", "LISTED M-4", "LISTED M-5", "STOCKED CM-4"}, astrLines)
     End Sub
 
     <Fact>
