@@ -64,6 +64,7 @@ Partial Public Class frmAutoCheckInOut
                     If String.IsNullOrEmpty(sfd.FileName) Then
                         clsxConfigurations.Insert(oCon, "ReportFolderExportPath", "-", "Report Folder Export Path")
                     Else
+                        m_strReportFolder = sfd.FileName
                         clsxConfigurations.Insert(oCon, "ReportFolderExportPath", sfd.FileName, "Report Folder Export Path")
                     End If
                 End If
