@@ -89,8 +89,8 @@ Public Class frmRFIDReaderView
                     For i = 1 To 3
                         ' Each query is "@ru" followed by a carriage return.
                         SerialPort1.Write("@ru" + Chr(13))
-                        ' DoEvents does not wait for the reader. If no bytes have arrived yet,
-                        ' this attempt stores nothing.
+                        ' The reader is given 500 ms to answer before its bytes are read.
+                        Thread.Sleep(500)
                         System.Windows.Forms.Application.DoEvents()
                         If SerialPort1.BytesToRead > 0 Then
                             For count = 0 To SerialPort1.BytesToRead - 1
