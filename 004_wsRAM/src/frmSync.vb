@@ -227,7 +227,7 @@ Public Class frmSync
 
 
                     If ds.Tables(0).Rows.Count > 0 Then
-                        ws.TransactionsTransfer(ds, strEncrypted)
+                        If ws.TransactionsTransfer(ds, strEncrypted) <> ds.Tables(0).Rows.Count Then Exit Do
                     Else
                         Exit Do
                     End If

@@ -316,6 +316,7 @@ Public Class frmSync_Mon
                     If dsRS.Tables(0).Rows.Count > 0 Then
 
                         intResults = ws.TransactionsTransfer(dsRS, strEndPoint)
+                        If intResults <> dsRS.Tables(0).Rows.Count Then Exit While
 
                     Else
                         Exit While

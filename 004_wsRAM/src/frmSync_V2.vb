@@ -221,8 +221,9 @@ Public Class frmSync_V2
                     'Upload Data to HQ.
                     If ds.Tables(0).Rows.Count > 0 Then
                         Dim iRecords As Integer = ws.TransactionsTransfer(ds, strKeyEncrypted)
-                        If iRecords = ds.Tables.Count Then
-                            'Transaction have been send to HQ
+                        If iRecords <> ds.Tables(0).Rows.Count Then
+                            'HQ has not taken them all: they stay on the tablet.
+                            Exit For
                         End If
                     Else
                         'Exit loop
