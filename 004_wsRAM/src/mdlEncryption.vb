@@ -15,6 +15,8 @@ Friend Module mdlEncryption
 
     Private mCSPKey As Byte() = ByteConverter.GetBytes("B0f3c7N9")
     Private mCSPIV As Byte() = ByteConverter.GetBytes("vp1WQb5x")
+    ' One RSA key pair for the module, so RSADecrypt reads what RSAEncrypt wrote.
+    Private mRSA As RSACryptoServiceProvider = New RSACryptoServiceProvider()
 
 
     Public Function DESEncryptString(ByVal strData As String) As String
@@ -120,7 +122,7 @@ Friend Module mdlEncryption
             Dim byteText As Byte() = ByteConverter.GetBytes(strData)
 
             ' create CryptoService Provider
-            Dim RSA As RSACryptoServiceProvider = New RSACryptoServiceProvider()
+            Dim RSA As RSACryptoServiceProvider = mRSA
 
             Dim encryptedBytes As Byte() = RSA.Encrypt(byteText, False)
 
@@ -141,10 +143,10 @@ Friend Module mdlEncryption
             Dim ByteConverter As ASCIIEncoding = New ASCIIEncoding()
 
             ' get the binary values
-            Dim byteText As Byte() = ByteConverter.GetBytes(strData)
+            Dim byteText As Byte() = Convert.FromBase64String(strData)
 
             ' create CryptoService Provider
-            Dim RSA As RSACryptoServiceProvider = New RSACryptoServiceProvider()
+            Dim RSA As RSACryptoServiceProvider = mRSA
 
             Dim decryptedBytes As Byte() = RSA.Decrypt(byteText, False)
 
@@ -154,6 +156,7 @@ Friend Module mdlEncryption
             ' a database (i.e. binary field type)
             ' -------------------------------------
             Dim str As String = ByteConverter.GetString(decryptedBytes)
+            Return str
 
         Catch ex As Exception
         End Try
