@@ -13,11 +13,12 @@ Partial Public Class frmMainParent
 
 #Region " Transit Import "
     ''' <summary>
-    ''' The error and cancel branches do nothing, so a failed or cancelled transit stage never
-    ''' starts the location stage.
+    ''' A failed transit stage still starts the location stage, whose end restarts the timer; the
+    ''' cancel branch does nothing.
     ''' </summary>
     Private Sub bg_TransistsImport_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bg_TransistsImport.RunWorkerCompleted
         If e.Error IsNot Nothing Then
+            bg_LocationImport_Start()
         ElseIf e.Cancelled = True Then
         Else
             ' An exception in this block is logged, and the location stage is then started unless

@@ -216,7 +216,9 @@ Public Class WorkerJobsTests
     ''' <summary>
     ''' The transfer import (DefaultImportEnable): a "received" sheet lists an asset standing at the
     ''' transit location its file name names (part six, then part four); at the start the asset is
-    ''' moved to that location and the file, renamed "Completed", to the completed folder.
+    ''' moved to that location and the file, renamed "Completed", to the completed folder. A
+    ''' "requested" workbook without the Page1 sheet fails the transit stage before it, and does not
+    ''' stop the import.
     ''' </summary>
     <Fact>
     Public Sub TransferImport_ReceivesTheAssetAtTheLocationTheFileNames()
@@ -232,6 +234,10 @@ Public Class WorkerJobsTests
             Next
             wsPage.Cells(14, 2).Value = "Drill"
             wsPage.Cells(14, 3).Value = "TR1"
+            epBook.Save()
+        End Using
+        Using epBook As New OfficeOpenXml.ExcelPackage(New FileInfo(Path.Combine(m_strFolder, "requested,b,c,Dock,e,Main.xlsx")))
+            epBook.Workbook.Worksheets.Add("Sheet1").Cells(1, 1).Value = "-"
             epBook.Save()
         End Using
         Configure("DefaultImportEnable", "True", "DefaultImportTransferFolder", m_strFolder, "DefaultImportTransferFolderCompleted", strDone,
