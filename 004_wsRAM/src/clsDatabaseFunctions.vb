@@ -653,8 +653,8 @@ Partial Public Class clsDatabaseFunctions
     ''' <summary>
     ''' Returns the chosen weekday occurrence in the month that is intNoOfMonths after
     ''' dateCurrentDate. intDayOfWeek uses DayOfWeek numbering (0 = Sunday). intDayNumber 0, 1 and 2
-    ''' give the first, second and third occurrence, and 3 gives the last one on or before the day
-    ''' SetDayToEndOfMonth stops at. Any other value leaves the first occurrence.
+    ''' give the first, second and third occurrence, and 3 gives the last one in the month. Any other
+    ''' value leaves the first occurrence.
     ''' </summary>
     Public Shared Function GetMonthlyType2Value(ByVal dateCurrentDate As DateTime, ByVal intDayNumber As Long, ByVal intDayOfWeek As Long, ByVal intNoOfMonths As Long) As DateTime
         Dim intDaysToAdd As Long = 0
@@ -679,11 +679,11 @@ Partial Public Class clsDatabaseFunctions
                 Case 2
                     GetMonthlyType2Value = DateAdd(DateInterval.Weekday, 14, GetMonthlyType2Value)
                 Case 3
-                    ' For the last occurrence, step back a week from the end day and then move
-                    ' forward to the wanted weekday. This lands within the seven days ending on
-                    ' that end day.
+                    ' For the last occurrence, step back six days from the month's last day and
+                    ' then move forward to the wanted weekday. This lands within the seven days
+                    ' ending on that last day.
                     GetMonthlyType2Value = SetDayToEndOfMonth(GetMonthlyType2Value)
-                    GetMonthlyType2Value = DateAdd(DateInterval.Weekday, -7, GetMonthlyType2Value)
+                    GetMonthlyType2Value = DateAdd(DateInterval.Weekday, -6, GetMonthlyType2Value)
                     intDaysToAdd = GetDaysOfWeekToAdd(CType(GetMonthlyType2Value.DayOfWeek, Long), intDayOfWeek)
                     GetMonthlyType2Value = DateAdd(DateInterval.Weekday, intDaysToAdd, GetMonthlyType2Value)
 
@@ -763,22 +763,17 @@ Partial Public Class clsDatabaseFunctions
     End Function
 
     ''' <summary>
-    ''' Moves forward one day at a time and stops on day 30, or on day 28 in February whether or not
-    ''' it is a leap year. A 31-day month stops on the 30th, and a date already on day 30 or later
-    ''' comes back unchanged.
+    ''' Moves forward one day at a time and stops on the last day of the month: the 31st or 30th,
+    ''' and in February the 28th, or the 29th in a leap year. A date already on the last day comes
+    ''' back unchanged.
     ''' </summary>
     Public Shared Function SetDayToEndOfMonth(ByVal dateCurrentDate As DateTime) As DateTime
         Dim CompareDate As Date = dateCurrentDate
         Dim day As Long = CompareDate.Day
         Try
-            Do While day < 30
-                ' Setting day to 31 only ends the loop; CompareDate stays on February 28th.
-                If CompareDate.Month = 2 And day = 28 Then
-                    day = 31
-                Else
-                    CompareDate = DateAdd(DateInterval.Day, 1, CompareDate)
-                    day = CompareDate.Day
-                End If
+            Do While day < Date.DaysInMonth(CompareDate.Year, CompareDate.Month)
+                CompareDate = DateAdd(DateInterval.Day, 1, CompareDate)
+                day = CompareDate.Day
             Loop
         Catch ex As Exception
             MessageBox.Show("Error SetDayToEndOfMonth " & ex.Message)

@@ -426,14 +426,14 @@ Partial Public Class frmAssetEdit
             dtNextDate = DateAdd(DateInterval.Weekday, intDaysToAdd, dtNextDate)
 
             ' Ordinal codes from ConvertDaysToLong: 0 keeps the first matching weekday, 1 and 2
-            ' add one and two weeks, and 3 (Last) steps back a week from month end and then
+            ' add one and two weeks, and 3 (Last) steps back six days from month end and then
             ' forward to the weekday. DateInterval.Weekday adds calendar days, so 7 and 14 are
             ' whole weeks. If the first matching weekday is the 3rd, "2nd" gives the 10th and
             ' "3rd" gives the 17th.
             Select Case intDayNumber
                 Case 3   ' *** Last ***
                     dtNextDate = clsDatabaseFunctions.SetDayToEndOfMonth(dtNextDate)
-                    dtNextDate = DateAdd(DateInterval.Weekday, -7, dtNextDate)
+                    dtNextDate = DateAdd(DateInterval.Weekday, -6, dtNextDate)
                     intDaysToAdd = clsDatabaseFunctions.GetDaysOfWeekToAdd(dtNextDate.DayOfWeek, intDayOfWeek)
                     dtNextDate = DateAdd(DateInterval.Weekday, intDaysToAdd, dtNextDate)
 

@@ -134,9 +134,9 @@ Partial Public Class frmInventoryEdit
                 Case 3 '--- Need to work from the end of the month
                     dateNextDue = clsDatabaseFunctions.SetDayToEndOfMonth(dateNextDue)
                     ' The Date should now be the LAST xxxxDay of the month
-                    '--- Take 7 days away from the date, just in case the last day of the
+                    '--- Take 6 days away from the date, just in case the last day of the
                     '--- month and the last required xxxx day fall on the same day
-                    dateNextDue = DateAdd(DateInterval.Weekday, -7, dateNextDue)
+                    dateNextDue = DateAdd(DateInterval.Weekday, -6, dateNextDue)
                     '--- Get the number of days to add to the date to get to the required day of the week.
                     intAddDays = clsDatabaseFunctions.GetDaysOfWeekToAdd(dateNextDue.DayOfWeek, intDayOfWeek)
                     '--- The date should now be the Required Day eg.Last Mon, Last Tue, etc
