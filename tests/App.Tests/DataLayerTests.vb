@@ -186,11 +186,13 @@ Public Class DataLayerTests
         End Using
     End Sub
 
-    ' Maintenance entry: the transaction keeps the completion date and the cost it was given.
+    ' Maintenance entry: the transaction keeps the completion date and the cost it was given; an
+    ' update of it reports success.
     <Fact>
     Public Sub TransactionInsert_StoresTheGivenDateAndCost()
         Global.My.MyApplication.LoadLookups()
         Dim lngTransactionID As Long = clsDatabaseFunctions.TransactionInsert(1, New Date(2024, 3, 10, 9, 30, 0), 0, 0, 7, 1, 1, "Service", 120, 0, "", "", "", 1, Nothing)
+        Assert.True(clsDatabaseFunctions.TransactionUpdate(lngTransactionID, 1, New Date(2024, 3, 10, 9, 30, 0), 0, 0, 7, 1, 1, "Service", 120, 0, "", "", "", 1))
         Dim drTransaction As DataRow = clseaTransaction.GetDataSet(lngTransactionID).Tables(0).Rows.Cast(Of DataRow).Single()
         Assert.Equal(New Date(2024, 3, 10, 9, 30, 0), CDate(drTransaction("TransactionDate")))
         Assert.Equal(120, CInt(drTransaction("TransactionCost")))
