@@ -61,6 +61,7 @@ Module AssetJobs
                     Case "AddConsumable" : AddConsumable(frmMain, astrValues)
                     Case "EditSchedule" : EditSchedule(frmMain, astrValues)
                     Case "ReopenSchedule" : ReopenSchedule(frmMain, astrValues)
+                    Case "MonthlySchedule" : MonthlySchedule(frmMain, astrValues)
                     Case "AddLocations" : OpenReport(frmMain, "Asset Checked Out") : AddLocations(frmMain, astrValues)
                     Case "SearchLocation" : SearchLocation(frmMain, astrValues)
                     Case "AddAfterEmployeeReport" : OpenReport(frmMain, "Employee Report") : AddAsset(frmMain, astrValues)
@@ -263,6 +264,28 @@ Module AssetJobs
                         End Sub
             ClickItem(frmView, "UltraExplorerBar1", Nothing, "Edit")
         Next
+    End Sub
+
+    ''' <summary>
+    ''' List Assets, the asset's row, "Edit": ticks Maintain Asset, sets a monthly schedule (day 1 of
+    ''' every month) starting 10/03/2027 and saves.
+    ''' Values: asset number.
+    ''' </summary>
+    Private Sub MonthlySchedule(ByVal frmMain As frmMainParent, ByVal astrValues() As String)
+        Dim frmView As Form = OpenJob(frmMain, "List Assets")
+        Dim dgAssets As UltraGrid = CType(FindControl(frmView, "dg"), UltraGrid)
+        WaitFor(Function() dgAssets.Rows.Count > 0)
+        dgAssets.ActiveRow = dgAssets.Rows.Cast(Of UltraGridRow)().First(Function(r) CStr(r.Cells("AssetNo").Value) = astrValues(0))
+        m_fnDialog = Function(frmEdit As Form) frmEdit.Name.StartsWith("frmAssetEdit")
+        m_subWork = Sub(frmEdit As Form)
+                        CType(FindControl(frmEdit, "chkMaintainAsset"), CheckBox).Checked = True
+                        CObj(FindControl(frmEdit, "tcMaintainancePeriod")).Tabs("Monthly").Selected = True
+                        CObj(FindControl(frmEdit, "osMonthType1")).Value = 1
+                        CObj(FindControl(frmEdit, "calMonthlyStart")).Value = New Date(2027, 3, 10)
+                        ClickItem(frmEdit, "lstbarAction", "Asset", "Save")
+                        frmEdit.Close()
+                    End Sub
+        ClickItem(frmView, "UltraExplorerBar1", Nothing, "Edit")
     End Sub
 
     ''' <summary>

@@ -228,6 +228,25 @@ Public Class AssetJobsTests
     End Sub
 
     ''' <summary>
+    ''' The V2 editor: a monthly schedule saved with the start 10/03/2027 keeps that start date, not
+    ''' the next date.
+    ''' </summary>
+    <Fact>
+    Public Sub ListAssets_V2MonthlyScheduleKeepsItsStartDate()
+        m_db.AddAsset("M-V2", "Store")
+        m_db.Execute("INSERT INTO xConfigurations (ConfigurationKey, ConfigurationValue, ConfigurationPC) VALUES (N'MaintenanceVersion', N'2', N'')")
+        Dim lngLog As Long = LastLogId()
+        Dim astrLines() As String
+        Try
+            astrLines = m_db.RunJob("MonthlySchedule", "M-V2")
+        Finally
+            m_db.Execute("DELETE FROM xConfigurations WHERE ConfigurationKey = N'MaintenanceVersion'")
+        End Try
+        Dim strWhy As String = String.Join(vbLf, astrLines) & vbLf & m_db.LoggedErrors(lngLog)
+        Assert.True(New Date(2027, 3, 10) = CDate(m_db.Scalar("SELECT MaintenanceStartDate FROM eaMaintenance WHERE MaintenanceID = (SELECT MaintenanceID FROM eaAsset WHERE AssetNo = N'M-V2')")).Date, strWhy)
+    End Sub
+
+    ''' <summary>
     ''' After Reports > Asset Checked Out > Open, a region added through the asset editor's region
     ''' picker opens the zone box; two locations added one after the other through the location
     ''' picker: each opens with an empty name, and each is saved once.
