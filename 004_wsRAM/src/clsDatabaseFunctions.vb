@@ -697,8 +697,8 @@ Partial Public Class clsDatabaseFunctions
 
     ''' <summary>
     ''' Returns the first date on or after dateCurrentDate whose day is at least intDay. intDay is
-    ''' first capped to the month's length, with February capped at 28. For intDay up to 31 the loop
-    ''' therefore stays inside the same month. A date already on or past intDay comes back
+    ''' first capped to the month's length, with February capped at 28, or 29 in a leap year. For
+    ''' intDay up to 31 the loop therefore stays inside the same month. A date already on or past intDay comes back
     ''' unchanged. Example: the 10th of April with intDay 31 is capped to 30 and gives the 30th of
     ''' April. The return type is Object.
     ''' </summary>
@@ -709,8 +709,8 @@ Partial Public Class clsDatabaseFunctions
         Try
             Select Case month
                 Case 2
-                    If intDay > 28 Then
-                        intDay = 28
+                    If intDay > Date.DaysInMonth(dateCurrentDate.Year, 2) Then
+                        intDay = Date.DaysInMonth(dateCurrentDate.Year, 2)
                     End If
                 Case 4
                     If intDay > 30 Then

@@ -280,7 +280,7 @@ Partial Public Class frmInventoryEdit
             'First make sure you have the next month with 28-31 days (not the 30th Feb!)
             Select Case intDayNumber
                 Case 2 '--- Feb
-                    If intDay > 28 Then intDay = 28
+                    If intDay > Date.DaysInMonth(dateCurrentDate.Year, 2) Then intDay = Date.DaysInMonth(dateCurrentDate.Year, 2)
                 Case 4, 6, 9, 11 '--- Apr, Jun, Sep, Nov
                     If intDay > 30 Then intDay = 30
                 Case 1, 3, 5, 7, 8, 10, 12

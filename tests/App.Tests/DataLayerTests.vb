@@ -266,13 +266,15 @@ Public Class DataLayerTests
 
     ' Monthly maintenance on a weekday ("first Monday of every 1 month") from a date on the 1st: the
     ' month start is that day, so the Monday is the next month's. "Last" finds the weekday on the
-    ' month's last day: Sunday 31 January 2027, Thursday 29 February 2024.
+    ' month's last day: Sunday 31 January 2027, Thursday 29 February 2024. "Day 29" in that
+    ' February is the 29th.
     <Fact>
     Public Sub MonthlyWeekdaySchedule_FromTheFirstOfAMonth_StaysInTheNextMonth()
         Assert.Equal(New Date(2024, 5, 1), clsDatabaseFunctions.SetDayToStartOfMonth(New Date(2024, 5, 1)))
         Assert.Equal(New Date(2024, 5, 6), clsDatabaseFunctions.GetMonthlyType2Value(New Date(2024, 4, 1), 0, DayOfWeek.Monday, 1))
         Assert.Equal(New Date(2027, 1, 31), clsDatabaseFunctions.GetMonthlyType2Value(New Date(2026, 12, 17), 3, DayOfWeek.Sunday, 1))
         Assert.Equal(New Date(2024, 2, 29), clsDatabaseFunctions.GetMonthlyType2Value(New Date(2024, 1, 1), 3, DayOfWeek.Thursday, 1))
+        Assert.Equal(New Date(2024, 2, 29), clsDatabaseFunctions.AddDaysForMonthlyType1(New Date(2024, 2, 1), 29))
     End Sub
 
     ' Import of assets with a new department: the department is stored with the GUID it was given.
